@@ -1,0 +1,395 @@
+Option Strict Off
+Option Explicit On
+
+Namespace MPBF
+Partial Public Class ClientDetailsDataSet
+    Inherits Global.System.Data.DataSet
+
+    <Global.System.Serializable()>
+    Partial Public Class EmailDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+
+        Private columnClientGUID As Global.System.Data.DataColumn
+        Private columnEmailGUID As Global.System.Data.DataColumn
+        Private columnEmailAddress As Global.System.Data.DataColumn
+        Private columnPrimaryEmail As Global.System.Data.DataColumn
+
+        Public Event EmailRowChanged As EmailRowChangeEventHandler
+        Public Event EmailRowChanging As EmailRowChangeEventHandler
+        Public Event EmailRowDeleted As EmailRowChangeEventHandler
+        Public Event EmailRowDeleting As EmailRowChangeEventHandler
+
+        Public Sub New()
+            MyBase.New()
+            Me.TableName = "Email"
+            Me.BeginInit()
+            Me.InitClass()
+            Me.EndInit()
+
+        End Sub
+
+    End Class
+
+    Partial Public Class ReferralDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+
+        Private columnClientGUID As Global.System.Data.DataColumn
+        Private columnReferralGUID As Global.System.Data.DataColumn
+        Private columnReferralReasonGUID As Global.System.Data.DataColumn
+        Private columnReferrerGUID As Global.System.Data.DataColumn
+        Private columnReferralDetails As Global.System.Data.DataColumn
+        Private columnReferralDate As Global.System.Data.DataColumn
+        Private columnReferralDurationMonths As Global.System.Data.DataColumn
+        Private columnReferralDurationNoOfVisits As Global.System.Data.DataColumn
+        Private columnInsuranceTypeID As Global.System.Data.DataColumn
+        Private columnIsCurrentReferral As Global.System.Data.DataColumn
+        Private columnEAPReferralNumber As Global.System.Data.DataColumn
+        Private columnEAPReferralQtyRemaining As Global.System.Data.DataColumn
+        Private columnEAPReferralQtyUsed As Global.System.Data.DataColumn
+        Private columnReferralATAPSNo As Global.System.Data.DataColumn
+        Private columnReferralOrderNo As Global.System.Data.DataColumn
+
+        Public Event ReferralRowChanged As ReferralRowChangeEventHandler
+        Public Event ReferralRowChanging As ReferralRowChangeEventHandler
+        Public Event ReferralRowDeleted As ReferralRowChangeEventHandler
+        Public Event ReferralRowDeleting As ReferralRowChangeEventHandler
+
+
+        Public Sub InitClass()
+
+            Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), "", System.Data.MappingType.Element)
+            Me.columnClientGUID.AllowDBNull = False
+            Me.columnClientGUID.Caption = "Client GUID"
+            Me.columnClientGUID.DefaultValue = System.Convert.DBNull
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnClientGUID.ExtendedProperties.Add("IsKey", "false")
+            Me.columnClientGUID.ExtendedProperties.Add("ReadOnly", "true")
+            Me.columnClientGUID.ExtendedProperties.Add("DeklaritType", "guid")
+            Me.columnClientGUID.ExtendedProperties.Add("Description", "Client GUID")
+            Me.columnClientGUID.ExtendedProperties.Add("Length", "32")
+            Me.columnClientGUID.ExtendedProperties.Add("Decimals", "0")
+            Me.columnClientGUID.ExtendedProperties.Add("AllowDBNulls", "false")
+            Me.columnClientGUID.ExtendedProperties.Add("TreatEmptyAsNull", "true")
+            Me.columnClientGUID.ExtendedProperties.Add("IsInReader", "true")
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnClientGUID.ExtendedProperties.Add("Deklarit.InternalName", "ClientGUID")
+            Me.Columns.Add(Me.columnClientGUID)
+
+            Me.columnReferralGUID = New Global.System.Data.DataColumn("ReferralGUID", GetType(System.Guid), "", System.Data.MappingType.Element)
+            Me.columnReferralGUID.AllowDBNull = False
+            Me.columnReferralGUID.Caption = "Referral GUID"
+            Me.columnReferralGUID.Unique = True
+            Me.columnReferralGUID.DefaultValue = System.Guid.Empty
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferralGUID.ExtendedProperties.Add("AutoGenerated", "true")
+            Me.columnReferralGUID.ExtendedProperties.Add("IsKey", "true")
+            Me.columnReferralGUID.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralGUID.ExtendedProperties.Add("DeklaritType", "guid")
+            Me.columnReferralGUID.ExtendedProperties.Add("Description", "Referral GUID")
+            Me.columnReferralGUID.ExtendedProperties.Add("Length", "32")
+            Me.columnReferralGUID.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralGUID.ExtendedProperties.Add("AllowDBNulls", "false")
+            Me.columnReferralGUID.ExtendedProperties.Add("TreatEmptyAsNull", "true")
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralGUID.ExtendedProperties.Add("Deklarit.InternalName", "ReferralGUID")
+            Me.Columns.Add(Me.columnReferralGUID)
+
+            Me.columnReferralReasonGUID = New Global.System.Data.DataColumn("ReferralReasonGUID", GetType(System.Guid), "", System.Data.MappingType.Element)
+            Me.columnReferralReasonGUID.AllowDBNull = True
+            Me.columnReferralReasonGUID.Caption = "Referral Reason GUID"
+            Me.columnReferralReasonGUID.DefaultValue = System.Guid.Empty
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("DeklaritType", "guid")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Description", "Referral Reason GUID")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Length", "32")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("TreatEmptyAsNull", "true")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralReasonGUID.ExtendedProperties.Add("Deklarit.InternalName", "ReferralReasonGUID")
+            Me.Columns.Add(Me.columnReferralReasonGUID)
+
+            Me.columnReferrerGUID = New Global.System.Data.DataColumn("ReferrerGUID", GetType(System.Guid), "", System.Data.MappingType.Element)
+            Me.columnReferrerGUID.AllowDBNull = True
+            Me.columnReferrerGUID.Caption = "Referrer GUID"
+            Me.columnReferrerGUID.DefaultValue = System.Guid.Empty
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferrerGUID.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferrerGUID.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferrerGUID.ExtendedProperties.Add("DeklaritType", "guid")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Description", "Referrer GUID")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Length", "32")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferrerGUID.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferrerGUID.ExtendedProperties.Add("TreatEmptyAsNull", "true")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferrerGUID.ExtendedProperties.Add("Deklarit.InternalName", "ReferrerGUID")
+            Me.Columns.Add(Me.columnReferrerGUID)
+
+            Me.columnReferralDetails = New Global.System.Data.DataColumn("ReferralDetails", GetType(System.String), "", System.Data.MappingType.Element)
+            Me.columnReferralDetails.AllowDBNull = True
+            Me.columnReferralDetails.Caption = "Referral Details"
+            Me.columnReferralDetails.DefaultValue = System.Convert.DBNull
+            Me.columnReferralDetails.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralDetails.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralDetails.ExtendedProperties.Add("DeklaritType", "vchar")
+            Me.columnReferralDetails.ExtendedProperties.Add("Description", "Referral Details")
+            Me.columnReferralDetails.ExtendedProperties.Add("Length", "5")
+            Me.columnReferralDetails.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralDetails.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralDetails.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralDetails.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralDetails.ExtendedProperties.Add("Deklarit.InternalName", "ReferralDetails")
+            Me.Columns.Add(Me.columnReferralDetails)
+
+            Me.columnReferralDate = New Global.System.Data.DataColumn("ReferralDate", GetType(System.DateTime), "", System.Data.MappingType.Element)
+            Me.columnReferralDate.AllowDBNull = True
+            Me.columnReferralDate.Caption = "Referral Date"
+            Me.columnReferralDate.DefaultValue = System.Convert.DBNull
+            Me.columnReferralDate.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralDate.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralDate.ExtendedProperties.Add("DeklaritType", "date")
+            Me.columnReferralDate.ExtendedProperties.Add("Description", "Referral Date")
+            Me.columnReferralDate.ExtendedProperties.Add("Length", "8")
+            Me.columnReferralDate.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralDate.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralDate.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralDate.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralDate.ExtendedProperties.Add("Deklarit.InternalName", "ReferralDate")
+            Me.Columns.Add(Me.columnReferralDate)
+
+            Me.columnReferralDurationMonths = New Global.System.Data.DataColumn("ReferralDurationMonths", GetType(System.Int32), "", System.Data.MappingType.Element)
+            Me.columnReferralDurationMonths.AllowDBNull = True
+            Me.columnReferralDurationMonths.Caption = "Referral Duration Months"
+            Me.columnReferralDurationMonths.DefaultValue = System.Convert.DBNull
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("DeklaritType", "int")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Description", "Referral Duration Months")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Length", "5")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralDurationMonths.ExtendedProperties.Add("Deklarit.InternalName", "ReferralDurationMonths")
+            Me.Columns.Add(Me.columnReferralDurationMonths)
+
+            Me.columnReferralDurationNoOfVisits = New Global.System.Data.DataColumn("ReferralDurationNoOfVisits", GetType(System.Int32), "", System.Data.MappingType.Element)
+            Me.columnReferralDurationNoOfVisits.AllowDBNull = True
+            Me.columnReferralDurationNoOfVisits.Caption = "Referral Duration No Of Visits"
+            Me.columnReferralDurationNoOfVisits.DefaultValue = System.Convert.DBNull
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("DeklaritType", "int")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Description", "Referral Duration No Of Visits")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Length", "5")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralDurationNoOfVisits.ExtendedProperties.Add("Deklarit.InternalName", "ReferralDurationNoOfVisits")
+            Me.Columns.Add(Me.columnReferralDurationNoOfVisits)
+
+            Me.columnInsuranceTypeID = New Global.System.Data.DataColumn("InsuranceTypeID", GetType(System.Int32), "", System.Data.MappingType.Element)
+            Me.columnInsuranceTypeID.AllowDBNull = True
+            Me.columnInsuranceTypeID.Caption = "Insurance Type ID"
+            Me.columnInsuranceTypeID.DefaultValue = System.Convert.DBNull
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("IsKey", "false")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("DeklaritType", "int")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Description", "Insurance Type ID")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Length", "5")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Decimals", "0")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnInsuranceTypeID.ExtendedProperties.Add("Deklarit.InternalName", "InsuranceTypeID")
+            Me.Columns.Add(Me.columnInsuranceTypeID)
+
+            Me.columnIsCurrentReferral = New Global.System.Data.DataColumn("IsCurrentReferral", GetType(System.Boolean), "", System.Data.MappingType.Element)
+            Me.columnIsCurrentReferral.AllowDBNull = False
+            Me.columnIsCurrentReferral.Caption = "Is Current Referral"
+            Me.columnIsCurrentReferral.DefaultValue = System.Convert.DBNull
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("IsKey", "false")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("DeklaritType", "boolean")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Description", "Is Current Referral")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Length", "1")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Decimals", "0")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("AllowDBNulls", "false")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnIsCurrentReferral.ExtendedProperties.Add("Deklarit.InternalName", "IsCurrentReferral")
+            Me.Columns.Add(Me.columnIsCurrentReferral)
+
+            Me.columnEAPReferralNumber = New Global.System.Data.DataColumn("EAPReferralNumber", GetType(System.String), "", System.Data.MappingType.Element)
+            Me.columnEAPReferralNumber.AllowDBNull = True
+            Me.columnEAPReferralNumber.Caption = "Client EAP Referral Number"
+            Me.columnEAPReferralNumber.MaxLength = 50
+            Me.columnEAPReferralNumber.DefaultValue = System.Convert.DBNull
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("IsKey", "false")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("DeklaritType", "svchar")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Description", "Client EAP Referral Number")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Length", "50")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Decimals", "0")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnEAPReferralNumber.ExtendedProperties.Add("Deklarit.InternalName", "EAPReferralNumber")
+            Me.Columns.Add(Me.columnEAPReferralNumber)
+
+            Me.columnEAPReferralQtyRemaining = New Global.System.Data.DataColumn("EAPReferralQtyRemaining", GetType(System.Int32), "", System.Data.MappingType.Element)
+            Me.columnEAPReferralQtyRemaining.AllowDBNull = True
+            Me.columnEAPReferralQtyRemaining.Caption = "EAP Referral Qty Remaining"
+            Me.columnEAPReferralQtyRemaining.DefaultValue = System.Convert.DBNull
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("IsKey", "false")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("ReadOnly", "true")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("DeklaritType", "int")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Description", "EAP Referral Qty Remaining")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Length", "5")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Decimals", "0")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnEAPReferralQtyRemaining.ExtendedProperties.Add("Deklarit.InternalName", "EAPReferralQtyRemaining")
+            Me.Columns.Add(Me.columnEAPReferralQtyRemaining)
+
+            Me.columnEAPReferralQtyUsed = New Global.System.Data.DataColumn("EAPReferralQtyUsed", GetType(System.Int32), "", System.Data.MappingType.Element)
+            Me.columnEAPReferralQtyUsed.AllowDBNull = True
+            Me.columnEAPReferralQtyUsed.Caption = "EAP Referral Qty Used"
+            Me.columnEAPReferralQtyUsed.DefaultValue = System.Convert.DBNull
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("IsKey", "false")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("DeklaritType", "int")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Description", "EAP Referral Qty Used")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Length", "5")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Decimals", "0")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnEAPReferralQtyUsed.ExtendedProperties.Add("Deklarit.InternalName", "EAPReferralQtyUsed")
+            Me.Columns.Add(Me.columnEAPReferralQtyUsed)
+
+            Me.columnReferralATAPSNo = New Global.System.Data.DataColumn("ReferralATAPSNo", GetType(System.String), "", System.Data.MappingType.Element)
+            Me.columnReferralATAPSNo.AllowDBNull = True
+            Me.columnReferralATAPSNo.Caption = "Referral ATAPS No"
+            Me.columnReferralATAPSNo.MaxLength = 50
+            Me.columnReferralATAPSNo.DefaultValue = System.Convert.DBNull
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("DeklaritType", "svchar")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Description", "Referral ATAPS No")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Length", "50")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralATAPSNo.ExtendedProperties.Add("Deklarit.InternalName", "ReferralATAPSNo")
+            Me.Columns.Add(Me.columnReferralATAPSNo)
+
+            Me.columnReferralOrderNo = New Global.System.Data.DataColumn("ReferralOrderNo", GetType(System.String), "", System.Data.MappingType.Element)
+            Me.columnReferralOrderNo.AllowDBNull = True
+            Me.columnReferralOrderNo.Caption = "Referral Order No"
+            Me.columnReferralOrderNo.MaxLength = 50
+            Me.columnReferralOrderNo.DefaultValue = System.Convert.DBNull
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.IsDescription", "false")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.IsVisibleOnForm", "true")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.IsVisibleOnWorkWith", "true")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("IsKey", "false")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("ReadOnly", "false")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("DeklaritType", "svchar")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Description", "Referral Order No")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Length", "50")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Decimals", "0")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("AllowDBNulls", "true")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.Casing", "default")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.IsPassword", "false")
+            Me.columnReferralOrderNo.ExtendedProperties.Add("Deklarit.InternalName", "ReferralOrderNo")
+            Me.Columns.Add(Me.columnReferralOrderNo)
+            Me.PrimaryKey = New Global.System.Data.DataColumn() {Me.columnReferralGUID}
+
+            Me.ExtendedProperties.Add("ParentLvl", "Client")
+            Me.ExtendedProperties.Add("LevelName", "Referral")
+            Me.ExtendedProperties.Add("Description", "Referral")
+            Me.ExtendedProperties.Add("msprop:AllowInsert", "true")
+            Me.ExtendedProperties.Add("msprop:AllowUpdate", "true")
+            Me.ExtendedProperties.Add("msprop:AllowDelete", "true")
+
+            Me.ExtendedProperties.Add("Deklarit.EditInDataGrid", "True")
+
+        End Sub
+
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            If (Not (Me.ReferralRowChangedEvent) Is Nothing) Then
+                RaiseEvent ReferralRowChanged(Me, New ReferralRowChangeEvent(CType(e.Row, ReferralRow), e.Action))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            If (Not (Me.ReferralRowChangingEvent) Is Nothing) Then
+                RaiseEvent ReferralRowChanging(Me, New ReferralRowChangeEvent(CType(e.Row, ReferralRow), e.Action))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+
+            Dim relationParentRow As Global.System.Data.DataRow = e.Row.GetParentRow("Client_Referral", Global.System.Data.DataRowVersion.Original)
+            If (relationParentRow IsNot Nothing) Then
+                If (relationParentRow.RowState = System.Data.DataRowState.Unchanged) Then
+                    relationParentRow(0) = relationParentRow(0)
+                End If
+            End If
+            If (Not (Me.ReferralRowDeletedEvent) Is Nothing) Then
+                RaiseEvent ReferralRowDeleted(Me, New ReferralRowChangeEvent(CType(e.Row, ReferralRow), e.Action))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            If (Not (Me.ReferralRowDeletingEvent) Is Nothing) Then
+                RaiseEvent ReferralRowDeleting(Me, New ReferralRowChangeEvent(CType(e.Row, ReferralRow), e.Action))
+            End If
+        End Sub
+
+    End Class
+
+End Class
+End Namespace

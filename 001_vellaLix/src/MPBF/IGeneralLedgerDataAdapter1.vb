@@ -1,0 +1,39 @@
+Namespace MPBF
+    ''' <summary>
+    ''' Any implementer must also supply every IGeneralLedgerDataAdapter member, because this
+    ''' contract inherits it.
+    ''' </summary>
+    Public Interface IGeneralLedgerDataAdapter1
+        Inherits IGeneralLedgerDataAdapter
+
+        ' Methods
+        Function GetMultipleClientsPerInvoice() As Boolean
+        Function GetNextInvoiceID() As Integer
+        ''' <summary>
+        ''' Location-scoped counterpart of GetNextInvoiceID; GetNextPaymentIDByLocationID pairs with
+        ''' GetNextPaymentID the same way.
+        ''' </summary>
+        Function GetNextInvoiceIDByLocationID(ByVal LocationID As Integer) As Integer
+        Function GetNextPaymentID() As Integer
+        Function GetNextPaymentIDByLocationID(ByVal LocationID As Integer) As Integer
+        Function GetRecordCountByGLGUID(ByVal GLGUID As Guid) As Integer
+        Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean)
+        ''' <summary>
+        ''' Declared beside the inherited Update, which takes the same DataSet parameter.
+        ''' </summary>
+        Function Update_Override(ByVal dataSet As DataSet) As Integer
+        Function GetInvoiceNumberingPerLocation() As Boolean
+        Function GetAllowInvoicePriceEditing() As Boolean
+        Function GetConfirmInvoicePrintedOK() As Boolean
+        Function GetBaseLocationID() As Integer
+        Sub SetInvoiceNumberingPerLocation(ByVal value As Boolean)
+        Sub SetAllowInvoicePriceEditing(ByVal value As Boolean)
+        Sub SetConfirmInvoicePrintedOK(ByVal value As Boolean)
+        ''' <summary>
+        ''' The account number is a String, unlike the Boolean setting accessors above.
+        ''' </summary>
+        Function GetMYOBDepositAccNo() As String
+        Sub SetMYOBDepositAccNo(ByVal accountNo As String)
+    End Interface
+
+End Namespace

@@ -1,0 +1,3 @@
+Partial Class vwClientFoodAnalysisTotalsDataSet
+
+End Class

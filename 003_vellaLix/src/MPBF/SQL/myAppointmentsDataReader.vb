@@ -1,0 +1,26 @@
+Option Explicit On 
+
+Namespace MPBF.SQL
+''' <summary>
+''' Passes each call to one AppointmentsDataReader held for this wrapper's lifetime. Close acts on
+''' that reader.
+''' </summary>
+Public Class myAppointmentsDataReader
+    Implements vellaLix.MPBF.SQL.IAppointmentsDataReader
+
+    Private ApptDataReader As New vellaLix.MPBF.SQL.AppointmentsDataReader
+
+    Public Sub Close() Implements MPBF.SQL.IAppointmentsDataReader.Close
+        ApptDataReader.Close()
+    End Sub
+
+    Public Function Open() As System.Data.IDataReader Implements MPBF.SQL.IAppointmentsDataReader.Open
+        Return ApptDataReader.Open()
+    End Function
+
+    Public Function OpenByAppointmentGUID(ByVal appointmentGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IAppointmentsDataReader.OpenByAppointmentGUID
+        Return ApptDataReader.OpenByAppointmentGUID(appointmentGUID)
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,259 @@
+Imports vellaLix.MPPresenter.ApplicationEnums
+Imports vellaLix.Data
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports MPLicense
+''' <summary>
+''' Enums shared across the presenter layer, plus shared helpers for counting appointments and
+''' setting client ID options.
+''' </summary>
+Public Class ApplicationEnums
+
+
+#Region "Appointment Enums"
+
+    Public Enum AppointmentTypes
+        Appointments
+        Meetings
+        All
+        Casual
+    End Enum
+
+    Public Enum CalendarTimespan
+        Day
+        WorkWeek
+        Week
+        Month
+    End Enum
+
+#End Region
+
+#Region "Client Enums"
+
+    Public Enum ClientOrConsult
+        Client
+        Consult
+    End Enum
+
+    ''' <summary>
+    ''' Numbers are explicit and 2 is unused, so reordering members leaves their values
+    ''' unchanged.
+    ''' </summary>
+    Public Enum ClientType
+        Client = 1
+        ThirdParty = 3
+        CasualAppt = 4
+    End Enum
+
+    Public Enum ContactType
+        Phone = 1
+        Email = 2
+        SMS = 3
+        Letter = 4
+    End Enum
+
+    Public Enum InvoiceState
+        Closed = 0
+        Open = 1
+    End Enum
+
+    Public Enum ClientDocumentSaveOptions
+        ClientRecord
+        Computer
+        ComputerWithAutoName
+        Neither
+        ClientRecordAndComputer
+    End Enum
+
+    Public Enum ClientDetailsSection
+        Consultation
+        ClientHistory
+    End Enum
+
+#End Region
+
+#Region "Documents Enums"
+
+    ''' <summary>
+  ''' Enumeration of document types supported by MP
+  ''' </summary>
+  ''' <remarks></remarks>
+    Public Enum DocumentType
+        PrintOnly
+        WordDoc
+        PDF
+        WordDocx
+        RTF
+    End Enum
+
+#End Region
+
+#Region "Export Enums"
+
+
+    Public Enum DataToExport
+        InvoicesAndPayments
+        Invoices
+        Payments
+        ExtendedInvoicesAndPayments
+    End Enum
+
+#End Region
+
+#Region "Patient At Glance"
+
+    Public Enum OptionsTab
+        Appointments
+        Calendars
+        Clients
+        Backup
+        Documents
+        ErrorHandling
+        Invoices
+        Live
+        OfflineOnline
+        Outlook
+        PracticeInfo
+        ProviderIDs
+        EmailSMS
+        SecureMessaging
+        UserAdmin
+    End Enum
+
+#End Region
+
+#Region "SMS Test Enums"
+
+  Public Enum SMSProvider
+     Clickatell
+     SMSGlobal
+  End Enum
+
+#End Region
+
+    ''' <summary>
+    ''' Each member has an explicit number from 0 to 35. A new member needs the next free number
+    ''' rather than relying on its position.
+    ''' </summary>
+    Public Enum MaintenanceTables
+        Account = 0
+        AlertGroup = 1
+        AlertType = 2
+        BenefitType = 3
+        CancellationReason = 4
+        CateogryExpense = 5
+        Ethnicity = 6
+        FoodCategory = 7
+        FoodGroup = 8
+        Food = 9
+        GSTCode = 10
+        HealthFund = 11
+        Item = 12
+        MaritalStatus = 13
+        MedicalCondition = 14
+        Medication = 15
+        MeetingType = 16
+        Occupation = 17
+        PaymentType = 18
+        PhoneType = 19
+     Postcode = 20
+     ReferralReason = 21
+     ReferralSource = 22
+     Referrer = 23
+        Supplement = 24
+        Task = 25
+        ThirdPartyBiller = 26
+        Title = 27
+        CustomList = 28
+        CustomListField = 29
+        CustomListItem = 30
+        Snippets = 31
+        Resources = 32
+        ResourceTypes = 33
+        StateRegion = 34
+        ClientBulkEdit = 35
+    End Enum
+
+    Public Enum SQLSyncArchitecture
+        SQL_SQLCE
+        SQL_SQL
+        SQLAZURE_SQLCE
+        SQLAZURE_SQL
+    End Enum
+
+    Public Enum SecureMessagingProvider
+     U = 1
+     A = 2
+     M = 3
+     R = 4
+  End Enum
+
+  Public Enum ScopeGroup
+     None
+     Appointments
+     Clients
+     Others
+     All
+     Notes
+     Maintenance
+     Invoices
+  End Enum
+
+
+#Region "Public Shared Functions"
+    ''' <summary>
+    ''' Counts the client's appointments that start in the current calendar year and are not
+    ''' cancelled.
+    ''' </summary>
+    Public Shared Function GetAppointmentsThisYear(ByVal session As UnitOfWork, ByVal clientGUID As Guid) As Integer
+        Dim appointmentsThisYear As Integer = 0
+        ' The DateTime range parameters to be used for querying.
+        Dim dateTimeStartRange As DateTime = New DateTime(Now.Year, 1, 1)
+        ' The end bound is exclusive. With Now.Year = Y, the range runs from 1 Jan Y 00:00 up
+        ' to but not including 1 Jan Y+1 00:00, so 31 Dec at 23:59 counts and midnight of the
+        ' new year does not.
+        Dim dateTimeEndRange As DateTime = New DateTime(Now.Year + 1, 1, 1)
+        Dim xpoAppointments As XPView
+
+        ' With no session given, a new UnitOfWork on XpoDefault.DataLayer is used.
+        If session Is Nothing Then
+            session = New UnitOfWork(XpoDefault.DataLayer)
+        End If
+
+        xpoAppointments = New XPView(session, GetType(Appointments))
+        xpoAppointments.Criteria = CriteriaOperator.Parse("Client.ClientGUID = ? AND (AppointmentStartTime >= ? AND AppointmentStartTime < ?) AND AppointmentCancelled = 0", clientGUID, dateTimeStartRange, dateTimeEndRange)
+        ' Only one column is fetched; Count returns the number of matching rows.
+        xpoAppointments.Properties.Add(New ViewProperty("AppointmentsThisYear", SortDirection.None, "AppointmentGUID", False, True))
+        appointmentsThisYear = xpoAppointments.Count
+
+        Return appointmentsThisYear
+    End Function
+
+  ''' <summary>
+  ''' Fills in client ID generation defaults only for options that have no value, so existing
+  ''' settings are kept and repeated calls change nothing.
+  ''' </summary>
+  Public Shared Sub CheckDefaultIDGenerationOptions()
+     Try
+        ' In Visual Basic a string also equals Nothing when it is empty, so an empty value is
+        ' replaced as well.
+        If Config.getDBOptionValue("AutoGenerateClientID") = Nothing Then
+           Config.setDBOptionValue("AutoGenerateClientID", "True")
+        End If
+        If Config.getDBOptionValue("ClientIDFormat") = Nothing Then
+           Config.setDBOptionValue("ClientIDFormat", "MP_{0}")
+        End If
+        If Config.getDBOptionValue("ClientIDNumberLength") = Nothing Then
+           Config.setDBOptionValue("ClientIDNumberLength", "5")
+        End If
+        If Config.getDBOptionValue("LastGeneratedClientID") = Nothing Then
+           Config.setDBOptionValue("LastGeneratedClientID", "0")
+        End If
+     Catch ex As Exception
+        Throw ex
+     End Try
+  End Sub
+#End Region
+
+
+End Class

@@ -1,0 +1,9 @@
+Imports vellaLix.MPBF
+
+Public Interface IBenefitTypes
+    ''' <summary>
+    ''' Benefit types maintenance, which holds its list as a typed dataset.
+    ''' </summary>
+    Property BenefitTypesList() As BenefitTypeDataSet
+
+End Interface

@@ -1,0 +1,77 @@
+#If Not GXHYBRID = 1 Then
+Imports System.Resources
+
+Imports Deklarit.Data
+
+Namespace MPBF.SQLCE
+	Partial Public Class ClientHistoryDataAdapter
+		Implements System.Data.IDataAdapter, IClientHistoryDataAdapter
+
+		Private ClientHistorySet As ClientHistoryDataSet
+
+		Private daCurrentTransaction As System.Data.IDbTransaction
+
+		Private rowClientHistory As ClientHistoryDataSet.ClientHistoryRow
+
+		Private _Gxremove As [Boolean]
+		Private dsDefault As Deklarit.Data.DataStore
+		Private resourceManager As ResourceManager
+
+
+#Region " IDataAdapter Implementation "
+
+		Private connDefault As ReadWriteConnection
+		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Int32 Implements System.Data.IDataAdapter.Update, IClientHistoryDataAdapter.Update
+			InitializeMembers()
+			' A null data set stays Nothing through this cast and is rejected below; any other
+			' data set type throws an InvalidCastException here.
+			Me.ClientHistorySet = CType(dataSet, ClientHistoryDataSet)
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			If Not (Me.ClientHistorySet Is Nothing) Then
+				Try
+
+					Me.connDefault.BeginTransaction()
+
+					For Each rowClientHistory As ClientHistoryDataSet.ClientHistoryRow In Me.ClientHistorySet.ClientHistory
+
+						Me.rowClientHistory = rowClientHistory
+
+						If (Helpers.IsRowChanged(rowClientHistory)) Then
+
+							Me.ReadRowClienthistory()
+
+							' Added rows are always inserted, even if the remove flag is set; for
+							' other changed rows the flag chooses delete over update.
+							If (rowClientHistory.RowState = DataRowState.Added) Then
+								Me.InsertClienthistory()
+							ElseIf (Me._Gxremove) Then
+								Me.Delete()
+							Else
+								Me.UpdateClienthistory()
+							End If
+						End If
+					Next
+					' Row states are accepted only after every changed row has been written.
+					dataSet.AcceptChanges()
+					Me.connDefault.Commit()
+				Catch ex As System.Exception
+					Me.connDefault.Rollback()
+					Throw ex
+				Finally
+					Me.Cleanup()
+				End Try
+			Else
+				Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
+			End If
+			' Always returns 0, not the number of rows saved.
+			Update = 0
+		End Function
+#End Region
+
+		Private Sub LoadRowClienthistory()
+			Me.AddRowClienthistory()
+		End Sub
+
+	End Class
+End Namespace
+#End If

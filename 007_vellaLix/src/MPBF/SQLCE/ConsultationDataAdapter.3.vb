@@ -1,0 +1,352 @@
+Imports System.Data.SqlServerCe
+Imports vellaLix.MPBF
+Imports vellaLix.MPBF.SQLCE
+Imports Deklarit.Data
+
+Namespace MPBF.SQLCE
+Partial Public Class ConsultationDataAdapter
+    Implements IDataAdapter, IConsultationDataAdapter
+    ''' <summary>
+    ''' Looks up one Consultation row by the ConsultationGUID already held in rowConsultation. It
+    ''' copies every stored checkbox, numeric, text and appointment-link field into that row and
+    ''' sets RcdFound25 to show whether a row was found. Each field is read by its position in the
+    ''' select list, so the query text and the reads below must change together.
+    ''' </summary>
+    Private Sub GetByPrimaryKey()
+        Dim cmd As ReadWriteCommand
+        ' The select list is not in field-number order, and every read below uses a fixed position
+        ' in this list rather than a column name. Any column added, removed or moved here shifts
+        ' the positions of all later columns, so each later read must be renumbered to match. As
+        ' it stands there are 277 columns at positions 0 to 276.
+        Dim SelectCmd As String = " SELECT [CBool120], [CBool121], [CBool122], [CBool123], [CBool124], [CBool125], [CBool126], [CBool127], [CBool128], [CBool129], [CBool130], [CBool131], [CBool132], [CBool133], [CBool134], [CBool135], [CBool136], [CBool137], [CBool138], [CBool139], [CBool140], [CNumeric16], [CNumeric17], [CNumeric18], [CNumeric19], [CNumeric20], [CNumeric21], [CNumeric22], [CNumeric23], [CNumeric24], [CNumeric25], [CNumeric26], [CNumeric27], [CNumeric28], [CNumeric29], [CNumeric30], [CNumeric31], [CNumeric32], [CNumeric33], [CNumeric34], [CNumeric35], [CNumeric36], [CNumeric37], [CNumeric38], [CNumeric39], [CNumeric40], [CNumeric41], [CNumeric42], [CNumeric43], [CNumeric44], [CNumeric45], [CNumeric46], [CNumeric47], [CNumeric48], [CNumeric49], [CNumeric50], [CNumeric51], [CNumeric52], [CNumeric53], [CNumeric54], [CNumeric55], [CNumeric56], [CNumeric57], [CNumeric58], [CNumeric59], [CNumeric60], [CNumeric61], [CNumeric62], [CNumeric63], [CNumeric64], [CNumeric65], [CNumeric66], [CNumeric67], [CNumeric68], [CNumeric69], [CNumeric70], [AppointmentGUID], [CBool20], [CBool21], [CBool22], [CBool23], [CBool24], [CBool25], [CBool26], [CBool27], [CBool28], [CBool29], [CBool30], [CBool31], [CBool32], [CBool33], [CBool34], [CBool35], [CBool36], [CBool37], [CBool38], [CBool39], [CBool40], [CBool41], [CBool42], [CBool43], [CBool44], [CBool45], [CBool46], [CBool47], [CBool48], [CBool49], [CBool50], [CBool51], [CBool52], [CBool53], [CBool54], [CBool55], [CBool56], [CBool57], [CBool58], [CBool59], [CBool60], [CBool61], [CBool62], [CBool63], [CBool64], [CBool65], [CBool66], [CBool67], [CBool68], [CBool69], [CBool70], [CBool71], [CBool72], [CBool73], [CBool74], [CBool75], [CBool76], [CBool77], [CBool78], [CBool79], [CBool80], [CBool81], [CBool82], [CBool83], [CBool84], [CBool85], [CBool86], [CBool87], [CBool88],  [CBool89], [CBool90], [CBool91], [CBool92], [CBool93], [CBool94], [CBool95], [CBool96], [CBool97], [CBool98], [CBool99], [CBool100], [CBool101], [CBool102], [CBool103], [CBool104], [CBool105], [CBool106], [CBool107], [CBool108], [CBool109], [CBool110], [CBool111], [CBool112], [CBool113], [CBool114], [CBool115], [CBool116], [CBool117], [CBool118], [CBool119], [ConsultationGUID], [CNumeric1], [CNumeric2], [CNumeric3], [CNumeric4], [CNumeric5], [CNumeric6], [CNumeric7], [CNumeric8], [CNumeric9], [CNumeric10], [CNumeric11], [CNumeric12], [CNumeric13], [CNumeric14], [CNumeric15], [CText1], [CText2], [CText3], [CText4], [CText5], [CText6], [CText7], [CText8], [CText9], [CText10], [CText11], [CText12], [CText13], [CText14], [CText15], [CText16], [CText17], [CText18], [CText19], [CText20], [CBool1], [CBool2], [CBool3], [CBool4], [CBool5], [CBool6], [CBool7], [CBool8], [CBool9], [CBool10], [CText21], [CText22], [CText23], [CText24], [CText25], [CText26], [CText27], [CText28], [CText29], [CText30], [CText31], [CText32], [CText33], [CText34], [CText35], [CText36], [CText37], [CText38], [CText39], [CText40], [CText41], [CText42], [CText43], [CText44], [CText45], [CText46], [CText47], [CText48], [CText49], [CText50], [CText51], [CText52], [CText53], [CText54], [CText55], [CText56], [CText57], [CText58], [CText59], [CText60], [CText61], [CText62], [CText63], [CText64], [CText65], [CBool11], [CBool12], [CBool13], [CBool14], [CBool15], [CBool16], [CBool17], [CBool18], [CBool19] FROM [Consultation] WHERE [ConsultationGUID] = ? "
+        cmd = connDefault.GetNewCommand(SelectCmd, False)
+        ' The parameter is added only when the command has none. A command that already carries
+        ' its parameter keeps it, and only its value is set below, so a second parameter is never
+        ' added.
+        If cmd.IDbCommand.Parameters.Count = 0 Then
+            cmd.IDbCommand.Parameters.Add(New SqlCeParameter("ConsultationGUID", SqlDbType.UniqueIdentifier))
+        End If
+        ' The query has a single positional placeholder, which is why the value goes to index 0.
+        ' rowConsultation must already hold the ConsultationGUID to look up before this method
+        ' runs.
+        cmd.SetParameterGuid(0, rowConsultation("ConsultationGUID"))
+        ' The reader must stay open until every field has been copied. It is closed only after
+        ' both branches have finished.
+        Dim IDR1 As IDataReader = cmd.FetchData()
+        ' Only the first returned row is copied into the working record. A lookup that matches
+        ' nothing takes the not-found branch, and no field is read.
+        If cmd.HasMoreRows Then
+            ' A value of 1 tells the caller that the working record now holds the stored values.
+            RcdFound25 = 1
+            ' Positions 0 to 20 hold CBool120 to CBool140, 21 columns in all. The position equals
+            ' the field number minus 120, so CBool130 is read from 10.
+            rowConsultation("CBool120") = dsDefault.Db.GetBooleanNE(IDR1, 0)
+            rowConsultation("CBool121") = dsDefault.Db.GetBooleanNE(IDR1, 1)
+            rowConsultation("CBool122") = dsDefault.Db.GetBooleanNE(IDR1, 2)
+            rowConsultation("CBool123") = dsDefault.Db.GetBooleanNE(IDR1, 3)
+            rowConsultation("CBool124") = dsDefault.Db.GetBooleanNE(IDR1, 4)
+            rowConsultation("CBool125") = dsDefault.Db.GetBooleanNE(IDR1, 5)
+            rowConsultation("CBool126") = dsDefault.Db.GetBooleanNE(IDR1, 6)
+            rowConsultation("CBool127") = dsDefault.Db.GetBooleanNE(IDR1, 7)
+            rowConsultation("CBool128") = dsDefault.Db.GetBooleanNE(IDR1, 8)
+            rowConsultation("CBool129") = dsDefault.Db.GetBooleanNE(IDR1, 9)
+            rowConsultation("CBool130") = dsDefault.Db.GetBooleanNE(IDR1, 10)
+            rowConsultation("CBool131") = dsDefault.Db.GetBooleanNE(IDR1, 11)
+            rowConsultation("CBool132") = dsDefault.Db.GetBooleanNE(IDR1, 12)
+            rowConsultation("CBool133") = dsDefault.Db.GetBooleanNE(IDR1, 13)
+            rowConsultation("CBool134") = dsDefault.Db.GetBooleanNE(IDR1, 14)
+            rowConsultation("CBool135") = dsDefault.Db.GetBooleanNE(IDR1, 15)
+            rowConsultation("CBool136") = dsDefault.Db.GetBooleanNE(IDR1, 16)
+            rowConsultation("CBool137") = dsDefault.Db.GetBooleanNE(IDR1, 17)
+            rowConsultation("CBool138") = dsDefault.Db.GetBooleanNE(IDR1, 18)
+            rowConsultation("CBool139") = dsDefault.Db.GetBooleanNE(IDR1, 19)
+            rowConsultation("CBool140") = dsDefault.Db.GetBooleanNE(IDR1, 20)
+            ' Positions 21 to 75 hold CNumeric16 to CNumeric70, 55 columns. The position equals
+            ' the field number plus 5, so CNumeric40 is read from 45.
+            rowConsultation("CNumeric16") = dsDefault.Db.GetDecimalNE(IDR1, 21)
+            rowConsultation("CNumeric17") = dsDefault.Db.GetDecimalNE(IDR1, 22)
+            rowConsultation("CNumeric18") = dsDefault.Db.GetDecimalNE(IDR1, 23)
+            rowConsultation("CNumeric19") = dsDefault.Db.GetDecimalNE(IDR1, 24)
+            rowConsultation("CNumeric20") = dsDefault.Db.GetDecimalNE(IDR1, 25)
+            rowConsultation("CNumeric21") = dsDefault.Db.GetDecimalNE(IDR1, 26)
+            rowConsultation("CNumeric22") = dsDefault.Db.GetDecimalNE(IDR1, 27)
+            rowConsultation("CNumeric23") = dsDefault.Db.GetDecimalNE(IDR1, 28)
+            rowConsultation("CNumeric24") = dsDefault.Db.GetDecimalNE(IDR1, 29)
+            rowConsultation("CNumeric25") = dsDefault.Db.GetDecimalNE(IDR1, 30)
+            rowConsultation("CNumeric26") = dsDefault.Db.GetDecimalNE(IDR1, 31)
+            rowConsultation("CNumeric27") = dsDefault.Db.GetDecimalNE(IDR1, 32)
+            rowConsultation("CNumeric28") = dsDefault.Db.GetDecimalNE(IDR1, 33)
+            rowConsultation("CNumeric29") = dsDefault.Db.GetDecimalNE(IDR1, 34)
+            rowConsultation("CNumeric30") = dsDefault.Db.GetDecimalNE(IDR1, 35)
+            rowConsultation("CNumeric31") = dsDefault.Db.GetDecimalNE(IDR1, 36)
+            rowConsultation("CNumeric32") = dsDefault.Db.GetDecimalNE(IDR1, 37)
+            rowConsultation("CNumeric33") = dsDefault.Db.GetDecimalNE(IDR1, 38)
+            rowConsultation("CNumeric34") = dsDefault.Db.GetDecimalNE(IDR1, 39)
+            rowConsultation("CNumeric35") = dsDefault.Db.GetDecimalNE(IDR1, 40)
+            rowConsultation("CNumeric36") = dsDefault.Db.GetDecimalNE(IDR1, 41)
+            rowConsultation("CNumeric37") = dsDefault.Db.GetDecimalNE(IDR1, 42)
+            rowConsultation("CNumeric38") = dsDefault.Db.GetDecimalNE(IDR1, 43)
+            rowConsultation("CNumeric39") = dsDefault.Db.GetDecimalNE(IDR1, 44)
+            rowConsultation("CNumeric40") = dsDefault.Db.GetDecimalNE(IDR1, 45)
+            rowConsultation("CNumeric41") = dsDefault.Db.GetDecimalNE(IDR1, 46)
+            rowConsultation("CNumeric42") = dsDefault.Db.GetDecimalNE(IDR1, 47)
+            rowConsultation("CNumeric43") = dsDefault.Db.GetDecimalNE(IDR1, 48)
+            rowConsultation("CNumeric44") = dsDefault.Db.GetDecimalNE(IDR1, 49)
+            rowConsultation("CNumeric45") = dsDefault.Db.GetDecimalNE(IDR1, 50)
+            rowConsultation("CNumeric46") = dsDefault.Db.GetDecimalNE(IDR1, 51)
+            rowConsultation("CNumeric47") = dsDefault.Db.GetDecimalNE(IDR1, 52)
+            rowConsultation("CNumeric48") = dsDefault.Db.GetDecimalNE(IDR1, 53)
+            rowConsultation("CNumeric49") = dsDefault.Db.GetDecimalNE(IDR1, 54)
+            rowConsultation("CNumeric50") = dsDefault.Db.GetDecimalNE(IDR1, 55)
+            rowConsultation("CNumeric51") = dsDefault.Db.GetDecimalNE(IDR1, 56)
+            rowConsultation("CNumeric52") = dsDefault.Db.GetDecimalNE(IDR1, 57)
+            rowConsultation("CNumeric53") = dsDefault.Db.GetDecimalNE(IDR1, 58)
+            rowConsultation("CNumeric54") = dsDefault.Db.GetDecimalNE(IDR1, 59)
+            rowConsultation("CNumeric55") = dsDefault.Db.GetDecimalNE(IDR1, 60)
+            rowConsultation("CNumeric56") = dsDefault.Db.GetDecimalNE(IDR1, 61)
+            rowConsultation("CNumeric57") = dsDefault.Db.GetDecimalNE(IDR1, 62)
+            rowConsultation("CNumeric58") = dsDefault.Db.GetDecimalNE(IDR1, 63)
+            rowConsultation("CNumeric59") = dsDefault.Db.GetDecimalNE(IDR1, 64)
+            rowConsultation("CNumeric60") = dsDefault.Db.GetDecimalNE(IDR1, 65)
+            rowConsultation("CNumeric61") = dsDefault.Db.GetDecimalNE(IDR1, 66)
+            rowConsultation("CNumeric62") = dsDefault.Db.GetDecimalNE(IDR1, 67)
+            rowConsultation("CNumeric63") = dsDefault.Db.GetDecimalNE(IDR1, 68)
+            rowConsultation("CNumeric64") = dsDefault.Db.GetDecimalNE(IDR1, 69)
+            rowConsultation("CNumeric65") = dsDefault.Db.GetDecimalNE(IDR1, 70)
+            rowConsultation("CNumeric66") = dsDefault.Db.GetDecimalNE(IDR1, 71)
+            rowConsultation("CNumeric67") = dsDefault.Db.GetDecimalNE(IDR1, 72)
+            rowConsultation("CNumeric68") = dsDefault.Db.GetDecimalNE(IDR1, 73)
+            rowConsultation("CNumeric69") = dsDefault.Db.GetDecimalNE(IDR1, 74)
+            rowConsultation("CNumeric70") = dsDefault.Db.GetDecimalNE(IDR1, 75)
+            ' AppointmentGUID sits alone at position 76, between the two checkbox blocks. It is
+            ' read as a Guid, not as a Boolean or Decimal like its neighbours.
+            rowConsultation("AppointmentGUID") = dsDefault.Db.GetGuidNE(IDR1, 76)
+            ' Positions 77 to 176 hold CBool20 to CBool119, 100 columns. The position equals the
+            ' field number plus 57, so CBool50 is read from 107.
+            rowConsultation("CBool20") = dsDefault.Db.GetBooleanNE(IDR1, 77)
+            rowConsultation("CBool21") = dsDefault.Db.GetBooleanNE(IDR1, 78)
+            rowConsultation("CBool22") = dsDefault.Db.GetBooleanNE(IDR1, 79)
+            rowConsultation("CBool23") = dsDefault.Db.GetBooleanNE(IDR1, 80)
+            rowConsultation("CBool24") = dsDefault.Db.GetBooleanNE(IDR1, 81)
+            rowConsultation("CBool25") = dsDefault.Db.GetBooleanNE(IDR1, 82)
+            rowConsultation("CBool26") = dsDefault.Db.GetBooleanNE(IDR1, 83)
+            rowConsultation("CBool27") = dsDefault.Db.GetBooleanNE(IDR1, 84)
+            rowConsultation("CBool28") = dsDefault.Db.GetBooleanNE(IDR1, 85)
+            rowConsultation("CBool29") = dsDefault.Db.GetBooleanNE(IDR1, 86)
+            rowConsultation("CBool30") = dsDefault.Db.GetBooleanNE(IDR1, 87)
+            rowConsultation("CBool31") = dsDefault.Db.GetBooleanNE(IDR1, 88)
+            rowConsultation("CBool32") = dsDefault.Db.GetBooleanNE(IDR1, 89)
+            rowConsultation("CBool33") = dsDefault.Db.GetBooleanNE(IDR1, 90)
+            rowConsultation("CBool34") = dsDefault.Db.GetBooleanNE(IDR1, 91)
+            rowConsultation("CBool35") = dsDefault.Db.GetBooleanNE(IDR1, 92)
+            rowConsultation("CBool36") = dsDefault.Db.GetBooleanNE(IDR1, 93)
+            rowConsultation("CBool37") = dsDefault.Db.GetBooleanNE(IDR1, 94)
+            rowConsultation("CBool38") = dsDefault.Db.GetBooleanNE(IDR1, 95)
+            rowConsultation("CBool39") = dsDefault.Db.GetBooleanNE(IDR1, 96)
+            rowConsultation("CBool40") = dsDefault.Db.GetBooleanNE(IDR1, 97)
+            rowConsultation("CBool41") = dsDefault.Db.GetBooleanNE(IDR1, 98)
+            rowConsultation("CBool42") = dsDefault.Db.GetBooleanNE(IDR1, 99)
+            rowConsultation("CBool43") = dsDefault.Db.GetBooleanNE(IDR1, 100)
+            rowConsultation("CBool44") = dsDefault.Db.GetBooleanNE(IDR1, 101)
+            rowConsultation("CBool45") = dsDefault.Db.GetBooleanNE(IDR1, 102)
+            rowConsultation("CBool46") = dsDefault.Db.GetBooleanNE(IDR1, 103)
+            rowConsultation("CBool47") = dsDefault.Db.GetBooleanNE(IDR1, 104)
+            rowConsultation("CBool48") = dsDefault.Db.GetBooleanNE(IDR1, 105)
+            rowConsultation("CBool49") = dsDefault.Db.GetBooleanNE(IDR1, 106)
+            rowConsultation("CBool50") = dsDefault.Db.GetBooleanNE(IDR1, 107)
+            rowConsultation("CBool51") = dsDefault.Db.GetBooleanNE(IDR1, 108)
+            rowConsultation("CBool52") = dsDefault.Db.GetBooleanNE(IDR1, 109)
+            rowConsultation("CBool53") = dsDefault.Db.GetBooleanNE(IDR1, 110)
+            rowConsultation("CBool54") = dsDefault.Db.GetBooleanNE(IDR1, 111)
+            rowConsultation("CBool55") = dsDefault.Db.GetBooleanNE(IDR1, 112)
+            rowConsultation("CBool56") = dsDefault.Db.GetBooleanNE(IDR1, 113)
+            rowConsultation("CBool57") = dsDefault.Db.GetBooleanNE(IDR1, 114)
+            rowConsultation("CBool58") = dsDefault.Db.GetBooleanNE(IDR1, 115)
+            rowConsultation("CBool59") = dsDefault.Db.GetBooleanNE(IDR1, 116)
+            rowConsultation("CBool60") = dsDefault.Db.GetBooleanNE(IDR1, 117)
+            rowConsultation("CBool61") = dsDefault.Db.GetBooleanNE(IDR1, 118)
+            rowConsultation("CBool62") = dsDefault.Db.GetBooleanNE(IDR1, 119)
+            rowConsultation("CBool63") = dsDefault.Db.GetBooleanNE(IDR1, 120)
+            rowConsultation("CBool64") = dsDefault.Db.GetBooleanNE(IDR1, 121)
+            rowConsultation("CBool65") = dsDefault.Db.GetBooleanNE(IDR1, 122)
+            rowConsultation("CBool66") = dsDefault.Db.GetBooleanNE(IDR1, 123)
+            rowConsultation("CBool67") = dsDefault.Db.GetBooleanNE(IDR1, 124)
+            rowConsultation("CBool68") = dsDefault.Db.GetBooleanNE(IDR1, 125)
+            rowConsultation("CBool69") = dsDefault.Db.GetBooleanNE(IDR1, 126)
+            rowConsultation("CBool70") = dsDefault.Db.GetBooleanNE(IDR1, 127)
+            rowConsultation("CBool71") = dsDefault.Db.GetBooleanNE(IDR1, 128)
+            rowConsultation("CBool72") = dsDefault.Db.GetBooleanNE(IDR1, 129)
+            rowConsultation("CBool73") = dsDefault.Db.GetBooleanNE(IDR1, 130)
+            rowConsultation("CBool74") = dsDefault.Db.GetBooleanNE(IDR1, 131)
+            rowConsultation("CBool75") = dsDefault.Db.GetBooleanNE(IDR1, 132)
+            rowConsultation("CBool76") = dsDefault.Db.GetBooleanNE(IDR1, 133)
+            rowConsultation("CBool77") = dsDefault.Db.GetBooleanNE(IDR1, 134)
+            rowConsultation("CBool78") = dsDefault.Db.GetBooleanNE(IDR1, 135)
+            rowConsultation("CBool79") = dsDefault.Db.GetBooleanNE(IDR1, 136)
+            rowConsultation("CBool80") = dsDefault.Db.GetBooleanNE(IDR1, 137)
+            rowConsultation("CBool81") = dsDefault.Db.GetBooleanNE(IDR1, 138)
+            rowConsultation("CBool82") = dsDefault.Db.GetBooleanNE(IDR1, 139)
+            rowConsultation("CBool83") = dsDefault.Db.GetBooleanNE(IDR1, 140)
+            rowConsultation("CBool84") = dsDefault.Db.GetBooleanNE(IDR1, 141)
+            rowConsultation("CBool85") = dsDefault.Db.GetBooleanNE(IDR1, 142)
+            rowConsultation("CBool86") = dsDefault.Db.GetBooleanNE(IDR1, 143)
+            rowConsultation("CBool87") = dsDefault.Db.GetBooleanNE(IDR1, 144)
+            rowConsultation("CBool88") = dsDefault.Db.GetBooleanNE(IDR1, 145)
+            rowConsultation("CBool89") = dsDefault.Db.GetBooleanNE(IDR1, 146)
+            rowConsultation("CBool90") = dsDefault.Db.GetBooleanNE(IDR1, 147)
+            rowConsultation("CBool91") = dsDefault.Db.GetBooleanNE(IDR1, 148)
+            rowConsultation("CBool92") = dsDefault.Db.GetBooleanNE(IDR1, 149)
+            rowConsultation("CBool93") = dsDefault.Db.GetBooleanNE(IDR1, 150)
+            rowConsultation("CBool94") = dsDefault.Db.GetBooleanNE(IDR1, 151)
+            rowConsultation("CBool95") = dsDefault.Db.GetBooleanNE(IDR1, 152)
+            rowConsultation("CBool96") = dsDefault.Db.GetBooleanNE(IDR1, 153)
+            rowConsultation("CBool97") = dsDefault.Db.GetBooleanNE(IDR1, 154)
+            rowConsultation("CBool98") = dsDefault.Db.GetBooleanNE(IDR1, 155)
+            rowConsultation("CBool99") = dsDefault.Db.GetBooleanNE(IDR1, 156)
+            rowConsultation("CBool100") = dsDefault.Db.GetBooleanNE(IDR1, 157)
+            rowConsultation("CBool101") = dsDefault.Db.GetBooleanNE(IDR1, 158)
+            rowConsultation("CBool102") = dsDefault.Db.GetBooleanNE(IDR1, 159)
+            rowConsultation("CBool103") = dsDefault.Db.GetBooleanNE(IDR1, 160)
+            rowConsultation("CBool104") = dsDefault.Db.GetBooleanNE(IDR1, 161)
+            rowConsultation("CBool105") = dsDefault.Db.GetBooleanNE(IDR1, 162)
+            rowConsultation("CBool106") = dsDefault.Db.GetBooleanNE(IDR1, 163)
+            rowConsultation("CBool107") = dsDefault.Db.GetBooleanNE(IDR1, 164)
+            rowConsultation("CBool108") = dsDefault.Db.GetBooleanNE(IDR1, 165)
+            rowConsultation("CBool109") = dsDefault.Db.GetBooleanNE(IDR1, 166)
+            rowConsultation("CBool110") = dsDefault.Db.GetBooleanNE(IDR1, 167)
+            rowConsultation("CBool111") = dsDefault.Db.GetBooleanNE(IDR1, 168)
+            rowConsultation("CBool112") = dsDefault.Db.GetBooleanNE(IDR1, 169)
+            rowConsultation("CBool113") = dsDefault.Db.GetBooleanNE(IDR1, 170)
+            rowConsultation("CBool114") = dsDefault.Db.GetBooleanNE(IDR1, 171)
+            rowConsultation("CBool115") = dsDefault.Db.GetBooleanNE(IDR1, 172)
+            rowConsultation("CBool116") = dsDefault.Db.GetBooleanNE(IDR1, 173)
+            rowConsultation("CBool117") = dsDefault.Db.GetBooleanNE(IDR1, 174)
+            rowConsultation("CBool118") = dsDefault.Db.GetBooleanNE(IDR1, 175)
+            rowConsultation("CBool119") = dsDefault.Db.GetBooleanNE(IDR1, 176)
+            ' The key is read back from position 177 and overwrites the value that was used as the
+            ' query parameter. A change to the key's position would therefore corrupt the row's
+            ' own identifier, not just one data field.
+            rowConsultation("ConsultationGUID") = dsDefault.Db.GetGuidNE(IDR1, 177)
+            ' Positions 178 to 192 hold CNumeric1 to CNumeric15. The position equals the field
+            ' number plus 177.
+            rowConsultation("CNumeric1") = dsDefault.Db.GetDecimalNE(IDR1, 178)
+            rowConsultation("CNumeric2") = dsDefault.Db.GetDecimalNE(IDR1, 179)
+            rowConsultation("CNumeric3") = dsDefault.Db.GetDecimalNE(IDR1, 180)
+            rowConsultation("CNumeric4") = dsDefault.Db.GetDecimalNE(IDR1, 181)
+            rowConsultation("CNumeric5") = dsDefault.Db.GetDecimalNE(IDR1, 182)
+            rowConsultation("CNumeric6") = dsDefault.Db.GetDecimalNE(IDR1, 183)
+            rowConsultation("CNumeric7") = dsDefault.Db.GetDecimalNE(IDR1, 184)
+            rowConsultation("CNumeric8") = dsDefault.Db.GetDecimalNE(IDR1, 185)
+            rowConsultation("CNumeric9") = dsDefault.Db.GetDecimalNE(IDR1, 186)
+            rowConsultation("CNumeric10") = dsDefault.Db.GetDecimalNE(IDR1, 187)
+            rowConsultation("CNumeric11") = dsDefault.Db.GetDecimalNE(IDR1, 188)
+            rowConsultation("CNumeric12") = dsDefault.Db.GetDecimalNE(IDR1, 189)
+            rowConsultation("CNumeric13") = dsDefault.Db.GetDecimalNE(IDR1, 190)
+            rowConsultation("CNumeric14") = dsDefault.Db.GetDecimalNE(IDR1, 191)
+            rowConsultation("CNumeric15") = dsDefault.Db.GetDecimalNE(IDR1, 192)
+            ' Positions 193 to 212 hold CText1 to CText20. The position equals the field number
+            ' plus 192.
+            rowConsultation("CText1") = dsDefault.Db.GetStringNE(IDR1, 193)
+            rowConsultation("CText2") = dsDefault.Db.GetStringNE(IDR1, 194)
+            rowConsultation("CText3") = dsDefault.Db.GetStringNE(IDR1, 195)
+            rowConsultation("CText4") = dsDefault.Db.GetStringNE(IDR1, 196)
+            rowConsultation("CText5") = dsDefault.Db.GetStringNE(IDR1, 197)
+            rowConsultation("CText6") = dsDefault.Db.GetStringNE(IDR1, 198)
+            rowConsultation("CText7") = dsDefault.Db.GetStringNE(IDR1, 199)
+            rowConsultation("CText8") = dsDefault.Db.GetStringNE(IDR1, 200)
+            rowConsultation("CText9") = dsDefault.Db.GetStringNE(IDR1, 201)
+            rowConsultation("CText10") = dsDefault.Db.GetStringNE(IDR1, 202)
+            rowConsultation("CText11") = dsDefault.Db.GetStringNE(IDR1, 203)
+            rowConsultation("CText12") = dsDefault.Db.GetStringNE(IDR1, 204)
+            rowConsultation("CText13") = dsDefault.Db.GetStringNE(IDR1, 205)
+            rowConsultation("CText14") = dsDefault.Db.GetStringNE(IDR1, 206)
+            rowConsultation("CText15") = dsDefault.Db.GetStringNE(IDR1, 207)
+            rowConsultation("CText16") = dsDefault.Db.GetStringNE(IDR1, 208)
+            rowConsultation("CText17") = dsDefault.Db.GetStringNE(IDR1, 209)
+            rowConsultation("CText18") = dsDefault.Db.GetStringNE(IDR1, 210)
+            rowConsultation("CText19") = dsDefault.Db.GetStringNE(IDR1, 211)
+            rowConsultation("CText20") = dsDefault.Db.GetStringNE(IDR1, 212)
+            ' Positions 213 to 222 hold CBool1 to CBool10. The position equals the field number
+            ' plus 212, and this block interrupts the text fields.
+            rowConsultation("CBool1") = dsDefault.Db.GetBooleanNE(IDR1, 213)
+            rowConsultation("CBool2") = dsDefault.Db.GetBooleanNE(IDR1, 214)
+            rowConsultation("CBool3") = dsDefault.Db.GetBooleanNE(IDR1, 215)
+            rowConsultation("CBool4") = dsDefault.Db.GetBooleanNE(IDR1, 216)
+            rowConsultation("CBool5") = dsDefault.Db.GetBooleanNE(IDR1, 217)
+            rowConsultation("CBool6") = dsDefault.Db.GetBooleanNE(IDR1, 218)
+            rowConsultation("CBool7") = dsDefault.Db.GetBooleanNE(IDR1, 219)
+            rowConsultation("CBool8") = dsDefault.Db.GetBooleanNE(IDR1, 220)
+            rowConsultation("CBool9") = dsDefault.Db.GetBooleanNE(IDR1, 221)
+            rowConsultation("CBool10") = dsDefault.Db.GetBooleanNE(IDR1, 222)
+            ' Positions 223 to 267 hold CText21 to CText65, 45 columns. The position equals the
+            ' field number plus 202, so CText40 is read from 242.
+            rowConsultation("CText21") = dsDefault.Db.GetStringNE(IDR1, 223)
+            rowConsultation("CText22") = dsDefault.Db.GetStringNE(IDR1, 224)
+            rowConsultation("CText23") = dsDefault.Db.GetStringNE(IDR1, 225)
+            rowConsultation("CText24") = dsDefault.Db.GetStringNE(IDR1, 226)
+            rowConsultation("CText25") = dsDefault.Db.GetStringNE(IDR1, 227)
+            rowConsultation("CText26") = dsDefault.Db.GetStringNE(IDR1, 228)
+            rowConsultation("CText27") = dsDefault.Db.GetStringNE(IDR1, 229)
+            rowConsultation("CText28") = dsDefault.Db.GetStringNE(IDR1, 230)
+            rowConsultation("CText29") = dsDefault.Db.GetStringNE(IDR1, 231)
+            rowConsultation("CText30") = dsDefault.Db.GetStringNE(IDR1, 232)
+            rowConsultation("CText31") = dsDefault.Db.GetStringNE(IDR1, 233)
+            rowConsultation("CText32") = dsDefault.Db.GetStringNE(IDR1, 234)
+            rowConsultation("CText33") = dsDefault.Db.GetStringNE(IDR1, 235)
+            rowConsultation("CText34") = dsDefault.Db.GetStringNE(IDR1, 236)
+            rowConsultation("CText35") = dsDefault.Db.GetStringNE(IDR1, 237)
+            rowConsultation("CText36") = dsDefault.Db.GetStringNE(IDR1, 238)
+            rowConsultation("CText37") = dsDefault.Db.GetStringNE(IDR1, 239)
+            rowConsultation("CText38") = dsDefault.Db.GetStringNE(IDR1, 240)
+            rowConsultation("CText39") = dsDefault.Db.GetStringNE(IDR1, 241)
+            rowConsultation("CText40") = dsDefault.Db.GetStringNE(IDR1, 242)
+            rowConsultation("CText41") = dsDefault.Db.GetStringNE(IDR1, 243)
+            rowConsultation("CText42") = dsDefault.Db.GetStringNE(IDR1, 244)
+            rowConsultation("CText43") = dsDefault.Db.GetStringNE(IDR1, 245)
+            rowConsultation("CText44") = dsDefault.Db.GetStringNE(IDR1, 246)
+            rowConsultation("CText45") = dsDefault.Db.GetStringNE(IDR1, 247)
+            rowConsultation("CText46") = dsDefault.Db.GetStringNE(IDR1, 248)
+            rowConsultation("CText47") = dsDefault.Db.GetStringNE(IDR1, 249)
+            rowConsultation("CText48") = dsDefault.Db.GetStringNE(IDR1, 250)
+            rowConsultation("CText49") = dsDefault.Db.GetStringNE(IDR1, 251)
+            rowConsultation("CText50") = dsDefault.Db.GetStringNE(IDR1, 252)
+            rowConsultation("CText51") = dsDefault.Db.GetStringNE(IDR1, 253)
+            rowConsultation("CText52") = dsDefault.Db.GetStringNE(IDR1, 254)
+            rowConsultation("CText53") = dsDefault.Db.GetStringNE(IDR1, 255)
+            rowConsultation("CText54") = dsDefault.Db.GetStringNE(IDR1, 256)
+            rowConsultation("CText55") = dsDefault.Db.GetStringNE(IDR1, 257)
+            rowConsultation("CText56") = dsDefault.Db.GetStringNE(IDR1, 258)
+            rowConsultation("CText57") = dsDefault.Db.GetStringNE(IDR1, 259)
+            rowConsultation("CText58") = dsDefault.Db.GetStringNE(IDR1, 260)
+            rowConsultation("CText59") = dsDefault.Db.GetStringNE(IDR1, 261)
+            rowConsultation("CText60") = dsDefault.Db.GetStringNE(IDR1, 262)
+            rowConsultation("CText61") = dsDefault.Db.GetStringNE(IDR1, 263)
+            rowConsultation("CText62") = dsDefault.Db.GetStringNE(IDR1, 264)
+            rowConsultation("CText63") = dsDefault.Db.GetStringNE(IDR1, 265)
+            rowConsultation("CText64") = dsDefault.Db.GetStringNE(IDR1, 266)
+            rowConsultation("CText65") = dsDefault.Db.GetStringNE(IDR1, 267)
+            ' Positions 268 to 276 hold CBool11 to CBool19, the last columns of the select list.
+            ' The position equals the field number plus 257.
+            rowConsultation("CBool11") = dsDefault.Db.GetBooleanNE(IDR1, 268)
+            rowConsultation("CBool12") = dsDefault.Db.GetBooleanNE(IDR1, 269)
+            rowConsultation("CBool13") = dsDefault.Db.GetBooleanNE(IDR1, 270)
+            rowConsultation("CBool14") = dsDefault.Db.GetBooleanNE(IDR1, 271)
+            rowConsultation("CBool15") = dsDefault.Db.GetBooleanNE(IDR1, 272)
+            rowConsultation("CBool16") = dsDefault.Db.GetBooleanNE(IDR1, 273)
+            rowConsultation("CBool17") = dsDefault.Db.GetBooleanNE(IDR1, 274)
+            rowConsultation("CBool18") = dsDefault.Db.GetBooleanNE(IDR1, 275)
+            rowConsultation("CBool19") = dsDefault.Db.GetBooleanNE(IDR1, 276)
+            sMode25 = Gx_mode
+            Gx_mode = System.Data.StatementType.Select
+            Gx_mode = sMode25
+        Else
+            ' A value of 0 marks the record as not found. On this path no field of rowConsultation
+            ' is assigned, so whatever values it held before the call remain in place.
+            RcdFound25 = 0
+        End If
+        ' This single close serves both the found and the not-found paths. It is reached only
+        ' after all reads are done.
+        IDR1.Close()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,13 @@
+Public Class Oral_TypeImpaction
+    ''' <summary>
+    ''' Values 1 (erupted) to 3 (impacted) come from the designer's item list.
+    ''' </summary>
+    Public Property EditValue() As Integer
+        Get
+            Return CInt(ImageComboBoxEdit1.EditValue)
+        End Get
+        Set(ByVal value As Integer)
+            ImageComboBoxEdit1.EditValue = value
+        End Set
+    End Property
+End Class

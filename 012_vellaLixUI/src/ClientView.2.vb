@@ -1,0 +1,8 @@
+Partial Public Class ClientView
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+#Region " Declarations "
+
+#End Region
+
+End Class

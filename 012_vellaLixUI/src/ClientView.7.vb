@@ -1,0 +1,572 @@
+Imports vellaLix.MPPresenter
+Imports vellaLix.MPBF
+Imports DevExpress.XtraLayout
+Imports DevExpress.XtraLayout.Localization
+Imports DevExpress.Utils
+Imports DevExpress.Utils.Menu
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraEditors.DXErrorProvider
+Imports DevExpress.XtraReports.UI
+Imports System.Data.SqlClient
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
+Imports DevExpress.XtraGrid.Views.Card
+Imports vellaLix.MPPresenter.ColumnValidationFunctions
+Imports System.IO
+Imports System.Text
+
+
+Partial Public Class ClientView
+    Inherits DevExpress.XtraEditors.XtraUserControl
+    Implements MPPresenter.IClient
+
+#Region "Controls"
+#End Region
+
+#Region "Variables"
+
+#Region "Literals"
+    Private Const STR__LastApptNoDataAvailable As String = "Last Appt: No Data Available"
+    Private Const STR__LastAppt As String = "Last Appt: "
+    Private Const STR__CText As String = "CText"
+    Private Const STR__CNumeric As String = "CNumeric"
+    Private Const STR__SpinEdit As String = "SpinEdit"
+    Private Const STR__MemoEdit As String = "MemoEdit"
+    Private Const STR__CBool As String = "CBool"
+    Private Const STR__LastAppt1 As String = "Last Appt: {0}"
+#End Region
+#Region "Constants"
+#End Region
+
+
+#End Region
+
+#Region "Contacts Tab"
+#End Region
+
+#Region "Consultation Tab"
+
+    ''' <summary>
+    ''' Each consultation editor's ErrorText holds the value from the most previous consultation.
+    ''' Requires at least one row in _mostPreviousConsult and controls named like CNumeric1SpinEdit,
+    ''' CText1MemoEdit and CBool1CheckEdit for every index in range.
+    ''' </summary>
+    Private Sub SetPreviousConsultDetails()
+        For I As Integer = 1 To _consultSpinEditQty
+            Dim cNumeric As Object = _mostPreviousConsult.Consultation(0)(STR__CNumeric & I.ToString)
+
+            ' A stored zero is treated like no data, so a previous value of 0 shows "No Data
+            ' Available".
+            If Not IsDBNull(cNumeric) AndAlso CInt(cNumeric) <> 0 Then
+                DirectCast(ClientLayout.Controls(String.Format("CNumeric{0}SpinEdit", I)), SpinEdit).ErrorText = String.Format("{0}{1}", STR__LastAppt, _mostPreviousConsult.Consultation(0)(String.Format("{0}{1}", STR__CNumeric, I)))
+            Else
+                DirectCast(ClientLayout.Controls(STR__CNumeric & I.ToString & STR__SpinEdit), SpinEdit).ErrorText = STR__LastApptNoDataAvailable
+            End If
+        Next
+
+        For I As Integer = 1 To _consultMemoEditQty
+            Dim cTextEdit As Object = _mostPreviousConsult.Consultation(0)(STR__CText & I.ToString)
+
+            If Not String.IsNullOrEmpty(CStr(cTextEdit)) Then
+                DirectCast(ClientLayout.Controls(STR__CText & I.ToString & STR__MemoEdit), MemoEdit).ErrorText = String.Format("{0}{1}", STR__LastAppt, _mostPreviousConsult.Consultation(0)(String.Format("{0}{1}", STR__CText, I)))
+            Else
+                DirectCast(ClientLayout.Controls(STR__CText & I.ToString & STR__MemoEdit), MemoEdit).ErrorText = STR__LastApptNoDataAvailable
+            End If
+        Next
+
+        For I As Integer = 1 To _consultCheckEditQty
+            Dim cCheck As Object = _mostPreviousConsult.Consultation(0)(STR__CBool & I.ToString)
+
+            ' A stored False converts to the text "False", which is not empty, so it shows as
+            ' "Last Appt: False". Only an empty string counts as no data here.
+            If Not String.IsNullOrEmpty(CStr(cCheck)) Then
+                DirectCast(ClientLayout.Controls(String.Format("CBool{0}CheckEdit", I)), CheckEdit).ErrorText = String.Format(STR__LastAppt1, _mostPreviousConsult.Consultation(0)(String.Format("{0}{1}", STR__CBool, I)))
+            Else
+                DirectCast(ClientLayout.Controls(String.Format("CBool{0}CheckEdit", I)), CheckEdit).ErrorText = STR__LastApptNoDataAvailable
+            End If
+        Next
+    End Sub
+
+    Public Property Consultation() As MPBF.ConsultationDataSet Implements MPPresenter.IClient.Consultation
+        Get
+            ' Returns Nothing until a presenter exists, even if a dataset is already bound.
+            If presenter Is Nothing Then Return Nothing
+
+            Return DirectCast(ConsultationBindingSource.DataSource, MPBF.ConsultationDataSet)
+        End Get
+        Set(value As MPBF.ConsultationDataSet)
+            ' Binding is suspended while DataSource and DataMember are swapped, so bound editors
+            ' never see the dataset without its table member.
+            ConsultationBindingSource.SuspendBinding()
+            ConsultationBindingSource.DataSource = value
+            ConsultationBindingSource.DataMember = value.Consultation.TableName
+            ConsultationBindingSource.ResumeBinding()
+
+            ' Case 2934
+            If value.Consultation.Rows.Count = 1 Then
+                ConsultationBindingSource.Position = 0
+
+                If PracticeSpecificControls IsNot Nothing Then
+                    PracticeSpecificControls.LoadConsultation(value.Consultation(0), Me.ClientFullName)
+                End If
+            End If
+            consultationLoaded = True
+        End Set
+    End Property
+
+#End Region
+
+#Region "Contacts Tab"
+
+    Public Property Contacts As MPBF.ContactsDataSet Implements MPPresenter.IClient.Contacts
+        Get
+            If IsNothing(ContactsDocDataset) Then Return Nothing
+
+            Return ContactsDocDataset
+        End Get
+        Set(value As MPBF.ContactsDataSet)
+            ContactsDocDataset = value
+            Me.ContactsBindingSource.DataSource = value
+
+            ' The phone grid works on a copy, so each grid filters its own DefaultView. Both
+            ' filters on one table would overwrite each other. Edits made through grdContacts
+            ' change only the copy; the Contacts getter returns ContactsDocDataset.
+            ContactsPhoneDataset = DirectCast(value.Copy, ContactsDataSet)
+
+            ' Documents go to grdDocuments. Every other contact type goes to the phone/email/SMS
+            ' grid.
+            ContactsDocDataset.Contacts.DefaultView.RowFilter = "ContactTypeID = " & ContactType.Document
+            ContactsPhoneDataset.Contacts.DefaultView.RowFilter = "ContactTypeID <> " & ContactType.Document
+
+            ' DataMember is cleared because DataSource is the DataView itself, not a DataSet.
+            Me.grdDocuments.DataSource = ContactsDocDataset.Contacts.DefaultView
+            Me.grdDocuments.DataMember = ""
+
+            Me.grdContacts.DataSource = ContactsPhoneDataset.Contacts.DefaultView
+            Me.grdContacts.DataMember = ""
+        End Set
+    End Property
+
+    Public Property ClientHistory() As MPBF.ClientHistoryDataSet Implements MPPresenter.IClient.ClientHistory
+        Get
+            If presenter Is Nothing Then Return Nothing
+
+            Return DirectCast(ClientHistoryBindingSource1.DataSource, ClientHistoryDataSet)
+        End Get
+        Set(value As MPBF.ClientHistoryDataSet)
+            Me.ClientHistoryBindingSource1.SuspendBinding()
+            Me.ClientHistoryBindingSource1.DataSource = value
+            Me.ClientHistoryBindingSource1.DataMember = value.ClientHistory.TableName
+            Me.ClientHistoryBindingSource1.ResumeBinding()
+            ' The history list is always shown from its first record after a new dataset is bound.
+            Me.ClientHistoryBindingSource1.Position = 0
+        End Set
+    End Property
+
+    ' Case 3000
+    Public Property MedicationsList As MedicationsDataSet Implements IClient.MedicationsList
+        Get
+            Return _medicationsList
+        End Get
+        Set(value As MedicationsDataSet)
+            _medicationsList = value
+            With ddMedication
+                .DataSource = value.Medications
+                ' Sorts the lookup by its second column.
+                .SortColumnIndex = 1
+            End With
+        End Set
+    End Property
+
+#End Region
+
+    Private Sub ClientLayout_LayoutUpgrade(sender As Object, e As LayoutUpgadeEventArgs) Handles ClientLayout.LayoutUpgrade
+
+        ' Records the layout version the saved layout came from.
+        _layoutversion = e.PreviousVersion
+
+        Return
+    End Sub
+
+    Private Sub RemoveItem(ByVal Item As BaseLayoutItem)
+        If Item Is Nothing Then Return
+        ' FlatItemsList covers the item and everything nested in it, so controls inside groups are
+        ' disposed too.
+        Dim fl = New DevExpress.XtraLayout.Helpers.FlatItemsList()
+        Dim il As List(Of BaseLayoutItem) = fl.GetItemsList(Item)
+        ' The item's owner must be a LayoutControl, or this cast throws.
+        Dim lc As LayoutControl = CType(Item.Owner, LayoutControl)
+        ' BeginUpdate and EndUpdate make the layout recalculate once rather than after each
+        ' removed control.
+        lc.BeginUpdate()
+
+        For Each item1 As BaseLayoutItem In il
+            If TypeOf item1 Is LayoutControlItem Then
+                Dim c As Control = CType(item1, LayoutControlItem).Control
+                If c IsNot Nothing Then
+                    ' Detaching from the parent takes the control out of the layout's Controls
+                    ' before it is disposed.
+                    c.Parent = Nothing
+                    c.Dispose()
+                End If
+            End If
+        Next item1
+
+        Item.Dispose()
+
+        lc.EndUpdate()
+    End Sub
+
+    Private Function Validate_EmptyStringRule(ByVal field As String, ByVal e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs,
+                                              ByVal col As GridColumn,
+                                              ByVal view As CardView) As Boolean
+
+        If Not IsDBNull(view.GetRowCellValue(e.RowHandle, col)) Then
+            ' Null, DBNull and whitespace-only text all fail. Only passing reaches OK, which
+            ' clears the column error.
+            If Not IsNothing(view.GetRowCellValue(e.RowHandle, col)) AndAlso CStr(view.GetRowCellValue(e.RowHandle, col)).Trim.Length <> 0 Then
+                GoTo OK
+            End If
+        End If
+        view.SetColumnError(col, String.Format("{0} can't be empty", field), ErrorType.Critical)
+        Return False
+OK:
+        view.SetColumnError(col, "")
+        Return True
+    End Function
+
+    Private Function Validate_EmptyRule(ByVal field As String, ByVal e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs,
+                                        ByVal col As GridColumn,
+                                        ByVal view As CardView) As Boolean
+
+        If Not IsDBNull(view.GetRowCellValue(e.RowHandle, col)) Then
+            ' Guid.Empty counts as empty, so an unselected phone type fails the same way as a
+            ' null.
+            If Not IsNothing(view.GetRowCellValue(e.RowHandle, col)) AndAlso Not view.GetRowCellValue(e.RowHandle, col).Equals(System.Guid.Empty) Then
+                GoTo OK
+            End If
+        End If
+        view.SetColumnError(col, String.Format("{0} can't be empty", field), ErrorType.Critical)
+        Return False
+OK:
+        view.SetColumnError(col, "")
+        Return True
+    End Function
+
+#Region "Phones"
+    Private Sub gvPhone_ValidateRow(sender As Object, e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs) Handles gvPhone.ValidateRow
+        Dim view As CardView = DirectCast(gvPhone, CardView)
+
+        ' Both rules are run without short-circuiting, so an empty number and an empty type are
+        ' marked in the same pass.
+        If Not Validate_EmptyStringRule("Phone No", e, colPhoneNo, view) Then e.Valid = False
+        If Not Validate_EmptyRule("Phone Type", e, colPhoneTypeID, view) Then e.Valid = False
+
+    End Sub
+#End Region
+
+    Private Sub ClientLayoutItems_TextChanged(sender As Object, e As EventArgs)
+        Dim d As BaseLayoutItem = DirectCast(sender, BaseLayoutItem)
+
+        ' Keeps the customization form's caption in step when an item is renamed.
+        d.CustomizationFormText = d.Text
+    End Sub
+
+    Private Sub TextMemoEdit_DoubleClick(sender As Object, e As EventArgs)
+
+        Dim name As String = DirectCast(sender, Control).Name
+        Dim errorText As String
+
+        ' Only names ending in MemoEdit or SpinEdit are handled. A CheckEdit sender exits here.
+        ' The control is looked up in ClientLayout.Controls by name, so the sender must be a
+        ' direct child registered under that name.
+        If name.EndsWith(STR__MemoEdit, System.StringComparison.CurrentCultureIgnoreCase) Then
+            errorText = DirectCast(ClientLayout.Controls(name), MemoEdit).ErrorText
+
+        ElseIf name.EndsWith(STR__SpinEdit, System.StringComparison.CurrentCultureIgnoreCase) Then
+            errorText = DirectCast(ClientLayout.Controls(name), SpinEdit).ErrorText
+        Else
+            Exit Sub
+        End If
+
+        ' Only editors that got previous-consult text open the detail dialog.
+        If errorText = String.Empty Then Exit Sub
+
+        Dim f As ConsultationPrevDetail = New ConsultationPrevDetail(errorText)
+        f.StartPosition = FormStartPosition.CenterScreen
+        f.ShowDialog()
+
+    End Sub
+
+    Private Sub ClientLayout_ShowContextMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraLayout.PopupMenuShowingEventArgs) Handles ClientLayout.PopupMenuShowing
+
+        Dim excludeMenuItems As ArrayList = ClientLayoutHelper.NonRenamableControlList()
+        ' Renaming is blocked only in customization mode and only for items whose text is in the
+        ' non-renamable list.
+        If excludeMenuItems.Contains(e.HitInfo.Item.Text) AndAlso DirectCast(ClientLayout, DevExpress.XtraLayout.ILayoutControl).EnableCustomizationMode Then
+            Dim renameItem As DXMenuItem = GetItemByStringId(e.Menu, LayoutStringId.MenuItemRename)
+            If renameItem IsNot Nothing Then renameItem.Enabled = False
+        End If
+
+    End Sub
+
+    Private Function GetItemByStringId(ByVal menu As DXPopupMenu, ByVal id As LayoutStringId) As DXMenuItem
+        For Each item As DXMenuItem In (CType(menu, DXSubMenuItem)).Items
+            ' Matching on the localized caption finds the Rename entry under whichever localizer
+            ' is active. Returns Nothing when no caption matches.
+            If item.Caption = LayoutLocalizer.Active.GetLocalizedString(id) Then
+                Return item
+            End If
+        Next
+        Return Nothing
+    End Function
+
+
+#Region "Contacts"
+    Private Sub btnOpenDoc_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnOpenDoc.ButtonClick
+
+        DocumentManagement.OpenEditDocument(CStr(gvDocuments.GetFocusedRowCellValue(colDocumentLocation)), ClientGUID)
+    End Sub
+
+    Private Sub btnFileInfo1_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnFileInfo1.ButtonClick
+        ' GET the file's Details
+
+        If Not IsDBNull(gvDocuments.GetFocusedRowCellValue(colDocumentLocation)) Then
+            Dim DocumentName As String = ""
+            Dim fileFullName As String = ""
+            Dim FileToUseLocal As String
+            Dim strRemoteDocumentPath As String
+
+            Dim fileExists As Boolean
+
+
+            DocumentName = CStr(gvDocuments.GetFocusedRowCellValue(colDocumentLocation))
+
+            FileToUseLocal = My.MyApplication.LANNEVEL.LocalDocumentFolder & DocumentName
+
+
+            fileExists = False
+
+            'Network Load
+            If My.MyApplication.LANNEVEL.RemoteDocumentPath.ToLower.EndsWith("documents") Then
+                strRemoteDocumentPath = My.MyApplication.LANNEVEL.RemoteDocumentPath & DocumentName
+            Else
+                If My.MyApplication.LANNEVEL.RemoteDocumentPath.EndsWith("\") Then
+                    strRemoteDocumentPath = My.MyApplication.LANNEVEL.RemoteDocumentPath & "Documents" & DocumentName
+                Else
+                    strRemoteDocumentPath = My.MyApplication.LANNEVEL.RemoteDocumentPath & "\Documents" & DocumentName
+                End If
+
+            End If
+
+            ' The local copy wins. The network share is checked only when the application is
+            ' online.
+            fileExists = My.Computer.FileSystem.FileExists(FileToUseLocal)
+
+            If fileExists Then
+                fileFullName = FileToUseLocal
+            Else
+                'check for remote access
+                If My.MyApplication.Online Then
+                    fileExists = My.Computer.FileSystem.FileExists(strRemoteDocumentPath)
+                    If fileExists Then
+                        fileFullName = strRemoteDocumentPath
+                    Else
+                        DevExpress.XtraEditors.XtraMessageBox.Show("File Not found on your computer or on the Network Document Location", "File not Found", _
+                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Exit Sub
+                    End If
+                Else
+                    DevExpress.XtraEditors.XtraMessageBox.Show("File Not found on your computer and we are currently not connected to your Network File Share", "File not Found", _
+                               MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End If
+            End If
+
+            'Current File location
+            Dim cfile As IO.FileInfo = Nothing
+            Try
+                cfile = My.Computer.FileSystem.GetFileInfo(fileFullName)
+
+            Catch
+                DevExpress.XtraEditors.XtraMessageBox.Show("File Not found on your computer", "File not Found", _
+                                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                Exit Sub
+
+            End Try
+
+            ' Details to display
+            Dim sb As New StringBuilder
+
+            ' Filename
+            With sb
+                .AppendLine("File Name = " & cfile.Name)
+                .AppendLine("")
+                .AppendLine("Directory = " & cfile.DirectoryName)
+                .AppendLine("")
+                ' Divides by 1000 rather than 1024 and keeps the fraction, e.g. 2048 bytes shows
+                ' as "2.048Kb".
+                .AppendLine("Size = " & (cfile.Length / 1000).ToString & "Kb")
+                .AppendLine("")
+                .AppendLine("Created: " & cfile.CreationTime.ToString)
+                .AppendLine("")
+                .AppendLine("Modified: " & cfile.LastWriteTime.ToString)
+
+            End With
+
+
+            DevExpress.XtraEditors.XtraMessageBox.Show(sb.ToString, "File Details", _
+                                                MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+        End If
+
+    End Sub
+
+#End Region
+
+
+#Region "Contacts"
+
+    Public Sub RefreshContacts() Handles Me.RefreshAllContacts
+        ' Contact reloads requested before a presenter is attached are ignored.
+        If DirectCast(presenter, ClientPresenter) Is Nothing Then Exit Sub
+
+        presenter.LoadContacts()
+    End Sub
+
+#Region "phone grid"
+
+    Private Sub btnEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnEdit.ButtonClick
+        OpenEditPhoneEmail()
+    End Sub
+
+    Private Sub OpenEditPhoneEmail()
+
+        ' With no focused row this returns Nothing and nothing opens.
+        If gvContacts.GetFocusedRowCellValue(colContactGUID) IsNot Nothing Then
+            ' Needs the form named "MainForm" to be open. The permission check runs before any
+            ' editor is built.
+            If DirectCast(My.Application.OpenForms("MainForm"), MainForm).PermittedToRun(Permissions.CanEditPhoneCalls, False) Then
+                Select Case CInt(gvContacts.GetFocusedRowCellValue("ContactTypeID"))
+                    Case ContactType.Phone
+                        Dim c As New PhoneCall
+                        c.ClientGUID = Me.ClientGUID
+                        c.PhoneCallGUID = CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid)
+                        c.ClientName = ClientFullName
+
+                        If IsDBNull(gvContacts.GetFocusedRowCellValue(colContactNotesContacts)) Then
+                            c.CallNotes = ""
+                        Else
+                            c.CallNotes = CStr(gvContacts.GetFocusedRowCellValue(colContactNotesContacts))
+                        End If
+
+                        ' Phone calls open the editor with False. Emails without a document and
+                        ' SMS records open it with True. Contacts are reloaded only after OK.
+                        Dim p As New ClientPhoneCallEdit(c, False)
+                        If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+
+                    Case ContactType.Email
+                        ' An email with no DocumentLocation is edited as a phone-call record.
+                        ' Otherwise the stored file is opened.
+                        If IsDBNull(gvContacts.GetFocusedRowCellValue("DocumentLocation")) Then
+
+
+                            Dim c As New PhoneCall
+                            c.ClientGUID = Me.ClientGUID
+                            c.PhoneCallGUID = CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid)
+                            c.ClientName = ClientFullName
+
+                            If IsDBNull(gvContacts.GetFocusedRowCellValue(colContactNotesContacts)) Then
+                                c.CallNotes = ""
+                            Else
+                                c.CallNotes = CStr(gvContacts.GetFocusedRowCellValue(colContactNotesContacts))
+                            End If
+
+                            Dim p As New ClientPhoneCallEdit(c, True)
+                            If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+                        Else
+
+                            Dim sDocumentLocation As String = CStr(gvContacts.GetFocusedRowCellValue("DocumentLocation"))
+
+                            ' EndsWith here is case-sensitive, so a name ending in "MSG" skips the
+                            ' Outlook check and goes straight to OpenEditDocument.
+                            If sDocumentLocation.EndsWith("msg") Then
+                                Dim bShowOutlookInstallNotice As Boolean = False
+                                Try
+                                    ' Set True only when the App Paths key for OUTLOOK.EXE exists
+                                    ' on the local machine.
+                                    If My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE") IsNot Nothing Then bShowOutlookInstallNotice = True
+                                Finally
+                                    My.Computer.Registry.CurrentUser.Close()
+                                End Try
+
+                                If bShowOutlookInstallNotice Then
+                                    DocumentManagement.OpenEditDocument(sDocumentLocation, Me.ClientGUID)
+                                Else
+                                    DevExpress.XtraEditors.XtraMessageBox.Show("Outlook not installed on this computer - cannot open email message", "Outlook not installed", _
+                                   MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                    Exit Sub
+                                End If
+                            Else
+                                DocumentManagement.OpenEditDocument(sDocumentLocation, Me.ClientGUID)
+                            End If
+
+
+                        End If
+
+
+                    Case ContactType.SMS
+                        Dim c As New PhoneCall
+                        c.ClientGUID = Me.ClientGUID
+                        c.PhoneCallGUID = CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid)
+                        c.ClientName = ClientFullName
+
+                        If IsDBNull(gvContacts.GetFocusedRowCellValue(colContactNotesContacts)) Then
+                            c.CallNotes = ""
+                        Else
+                            c.CallNotes = CStr(gvContacts.GetFocusedRowCellValue(colContactNotesContacts))
+                        End If
+
+                        Dim p As New ClientPhoneCallEdit(c, True)
+                        If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+
+                End Select
+
+            End If
+        End If
+    End Sub
+
+
+    Private Sub gvContacts_CustomDrawEmptyForeground(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles gvContacts.CustomDrawEmptyForeground
+        Const text As String = "No Phone calls/Emails/SMS messages recorded for the selected Client" _
+                                & ControlChars.CrLf & ControlChars.CrLf & "You can add a new Phone Call record by clicking the button above," _
+                                & ControlChars.CrLf & "or you can drag and drop an email from Outlook, Windows Mail or Outlook Express straight into the list here"
+
+        Dim gv As GridView = CType(sender, GridView)
+        Dim vi As GridViewInfo = CType(gv.GetViewInfo(), GridViewInfo)
+        Dim font As Font = New Font("Tahoma", 8, FontStyle.Regular)
+
+        ' Use the 'Grid.ViewInfo.ViewInfoBase.ViewRects.EmptyRows' property for the text bounds 
+        Dim r As Rectangle = vi.ViewRects.EmptyRows
+
+        ' Draw text 
+        e.Graphics.DrawString(text, font, Brushes.Black, r)
+    End Sub
+
+    Private Sub gvContacts_DoubleClick(sender As Object, e As EventArgs) Handles gvContacts.DoubleClick
+        OpenEditPhoneEmail()
+    End Sub
+
+    Private Sub gvContacts_KeyDown(sender As Object, e As KeyEventArgs) Handles gvContacts.KeyDown
+        ' The Delete key removes the focused contact.
+        If e.KeyCode = Keys.Delete Then DeleteContact()
+    End Sub
+
+
+#End Region
+
+#End Region
+
+End Class

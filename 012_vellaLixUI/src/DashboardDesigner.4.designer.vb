@@ -1,0 +1,4 @@
+Partial Class DashboardDesigner
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

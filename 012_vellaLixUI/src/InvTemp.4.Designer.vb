@@ -1,0 +1,4 @@
+Partial Class InvTemp
+    Inherits DevExpress.XtraReports.UI.XtraReport
+
+End Class

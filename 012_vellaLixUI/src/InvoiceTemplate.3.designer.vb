@@ -1,0 +1,4 @@
+Partial Class InvoiceTemplate
+    Inherits DevExpress.XtraReports.UI.XtraReport
+
+End Class

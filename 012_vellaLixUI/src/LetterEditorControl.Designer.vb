@@ -1,0 +1,4 @@
+Partial Class LetterEditorControl
+    Inherits DevExpress.XtraRichEdit.RichEditControl
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class MainForm
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents pgeGroupImportLinkDocs As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents barbtnitmClientPhoneCall As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmItemSalesReport As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitemOpenInvoices As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmOutstandingBalance As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmOutstandingInvoices As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmClientStats As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pgegrpAddClientWindow As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents NavBarControlMain As DevExpress.XtraNavBar.NavBarControl
+    Friend WithEvents navgrpAppointments As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navgrpClients As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navgrpReports As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navgrpLetters As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navgrpInvoices As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents navbaritmAppointmentSummary As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmApptNotInvoiced As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents NavBarGroupControlContainer1 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Private WithEvents imageCollectionPins As DevExpress.Utils.ImageCollection
+    Friend WithEvents pgeSkins As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents NavBarGroupControlContainer2 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents navbaritmBanking As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmItemSalesReport As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmOpenInvoices As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmOutstandingInvoices As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmTransactionSummary As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmFullClientList As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmContactDetailsExport As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmClientBirthdays As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmClientStatistics As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmReferralReport As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents navbaritmOutstandingBalance As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents pnlMRUClients As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents navBarGroupControlContainerInvoices As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents lblRecentTransactions As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents pnlMRUTransactions As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents barbtnItmClientAnalysis As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents navbaritmClientAnalysis As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents baredtitmSkin As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents ddSkin As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents SharedDict As DevExpress.XtraSpellChecker.SharedDictionaryStorage
+    Friend WithEvents baredtitmCheckForUpdates As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents CheckForUpdatesHyperlink As DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit
+    Friend WithEvents DateNavigator1 As DevExpress.XtraScheduler.DateNavigator
+    Friend WithEvents statBarNetworkMode As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents txtNetworkMode As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents statBarLastUpdate1 As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents txtLastUpdate As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents navbaritmTasksMaster As DevExpress.XtraNavBar.NavBarItem
+    Friend WithEvents tbpClientNav As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tbpClientMRU As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tbpPrevAppt As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents grdClientAppt As DevExpress.XtraGrid.GridControl
+End Class

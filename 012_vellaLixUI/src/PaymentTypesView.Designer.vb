@@ -1,0 +1,114 @@
+#Region "-------------Namespaces---------------"
+
+Imports DevExpress.XtraEditors.Repository
+
+#End Region
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class PaymentTypesView
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.MaintenanceGridControl = New DevExpress.XtraGrid.GridControl()
+        Me.paymentTypesBindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.paymentTypesDataSet = New vellaLix.MPBF.PaymentTypesDataSet()
+        Me.GridView1 = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.colPaymentTypeGUID = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.colpaymentType = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.RepositoryItemTextEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit()
+        CType(Me.MaintenanceGridControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.paymentTypesBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.paymentTypesDataSet, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RepositoryItemTextEdit1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'MaintenanceGridControl
+        '
+        Me.MaintenanceGridControl.DataSource = Me.paymentTypesBindingSource
+        Me.MaintenanceGridControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MaintenanceGridControl.Location = New System.Drawing.Point(0, 0)
+        Me.MaintenanceGridControl.MainView = Me.GridView1
+        Me.MaintenanceGridControl.Name = "MaintenanceGridControl"
+        Me.MaintenanceGridControl.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemTextEdit1})
+        Me.MaintenanceGridControl.Size = New System.Drawing.Size(408, 341)
+        Me.MaintenanceGridControl.TabIndex = 1
+        Me.MaintenanceGridControl.UseEmbeddedNavigator = True
+        Me.MaintenanceGridControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.GridView1})
+        '
+        'paymentTypesBindingSource
+        '
+        Me.paymentTypesBindingSource.DataMember = "paymentTypes"
+        Me.paymentTypesBindingSource.DataSource = Me.paymentTypesDataSet
+        '
+        'paymentTypesDataSet
+        '
+        Me.paymentTypesDataSet.DataSetName = "paymentTypesDataSet"
+        '
+        'GridView1
+        '
+        Me.GridView1.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.colPaymentTypeGUID, Me.colpaymentType})
+        Me.GridView1.GridControl = Me.MaintenanceGridControl
+        Me.GridView1.Name = "GridView1"
+        Me.GridView1.OptionsView.EnableAppearanceEvenRow = True
+        Me.GridView1.OptionsView.EnableAppearanceOddRow = True
+        '
+        'colPaymentTypeGUID
+        '
+        Me.colPaymentTypeGUID.Caption = "PaymentTypeGUID"
+        Me.colPaymentTypeGUID.FieldName = "PaymentTypeGUID"
+        Me.colPaymentTypeGUID.Name = "colPaymentTypeGUID"
+        '
+        'colpaymentType
+        '
+        Me.colpaymentType.Caption = "Payment Method"
+        Me.colpaymentType.ColumnEdit = Me.RepositoryItemTextEdit1
+        Me.colpaymentType.FieldName = "PaymentType"
+        Me.colpaymentType.Name = "colpaymentType"
+        Me.colpaymentType.Visible = True
+        Me.colpaymentType.VisibleIndex = 0
+        '
+        'RepositoryItemTextEdit1
+        '
+        Me.RepositoryItemTextEdit1.AutoHeight = False
+        Me.RepositoryItemTextEdit1.MaxLength = 50
+        Me.RepositoryItemTextEdit1.Name = "RepositoryItemTextEdit1"
+        '
+        'PaymentTypesView
+        '
+        Me.Controls.Add(Me.MaintenanceGridControl)
+        Me.Name = "PaymentTypesView"
+        Me.Size = New System.Drawing.Size(408, 341)
+        CType(Me.MaintenanceGridControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.paymentTypesBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.paymentTypesDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RepositoryItemTextEdit1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MaintenanceGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents paymentTypesBindingSource As System.Windows.Forms.BindingSource
+    Private WithEvents paymentTypesDataSet As vellaLix.MPBF.PaymentTypesDataSet
+    Friend WithEvents colPaymentTypeGUID As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colpaymentType As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemTextEdit1 As RepositoryItemTextEdit
+End Class

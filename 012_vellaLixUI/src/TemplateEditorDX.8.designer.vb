@@ -1,0 +1,67 @@
+Partial Class TemplateEditorDX
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents barbtnitmSpellCheck As DevExpress.XtraBars.BarButtonItem
+
+    Friend WithEvents barbtnitmReloadTemplateSmall As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnSendSecurely As DevExpress.XtraBars.BarLargeButtonItem
+    Friend WithEvents btnInsertDateTime1 As DevExpress.XtraBars.BarListItem
+    Friend WithEvents ddTemplates As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents ddClients As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents RepositoryItemLookUpEdit3 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents RibbonControl As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents ddAppointments As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents pgeGrpLetterEditor As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents pgegrpTemplate As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RibbonStatusBar1 As DevExpress.XtraBars.Ribbon.RibbonStatusBar
+    Friend WithEvents pgeGrpInsert As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents BarButtonGroup1 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents BarButtonGroup2 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents DockPanelImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents barbtnGrpHeaderFooter As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents barbtnitmSwitchHF As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmGoToNormal As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmGoToFirst As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmHeaderFooterDelete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents pnlSnippets As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents ControlContainer5 As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents lstSnippets As DevExpress.XtraEditors.ListBoxControl
+    Friend WithEvents barbtnitmAddToSnippets As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmInsertSnippet As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents pnlTables As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents lstTables As DevExpress.XtraEditors.ListBoxControl
+    Friend WithEvents ddCheckAsYouType As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents pgegrpSpelling As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents barbtnitmSaveAsTemplate As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barbtnitmManageTemplates As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNewDocument As DevExpress.XtraRichEdit.UI.FileNewItem
+    Friend WithEvents btnOpenFile As DevExpress.XtraRichEdit.UI.FileOpenItem
+    Friend WithEvents btnSave As DevExpress.XtraRichEdit.UI.FileSaveItem
+    Friend WithEvents FileSaveAsItem1 As DevExpress.XtraRichEdit.UI.FileSaveAsItem
+    Friend WithEvents QuickPrintItem1 As DevExpress.XtraRichEdit.UI.QuickPrintItem
+    Friend WithEvents PrintItem1 As DevExpress.XtraRichEdit.UI.PrintItem
+    Friend WithEvents PrintPreviewItem1 As DevExpress.XtraRichEdit.UI.PrintPreviewItem
+    Friend WithEvents UndoItem1 As DevExpress.XtraRichEdit.UI.UndoItem
+    Friend WithEvents RedoItem1 As DevExpress.XtraRichEdit.UI.RedoItem
+    Friend WithEvents PasteItem1 As DevExpress.XtraRichEdit.UI.PasteItem
+    Friend WithEvents CutItem1 As DevExpress.XtraRichEdit.UI.CutItem
+    Friend WithEvents CopyItem1 As DevExpress.XtraRichEdit.UI.CopyItem
+    Friend WithEvents PasteSpecialItem1 As DevExpress.XtraRichEdit.UI.PasteSpecialItem
+    Friend WithEvents BarButtonGroup3 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents ChangeFontNameItem1 As DevExpress.XtraRichEdit.UI.ChangeFontNameItem
+    Friend WithEvents RepositoryItemFontEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemFontEdit
+    Friend WithEvents ChangeFontSizeItem1 As DevExpress.XtraRichEdit.UI.ChangeFontSizeItem
+    Friend WithEvents RepositoryItemRichEditFontSizeEdit1 As DevExpress.XtraRichEdit.Design.RepositoryItemRichEditFontSizeEdit
+    Friend WithEvents RichEditControl As DevExpress.XtraRichEdit.RichEditControl
+    Friend WithEvents FontSizeIncreaseItem1 As DevExpress.XtraRichEdit.UI.FontSizeIncreaseItem
+    Friend WithEvents FontSizeDecreaseItem1 As DevExpress.XtraRichEdit.UI.FontSizeDecreaseItem
+    Friend WithEvents BarButtonGroup4 As DevExpress.XtraBars.BarButtonGroup
+    Friend WithEvents ToggleFontBoldItem1 As DevExpress.XtraRichEdit.UI.ToggleFontBoldItem
+    Friend WithEvents ToggleFontItalicItem1 As DevExpress.XtraRichEdit.UI.ToggleFontItalicItem
+    Friend WithEvents ToggleFontUnderlineItem1 As DevExpress.XtraRichEdit.UI.ToggleFontUnderlineItem
+    Friend WithEvents ToggleFontDoubleUnderlineItem1 As DevExpress.XtraRichEdit.UI.ToggleFontDoubleUnderlineItem
+    Friend WithEvents ToggleFontStrikeoutItem1 As DevExpress.XtraRichEdit.UI.ToggleFontStrikeoutItem
+    Friend WithEvents ToggleFontDoubleStrikeoutItem1 As DevExpress.XtraRichEdit.UI.ToggleFontDoubleStrikeoutItem
+    Friend WithEvents ToggleFontSuperscriptItem1 As DevExpress.XtraRichEdit.UI.ToggleFontSuperscriptItem
+End Class

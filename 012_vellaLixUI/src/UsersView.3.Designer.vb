@@ -1,0 +1,6 @@
+Partial Class UsersView
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+#Region "Layout"
+#End Region
+End Class

@@ -59,7 +59,7 @@ Public Class Postcode
             If _stateRegions Is Nothing Then
                 Return ""
             End If
-            Return _stateRegions.State_
+            Return _stateRegions.StateRegion
         End Get
     End Property
 

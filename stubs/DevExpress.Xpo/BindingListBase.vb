@@ -1,0 +1,247 @@
+' Stand-in for DevExpress XPO: what XPCollection, XPView and XPDataView share as data sources of grids and
+' lookups (IBindingList with change notification, ITypedList for the columns, designer initialisation).
+Imports System.ComponentModel
+
+Namespace DevExpress.Xpo
+
+    Public MustInherit Class XPBindingListBase
+        Inherits Component
+        Implements IBindingList, ITypedList, ISupportInitialize
+
+        Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
+
+        ''' <summary>The rows shown, loaded on first use.</summary>
+        Protected MustOverride ReadOnly Property Items As IList
+        Public MustOverride Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+
+        Public Overridable Function GetListName(ByVal listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+            Return String.Empty
+        End Function
+
+        Protected Sub OnListChanged(ByVal type As ListChangedType, ByVal index As Integer)
+            RaiseEvent ListChanged(Me, New ListChangedEventArgs(type, index))
+        End Sub
+
+        Public ReadOnly Property Count As Integer Implements ICollection.Count
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Protected Function ItemAt(ByVal index As Integer) As Object
+            Return Items(index)
+        End Function
+
+        Private Property IListItem(ByVal index As Integer) As Object Implements IList.Item
+            Get
+                Return Items(index)
+            End Get
+            Set(ByVal value As Object)
+                Throw New NotSupportedException()
+            End Set
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return Items.GetEnumerator()
+        End Function
+
+        Public Function IndexOf(ByVal value As Object) As Integer Implements IList.IndexOf
+            Return Items.IndexOf(value)
+        End Function
+
+        Public Function Contains(ByVal value As Object) As Boolean Implements IList.Contains
+            Return Items.Contains(value)
+        End Function
+
+        Public Sub CopyTo(ByVal array As Array, ByVal index As Integer) Implements ICollection.CopyTo
+            Items.CopyTo(array, index)
+        End Sub
+
+        Public Overridable Function Add(ByVal value As Object) As Integer Implements IList.Add
+            Throw New NotSupportedException()
+        End Function
+
+        Public Overridable Sub Remove(ByVal value As Object) Implements IList.Remove
+            Throw New NotSupportedException()
+        End Sub
+
+        Private Sub RemoveAt(ByVal index As Integer) Implements IList.RemoveAt
+            Remove(Items(index))
+        End Sub
+
+        Private Sub Insert(ByVal index As Integer, ByVal value As Object) Implements IList.Insert
+            Add(value)
+        End Sub
+
+        Private Sub Clear() Implements IList.Clear
+            For Each item As Object In New ArrayList(Items)
+                Remove(item)
+            Next
+        End Sub
+
+        Public Overridable Function AddNew() As Object Implements IBindingList.AddNew
+            Throw New NotSupportedException()
+        End Function
+
+        Protected Overridable ReadOnly Property CanAdd As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property AllowNew As Boolean Implements IBindingList.AllowNew
+            Get
+                Return CanAdd
+            End Get
+        End Property
+
+        Private ReadOnly Property AllowEdit As Boolean Implements IBindingList.AllowEdit
+            Get
+                Return CanAdd
+            End Get
+        End Property
+
+        Private ReadOnly Property AllowRemove As Boolean Implements IBindingList.AllowRemove
+            Get
+                Return CanAdd
+            End Get
+        End Property
+
+        Private ReadOnly Property IsReadOnly As Boolean Implements IList.IsReadOnly
+            Get
+                Return Not CanAdd
+            End Get
+        End Property
+
+        Private ReadOnly Property IsFixedSize As Boolean Implements IList.IsFixedSize
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property SupportsChangeNotification As Boolean Implements IBindingList.SupportsChangeNotification
+            Get
+                Return True
+            End Get
+        End Property
+
+        Private ReadOnly Property SupportsSearching As Boolean Implements IBindingList.SupportsSearching
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property SupportsSorting As Boolean Implements IBindingList.SupportsSorting
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property IsSorted As Boolean Implements IBindingList.IsSorted
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property SortProperty As PropertyDescriptor Implements IBindingList.SortProperty
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Private ReadOnly Property SortDirection As ListSortDirection Implements IBindingList.SortDirection
+            Get
+                Return ListSortDirection.Ascending
+            End Get
+        End Property
+
+        Private ReadOnly Property IsSynchronized As Boolean Implements ICollection.IsSynchronized
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private ReadOnly Property SyncRoot As Object Implements ICollection.SyncRoot
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Private Sub AddIndex(ByVal [property] As PropertyDescriptor) Implements IBindingList.AddIndex
+        End Sub
+
+        Private Sub ApplySort(ByVal [property] As PropertyDescriptor, ByVal direction As ListSortDirection) Implements IBindingList.ApplySort
+            Throw New NotSupportedException()
+        End Sub
+
+        Private Function Find(ByVal [property] As PropertyDescriptor, ByVal key As Object) As Integer Implements IBindingList.Find
+            Throw New NotSupportedException()
+        End Function
+
+        Private Sub RemoveIndex(ByVal [property] As PropertyDescriptor) Implements IBindingList.RemoveIndex
+        End Sub
+
+        Private Sub RemoveSort() Implements IBindingList.RemoveSort
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    ''' <summary>A column of a view or data view: reads the value at its position in a record.</summary>
+    Friend Class RecordPropertyDescriptor
+        Inherits PropertyDescriptor
+        Private ReadOnly _index As Integer
+        Private ReadOnly _type As Type
+
+        Public Sub New(ByVal name As String, ByVal index As Integer, ByVal type As Type)
+            MyBase.New(name, Nothing)
+            _index = index
+            _type = If(type, GetType(Object))
+        End Sub
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return GetType(Object())
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return _type
+            End Get
+        End Property
+
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Return DirectCast(component, IRecord).GetValue(_index)
+        End Function
+
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            Throw New NotSupportedException()
+        End Sub
+
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub ResetValue(ByVal component As Object)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+    End Class
+
+    Friend Interface IRecord
+        Function GetValue(ByVal index As Integer) As Object
+    End Interface
+End Namespace

@@ -1,0 +1,216 @@
+' Stand-in for DevExpress XPO: the base of persistent classes (XPLiteObject), its change tracking,
+' association collections, Evaluate and the FieldsClass pattern for criteria operands.
+Imports DevExpress.Data.Filtering
+Imports DevExpress.Xpo.Metadata
+
+Namespace DevExpress.Xpo
+
+    Public Enum ObjectChangeReason
+        PropertyChanged
+        Reset
+    End Enum
+
+    Public Class ObjectChangeEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Reason As ObjectChangeReason
+        Public ReadOnly Property PropertyName As String
+        Public ReadOnly Property OldValue As Object
+        Public ReadOnly Property NewValue As Object
+
+        Public Sub New(ByVal reason As ObjectChangeReason, ByVal propertyName As String, ByVal oldValue As Object, ByVal newValue As Object)
+            Me.Reason = reason
+            Me.PropertyName = propertyName
+            Me.OldValue = oldValue
+            Me.NewValue = newValue
+        End Sub
+    End Class
+
+    Public Delegate Sub ObjectChangeEventHandler(ByVal sender As Object, ByVal e As ObjectChangeEventArgs)
+
+    Public MustInherit Class PersistentBase
+        Implements ComponentModel.INotifyPropertyChanged
+
+        Private ReadOnly _session As Session
+        Private ReadOnly _collections As New Dictionary(Of String, XPBaseCollection)
+        ''' <summary>Set while the session fills the object from its row: no change is recorded then.</summary>
+        Friend IsLoading As Boolean
+
+        Public Event Changed As ObjectChangeEventHandler
+        Public Event PropertyChanged As ComponentModel.PropertyChangedEventHandler Implements ComponentModel.INotifyPropertyChanged.PropertyChanged
+
+        Protected Sub New()
+            Me.New(Nothing)
+        End Sub
+
+        Protected Sub New(ByVal session As Session)
+            _session = If(session, Session.DefaultSession)
+            If _session.IsObjectsLoading Then
+                IsLoading = True
+            Else
+                _session.RegisterNewObject(Me)
+                AfterConstruction()
+            End If
+        End Sub
+
+        Protected Sub New(ByVal session As Session, ByVal classInfo As XPClassInfo)
+            Me.New(session)
+        End Sub
+
+        Public ReadOnly Property Session As Session
+            Get
+                Return _session
+            End Get
+        End Property
+
+        Public ReadOnly Property ClassInfo As XPClassInfo
+            Get
+                Return _session.GetClassInfo(Me.GetType())
+            End Get
+        End Property
+
+        Public ReadOnly Property IsDeleted As Boolean
+
+        Friend Sub MarkDeleted()
+            _IsDeleted = True
+        End Sub
+
+        Public Overridable Sub AfterConstruction()
+        End Sub
+
+        Protected Friend Overridable Sub OnSaving()
+        End Sub
+
+        Protected Friend Overridable Sub OnSaved()
+        End Sub
+
+        Protected Friend Overridable Sub OnDeleting()
+        End Sub
+
+        Protected Friend Overridable Sub OnDeleted()
+        End Sub
+
+        Protected Friend Overridable Sub OnLoaded()
+        End Sub
+
+        Protected Overridable Sub OnChanged(ByVal propertyName As String, ByVal oldValue As Object, ByVal newValue As Object)
+            RaiseEvent Changed(Me, New ObjectChangeEventArgs(ObjectChangeReason.PropertyChanged, propertyName, oldValue, newValue))
+            RaiseEvent PropertyChanged(Me, New ComponentModel.PropertyChangedEventArgs(propertyName))
+        End Sub
+
+        ''' <summary>Stores a new value in the field and records the change; keeps association collections in step.</summary>
+        Protected Function SetPropertyValue(Of T)(ByVal propertyName As String, ByRef propertyValueHolder As T, ByVal newValue As T) As Boolean
+            If Equals(propertyValueHolder, newValue) Then Return False
+            Dim oldValue As T = propertyValueHolder
+            propertyValueHolder = newValue
+            If IsLoading Then Return True
+            If TypeOf oldValue Is PersistentBase OrElse TypeOf newValue Is PersistentBase Then
+                Dim member As XPMemberInfo = ClassInfo.FindMember(propertyName)
+                If member IsNot Nothing AndAlso member.AssociationName IsNot Nothing Then
+                    If oldValue IsNot Nothing Then DirectCast(CObj(oldValue), PersistentBase).AssociatedCollectionChanged(member.AssociationName, Me, False)
+                    If newValue IsNot Nothing Then DirectCast(CObj(newValue), PersistentBase).AssociatedCollectionChanged(member.AssociationName, Me, True)
+                End If
+            End If
+            _session.MarkChanged(Me)
+            OnChanged(propertyName, oldValue, newValue)
+            Return True
+        End Function
+
+        Protected Function GetPropertyValue(Of T)(ByVal propertyName As String) As T
+            Return CType(GetMemberValue(propertyName), T)
+        End Function
+
+        Friend Sub AssociatedCollectionChanged(ByVal associationName As String, ByVal item As PersistentBase, ByVal added As Boolean)
+            For Each collection As XPBaseCollection In _collections.Values
+                If collection.AssociationMember.AssociationName = associationName Then collection.AssociatedItemChanged(item, added)
+            Next
+        End Sub
+
+        ''' <summary>The items of an association collection property: those whose reference points at this object.</summary>
+        Protected Function GetCollection(Of T)(ByVal propertyName As String) As XPCollection(Of T)
+            Dim collection As XPBaseCollection = Nothing
+            If Not _collections.TryGetValue(propertyName, collection) Then
+                collection = New XPCollection(Of T)(Me, ClassInfo.GetMember(propertyName))
+                _collections(propertyName) = collection
+            End If
+            Return DirectCast(collection, XPCollection(Of T))
+        End Function
+
+        Protected Function GetCollection(ByVal propertyName As String) As XPCollection
+            Dim collection As XPBaseCollection = Nothing
+            If Not _collections.TryGetValue(propertyName, collection) Then
+                collection = New XPCollection(Me, ClassInfo.GetMember(propertyName))
+                _collections(propertyName) = collection
+            End If
+            Return DirectCast(collection, XPCollection)
+        End Function
+
+        Public Function GetMemberValue(ByVal propertyName As String) As Object
+            Return ClassInfo.GetMember(propertyName).GetValue(Me)
+        End Function
+
+        Public Sub SetMemberValue(ByVal propertyName As String, ByVal newValue As Object)
+            Dim member As XPMemberInfo = ClassInfo.GetMember(propertyName)
+            Dim oldValue As Object = member.GetValue(Me)
+            member.SetValue(Me, newValue)
+            If Not IsLoading AndAlso Not Equals(oldValue, newValue) Then
+                _session.MarkChanged(Me)
+                OnChanged(propertyName, oldValue, newValue)
+            End If
+        End Sub
+
+        ''' <summary>Evaluates an expression (such as an aggregate over a collection) against this object.</summary>
+        Public Function Evaluate(ByVal expression As CriteriaOperator) As Object
+            Return CriteriaEvaluator.Evaluate(Me, expression)
+        End Function
+
+        Public Function Evaluate(ByVal expression As String) As Object
+            Return Evaluate(CriteriaOperator.Parse(expression))
+        End Function
+
+        Public Overridable Sub Save()
+            _session.Save(Me)
+        End Sub
+
+        Public Overridable Sub Delete()
+            _session.Delete(Me)
+        End Sub
+
+        Public Sub Reload()
+            _session.Reload(Me)
+        End Sub
+
+        ''' <summary>Base of the generated classes whose properties give criteria operands (paths from a start).</summary>
+        Public Class FieldsClass
+            Private ReadOnly _propertyName As String
+
+            Public Sub New()
+            End Sub
+
+            Public Sub New(ByVal propertyName As String)
+                _propertyName = propertyName
+            End Sub
+
+            Protected Function GetNestedName(ByVal propertyName As String) As String
+                If String.IsNullOrEmpty(_propertyName) Then Return propertyName
+                Return _propertyName & "." & propertyName
+            End Function
+        End Class
+    End Class
+
+    ''' <summary>A persistent class with a key of its own and no extra service columns.</summary>
+    Public MustInherit Class XPLiteObject
+        Inherits PersistentBase
+
+        Protected Sub New()
+            MyBase.New()
+        End Sub
+
+        Protected Sub New(ByVal session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Protected Sub New(ByVal session As Session, ByVal classInfo As XPClassInfo)
+            MyBase.New(session, classInfo)
+        End Sub
+    End Class
+End Namespace

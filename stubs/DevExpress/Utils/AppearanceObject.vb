@@ -1,0 +1,64 @@
+' Stand-in for DevExpress.Utils appearance types: plain properties that the controls hold; only LabelControl paints from them.
+Imports System.Drawing
+
+Namespace DevExpress.Utils
+    Public Enum DefaultBoolean
+        [True]
+        [False]
+        [Default]
+    End Enum
+
+    Public Enum HorzAlignment
+        [Default]
+        Near
+        Center
+        Far
+    End Enum
+
+    Public Enum VertAlignment
+        [Default]
+        Top
+        Center
+        Bottom
+    End Enum
+
+    Public Enum WordWrap
+        [Default]
+        Wrap
+        NoWrap
+    End Enum
+
+    Public Enum Locations
+        [Default]
+        Left
+        Top
+        Right
+        Bottom
+    End Enum
+
+    Public Class AppearanceOptions
+        Public Property UseFont As Boolean
+        Public Property UseForeColor As Boolean
+        Public Property UseBackColor As Boolean
+        Public Property UseImage As Boolean
+        Public Property UseTextOptions As Boolean
+        Public Property UseBorderColor As Boolean
+    End Class
+
+    Public Class TextOptions
+        Public Property HAlignment As HorzAlignment
+        Public Property VAlignment As VertAlignment
+        Public Property WordWrap As WordWrap
+    End Class
+
+    Public Class AppearanceObject
+        Public Property Font As Font
+        Public Property ForeColor As Color = Color.Empty
+        Public Property BackColor As Color = Color.Empty
+        Public Property BackColor2 As Color = Color.Empty
+        Public Property BorderColor As Color = Color.Empty
+        Public Property Image As Image
+        Public ReadOnly Property Options As New AppearanceOptions
+        Public ReadOnly Property TextOptions As New TextOptions
+    End Class
+End Namespace

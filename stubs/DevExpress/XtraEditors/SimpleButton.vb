@@ -1,0 +1,26 @@
+' Stand-in for DevExpress.XtraEditors.SimpleButton: a Windows Forms Button; its super tip shows as a plain tool tip.
+Imports System.Windows.Forms
+Imports DevExpress.Utils
+
+Namespace DevExpress.XtraEditors
+    Public Class SimpleButton
+        Inherits Button
+
+        Private _superTip As SuperToolTip
+        Private _toolTip As ToolTip
+
+        Public Property ImageLocation As ImageLocation
+        Public Property StyleController As IStyleController
+
+        Public Property SuperTip As SuperToolTip
+            Get
+                Return _superTip
+            End Get
+            Set(ByVal value As SuperToolTip)
+                _superTip = value
+                If _toolTip Is Nothing Then _toolTip = New ToolTip()
+                _toolTip.SetToolTip(Me, If(value Is Nothing, Nothing, value.ToString()))
+            End Set
+        End Property
+    End Class
+End Namespace

@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Runtime.Serialization
 
+Namespace Global.vellaLix.MPPresenter
 Partial Public Class QuadaLia
     Inherits System.ComponentModel.Component
     Implements ISerializable
@@ -189,3 +190,4 @@ Partial Public Class QuadaLia
     Property WorkHoursStart As Date
 
 End Class
+End Namespace

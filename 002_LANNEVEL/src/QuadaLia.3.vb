@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 
+Namespace Global.vellaLix.MPPresenter
 Partial Public Class QuadaLia
     Inherits Component
 
@@ -183,3 +184,4 @@ Partial Public Class QuadaLia
     End Property
 
 End Class
+End Namespace

@@ -1,4 +1,5 @@
 Imports System.Runtime.Serialization
+Namespace Global.vellaLix.MPPresenter
 Partial Public Class QuadaLia
     Inherits System.ComponentModel.Component
     Implements ISerializable
@@ -293,3 +294,4 @@ Partial Public Class QuadaLia
         End Set
     End Property
 End Class
+End Namespace

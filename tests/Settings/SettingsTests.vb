@@ -1,0 +1,56 @@
+Imports System.IO
+Imports Xunit
+Imports vellaLix.MPPresenter
+
+Public Class SettingsTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsReadBackKeepTheirValues()
+        Dim settings As New QuadaLia()
+        settings.PracticeName = "Bayside Dietetics"
+        settings.GSTRate = 10.0
+        settings.AllowConflictingAppointments = True
+        settings.AppointmentDefaultDuration = 45
+        settings.CancelledAppointmentColor = System.Drawing.Color.Red
+        settings.DailyDocSync = True
+        settings.OutlookSyncDaysBefore = 3
+        settings.WorkHoursStart = #8:30:00 AM#
+        settings.LocalDocumentFolder = "/srv/documents"
+        settings.ClaimingAPIVersion = "V1"
+        Dim file As String = Path.Combine(folder, "QuadaLia.bin")
+
+        MPSync.Serialiser.SerializeObject(file, settings)
+        Dim readBack As QuadaLia = MPSync.Serialiser.DeSerializeObject(file)
+
+        Assert.Equal("Bayside Dietetics", readBack.PracticeName)
+        Assert.Equal(10.0, readBack.GSTRate)
+        Assert.True(readBack.AllowConflictingAppointments)
+        Assert.Equal(45, readBack.AppointmentDefaultDuration)
+        Assert.Equal(System.Drawing.Color.Red, readBack.CancelledAppointmentColor)
+        Assert.True(readBack.DailyDocSync)
+        Assert.Equal(3, readBack.OutlookSyncDaysBefore)
+        Assert.Equal(#8:30:00 AM#, readBack.WorkHoursStart)
+        Assert.Equal("/srv/documents", readBack.LocalDocumentFolder)
+        Assert.Equal("V1", readBack.ClaimingAPIVersion)
+        Assert.Null(readBack.ABN)
+    End Sub
+
+    <Fact>
+    Public Sub DailyDocumentSyncTimeGivesTheHourAndMinuteTheSyncTimerWaitsFor()
+        Dim settings As New QuadaLia() With {.DailyDocSyncTime = "19:30"}
+
+        Assert.Equal(19, settings.DailyDocSyncTimeHour)
+        Assert.Equal(30, settings.DailyDocSyncTimeMinute)
+    End Sub
+End Class

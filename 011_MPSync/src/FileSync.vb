@@ -177,7 +177,7 @@ Public Class FileSync
             Dim WindowsServerUserName As String = String.Format("{0}\{1}", QuadaLia.Domain, myDomain)
             Dim WindowsServerPassword As String = myPassword
 
-            If myMapDrive.MapNetworkDrive(NetworkLocationAndFolder, WindowsServerUserName, WindowsServerPassword) Then
+            If myMapDrive.MapNetworkShare(NetworkLocationAndFolder, WindowsServerUserName, WindowsServerPassword) Then
                 FileLog("Drive connected")
                 Return True
             Else

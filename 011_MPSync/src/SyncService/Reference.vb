@@ -192,8 +192,8 @@ Namespace SyncService
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute()>  _
     Public Class SqlSyncContractClient
-        Inherits System.ServiceModel.ClientBase(Of MPSync.SyncService.ISqlSyncContract)
-        Implements MPSync.SyncService.ISqlSyncContract
+        Inherits System.ServiceModel.ClientBase(Of Global.MPSync.SyncService.ISqlSyncContract)
+        Implements Global.MPSync.SyncService.ISqlSyncContract
         
         Public Sub New()
             MyBase.New
@@ -219,30 +219,30 @@ Namespace SyncService
             MyBase.New(binding, remoteAddress)
         End Sub
         
-        Public Sub Initialize(ByVal scopeName As String, ByVal hostName As String) Implements MPSync.SyncService.ISqlSyncContract.Initialize
+        Public Sub Initialize(ByVal scopeName As String, ByVal hostName As String) Implements Global.MPSync.SyncService.ISqlSyncContract.Initialize
             MyBase.Channel.Initialize(scopeName, hostName)
         End Sub
         
-        Public Sub BeginSession(ByVal position As Microsoft.Synchronization.SyncProviderPosition) Implements MPSync.SyncService.ISqlSyncContract.BeginSession
+        Public Sub BeginSession(ByVal position As Microsoft.Synchronization.SyncProviderPosition) Implements Global.MPSync.SyncService.ISqlSyncContract.BeginSession
             MyBase.Channel.BeginSession(position)
         End Sub
         
-        Public Function GetKnowledge() As MPSync.SyncService.SyncBatchParameters Implements MPSync.SyncService.ISqlSyncContract.GetKnowledge
+        Public Function GetKnowledge() As Global.MPSync.SyncService.SyncBatchParameters Implements Global.MPSync.SyncService.ISqlSyncContract.GetKnowledge
             Return MyBase.Channel.GetKnowledge
         End Function
         
         ''' <summary>
         ''' batchSize is unsigned, so a negative value cannot be passed.
         ''' </summary>
-        Public Function GetChanges(ByVal batchSize As UInteger, ByVal destinationKnowledge As Microsoft.Synchronization.SyncKnowledge) As MPSync.SyncService.GetChangesParameters Implements MPSync.SyncService.ISqlSyncContract.GetChanges
+        Public Function GetChanges(ByVal batchSize As UInteger, ByVal destinationKnowledge As Microsoft.Synchronization.SyncKnowledge) As Global.MPSync.SyncService.GetChangesParameters Implements Global.MPSync.SyncService.ISqlSyncContract.GetChanges
             Return MyBase.Channel.GetChanges(batchSize, destinationKnowledge)
         End Function
         
-        Public Function ApplyChanges(ByVal resolutionPolicy As Microsoft.Synchronization.ConflictResolutionPolicy, ByVal sourceChanges As Microsoft.Synchronization.ChangeBatch, ByVal changeData As Object) As Microsoft.Synchronization.SyncSessionStatistics Implements MPSync.SyncService.ISqlSyncContract.ApplyChanges
+        Public Function ApplyChanges(ByVal resolutionPolicy As Microsoft.Synchronization.ConflictResolutionPolicy, ByVal sourceChanges As Microsoft.Synchronization.ChangeBatch, ByVal changeData As Object) As Microsoft.Synchronization.SyncSessionStatistics Implements Global.MPSync.SyncService.ISqlSyncContract.ApplyChanges
             Return MyBase.Channel.ApplyChanges(resolutionPolicy, sourceChanges, changeData)
         End Function
         
-        Public Function HasUploadedBatchFile(ByVal batchFileid As String, ByVal remotePeerId As String) As Boolean Implements MPSync.SyncService.ISqlSyncContract.HasUploadedBatchFile
+        Public Function HasUploadedBatchFile(ByVal batchFileid As String, ByVal remotePeerId As String) As Boolean Implements Global.MPSync.SyncService.ISqlSyncContract.HasUploadedBatchFile
             Return MyBase.Channel.HasUploadedBatchFile(batchFileid, remotePeerId)
         End Function
         
@@ -250,55 +250,55 @@ Namespace SyncService
         ''' The whole batch file travels in a single message, so its size is bounded by the
         ''' binding's message size quota.
         ''' </summary>
-        Public Sub UploadBatchFile(ByVal batchFileid As String, ByVal batchFile() As Byte, ByVal remotePeerId As String) Implements MPSync.SyncService.ISqlSyncContract.UploadBatchFile
+        Public Sub UploadBatchFile(ByVal batchFileid As String, ByVal batchFile() As Byte, ByVal remotePeerId As String) Implements Global.MPSync.SyncService.ISqlSyncContract.UploadBatchFile
             MyBase.Channel.UploadBatchFile(batchFileid, batchFile, remotePeerId)
         End Sub
         
-        Public Function DownloadBatchFile(ByVal batchFileId As String) As Byte() Implements MPSync.SyncService.ISqlSyncContract.DownloadBatchFile
+        Public Function DownloadBatchFile(ByVal batchFileId As String) As Byte() Implements Global.MPSync.SyncService.ISqlSyncContract.DownloadBatchFile
             Return MyBase.Channel.DownloadBatchFile(batchFileId)
         End Function
         
-        Public Sub EndSession() Implements MPSync.SyncService.ISqlSyncContract.EndSession
+        Public Sub EndSession() Implements Global.MPSync.SyncService.ISqlSyncContract.EndSession
             MyBase.Channel.EndSession
         End Sub
         
-        Public Sub Cleanup() Implements MPSync.SyncService.ISqlSyncContract.Cleanup
+        Public Sub Cleanup() Implements Global.MPSync.SyncService.ISqlSyncContract.Cleanup
             MyBase.Channel.Cleanup
         End Sub
         
-        Public Sub CreateScopeDescription(ByVal scopeDescription As Microsoft.Synchronization.Data.DbSyncScopeDescription) Implements MPSync.SyncService.ISqlSyncContract.CreateScopeDescription
+        Public Sub CreateScopeDescription(ByVal scopeDescription As Microsoft.Synchronization.Data.DbSyncScopeDescription) Implements Global.MPSync.SyncService.ISqlSyncContract.CreateScopeDescription
             MyBase.Channel.CreateScopeDescription(scopeDescription)
         End Sub
         
-        Public Function GetScopeDescription(ByVal scope As String) As Microsoft.Synchronization.Data.DbSyncScopeDescription Implements MPSync.SyncService.ISqlSyncContract.GetScopeDescription
+        Public Function GetScopeDescription(ByVal scope As String) As Microsoft.Synchronization.Data.DbSyncScopeDescription Implements Global.MPSync.SyncService.ISqlSyncContract.GetScopeDescription
             Return MyBase.Channel.GetScopeDescription(scope)
         End Function
         
-        Public Function NeedsScope() As Boolean Implements MPSync.SyncService.ISqlSyncContract.NeedsScope
+        Public Function NeedsScope() As Boolean Implements Global.MPSync.SyncService.ISqlSyncContract.NeedsScope
             Return MyBase.Channel.NeedsScope
         End Function
         
-        Public Function LastAppointmentUpdate() As Date Implements MPSync.SyncService.ISqlSyncContract.LastAppointmentUpdate
+        Public Function LastAppointmentUpdate() As Date Implements Global.MPSync.SyncService.ISqlSyncContract.LastAppointmentUpdate
             Return MyBase.Channel.LastAppointmentUpdate
         End Function
         
-        Public Function LastNotesUpdate() As Date Implements MPSync.SyncService.ISqlSyncContract.LastNotesUpdate
+        Public Function LastNotesUpdate() As Date Implements Global.MPSync.SyncService.ISqlSyncContract.LastNotesUpdate
             Return MyBase.Channel.LastNotesUpdate
         End Function
         
-        Public Function AppointmentCount() As Integer Implements MPSync.SyncService.ISqlSyncContract.AppointmentCount
+        Public Function AppointmentCount() As Integer Implements Global.MPSync.SyncService.ISqlSyncContract.AppointmentCount
             Return MyBase.Channel.AppointmentCount
         End Function
         
-        Public Function NotesCount() As Integer Implements MPSync.SyncService.ISqlSyncContract.NotesCount
+        Public Function NotesCount() As Integer Implements Global.MPSync.SyncService.ISqlSyncContract.NotesCount
             Return MyBase.Channel.NotesCount
         End Function
         
-        Public Sub SetClientTimeZone(ByVal tzi As String) Implements MPSync.SyncService.ISqlSyncContract.SetClientTimeZone
+        Public Sub SetClientTimeZone(ByVal tzi As String) Implements Global.MPSync.SyncService.ISqlSyncContract.SetClientTimeZone
             MyBase.Channel.SetClientTimeZone(tzi)
         End Sub
         
-        Public Function NetworkDBVersion() As Integer Implements MPSync.SyncService.ISqlSyncContract.NetworkDBVersion
+        Public Function NetworkDBVersion() As Integer Implements Global.MPSync.SyncService.ISqlSyncContract.NetworkDBVersion
             Return MyBase.Channel.NetworkDBVersion
         End Function
     End Class

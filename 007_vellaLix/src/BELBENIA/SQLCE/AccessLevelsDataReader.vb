@@ -8,7 +8,7 @@ Imports System.Security.Cryptography
 
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
     ''' <summary>
     ''' Hands out one open reader at a time and owns it. The caller reads from it and then calls

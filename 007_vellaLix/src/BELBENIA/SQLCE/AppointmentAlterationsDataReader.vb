@@ -8,7 +8,7 @@ Imports System.Data.SqlServerCe
 Imports Deklarit
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
   ''' <summary>
   ''' Opens one forward-only reader at a time over AppointmentAlterations, ordered by

@@ -8,7 +8,7 @@ Imports System.Data.SqlServerCe
 Imports Deklarit
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
   ''' <summary>
   ''' Opens forward-only readers over Appointments with the client name, practitioner name and

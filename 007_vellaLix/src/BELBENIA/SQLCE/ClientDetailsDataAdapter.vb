@@ -6,7 +6,7 @@ Imports System.Globalization
 Imports Microsoft.Practices.EnterpriseLibrary.PolicyInjection
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 Partial Public Class ClientDetailsDataAdapter
     Implements IClientDetailsDataAdapter
 

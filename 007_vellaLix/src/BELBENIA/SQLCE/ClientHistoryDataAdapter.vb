@@ -1,4 +1,4 @@
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 Partial Public Class ClientHistoryDataAdapter
     Implements System.Data.IDataAdapter
     Implements IClientHistoryDataAdapter

@@ -1,7 +1,7 @@
 Imports System.Data.SqlServerCe
 Imports System.Configuration
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Holds one open reader over ClientMedications at a time. Callers read the returned reader, then
 ''' call Close or Dispose.

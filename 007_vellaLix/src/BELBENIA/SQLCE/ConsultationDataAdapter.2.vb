@@ -1,4 +1,4 @@
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 Partial Public Class ConsultationDataAdapter
     Implements System.Data.IDataAdapter, IConsultationDataAdapter
 

@@ -5,7 +5,7 @@ Imports System
 Imports System.Data
 Imports System.Data.SqlServerCe
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 Partial Public Class ConsultationDataAdapter
     Inherits Object

@@ -4,7 +4,7 @@ Imports System.Data.SqlServerCe
 Imports Deklarit.Data
 Imports Deklarit
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 
 ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.Data.SqlServerCe
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Opens a forward-only reader over the client links of one appointment. The caller must call
 ''' Dispose or Close to release the reader, its connection and the data store.
@@ -47,7 +47,7 @@ Public Class dpAppointmentClientsDataReader
         ' A new data store is created on every Open, and Cleanup disposes it. Each Open replaces
         ' these fields, so Dispose reaches only the most recently opened reader, connection and
         ' store.
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.BELBENIA.Configuration.ConnectionString, vellaLix.BELBENIA.SQLCE.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
 
@@ -237,7 +237,7 @@ Public Class dpAccountItemsDataReader
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
 
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.BELBENIA.Configuration.ConnectionString, vellaLix.BELBENIA.SQLCE.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
 

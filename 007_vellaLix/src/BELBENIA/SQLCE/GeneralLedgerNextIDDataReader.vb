@@ -8,7 +8,7 @@ Imports Deklarit.Data
 
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Opens one forward-only reader over GeneralLedgerNextID per call, in PKGLNextID order. The caller
 ''' reads it, then calls Close or Dispose to release the reader, connection and data store.

@@ -1,6 +1,6 @@
 Imports System.Configuration
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 Public Class GetLocalDataFile
 

@@ -7,7 +7,7 @@ Imports Deklarit.Data
 Imports Deklarit.Utils
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
     '''<summary>
     '''InvoicesItems Data Adapter
     '''</summary>

@@ -1,6 +1,6 @@
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 Partial Public Class InvoicesItemsDataAdapter
 
     Private dsDefault As DataStore

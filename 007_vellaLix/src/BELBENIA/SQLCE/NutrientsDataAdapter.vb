@@ -12,7 +12,7 @@ Imports vellaLix.BELBENIA.BO
 Imports Deklarit.Data
 Imports Deklarit
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 
     ''' <summary>

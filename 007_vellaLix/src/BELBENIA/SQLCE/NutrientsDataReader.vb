@@ -3,7 +3,7 @@ Imports Deklarit.Data.Querying
 Imports Deklarit.Data.TypeConversion
 Imports vellaLix.BELBENIA.SQLCE
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 Public Class NutrientsDataReader
     Implements IDisposable
 

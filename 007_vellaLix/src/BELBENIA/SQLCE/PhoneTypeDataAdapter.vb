@@ -10,13 +10,13 @@ Imports System.Threading
 Imports DeKlaritLibrary
 Imports DeKlaritLibrary.Data
 Imports vellaLix.BELBENIA
-Imports vellaLix.BELBENIA.DeklaritTransaction
+Imports vellaLix.MPBF.SQLCE.DeklaritTransaction
 Imports DeklaritLibrarySqlServerCe.Utils
 Imports DeklaritLibrarySqlServerCe.Data
 Imports System.Data.SqlServerCe
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Adapter for the PhoneType table. Each public call opens its own DataStore and disposes it in
 ''' Cleanup, so one call's connection never carries over to the next.
@@ -63,7 +63,7 @@ Public Class PhoneTypeDataAdapter
 		' already set when the connection is requested.
 		Call Initialize()
 		' Initialize DataStore connection
-		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, vellaLix.BELBENIA.DeklaritTransaction.TransactionSlotName)
+		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 	End Sub
 
 
@@ -634,7 +634,7 @@ Public Class PhoneTypeDataAdapter
 		' When no transaction was set, the one stored in the named thread slot is used, so
 		' adapters on the same thread share it.
 		If Transaction Is Nothing Then
-			Transaction = CType(Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.BELBENIA.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction) ' Stored in thread
+			Transaction = CType(Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction) ' Stored in thread
 		End If
 	End Sub
 

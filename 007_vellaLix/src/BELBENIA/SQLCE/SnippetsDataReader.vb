@@ -3,7 +3,7 @@ Imports Deklarit.Data
 Imports Deklarit
 Imports Deklarit.Utils
 Imports vellaLix.BELBENIA
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Opens forward-only readers over Snippets. Each Open builds its own DataStore, which Dispose
 ''' releases.

@@ -4,7 +4,7 @@ Imports Deklarit
 Imports Deklarit.Utils
 Imports System.Data.SqlServerCe
 Imports vellaLix.BELBENIA
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Reads, pages, counts and writes StateRegion rows through a StateRegionDataSet. It raises
 ''' Updating before each change and Updated after each one.

@@ -2,7 +2,7 @@ Imports System.Resources
 Imports Deklarit.Data
 Imports Deklarit.Data.SqlTypes
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Loads the client links of one appointment from [Appointments] into a
 ''' dpAppointmentClientsDataSet. It only reads: Update throws, and the IDataAdapter mapping members
@@ -48,7 +48,7 @@ Public Class dpAppointmentClientsDataAdapter
     '''  DataAdapter constructor
     Public Sub New()
 		MyBase.New()
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.BELBENIA.Configuration.ConnectionString, vellaLix.BELBENIA.SQLCE.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         Init_order_Appointments()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -428,7 +428,7 @@ Public Class dpAppointmentClientsDataAdapter
         m_ClientGUID = System.Guid.Empty
 
         If Transaction Is Nothing Then
-            Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.BELBENIA.SQLCE.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+            Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
         End If
     End Sub
 #End Region

@@ -6,7 +6,7 @@ Imports System.Resources
 Imports System.Reflection
 
 Imports vellaLix.BELBENIA
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 ''' <summary>
 ''' Fills dpClientBirthdaysDataSet.Client with clients whose birth month and day fall in a range,

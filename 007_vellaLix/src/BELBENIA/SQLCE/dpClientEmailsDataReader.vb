@@ -2,7 +2,7 @@ Imports System
 Imports System.Data
 Imports System.Data.SqlServerCe
 Imports Deklarit.Data
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Reads each e-mail address joined to its client. Set Order and Filter before Open. Dispose closes
 ''' the reader, its connection and the data store.

@@ -11,7 +11,7 @@ Imports Deklarit.Utils
 Imports m = System.Math
 Imports System.Data.SqlServerCe
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 #Region "Data Adapter Class"
 '------------------------------------------------------------------------------------------------------------
 '-- Data adapter class                                                                                

@@ -3,7 +3,7 @@ Imports System.Data
 Imports System.Data.SqlServerCe
 Imports Deklarit.Data
 Imports Deklarit.Utils
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Lists each client of one entry type with at least one appointment in the date range, joined to
 ''' ethnicity. Only Order affects the query.

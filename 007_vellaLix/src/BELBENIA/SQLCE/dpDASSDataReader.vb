@@ -1,7 +1,7 @@
 Imports System.Data.SqlServerCe
 Imports Deklarit.Utils
 Imports Deklarit.Data
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
     ''' <summary>
     ''' Enumerates the attributes available through this data reader
     ''' </summary>
@@ -78,7 +78,7 @@ Namespace BELBENIA.SQLCE
             Initialize()
             Me.orderString = GetOrderString(Order, True)
             Me.reverseOrderString = GetOrderString(Order, False)
-            dsDefault = New DataStore(New SqlCeHandler, BELBENIA.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+            dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
         End Sub
 

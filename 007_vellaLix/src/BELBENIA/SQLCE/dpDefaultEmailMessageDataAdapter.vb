@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports Deklarit.Utils
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
     ''' <summary>
     ''' Read-only adapter over Templates. Fill and FillPage load rows, Update always throws, and the
     ''' IDataAdapter schema and mapping members return fixed values.
@@ -26,7 +26,7 @@ Namespace BELBENIA.SQLCE
 #Region " Constructor "
 
         Public Sub New()
-            dsDefault = New DataStore(New SqlCeHandler, BELBENIA.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+            dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             Init_order_Templates()
             Me.orderString = GetOrderString(Order, True)
             Me.reverseOrderString = GetOrderString(Order, False)
@@ -658,7 +658,7 @@ Namespace BELBENIA.SQLCE
             ' used, and that slot must hold an IDbTransaction or Nothing. Once set, the value
             ' stays in Transaction for later calls on this instance.
             If Transaction Is Nothing Then
-                Transaction = System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName))
+                Transaction = System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName))
             End If
 
         End Sub

@@ -3,7 +3,7 @@ Imports Deklarit.Data
 Imports Deklarit.Utils
 Imports System.Data.SqlServerCe
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
     Public Class dpPsych_MHS_ProgressReportDataAdapter
         Implements IDataAdapter, IdpPsych_MHS_ProgressReportDataAdapter

@@ -3,7 +3,7 @@ Imports Deklarit
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Reads SMS reminder rows of [Contacts] as a live IDataReader. Call Dispose or Close after Open so
 ''' the reader, connection and data store are released.

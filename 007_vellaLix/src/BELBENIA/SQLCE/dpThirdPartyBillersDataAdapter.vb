@@ -3,7 +3,7 @@ Imports Deklarit
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 '<summary>
 'Stronger DataSet typed definition
 '</summary>

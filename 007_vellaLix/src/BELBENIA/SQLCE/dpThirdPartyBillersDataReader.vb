@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 Imports Deklarit
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 ''' <summary>
 ''' Returns Client rows with [ClientEntryTypeID] = 3 as a live IDataReader. Dispose or Close must
 ''' follow Open to release the reader, connection and data store.

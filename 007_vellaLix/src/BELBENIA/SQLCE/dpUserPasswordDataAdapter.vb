@@ -9,7 +9,7 @@ Imports Deklarit.Transaction
 Imports System.Resources
 
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 ''' <summary>
 ''' Read-only adapter for the Users table that fills dpUserPasswordDataSet for one UserID. Update

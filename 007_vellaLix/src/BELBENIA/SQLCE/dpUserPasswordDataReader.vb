@@ -7,7 +7,7 @@ Imports System.Configuration
 Imports System.Resources
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQLCE
+Namespace MPBF.SQLCE
 
 ''' <summary>
 ''' Forward-only reader over the same query as the adapter. The caller uses the reader returned by

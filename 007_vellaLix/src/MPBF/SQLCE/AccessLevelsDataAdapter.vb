@@ -741,7 +741,7 @@ Public Class AccessLevelsDataAdapter
         If (Transaction Is Nothing) Then
             ' With no transaction set, one is taken from the thread's named data slot. If the slot
             ' is empty, Transaction stays Nothing.
-            Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
         End If
 
     End Sub 

@@ -6,7 +6,7 @@ Imports System.Runtime.Serialization
 Imports System.Data
 Imports System.Data.SqlServerCe
 
-Imports vellaLix.Configuration
+Imports vellaLix.MPBF.SQLCE.Configuration
 Imports Microsoft.Practices.EnterpriseLibrary.Common
 Imports Deklarit.Data
 Imports Deklarit.Utils

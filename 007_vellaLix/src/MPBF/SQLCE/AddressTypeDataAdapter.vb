@@ -4,7 +4,7 @@ Imports System.Data
 Imports System.Data.SqlServerCe
 Imports System.Globalization
 Imports vellaLix.MPBF
-Imports vellaLix.MPBF.Configuration
+Imports vellaLix.MPBF.SQLCE.Configuration
 Imports vellaLix.MPBF.DataDictionary
 Imports Deklarit.Utils
 Imports Deklarit.Data

@@ -40,7 +40,7 @@ Namespace MPBF.SQLCE
             Initialize()
 
             'Initialize datastore
-            dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)
+            dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 
         End Sub
 #End Region

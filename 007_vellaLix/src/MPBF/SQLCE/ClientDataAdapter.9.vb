@@ -106,7 +106,7 @@ Namespace MPBF.SQLCE
             ' IDbTransaction, CType throws InvalidCastException.
             If Me.Transaction Is Nothing Then
                 'Retrieving the transaction from the thread.  This is needed because the component may be called via an Enterprise Services partner
-                Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Enterprise.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+                Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
             End If
         End Sub
 

@@ -47,7 +47,7 @@ Partial Class CreditCardTypesDataAdapter
         ' A transaction set by the caller is kept. Only a missing one is taken from the thread
         ' slot.
         If Transaction Is Nothing Then
-            Transaction = Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot(Deklarit.DeklaritTransaction.TransactionSlotName))
+            Transaction = Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName))
         End If
     End Sub
 

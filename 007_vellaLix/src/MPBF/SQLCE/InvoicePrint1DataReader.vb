@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Data
 Imports System.Data.SqlServerCe
 Imports Deklarit.Data
-Imports vellaLix.Configuration
+Imports vellaLix.MPBF.SQLCE.Configuration
 
 Namespace MPBF.SQLCE
 

@@ -6,7 +6,7 @@ Imports System.Data.Common
 Imports System.Data.SqlServerCe
 Imports System.Threading
 Imports Deklarit.Data
-Imports vellaLix.Configuration
+Imports vellaLix.MPBF.SQLCE.Configuration
 Imports System.Resources
 
 Namespace MPBF.SQLCE

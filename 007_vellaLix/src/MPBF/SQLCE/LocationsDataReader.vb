@@ -24,7 +24,7 @@ Public Class LocationsDataReader
 
     Private Sub init_reader()
         Initialize()
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, Deklarit.Data.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
 

@@ -34,7 +34,7 @@ Public Class PaymentTypesDataAdapter
         Initialize()
         ' Each public operation builds its own DataStore here, and Cleanup disposes it. Every
         ' entry point therefore calls InitializeMembers first, and no connection outlives a call.
-        dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
     End Sub
 
 #Region "Adapter Properties"

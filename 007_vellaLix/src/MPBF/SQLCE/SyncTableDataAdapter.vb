@@ -30,7 +30,7 @@ Namespace MPBF.SQLCE
 
 			' Pass the connection string to the DataStore.
 			dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString,
-				Deklarit.DeklaritTransaction.TransactionSlotName)
+				vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 		End Sub
 
 		Public Property Transaction() As IDbTransaction
@@ -789,7 +789,7 @@ Namespace MPBF.SQLCE
 				'When called from outside an enclosing transaction
 				Me.Transaction = CType(Threading.Thread.GetData( _
 					Threading.Thread.GetNamedDataSlot( _
-					Deklarit.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+					vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
 			End If
 		End Sub
 

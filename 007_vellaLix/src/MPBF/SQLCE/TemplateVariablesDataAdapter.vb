@@ -33,7 +33,7 @@ Namespace MPBF.SQLCE
 			TemplateVariablesSet = New TemplateVariablesDataSet()
 			Initialize()
 			dsDefault = New DeKalritLib.DataStore( _
-				new DeKalritLib.SqlCeHandler(), vellaLix.MPBF.Configuration.ConnectionString, vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)
+				new DeKalritLib.SqlCeHandler(), vellaLix.MPBF.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 		End Sub
 #End Region
 
@@ -696,7 +696,7 @@ Namespace MPBF.SQLCE
 			' An explicitly set Transaction wins. Otherwise the adapter joins whatever transaction
 			' is stored in the named thread data slot, which is Nothing when none was stored.
 			If Transaction Is Nothing Then
-				Transaction = CType(Thread.GetData(Thread.GetNamedDataSlot(vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+				Transaction = CType(Thread.GetData(Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
 			End If
 		End Sub
 #End Region

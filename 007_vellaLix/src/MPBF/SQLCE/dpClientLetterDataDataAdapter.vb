@@ -231,7 +231,7 @@ Public Class dpClientLetterDataDataAdapter
 
         MyBase.New()
 
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.Configuration.ConnectionString, vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 
         ' INITIALIZATION FILTER AND ORDER:
 
@@ -976,7 +976,7 @@ Public Class dpClientLetterDataDataAdapter
         ' An explicitly set Transaction is kept. Only when none is set does the transaction stored
         ' in the named thread slot get used, and that can also be Nothing.
         If Me.Transaction Is Nothing Then
-            Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            Me.Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
         End If
     End Sub
 

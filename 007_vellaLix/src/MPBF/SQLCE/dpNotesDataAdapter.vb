@@ -106,7 +106,7 @@ Namespace MPBF.SQLCE
         ''' Order starts as an empty list, so queries have no ORDER BY until the caller fills it.
         ''' </summary>
         Sub New()
-            Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, Deklarit.DeklaritTransaction.TransactionSlotName)
+            Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
             Me.Init_order_Notes()
             Me.orderString = GetOrderString(Me.Order, True)
             Me.reverseOrderString = GetOrderString(Me.Order, False)

@@ -82,7 +82,7 @@ Namespace MPBF.SQLCE
             Me.orderString = GetOrderString(Me.Order, True)
             Me.reverseOrderString = GetOrderString(Me.Order, False)
             ' Establish the data store
-            Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, Deklarit.DeklaritTransaction.TransactionSlotName)
+            Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
             Me.m_Disposed = false
 
         End Sub

@@ -324,7 +324,7 @@ Public Class InvoicesItemsDataSet
             Me.columnItemDiscountTotal = New DataColumn("ItemDiscountTotal", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnItemDiscountTotal.Caption = "Item Discount Total"
             Me.Columns.Add(Me.columnItemDiscountTotal)
-            Me.columnItemSellPriceLessDiscount = New DataColumn("ItemSellPriceLessDiscount", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnItemSellPriceLessDiscount = New DataColumn("ItemSellPriceLessDiscount", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnItemSellPriceLessDiscount.Caption = "Item Sell Price Less Discount"
             Me.Columns.Add(Me.columnItemSellPriceLessDiscount)
             Me.columnItemGSTAmountTotal = New DataColumn("ItemGSTAmountTotal", GetType(System.Decimal), Nothing, MappingType.Element)
@@ -693,15 +693,15 @@ Public Class InvoicesItemsDataSet
             Me(Me.tableInvoicesItems.ItemDiscountTotalColumn) = System.Convert.DBNull
         End Sub
 
-        Public Property ItemSellPriceLessDiscount() As String
+        Public Property ItemSellPriceLessDiscount() As Decimal
             Get
                 Try
-                    Return CType(Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn), String)
+                    Return CType(Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn), Decimal)
                 Catch e As InvalidCastException
                     Throw New StrongTypingException("Cannot get value ItemSellPriceLessDiscount because it is DBNull.", e)
                 End Try
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn) = value
             End Set
         End Property

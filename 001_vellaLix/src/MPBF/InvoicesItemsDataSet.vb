@@ -279,6 +279,7 @@ Public Class InvoicesItemsDataSet
             Me.columnInvoiceItemGUID.Caption = "Invoice Item GUID"
             Me.Columns.Add(Me.columnInvoiceItemGUID)
             Me.columnGLGUID = New DataColumn("GLGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnGLGUID.DefaultValue = System.Guid.Empty
             Me.Columns.Add(Me.columnGLGUID)
             Me.columnInvoiceItemSellPrice = New DataColumn("InvoiceItemSellPrice", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnInvoiceItemSellPrice.Caption = "Invoice Item Sell Price"
@@ -301,9 +302,11 @@ Public Class InvoicesItemsDataSet
             Me.columnInvoiceItemDescription.MaxLength = 250
             Me.Columns.Add(Me.columnInvoiceItemDescription)
             Me.columnItemGUID = New DataColumn("ItemGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnItemGUID.DefaultValue = System.Guid.Empty
             Me.columnItemGUID.Caption = "Item GUID"
             Me.Columns.Add(Me.columnItemGUID)
             Me.columnInvoiceItemAppointmentGUID = New DataColumn("InvoiceItemAppointmentGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnInvoiceItemAppointmentGUID.DefaultValue = System.Guid.Empty
             Me.columnInvoiceItemAppointmentGUID.Caption = "Invoice Item Appointment GUID"
             Me.Columns.Add(Me.columnInvoiceItemAppointmentGUID)
             Me.columnConsultationTypeColour = New DataColumn("ConsultationTypeColour", GetType(System.Int32), Nothing, MappingType.Element)

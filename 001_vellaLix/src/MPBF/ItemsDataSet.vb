@@ -263,6 +263,7 @@ Public Class ItemsDataSet
             Me.columnDefaultConsultationDuration.Caption = "Default Consultation Duration"
             Me.Columns.Add(Me.columnDefaultConsultationDuration)
             Me.columnAccountGUID = New DataColumn("AccountGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAccountGUID.DefaultValue = System.Guid.Empty
             Me.columnAccountGUID.Caption = "Account GUID"
             Me.Columns.Add(Me.columnAccountGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnItemGUID}

@@ -277,6 +277,7 @@ Public Class LocationsDataSet
             Me.columnLocationAbbreviation.MaxLength = 3
             Me.Columns.Add(Me.columnLocationAbbreviation)
             Me.columnPostcodeGUID = New DataColumn("PostcodeGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnPostcodeGUID.DefaultValue = System.Guid.Empty
             Me.columnPostcodeGUID.Caption = "Postcode GUID"
             Me.Columns.Add(Me.columnPostcodeGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnLocationID}

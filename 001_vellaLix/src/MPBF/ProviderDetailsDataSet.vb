@@ -185,6 +185,7 @@ Public Class ProviderDetailsDataSet
             Me.columnLocationID.Caption = "Location ID"
             Me.Columns.Add(Me.columnLocationID)
             Me.columnHealthFundGUID = New DataColumn("HealthFundGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnHealthFundGUID.DefaultValue = System.Guid.Empty
             Me.columnHealthFundGUID.Caption = "Health Fund GUID"
             Me.Columns.Add(Me.columnHealthFundGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnProviderDetailsGUID}

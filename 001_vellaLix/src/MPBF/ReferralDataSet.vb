@@ -255,6 +255,7 @@ Public Class ReferralDataSet
             Me.columnReferralGUID.Caption = "Referral GUID"
             Me.Columns.Add(Me.columnReferralGUID)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             Me.columnClientGUID.Caption = "Client GUID"
             Me.Columns.Add(Me.columnClientGUID)
             Me.columnReferralDetails = New DataColumn("ReferralDetails", GetType(System.String), Nothing, MappingType.Element)
@@ -291,9 +292,11 @@ Public Class ReferralDataSet
             Me.columnInsuranceTypeID.Caption = "Insurance Type ID"
             Me.Columns.Add(Me.columnInsuranceTypeID)
             Me.columnReferrerGUID = New DataColumn("ReferrerGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnReferrerGUID.DefaultValue = System.Guid.Empty
             Me.columnReferrerGUID.Caption = "Referrer GUID"
             Me.Columns.Add(Me.columnReferrerGUID)
             Me.columnReferralReasonGUID = New DataColumn("ReferralReasonGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnReferralReasonGUID.DefaultValue = System.Guid.Empty
             Me.columnReferralReasonGUID.Caption = "Referral Reason GUID"
             Me.Columns.Add(Me.columnReferralReasonGUID)
             Me.columnEAPReferralQtyRemaining = New DataColumn("EAPReferralQtyRemaining", GetType(System.Int32), Nothing, MappingType.Element)

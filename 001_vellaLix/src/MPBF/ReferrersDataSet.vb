@@ -429,12 +429,15 @@ Public Class ReferrersDataSet
             Me.columnReferrerInactive.Caption = "Referrer Inactive"
             Me.Columns.Add(Me.columnReferrerInactive)
             Me.columnReferralSourceGUID = New DataColumn("ReferralSourceGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnReferralSourceGUID.DefaultValue = System.Guid.Empty
             Me.columnReferralSourceGUID.Caption = "Referral Source GUID"
             Me.Columns.Add(Me.columnReferralSourceGUID)
             Me.columnReferrerTitleGUID = New DataColumn("ReferrerTitleGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnReferrerTitleGUID.DefaultValue = System.Guid.Empty
             Me.columnReferrerTitleGUID.Caption = "Referrer Title GUID"
             Me.Columns.Add(Me.columnReferrerTitleGUID)
             Me.columnReferrerPostcodeGUID = New DataColumn("ReferrerPostcodeGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnReferrerPostcodeGUID.DefaultValue = System.Guid.Empty
             Me.columnReferrerPostcodeGUID.Caption = "Referrer Postcode GUID"
             Me.Columns.Add(Me.columnReferrerPostcodeGUID)
             Me.columnReferrerATAPSCode = New DataColumn("ReferrerATAPSCode", GetType(System.String), Nothing, MappingType.Element)

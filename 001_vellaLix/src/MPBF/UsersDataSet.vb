@@ -506,6 +506,7 @@ Public Class UsersDataSet
             Me.columnAccessLevelID.Caption = "Access Level ID"
             Me.Columns.Add(Me.columnAccessLevelID)
             Me.columnUserTitleGUID = New DataColumn("UserTitleGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnUserTitleGUID.DefaultValue = System.Guid.Empty
             Me.columnUserTitleGUID.Caption = "User Title GUID"
             Me.Columns.Add(Me.columnUserTitleGUID)
             Me.columnUserFullName = New DataColumn("UserFullName", GetType(System.String), Nothing, MappingType.Element)

@@ -414,10 +414,12 @@ Public Class UsersDataSet
             Me.columnUserEnabled.Caption = "User Enabled"
             Me.Columns.Add(Me.columnUserEnabled)
             Me.columnUserFirstname = New DataColumn("UserFirstname", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnUserFirstname.DefaultValue = ""
             Me.columnUserFirstname.Caption = "User Firstname"
             Me.columnUserFirstname.MaxLength = 40
             Me.Columns.Add(Me.columnUserFirstname)
             Me.columnUserLastName = New DataColumn("UserLastName", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnUserLastName.DefaultValue = ""
             Me.columnUserLastName.Caption = "User Last Name"
             Me.columnUserLastName.MaxLength = 40
             Me.Columns.Add(Me.columnUserLastName)

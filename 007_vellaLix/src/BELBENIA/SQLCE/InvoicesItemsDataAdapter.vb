@@ -466,7 +466,7 @@ Namespace MPBF.SQLCE
         ''' The array is created once and then returned on every call. Setting Value on the returned
         ''' parameter 0 is what selects the single-row Fill.
         ''' </summary>
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IInvoicesItemsDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IInvoicesItemsDataAdapter.GetFillParameters
             If Me.fillDataParameters Is Nothing Then
                 Dim param1 As New SqlCeParameter("InvoiceItemGUID", SqlDbType.UniqueIdentifier)
 

@@ -85,7 +85,7 @@ Public Class AccountDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As AccountDataSet, _
-                                     ByVal accountGUID As System.Guid) As Integer Implements IAccountDataAdapter.Fill
+                                     ByVal accountGUID As System.Guid) As Integer
         If Not FillByAccountGUID(dataSet, accountGUID) Then
 
             ' When no row matches, Fill throws, whereas FillByAccountGUID returns False.
@@ -98,7 +98,7 @@ Public Class AccountDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As AccountDataSet) As Integer Implements IAccountDataAdapter.Fill
+    Public Overridable Function Fill(ByVal dataSet As AccountDataSet) As Integer
 
         ' After GetFillParameters has been called, this overload loads only the account whose GUID
         ' is in the first parameter's Value, parsed from its string form.
@@ -131,7 +131,7 @@ Public Class AccountDataAdapter
     End Function
 
     Public Overridable Function FillByAccountGUID(ByVal dataSet As AccountDataSet, _
-                                                  ByVal accountGUID As Guid) As Boolean Implements IAccountDataAdapter.FillByAccountGUID
+                                                  ByVal accountGUID As Guid) As Boolean
 
         InitializeMembers()
 
@@ -186,7 +186,7 @@ Public Class AccountDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As AccountDataSet, _
                                          ByVal startRow As Integer, _
-                                         ByVal maxRows As Integer) As Integer Implements IAccountDataAdapter.FillPage
+                                         ByVal maxRows As Integer) As Integer
 
         InitializeMembers()
 
@@ -202,7 +202,7 @@ Public Class AccountDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer Implements IAccountDataAdapter.GetRecordCount
+    Public Overridable Function GetRecordCount() As Integer
 
         Dim nRows As Integer
 

@@ -147,7 +147,8 @@ Public Class BenefitTypeDataAdapter
     End Sub
 
 #Region "Properties"
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction _
+    Implements IBenefitTypeDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -157,7 +158,8 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public Property MissingMappingAction() As System.Data.MissingMappingAction _
-    Implements IDataAdapter.MissingMappingAction
+    Implements IDataAdapter.MissingMappingAction, _
+         IBenefitTypeDataAdapter.MissingMappingAction
         Get
             ' Fixed value; the setter ignores whatever is assigned.
             Return System.Data.MissingMappingAction.Passthrough
@@ -167,7 +169,8 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public Property MissingSchemaAction() As System.Data.MissingSchemaAction _
-    Implements IDataAdapter.MissingSchemaAction
+    Implements IDataAdapter.MissingSchemaAction, _
+         IBenefitTypeDataAdapter.MissingSchemaAction
         Get
             ' Fixed value; the setter ignores whatever is assigned.
             Return System.Data.MissingSchemaAction.Ignore
@@ -177,7 +180,8 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection _
-    Implements IDataAdapter.TableMappings
+    Implements IDataAdapter.TableMappings, _
+        IBenefitTypeDataAdapter.TableMappings
         Get
             ' A new empty collection is built on each read, so mappings added by a caller are not
             ' kept.
@@ -190,7 +194,8 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Function FillSchema( _
     ByVal dataSet As DataSet, _
     ByVal schemaType As SchemaType) As DataTable() _
-    Implements IDataAdapter.FillSchema
+    Implements IDataAdapter.FillSchema, _
+         IBenefitTypeDataAdapter.FillSchema
 
         Dim tables(dataSet.Tables.Count) As DataTable
         dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
@@ -215,7 +220,7 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Overloads Function Fill( _
     ByVal dataSet As BenefitTypeDataSet, _
     ByVal benefitTypeGUID As System.Guid) _
-    As Integer Implements IBenefitTypeDataAdapter.Fill
+    As Integer
 
         If Not FillByBenefitTypeGUID(dataSet, _
                 benefitTypeGUID) Then
@@ -233,7 +238,7 @@ Public Class BenefitTypeDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill( _
-    ByVal dataSet As BenefitTypeDataSet) As Integer Implements IBenefitTypeDataAdapter.Fill
+    ByVal dataSet As BenefitTypeDataSet) As Integer
 
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in parameter 0, and throws if it is absent.
@@ -258,7 +263,7 @@ Public Class BenefitTypeDataAdapter
 
     Public Overridable Overloads Function FillByBenefitTypeGUID( _
     ByVal dataSet As BenefitTypeDataSet, _
-    ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
+    ByVal benefitTypeGUID As System.Guid) As Boolean
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -304,7 +309,7 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Function FillPage( _
     ByVal dataSet As BenefitTypeDataSet, _
     ByVal startRow As Integer, _
-    ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
+    ByVal maxRows As Integer) As Integer
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -319,7 +324,7 @@ Public Class BenefitTypeDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer Implements IBenefitTypeDataAdapter.GetRecordCount
+    Public Overridable Function GetRecordCount() As Integer
 
         Try
             InitializeMembers()
@@ -350,7 +355,7 @@ Public Class BenefitTypeDataAdapter
     End Function
 
 
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
         ' Built lazily and kept, so later calls return the same array. A caller sets Value on it
         ' before calling Fill.
         If (fillDataParameters Is Nothing) Then

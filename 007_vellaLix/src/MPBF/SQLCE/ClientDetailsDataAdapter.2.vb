@@ -701,7 +701,7 @@ Partial Public Class ClientDetailsDataAdapter
 		''' Built once and cached. Later calls return the same array holding the single ClientGUID
 		''' parameter.
 		''' </summary>
-		Public Overridable Function GetFillParameters() As IDataParameter() Implements IClientDetailsDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements IClientDetailsDataAdapter.GetFillParameters
 			If fillDataParameters Is Nothing Then
 				Dim paramClientGUID As New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier)
 				fillDataParameters = New SqlCeParameter() {paramClientGUID}

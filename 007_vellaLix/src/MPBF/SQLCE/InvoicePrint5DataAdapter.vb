@@ -313,7 +313,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	'''<summary>
 	'''This method will not work correctly if you have PopulateObjects set to True because the Select gets all attributes
 	'''</summary>
-  Public Overridable Function GetRecordCount(ByVal referralGUID As System.GUID) As Integer Implements IInvoicePrint5DataAdapter.GetRecordCount
+  Public Overridable Function GetRecordCount(ByVal referralGUID As System.GUID) As Integer
     Try
             SetFillParameters(referralGUID)
             Return (GetInternalRecordCount(referralGUID))
@@ -389,7 +389,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Public Overridable Overloads Function FillPage ( _
 			 ByVal dataSet As DataSet _
 	,  ByVal startRow As Integer _
-,  ByVal maxRows As Integer ) As Integer Implements IInvoicePrint5DataAdapter.FillPage
+,  ByVal maxRows As Integer ) As Integer
 			 
 			 
 		Me.InvoicePrint5Set = TryCast(dataSet, DL.SQLCE.InvoicePrint5DataSet)

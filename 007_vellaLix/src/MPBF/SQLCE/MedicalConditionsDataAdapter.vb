@@ -107,7 +107,7 @@ Namespace MPBF.SQLCE
             End Get
         End Property
 
-        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
+        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
 
             ' Returns the tables already in the data set. No schema is read from the database.
             Dim tables(dataSet.Tables.Count - 1) As DataTable
@@ -293,7 +293,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter()
 
             If (fillDataParameters Is Nothing) Then
                 ' Created once and handed out by reference. Callers set Value on the returned

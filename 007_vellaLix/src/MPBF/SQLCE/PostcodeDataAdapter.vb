@@ -352,7 +352,7 @@ Public Class PostcodeDataAdapter
     ''' Created once and then reused. The caller sets the first parameter's value to choose the
     ''' single record that Fill(PostcodeDataSet) loads.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
         If fillDataParameters Is Nothing Then
             Dim postcodeGUIDParam As System.Data.SqlServerCe.SqlCeParameter
             postcodeGUIDParam = New System.Data.SqlServerCe.SqlCeParameter("PostcodeGUID", System.Data.SqlDbType.UniqueIdentifier)

@@ -110,7 +110,7 @@ Public Class ReferralDataAdapter
 		End Get
 	End Property
 
-	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()  Implements IReferralDataAdapter.FillSchema, IDataAdapter.FillSchema
+	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()  Implements IReferralDataAdapter.FillSchema
 		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count) {}
 		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
 		Return tables
@@ -544,7 +544,7 @@ Public Class ReferralDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function GetFillParameters() As IDataParameter() Implements IReferralDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+	Public Overridable Function GetFillParameters() As IDataParameter() Implements IReferralDataAdapter.GetFillParameters
 		' The array is created on first call and kept. From then on, Fill(ReferralDataSet) uses
 		' the value in parameter 0 to fill a single referral.
 		If fillDataParameters Is Nothing Then

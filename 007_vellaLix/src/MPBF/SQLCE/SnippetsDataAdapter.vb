@@ -220,7 +220,7 @@ Public Class SnippetsDataAdapter
 		Return recordCount
 	End Function
 	
-	Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
+	Overridable Function GetFillParameters() As System.Data.IDataParameter()
 		If (fillDataParameters Is Nothing)  Then			
 			Dim parameterSnippetGUID As New System.Data.SqlServerCe.SQLCEParameter("SnippetGUID", System.Data.SqlDbType.UniqueIdentifier)
 			fillDataParameters = New System.Data.SqlServerCe.SQLCEParameter() {parameterSnippetGUID}

@@ -246,7 +246,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter()
 
             If fillDataParameters Is Nothing Then
                 ' Created once. From then on, Fill(dataSet) works in single-ID mode.

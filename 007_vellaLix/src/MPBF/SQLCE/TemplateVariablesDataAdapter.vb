@@ -241,7 +241,7 @@ Namespace MPBF.SQLCE
 		''' The same parameter array is handed out on every later call. Its first element's Value
 		''' drives Fill(dataSet).
 		''' </summary>
-		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
+		Public Overridable Function GetFillParameters() As IDataParameter()
 			If Me.fillDataParameters Is Nothing Then
 				Me.fillDataParameters = New SqlCeParameter() { _
 					New SqlCeParameter("TemplateVariableID", SqlDbType.Int) _

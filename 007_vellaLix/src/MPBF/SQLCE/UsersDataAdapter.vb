@@ -483,7 +483,7 @@ Public Class UsersDataAdapter
 	'Returns the array of parameters for the Fill method.
 	'</summary>
 	'	<returns>Returns an array of SqlCeParameters.</returns>
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter()
 
         ' The parameter array is created once and the same array is returned afterwards. A Value
         ' set on it stays in effect for every later Fill(UsersDataSet) on this adapter.

@@ -159,7 +159,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="dataSet">DataSet to be filled.</param>
     ''' <param name="schemaType">Schema type.</param>
     ''' <returns>Array of DataTable objects.</returns>
-    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
         Dim oReturns(dataSet.Tables.Count) As DataTable
 
         dataSet.Tables.CopyTo(oReturns, 0)
@@ -169,13 +169,13 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <summary>Update: This method currently does not update the DataTable.
     '''          It will always throw an exception.</summary>
     ''' <param name="dataSet">DataSet to be filled.</param>
-    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update
+    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer
         Throw New System.InvalidOperationException
     End Function
 
     ''' <summary>Get Fill parameters.</summary>
     ''' <returns>Array of Fill parameters.</returns>
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter()
         If fillDataParameters Is Nothing Then
             Dim parm_practitionerID As New SqlCeParameter("PractitionerID", SqlDbType.Int)
             Dim parm_appointmentDate As New SqlCeParameter("AppointmentDate", SqlDbType.DateTime)

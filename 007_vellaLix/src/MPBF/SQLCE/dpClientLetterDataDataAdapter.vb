@@ -362,7 +362,7 @@ Public Class dpClientLetterDataDataAdapter
     ''' Created once and cached, so every call returns the same array. A Value set on element 0 is
     ''' what the parameterless Fill and FillPage read.
     ''' </summary>
-    Public Overridable Overloads Function GetFillParameters() As IDataParameter() Implements IdpClientLetterDataDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+    Public Overridable Overloads Function GetFillParameters() As IDataParameter() Implements IdpClientLetterDataDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim param_ClientGUID As New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier)
             fillDataParameters = New SqlCeParameter() {param_ClientGUID}

@@ -164,7 +164,7 @@ Public Class dpSMSResultsDataAdapter
         GetOrderString = sLastOrder
     End Function
 
-    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IdpSMSResultsDataAdapter.MissingMappingAction, IDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IdpSMSResultsDataAdapter.MissingMappingAction
         Get
             ' Always Passthrough. The setter ignores its value.
             Return system.Data.MissingMappingAction.Passthrough
@@ -174,7 +174,7 @@ Public Class dpSMSResultsDataAdapter
         End Set
     End Property
 
-    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IdpSMSResultsDataAdapter.MissingSchemaAction, IDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IdpSMSResultsDataAdapter.MissingSchemaAction
         Get
             Return system.Data.MissingSchemaAction.Ignore
         End Get
@@ -183,7 +183,7 @@ Public Class dpSMSResultsDataAdapter
         End Set
     End Property
 
-    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IdpSMSResultsDataAdapter.TableMappings, IDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IdpSMSResultsDataAdapter.TableMappings
         Get
             ' A new empty collection on every get, so mappings added to it are not kept.
             Dim mappings As New System.Data.Common.DataTableMappingCollection()
@@ -191,7 +191,7 @@ Public Class dpSMSResultsDataAdapter
         End Get
     End Property
 
-    Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IdpSMSResultsDataAdapter.FillSchema, IDataAdapter.FillSchema
+    Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IdpSMSResultsDataAdapter.FillSchema
         ' Returns the tables already in dataSet. Nothing is read from the database and schemaType
         ' is not used. An empty dataSet gives an empty array.
         Dim tables(dataSet.Tables.Count - 1) As DataTable
@@ -199,12 +199,12 @@ Public Class dpSMSResultsDataAdapter
         Return tables
     End Function
 
-    Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IdpSMSResultsDataAdapter.Update, IDataAdapter.Update
+    Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IdpSMSResultsDataAdapter.Update
         ' Changes cannot be written back through this adapter.
         Throw New InvalidOperationException()
     End Function
 
-    Public Overridable Overloads Function GetFillParameters() As System.Data.IDataParameter() Implements IdpSMSResultsDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+    Public Overridable Overloads Function GetFillParameters() As System.Data.IDataParameter() Implements IdpSMSResultsDataAdapter.GetFillParameters
         ' Both parameters are created once and the same array is returned afterwards. They hold
         ' the date values, but no command is given them: the dates are written into the SQL text.
         If fillDataParameters Is Nothing Then

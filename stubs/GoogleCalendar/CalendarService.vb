@@ -7,7 +7,17 @@ Namespace Google.Apis.Calendar.v3
 
         Public Sub New(ByVal initializer As BaseClientService.Initializer)
             MyBase.New(initializer)
+            Events = New EventsResource(Me)
+            CalendarList = New CalendarListResource(Me)
         End Sub
+
+        ''' <summary>The access a program asks the user for.</summary>
+        Public Class Scope
+            Public Const Calendar As String = "https://www.googleapis.com/auth/calendar"
+        End Class
+
+        Public ReadOnly Property Events As EventsResource
+        Public ReadOnly Property CalendarList As CalendarListResource
 
         Public Overrides ReadOnly Property Name As String
             Get

@@ -1,5 +1,7 @@
 Imports System.ComponentModel
+Imports System.Reflection
 Imports System.Runtime.Serialization
+Imports MPLicense
 
 Namespace Global.vellaLix.MPPresenter
 <Serializable()> _
@@ -107,6 +109,63 @@ Partial Public Class QuadaLia
     Public Sub New(ByVal container As IContainer)
         MyClass.New()
         container.Add(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The user's registry key, under which the program keeps its own option keys.
+    ''' </summary>
+    Public Shared ReadOnly Property STR_REGKEY_USER As String
+        Get
+            Return Config.RegistryBase_User
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Stores one setting in the registry at once, as Config does for the program's other values.
+    ''' </summary>
+    Public Shared Sub SetRegistryValue(ByVal keyToSet As String, ByVal valueToSet As String, ByVal userSetting As Boolean)
+        Config.SetRegistryValue(keyToSet, valueToSet, userSetting)
+    End Sub
+
+    ' Settings that Config also reads from the registry, under its own value names.
+    Private Shared ReadOnly RegistryNames As New Dictionary(Of String, String) From {
+        {"ComputerSyncs", Config.gK_ComputerSyncs}, {"SyncTransport", Config.gk_UseFileSyncTransport},
+        {"LocalDocumentFolder", Config.gK_LocalDocumentStorage}, {"RemoteDocumentPath", Config.gK_RemoteDocumentStorage}, {"UserFiles", Config.gK_UserFiles}}
+
+    ''' <summary>
+    ''' The settings kept in the registry: each public setting, under the value name of its own
+    ''' name (as the screens' SetRegistryValue calls write them) unless Config reads it under another.
+    ''' </summary>
+    Private Shared Iterator Function RegistrySettings() As IEnumerable(Of KeyValuePair(Of String, PropertyInfo))
+        For Each setting As PropertyInfo In GetType(QuadaLia).GetProperties(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If setting.CanWrite Then Yield New KeyValuePair(Of String, PropertyInfo)(If(RegistryNames.ContainsKey(setting.Name), RegistryNames(setting.Name), setting.Name), setting)
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Reads the settings from the registry; a setting with no stored value keeps its value.
+    ''' Returns False when the settings could not be read.
+    ''' </summary>
+    Public Function LoadSettings() As Boolean
+        Try
+            For Each setting In RegistrySettings()
+                Dim value As String = Config.GetRegistryValue(setting.Key)
+                If value <> "" Then setting.Value.SetValue(Me, TypeDescriptor.GetConverter(setting.Value.PropertyType).ConvertFromInvariantString(value))
+            Next
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes every setting that has a value to the registry.
+    ''' </summary>
+    Public Sub SaveSettings()
+        For Each setting In RegistrySettings()
+            Dim value As Object = setting.Value.GetValue(Me)
+            If value IsNot Nothing Then SetRegistryValue(setting.Key, TypeDescriptor.GetConverter(setting.Value.PropertyType).ConvertToInvariantString(value), False)
+        Next
     End Sub
 
     ''' <summary>

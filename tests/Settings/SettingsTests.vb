@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Microsoft.Win32
 Imports Xunit
 Imports vellaLix.MPPresenter
 
@@ -44,6 +45,34 @@ Public Class SettingsTests
         Assert.Equal("/srv/documents", readBack.LocalDocumentFolder)
         Assert.Equal("V1", readBack.ClaimingAPIVersion)
         Assert.Null(readBack.ABN)
+    End Sub
+
+    <Fact>
+    Public Sub SavedOptionsAreReadBackFromTheRegistryWhereConfigAlsoFindsThem()
+        Dim key As String = "Software\vellaLixTests\" & Path.GetFileName(folder)
+        Registry.CurrentUser.CreateSubKey(key & "\App").Close()
+        Registry.CurrentUser.CreateSubKey(key & "\User").Close()
+        MPLicense.Config.RegistryBase_App = "HKEY_CURRENT_USER\" & key & "\App"
+        MPLicense.Config.RegistryBase_User = "HKEY_CURRENT_USER\" & key & "\User"
+        Try
+            Dim settings As New QuadaLia() With {.PracticeName = "Bayside Dietetics", .GSTRate = 10.0, .ClientNameLastFirst = True,
+                                                  .CancelledAppointmentColor = System.Drawing.Color.Red, .WorkHoursStart = #8:30:00 AM#,
+                                                  .LocalDocumentFolder = folder}
+            settings.SaveSettings()
+
+            Dim readBack As New QuadaLia()
+            Assert.True(readBack.LoadSettings())
+            Assert.Equal("Bayside Dietetics", readBack.PracticeName)
+            Assert.Equal(10.0, readBack.GSTRate)
+            Assert.True(readBack.ClientNameLastFirst)
+            Assert.Equal(System.Drawing.Color.Red.ToArgb(), readBack.CancelledAppointmentColor.ToArgb())
+            Assert.Equal(#8:30:00 AM#.TimeOfDay, readBack.WorkHoursStart.TimeOfDay)
+            Assert.Equal(folder, MPLicense.Config.LocalDocumentFolder)
+        Finally
+            MPLicense.Config.RegistryBase_App = ""
+            MPLicense.Config.RegistryBase_User = ""
+            Registry.CurrentUser.DeleteSubKeyTree(key)
+        End Try
     End Sub
 
     <Fact>

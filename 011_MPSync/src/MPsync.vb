@@ -689,7 +689,7 @@ Public Class MPSync
 
         Try
 
-            Dim sFileArr() As String = Split(File, "\")
+            Dim sFileArr() As String = File.Split("\"c, "/"c)
             Dim FileName As String = sFileArr.Last
             Dim folderName As String = sFileArr.ElementAt(sFileArr.Count - 2)
             My.Computer.FileSystem.CopyFile(File, System.IO.Path.Combine(_QuadaLia.RemoteDocumentPath, String.Format("{0}\{1}", folderName, FileName)), True)

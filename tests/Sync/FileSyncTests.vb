@@ -75,4 +75,20 @@ Public Class FileSyncTests
         Assert.True(SyncDocuments(view))
         Assert.Equal("Dear Dr Smith, thank you", File.ReadAllText(Path.Combine(network, "12", "letter.txt")))
     End Sub
+
+    <Fact>
+    Public Sub ADocumentSavedInTheLocalFolderIsUploadedAtOnce()
+        Dim settings As New QuadaLia() With {.LocalDocumentFolder = local, .RemoteDocumentPath = network, .SyncTransport = "LAN",
+                                              .SyncLog = Path.Combine(folder, "logs"), .ApptCheckFreq = 300}
+        sync.Startup(New SyncView() With {.Settings = settings}, False)
+
+        File.WriteAllText(Path.Combine(local, "12", "report.txt"), "Progress report")
+
+        Dim uploaded As String = Path.Combine(network, "12", "report.txt")
+        For i As Integer = 1 To 100
+            If File.Exists(uploaded) Then Exit For
+            Thread.Sleep(100)
+        Next
+        Assert.Equal("Progress report", File.ReadAllText(uploaded))
+    End Sub
 End Class

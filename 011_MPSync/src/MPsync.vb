@@ -480,6 +480,15 @@ Public Class MPSync
         Notes
         Maintenance
         Invoices
+        ' The names the screens ask for, each standing for the group that holds its tables.
+        AppointmentBook = Appointments
+        ServerGroup_W2_2 = Appointments
+        Addresses = Clients
+        Main = Clients
+        Notepad = Notes
+        NotesCriteria = Notes
+        SyncTransactions = Invoices
+        Practice = Others
     End Enum
 
     ''' <summary>

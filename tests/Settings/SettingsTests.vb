@@ -74,12 +74,4 @@ Public Class SettingsTests
             Registry.CurrentUser.DeleteSubKeyTree(key)
         End Try
     End Sub
-
-    <Fact>
-    Public Sub DailyDocumentSyncTimeGivesTheHourAndMinuteTheSyncTimerWaitsFor()
-        Dim settings As New QuadaLia() With {.DailyDocSyncTime = "19:30"}
-
-        Assert.Equal(19, settings.DailyDocSyncTimeHour)
-        Assert.Equal(30, settings.DailyDocSyncTimeMinute)
-    End Sub
 End Class

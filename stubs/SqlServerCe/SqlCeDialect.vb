@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: puts the T-SQL the program sends
 ' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF,
-' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK)) and gives values their stored forms: GUIDs as
+' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets) and gives values their stored forms: GUIDs as
 ' lowercase text, dates as ISO text, booleans as 0/1.
 Imports System.Collections.Generic
 Imports System.Globalization
@@ -81,7 +81,40 @@ Namespace System.Data.SqlServerCe
             Return result
         End Function
 
+        ' T-SQL nests a join whose ON follows the ON of a later join: "A JOIN B JOIN C ON c1 ON c2" joins A
+        ' to (B JOIN C ON c1) on c2. SQLite needs those brackets written.
+        Private Function NestJoins(ByVal tokens As List(Of String)) As List(Of String)
+            Dim open As New Stack(Of Integer)
+            Dim matched As New List(Of Integer)
+            Dim brackets As New SortedList(Of Integer, String)
+            Dim i As Integer = 0
+            While i < tokens.Count
+                Select Case tokens(i).ToUpperInvariant()
+                    Case "("
+                        i = Closing(tokens, i)
+                    Case "JOIN"
+                        open.Push(i + 1)
+                    Case "ON"
+                        If open.Count > 0 Then
+                            Dim start As Integer = open.Pop()
+                            If matched.Exists(Function(m) m > start) Then
+                                brackets(start) = "("
+                                brackets(i) = ")"
+                            End If
+                            matched.Add(start)
+                        End If
+                End Select
+                i += 1
+            End While
+            Dim result As New List(Of String)(tokens)
+            For index As Integer = brackets.Count - 1 To 0 Step -1
+                result.Insert(brackets.Keys(index), brackets.Values(index))
+            Next
+            Return result
+        End Function
+
         Private Function Rewrite(ByVal tokens As List(Of String)) As String
+            tokens = NestJoins(tokens)
             Dim sql As New Text.StringBuilder()
             Dim limit As String = Nothing
             Dim i As Integer = 0

@@ -1,0 +1,35 @@
+' The solo database's first start: the file named by the solo connection string is created from the
+' schema shipped in this assembly (SoloDatabase.sql) when it is missing.
+Imports System.IO
+
+Partial Public Class Config
+
+    ''' <summary>
+    ''' Creates the solo database ("Data Source=&lt;file&gt;;Password=...") with its tables and first rows
+    ''' when its file does not exist. Returns True when it was created, False when it was already there.
+    ''' </summary>
+    Public Shared Function CreateSoloDatabase(ByVal connectionString As String) As Boolean
+        Dim builder As New System.Data.Common.DbConnectionStringBuilder()
+        builder.ConnectionString = connectionString
+        If File.Exists(CStr(builder("Data Source"))) Then Return False
+
+        Dim script As String
+        Using reader As New StreamReader(GetType(Config).Assembly.GetManifestResourceStream("MPLicense.SoloDatabase.sql"))
+            script = reader.ReadToEnd()
+        End Using
+
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(connectionString)
+            con.Open()
+            Using tx As IDbTransaction = con.BeginTransaction(), cmd As IDbCommand = con.CreateCommand()
+                cmd.Transaction = tx
+                For Each statement As String In script.Split(New String() {";" & vbLf, ";" & vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                    cmd.CommandText = statement
+                    cmd.ExecuteNonQuery()
+                Next
+                tx.Commit()
+            End Using
+        End Using
+        Return True
+    End Function
+
+End Class

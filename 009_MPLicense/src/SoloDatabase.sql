@@ -1477,7 +1477,3 @@ INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (2, 'Email');
 INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (3, 'SMS');
 INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (4, 'Letter');
 INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (1, 'BaseLocationID', '1');
-INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (2, 'InvoiceNumberingPerLocation', 'False');
-INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (3, 'AllowInvoicePriceEditing', 'False');
-INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (4, 'ConfirmInvoicePrintedOK', 'False');
-INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (5, 'MultipleClientsPerInvoice', 'False');

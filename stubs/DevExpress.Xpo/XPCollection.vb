@@ -200,10 +200,15 @@ Namespace DevExpress.Xpo
                 If _loaded Is Nothing Then
                     _loaded = New List(Of Object)
                     If _owner IsNot Nothing Then
+                        Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                         If Not _owner.Session.IsNewObject(_owner) Then
-                            Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                             _loaded.AddRange(Session.LoadObjects(ObjectClassInfo, New BinaryOperator(New OperandProperty(reference.Name), New OperandValue(_owner), BinaryOperatorType.Equal), _sorting, 0))
                         End If
+                        ' Items pointed at the owner in this session but not saved yet belong here too.
+                        For Each pending As PersistentBase In Session.GetObjectsToSave()
+                            If _objectType.IsInstanceOfType(pending) AndAlso reference.GetValue(pending) Is _owner AndAlso Not _loaded.Contains(pending) Then _loaded.Add(pending)
+                        Next
+                        _loaded.RemoveAll(Function(item) Session.IsObjectToDelete(item) OrElse reference.GetValue(item) IsNot _owner)
                     ElseIf _objectType IsNot Nothing AndAlso LoadingEnabled Then
                         _loaded.AddRange(Session.LoadObjects(ObjectClassInfo, _criteria, _sorting, _topReturnedObjects))
                     End If

@@ -20,15 +20,13 @@ Namespace DevExpress.Xpo
         Implements IDataLayer
 
         Private ReadOnly _openConnection As Func(Of IDbConnection)
-        Private ReadOnly _ownsConnections As Boolean
         Private ReadOnly _dictionary As New Metadata.XPDictionary()
 
         ''' <summary>True where the server is SQL Server (T-SQL: TOP, + joins strings); else SQLite's forms.</summary>
         Friend ReadOnly Property IsSqlServer As Boolean
 
-        Friend Sub New(ByVal openConnection As Func(Of IDbConnection), ByVal ownsConnections As Boolean, ByVal isSqlServer As Boolean)
+        Friend Sub New(ByVal openConnection As Func(Of IDbConnection), ByVal isSqlServer As Boolean)
             _openConnection = openConnection
-            _ownsConnections = ownsConnections
             Me.IsSqlServer = isSqlServer
         End Sub
 
@@ -38,11 +36,10 @@ Namespace DevExpress.Xpo
             End Get
         End Property
 
-        ''' <summary>Runs work on an open command (in a transaction when asked), then closes what it opened.</summary>
+        ''' <summary>Runs work on a command of a new connection (in a transaction when asked), then closes it.</summary>
         Friend Function Run(Of T)(ByVal work As Func(Of IDbCommand, T), Optional ByVal transactional As Boolean = False) As T
             Dim connection As IDbConnection = _openConnection()
-            Dim opened As Boolean = connection.State <> ConnectionState.Open
-            If opened Then connection.Open()
+            connection.Open()
             Dim transaction As IDbTransaction = Nothing
             Try
                 Using command As IDbCommand = connection.CreateCommand()
@@ -59,11 +56,7 @@ Namespace DevExpress.Xpo
                 Throw
             Finally
                 If transaction IsNot Nothing Then transaction.Dispose()
-                If _ownsConnections Then
-                    connection.Dispose()
-                ElseIf opened Then
-                    connection.Close()
-                End If
+                connection.Dispose()
             End Try
         End Function
 
@@ -85,7 +78,6 @@ Namespace DevExpress.Xpo
 
     Public NotInheritable Class XpoDefault
         Public Shared Property DataLayer As IDataLayer
-        Public Shared Property Session As Session
 
         Private Sub New()
         End Sub
@@ -102,18 +94,10 @@ Namespace DevExpress.Xpo
                 End If
             Next
             Dim adoConnectionString As String = String.Join(";", rest)
-            Dim connectionType As Type
             If String.Equals(provider, DB.MSSqlConnectionProvider.XpoProviderTypeString, StringComparison.OrdinalIgnoreCase) Then
-                connectionType = GetType(System.Data.SqlClient.SqlConnection)
-            Else
-                connectionType = Type.GetType("System.Data.SqlServerCe.SqlCeConnection, System.Data.SqlServerCe", True)
+                Return New SimpleDataLayer(Function() New System.Data.SqlClient.SqlConnection(adoConnectionString), True)
             End If
-            Return New SimpleDataLayer(Function() DirectCast(Activator.CreateInstance(connectionType, adoConnectionString), IDbConnection), True, connectionType Is GetType(System.Data.SqlClient.SqlConnection))
-        End Function
-
-        ''' <summary>A data layer over a connection the caller made and keeps.</summary>
-        Public Shared Function GetDataLayer(ByVal connection As IDbConnection, ByVal autoCreateOption As AutoCreateOption) As IDataLayer
-            Return New SimpleDataLayer(Function() connection, False, TypeOf connection Is System.Data.SqlClient.SqlConnection)
+            Return New SimpleDataLayer(Function() New System.Data.SqlServerCe.SqlCeConnection(adoConnectionString), False)
         End Function
     End Class
 End Namespace

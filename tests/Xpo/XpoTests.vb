@@ -2,7 +2,7 @@
 ' fresh SQLite database in a temporary folder.
 Imports DevExpress.Data.Filtering
 Imports DevExpress.Xpo
-Imports Mono.Data.Sqlite
+Imports System.Data.SqlServerCe
 Imports vellaLix.Data
 Imports Xunit
 
@@ -13,21 +13,22 @@ Namespace Xpo
         Implements IDisposable
 
         Private ReadOnly _folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "xpo-" & Guid.NewGuid().ToString("N"))
-        Private ReadOnly _connection As SqliteConnection
+        Private ReadOnly _connection As SqlCeConnection
 
         Public Sub New()
             IO.Directory.CreateDirectory(_folder)
-            _connection = New SqliteConnection("Data Source=" & IO.Path.Combine(_folder, "solo.db"))
+            Dim file As String = IO.Path.Combine(_folder, "solo.sdf")
+            _connection = New SqlCeConnection("Data Source=" & file)
             _connection.Open()
             Run("CREATE TABLE Notes (NoteGUID TEXT PRIMARY KEY, UserID INTEGER, NoteText TEXT, NoteCreated TEXT, IsPublic INTEGER, NoteDate TEXT, SendToUserID INTEGER, SendAsPopup INTEGER, UserAcknowledged INTEGER, UserAcknowledgedTime TEXT)")
             Run("CREATE TABLE Medications (MedicationGUID TEXT PRIMARY KEY, Medication TEXT)")
             Run("CREATE TABLE ClientMedications (ClientMedicationGUID TEXT PRIMARY KEY, MedicationGUID TEXT, MedicationNotes TEXT, ClientGUID TEXT, MedicationCurrent INTEGER, MedicationPast INTEGER, MedicationPastDate TEXT)")
-            XpoDefault.DataLayer = XpoDefault.GetDataLayer(_connection, AutoCreateOption.None)
+            XpoDefault.DataLayer = XpoDefault.GetDataLayer(DevExpress.Xpo.DB.MSSqlCEConnectionProvider.GetConnectionString(file, ""), AutoCreateOption.None)
             Session.DefaultSession = Nothing
         End Sub
 
         Private Function Run(ByVal sql As String) As Object
-            Using command As New SqliteCommand(sql, _connection)
+            Using command As New SqlCeCommand(sql, _connection)
                 Return command.ExecuteScalar()
             End Using
         End Function

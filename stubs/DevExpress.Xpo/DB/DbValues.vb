@@ -16,7 +16,7 @@ Namespace DevExpress.Xpo.DB
             If TypeOf value Is Date Then
                 Dim d As Date = CDate(value)
                 If d = Date.MinValue Then Return DBNull.Value
-                Return d.ToString(If(d.Millisecond = 0, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm:ss.fff"), CultureInfo.InvariantCulture)
+                Return d.ToString("yyyy-MM-dd HH:mm:ss.FFF", CultureInfo.InvariantCulture)
             End If
             If TypeOf value Is Boolean Then Return If(CBool(value), 1, 0)
             If TypeOf value Is [Enum] Then Return Convert.ToInt32(value)

@@ -321,12 +321,17 @@ Namespace DevExpress.Xpo
             Dim info As XPClassInfo = target.ClassInfo
             Dim key As XPMemberInfo = info.KeyProperty
             Dim isNew As Boolean = _newObjects.Contains(target)
-            ' An integer key the database numbers: left out of the INSERT and read back.
-            Dim identity As Boolean = isNew AndAlso key.IsAutoGenerate AndAlso key.MemberType Is GetType(Integer) AndAlso CInt(key.GetValue(target)) = 0
+            ' An integer key left to the database is numbered as the solo adapters do: one past the highest.
+            If isNew AndAlso key.IsAutoGenerate AndAlso key.MemberType Is GetType(Integer) AndAlso CInt(key.GetValue(target)) = 0 Then
+                SimpleDataLayer.Prepare(command, "SELECT COALESCE(MAX([" & key.MappingField & "]), 0) + 1 FROM [" & info.TableName & "]", Nothing)
+                target.IsLoading = True
+                key.SetValue(target, Convert.ToInt32(command.ExecuteScalar()))
+                target.IsLoading = False
+            End If
             Dim columns As New List(Of String)
             Dim values As New List(Of Object)
             For Each member As XPMemberInfo In info.PersistentProperties
-                If member Is key AndAlso (identity OrElse Not isNew) Then Continue For
+                If member Is key AndAlso Not isNew Then Continue For
                 columns.Add("[" & member.MappingField & "]")
                 values.Add(ToDb(member.GetValue(target)))
             Next
@@ -337,12 +342,6 @@ Namespace DevExpress.Xpo
             If isNew Then
                 SimpleDataLayer.Prepare(command, "INSERT INTO [" & info.TableName & "] (" & String.Join(", ", columns) & ") VALUES (" & String.Join(", ", names) & ")", values)
                 command.ExecuteNonQuery()
-                If identity Then
-                    SimpleDataLayer.Prepare(command, If(Layer.IsSqlServer, "SELECT SCOPE_IDENTITY()", "SELECT last_insert_rowid()"), Nothing)
-                    target.IsLoading = True
-                    key.SetValue(target, Convert.ToInt32(command.ExecuteScalar()))
-                    target.IsLoading = False
-                End If
             ElseIf columns.Count > 0 Then
                 Dim assignments As New List(Of String)
                 For i As Integer = 0 To columns.Count - 1

@@ -103,16 +103,13 @@ Namespace Xpo
         End Sub
 
         <Fact>
-        Public Sub ViewSortsAndJoinsItsExpressions()
-            For Each pair As String() In {New String() {"b", "Zinc"}, New String() {"a", "Iron"}}
-                Run("INSERT INTO Medications VALUES ('" & Guid.NewGuid().ToString() & "', '" & pair(1) & "')")
-            Next
-            Dim view As New XPView(New Session(XpoDefault.DataLayer), GetType(Medications))
-            view.CriteriaString = "Medication <> 'Calcium'"
-            view.Properties.AddRange(New ViewProperty() {New ViewProperty("Label", SortDirection.Ascending, "[Medication] + ' tablets'", False, True), New ViewProperty("ID", SortDirection.None, "[MedicationGUID]", False, True)})
-            Assert.Equal(2, view.Count)
-            Assert.Equal("Iron tablets", view(0)("Label"))
-            Assert.IsType(Of Guid)(view(1)(1))
+        Public Sub UserListIsAViewOfEnabledUsersSortedByFullName()
+            Run("CREATE TABLE Users (UserID int PRIMARY KEY, UserFirstname nvarchar(40), UserLastName nvarchar(40), UserEnabled bit)")
+            Run("INSERT INTO Users VALUES (1, 'Zoe', 'Adams', 1), (2, 'Anna', 'Young', 1), (3, 'Bob', 'Gone', 0)")
+            Dim list As XPView = vwUsers.GetList()
+            Assert.Equal(2, list.Count)
+            Assert.Equal("Anna Young", list(0)("UserFirstLastName"))
+            Assert.Equal(1, list(1)(0))
         End Sub
     End Class
 End Namespace

@@ -20,6 +20,9 @@ Namespace DevExpress.Xpo
         Private ReadOnly _toDelete As New List(Of PersistentBase)
         Private _loadingDepth As Integer
 
+        ''' <summary>Raised when an object is deleted in this session, so that collections drop it.</summary>
+        Friend Event ObjectDeleted As EventHandler
+
         Public Sub New()
             Me.New(CType(Nothing, IDataLayer))
         End Sub
@@ -257,6 +260,7 @@ Namespace DevExpress.Xpo
             Else
                 _toDelete.Add(target)
             End If
+            RaiseEvent ObjectDeleted(target, EventArgs.Empty)
             For Each member As XPMemberInfo In target.ClassInfo.Members
                 If member.AssociationName IsNot Nothing AndAlso member.ReferenceType IsNot Nothing Then
                     Dim parent As PersistentBase = TryCast(member.GetValue(target), PersistentBase)

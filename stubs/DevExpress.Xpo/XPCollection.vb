@@ -199,6 +199,8 @@ Namespace DevExpress.Xpo
             Get
                 If _loaded Is Nothing Then
                     _loaded = New List(Of Object)
+                    RemoveHandler Session.ObjectDeleted, AddressOf SessionObjectDeleted
+                    AddHandler Session.ObjectDeleted, AddressOf SessionObjectDeleted
                     If _owner IsNot Nothing Then
                         Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                         If Not _owner.Session.IsNewObject(_owner) Then
@@ -264,6 +266,14 @@ Namespace DevExpress.Xpo
                 If reference.GetValue(theObject) Is _owner Then reference.SetValue(theObject, Nothing)
             End If
             If DeleteObjectOnRemove Then Session.Delete(theObject)
+        End Sub
+
+        Private Sub SessionObjectDeleted(ByVal sender As Object, ByVal e As EventArgs)
+            If _loaded Is Nothing OrElse Not _loaded.Contains(sender) Then Return
+            Dim index As Integer = Items.IndexOf(sender)
+            _loaded.Remove(sender)
+            _visible = Nothing
+            If index >= 0 Then OnListChanged(ListChangedType.ItemDeleted, index)
         End Sub
 
         Friend Sub AssociatedItemChanged(ByVal item As PersistentBase, ByVal added As Boolean)

@@ -70,8 +70,11 @@ Namespace Xpo
             Assert.Equal(1L, Run("SELECT UserAcknowledged FROM Notes"))
 
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim list As New XPCollection(Of Notes)(uow)
                 Dim found As Notes = uow.FindObject(Of Notes)(CriteriaOperator.Parse("[UserAcknowledged] = True AND IsNull(UserAcknowledgedTime) = ?", True))
+                Assert.Same(found, list(0))
                 uow.Delete(found)
+                Assert.Equal(0, list.Count)
                 Assert.Equal(1, uow.GetObjectsToDelete().Count)
                 uow.CommitChanges()
             End Using

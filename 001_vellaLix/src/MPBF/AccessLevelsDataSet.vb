@@ -143,13 +143,6 @@ Public Class AccessLevelsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAccessLevelsRow(ByVal accessLevel As String) As AccessLevelsRow
-            Dim rowAccessLevelsRow As AccessLevelsRow = CType(Me.NewRow, AccessLevelsRow)
-            rowAccessLevelsRow("AccessLevel") = accessLevel
-            Me.Rows.Add(rowAccessLevelsRow)
-            Return rowAccessLevelsRow
-        End Function
-
         Public Function FindByAccessLevelID(ByVal accessLevelID As Integer) As AccessLevelsRow
             Return CType(Me.Rows.Find(New Object() {accessLevelID}), AccessLevelsRow)
         End Function

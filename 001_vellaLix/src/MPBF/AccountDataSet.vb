@@ -171,17 +171,6 @@ Public Class AccountDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAccountRow(ByVal accountName As String, ByVal accountAbbreviation As String, ByVal accountDescription As String, ByVal accountTypeID As Integer, ByVal accountColour As Integer) As AccountRow
-            Dim rowAccountRow As AccountRow = CType(Me.NewRow, AccountRow)
-            rowAccountRow("AccountName") = accountName
-            rowAccountRow("AccountAbbreviation") = accountAbbreviation
-            rowAccountRow("AccountDescription") = accountDescription
-            rowAccountRow("AccountTypeID") = accountTypeID
-            rowAccountRow("AccountColour") = accountColour
-            Me.Rows.Add(rowAccountRow)
-            Return rowAccountRow
-        End Function
-
         Public Function FindByAccountGUID(ByVal accountGUID As System.Guid) As AccountRow
             Return CType(Me.Rows.Find(New Object() {accountGUID}), AccountRow)
         End Function

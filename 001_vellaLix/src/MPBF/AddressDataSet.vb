@@ -171,17 +171,6 @@ Public Class AddressDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAddressRow(ByVal addressLine1 As String, ByVal addressLine2 As String, ByVal clientGUID As System.Guid, ByVal addressTypeGUID As System.Guid, ByVal postcodeGUID As System.Guid) As AddressRow
-            Dim rowAddressRow As AddressRow = CType(Me.NewRow, AddressRow)
-            rowAddressRow("AddressLine1") = addressLine1
-            rowAddressRow("AddressLine2") = addressLine2
-            rowAddressRow("ClientGUID") = clientGUID
-            rowAddressRow("AddressTypeGUID") = addressTypeGUID
-            rowAddressRow("PostcodeGUID") = postcodeGUID
-            Me.Rows.Add(rowAddressRow)
-            Return rowAddressRow
-        End Function
-
         Public Function FindByAddressGUID(ByVal addressGUID As System.Guid) As AddressRow
             Return CType(Me.Rows.Find(New Object() {addressGUID}), AddressRow)
         End Function

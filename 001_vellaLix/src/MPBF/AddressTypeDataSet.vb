@@ -143,13 +143,6 @@ Public Class AddressTypeDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAddressTypeRow(ByVal addressType As String) As AddressTypeRow
-            Dim rowAddressTypeRow As AddressTypeRow = CType(Me.NewRow, AddressTypeRow)
-            rowAddressTypeRow("AddressType") = addressType
-            Me.Rows.Add(rowAddressTypeRow)
-            Return rowAddressTypeRow
-        End Function
-
         Public Function FindByAddressTypeGUID(ByVal addressTypeGUID As System.Guid) As AddressTypeRow
             Return CType(Me.Rows.Find(New Object() {addressTypeGUID}), AddressTypeRow)
         End Function

@@ -178,18 +178,6 @@ Public Class AppointmentAlterationsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAppointmentAlterationsRow(ByVal appointmentID_Original As Integer, ByVal appointmentID_New As Integer, ByVal appointmentAlteredDate As Date, ByVal appointmentAlteredBy As Integer, ByVal appointmentAlterationReason As Integer, ByVal clientGUID As System.Guid) As AppointmentAlterationsRow
-            Dim rowAppointmentAlterationsRow As AppointmentAlterationsRow = CType(Me.NewRow, AppointmentAlterationsRow)
-            rowAppointmentAlterationsRow("AppointmentID_Original") = appointmentID_Original
-            rowAppointmentAlterationsRow("AppointmentID_New") = appointmentID_New
-            rowAppointmentAlterationsRow("AppointmentAlteredDate") = appointmentAlteredDate
-            rowAppointmentAlterationsRow("AppointmentAlteredBy") = appointmentAlteredBy
-            rowAppointmentAlterationsRow("AppointmentAlterationReason") = appointmentAlterationReason
-            rowAppointmentAlterationsRow("ClientGUID") = clientGUID
-            Me.Rows.Add(rowAppointmentAlterationsRow)
-            Return rowAppointmentAlterationsRow
-        End Function
-
         Public Function FindByAppointmentAlterationID(ByVal appointmentAlterationID As Integer) As AppointmentAlterationsRow
             Return CType(Me.Rows.Find(New Object() {appointmentAlterationID}), AppointmentAlterationsRow)
         End Function

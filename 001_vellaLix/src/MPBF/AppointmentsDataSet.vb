@@ -374,46 +374,6 @@ Public Class AppointmentsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAppointmentsRow(ByVal appointmentDate As Date, ByVal appointmentCreated As Date, ByVal reminderSent As Boolean, ByVal clientHasArrived As Boolean, ByVal appointmentConfirmationLetter As Boolean, ByVal appointmentConfirmationLetterSent As Boolean, ByVal allDay As Boolean, ByVal typeID As Integer, ByVal statusID As Integer, ByVal appointmentCancelled As Boolean, ByVal appointmentTypeID As Integer, ByVal appointmentInvoiced As Boolean, ByVal appointmentLastUpdated As Date, ByVal appointmentNotes As String, ByVal appointmentStartTime As Date, ByVal appointmentEndTime As Date, ByVal recurrenceInfo As String, ByVal reminderInfo As String, ByVal appointmentConfirmationLetterDate As Date, ByVal outlookEntryID As String, ByVal appointmentReferralGUID As System.Guid, ByVal appointmentGLGUID As System.Guid, ByVal clientGUID As System.Guid, ByVal cancellationReasonGUID As System.Guid, ByVal appointmentCreatedBy As Integer, ByVal practitionerID As Integer, ByVal labelID As Integer, ByVal appointmentItemGUID As System.Guid, ByVal clientFirstLastName As String, ByVal practitionerFirstName As String, ByVal practitionerLastName As String, ByVal practitionerTitleGUID As System.Guid, ByVal practitionerFullName As String, ByVal itemDescription As String) As AppointmentsRow
-            Dim rowAppointmentsRow As AppointmentsRow = CType(Me.NewRow, AppointmentsRow)
-            rowAppointmentsRow("AppointmentDate") = appointmentDate
-            rowAppointmentsRow("AppointmentCreated") = appointmentCreated
-            rowAppointmentsRow("ReminderSent") = reminderSent
-            rowAppointmentsRow("ClientHasArrived") = clientHasArrived
-            rowAppointmentsRow("AppointmentConfirmationLetter") = appointmentConfirmationLetter
-            rowAppointmentsRow("AppointmentConfirmationLetterSent") = appointmentConfirmationLetterSent
-            rowAppointmentsRow("AllDay") = allDay
-            rowAppointmentsRow("TypeID") = typeID
-            rowAppointmentsRow("StatusID") = statusID
-            rowAppointmentsRow("AppointmentCancelled") = appointmentCancelled
-            rowAppointmentsRow("AppointmentTypeID") = appointmentTypeID
-            rowAppointmentsRow("AppointmentInvoiced") = appointmentInvoiced
-            rowAppointmentsRow("AppointmentLastUpdated") = appointmentLastUpdated
-            rowAppointmentsRow("AppointmentNotes") = appointmentNotes
-            rowAppointmentsRow("AppointmentStartTime") = appointmentStartTime
-            rowAppointmentsRow("AppointmentEndTime") = appointmentEndTime
-            rowAppointmentsRow("RecurrenceInfo") = recurrenceInfo
-            rowAppointmentsRow("ReminderInfo") = reminderInfo
-            rowAppointmentsRow("AppointmentConfirmationLetterDate") = appointmentConfirmationLetterDate
-            rowAppointmentsRow("OutlookEntryID") = outlookEntryID
-            rowAppointmentsRow("AppointmentReferralGUID") = appointmentReferralGUID
-            rowAppointmentsRow("AppointmentGLGUID") = appointmentGLGUID
-            rowAppointmentsRow("ClientGUID") = clientGUID
-            rowAppointmentsRow("CancellationReasonGUID") = cancellationReasonGUID
-            rowAppointmentsRow("AppointmentCreatedBy") = appointmentCreatedBy
-            rowAppointmentsRow("PractitionerID") = practitionerID
-            rowAppointmentsRow("LabelID") = labelID
-            rowAppointmentsRow("AppointmentItemGUID") = appointmentItemGUID
-            rowAppointmentsRow("ClientFirstLastName") = clientFirstLastName
-            rowAppointmentsRow("PractitionerFirstName") = practitionerFirstName
-            rowAppointmentsRow("PractitionerLastName") = practitionerLastName
-            rowAppointmentsRow("PractitionerTitleGUID") = practitionerTitleGUID
-            rowAppointmentsRow("PractitionerFullName") = practitionerFullName
-            rowAppointmentsRow("ItemDescription") = itemDescription
-            Me.Rows.Add(rowAppointmentsRow)
-            Return rowAppointmentsRow
-        End Function
-
         Public Function FindByAppointmentGUID(ByVal appointmentGUID As System.Guid) As AppointmentsRow
             Return CType(Me.Rows.Find(New Object() {appointmentGUID}), AppointmentsRow)
         End Function

@@ -192,20 +192,6 @@ Public Class AuditLogDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddAuditLogRow(ByVal auditDateTime As Date, ByVal auditUserID As Integer, ByVal auditItem As String, ByVal auditAction As String, ByVal auditClientGUID As System.Guid, ByVal auditFieldName As String, ByVal auditOrigValue As String, ByVal auditCurrValue As String) As AuditLogRow
-            Dim rowAuditLogRow As AuditLogRow = CType(Me.NewRow, AuditLogRow)
-            rowAuditLogRow("AuditDateTime") = auditDateTime
-            rowAuditLogRow("AuditUserID") = auditUserID
-            rowAuditLogRow("AuditItem") = auditItem
-            rowAuditLogRow("AuditAction") = auditAction
-            rowAuditLogRow("AuditClientGUID") = auditClientGUID
-            rowAuditLogRow("AuditFieldName") = auditFieldName
-            rowAuditLogRow("AuditOrigValue") = auditOrigValue
-            rowAuditLogRow("AuditCurrValue") = auditCurrValue
-            Me.Rows.Add(rowAuditLogRow)
-            Return rowAuditLogRow
-        End Function
-
         Public Function FindByAuditID(ByVal auditID As System.Guid) As AuditLogRow
             Return CType(Me.Rows.Find(New Object() {auditID}), AuditLogRow)
         End Function

@@ -143,13 +143,6 @@ Public Class BenefitTypeDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddBenefitTypeRow(ByVal benefitType As String) As BenefitTypeRow
-            Dim rowBenefitTypeRow As BenefitTypeRow = CType(Me.NewRow, BenefitTypeRow)
-            rowBenefitTypeRow("BenefitType") = benefitType
-            Me.Rows.Add(rowBenefitTypeRow)
-            Return rowBenefitTypeRow
-        End Function
-
         Public Function FindByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As BenefitTypeRow
             Return CType(Me.Rows.Find(New Object() {benefitTypeGUID}), BenefitTypeRow)
         End Function

@@ -178,18 +178,6 @@ Public Class CalendarVisibilityDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddCalendarVisibilityRow(ByVal showCalendar As Boolean, ByVal calendarReadOnly As Boolean, ByVal calendarBackColour As Integer, ByVal calendarOrder As Integer, ByVal userID As Integer, ByVal practitionerID As Integer) As CalendarVisibilityRow
-            Dim rowCalendarVisibilityRow As CalendarVisibilityRow = CType(Me.NewRow, CalendarVisibilityRow)
-            rowCalendarVisibilityRow("ShowCalendar") = showCalendar
-            rowCalendarVisibilityRow("CalendarReadOnly") = calendarReadOnly
-            rowCalendarVisibilityRow("CalendarBackColour") = calendarBackColour
-            rowCalendarVisibilityRow("CalendarOrder") = calendarOrder
-            rowCalendarVisibilityRow("UserID") = userID
-            rowCalendarVisibilityRow("PractitionerID") = practitionerID
-            Me.Rows.Add(rowCalendarVisibilityRow)
-            Return rowCalendarVisibilityRow
-        End Function
-
         Public Function FindByUserCalendarViewGUID(ByVal userCalendarViewGUID As System.Guid) As CalendarVisibilityRow
             Return CType(Me.Rows.Find(New Object() {userCalendarViewGUID}), CalendarVisibilityRow)
         End Function

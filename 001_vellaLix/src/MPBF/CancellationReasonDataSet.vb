@@ -143,13 +143,6 @@ Public Class CancellationReasonDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddCancellationReasonRow(ByVal cancellationReason As String) As CancellationReasonRow
-            Dim rowCancellationReasonRow As CancellationReasonRow = CType(Me.NewRow, CancellationReasonRow)
-            rowCancellationReasonRow("CancellationReason") = cancellationReason
-            Me.Rows.Add(rowCancellationReasonRow)
-            Return rowCancellationReasonRow
-        End Function
-
         Public Function FindByCancellationReasonGUID(ByVal cancellationReasonGUID As System.Guid) As CancellationReasonRow
             Return CType(Me.Rows.Find(New Object() {cancellationReasonGUID}), CancellationReasonRow)
         End Function

@@ -143,14 +143,6 @@ Public Class ClientEntryTypeDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddClientEntryTypeRow(ByVal clientEntryTypeID As Integer, ByVal clientEntryType As String) As ClientEntryTypeRow
-            Dim rowClientEntryTypeRow As ClientEntryTypeRow = CType(Me.NewRow, ClientEntryTypeRow)
-            rowClientEntryTypeRow("ClientEntryTypeID") = clientEntryTypeID
-            rowClientEntryTypeRow("ClientEntryType") = clientEntryType
-            Me.Rows.Add(rowClientEntryTypeRow)
-            Return rowClientEntryTypeRow
-        End Function
-
         Public Function FindByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As ClientEntryTypeRow
             Return CType(Me.Rows.Find(New Object() {clientEntryTypeID}), ClientEntryTypeRow)
         End Function

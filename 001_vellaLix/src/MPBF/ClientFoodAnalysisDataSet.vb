@@ -402,50 +402,6 @@ Public Class ClientFoodAnalysisDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddClientFoodAnalysisRow(ByVal serveQty As Decimal, ByVal foodName As String, ByVal mOIS As Decimal, ByVal eNERGY As Decimal, ByVal eNERGYDF As Decimal, ByVal pROT As Decimal, ByVal fAT As Decimal, ByVal cHO As Decimal, ByVal tOTSUG As Decimal, ByVal sTARCH As Decimal, ByVal p As Decimal, ByVal rET As Decimal, ByVal dFUN As Decimal, ByVal cHOL As Decimal, ByVal k As Decimal, ByVal cA As Decimal, ByVal mG As Decimal, ByVal fE As Decimal, ByVal zN As Decimal, ByVal rETEQ As Decimal, ByVal bCAREQ As Decimal, ByVal b1 As Decimal, ByVal b2 As Decimal, ByVal nIACEQ As Decimal, ByVal b3 As Decimal, ByVal nIACDER As Decimal, ByVal fOLTOT As Decimal, ByVal vITC As Decimal, ByVal eTOHM As Decimal, ByVal tOTSATFD As Decimal, ByVal tOTMONOFD As Decimal, ByVal tOTPOLYFD As Decimal, ByVal sODIUM As Decimal, ByVal appointmentGUID As System.Guid, ByVal serveSizeID As Integer, ByVal foodID As String, ByVal foodCategoryID As String, ByVal serveFrequencyID As Integer) As ClientFoodAnalysisRow
-            Dim rowClientFoodAnalysisRow As ClientFoodAnalysisRow = CType(Me.NewRow, ClientFoodAnalysisRow)
-            rowClientFoodAnalysisRow("ServeQty") = serveQty
-            rowClientFoodAnalysisRow("FoodName") = foodName
-            rowClientFoodAnalysisRow("MOIS") = mOIS
-            rowClientFoodAnalysisRow("ENERGY") = eNERGY
-            rowClientFoodAnalysisRow("ENERGYDF") = eNERGYDF
-            rowClientFoodAnalysisRow("PROT") = pROT
-            rowClientFoodAnalysisRow("FAT") = fAT
-            rowClientFoodAnalysisRow("CHO") = cHO
-            rowClientFoodAnalysisRow("TOTSUG") = tOTSUG
-            rowClientFoodAnalysisRow("STARCH") = sTARCH
-            rowClientFoodAnalysisRow("P") = p
-            rowClientFoodAnalysisRow("RET") = rET
-            rowClientFoodAnalysisRow("DFUN") = dFUN
-            rowClientFoodAnalysisRow("CHOL") = cHOL
-            rowClientFoodAnalysisRow("K") = k
-            rowClientFoodAnalysisRow("CA") = cA
-            rowClientFoodAnalysisRow("MG") = mG
-            rowClientFoodAnalysisRow("FE") = fE
-            rowClientFoodAnalysisRow("ZN") = zN
-            rowClientFoodAnalysisRow("RETEQ") = rETEQ
-            rowClientFoodAnalysisRow("BCAREQ") = bCAREQ
-            rowClientFoodAnalysisRow("B1") = b1
-            rowClientFoodAnalysisRow("B2") = b2
-            rowClientFoodAnalysisRow("NIACEQ") = nIACEQ
-            rowClientFoodAnalysisRow("B3") = b3
-            rowClientFoodAnalysisRow("NIACDER") = nIACDER
-            rowClientFoodAnalysisRow("FOLTOT") = fOLTOT
-            rowClientFoodAnalysisRow("VITC") = vITC
-            rowClientFoodAnalysisRow("ETOHM") = eTOHM
-            rowClientFoodAnalysisRow("TOTSATFD") = tOTSATFD
-            rowClientFoodAnalysisRow("TOTMONOFD") = tOTMONOFD
-            rowClientFoodAnalysisRow("TOTPOLYFD") = tOTPOLYFD
-            rowClientFoodAnalysisRow("SODIUM") = sODIUM
-            rowClientFoodAnalysisRow("AppointmentGUID") = appointmentGUID
-            rowClientFoodAnalysisRow("ServeSizeID") = serveSizeID
-            rowClientFoodAnalysisRow("FoodID") = foodID
-            rowClientFoodAnalysisRow("FoodCategoryID") = foodCategoryID
-            rowClientFoodAnalysisRow("ServeFrequencyID") = serveFrequencyID
-            Me.Rows.Add(rowClientFoodAnalysisRow)
-            Return rowClientFoodAnalysisRow
-        End Function
-
         Public Function FindByClientFoodAnalysisGUID(ByVal clientFoodAnalysisGUID As System.Guid) As ClientFoodAnalysisRow
             Return CType(Me.Rows.Find(New Object() {clientFoodAnalysisGUID}), ClientFoodAnalysisRow)
         End Function

@@ -150,14 +150,6 @@ Public Class ClientMedicalConditionsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddClientMedicalConditionsRow(ByVal clientGUID As System.Guid, ByVal medicalConditionGUID As System.Guid) As ClientMedicalConditionsRow
-            Dim rowClientMedicalConditionsRow As ClientMedicalConditionsRow = CType(Me.NewRow, ClientMedicalConditionsRow)
-            rowClientMedicalConditionsRow("ClientGUID") = clientGUID
-            rowClientMedicalConditionsRow("MedicalConditionGUID") = medicalConditionGUID
-            Me.Rows.Add(rowClientMedicalConditionsRow)
-            Return rowClientMedicalConditionsRow
-        End Function
-
         Public Function FindByClientMedicalConditionGUID(ByVal clientMedicalConditionGUID As System.Guid) As ClientMedicalConditionsRow
             Return CType(Me.Rows.Find(New Object() {clientMedicalConditionGUID}), ClientMedicalConditionsRow)
         End Function

@@ -157,15 +157,6 @@ Public Class ClientMedicationsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddClientMedicationsRow(ByVal medicationNotes As String, ByVal clientGUID As System.Guid, ByVal medicationGUID As System.Guid) As ClientMedicationsRow
-            Dim rowClientMedicationsRow As ClientMedicationsRow = CType(Me.NewRow, ClientMedicationsRow)
-            rowClientMedicationsRow("MedicationNotes") = medicationNotes
-            rowClientMedicationsRow("ClientGUID") = clientGUID
-            rowClientMedicationsRow("MedicationGUID") = medicationGUID
-            Me.Rows.Add(rowClientMedicationsRow)
-            Return rowClientMedicationsRow
-        End Function
-
         Public Function FindByClientMedicationGUID(ByVal clientMedicationGUID As System.Guid) As ClientMedicationsRow
             Return CType(Me.Rows.Find(New Object() {clientMedicationGUID}), ClientMedicationsRow)
         End Function

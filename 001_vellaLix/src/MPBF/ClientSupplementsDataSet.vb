@@ -157,15 +157,6 @@ Public Class ClientSupplementsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddClientSupplementsRow(ByVal supplementQty As String, ByVal clientGUID As System.Guid, ByVal supplementGUID As System.Guid) As ClientSupplementsRow
-            Dim rowClientSupplementsRow As ClientSupplementsRow = CType(Me.NewRow, ClientSupplementsRow)
-            rowClientSupplementsRow("SupplementQty") = supplementQty
-            rowClientSupplementsRow("ClientGUID") = clientGUID
-            rowClientSupplementsRow("SupplementGUID") = supplementGUID
-            Me.Rows.Add(rowClientSupplementsRow)
-            Return rowClientSupplementsRow
-        End Function
-
         Public Function FindByClientSupplementGUID(ByVal clientSupplementGUID As System.Guid) As ClientSupplementsRow
             Return CType(Me.Rows.Find(New Object() {clientSupplementGUID}), ClientSupplementsRow)
         End Function

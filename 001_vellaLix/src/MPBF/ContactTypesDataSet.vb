@@ -143,13 +143,6 @@ Public Class ContactTypesDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddContactTypesRow(ByVal contactType As String) As ContactTypesRow
-            Dim rowContactTypesRow As ContactTypesRow = CType(Me.NewRow, ContactTypesRow)
-            rowContactTypesRow("ContactType") = contactType
-            Me.Rows.Add(rowContactTypesRow)
-            Return rowContactTypesRow
-        End Function
-
         Public Function FindByContactTypeID(ByVal contactTypeID As Integer) As ContactTypesRow
             Return CType(Me.Rows.Find(New Object() {contactTypeID}), ContactTypesRow)
         End Function

@@ -220,24 +220,6 @@ Public Class ContactsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddContactsRow(ByVal contactDate As Date, ByVal contactTime As Date, ByVal messageDetail As String, ByVal sMSMsgID As String, ByVal sMSSessionID As String, ByVal sMSResult As Integer, ByVal documentLocation As String, ByVal timeElapsed As String, ByVal reminderAppointmentDate As Date, ByVal clientGUID As System.Guid, ByVal contactTypeID As Integer, ByVal letterID As Integer) As ContactsRow
-            Dim rowContactsRow As ContactsRow = CType(Me.NewRow, ContactsRow)
-            rowContactsRow("ContactDate") = contactDate
-            rowContactsRow("ContactTime") = contactTime
-            rowContactsRow("MessageDetail") = messageDetail
-            rowContactsRow("SMSMsgID") = sMSMsgID
-            rowContactsRow("SMSSessionID") = sMSSessionID
-            rowContactsRow("SMSResult") = sMSResult
-            rowContactsRow("DocumentLocation") = documentLocation
-            rowContactsRow("TimeElapsed") = timeElapsed
-            rowContactsRow("ReminderAppointmentDate") = reminderAppointmentDate
-            rowContactsRow("ClientGUID") = clientGUID
-            rowContactsRow("ContactTypeID") = contactTypeID
-            rowContactsRow("LetterID") = letterID
-            Me.Rows.Add(rowContactsRow)
-            Return rowContactsRow
-        End Function
-
         Public Function FindByContactGUID(ByVal contactGUID As System.Guid) As ContactsRow
             Return CType(Me.Rows.Find(New Object() {contactGUID}), ContactsRow)
         End Function

@@ -150,14 +150,6 @@ Public Class CountriesDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddCountriesRow(ByVal country As String, ByVal countryCode As Integer) As CountriesRow
-            Dim rowCountriesRow As CountriesRow = CType(Me.NewRow, CountriesRow)
-            rowCountriesRow("Country") = country
-            rowCountriesRow("CountryCode") = countryCode
-            Me.Rows.Add(rowCountriesRow)
-            Return rowCountriesRow
-        End Function
-
         Public Function FindByCountryID(ByVal countryID As Integer) As CountriesRow
             Return CType(Me.Rows.Find(New Object() {countryID}), CountriesRow)
         End Function

@@ -157,15 +157,6 @@ Public Class CreditCardTypesDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddCreditCardTypesRow(ByVal creditCard As String, ByVal creditCard_CardPrefix As String, ByVal merchantID As String) As CreditCardTypesRow
-            Dim rowCreditCardTypesRow As CreditCardTypesRow = CType(Me.NewRow, CreditCardTypesRow)
-            rowCreditCardTypesRow("CreditCard") = creditCard
-            rowCreditCardTypesRow("CreditCard_CardPrefix") = creditCard_CardPrefix
-            rowCreditCardTypesRow("MerchantID") = merchantID
-            Me.Rows.Add(rowCreditCardTypesRow)
-            Return rowCreditCardTypesRow
-        End Function
-
         Public Function FindByCreditCardTypeID(ByVal creditCardTypeID As Integer) As CreditCardTypesRow
             Return CType(Me.Rows.Find(New Object() {creditCardTypeID}), CreditCardTypesRow)
         End Function

@@ -185,19 +185,6 @@ Public Class DBFieldMappingDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddDBFieldMappingRow(ByVal dBTableID As Integer, ByVal dBFieldName As String, ByVal dBFriendlyFieldName As String, ByVal dBFieldType As Integer, ByVal userDefinedFieldName As String, ByVal dBFieldInUse As Boolean, ByVal practitionerTypeID As Integer) As DBFieldMappingRow
-            Dim rowDBFieldMappingRow As DBFieldMappingRow = CType(Me.NewRow, DBFieldMappingRow)
-            rowDBFieldMappingRow("DBTableID") = dBTableID
-            rowDBFieldMappingRow("DBFieldName") = dBFieldName
-            rowDBFieldMappingRow("DBFriendlyFieldName") = dBFriendlyFieldName
-            rowDBFieldMappingRow("DBFieldType") = dBFieldType
-            rowDBFieldMappingRow("UserDefinedFieldName") = userDefinedFieldName
-            rowDBFieldMappingRow("DBFieldInUse") = dBFieldInUse
-            rowDBFieldMappingRow("PractitionerTypeID") = practitionerTypeID
-            Me.Rows.Add(rowDBFieldMappingRow)
-            Return rowDBFieldMappingRow
-        End Function
-
         Public Function FindByDBFieldMappingID(ByVal dBFieldMappingID As Integer) As DBFieldMappingRow
             Return CType(Me.Rows.Find(New Object() {dBFieldMappingID}), DBFieldMappingRow)
         End Function

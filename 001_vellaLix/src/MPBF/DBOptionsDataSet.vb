@@ -150,14 +150,6 @@ Public Class DBOptionsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddDBOptionsRow(ByVal dBOption As String, ByVal dBOptionValue As String) As DBOptionsRow
-            Dim rowDBOptionsRow As DBOptionsRow = CType(Me.NewRow, DBOptionsRow)
-            rowDBOptionsRow("DBOption") = dBOption
-            rowDBOptionsRow("DBOptionValue") = dBOptionValue
-            Me.Rows.Add(rowDBOptionsRow)
-            Return rowDBOptionsRow
-        End Function
-
         Public Function FindByDBOptionID(ByVal dBOptionID As Integer) As DBOptionsRow
             Return CType(Me.Rows.Find(New Object() {dBOptionID}), DBOptionsRow)
         End Function

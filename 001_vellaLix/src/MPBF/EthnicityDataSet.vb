@@ -143,13 +143,6 @@ Public Class EthnicityDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddEthnicityRow(ByVal ethnicity As String) As EthnicityRow
-            Dim rowEthnicityRow As EthnicityRow = CType(Me.NewRow, EthnicityRow)
-            rowEthnicityRow("Ethnicity") = ethnicity
-            Me.Rows.Add(rowEthnicityRow)
-            Return rowEthnicityRow
-        End Function
-
         Public Function FindByEthnicityGUID(ByVal ethnicityGUID As System.Guid) As EthnicityRow
             Return CType(Me.Rows.Find(New Object() {ethnicityGUID}), EthnicityRow)
         End Function

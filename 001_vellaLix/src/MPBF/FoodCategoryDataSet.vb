@@ -150,15 +150,6 @@ Public Class FoodCategoryDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddFoodCategoryRow(ByVal foodCategoryID As String, ByVal foodCategory As String, ByVal foodGroupID As String) As FoodCategoryRow
-            Dim rowFoodCategoryRow As FoodCategoryRow = CType(Me.NewRow, FoodCategoryRow)
-            rowFoodCategoryRow("FoodCategoryID") = foodCategoryID
-            rowFoodCategoryRow("FoodCategory") = foodCategory
-            rowFoodCategoryRow("FoodGroupID") = foodGroupID
-            Me.Rows.Add(rowFoodCategoryRow)
-            Return rowFoodCategoryRow
-        End Function
-
         Public Function FindByFoodCategoryID(ByVal foodCategoryID As String) As FoodCategoryRow
             Return CType(Me.Rows.Find(New Object() {foodCategoryID}), FoodCategoryRow)
         End Function

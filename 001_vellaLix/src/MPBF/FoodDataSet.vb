@@ -367,46 +367,6 @@ Public Class FoodDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddFoodRow(ByVal foodID As String, ByVal foodName As String, ByVal mOIS As Decimal, ByVal eNERGY As Decimal, ByVal eNERGYDF As Decimal, ByVal pROT As Decimal, ByVal fAT As Decimal, ByVal cHO As Decimal, ByVal tOTSUG As Decimal, ByVal sTARCH As Decimal, ByVal dFUN As Decimal, ByVal cHOL As Decimal, ByVal k As Decimal, ByVal cA As Decimal, ByVal p As Decimal, ByVal mG As Decimal, ByVal fE As Decimal, ByVal zN As Decimal, ByVal rETEQ As Decimal, ByVal rET As Decimal, ByVal bCAREQ As Decimal, ByVal b1 As Decimal, ByVal b2 As Decimal, ByVal nIACEQ As Decimal, ByVal b3 As Decimal, ByVal nIACDER As Decimal, ByVal fOLTOT As Decimal, ByVal vITC As Decimal, ByVal eTOHM As Decimal, ByVal tOTSATFD As Decimal, ByVal tOTMONOFD As Decimal, ByVal tOTPOLYFD As Decimal, ByVal sODIUM As Decimal, ByVal foodCategoryID As String) As FoodRow
-            Dim rowFoodRow As FoodRow = CType(Me.NewRow, FoodRow)
-            rowFoodRow("FoodID") = foodID
-            rowFoodRow("FoodName") = foodName
-            rowFoodRow("MOIS") = mOIS
-            rowFoodRow("ENERGY") = eNERGY
-            rowFoodRow("ENERGYDF") = eNERGYDF
-            rowFoodRow("PROT") = pROT
-            rowFoodRow("FAT") = fAT
-            rowFoodRow("CHO") = cHO
-            rowFoodRow("TOTSUG") = tOTSUG
-            rowFoodRow("STARCH") = sTARCH
-            rowFoodRow("DFUN") = dFUN
-            rowFoodRow("CHOL") = cHOL
-            rowFoodRow("K") = k
-            rowFoodRow("CA") = cA
-            rowFoodRow("P") = p
-            rowFoodRow("MG") = mG
-            rowFoodRow("FE") = fE
-            rowFoodRow("ZN") = zN
-            rowFoodRow("RETEQ") = rETEQ
-            rowFoodRow("RET") = rET
-            rowFoodRow("BCAREQ") = bCAREQ
-            rowFoodRow("B1") = b1
-            rowFoodRow("B2") = b2
-            rowFoodRow("NIACEQ") = nIACEQ
-            rowFoodRow("B3") = b3
-            rowFoodRow("NIACDER") = nIACDER
-            rowFoodRow("FOLTOT") = fOLTOT
-            rowFoodRow("VITC") = vITC
-            rowFoodRow("ETOHM") = eTOHM
-            rowFoodRow("TOTSATFD") = tOTSATFD
-            rowFoodRow("TOTMONOFD") = tOTMONOFD
-            rowFoodRow("TOTPOLYFD") = tOTPOLYFD
-            rowFoodRow("SODIUM") = sODIUM
-            rowFoodRow("FoodCategoryID") = foodCategoryID
-            Me.Rows.Add(rowFoodRow)
-            Return rowFoodRow
-        End Function
-
         Public Function FindByFoodID(ByVal foodID As String) As FoodRow
             Return CType(Me.Rows.Find(New Object() {foodID}), FoodRow)
         End Function

@@ -143,14 +143,6 @@ Public Class FoodGroupsDataSet
             Me.Rows.Add(row)
         End Sub
 
-        Public Overloads Function AddFoodGroupsRow(ByVal foodGroupID As String, ByVal foodGroup As String) As FoodGroupsRow
-            Dim rowFoodGroupsRow As FoodGroupsRow = CType(Me.NewRow, FoodGroupsRow)
-            rowFoodGroupsRow("FoodGroupID") = foodGroupID
-            rowFoodGroupsRow("FoodGroup") = foodGroup
-            Me.Rows.Add(rowFoodGroupsRow)
-            Return rowFoodGroupsRow
-        End Function
-
         Public Function FindByFoodGroupID(ByVal foodGroupID As String) As FoodGroupsRow
             Return CType(Me.Rows.Find(New Object() {foodGroupID}), FoodGroupsRow)
         End Function

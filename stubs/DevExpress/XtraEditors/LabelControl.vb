@@ -8,7 +8,23 @@ Namespace DevExpress.XtraEditors
         Inherits Label
 
         Public ReadOnly Property Appearance As New AppearanceObject
+        Private _autoSizeMode As LabelAutoSizeMode
+
+        ' By default the label sizes itself to its text, on one line.
+        Public Sub New()
+            AutoSize = True
+        End Sub
+
         Public Property AutoSizeMode As LabelAutoSizeMode
+            Get
+                Return _autoSizeMode
+            End Get
+            Set(ByVal value As LabelAutoSizeMode)
+                _autoSizeMode = value
+                AutoSize = (value = LabelAutoSizeMode.Default)
+            End Set
+        End Property
+
         Public Property ImageAlignToText As ImageAlignToText
         Public Property StyleController As IStyleController
 
@@ -23,6 +39,7 @@ Namespace DevExpress.XtraEditors
             End If
             If Appearance.TextOptions.HAlignment = HorzAlignment.Center Then TextAlign = ContentAlignment.MiddleCenter
             MyBase.OnHandleCreated(e)
+            If AutoSizeMode = LabelAutoSizeMode.Vertical Then Height = Math.Max(Height, GetPreferredSize(New Size(Width, 0)).Height)
         End Sub
     End Class
 End Namespace

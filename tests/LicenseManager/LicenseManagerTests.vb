@@ -1,0 +1,93 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+' The licence manager's jobs (J06 activate, J07 release, J08 licence status), run through its own code.
+' The licence server's stand-in always refuses, so every job must end refused.
+Public Class LicenseManagerTests
+
+    Private Shared ReadOnly ProgramPath As String = GetType(MPLicenseManager.MPLicense).Assembly.Location
+
+    ' Runs MPLicenseManager.exe with a registry of its own in a temporary folder, holding the given
+    ' licence keys (Software\symeLin\vellaLix\Storage under HKEY_LOCAL_MACHINE); returns the exit code
+    ' and the keys stored afterwards.
+    Private Shared Function RunProgram(ByVal mode As String, ByVal actKey As String, ByVal compKey As String, ByRef storedKeys As String) As Integer
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim storage As String = Path.Combine(folder, "machine", "LocalMachine", "software", "symelin", "vellalix", "storage")
+        Directory.CreateDirectory(storage)
+        Directory.CreateDirectory(Path.Combine(folder, "home"))
+        File.WriteAllText(Path.Combine(storage, "values.xml"),
+            String.Format("<values><value name=""Act"" type=""string"">{0}</value><value name=""Comp"" type=""string"">{1}</value></values>", actKey, compKey))
+        Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" {1}", ProgramPath, mode)) With {.UseShellExecute = False}
+        info.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
+        info.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(folder, "machine")
+        Using p As Process = Process.Start(info)
+            Assert.True(p.WaitForExit(60000), "the licence manager waited for input")
+            storedKeys = File.ReadAllText(Path.Combine(storage, "values.xml"))
+            Directory.Delete(folder, True)
+            Return p.ExitCode
+        End Using
+    End Function
+
+    ' Closes every form but the given one as it comes up (the message boxes the licence manager shows),
+    ' while action runs; returns their captions.
+    Private Shared Function CloseDialogsDuring(ByVal keep As Form, ByVal action As Action) As List(Of String)
+        Dim closed As New List(Of String)
+        Using closer As New Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            If open IsNot keep Then
+                                                closed.Add(open.Text)
+                                                open.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            closer.Start()
+            action()
+        End Using
+        Return closed
+    End Function
+
+    ' checklicense (exit 1011 only for a full, valid licence): a stored computer key is a full licence,
+    ' and the licence server refuses it, which Main reports as 1015.
+    <Fact>
+    Public Sub CheckLicenseFindsAStoredLicenceInvalid()
+        Dim storage As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\symeLin\vellaLix\Storage")
+        Dim oldKeys As Object() = {storage.GetValue("Act"), storage.GetValue("Comp")}
+        storage.SetValue("Act", "ABCDE12345")
+        storage.SetValue("Comp", "COMPUTERKEY1")
+        Try
+            Dim checker As New MPLicenseManager.MPLicense(True)
+            Assert.True(checker.HasFullLicense)
+            Dim valid As Boolean = True
+            Assert.NotEmpty(CloseDialogsDuring(Nothing, Sub() valid = checker.HasValidLicense))
+            Assert.False(valid)
+        Finally
+            For Each name As String In {"Act", "Comp"}
+                Dim old As Object = oldKeys(If(name = "Act", 0, 1))
+                If old Is Nothing Then storage.DeleteValue(name, False) Else storage.SetValue(name, old)
+            Next
+            storage.Close()
+        End Try
+    End Sub
+
+    ' releaseimmediate (J07, silent): the licence server refuses the release, so the computer key stays.
+    <Fact>
+    Public Sub ReleaseIsRefusedAndKeepsTheComputerKey()
+        Dim stored As String = Nothing
+        Assert.Equal(0, RunProgram("releaseimmediate", "ABCDE12345", "COMPUTERKEY1", stored))
+        Assert.Contains("COMPUTERKEY1", stored)
+    End Sub
+
+    ' The activation form (J06): a key typed in and Activate clicked ends refused, so the form closes with Cancel.
+    <Fact>
+    Public Sub ActivationWithAKeyIsRefused()
+        Using form As New MPLicenseManager.MPLicenseActivate()
+            form.Show()
+            form.Controls.Find("txtActivationKey", True)(0).Text = "ABCDE-12345-FGHIJ-KLMNO"
+            Assert.NotEmpty(CloseDialogsDuring(form, Sub() CType(form.Controls.Find("btnActivate", True)(0), Button).PerformClick()))
+            Assert.Equal(DialogResult.Cancel, form.DialogResult)
+        End Using
+    End Sub
+End Class

@@ -1,4 +1,4 @@
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class ConsultationDataSet
     Inherits Global.System.Data.DataSet
     
@@ -42,7 +42,6 @@ Partial Public Class ConsultationDataSet
     Partial Public Class ConsultationRow
         Inherits Global.System.Data.DataRow
 
-        Private tableConsultation As ConsultationDataTable
 
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)

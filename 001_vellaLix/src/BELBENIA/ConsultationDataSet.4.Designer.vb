@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class ConsultationDataSet
     Inherits Global.System.Data.DataSet
     

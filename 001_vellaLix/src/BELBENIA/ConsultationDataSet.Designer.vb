@@ -1,4 +1,4 @@
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class ConsultationDataSet
     Inherits Global.System.Data.DataSet
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class FoodAnalysisDataSet
     Inherits Global.System.Data.DataSet
     
@@ -265,7 +265,6 @@ Partial Public Class FoodAnalysisDataSet
     Partial Public Class FoodRow
         Inherits Global.System.Data.DataRow
         
-        Private tableFood As FoodDataTable
         
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class InvoiceDetailsDataSet
     Inherits Global.System.Data.DataSet
     
@@ -484,7 +484,6 @@ Partial Public Class InvoiceDetailsDataSet
     Partial Public Class GeneralLedgerRow
         Inherits Global.System.Data.DataRow
         
-        Private tableGeneralLedger As GeneralLedgerDataTable
         
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)

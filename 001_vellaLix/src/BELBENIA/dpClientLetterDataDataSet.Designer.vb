@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace BELBENIA
+Namespace MPBF
 Partial Public Class dpClientLetterDataDataSet
     Inherits Global.System.Data.DataSet
     
@@ -546,7 +546,6 @@ Partial Public Class dpClientLetterDataDataSet
     Partial Public Class ClientRow
         Inherits Global.System.Data.DataRow
         
-        Private tableClient As ClientDataTable
         
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             MyBase.New(rb)

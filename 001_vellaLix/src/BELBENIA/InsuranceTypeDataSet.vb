@@ -1,6 +1,6 @@
 Imports System.Runtime.Serialization
 
-Namespace BELBENIA
+Namespace MPBF
 ''' <summary>
 ''' Typed DataSet that holds one InsuranceType table, with typed access, row events and XML and
 ''' binary serialization support.

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace BELBENIA
+Namespace MPBF
 
 <System.Serializable()> _
 Public Class InvoicePrint9DataSet

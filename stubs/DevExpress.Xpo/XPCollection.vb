@@ -199,11 +199,18 @@ Namespace DevExpress.Xpo
             Get
                 If _loaded Is Nothing Then
                     _loaded = New List(Of Object)
+                    RemoveHandler Session.ObjectDeleted, AddressOf SessionObjectDeleted
+                    AddHandler Session.ObjectDeleted, AddressOf SessionObjectDeleted
                     If _owner IsNot Nothing Then
+                        Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                         If Not _owner.Session.IsNewObject(_owner) Then
-                            Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                             _loaded.AddRange(Session.LoadObjects(ObjectClassInfo, New BinaryOperator(New OperandProperty(reference.Name), New OperandValue(_owner), BinaryOperatorType.Equal), _sorting, 0))
                         End If
+                        ' Items pointed at the owner in this session but not saved yet belong here too.
+                        For Each pending As PersistentBase In Session.GetObjectsToSave()
+                            If _objectType.IsInstanceOfType(pending) AndAlso reference.GetValue(pending) Is _owner AndAlso Not _loaded.Contains(pending) Then _loaded.Add(pending)
+                        Next
+                        _loaded.RemoveAll(Function(item) Session.IsObjectToDelete(item) OrElse reference.GetValue(item) IsNot _owner)
                     ElseIf _objectType IsNot Nothing AndAlso LoadingEnabled Then
                         _loaded.AddRange(Session.LoadObjects(ObjectClassInfo, _criteria, _sorting, _topReturnedObjects))
                     End If
@@ -259,6 +266,14 @@ Namespace DevExpress.Xpo
                 If reference.GetValue(theObject) Is _owner Then reference.SetValue(theObject, Nothing)
             End If
             If DeleteObjectOnRemove Then Session.Delete(theObject)
+        End Sub
+
+        Private Sub SessionObjectDeleted(ByVal sender As Object, ByVal e As EventArgs)
+            If _loaded Is Nothing OrElse Not _loaded.Contains(sender) Then Return
+            Dim index As Integer = Items.IndexOf(sender)
+            _loaded.Remove(sender)
+            _visible = Nothing
+            If index >= 0 Then OnListChanged(ListChangedType.ItemDeleted, index)
         End Sub
 
         Friend Sub AssociatedItemChanged(ByVal item As PersistentBase, ByVal added As Boolean)

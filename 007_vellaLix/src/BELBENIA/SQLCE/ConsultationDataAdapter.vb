@@ -426,7 +426,7 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
     ''' <throws><exception cref="ConsultationDataAdapter.ConsultationNotFoundException">ConsultationDataAdapter.ConsultationNotFoundException</exception>
     ''' <throws><exception cref="System.Data.RowNotInTableException"></exception>
-    Public Overridable Function Fill(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Integer Implements IConsultationDataAdapter.Fill
 
         ' Only the key overload throws when the record is missing. The message is the "inex"
         ' resource formatted with the localized table name.
@@ -439,7 +439,7 @@ Partial Public Class ConsultationDataAdapter
 
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As ConsultationDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ConsultationDataSet) As Integer Implements IConsultationDataAdapter.Fill
 
         ' If a fill by parameter override if defined
         If Me.fillDataParameters IsNot Nothing Then
@@ -487,7 +487,7 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="System.InvalidOperationException">System.InvalidOperationException</exception>
     ''' <throws><exception cref="Deklarit.Data.ConstraintException">Deklarit.Data.ConstraintException</exception>
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
-    Public Overridable Function FillByConsultationGUID(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Boolean
+    Public Overridable Function FillByConsultationGUID(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Boolean Implements IConsultationDataAdapter.FillByConsultationGUID
 
         Me.InitializeMembers()
 
@@ -528,7 +528,7 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="System.InvalidOperationException">System.InvalidOperationException</exception>
     ''' <throws><exception cref="Deklarit.Data.ConstraintException">Deklarit.Data.ConstraintException</exception>
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
-    Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid) As Integer
+    Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid) As Integer Implements IConsultationDataAdapter.FillByAppointmentGUID
 
         Me.InitializeMembers()
 
@@ -562,7 +562,7 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="System.InvalidOperationException">System.InvalidOperationException</exception>
     ''' <throws><exception cref="Deklarit.Data.ConstraintException">Deklarit.Data.ConstraintException</exception>
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
-    Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPageByAppointmentGUID
 
         Me.InitializeMembers()
 
@@ -591,7 +591,7 @@ Partial Public Class ConsultationDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCountByAppointmentGUID(appointmentGUID as System.Guid) as Integer
+    Public Overridable Function GetRecordCountByAppointmentGUID(appointmentGUID as System.Guid) as Integer Implements IConsultationDataAdapter.GetRecordCountByAppointmentGUID
 
         Try
 
@@ -672,7 +672,7 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="System.InvalidOperationException">System.InvalidOperationException</exception>
     ''' <throws><exception cref="Deklarit.Data.ConstraintException">Deklarit.Data.ConstraintException</exception>
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
-    Public Overridable Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPage
 
         Me.InitializeMembers()
 
@@ -699,7 +699,7 @@ Partial Public Class ConsultationDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() as Integer
+    Public Overridable Function GetRecordCount() as Integer Implements IConsultationDataAdapter.GetRecordCount
 
         Try
 

@@ -14,7 +14,7 @@ Namespace MPBF.SQLCE
     Partial Public Class InvoicesItemsDataAdapter
         Implements System.Data.IDataAdapter, IInvoicesItemsDataAdapter
 
-        Private InvoicesItemsSet As vellaLix.BELBENIA.SQLCE.InvoicesItemsDataSet
+        Private InvoicesItemsSet As vellaLix.MPBF.InvoicesItemsDataSet
         Private daCurrentTransaction As IDbTransaction
 
         ''' <summary>
@@ -60,7 +60,7 @@ Namespace MPBF.SQLCE
         ''' When set, connections are taken inside this transaction. When it is Nothing, Initialize
         ''' tries the transaction stored on the current thread.
         ''' </summary>
-        Public Property Transaction() As IDbTransaction
+        Public Property Transaction() As IDbTransaction Implements IInvoicesItemsDataAdapter.Transaction
             Get
                 Return Me.daCurrentTransaction
             End Get
@@ -116,12 +116,12 @@ Namespace MPBF.SQLCE
         ''' value is not a Guid.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet, ByVal dataRecord As IDataRecord) As Integer _
-            Implements IInvoicesItemsDataAdapter.Fill
+
             Return Me.Fill(dataSet, CType(dataRecord("InvoiceItemGUID"), Guid))
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet, ByVal dataRecord As DataRow) As Integer _
-            Implements IInvoicesItemsDataAdapter.Fill
+
             Return Me.Fill(dataSet, CType(dataRecord("InvoiceItemGUID"), Guid))
         End Function
 
@@ -169,7 +169,7 @@ Namespace MPBF.SQLCE
         ''' Returns True when at least one row with this key was loaded. Unlike Fill with a Guid, it
         ''' does not throw when the row is absent.
         ''' </summary>
-        Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean
+        Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean Implements IInvoicesItemsDataAdapter.FillByInvoiceItemGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -196,7 +196,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer
+        Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByInvoiceItemAppointmentGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -218,7 +218,7 @@ Namespace MPBF.SQLCE
         ''' Paging is done in memory: the first startRow matching rows are read and discarded, then
         ''' up to maxRows rows are added. A maxRows of -1 means no limit.
         ''' </summary>
-        Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByInvoiceItemAppointmentGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -236,7 +236,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByInvoiceItemAppointmentGUID(ByVal invoiceItemAppointmentGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByInvoiceItemAppointmentGUID(ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByInvoiceItemAppointmentGUID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByInvoiceItemAppointmentGUID(invoiceItemAppointmentGUID)
@@ -271,7 +271,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer
+        Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByItemGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -289,7 +289,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByItemGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -307,7 +307,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByItemGUID(ByVal itemGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByItemGUID(ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByItemGUID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByItemGUID(itemGUID)
@@ -338,7 +338,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer
+        Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByGLGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -356,7 +356,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByGLGUID
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -374,7 +374,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByGLGUID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByGLGUID(gLGUID)
@@ -420,7 +420,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPage
             Me.InitializeMembers()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -438,7 +438,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Counts every InvoicesItems row, including rows the joined loads leave out.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IInvoicesItemsDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCount()

@@ -92,7 +92,7 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet, ByVal dataRecord As DataRow) As Integer
             Return Fill(dataSet, CType(dataRecord("NutrientID"), Integer))
         End Function
-        Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Integer Implements INutrientsDataAdapter.Fill
             ' The lookup is delegated to FillByNutrientID; a missing row becomes an exception
             ' instead of False.
             If Not FillByNutrientID(dataSet, nutrientID) Then
@@ -101,7 +101,7 @@ Namespace MPBF.SQLCE
             ' The return value is always 0, not the number of rows loaded.
             Return 0
         End Function
-        Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet) As Integer Implements INutrientsDataAdapter.Fill
             ' Once GetFillParameters has been called, Fill loads only the single nutrient whose
             ' NutrientID is in the parameter's Value, and throws NutrientsNotFoundException if
             ' none exists.
@@ -125,7 +125,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Returns False rather than throwing when no nutrient has this ID.
         ''' </summary>
-        Public Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean
+        Public Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean Implements INutrientsDataAdapter.FillByNutrientID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NutrientsSet = dataSet
@@ -162,7 +162,7 @@ Namespace MPBF.SQLCE
         ''' Loads up to maxRows nutrients ordered by NutrientID, after skipping startRow rows; -1
         ''' for maxRows means all remaining rows.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INutrientsDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NutrientsSet = dataSet
@@ -174,7 +174,7 @@ Namespace MPBF.SQLCE
             End Try
             Return 0
         End Function
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements INutrientsDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()

@@ -125,7 +125,7 @@ Public Class PhoneTypeDataAdapter
 	''' The return value is always 0, not a row count. A missing key is reported by
 	''' PhoneTypeNotFoundException instead.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As PhoneTypeDataSet, ByVal phoneTypeGUID As System.Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As PhoneTypeDataSet, ByVal phoneTypeGUID As System.Guid) As Integer Implements IPhoneTypeDataAdapter.Fill
 		If Not FillByPhoneTypeGUID(dataSet, phoneTypeGUID) Then
 			Throw New PhoneTypeNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Phone Type")))
 		End If
@@ -137,7 +137,7 @@ Public Class PhoneTypeDataAdapter
 	''' After GetFillParameters has been called, this loads only the row whose GUID is in parameter
 	''' 0. Its Value must hold the text form of a GUID. Otherwise every row is loaded.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer Implements IPhoneTypeDataAdapter.Fill
 		If fillDataParameters IsNot Nothing Then
 		  Call Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 		Else
@@ -160,7 +160,7 @@ Public Class PhoneTypeDataAdapter
 	''' Returns False when no row has the key. The new row only carries the key for the query and is
 	''' added to the table only if the row is found.
 	''' </summary>
-	Public Overridable Overloads Function FillByPhoneTypeGUID(ByVal dataSet As PhoneTypeDataSet, ByVal phoneTypeGUID as Guid) As Boolean
+	Public Overridable Overloads Function FillByPhoneTypeGUID(ByVal dataSet As PhoneTypeDataSet, ByVal phoneTypeGUID as Guid) As Boolean Implements IPhoneTypeDataAdapter.FillByPhoneTypeGUID
 		Call InitializeMembers()
 		' Obtain read/write connection
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -198,7 +198,7 @@ Public Class PhoneTypeDataAdapter
 	End Function
 
 	' Filling PhoneTypeSet dataset
-	Public Overridable Overloads Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneTypeDataAdapter.FillPage
 		Call InitializeMembers()
 		' Obtain read/write connection
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -215,7 +215,7 @@ Public Class PhoneTypeDataAdapter
 	''' <summary>
 	''' Cleanup runs even when the count fails.
 	''' </summary>
-	Public Overridable Overloads Function GetRecordCount() As Integer
+	Public Overridable Overloads Function GetRecordCount() As Integer Implements IPhoneTypeDataAdapter.GetRecordCount
 		Try
 			Call InitializeMembers()
 			Return GetInternalRecordCount()

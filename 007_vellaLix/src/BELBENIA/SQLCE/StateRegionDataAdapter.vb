@@ -87,14 +87,14 @@ Public Class StateRegionDataAdapter
 	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet, ByVal dataRecord As DataRow) As Integer
     Fill = Fill(dataSet, CInt(dataRecord("StateID")))
   End Function
-	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Integer Implements IStateRegionDataAdapter.Fill
     ' A missing StateID raises StateRegionNotFoundException instead of returning an empty set.
     If Not FillByStateID(dataSet, stateID) Then
         Throw New StateRegionNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), resourceManagerTables.GetString("StateRegion")))
     End If
     Fill = 0
   End Function
-	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet) As Integer Implements IStateRegionDataAdapter.Fill
     ' Once GetFillParameters has been called, this overload loads only the StateID held in
     ' parameter 0. Its Value must then be set to something that parses as an integer.
     If Not Me.fillDataParameters Is Nothing Then
@@ -112,7 +112,7 @@ Public Class StateRegionDataAdapter
     End If
     Fill = 0
   End Function
-	Public Overridable Function FillByStateID(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Boolean
+	Public Overridable Function FillByStateID(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Boolean Implements IStateRegionDataAdapter.FillByStateID
     InitializeMembers()
 		Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.StateRegionSet = dataSet
@@ -147,7 +147,7 @@ Public Class StateRegionDataAdapter
       Fill = 0
     End If
   End Function
-	Public Overridable Function FillPage(ByVal dataSet As StateRegionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As StateRegionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IStateRegionDataAdapter.FillPage
 		InitializeMembers()
 		Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
     Me.StateRegionSet = dataSet
@@ -159,7 +159,7 @@ Public Class StateRegionDataAdapter
     End Try
     Return 0
   End Function
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IStateRegionDataAdapter.GetRecordCount
     Try
       InitializeMembers()
       Dim retVal As Integer = GetInternalRecordCount()

@@ -162,7 +162,7 @@ Public Class dpAppointmentClientsDataAdapter
     End Sub
 
     '''  Fill the DataSet using default values for DataParameters in the SELECT statement.
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As System.Guid) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
         ' Must run before the connection is taken, because it picks up a transaction stored in the
         ' thread's named data slot when none was set.
         Initialize()
@@ -191,7 +191,7 @@ Public Class dpAppointmentClientsDataAdapter
         Return 0
     End Function
 
-	Public Overridable Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
 		Initialize()
 
 		' set the connection using the transaction (can change during process)
@@ -217,7 +217,7 @@ Public Class dpAppointmentClientsDataAdapter
 	End Function
 
 
-	Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer Implements IdpAppointmentClientsDataAdapter.GetRecordCount
 		' Set the values for DataParameters
 		Dim res As Integer
 		Try
@@ -269,7 +269,7 @@ Public Class dpAppointmentClientsDataAdapter
         End If
 	End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
   		dpAppointmentClientsSet = TryCast(dataSet, dpAppointmentClientsDataSet)
         If IsNothing(dpAppointmentClientsSet) = False Then
             Return FillPage(dpAppointmentClientsSet, startRow, maxRows)
@@ -281,7 +281,7 @@ Public Class dpAppointmentClientsDataAdapter
         End If
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As dpAppointmentClientsDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As dpAppointmentClientsDataSet) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
 		' Uses the value held in the stored fill parameter, which must be a Guid or its string
 		' form. Without a prior GetFillParameters call this throws ArgumentException.
 		If Not fillDataParameters Is Nothing Then
@@ -292,7 +292,7 @@ Public Class dpAppointmentClientsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 		Else
@@ -364,7 +364,7 @@ Public Class dpAppointmentClientsDataAdapter
 	''''''' Properties
 	'
 	'''  Set the filter.
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpAppointmentClientsDataAdapter.Filter
 		Get
 			Return filterCondition
 		End Get

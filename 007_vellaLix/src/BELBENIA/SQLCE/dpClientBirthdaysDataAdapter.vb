@@ -260,7 +260,7 @@ Public Class dpClientBirthdaysDataAdapter
         End If
     End Sub
     
-    Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Me.dpClientBirthdaysSet = dataSet
@@ -288,7 +288,7 @@ Public Class dpClientBirthdaysDataAdapter
         Fill = 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Me.dpClientBirthdaysSet = dataSet
@@ -308,7 +308,7 @@ Public Class dpClientBirthdaysDataAdapter
         FillPage = 0
     End Function
 
-    Public Overridable Function GetRecordCount(ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer
+    Public Overridable Function GetRecordCount(ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.GetRecordCount
         Try
             SetFillParameters(startMonth, startDay, endMonth, endDay)
             ' Does not call Initialize, so it uses whatever transaction is already set on this
@@ -375,7 +375,7 @@ Public Class dpClientBirthdaysDataAdapter
     End Function
 
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
 
         Me.dpClientBirthdaysSet = CType(dataSet, dpClientBirthdaysDataSet)
         If Not dpClientBirthdaysSet Is Nothing Then
@@ -390,7 +390,7 @@ Public Class dpClientBirthdaysDataAdapter
 
 
     
-    Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             ' Uses the values stored in the fill parameters; throws ArgumentException when none
             ' exist yet, so a range must come from an earlier call with months or from the objects
@@ -402,7 +402,7 @@ Public Class dpClientBirthdaysDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             Call FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), Integer.Parse(fillDataParameters(1).Value.ToString()), Integer.Parse(fillDataParameters(2).Value.ToString()), Integer.Parse(fillDataParameters(3).Value.ToString()), startRow, maxRows)
         Else

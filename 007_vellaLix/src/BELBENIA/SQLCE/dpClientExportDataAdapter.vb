@@ -17,9 +17,9 @@ Namespace MPBF.SQLCE
 '-- Data adapter class                                                                                
 '------------------------------------------------------------------------------------------------------------
 Public Class dpClientExportDataAdapter
-	Implements Global.vellaLix.BELBENIA.SQLCE.IdpClientExportDataAdapter1
+	Implements Global.vellaLix.MPBF.IdpClientExportDataAdapter1
 	Implements System.Data.IDataAdapter
-	Implements Global.vellaLix.BELBENIA.SQLCE.IdpClientExportDataAdapter
+	Implements Global.vellaLix.MPBF.IdpClientExportDataAdapter
 
 #Region "Class Data"
 '------------------------------------------------------------------------------------------------------------

@@ -302,7 +302,7 @@ Namespace MPBF.SQLCE
         ''' Multiple-tables dataset can be used. Typical users will
         ''' call the strongly typed version of the function.
         ''' </remarks>
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
             dpDefaultEmailMessageSet = TryCast(dataSet, TemplatesDataSet)
             If Not dpDefaultEmailMessageSet Is Nothing Then
                 ' The argument is typed TemplatesDataSet, so this binds to the strongly typed
@@ -328,7 +328,7 @@ Namespace MPBF.SQLCE
         ''' </param>
         ''' <returns>always returns 0</returns>
         ''' <remarks></remarks>
-        Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements IdpDefaultEmailMessageDataAdapter.Fill
 
             ' Must come before the connection request, because it can set the transaction that
             ' GetReadWriteConnection receives.
@@ -374,7 +374,7 @@ Namespace MPBF.SQLCE
         ''' <remarks></remarks>
         Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, _
                             ByVal startRow As Integer, _
-                            ByVal maxRows As Integer) As Integer
+                            ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
             Initialize()
 
             ' Obtain database command in available slot
@@ -408,7 +408,7 @@ Namespace MPBF.SQLCE
         ''' <returns>The number of records pending on the current filter
         ''' </returns>
         ''' <remarks></remarks>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IdpDefaultEmailMessageDataAdapter.GetRecordCount
 
             ' This runs a COUNT query on every call, whether or not a fill has run. It does not
             ' call Initialize, so it uses Transaction as currently set.
@@ -543,7 +543,7 @@ Namespace MPBF.SQLCE
         ''' <value>a String value</value>
         ''' <returns>a String value</returns>
         ''' <remarks></remarks>
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IdpDefaultEmailMessageDataAdapter.Filter
 
             Get
                 Filter = filterCondition

@@ -235,7 +235,7 @@ Namespace MPBF.SQLCE
             FillPage = 0
         End Function
 
-        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
+        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.GetRecordCount
             Try
                 SetFillParameters(startDate, endDate)
                 Return GetInternalRecordCount(startDate, endDate)
@@ -302,7 +302,7 @@ Namespace MPBF.SQLCE
         ''' A data set of the report type is paged directly. Otherwise a new report data set is
         ''' paged and merged into the one passed in.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.FillPage
             Me.dpPsych_MHS_ProgressReportSet = CType(dataSet, dpPsych_MHS_ProgressReportDataSet)
             If Not (Me.dpPsych_MHS_ProgressReportSet Is Nothing) Then
                 Return FillPage(Me.dpPsych_MHS_ProgressReportSet, startRow, maxRows)
@@ -313,7 +313,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.Fill
             If (Not (Me.fillDataParameters) Is Nothing) Then
                 ' The dates come back from the stored fill parameters through a string round trip.
                 ' If the parameters were never created, this throws ArgumentException.
@@ -324,7 +324,7 @@ Namespace MPBF.SQLCE
             Fill = 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.FillPage
             If (Not (Me.fillDataParameters) Is Nothing) Then
                 ' Same parameter rule as Fill: the dates come back from the stored parameters, and
                 ' with none created this throws ArgumentException.

@@ -179,7 +179,7 @@ Public Class dpThirdPartyBillersDataAdapter
     End Function
 
     ' Do not support Update method
-    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IdpThirdPartyBillersDataAdapter.Update
+    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IdpThirdPartyBillersDataAdapter.Update
         ' The adapter is read-only, and any Update call throws.
         Throw New InvalidOperationException()
     End Function
@@ -216,7 +216,7 @@ Public Class dpThirdPartyBillersDataAdapter
     ''' <summary>
     ''' Uses the same dispatch as Fill, with startRow and maxRows passed through unchanged.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpThirdPartyBillersDataAdapter.FillPage
         Me.dpThirdPartyBillersSet = TryCast(dataSet, dpThirdPartyBillersDataSet)
 
         If Not Me.dpThirdPartyBillersSet Is Nothing Then
@@ -232,7 +232,7 @@ Public Class dpThirdPartyBillersDataAdapter
     '<summary>
     'This method returns record corresponding to the filter condition.
     '</summary>
-    Public Overridable Function Fill(ByVal dataSet As dpThirdPartyBillersDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpThirdPartyBillersDataSet) As Integer Implements IdpThirdPartyBillersDataAdapter.Fill
         ' Initialize resets the per-row fields and picks up a thread transaction before the
         ' connection is opened with it.
         Initialize()
@@ -253,7 +253,7 @@ Public Class dpThirdPartyBillersDataAdapter
     '<summary>
     ' This method returns record corresponding to the filter condition.
     '</summary>
-    Public Overridable Function FillPage(ByVal dataSet As dpThirdPartyBillersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpThirdPartyBillersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpThirdPartyBillersDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Me.dpThirdPartyBillersSet = dataSet
@@ -273,7 +273,7 @@ Public Class dpThirdPartyBillersDataAdapter
     '<summary>
     'Returns the number of records matching given condition
     '</summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpThirdPartyBillersDataAdapter.GetRecordCount
         Try
             ' The count uses only the fixed [ClientEntryTypeID] = 3 condition and ignores Filter,
             ' so with a filter set it can exceed the rows Fill loads.

@@ -94,7 +94,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
         reverseOrderString = GetOrderString(Order, False)
     End Sub
 	
-	Public Property Transaction() As System.Data.IDbTransaction
+	Public Property Transaction() As System.Data.IDbTransaction Implements IdpUserPasswordDataAdapter.Transaction
 		Get
 			Return daCurrentTransaction
 		End Get
@@ -103,7 +103,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 		End Set
 	End Property
 	
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpUserPasswordDataAdapter.Order
         Get
             Return orderArray
         End Get
@@ -191,7 +191,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	''' <summary>
 	''' Returns 0 whatever was loaded, not a row count.
 	''' </summary>
-	Public Overridable Function Fill(dataSet As dpUserPasswordDataSet, userID As Integer) As Integer
+	Public Overridable Function Fill(dataSet As dpUserPasswordDataSet, userID As Integer) As Integer Implements IdpUserPasswordDataAdapter.Fill
 	
 		Initialize()
 
@@ -237,7 +237,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 		Return 0
 	End Function
 	
-	Public Overridable Function GetRecordCount(userID As Integer) As Integer
+	Public Overridable Function GetRecordCount(userID As Integer) As Integer Implements IdpUserPasswordDataAdapter.GetRecordCount
 		Try
 			SetFillParameters(userID)
 			GetRecordCount = GetInternalRecordCount(userID)
@@ -311,7 +311,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	''' Reuses the user ID stored in the fill parameters by an earlier Fill, FillPage or
 	''' GetRecordCount call. It throws ArgumentException if none of these has run.
 	''' </summary>
-	Public Overridable Function Fill(dataSet AS dpUserPasswordDataSet) As Integer
+	Public Overridable Function Fill(dataSet AS dpUserPasswordDataSet) As Integer Implements IdpUserPasswordDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
 			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 		Else
@@ -320,7 +320,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 		Return 0
 	End Function
 	
-	Public Overridable Function FillPage(dataSet AS dpUserPasswordDataSet, startRow AS Integer, maxRows AS Integer) As Integer
+	Public Overridable Function FillPage(dataSet AS dpUserPasswordDataSet, startRow AS Integer, maxRows AS Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 		Else
@@ -413,7 +413,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	End Sub
 
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpUserPasswordDataAdapter.Filter
         Get
             Return filterCondition
         End Get

@@ -79,7 +79,7 @@ Public Class AccessLevelsDataAdapter
     Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet, dataRecord As DataRow) As Integer
         Return Fill(dataSet, CInt(dataRecord("AccessLevelID")))
     End Function
-    Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet, accessLevelID As Integer) As Integer
+    Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet, accessLevelID As Integer) As Integer Implements IAccessLevelsDataAdapter.Fill
 
         ' Obtain the row based on the primary key value
         If FillByAccessLevelID(dataSet, accessLevelID) = False Then
@@ -89,7 +89,7 @@ Public Class AccessLevelsDataAdapter
        
         Return 0        ' Success
     End Function
-    Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet) As Integer
+    Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet) As Integer Implements IAccessLevelsDataAdapter.Fill
 
         ' Once GetFillParameters has been called, this overload loads only the record whose ID is
         ' in parameter 0. That value must parse as an integer, and a missing record throws
@@ -118,7 +118,7 @@ Public Class AccessLevelsDataAdapter
         End If
         Return 0    ' Success
     End Function
-    Public Overridable Function FillByAccessLevelID(dataSet As AccessLevelsDataSet, accessLevelID As Integer) As Boolean
+    Public Overridable Function FillByAccessLevelID(dataSet As AccessLevelsDataSet, accessLevelID As Integer) As Boolean Implements IAccessLevelsDataAdapter.FillByAccessLevelID
        
        ' Call configuration to read initial default values from config file.
         InitializeMembers()
@@ -176,7 +176,7 @@ Public Class AccessLevelsDataAdapter
         End If
         Return 0    ' Success 
     End Function
-    Public Overridable Function FillPage(dataSet As AccessLevelsDataSet, startRow As Integer, maxRows As Integer) As Integer
+    Public Overridable Function FillPage(dataSet As AccessLevelsDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IAccessLevelsDataAdapter.FillPage
 
         ' Call configuration to read initial default values from config file.
         InitializeMembers()
@@ -204,7 +204,7 @@ Public Class AccessLevelsDataAdapter
 
         Return 0        ' Success
     End Function
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAccessLevelsDataAdapter.GetRecordCount
         Try
             ' Call configuration to read initial default values from config file.
             InitializeMembers()
@@ -231,7 +231,7 @@ Public Class AccessLevelsDataAdapter
         Return recordCount
 
     End Function
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IAccessLevelsDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IAccessLevelsDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim Parameter1 As New SqlCeParameter("AccessLevelID", System.Data.SqlDbType.Int)
             fillDataParameters = New SqlCeParameter() {Parameter1}

@@ -34,7 +34,7 @@ Public Class AccountDataAdapter
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 	End Sub
 
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IAccountDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -85,7 +85,7 @@ Public Class AccountDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As AccountDataSet, _
-                                     ByVal accountGUID As System.Guid) As Integer
+                                     ByVal accountGUID As System.Guid) As Integer Implements IAccountDataAdapter.Fill
         If Not FillByAccountGUID(dataSet, accountGUID) Then
 
             ' When no row matches, Fill throws, whereas FillByAccountGUID returns False.
@@ -98,7 +98,7 @@ Public Class AccountDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As AccountDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As AccountDataSet) As Integer Implements IAccountDataAdapter.Fill
 
         ' After GetFillParameters has been called, this overload loads only the account whose GUID
         ' is in the first parameter's Value, parsed from its string form.
@@ -131,7 +131,7 @@ Public Class AccountDataAdapter
     End Function
 
     Public Overridable Function FillByAccountGUID(ByVal dataSet As AccountDataSet, _
-                                                  ByVal accountGUID As Guid) As Boolean
+                                                  ByVal accountGUID As Guid) As Boolean Implements IAccountDataAdapter.FillByAccountGUID
 
         InitializeMembers()
 
@@ -186,7 +186,7 @@ Public Class AccountDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As AccountDataSet, _
                                          ByVal startRow As Integer, _
-                                         ByVal maxRows As Integer) As Integer
+                                         ByVal maxRows As Integer) As Integer Implements IAccountDataAdapter.FillPage
 
         InitializeMembers()
 
@@ -202,7 +202,7 @@ Public Class AccountDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAccountDataAdapter.GetRecordCount
 
         Dim nRows As Integer
 

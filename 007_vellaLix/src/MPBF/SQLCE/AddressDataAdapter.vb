@@ -94,7 +94,7 @@ Public Class AddressDataAdapter
     End Function
 
     Public Overloads Overridable Function Fill(ByVal dataSet As AddressDataSet, _
-                                ByVal addressGUID As Guid) As Integer
+                                ByVal addressGUID As Guid) As Integer Implements IAddressDataAdapter.Fill
         ' Throws AddressNotFoundException when no row has that key. Like the other fills it
         ' returns 0, not a row count.
         If Me.FillByAddressGUID(dataSet, addressGUID) = False Then
@@ -103,7 +103,7 @@ Public Class AddressDataAdapter
         Return 0
     End Function
 
-    Public Overloads Overridable Function Fill(ByVal dataSet As AddressDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As AddressDataSet) As Integer Implements IAddressDataAdapter.Fill
 
         ' After GetFillParameters has been called, this overload loads only the record whose
         ' AddressGUID is in that parameter's Value. That Value must be set to a Guid or its string
@@ -129,7 +129,7 @@ Public Class AddressDataAdapter
         Return 0
     End Function
 
-    Public Overloads Overridable Function FillByAddressGUID(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Boolean
+    Public Overloads Overridable Function FillByAddressGUID(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Boolean Implements IAddressDataAdapter.FillByAddressGUID
         Dim hasRows as Boolean
 
         InitializeMembers()
@@ -156,7 +156,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function FillByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid) As Integer
+    Public Overloads Overridable Function FillByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByPostcodeGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -175,7 +175,7 @@ Public Class AddressDataAdapter
     End Function
 
     Public Overloads Overridable Function FillPageByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid, _
-                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByPostcodeGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -193,7 +193,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer
+    Public Overloads Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByPostcodeGUID
 
 
         Try
@@ -226,7 +226,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function FillByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid) As Integer
+    Public Overloads Overridable Function FillByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByAddressTypeGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -245,7 +245,7 @@ Public Class AddressDataAdapter
     End Function
 
     Public Overloads Overridable Function FillPageByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid, _
-                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByAddressTypeGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -263,7 +263,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function GetRecordCountByAddressTypeGUID(ByVal addressTypeGUID As Guid) As Integer
+    Public Overloads Overridable Function GetRecordCountByAddressTypeGUID(ByVal addressTypeGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByAddressTypeGUID
 
 
         Try
@@ -294,7 +294,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function FillByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overloads Overridable Function FillByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid) As Integer Implements IAddressDataAdapter.FillByClientGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -313,7 +313,7 @@ Public Class AddressDataAdapter
     End Function
 
     Public Overloads Overridable Function FillPageByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid, _
-                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByClientGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -331,7 +331,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overloads Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overloads Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByClientGUID
 
 
         Try
@@ -378,7 +378,7 @@ Public Class AddressDataAdapter
 
 
     Public Overridable Function FillPage(ByVal dataSet As AddressDataSet, _
-                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPage
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -394,7 +394,7 @@ Public Class AddressDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAddressDataAdapter.GetRecordCount
 
         Try
             InitializeMembers()

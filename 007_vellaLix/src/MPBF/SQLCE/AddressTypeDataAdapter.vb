@@ -136,7 +136,7 @@ IAddressTypeDataAdapter
         ''' Returns 0 rather than a row count. A key with no row throws
         ''' AddressTypeNotFoundException.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Integer Implements IAddressTypeDataAdapter.Fill
             If Not FillByAddressTypeGUID(dataSet, addressTypeGUID) Then
                 Throw New AddressTypeNotFoundException(String.Format(CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), New Object(0) {Me.resourceManagerTables.GetString("Address Type")}))
             End If
@@ -144,7 +144,7 @@ IAddressTypeDataAdapter
             Return 0
         End Function
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer Implements IAddressTypeDataAdapter.Fill
 
             If Not fillDataParameters Is Nothing Then
 
@@ -178,7 +178,7 @@ IAddressTypeDataAdapter
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean
+        Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean Implements IAddressTypeDataAdapter.FillByAddressTypeGUID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -229,7 +229,7 @@ IAddressTypeDataAdapter
         ''' startRow is the number of rows to skip, from 0. Pass -1 as maxRows for all remaining
         ''' rows. Always returns 0.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressTypeDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -244,7 +244,7 @@ IAddressTypeDataAdapter
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IAddressTypeDataAdapter.GetRecordCount
             Try
 
                 InitializeMembers()

@@ -162,7 +162,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' Always returns 0. A missing key throws AppointmentAlterationsNotFoundException instead of
     ''' returning a value.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.Fill
         If Not (FillByAppointmentAlterationID(dataSet, appointmentAlterationID)) Then
             Throw New AppointmentAlterationsNotFoundException(System.String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Appointment Alterations")))
 
@@ -170,7 +170,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As AppointmentAlterationsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As AppointmentAlterationsDataSet) As Integer Implements IAppointmentAlterationsDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             ' Once GetFillParameters has been called, this overload loads only the record whose
             ' key is in that parameter. The parameter's Value must then hold an integer, and a
@@ -197,7 +197,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' <summary>
     ''' Returns False for a missing key instead of throwing.
     ''' </summary>
-    Public Overridable Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean
+    Public Overridable Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean Implements IAppointmentAlterationsDataAdapter.FillByAppointmentAlterationID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -226,7 +226,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' No matching rows is not an error. The table is simply left without new rows, and the result
     ''' is always 0.
     ''' </summary>
-    Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.FillByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -251,7 +251,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' Loads one page of a client's records in key order. See LoadDataAppointmentalterations for
     ''' how startRow and maxRows apply.
     ''' </summary>
-    Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPageByClientGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -274,7 +274,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' <summary>
     ''' Returns 0 when the client has no records.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.GetRecordCountByClientGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -330,7 +330,7 @@ Public Class AppointmentAlterationsDataAdapter
 #Region " Fill Page "
     ' Fill Logic
     '
-    Public Overridable Function FillPage(ByVal dataSet As AppointmentAlterationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As AppointmentAlterationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPage
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -345,7 +345,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAppointmentAlterationsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

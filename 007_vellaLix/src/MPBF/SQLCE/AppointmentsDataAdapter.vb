@@ -745,7 +745,7 @@ Public Class AppointmentsDataAdapter
 	''' <summary>
 	''' Throws AppointmentsNotFoundException when no row matches, and returns 0 otherwise.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As Guid) As Integer
+	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As Guid) As Integer Implements IAppointmentsDataAdapter.Fill
 		If Not FillByAppointmentGUID(dataSet, appointmentGUID) Then
 			Throw New AppointmentsNotFoundException(String.Format(CultureInfo.InvariantCulture, m_resourceManager.GetString("inex"), resourceManagerTables.GetString("Appointments")))
 		End If
@@ -757,7 +757,7 @@ Public Class AppointmentsDataAdapter
 	''' first parameter's Value, which must then hold a GUID or its text form. Otherwise it loads
 	''' every appointment.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IAppointmentsDataAdapter.Fill
 		If Not Me.fillDataParameters Is Nothing Then
 			Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
 		Else
@@ -781,7 +781,7 @@ Public Class AppointmentsDataAdapter
 	''' The key goes into a detached template row that the scan reads it from. That same row
 	''' receives the first record and is then added. Returns False when no row was added.
 	''' </summary>
-	Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As System.Guid) As Boolean
+	Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As System.Guid) As Boolean Implements IAppointmentsDataAdapter.FillByAppointmentGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -800,7 +800,7 @@ Public Class AppointmentsDataAdapter
 		End If
 	End Function
 
-	Public Overridable Function FillByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid) As Integer
+	Public Overridable Function FillByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByCancellationReasonGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -819,7 +819,7 @@ Public Class AppointmentsDataAdapter
 	''' startRow is a zero-based count of rows to skip, and a maxRows of -1 means no limit. The
 	''' other FillPage methods work the same way.
 	''' </summary>
-	Public Overridable Function FillPageByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByCancellationReasonGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -834,7 +834,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByCancellationReasonGUID(ByVal cancellationReasonGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByCancellationReasonGUID(ByVal cancellationReasonGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByCancellationReasonGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByCancellationReasonGUID(cancellationReasonGUID)
@@ -866,7 +866,7 @@ Public Class AppointmentsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid) As Integer
+	Public Overridable Function FillByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentItemGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -881,7 +881,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentItemGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -896,7 +896,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByAppointmentItemGUID(ByVal appointmentItemGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByAppointmentItemGUID(ByVal appointmentItemGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByAppointmentItemGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByAppointmentItemGUID(appointmentItemGUID)
@@ -922,7 +922,7 @@ Public Class AppointmentsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -937,7 +937,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -952,7 +952,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByClientGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -978,7 +978,7 @@ Public Class AppointmentsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer) As Integer
+	Public Overridable Function FillByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer) As Integer Implements IAppointmentsDataAdapter.FillByPractitionerID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -993,7 +993,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByPractitionerID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1008,7 +1008,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As Integer) As Integer
+	Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As Integer) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByPractitionerID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByPractitionerID(practitionerID)
@@ -1034,7 +1034,7 @@ Public Class AppointmentsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer) As Integer
+	Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentCreatedBy
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1049,7 +1049,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentCreatedBy
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1064,7 +1064,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByAppointmentCreatedBy(ByVal appointmentCreatedBy As Integer) As Integer
+	Public Overridable Function GetRecordCountByAppointmentCreatedBy(ByVal appointmentCreatedBy As Integer) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByAppointmentCreatedBy
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByAppointmentCreatedBy(appointmentCreatedBy)
@@ -1090,7 +1090,7 @@ Public Class AppointmentsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer) As Integer
+	Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer) As Integer Implements IAppointmentsDataAdapter.FillByLabelID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1105,7 +1105,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByLabelID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1120,7 +1120,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByLabelID(ByVal labelID As Integer) As Integer
+	Public Overridable Function GetRecordCountByLabelID(ByVal labelID As Integer) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByLabelID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByLabelID(labelID)
@@ -1180,7 +1180,7 @@ Public Class AppointmentsDataAdapter
 
 #Region "Paging methods"
 
-	Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		AppointmentsSet = dataSet
@@ -1193,7 +1193,7 @@ Public Class AppointmentsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IAppointmentsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCount()

@@ -114,14 +114,14 @@ Namespace MPBF.SQLCE
         ''' Always returns 0. A missing record raises AuditLogNotFoundException, whose message names
         ''' the table from the Tables resources.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Integer Implements IAuditLogDataAdapter.Fill
             If Not FillByAuditID(dataSet, auditID) Then
                 Throw New AuditLogNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Audit Log")))
             End If
             Return 0
         End Function
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As AuditLogDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AuditLogDataSet) As Integer Implements IAuditLogDataAdapter.Fill
             ' Once GetFillParameters has been called, only the record whose AuditID is the first
             ' parameter's value is loaded. That value must be set and its text must parse as a
             ' Guid, and a missing record throws.
@@ -151,7 +151,7 @@ Namespace MPBF.SQLCE
         ''' Loads the record with this AuditID into dataSet and returns True when one was found. The
         ''' key is set on a new, detached row, which the scan fills and adds only if a match exists.
         ''' </summary>
-        Public Overridable Overloads Function FillByAuditID(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Boolean
+        Public Overridable Overloads Function FillByAuditID(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Boolean Implements IAuditLogDataAdapter.FillByAuditID
             Initializemembers()
 
             'Get read-write connection
@@ -177,7 +177,7 @@ Namespace MPBF.SQLCE
         ''' Adds every record for the client to dataSet in AuditID order. Finding none is not an
         ''' error and still returns 0.
         ''' </summary>
-        Public Overridable Overloads Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer
+        Public Overridable Overloads Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.FillByAuditClientGUID
             Initializemembers()
             'Get read-write connection
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -201,7 +201,7 @@ Namespace MPBF.SQLCE
         ''' Skips startRow matching rows and loads at most maxRows of the rest; -1 loads all of
         ''' them.
         ''' </summary>
-        Public Overridable Overloads Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditClientGUID
             Initializemembers()
             'Get read-write connection
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -224,7 +224,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Counts the client's records, for sizing the pages of FillPageByAuditClientGUID.
         ''' </summary>
-        Public Overridable Overloads Function GetRecordCountByAuditClientGUID(ByVal auditClientGUID As System.Guid) As Integer
+        Public Overridable Overloads Function GetRecordCountByAuditClientGUID(ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.GetRecordCountByAuditClientGUID
             'Initialize properties
             Try
                 Initializemembers()
@@ -363,7 +363,7 @@ Namespace MPBF.SQLCE
         ''' Loads one page of all records in AuditID order, skipping startRow rows and taking at
         ''' most maxRows; -1 takes the rest.
         ''' </summary>
-        Public Overridable Overloads Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPage
             Initializemembers()
             'Get read-write connection
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -380,7 +380,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Overloads Function GetRecordCount() As Integer
+        Public Overridable Overloads Function GetRecordCount() As Integer Implements IAuditLogDataAdapter.GetRecordCount
             'Initialize properties
             Try
                 Initializemembers()

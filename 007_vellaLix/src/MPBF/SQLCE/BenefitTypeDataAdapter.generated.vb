@@ -158,8 +158,7 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public Property MissingMappingAction() As System.Data.MissingMappingAction _
-    Implements IDataAdapter.MissingMappingAction, _
-         IBenefitTypeDataAdapter.MissingMappingAction
+    Implements IDataAdapter.MissingMappingAction
         Get
             ' Fixed value; the setter ignores whatever is assigned.
             Return System.Data.MissingMappingAction.Passthrough
@@ -169,8 +168,7 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public Property MissingSchemaAction() As System.Data.MissingSchemaAction _
-    Implements IDataAdapter.MissingSchemaAction, _
-         IBenefitTypeDataAdapter.MissingSchemaAction
+    Implements IDataAdapter.MissingSchemaAction
         Get
             ' Fixed value; the setter ignores whatever is assigned.
             Return System.Data.MissingSchemaAction.Ignore
@@ -180,8 +178,7 @@ Public Class BenefitTypeDataAdapter
     End Property
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection _
-    Implements IDataAdapter.TableMappings, _
-        IBenefitTypeDataAdapter.TableMappings
+    Implements IDataAdapter.TableMappings
         Get
             ' A new empty collection is built on each read, so mappings added by a caller are not
             ' kept.
@@ -194,8 +191,7 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Function FillSchema( _
     ByVal dataSet As DataSet, _
     ByVal schemaType As SchemaType) As DataTable() _
-    Implements IDataAdapter.FillSchema, _
-         IBenefitTypeDataAdapter.FillSchema
+    Implements IDataAdapter.FillSchema
 
         Dim tables(dataSet.Tables.Count) As DataTable
         dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
@@ -220,7 +216,7 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Overloads Function Fill( _
     ByVal dataSet As BenefitTypeDataSet, _
     ByVal benefitTypeGUID As System.Guid) _
-    As Integer
+    As Integer Implements IBenefitTypeDataAdapter.Fill
 
         If Not FillByBenefitTypeGUID(dataSet, _
                 benefitTypeGUID) Then
@@ -238,7 +234,7 @@ Public Class BenefitTypeDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill( _
-    ByVal dataSet As BenefitTypeDataSet) As Integer
+    ByVal dataSet As BenefitTypeDataSet) As Integer Implements IBenefitTypeDataAdapter.Fill
 
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in parameter 0, and throws if it is absent.
@@ -263,7 +259,7 @@ Public Class BenefitTypeDataAdapter
 
     Public Overridable Overloads Function FillByBenefitTypeGUID( _
     ByVal dataSet As BenefitTypeDataSet, _
-    ByVal benefitTypeGUID As System.Guid) As Boolean
+    ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -309,7 +305,7 @@ Public Class BenefitTypeDataAdapter
     Public Overridable Function FillPage( _
     ByVal dataSet As BenefitTypeDataSet, _
     ByVal startRow As Integer, _
-    ByVal maxRows As Integer) As Integer
+    ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -324,7 +320,7 @@ Public Class BenefitTypeDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IBenefitTypeDataAdapter.GetRecordCount
 
         Try
             InitializeMembers()
@@ -355,7 +351,7 @@ Public Class BenefitTypeDataAdapter
     End Function
 
 
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
         ' Built lazily and kept, so later calls return the same array. A caller sets Value on it
         ' before calling Fill.
         If (fillDataParameters Is Nothing) Then

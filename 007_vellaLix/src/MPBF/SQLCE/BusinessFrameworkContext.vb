@@ -22,7 +22,7 @@ Public Class BusinessFrameworkContext
 
     Public Overrides ReadOnly Property EnterpriseLibraryConfigurationSource() As Object
         Get
-            Return EnterpriseLibrary.Instance.ConfigurationContext
+            Return Deklarit.EnterpriseLibrary.EnterpriseLibrary.Instance.ConfigurationContext
 
         End Get
     End Property

@@ -51,7 +51,7 @@ Namespace MPBF.SQLCE
 
     End Sub
 
-    Public Property Transaction() As System.Data.IDbTransaction Implements IDataAdapter.Transaction, ICalendarVisibilityDataAdapter.Transaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements ICalendarVisibilityDataAdapter.Transaction
       Get
         Return daCurrentTransaction
       End Get
@@ -60,7 +60,7 @@ Namespace MPBF.SQLCE
       End Set
     End Property
 
-    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IDataAdapter.MissingMappingAction, ICalendarVisibilityDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements ICalendarVisibilityDataAdapter.MissingMappingAction
       Get
         ' The setter discards its value, so this is always Passthrough.
         Return MissingMappingAction.Passthrough
@@ -69,7 +69,7 @@ Namespace MPBF.SQLCE
       End Set
     End Property
 
-    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IDataAdapter.MissingSchemaAction, ICalendarVisibilityDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements ICalendarVisibilityDataAdapter.MissingSchemaAction
       Get
         ' The setter discards its value, so this is always Ignore.
         Return MissingSchemaAction.Ignore
@@ -78,7 +78,7 @@ Namespace MPBF.SQLCE
       End Set
     End Property
 
-    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings, ICalendarVisibilityDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements ICalendarVisibilityDataAdapter.TableMappings
       Get
         ' A new empty collection is returned on every call, so mappings added to it are not kept.
         Dim tableMappingsField As New DataTableMappingCollection
@@ -86,7 +86,7 @@ Namespace MPBF.SQLCE
       End Get
     End Property
 
-    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema, ICalendarVisibilityDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ICalendarVisibilityDataAdapter.FillSchema
       ' Used to satisfy an abstract property coming from an Interface
       Dim tables(dataSet.Tables.Count) As DataTable
       dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
@@ -105,7 +105,7 @@ Namespace MPBF.SQLCE
       Return Fill(dataSet, CType(dataRecord("UserCalendarViewGUID"), Guid))
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As Guid) As Integer Implements ICalendarVisibilityDataAdapter.Fill
       If FillByUserCalendarViewGUID(dataSet, userCalendarViewGUID) = False Then
         ' Unlike FillByUserCalendarViewGUID, a missing key here throws instead of returning False.
         Throw New CalendarVisibilityNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Calendar Visibility")))
@@ -113,7 +113,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As CalendarVisibilityDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As CalendarVisibilityDataSet) As Integer Implements ICalendarVisibilityDataAdapter.Fill
       ' ** For a Fill All command that used a filter, pass the first Where Parameter as
       ' ** PrimaryKey to fill the "guard" record of the list
 
@@ -147,7 +147,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function FillByUserCalendarViewGUID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As Guid) As Boolean
+    Public Overridable Function FillByUserCalendarViewGUID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As Guid) As Boolean Implements ICalendarVisibilityDataAdapter.FillByUserCalendarViewGUID
       InitializeMembers()
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -179,7 +179,7 @@ Namespace MPBF.SQLCE
       Return True
     End Function
 
-    Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer) As Integer
+    Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillByPractitionerID
       InitializeMembers()
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -204,7 +204,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByPractitionerID
       InitializeMembers()
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -233,7 +233,7 @@ Namespace MPBF.SQLCE
     ''' Opens and disposes its own data store. The count covers all rows for the practitioner, not
     ''' one page.
     ''' </summary>
-    Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As Integer) As Integer
+    Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByPractitionerID
       Dim result As Integer
       Try
         InitializeMembers()
@@ -267,7 +267,7 @@ Namespace MPBF.SQLCE
       Return recordCount
     End Function
 
-    Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer) As Integer
+    Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillByUserID
       InitializeMembers()
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -292,7 +292,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByUserID
       InitializeMembers()
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -317,7 +317,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer
+    Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByUserID
       Dim result As Integer
       Try
         InitializeMembers()
@@ -363,7 +363,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPage
 
       InitializeMembers()
 
@@ -386,7 +386,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCount
       Dim result As Integer
       Try
         InitializeMembers()
@@ -419,7 +419,7 @@ Namespace MPBF.SQLCE
     ''' The same array is returned on every call. Setting the Value of its first element changes
     ''' what Fill(dataSet) loads.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
       If (fillDataParameters Is Nothing) Then
         Dim tmpUserCalendarViewGUIDParm As New SqlCeParameter("UserCalendarViewGUID", SqlDbType.UniqueIdentifier)
         fillDataParameters = New SqlCeParameter() {tmpUserCalendarViewGUIDParm}

@@ -38,7 +38,7 @@ Public Class CancellationReasonDataAdapter
         End Set
     End Property
     '
-    Public Property MissingMappingAction() As MissingMappingAction Implements ICancellationReasonDataAdapter.MissingMappingAction, System.Data.IDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As MissingMappingAction Implements ICancellationReasonDataAdapter.MissingMappingAction
         Get
             ' Fixed value; the setter discards whatever is assigned.
             MissingMappingAction = MissingMappingAction.Passthrough
@@ -47,7 +47,7 @@ Public Class CancellationReasonDataAdapter
         End Set
     End Property
     '
-    Public Property MissingSchemaAction() As MissingSchemaAction Implements ICancellationReasonDataAdapter.MissingSchemaAction, System.Data.IDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As MissingSchemaAction Implements ICancellationReasonDataAdapter.MissingSchemaAction
         Get
             ' Fixed value; the setter discards whatever is assigned.
             MissingSchemaAction = MissingSchemaAction.Ignore
@@ -58,14 +58,14 @@ Public Class CancellationReasonDataAdapter
     ''' <summary>
     ''' A new empty collection is returned on each call, so mappings added to it are not kept.
     ''' </summary>
-    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements ICancellationReasonDataAdapter.TableMappings, System.Data.IDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements ICancellationReasonDataAdapter.TableMappings
         Get
             Dim myDataTableMappingCollection As New System.Data.Common.DataTableMappingCollection()
             TableMappings = myDataTableMappingCollection
         End Get
     End Property
     '
-    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements ICancellationReasonDataAdapter.FillSchema, System.Data.IDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements ICancellationReasonDataAdapter.FillSchema
         Dim tables(dataSet.Tables.Count) As DataTable
         dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
         FillSchema = tables
@@ -113,7 +113,7 @@ Public Class CancellationReasonDataAdapter
         '
         Return 0
     End Function
-    Public Overridable Overloads Function FillByCancellationReasonGUID(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByCancellationReasonGUID(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Boolean Implements ICancellationReasonDataAdapter.FillByCancellationReasonGUID
         '
         ' Reads records from the database and adds them to the DataSet
         '    with limitations placed on the * WhereString. Typically
@@ -165,7 +165,7 @@ Public Class CancellationReasonDataAdapter
     ''' Loads one page of rows in GUID order, starting at the zero-based startRow. maxRows -1 loads
     ''' every row to the end. Returns 0, not a row count.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICancellationReasonDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -206,7 +206,7 @@ Public Class CancellationReasonDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements ICancellationReasonDataAdapter.GetFillParameters, System.Data.IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements ICancellationReasonDataAdapter.GetFillParameters
         '
         ' Gets the parameters used by Fill procedure.
         ' returns an array of IDataParameters

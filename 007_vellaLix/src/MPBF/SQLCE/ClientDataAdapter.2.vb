@@ -61,7 +61,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "The FillByOccupationGUID Method Defined Once"
-    Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid) As Integer
+    Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByOccupationGUID
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
@@ -97,7 +97,7 @@ Namespace MPBF.SQLCE
 	''' startRow and maxRows are passed unchanged to LoadByOccupationGUID, and the filter row is
 	''' built the same way as in the unpaged fill.
 	''' </summary>
-	Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByOccupationGUID
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -125,7 +125,7 @@ Namespace MPBF.SQLCE
 	''' Returns the number of clients with this occupation, using the same filter as
 	''' FillByOccupationGUID.
 	''' </summary>
-	Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer Implements IClientDataAdapter.GetRecordCountByOccupationGUID
 		Dim recordCountLocal As Integer
 		' InitializeMembers is inside the Try here, so Cleanup runs even when initialisation
 		' fails.
@@ -161,7 +161,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "The FillByClientTitleGUID Method Defined Once"
-    Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid) As Integer
+    Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByClientTitleGUID
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
@@ -183,7 +183,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 	
-	Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientTitleGUID
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -207,7 +207,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "GetRecordCount Method Returns Integer"
-	Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDataAdapter.GetRecordCountByClientTitleGUID
 		Dim recordCountLocal As Integer
 		Try
 			InitializeMembers()
@@ -240,7 +240,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "The FillByClientEntryTypeID Method Defined Once"
-    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer) As Integer
+    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDataAdapter.FillByClientEntryTypeID
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
@@ -262,7 +262,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 	
-	Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientEntryTypeID
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -286,7 +286,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "GetRecordCount Method Returns Integer"
-	Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer
+	Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientEntryTypeID
 		Dim recordCountLocal As Integer
 		Try
 			InitializeMembers()
@@ -319,7 +319,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "The FillByClientCreatedBy Method Defined Once"
-    Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer) As Integer
+    Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientCreatedBy
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
@@ -341,7 +341,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 	
-	Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientCreatedBy
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -365,7 +365,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "GetRecordCount Method Returns Integer"
-	Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer
+	Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientCreatedBy
 		Dim recordCountLocal As Integer
 		Try
 			InitializeMembers()
@@ -398,7 +398,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "The FillByClientLastUpdatedBy Method Defined Once"
-    Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer) As Integer
+    Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientLastUpdatedBy
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
@@ -420,7 +420,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 	
-	Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientLastUpdatedBy
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -444,7 +444,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "GetRecordCount Method Returns Integer"
-	Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer
+	Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientLastUpdatedBy
 		Dim recordCountLocal As Integer
 		Try
 			InitializeMembers()
@@ -508,7 +508,7 @@ Namespace MPBF.SQLCE
 	''' No filter row is set here; the page is taken over all clients. startRow and maxRows go
 	''' straight to LoadChildClient.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As ClientDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ClientDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPage
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
@@ -527,7 +527,7 @@ Namespace MPBF.SQLCE
 #End Region
 
 #Region "GetRecordCount Method Returns Integer"
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IClientDataAdapter.GetRecordCount
 		Dim recordCountLocal As Integer
 		Try
 			InitializeMembers()
@@ -561,7 +561,7 @@ Namespace MPBF.SQLCE
 	''' </summary>
 	''' <returns>Returns an array of DataParameters specified in the Command Parameter List for the Fill method of the DataAdapter in the Deklarit tool</returns>
 	''' <remarks></remarks>
-	Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IClientDataAdapter.GetFillParameters
+	Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IClientDataAdapter.GetFillParameters
 		If fillDataParameters Is Nothing Then
 			' The only fill parameter is ClientGUID, typed as a uniqueidentifier.
 			fillDataParameters = New SqlCeParameter() { _

@@ -261,7 +261,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' This fill adapter method is strictly for use with the DataReaderHelper.FillTable and FillDataSet methods.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal dataRecord As IDataRecord) As Integer Implements IClientDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal dataRecord As IDataRecord) As Integer
             ' A null ClientGUID throws InvalidCastException before any query runs, and a key with
             ' no matching client throws ClientNotFoundException.
             Return Fill(dataSet, CType(dataRecord("ClientGUID"), Guid))
@@ -270,13 +270,13 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' This fill adapter method is strictly for use with the DataReaderHelper.FillTable and FillDataSet methods.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal dataRecord As DataRow) As Integer Implements IClientDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal dataRecord As DataRow) As Integer
             ' Same as the IDataRecord overload; a column name that the row's table lacks throws
             ' ArgumentException from the DataRow indexer.
             Return Fill(dataSet, CType(dataRecord("ClientGUID"), Guid))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Integer Implements IClientDataAdapter.Fill
             ' Unlike FillByClientGUID, a missing client is an error here, not a False result.
             If Not FillByClientGUID(dataSet, clientGUID) Then
                 Throw New ClientNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Client")))
@@ -316,7 +316,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Boolean
+        Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Boolean Implements IClientDataAdapter.FillByClientGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -347,7 +347,7 @@ Namespace MPBF.SQLCE
         ''' Returns 0 whatever the number of rows loaded; use GetRecordCountByMaritalStatusGUID for
         ''' a count.
         ''' </summary>
-        Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid) As Integer
+        Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IClientDataAdapter.FillByMaritalStatusGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -368,7 +368,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' startRow and maxRows are handed to the load unchanged; no range check is made here.
         ''' </summary>
-        Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByMaritalStatusGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -389,7 +389,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Initialization sits inside the Try, so Cleanup runs even when the count query fails.
         ''' </summary>
-        Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByMaritalStatusGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -431,7 +431,7 @@ Namespace MPBF.SQLCE
 
 #Region " By BenefitTypeGUID "
 
-        Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid) As Integer
+        Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByBenefitTypeGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -452,7 +452,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Same as FillByBenefitTypeGUID, with startRow and maxRows passed to the load unchanged.
         ''' </summary>
-        Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByBenefitTypeGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -474,7 +474,7 @@ Namespace MPBF.SQLCE
         ''' Same pattern as the other counts: fresh state, one COUNT query, and Cleanup in the
         ''' Finally.
         ''' </summary>
-        Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByBenefitTypeGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -511,7 +511,7 @@ Namespace MPBF.SQLCE
 
 #Region " By ThirdPartyBillableGUID "
 
-        Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer
+        Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDataAdapter.FillByThirdPartyBillableGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -533,7 +533,7 @@ Namespace MPBF.SQLCE
         ''' Same as FillByThirdPartyBillableGUID, with startRow and maxRows passed to the load
         ''' unchanged.
         ''' </summary>
-        Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByThirdPartyBillableGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -551,7 +551,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByThirdPartyBillableGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -591,7 +591,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Only the exact first name matches; like every fill here it returns 0, not a row count.
         ''' </summary>
-        Public Overridable Function FillByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String) As Integer
+        Public Overridable Function FillByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String) As Integer Implements IClientDataAdapter.FillByFirstName
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -612,7 +612,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Same as FillByFirstName, with startRow and maxRows passed to the load unchanged.
         ''' </summary>
-        Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByFirstName
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -630,7 +630,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer
+        Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer Implements IClientDataAdapter.GetRecordCountByFirstName
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -672,7 +672,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Only the exact last name matches; like every fill here it returns 0, not a row count.
         ''' </summary>
-        Public Overridable Function FillByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String) As Integer
+        Public Overridable Function FillByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String) As Integer Implements IClientDataAdapter.FillByLastName
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -693,7 +693,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Same as FillByLastName, with startRow and maxRows passed to the load unchanged.
         ''' </summary>
-        Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByLastName
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -711,7 +711,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer
+        Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer Implements IClientDataAdapter.GetRecordCountByLastName
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -750,7 +750,7 @@ Namespace MPBF.SQLCE
 
 #Region " By EthnicityGUID "
 
-        Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid) As Integer
+        Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IClientDataAdapter.FillByEthnicityGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -768,7 +768,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByEthnicityGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -786,7 +786,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByEthnicityGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -823,7 +823,7 @@ Namespace MPBF.SQLCE
 
 #Region " By HealthFundGUID "
 
-        Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid) As Integer
+        Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid) As Integer Implements IClientDataAdapter.FillByHealthFundGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -841,7 +841,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByHealthFundGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -859,7 +859,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByHealthFundGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()
@@ -896,7 +896,7 @@ Namespace MPBF.SQLCE
 
 #Region " By PreferredPaymentTypeGUID "
 
-        Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer
+        Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByPreferredPaymentTypeGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -914,7 +914,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByPreferredPaymentTypeGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientSet = dataSet
@@ -936,7 +936,7 @@ Namespace MPBF.SQLCE
         ''' The count query itself runs in GetInternalRecordCountByPreferredPaymentTypeGUID; Cleanup
         ''' runs whether or not it succeeds.
         ''' </summary>
-        Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByPreferredPaymentTypeGUID
             Dim retVal As Integer
             Try
                 InitializeMembers()

@@ -1,6 +1,6 @@
 Imports vellaLix.MPBF.SQLCE
 Imports MPBF.Utils
-Imports doDataSet = vellaLix.MPBF.SQLCE.ClientDetailsDataSet
+Imports doDataSet = vellaLix.MPBF.ClientDetailsDataSet
 Imports System.EventArgs
 Imports System.ComponentModel
 Imports System.Data.SqlTypes

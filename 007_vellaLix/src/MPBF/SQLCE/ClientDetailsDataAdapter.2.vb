@@ -49,7 +49,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillPageByEthnicityGUID "
-		Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByEthnicityGUID
 			InitializeMembers()
 
 			' The connection is taken for daCurrentTransaction, so the load uses the same
@@ -80,7 +80,7 @@ Partial Public Class ClientDetailsDataAdapter
 		''' Pairs with FillPageByEthnicityGUID for paging. For example, 45 matches at maxRows 20
 		''' make 3 pages.
 		''' </summary>
-		Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByEthnicityGUID
 			Dim GetRecordCountByEthnicityGUIDresult As Integer
 			Try
 				' Unlike the fill methods, initialization sits inside Try, so Cleanup also runs if
@@ -122,7 +122,7 @@ Partial Public Class ClientDetailsDataAdapter
 
 
 	#Region " FillByHealthFundGUID "
-		Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid) As Integer
+		Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByHealthFundGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -142,7 +142,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByHealthFundGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -162,7 +162,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByHealthFundGUID
 			Dim GetRecordCountByHealthFundGUIDresult As Integer
 			Try
 				InitializeMembers()
@@ -198,7 +198,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillByPreferredPaymentTypeGUID "
-		Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer
+		Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByPreferredPaymentTypeGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -216,7 +216,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByPreferredPaymentTypeGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -234,7 +234,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByPreferredPaymentTypeGUID
 			Dim GetRecordCountByPreferredPaymentTypeGUIDresult As Integer
 			Try
 				InitializeMembers()
@@ -270,7 +270,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillByOccupationGUID "
-		Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid) As Integer
+		Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByOccupationGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -288,7 +288,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByOccupationGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -306,7 +306,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByOccupationGUID
 			Dim GetRecordCountByOccupationGUIDresult As Integer
 			Try
 				InitializeMembers()
@@ -341,7 +341,7 @@ Partial Public Class ClientDetailsDataAdapter
 
 
 	#Region " FillByClientTitleGUID "
-		Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid) As Integer
+		Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByClientTitleGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -359,7 +359,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientTitleGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -377,7 +377,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientTitleGUID
 			Dim GetRecordCountByClientTitleGUIDresult As Integer
 			Try
 				InitializeMembers()
@@ -411,7 +411,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillByClientEntryTypeID "
-		Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer
+		Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientEntryTypeID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -431,7 +431,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientEntryTypeID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -449,7 +449,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer
+		Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientEntryTypeID
 			Dim GetRecordCountByClientEntryTypeIDresult As Integer
 			Try
 				InitializeMembers()
@@ -484,7 +484,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillByClientCreatedBy "
-		Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer
+		Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientCreatedBy
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -502,7 +502,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientCreatedBy
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -520,7 +520,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer
+		Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientCreatedBy
 			Dim GetRecordCountByClientCreatedByresult As Integer
 			Try
 				InitializeMembers()
@@ -555,7 +555,7 @@ Partial Public Class ClientDetailsDataAdapter
 
 
 	#Region " FillByClientLastUpdatedBy "
-		Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer
+		Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientLastUpdatedBy
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -573,7 +573,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientLastUpdatedBy
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -591,7 +591,7 @@ Partial Public Class ClientDetailsDataAdapter
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer
+		Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientLastUpdatedBy
 			Dim GetRecordCountByClientLastUpdatedByresult As Integer
 			Try
 				InitializeMembers()
@@ -646,7 +646,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " FillPage "
-		Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPage
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -665,7 +665,7 @@ Partial Public Class ClientDetailsDataAdapter
 	#End Region
 
 	#Region " GetRecordCount "
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IClientDetailsDataAdapter.GetRecordCount
 			Dim GetRecordCountresult As Integer
 			Try
 				InitializeMembers()

@@ -176,7 +176,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' Set this before calling a fill or count method. Every call passes it to
 	''' GetReadWriteConnection, so the connection is taken in the context of that transaction.
 	''' </summary>
-	Property Transaction() As IDbTransaction
+	Property Transaction() As IDbTransaction Implements IClientDetailsDataAdapter.Transaction
 		Get
 			Transaction = daCurrentTransaction
 		End Get
@@ -230,7 +230,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return dt
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As IDataRecord) As Integer Implements IClientDetailsDataAdapter.Fill
+	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As IDataRecord) As Integer
 		Dim clientGUID As Guid
 
 		' With Option Strict Off this is a late-bound conversion, so a DBNull or non-GUID value in
@@ -240,7 +240,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return Fill(dataSet, clientGUID)
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements IClientDetailsDataAdapter.Fill
+	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
 		Dim clientGUID As Guid
 
 		clientGUID = dataRecord.Item("ClientGUID")
@@ -295,7 +295,7 @@ Partial Public Class ClientDetailsDataAdapter
 
 
 #Region "FillMethods"
-	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientGUID As Guid) As Boolean
+	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientGUID As Guid) As Boolean Implements IClientDetailsDataAdapter.FillByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -317,7 +317,7 @@ Partial Public Class ClientDetailsDataAdapter
 		If RcdFound11 = 0 Then Return False Else Return True
 	End Function
 
-	Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid) As Integer
+	Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByMaritalStatusGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -335,7 +335,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByMaritalStatusGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -353,7 +353,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByMaritalStatusGUID
 		' Unlike the fill methods, setup here is inside the Try, so Cleanup also runs when
 		' InitializeMembers or getting the connection fails.
 		Try
@@ -387,7 +387,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid) As Integer
+	Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByBenefitTypeGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -405,7 +405,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByBenefitTypeGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -423,7 +423,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByBenefitTypeGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByBenefitTypeGUID(benefitTypeGUID)
@@ -454,7 +454,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer
+	Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByThirdPartyBillableGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -472,7 +472,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByThirdPartyBillableGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -490,7 +490,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByThirdPartyBillableGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByThirdPartyBillableGUID(thirdPartyBillableGUID)
@@ -519,7 +519,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String) As Integer
+	Public Overridable Function FillByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String) As Integer Implements IClientDetailsDataAdapter.FillByFirstName
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -538,7 +538,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByFirstName
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -555,7 +555,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer
+	Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByFirstName
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByFirstName(firstName)
@@ -586,7 +586,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String) As Integer
+	Public Overridable Function FillByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String) As Integer Implements IClientDetailsDataAdapter.FillByLastName
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -605,7 +605,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByLastName
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -622,7 +622,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer
+	Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByLastName
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByLastName(lastName)
@@ -652,7 +652,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As Guid) As Integer
+	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByEthnicityGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

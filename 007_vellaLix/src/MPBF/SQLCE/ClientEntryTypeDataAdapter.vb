@@ -44,7 +44,7 @@ Public Class ClientEntryTypeDataAdapter
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, _
         DeklaritTransaction.TransactionSlotName)
     End Sub
-    Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction
+    Public Property Transaction() As System.Data.IDbTransaction
         Get
             Return daCurrentTransaction
         End Get
@@ -99,7 +99,7 @@ Public Class ClientEntryTypeDataAdapter
         End If
         Return 0
     End Function
-    Public Overridable Function Fill(ByVal dataSet As ClientEntryTypeDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientEntryTypeDataSet) As Integer Implements IClientEntryTypeDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload no longer loads all rows. It loads
         ' only the row whose ID is in parameter 0, which must hold a value that parses as an
         ' integer. A missing row throws ClientEntryTypeNotFoundException.
@@ -119,7 +119,7 @@ Public Class ClientEntryTypeDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Boolean
+    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Boolean Implements IClientEntryTypeDataAdapter.FillByClientEntryTypeID
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -159,7 +159,7 @@ Public Class ClientEntryTypeDataAdapter
     ''' <summary>
     ''' startRow counts rows to skip in ID order. maxRows -1 means no limit.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ClientEntryTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ClientEntryTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientEntryTypeDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientEntryTypeSet = dataSet
@@ -171,7 +171,7 @@ Public Class ClientEntryTypeDataAdapter
         End Try
         Return 0
     End Function
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IClientEntryTypeDataAdapter.GetRecordCount
         Dim oReturnValue As Int32
         Try
             InitializeMembers()
@@ -199,7 +199,7 @@ Public Class ClientEntryTypeDataAdapter
     ''' The same array is returned on every call, so a value set on it stays in effect for later
     ''' calls to Fill(dataSet).
     ''' </summary>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
         ' ClientEntryTypeID
         If Me.fillDataParameters Is Nothing Then
             Dim parameter As New System.Data.SqlServerCe.SqlCeParameter("ClientEntryTypeID", SqlDbType.Int)

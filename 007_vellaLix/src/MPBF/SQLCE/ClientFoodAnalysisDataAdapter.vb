@@ -63,7 +63,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     ''' A transaction set here is used for every later call on this adapter. When none is set,
     ''' Initialize takes one from the thread's named data slot.
     ''' </summary>
-    Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction, _
+    Public Property Transaction() As System.Data.IDbTransaction Implements _
         IClientFoodAnalysisDataAdapter.Transaction
         Get
             Return daCurrentTransaction
@@ -119,7 +119,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     ''' then -1.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() _
-        Implements System.Data.IDataAdapter.FillSchema, IClientFoodAnalysisDataAdapter.FillSchema
+        Implements IClientFoodAnalysisDataAdapter.FillSchema
         Dim resultTable As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count - 1) {}
         dataSet.Tables.CopyTo(resultTable, 0)
         Return resultTable
@@ -129,11 +129,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     ''' Reads the key from the record's ClientFoodAnalysisGUID column and loads that one row.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer _
-        Implements IClientFoodAnalysisDataAdapter.Fill
+
         Return Fill(dataSet, CType(dataRecord("ClientFoodAnalysisGUID"), System.Guid))
     End Function
     Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal dataRecord As System.Data.DataRow) As Integer _
-        Implements IClientFoodAnalysisDataAdapter.Fill
+
         Return Fill(dataSet, CType(dataRecord("ClientFoodAnalysisGUID"), System.Guid))
     End Function
 
@@ -454,7 +454,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     ''' The array is created once, and the same array is returned on every call. A value set on it
     ''' is used by the next parameterless Fill.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IClientFoodAnalysisDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IClientFoodAnalysisDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim parameterClientFoodAnalysisGUID As New System.Data.SqlServerCe.SqlCeParameter("ClientFoodAnalysisGUID", System.Data.SqlDbType.UniqueIdentifier)
             fillDataParameters = New System.Data.SqlServerCe.SqlCeParameter() _

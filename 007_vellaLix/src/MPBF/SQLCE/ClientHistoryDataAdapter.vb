@@ -478,7 +478,7 @@ Namespace MPBF.SQLCE
     ''' </summary>
     ''' <param name="dataSet">ClientHistoryDataSet to fill</param>
     ''' <param name="dataRecord">DataRecord which contains ClientHistory data.</param>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements IClientHistoryDataAdapter.Fill
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
         ' CType to Guid fails with a cast error if the column holds DBNull or anything other than
         ' a Guid. An id with no record raises the not-found error from Fill(dataSet, guid).
         Return Fill(dataSet, CType(dataRecord("ClientHistoryGUID"), System.Guid))
@@ -488,7 +488,7 @@ Namespace MPBF.SQLCE
     ''' </summary>
     ''' <param name="dataSet">ClientHistoryDataSet to fill</param>
     ''' <param name="dataRecord">DataRecord which contains ClientHistory data.</param>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements IClientHistoryDataAdapter.Fill
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
         ' Reads the same ClientHistoryGUID column the same way as the IDataRecord overload, with
         ' the same cast and not-found behaviour.
         Return Fill(dataSet, CType(dataRecord("ClientHistoryGUID"), System.Guid))
@@ -501,7 +501,7 @@ Namespace MPBF.SQLCE
     ''' <param name="dataSet">ClientHistoryDataSet to fill</param>
     ''' <param name="clientHistoryGUID">ClientHistoryGUID value used to fill the DataSet</param>
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.Fill
         If Not FillByClientHistoryGUID(dataSet, clientHistoryGUID) Then
             ' Only the Boolean from FillByClientHistoryGUID decides this; the dataset itself is
             ' not inspected. The message is the resource "inex" formatted, under the invariant
@@ -567,7 +567,7 @@ Namespace MPBF.SQLCE
     ''' <param name="dataSet">ClientHistoryDataSet to fill.</param>
     ''' <returns>true if corresponding values were found in the underlying data store and the DataSet was filled.
     ''' Returns false otherwise. </returns>
-    Public Overridable Overloads Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean Implements IClientHistoryDataAdapter.FillByClientHistoryGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -594,7 +594,7 @@ Namespace MPBF.SQLCE
     ''' <param name="dataSet">ClientHistoryDataSet to fill</param>
     ''' <param name="clientGUID">ClientGUID value used to fill the DataSet</param>
 
-    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.FillByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -622,7 +622,7 @@ Namespace MPBF.SQLCE
     ''' <param name="startRow">Start row of page</param>
     ''' <param name="maxRows">Maximum rows of page (size of the page)</param>
 
-    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPageByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -647,7 +647,7 @@ Namespace MPBF.SQLCE
     ''' <param name="clientGUID">ClientGUID value used.</param>
     ''' <returns>The number of records for the criteria.</returns>
 
-    Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.GetRecordCountByClientGUID
         Try
             ' InitializeMembers is inside the Try, so Cleanup runs even when setup or the count
             ' fails. GetRecordCount follows the same pattern.
@@ -723,7 +723,7 @@ Namespace MPBF.SQLCE
     ''' <param name="startRow">Start row of page</param>
     ''' <param name="maxRows">Maximum rows of page (size of the page)</param>
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -744,7 +744,7 @@ Namespace MPBF.SQLCE
     ''' </summary>
     ''' <returns>The number of records for the criteria.</returns>
 
-    Public Overridable Overloads Function GetRecordCount() As Integer
+    Public Overridable Overloads Function GetRecordCount() As Integer Implements IClientHistoryDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

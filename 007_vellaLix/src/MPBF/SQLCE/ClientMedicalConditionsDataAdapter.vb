@@ -112,7 +112,7 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal dataRecord As DataRow) As Integer
         Return Fill(dataSet, CType(dataRecord("ClientMedicalConditionGUID"), System.Guid))
     End Function
-    Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
         If Not FillByClientMedicalConditionGUID(dataSet, clientMedicalConditionGUID) Then
             ' Loading by key treats no match as an error. FillByClientMedicalConditionGUID, by
             ' contrast, returns False.
@@ -125,7 +125,7 @@ Public Class ClientMedicalConditionsDataAdapter
 #End Region
 
 #Region " No-arg Fill Methods "
-    Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
         ' Once GetFillParameters has been called, Fill loads by key from the first parameter. Its
         ' Value must then hold a GUID or its string form. Without that array, every row is loaded.
         If Not fillDataParameters Is Nothing Then
@@ -153,7 +153,7 @@ Public Class ClientMedicalConditionsDataAdapter
     ''' Returns True if a row with this key was loaded and False if none matched.
     ''' </summary>
     Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
-                                                           ByVal clientMedicalConditionGUID As System.Guid) As Boolean
+                                                           ByVal clientMedicalConditionGUID As System.Guid) As Boolean Implements IClientMedicalConditionsDataAdapter.FillByClientMedicalConditionGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -178,7 +178,7 @@ Public Class ClientMedicalConditionsDataAdapter
         End If
     End Function
     Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
-                                                           ByVal medicalConditionGUID As System.Guid) As Integer
+                                                           ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByMedicalConditionGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -198,7 +198,7 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function FillPageByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
                                                            ByVal medicalConditionGUID As System.Guid, _
                                                            ByVal startRow As Integer, _
-                                                           ByVal maxRows As Integer) As Integer
+                                                           ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByMedicalConditionGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -214,7 +214,7 @@ Public Class ClientMedicalConditionsDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByMedicalConditionGUID(ByVal medicalConditionGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByMedicalConditionGUID(ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCountByMedicalConditionGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByMedicalConditionGUID(medicalConditionGUID)
@@ -248,7 +248,7 @@ Public Class ClientMedicalConditionsDataAdapter
 
 
     Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
-                                                           ByVal clientGUID As System.Guid) As Integer
+                                                           ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -268,7 +268,7 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
                                                            ByVal clientGUID As System.Guid, _
                                                            ByVal startRow As Integer, _
-                                                           ByVal maxRows As Integer) As Integer
+                                                           ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -284,7 +284,7 @@ Public Class ClientMedicalConditionsDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCountByClientGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -330,7 +330,7 @@ Public Class ClientMedicalConditionsDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientMedicalConditionsSet = dataSet
@@ -342,7 +342,7 @@ Public Class ClientMedicalConditionsDataAdapter
         End Try
         Return 0
     End Function
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()
@@ -367,7 +367,7 @@ Public Class ClientMedicalConditionsDataAdapter
     ''' The parameter array is made once and kept. Values set on it are seen by later Fill calls and
     ''' switch Fill to loading by key.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IClientMedicalConditionsDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IClientMedicalConditionsDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim sqlParameter1 As New System.Data.SqlServerCe.SqlCeParameter("ClientMedicalConditionGUID", System.Data.SqlDbType.UniqueIdentifier)
             fillDataParameters = New System.Data.SqlServerCe.SqlCeParameter(0) {sqlParameter1}

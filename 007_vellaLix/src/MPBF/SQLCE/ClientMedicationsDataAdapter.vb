@@ -91,14 +91,14 @@ Public Class ClientMedicationsDataAdapter
     Return Fill(dataset, (DirectCast(dataRecord("ClientMedicationGUID"), System.Guid)))
   End Function
 
-  Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet, ByVal clientMedicationGUID As System.Guid) As Integer
+  Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet, ByVal clientMedicationGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.Fill
     ' This throws when no row has the given key. On success the result is always 0, not a row
     ' count.
     If Not FillByClientMedicationGUID(dataset, clientMedicationGUID) Then Throw New ClientMedicationsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ClientMedications")))
     Return 0
   End Function
 
-  Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet) As Integer
+  Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet) As Integer Implements IClientMedicationsDataAdapter.Fill
     ' When GetFillParameters has created the parameter, its Value must already hold a GUID or its
     ' text form. A Nothing value fails at ToString, and text that is not a GUID fails in the Guid
     ' constructor.
@@ -120,7 +120,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As System.Guid) As Boolean
+  Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As System.Guid) As Boolean Implements IClientMedicationsDataAdapter.FillByClientMedicationGUID
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -138,7 +138,7 @@ Public Class ClientMedicationsDataAdapter
     If RcdFound23 = 0 Then Return False Else Return True
   End Function
 
-  Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer
+  Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.FillByMedicationGUID
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -155,7 +155,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByMedicationGUID
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -174,7 +174,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function GetRecordCountByMedicationGUID(ByVal medicationGUID As System.Guid) As Integer
+  Public Overridable Function GetRecordCountByMedicationGUID(ByVal medicationGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.GetRecordCountByMedicationGUID
     Try
       InitializeMembers()
       Return GetInternalRecordCountByMedicationGUID(medicationGUID)
@@ -202,7 +202,7 @@ Public Class ClientMedicationsDataAdapter
     Return recordCount
   End Function
 
-  Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid) As Integer
+  Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.FillByClientGUID
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -219,7 +219,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByClientGUID
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -236,7 +236,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+  Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.GetRecordCountByClientGUID
     Try
       InitializeMembers()
       Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -277,7 +277,7 @@ Public Class ClientMedicationsDataAdapter
     End If
   End Function
 
-  Public Overridable Function FillPage(ByVal dataset As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataset As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPage
     InitializeMembers()
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -292,7 +292,7 @@ Public Class ClientMedicationsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function GetRecordCount() As Integer
+  Public Overridable Function GetRecordCount() As Integer Implements IClientMedicationsDataAdapter.GetRecordCount
     Try
       InitializeMembers()
       Return GetInternalRecordCount()

@@ -123,7 +123,7 @@ Namespace MPBF.SQLCE
 			End Get
 		End Property
 
-		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable()
+		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
 			Dim retValue(dataSet.Tables.Count) As System.Data.DataTable
 			dataSet.Tables.CopyTo(retValue, dataSet.Tables.Count)
 			Return retValue
@@ -144,14 +144,14 @@ Namespace MPBF.SQLCE
 		''' Throws ClientSupplementsNotFoundException when no row matches. The return value is
 		''' always 0.
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As Guid) As Integer
+		Public Overridable Function Fill(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.Fill
 			If Not FillByClientSupplementGUID(dataSet, clientSupplementGUID) Then
 				Throw New ClientSupplementsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ClientSupplements")))
 			End If
             Return 0
 		End Function
 
-		Public Overridable Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer Implements IClientSupplementsDataAdapter.Fill
 			' Once GetFillParameters has been called, this overload loads only the single record
 			' whose GUID is in the first parameter's Value. It throws if that record is not found.
 			If Not (fillDataParameters Is Nothing) Then
@@ -173,7 +173,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Returns True when a row with this key was loaded into the data set.
 		''' </summary>
-		Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As Guid) As Boolean
+		Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As Guid) As Boolean Implements IClientSupplementsDataAdapter.FillByClientSupplementGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -194,7 +194,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid) As Integer
+		Public Overridable Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.FillBySupplementGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -213,7 +213,7 @@ Namespace MPBF.SQLCE
 		''' startRow is the number of rows to skip from the start, and maxRows caps the rows loaded.
 		''' A maxRows of -1 means no cap.
 		''' </summary>
-		Public Overridable Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageBySupplementGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -229,7 +229,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 
-		Public Overridable Function GetRecordCountBySupplementGUID(ByVal supplementGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountBySupplementGUID(ByVal supplementGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.GetRecordCountBySupplementGUID
 			Try
 				InitializeMembers()
 				GetRecordCountBySupplementGUID = GetInternalRecordCountBySupplementGUID(supplementGUID)
@@ -257,7 +257,7 @@ Namespace MPBF.SQLCE
 			Return recordCount
 		End Function
 
-		Public Overridable Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid) As Integer
+		Public Overridable Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.FillByClientGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -272,7 +272,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageByClientGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -288,7 +288,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 
-		Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.GetRecordCountByClientGUID
 			Try
 				InitializeMembers()
 				GetRecordCountByClientGUID = GetInternalRecordCountByClientGUID(clientGUID)
@@ -326,7 +326,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientSupplementsSet = dataSet
@@ -344,7 +344,7 @@ Namespace MPBF.SQLCE
 		''' Combine this with FillPage to work out the page count. For example, 23 records at 10 per
 		''' page gives 3 pages.
 		''' </summary>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IClientSupplementsDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				GetRecordCount = GetInternalRecordCount()
@@ -371,7 +371,7 @@ Namespace MPBF.SQLCE
 		''' The parameter array is created once and kept, so the Value a caller sets on it drives
 		''' later calls to Fill.
 		''' </summary>
-		Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+		Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
 			If fillDataParameters Is Nothing Then
 				Dim guidParam As New SqlCeParameter("ClientSupplementGUID", System.Data.SqlDbType.UniqueIdentifier)
 				fillDataParameters = New SqlCeParameter() {guidParam}

@@ -16,7 +16,7 @@ Imports vellaLix.MPBF.Streaming.MPBF
 Namespace MPBF.SQLCE
 
     Partial Public Class ConsultationDataAdapter
-        Implements System.Data.IDataAdapter, vellaLix.MPBF.SQLCE.IConsultationDataAdapter
+        Implements System.Data.IDataAdapter, vellaLix.MPBF.IConsultationDataAdapter
 
 #Region " InsertConsultation "
 
@@ -670,7 +670,7 @@ Namespace MPBF.SQLCE
 
             ' The row is logged with "I" only after the insert has passed the duplicate check. The
             ' log entry sees the same row object that is bound above.
-            vellaLix.Logging.MPBFSQLCE.Logger.Log("Consultation", "I", rowConsultation)
+            vellaLix.MPBF.Logger.Log("Consultation", "I", rowConsultation)
 
             ' Listeners are told with StatementType.Insert and receive the same row object. They
             ' run before EndLevelConsultation, so anything they throw skips that call.

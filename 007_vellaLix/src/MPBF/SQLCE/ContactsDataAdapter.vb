@@ -156,7 +156,7 @@ Namespace MPBF.SQLCE
 		''' It throws ContactsNotFoundException when no row matches. On success it returns 0, not a
 		''' row count.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactGUID As System.Guid) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactGUID As System.Guid) As Integer Implements IContactsDataAdapter.Fill
 			If Not FillByContactGUID(dataSet, contactGUID) Then
 				Dim msg As String = String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Contacts"))
 				Throw New ContactsNotFoundException(msg)
@@ -190,7 +190,7 @@ Namespace MPBF.SQLCE
 		''' It returns whether a row with this key was found. The found row is added to the dataset
 		''' with its changes accepted.
 		''' </summary>
-		Public Overridable Function FillByContactGUID(ByVal dataSet As ContactsDataSet, ByVal contactGUID As System.Guid) As Boolean
+		Public Overridable Function FillByContactGUID(ByVal dataSet As ContactsDataSet, ByVal contactGUID As System.Guid) As Boolean Implements IContactsDataAdapter.FillByContactGUID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -215,7 +215,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 
-		Public Overridable Function FillByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid) As Integer
+		Public Overridable Function FillByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IContactsDataAdapter.FillByClientGUID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -237,7 +237,7 @@ Namespace MPBF.SQLCE
 		''' startRow is the number of rows to skip and maxRows the number to load, counted in
 		''' ContactGUID order.
 		''' </summary>
-		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByClientGUID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -259,7 +259,7 @@ Namespace MPBF.SQLCE
 		''' Each count opens its own connection through a new DataStore and disposes it in Finally,
 		''' even when the query throws.
 		''' </summary>
-		Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+		Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IContactsDataAdapter.GetRecordCountByClientGUID
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -287,7 +287,7 @@ Namespace MPBF.SQLCE
 			Return recordCount
 		End Function
 
-		Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer) As Integer
+		Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer) As Integer Implements IContactsDataAdapter.FillByContactTypeID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -305,7 +305,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByContactTypeID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -323,7 +323,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Integer) As Integer
+		Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Integer) As Integer Implements IContactsDataAdapter.GetRecordCountByContactTypeID
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCountByContactTypeID(contactTypeID)
@@ -348,7 +348,7 @@ Namespace MPBF.SQLCE
 			Return recordCount
 		End Function
 
-		Public Overridable Function FillByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer) As Integer
+		Public Overridable Function FillByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer) As Integer Implements IContactsDataAdapter.FillByLetterID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -366,7 +366,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByLetterID
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -384,7 +384,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCountByLetterID(ByVal letterID As Integer) As Integer
+		Public Overridable Function GetRecordCountByLetterID(ByVal letterID As Integer) As Integer Implements IContactsDataAdapter.GetRecordCountByLetterID
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCountByLetterID(letterID)
@@ -426,7 +426,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPage
 			InitializeMembers()
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.ContactsSet = dataSet
@@ -440,7 +440,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IContactsDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCount()

@@ -74,7 +74,7 @@ Public Class CountriesDataAdapter
 
 #Region "Properties"
 
-   Property Transaction() As IDbTransaction
+   Property Transaction() As IDbTransaction Implements ICountriesDataAdapter.Transaction
       Get
          Return daCurrentTransaction
       End Get
@@ -134,7 +134,7 @@ Public Class CountriesDataAdapter
       Return Fill(dataSet, CInt(dataRecord("CountryID")))
    End Function
 
-   Overridable Function Fill(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Integer
+   Overridable Function Fill(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Integer Implements ICountriesDataAdapter.Fill
       ' A missing record raises CountriesNotFoundException rather than returning a count.
       If Not FillByCountryID(dataSet, countryID) Then
          Throw New CountriesNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Countries")))
@@ -142,7 +142,7 @@ Public Class CountriesDataAdapter
       Return 0
    End Function
 
-    Overridable Function Fill(ByVal dataSet As CountriesDataSet) As Integer
+    Overridable Function Fill(ByVal dataSet As CountriesDataSet) As Integer Implements ICountriesDataAdapter.Fill
 	   ' Once GetFillParameters has been called, Fill loads only the record whose ID is in
 	   ' parameter 0. Its Value must then hold an integer, or the parse throws.
 	   If Not fillDataParameters Is Nothing Then
@@ -162,7 +162,7 @@ Public Class CountriesDataAdapter
       Return 0
    End Function
 
-   Overridable Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean
+   Overridable Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean Implements ICountriesDataAdapter.FillByCountryID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -199,7 +199,7 @@ Public Class CountriesDataAdapter
       End If
    End Function
 
-   Overridable Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Overridable Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICountriesDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -213,7 +213,7 @@ Public Class CountriesDataAdapter
       Return 0
    End Function
 
-   Overridable Function GetRecordCount() As Integer
+   Overridable Function GetRecordCount() As Integer Implements ICountriesDataAdapter.GetRecordCount
       Dim recordCount As Integer
       Try
          Initializemembers()
@@ -243,7 +243,7 @@ Public Class CountriesDataAdapter
    ''' <summary>
    ''' The parameter is created with no value. Callers set Value before calling Fill.
    ''' </summary>
-   Overridable Function GetFillParameters() As IDataParameter()
+   Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
       If fillDataParameters Is Nothing Then
          Dim dummyIdParam As SqlCeParameter = New SqlCeParameter("CountryID", SqlDbType.Int)
                 fillDataParameters = New SqlCeParameter() {dummyIdParam}

@@ -63,7 +63,7 @@ Public Partial Class CreditCardTypesDataAdapter
     ''' If Nothing when Initialize runs, this is taken from the thread's named transaction slot and
     ''' then kept for later calls.
     ''' </summary>
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements ICreditCardTypesDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -132,7 +132,7 @@ Public Partial Class CreditCardTypesDataAdapter
     ''' Throws CreditCardTypesNotFoundException when no row has this key. Otherwise it returns 0,
     ''' not a row count.
     ''' </summary>
-    Public Overloads Overridable Function Fill(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Integer Implements ICreditCardTypesDataAdapter.Fill
         If Not FillByCreditCardTypeID(dataSet, CreditCardTypeID) Then
             Throw New CreditCardTypesDataAdapter.CreditCardTypesNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Credit Card Types")))
         Else
@@ -141,7 +141,7 @@ Public Partial Class CreditCardTypesDataAdapter
     End Function
 
     ' Multiple tables.
-    Public Overloads Overridable Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer Implements ICreditCardTypesDataAdapter.Fill
         ' The parameter's Value must parse as an integer. The inner Fill's result is discarded and
         ' 0 is returned.
         If (Not (Me.fillDataParameters Is Nothing)) Then
@@ -170,7 +170,7 @@ Public Partial Class CreditCardTypesDataAdapter
     ''' <summary>
     ''' Returns False instead of throwing when the key is not found.
     ''' </summary>
-    Public Overloads Overridable Function FillByCreditCardTypeID(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Boolean
+    Public Overloads Overridable Function FillByCreditCardTypeID(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Boolean Implements ICreditCardTypesDataAdapter.FillByCreditCardTypeID
 
         InitializeMembers()
 
@@ -222,7 +222,7 @@ Public Partial Class CreditCardTypesDataAdapter
     ''' startRow 10 and maxRows 5 load the 11th to 15th rows. A negative maxRows loads the rest, and
     ''' 0 loads nothing.
     ''' </summary>
-    Public Overloads Overridable Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICreditCardTypesDataAdapter.FillPage
         ' Multiple tables.
         InitializeMembers()
 
@@ -241,7 +241,7 @@ Public Partial Class CreditCardTypesDataAdapter
         Return 0
     End Function
 
-    Public Overloads Overridable Function GetRecordCount() As Integer
+    Public Overloads Overridable Function GetRecordCount() As Integer Implements ICreditCardTypesDataAdapter.GetRecordCount
         Dim internalRecordCount As Integer
 
         Try

@@ -29,7 +29,7 @@ Public Class DBFieldMappingDataAdapter
    Private rowDBFieldMapping As DBFieldMappingDataSet.DBFieldMappingRow
 
 
-   Public Property Transaction() As IDbTransaction
+   Public Property Transaction() As IDbTransaction Implements IDBFieldMappingDataAdapter.Transaction
       Get
          Return daCurrentTransaction
       End Get
@@ -210,7 +210,7 @@ Public Class DBFieldMappingDataAdapter
    ''' <summary>
    ''' Returns the data set's existing tables; no schema is read from the database.
    ''' </summary>
-   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema, IDBFieldMappingDataAdapter.FillSchema
+   Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDBFieldMappingDataAdapter.FillSchema
 		Dim oTables() as DataTable = New DataTable(dataSet.Tables.Count){}
 		dataSet.Tables.CopyTo(oTables, dataSet.Tables.Count)
 		return oTables
@@ -232,7 +232,7 @@ Public Class DBFieldMappingDataAdapter
       Return 0
    End Function
 
-   Public Overridable Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer 
+   Public Overridable Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer Implements IDBFieldMappingDataAdapter.Fill
       ' Once GetFillParameters has been called, this overload loads only the row whose key is held
       ' in the first parameter, instead of the whole table.
       If (Not (fillDataParameters) Is Nothing) Then
@@ -254,7 +254,7 @@ Public Class DBFieldMappingDataAdapter
    ''' <summary>
    ''' Returns False instead of throwing when the key is not found.
    ''' </summary>
-   Public Overridable Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean
+   Public Overridable Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean Implements IDBFieldMappingDataAdapter.FillByDBFieldMappingID
       InitializeMembers()
       connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       Me.DBFieldMappingSet = dataSet
@@ -273,7 +273,7 @@ Public Class DBFieldMappingDataAdapter
 
    End Function
 
-   Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer
+   Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillByPractitionerTypeID
       InitializeMembers()
       connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       Me.DBFieldMappingSet = dataSet
@@ -292,7 +292,7 @@ Public Class DBFieldMappingDataAdapter
    ''' Rows are ordered by DBFieldMappingID, so a page is stable only while no rows with lower keys
    ''' are added or removed between calls.
    ''' </summary>
-   Public Overridable Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overridable Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPageByPractitionerTypeID
       InitializeMembers()
       connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       Me.DBFieldMappingSet = dataSet
@@ -308,7 +308,7 @@ Public Class DBFieldMappingDataAdapter
    End Function
    
 	
-   Public Overridable Function GetRecordCountByPractitionerTypeID(ByVal practitionerTypeID As Integer) As Integer
+   Public Overridable Function GetRecordCountByPractitionerTypeID(ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.GetRecordCountByPractitionerTypeID
       Dim intRet As Integer
       Try
          InitializeMembers()
@@ -371,7 +371,7 @@ Public Class DBFieldMappingDataAdapter
       Return 0
    End Function
 	
-   Public Overridable Function GetRecordCount() As Integer
+   Public Overridable Function GetRecordCount() As Integer Implements IDBFieldMappingDataAdapter.GetRecordCount
       Dim intRet As Integer
       Try
          InitializeMembers()

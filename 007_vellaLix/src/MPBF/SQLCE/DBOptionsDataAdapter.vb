@@ -123,7 +123,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		''' <param name="dataSet"></param>
 		''' <param name="schemaType"></param>
-		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable()
+		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
 			Dim list(dataSet.Tables.Count) As System.Data.DataTable
 			dataSet.Tables.CopyTo(list, dataSet.Tables.Count)
 			Return list
@@ -154,7 +154,7 @@ Namespace MPBF.SQLCE
 		''' <param name="dBOptionID">DBOptionID field value.</param>
 		''' <returns>0</returns>
 		Public Overridable Function Fill(ByVal dataSet As DBOptionsDataSet, _
-									ByVal dBOptionID As Integer) As Integer
+									ByVal dBOptionID As Integer) As Integer Implements IDBOptionsDataAdapter.Fill
 
 			' A missing key is reported by exception here. FillByDBOptionID reports it as False
 			' instead.
@@ -173,7 +173,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		''' <param name="dataSet">A DBOptions dataset.</param>
 		''' <returns>0</returns>
-		Public Overridable Function Fill(ByVal dataSet As DBOptionsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As DBOptionsDataSet) As Integer Implements IDBOptionsDataAdapter.Fill
 
 			' Once GetFillParameters has created the parameter, Fill loads the single row whose
 			' key is in it. It throws DBOptionsNotFoundException when that row is absent, and
@@ -215,7 +215,7 @@ Namespace MPBF.SQLCE
 		''' otherwise <see langword="false"/>.
 		''' </returns>
 		Public Overridable Function FillByDBOptionID(ByVal dataSet As DBOptionsDataSet, _
-									ByVal dBOptionID As Integer) As Boolean
+									ByVal dBOptionID As Integer) As Boolean Implements IDBOptionsDataAdapter.FillByDBOptionID
 
 
 			InitializeMembers()
@@ -258,7 +258,7 @@ Namespace MPBF.SQLCE
 		''' <param name="dBOption">A DBOption field value. </param>
 		''' <returns>0</returns>
 		Public Overridable Function FillByDBOption(ByVal dataSet As DBOptionsDataSet, _
-									ByVal dBOption As String) As Integer
+									ByVal dBOption As String) As Integer Implements IDBOptionsDataAdapter.FillByDBOption
 
 			InitializeMembers()
 
@@ -299,7 +299,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function FillPageByDBOption(ByVal dataSet As DBOptionsDataSet, _
 									ByVal dBOption As String, _
 									ByVal startRow As Integer, _
-									ByVal maxRows As Integer) As Integer
+									ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPageByDBOption
 
 			InitializeMembers()
 
@@ -331,7 +331,7 @@ Namespace MPBF.SQLCE
 		''' with the filled in search keys.
 		''' </summary>
 		''' <param name="dBOption">DBOption field value.</param>
-		Public Overridable Function GetRecordCountByDBOption(ByVal dBOption As String) As Integer
+		Public Overridable Function GetRecordCountByDBOption(ByVal dBOption As String) As Integer Implements IDBOptionsDataAdapter.GetRecordCountByDBOption
 			Dim result As Integer
 			Try
 				InitializeMembers()
@@ -400,7 +400,7 @@ Namespace MPBF.SQLCE
 		''' <returns>0</returns>
 		Public Overridable Function FillPage(ByVal dataSet As DBOptionsDataSet, _
 			 ByVal startRow As Integer, _
-			 ByVal maxRows As Integer) As Integer
+			 ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPage
 
 			InitializeMembers()
 			'load current transaction
@@ -428,7 +428,7 @@ Namespace MPBF.SQLCE
 		''' Get the number of rows in DBOptions 
 		''' </summary>
 		''' <returns> The number of rows in DBOptions</returns>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IDBOptionsDataAdapter.GetRecordCount
 			Dim result As Integer
 			Try
 				InitializeMembers()
@@ -461,7 +461,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		''' <returns>A list of parameters set in a <c>Fill...()</c> method or
 		'''  <see langword="null"/> if no parameters are set.</returns>
-		Public Overridable Function GetFillParameters() As IDataParameter()
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 			If fillDataParameters Is Nothing Then
 				' The parameter is created without a value. The caller must set Value before
 				' calling Fill.

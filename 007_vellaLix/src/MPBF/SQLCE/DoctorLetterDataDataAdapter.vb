@@ -337,7 +337,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Fill data set page
         ''' </summary>
-        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             Me.DoctorLetterDataSet = dataSet
             If Not DoctorLetterDataSet Is Nothing Then
                 Return Me.FillPage(Me.DoctorLetterDataSet, startRow, maxRows)
@@ -353,7 +353,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Fill data set
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As DoctorLetterDataDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As DoctorLetterDataDataSet) As Integer Implements IDoctorLetterDataDataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
             Else
@@ -366,7 +366,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Fill data set page
         ''' </summary>
-        Public Overridable Overloads Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             If Not fillDataParameters Is Nothing Then
                 FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
             Else
@@ -524,7 +524,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Get and Set the filter condition after the where clause.
         ''' </summary>
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IDoctorLetterDataDataAdapter.Filter
             Get
                 Return filterCondition
             End Get

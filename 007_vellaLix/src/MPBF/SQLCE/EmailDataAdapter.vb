@@ -99,7 +99,7 @@ Public Class EmailDataAdapter
 		Return Fill(dataSet, CType(dataRecord("EmailGUID"), System.Guid))
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Integer
+	Public Overridable Function Fill(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Integer Implements IEmailDataAdapter.Fill
 		If Not Me.FillByEmailGUID(dataSet, emailGUID) Then
 			Throw New EmailNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), New Object() {Me.resourceManagerTables.GetString("Email")}))
 		End If
@@ -107,7 +107,7 @@ Public Class EmailDataAdapter
 
 	End Function
 
-    Public Overridable Function Fill(ByVal dataSet As EmailDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As EmailDataSet) As Integer Implements IEmailDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload no longer loads every row. It
         ' loads only the row whose key is in the first parameter's Value, and throws
         ' EmailNotFoundException if that row is absent.
@@ -127,7 +127,7 @@ Public Class EmailDataAdapter
         End If
         Return 0
     End Function
-    Public Overridable Function FillByEmailGUID(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Boolean
+    Public Overridable Function FillByEmailGUID(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Boolean Implements IEmailDataAdapter.FillByEmailGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
@@ -152,7 +152,7 @@ Public Class EmailDataAdapter
 
 	End Function
 
-	Public Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer Implements IEmailDataAdapter.FillByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
@@ -169,7 +169,7 @@ Public Class EmailDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
@@ -186,7 +186,7 @@ Public Class EmailDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IEmailDataAdapter.GetRecordCountByClientGUID
         Try
             InitializeMembers()
 
@@ -233,7 +233,7 @@ Public Class EmailDataAdapter
 
 	End Function		
 
-	Public Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPage
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
@@ -249,7 +249,7 @@ Public Class EmailDataAdapter
 
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IEmailDataAdapter.GetRecordCount
         Try
             InitializeMembers()
 

@@ -126,7 +126,7 @@ Namespace MPBF.SQLCE
             Return Fill(dataSet, CType(dataRecord("EthnicityGUID"), System.Guid))
         End Function
 
-        Overridable Function Fill(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As System.Guid) As Integer
+        Overridable Function Fill(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As System.Guid) As Integer Implements IEthnicityDataAdapter.Fill
 
             If (FillByEthnicityGUID(dataSet, ethnicityGUID)) Then
                 Return 0
@@ -136,7 +136,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As EthnicityDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As EthnicityDataSet) As Integer Implements IEthnicityDataAdapter.Fill
 
             ' Once GetFillParameters has been called, this overload loads only the record whose
             ' GUID is in the first parameter's Value. A missing record throws
@@ -161,7 +161,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As System.Guid) As Boolean
+        Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As System.Guid) As Boolean Implements IEthnicityDataAdapter.FillByEthnicityGUID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -207,7 +207,7 @@ Namespace MPBF.SQLCE
         ''' startRow. startRow 20 with maxRows 10 loads the 21st to 30th rows. maxRows 0 loads none,
         ''' and a negative maxRows loads the rest. Always returns 0, not the count.
         ''' </summary>
-        Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEthnicityDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -223,7 +223,7 @@ Namespace MPBF.SQLCE
         End Function
 
         'Gets the count of records in the table
-        Overridable Function GetRecordCount() As Integer
+        Overridable Function GetRecordCount() As Integer Implements IEthnicityDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()

@@ -100,7 +100,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' FoodGroupsNotFoundException when no group has that ID. The return value is always 0, not
 		''' a row count.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Integer Implements IFoodAnalysisDataAdapter.Fill
 			If Not (Me.FillByFoodGroupID(dataSet, foodGroupID)) Then
 				Throw New FoodGroupsNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("FoodGroups")))
 			End If
@@ -111,7 +111,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' Without fill parameters every group is loaded. Once GetFillParameters has been called,
 		''' only the group named by the first parameter's value is loaded.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer Implements IFoodAnalysisDataAdapter.Fill
 			If Not fillDataParameters Is Nothing Then
 				Me.Fill(dataSet, fillDataParameters(0).Value.ToString())
 			Else
@@ -134,7 +134,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' The detached row first carries only the key, which ScanByFoodGroupID reads as its query
 		''' parameter. If the group exists, the row is filled from the database and added.
 		''' </summary>
-		Public Overridable Overloads Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean
+		Public Overridable Overloads Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodAnalysisDataAdapter.FillByFoodGroupID
 			InitializeMembers()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -176,7 +176,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' means no limit. Children of each loaded group come along in full. The return value is
 		''' always 0.
 		''' </summary>
-		Public Overridable Overloads Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Overloads Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodAnalysisDataAdapter.FillPage
 			InitializeMembers()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -195,7 +195,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' Counts food groups only, the same unit FillPage pages by. Categories, foods and serve
 		''' sizes are not included.
 		''' </summary>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IFoodAnalysisDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				Return Me.GetInternalRecordCount()

@@ -88,7 +88,7 @@ Namespace MPBF.SQLCE
 		''' Returns 0 whether or not a row was found. A missing category raises
 		''' FoodCategoryNotFoundException instead.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodCategoryDataAdapter.Fill
 			if not FillByFoodCategoryID(dataSet, foodCategoryID)
 				throw new FoodCategoryNotFoundException(String.Format(CultureInfo.InvariantCulture,      _
 					resourceManager.GetString("inex"), resourceManagerTables.GetString("FoodCategory")))
@@ -100,7 +100,7 @@ Namespace MPBF.SQLCE
 		''' With fill parameters set, loads only the category named by the first parameter's value.
 		''' Otherwise loads the whole table unpaged, since maxRows -1 never limits the load.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer Implements IFoodCategoryDataAdapter.Fill
 			If Not fillDataParameters Is Nothing Then
 				Fill(dataSet, fillDataParameters(0).Value.ToString)
             Else
@@ -121,7 +121,7 @@ Namespace MPBF.SQLCE
 		''' RcdFound38 is read after Cleanup. This relies on LoadDataFoodcategory leaving it at 1
 		''' whenever any row was loaded.
 		''' </summary>
-		Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Boolean
+		Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Boolean Implements IFoodCategoryDataAdapter.FillByFoodCategoryID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			FoodCategorySet = dataSet
@@ -146,7 +146,7 @@ Namespace MPBF.SQLCE
 		''' The lookup value is carried on a detached row because the scan reads its parameter from
 		''' rowFoodCategory.
 		''' </summary>
-		Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String) As Integer
+		Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String) As Integer Implements IFoodCategoryDataAdapter.FillByFoodGroupID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			FoodCategorySet = dataSet
@@ -167,7 +167,7 @@ Namespace MPBF.SQLCE
 		''' Skips startRow matching rows in FoodCategoryID order, then loads at most maxRows. The
 		''' worked numbers are at LoadDataFoodcategory.
 		''' </summary>
-		Public Overridable Function FillPageByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPageByFoodGroupID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			FoodCategorySet = dataSet
@@ -184,7 +184,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 		
-		Public Overridable Function GetRecordCountByFoodGroupID(ByVal foodGroupID As String) As Integer
+		Public Overridable Function GetRecordCountByFoodGroupID(ByVal foodGroupID As String) As Integer Implements IFoodCategoryDataAdapter.GetRecordCountByFoodGroupID
 			Try
 				InitializeMembers()
 				return GetInternalRecordCountByFoodGroupID(foodGroupID)
@@ -230,7 +230,7 @@ Namespace MPBF.SQLCE
 		''' Pages over the whole table in FoodCategoryID order. A maxRows of -1 loads every row from
 		''' startRow on.
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As FoodCategoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As FoodCategoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			FoodCategorySet = dataSet
@@ -245,7 +245,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 		
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IFoodCategoryDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				return GetInternalRecordCount()

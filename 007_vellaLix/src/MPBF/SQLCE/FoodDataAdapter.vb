@@ -22,7 +22,7 @@ Public Class FoodDataAdapter
 		dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 	End Sub
 
-	Public Property Transaction() As System.Data.IDbTransaction
+	Public Property Transaction() As System.Data.IDbTransaction Implements IFoodDataAdapter.Transaction
 		Get
 			Return daCurrentTransaction
 		End Get
@@ -77,7 +77,7 @@ Public Class FoodDataAdapter
 		Return Fill(dataSet, CStr(dataRecord.Item("FoodID")))
 	End Function
 
-	Public Overloads Overridable Function Fill(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Integer
+	Public Overloads Overridable Function Fill(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Integer Implements IFoodDataAdapter.Fill
 		' A missing key is an error here, unlike FillByFoodID, which returns False.
 		If (FillByFoodID(dataSet, foodID)) = False Then
 			Throw New FoodNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Food")))
@@ -86,7 +86,7 @@ Public Class FoodDataAdapter
 		Return 0
 	End Function
 
-	Public Overloads Overridable Function Fill(ByVal dataSet As FoodDataSet) As Integer
+	Public Overloads Overridable Function Fill(ByVal dataSet As FoodDataSet) As Integer Implements IFoodDataAdapter.Fill
 		' Once GetFillParameters has been called, this overload no longer loads the whole table.
 		' It loads only the food whose FoodID is in the first parameter's Value, and throws
 		' FoodNotFoundException when that key is absent.
@@ -110,7 +110,7 @@ Public Class FoodDataAdapter
 	''' Returns True when a Food row with this key was loaded into dataSet, and False when none
 	''' exists. A missing key raises no exception here.
 	''' </summary>
-	Public Overloads Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean
+	Public Overloads Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean Implements IFoodDataAdapter.FillByFoodID
 		'	Init level objects 
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -139,7 +139,7 @@ Public Class FoodDataAdapter
 	''' <summary>
 	''' Loads every food of one category in FoodID order. No match adds no rows and still returns 0.
 	''' </summary>
-	Public Overloads Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer
+	Public Overloads Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.FillByFoodCategoryID
 		'	Init level objects 
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -159,7 +159,7 @@ Public Class FoodDataAdapter
 
 	'	Fills the dataset with the values from the row in the database, 
 	'	so that the values can be used from the dataset
-	Public Overloads Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overloads Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPageByFoodCategoryID
 		'	Init level objects 
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -180,7 +180,7 @@ Public Class FoodDataAdapter
 	''' <summary>
 	''' Counts the foods in one category; an unknown category gives 0.
 	''' </summary>
-	Public Overloads Overridable Function GetRecordCountByFoodCategoryID(ByVal foodCategoryID As String) As Integer
+	Public Overloads Overridable Function GetRecordCountByFoodCategoryID(ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.GetRecordCountByFoodCategoryID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByFoodCategoryID(foodCategoryID)
@@ -225,7 +225,7 @@ Public Class FoodDataAdapter
 		End If
 	End Function
 
-	Public Overloads Overridable Function FillPage(ByVal dataSet As FoodDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overloads Overridable Function FillPage(ByVal dataSet As FoodDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPage
 		'	Init level objects 
 		InitializeMembers()
 
@@ -244,7 +244,7 @@ Public Class FoodDataAdapter
 	''' <summary>
 	''' Counts all foods; an empty table gives 0.
 	''' </summary>
-	Public Overloads Overridable Function GetRecordCount() As Integer
+	Public Overloads Overridable Function GetRecordCount() As Integer Implements IFoodDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCount()
@@ -272,7 +272,7 @@ Public Class FoodDataAdapter
 	''' The parameter array is created on the first call and kept. Its presence changes what
 	''' Fill(FoodDataSet) loads.
 	''' </summary>
-	Public Overloads Overridable Function GetFillParameters() As System.Data.IDataParameter()
+	Public Overloads Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
 		If fillDataParameters Is Nothing Then
 			Dim tmpParam0 As New System.Data.SqlServerCe.SqlCeParameter("FoodID", System.Data.SqlDbType.NChar)
 			Me.fillDataParameters = New System.Data.SqlServerCe.SqlCeParameter() {tmpParam0}

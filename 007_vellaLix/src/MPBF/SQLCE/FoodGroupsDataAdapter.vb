@@ -125,14 +125,14 @@ Public Class FoodGroupsDataAdapter
       Return Fill(dataSet, CType(dataRecord.Item("FoodGroupID"), String))
    End Function
 
-   Public Overridable Function Fill(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Integer
+   Public Overridable Function Fill(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Integer Implements IFoodGroupsDataAdapter.Fill
       If Not FillByFoodGroupID(dataSet, foodGroupID) Then
          ' An unknown ID is raised as an exception here, whereas FillByFoodGroupID returns False.
          Throw New FoodGroupsNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("FoodGroups")))
       End If
       Return 0
    End Function
-   Public Overridable Function Fill(ByVal dataSet As FoodGroupsDataSet) As Integer
+   Public Overridable Function Fill(ByVal dataSet As FoodGroupsDataSet) As Integer Implements IFoodGroupsDataAdapter.Fill
       If fillDataParameters IsNot Nothing Then
          ' Once GetFillParameters has been called, this overload loads only the group whose ID is
          ' in the first parameter. That Value must be set first, and an unknown ID throws
@@ -155,7 +155,7 @@ Public Class FoodGroupsDataAdapter
       End If
       Return 0
    End Function
-   Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Boolean
+   Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodGroupsDataAdapter.FillByFoodGroupID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       FoodGroupsSet = dataSet
@@ -189,7 +189,7 @@ Public Class FoodGroupsDataAdapter
 
    End Function
 
-   Public Overridable Function FillPage(ByVal dataSet As FoodGroupsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overridable Function FillPage(ByVal dataSet As FoodGroupsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodGroupsDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       FoodGroupsSet = dataSet
@@ -203,7 +203,7 @@ Public Class FoodGroupsDataAdapter
    End Function
 
 
-   Public Overridable Function GetRecordCount() As Integer
+   Public Overridable Function GetRecordCount() As Integer Implements IFoodGroupsDataAdapter.GetRecordCount
       Dim result As Integer
       Try
          InitializeMembers()

@@ -350,7 +350,7 @@ Public Class GeneralLedgerDataAdapter
     ''' <summary>
     ''' Runs the full Update, then returns 0 whatever the number of rows written.
     ''' </summary>
-    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer
+    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer Implements IGeneralLedgerDataAdapter1.Update_Override
         update(dataSet)
         Return Nothing
     End Function
@@ -659,7 +659,7 @@ Public Class GeneralLedgerDataAdapter
     ''' </summary>
     ''' <value>The table mapping collection of DataAdapter.</value>
     ''' <returns>The ITableMappingCollection of the DataAdapter.</returns>
-    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings, IGeneralLedgerDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IGeneralLedgerDataAdapter.TableMappings
         Get
             ' A new empty collection is returned on every read. Mappings added to it are lost and
             ' never used.
@@ -678,7 +678,7 @@ Public Class GeneralLedgerDataAdapter
     ''' <param name="dataSet">The DataSet that should receive the schema.</param>
     ''' <param name="schemaType">Determines whether to add additional table schema information</param>
     ''' <returns>An array of DataTable objects describing the schema of the target table.</returns>
-    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema, IGeneralLedgerDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IGeneralLedgerDataAdapter.FillSchema
         ' Create a target DataTable array with room for any existing DataTable instances.
         Dim schemaTables() As DataTable = New DataTable((dataSet.Tables.Count + 1) - 1) {}
         ' Copy the current collection of DataTable instances to the target array.
@@ -696,7 +696,7 @@ Public Class GeneralLedgerDataAdapter
     ''' <param name="dataSet">The DataSet that should receive the data.</param>
     ''' <param name="dataRecord">The DataRecord used to check whether table was filled.</param>
     ''' <returns>Number of rows affected.</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements IGeneralLedgerDataAdapter.Fill
+    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
         ' The record must have a GLGUID column holding a Guid, otherwise the cast fails.
         Return Me.Fill(dataSet, CType(dataRecord.Item("GLGUID"), Guid))
     End Function
@@ -739,7 +739,7 @@ Public Class GeneralLedgerDataAdapter
     ''' </summary>
     ''' <param name="dataSet">The GeneralLedgerDataSet to work with.</param>
     ''' <returns>Number of rows affected.</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer Implements IGeneralLedgerDataAdapter.Fill
         ' After GetFillParameters, the Value of its one parameter must hold a GUID or its text,
         ' and Fill then loads only that entry. An unset Value fails before anything is loaded.
         If Not (Me.fillDataParameters Is Nothing) Then
@@ -1348,7 +1348,7 @@ Public Class GeneralLedgerDataAdapter
     End Function
 
 
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IGeneralLedgerDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IGeneralLedgerDataAdapter.GetFillParameters
         ' The array is made once, and the same array is returned on every call. A Value set by the
         ' caller is therefore seen by the next Fill(dataSet).
         If (Me.fillDataParameters Is Nothing) Then

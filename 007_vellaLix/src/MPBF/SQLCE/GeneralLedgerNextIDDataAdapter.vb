@@ -43,7 +43,7 @@ Namespace MPBF.SQLCE
         End Sub
 
 
-        Public Property Transaction() As IDbTransaction Implements IDataAdapter.Transaction, IGeneralLedgerNextIDDataAdapter.Transaction
+        Public Property Transaction() As IDbTransaction Implements IGeneralLedgerNextIDDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -86,17 +86,17 @@ Namespace MPBF.SQLCE
             End Get
         End Property
 
-        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema, IGeneralLedgerNextIDDataAdapter.FillSchema
+        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IGeneralLedgerNextIDDataAdapter.FillSchema
             Dim table(dataSet.Tables.Count) As DataTable
             dataSet.Tables.CopyTo(table, dataSet.Tables.Count)
             Return table
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
             Return Fill(dataSet, CType(dataRecord.Item("PKGLNextID"), System.Guid))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
             Return Fill(dataSet, CType(dataRecord.Item("PKGLNextID"), System.Guid))
         End Function
 
@@ -139,7 +139,7 @@ Namespace MPBF.SQLCE
         ''' Returns True when the record was found. The detached row carries only the key, which the
         ''' scan reads as its parameter. When found, that same row is filled and added to the set.
         ''' </summary>
-        Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean
+        Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean Implements IGeneralLedgerNextIDDataAdapter.FillByPKGLNextID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -161,7 +161,7 @@ Namespace MPBF.SQLCE
         ''' Loads every record of one transaction type. Only the filter columns are set on the seed
         ''' row, which serves as the parameter source.
         ''' </summary>
-        Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer) As Integer
+        Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -184,7 +184,7 @@ Namespace MPBF.SQLCE
         ''' GetRecordCountByGLNextIDTransactionTypeID uses the same filter. With 23 matches and
         ''' maxRows 10, the pages start at 0, 10 and 20.
         ''' </summary>
-        Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -201,7 +201,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByGLNextIDTransactionTypeID(ByVal gLNextIDTransactionTypeID As Integer) As Integer
+        Public Overridable Function GetRecordCountByGLNextIDTransactionTypeID(ByVal gLNextIDTransactionTypeID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCountByGLNextIDTransactionTypeID
             Dim recCount As Integer
             Try
                 InitializeMembers()
@@ -241,7 +241,7 @@ Namespace MPBF.SQLCE
         ''' Loads the records for one transaction type and location. Without a paging limit, all
         ''' matches are loaded.
         ''' </summary>
-        Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer) As Integer
+        Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeIDGLNextIDLocationID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -264,7 +264,7 @@ Namespace MPBF.SQLCE
         ''' Same paging rules as FillPageByGLNextIDTransactionTypeID, filtered on both transaction
         ''' type and location.
         ''' </summary>
-        Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -282,7 +282,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer) As Integer
+        Public Overridable Function GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID
             Dim recCount As Integer
             Try
                 InitializeMembers()
@@ -335,7 +335,7 @@ Namespace MPBF.SQLCE
         ''' Pages over the whole table in PKGLNextID order. maxRows -1 loads all records from
         ''' startRow on.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             GeneralLedgerNextIDSet = dataSet
@@ -353,7 +353,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Counts the whole table. Pair it with FillPage to work out the number of pages.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCount
             Dim recCount As Integer
             Try
                 InitializeMembers()
@@ -385,7 +385,7 @@ Namespace MPBF.SQLCE
         ''' The parameter is created once and kept. Setting its Value switches the no-argument Fill
         ''' to a lookup by key.
         ''' </summary>
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IGeneralLedgerNextIDDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IGeneralLedgerNextIDDataAdapter.GetFillParameters
             If fillDataParameters Is Nothing Then
                 fillDataParameters = New SqlCeParameter() {New SqlCeParameter("PKGLNextID", SqlDbType.UniqueIdentifier)}
             End If

@@ -125,7 +125,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Fill = Fill(dataSet, CType(dataRecord("GeneralLedgerPaymentGUID"), Guid))
 	End Function
 
-	Overloads Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal generalLedgerPaymentGUID As Guid) As Integer
+	Overloads Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal generalLedgerPaymentGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 		' Converts a missing record into GeneralLedgerPaymentNotFoundException. The Boolean
 		' variant reports the same case as False.
 		If Not FillByGeneralLedgerPaymentGUID(dataSet, generalLedgerPaymentGUID) Then
@@ -134,7 +134,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Overloads Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer
+	Overloads Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 		' Once GetFillParameters has been called, a plain Fill loads the single record whose GUID
 		' is in parameter 0's value. Otherwise it loads the whole table.
 		If Not fillDataParameters Is Nothing Then
@@ -155,7 +155,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Overloads Public Overridable Function FillByGeneralLedgerPaymentGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal generalLedgerPaymentGUID As Guid) As Boolean
+	Overloads Public Overridable Function FillByGeneralLedgerPaymentGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal generalLedgerPaymentGUID As Guid) As Boolean Implements IGeneralLedgerPaymentDataAdapter.FillByGeneralLedgerPaymentGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -176,7 +176,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		End If
 	End Function
 
-	Overloads Public Overridable Function FillByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid) As Integer
+	Overloads Public Overridable Function FillByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -192,7 +192,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Overloads Public Overridable Function FillPageByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Public Overridable Function FillPageByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -212,7 +212,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 	''' Opens and disposes its own store, and returns the number of payments that point to the given
 	''' ledger entry.
 	''' </summary>
-	Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByGLGUID(gLGUID)
@@ -240,7 +240,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return recordCount
 	End Function
 
-	Overloads Public Overridable Function FillByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid) As Integer
+	Overloads Public Overridable Function FillByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUIDGLPaymentForGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -257,7 +257,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Overloads Public Overridable Function FillPageByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Public Overridable Function FillPageByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUIDGLPaymentForGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -274,7 +274,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByGLGUIDGLPaymentForGLGUID(ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByGLGUIDGLPaymentForGLGUID(ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLGUIDGLPaymentForGLGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByGLGUIDGLPaymentForGLGUID(gLGUID, gLPaymentForGLGUID)
@@ -302,7 +302,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return recordCount
 	End Function
 
-	Overloads Public Overridable Function FillByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid) As Integer
+	Overloads Public Overridable Function FillByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLPaymentForGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -318,7 +318,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Overloads Public Overridable Function FillPageByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Public Overridable Function FillPageByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLPaymentForGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -334,7 +334,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByGLPaymentForGLGUID(ByVal gLPaymentForGLGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByGLPaymentForGLGUID(ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLPaymentForGLGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByGLPaymentForGLGUID(gLPaymentForGLGUID)
@@ -374,7 +374,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		End If
 	End Function
 
-	Overloads Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		GeneralLedgerPaymentSet = dataSet
@@ -387,7 +387,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCount()

@@ -114,7 +114,7 @@ Public Class HealthFundDataAdapter
     ''' <summary>
     ''' On success this returns 0, not a row count. A missing fund throws instead of returning.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Integer Implements IHealthFundDataAdapter.Fill
         If Not FillByHealthFundGUID(dataSet, healthFundGUID) Then
             Throw New HealthFundDataAdapter.HealthFundNotFoundException(
                         String.Format(
@@ -130,7 +130,7 @@ Public Class HealthFundDataAdapter
     ''' <summary>
     ''' Returns 0 whether or not any rows were loaded.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet) As Integer Implements IHealthFundDataAdapter.Fill
         ' After GetFillParameters has been called, this Fill loads only the fund whose key is in
         ' the first parameter's Value. That value must be set, in a form Guid accepts, and a
         ' missing fund throws HealthFundNotFoundException.
@@ -150,7 +150,7 @@ Public Class HealthFundDataAdapter
 		Return 0
 	End Function
 
-    Public Overridable Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As Guid) As Boolean
+    Public Overridable Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As Guid) As Boolean Implements IHealthFundDataAdapter.FillByHealthFundGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         HealthFundSet = dataSet
@@ -188,7 +188,7 @@ Public Class HealthFundDataAdapter
     ''' Returns 0 rather than the number of rows loaded. The rows are accepted, so they arrive
     ''' unchanged.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IHealthFundDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         HealthFundSet = dataSet
@@ -204,7 +204,7 @@ Public Class HealthFundDataAdapter
     ''' <summary>
     ''' Counts every fund in the table, with no filter.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IHealthFundDataAdapter.GetRecordCount
         Dim retcount As Integer
         Try
             InitializeMembers()
@@ -237,7 +237,7 @@ Public Class HealthFundDataAdapter
     ''' The single key parameter is created once and the same array is returned after that. Giving
     ''' it a Value switches Fill(dataSet) from loading all funds to loading one.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IHealthFundDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IHealthFundDataAdapter.GetFillParameters
         If Not fillDataParameters Is Nothing Then
             Return CType(fillDataParameters, IDataParameter())
         Else

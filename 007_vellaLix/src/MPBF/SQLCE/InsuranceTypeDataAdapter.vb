@@ -96,7 +96,7 @@ Public Class InsuranceTypeDataAdapter
         Return Fill(dataSet, CInt(dataRecord("InsuranceTypeID")))
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Integer Implements IInsuranceTypeDataAdapter.Fill
 
         ' Unlike FillByInsuranceTypeID, this overload throws when the key is not found. It returns
         ' 0 in both cases.
@@ -108,7 +108,7 @@ Public Class InsuranceTypeDataAdapter
 
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As InsuranceTypeDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InsuranceTypeDataSet) As Integer Implements IInsuranceTypeDataAdapter.Fill
         ' After GetFillParameters has been called, this overload loads only the row whose key is
         ' in the first parameter. Its value must print as an integer, and a missing key throws
         ' InsuranceTypeNotFoundException.
@@ -129,7 +129,7 @@ Public Class InsuranceTypeDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Boolean
+    Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Boolean Implements IInsuranceTypeDataAdapter.FillByInsuranceTypeID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InsuranceTypeSet = dataSet
@@ -169,7 +169,7 @@ Public Class InsuranceTypeDataAdapter
 
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInsuranceTypeDataAdapter.FillPage
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -185,7 +185,7 @@ Public Class InsuranceTypeDataAdapter
 
     End Function
     '---------------------------------------------------------------------------------
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IInsuranceTypeDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

@@ -342,7 +342,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
 
     '-- Backward compatibility - Should not be used
 
-    Public Overridable Function Fill(ByVal dataSet As InvoicePaymentPrintLocationDataSet) As Int32
+    Public Overridable Function Fill(ByVal dataSet As InvoicePaymentPrintLocationDataSet) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
         Else
@@ -454,7 +454,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     '-- additional conditions. You may use the GetFieldName()
     '-- function if you want to include the table name before
     '-- the attribute name.
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IInvoicePaymentPrintLocationDataAdapter.Filter
         Get
             Return filterCondition
         End Get

@@ -181,7 +181,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	''' Initialize does not reset the filter, so it stays in force for every later fill on this
 	''' instance.
 	''' </summary>
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IInvoicePrint1DataAdapter.Filter
 		Get
 			Return filterCondition
 		End Get
@@ -455,7 +455,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	
 	''' <include file="AdapterDoc.xml" path="Adapter/Fill/*"/>
 	Public Overridable Function Fill(ByVal dataSet As InvoicePrint1DataSet, _
-										ByVal clientGUID as System.Guid) As Integer
+										ByVal clientGUID as System.Guid) As Integer Implements IInvoicePrint1DataAdapter.Fill
 		' Initialize must run before the connection is taken because it resolves the transaction
 		' passed to GetReadWriteConnection.
 		Initialize()
@@ -484,7 +484,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As InvoicePrint1DataSet, _
 											ByVal clientGUID as System.Guid, _
 											ByVal startRow As Integer, _
-											ByVal maxRows As Integer) As Integer
+											ByVal maxRows As Integer) As Integer Implements IInvoicePrint1DataAdapter.FillPage
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		
@@ -503,7 +503,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	End Function
 	
 	''' <include file="AdapterDoc.xml" path="Adapter/GetRecordCount/*"/>
-	Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint1DataAdapter.GetRecordCount
 		Try
 			Me.SetFillParameters(clientGUID)
 			Return Me.GetInternalRecordCount(clientGUID)
@@ -557,7 +557,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	''' <include file="AdapterDoc.xml" path="Adapter/FillPage2/*"/>
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, _
 											ByVal startRow As Integer, _
-											ByVal maxRows As Integer) As Integer
+											ByVal maxRows As Integer) As Integer Implements IInvoicePrint1DataAdapter.FillPage
 		Me.InvoicePrint1Set = TryCast(dataSet, InvoicePrint1DataSet)
 		If Not Me.InvoicePrint1Set Is Nothing Then
 			Return Me.FillPage(Me.InvoicePrint1Set, startRow, maxRows)
@@ -570,7 +570,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	End Function
 	
 	''' <include file="AdapterDoc.xml" path="Adapter/Fill3/*"/>
-	Public Overridable Function Fill(ByVal dataSet As InvoicePrint1DataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As InvoicePrint1DataSet) As Integer Implements IInvoicePrint1DataAdapter.Fill
 		If Not Me.fillDataParameters Is Nothing Then
 			Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
 		Else
@@ -583,7 +583,7 @@ Partial Public Class InvoicePrint1DataAdapter
 	''' <include file="AdapterDoc.xml" path="Adapter/FillPage3/*"/>
 	Public Overridable Function FillPage(ByVal dataSet As InvoicePrint1DataSet, _
 											ByVal startRow As Integer, _
-											ByVal maxRows As Integer) As Integer
+											ByVal maxRows As Integer) As Integer Implements IInvoicePrint1DataAdapter.FillPage
 		If Not Me.fillDataParameters Is Nothing Then
 			Me.FillPage(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()), startRow, maxRows)
 		Else

@@ -159,7 +159,7 @@ Public Class InvoicePrint2DataAdapter
     ''' <summary>
     ''' Always returns 0, whatever the number of rows added.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer) As Integer Implements IInvoicePrint2DataAdapter.Fill
         Initialize()
 
         ' Initialize must run before this line, because it may supply daCurrentTransaction from
@@ -186,7 +186,7 @@ Public Class InvoicePrint2DataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
         Initialize()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -212,7 +212,7 @@ Public Class InvoicePrint2DataAdapter
     ''' Counts Users rows with this UserID. Filter and Order are not applied. Initialize is not
     ''' called, so only a Transaction already set is used.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer
+    Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer Implements IInvoicePrint2DataAdapter.GetRecordCount
         Try
             SetFillParameters(userID)
             Return GetInternalRecordCount(userID)
@@ -263,7 +263,7 @@ Public Class InvoicePrint2DataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
 
         InvoicePrint2Set = CType(dataSet, InvoicePrint2DataSet)
         If (Not InvoicePrint2Set Is Nothing) Then
@@ -281,7 +281,7 @@ Public Class InvoicePrint2DataAdapter
     ''' The stored parameter Value must parse as an Integer. For example, Value 7 runs Fill(dataSet,
     ''' 7).
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicePrint2DataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicePrint2DataSet) As Integer Implements IInvoicePrint2DataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
@@ -291,7 +291,7 @@ Public Class InvoicePrint2DataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString), startRow, maxRows)
         Else

@@ -149,7 +149,7 @@ Public Class InvoicePrint3DataAdapter
     ''' Returns 0 whatever the number of rows added. Initialize runs first so that a transaction
     ''' stored in the thread slot is in place before the connection is taken.
     ''' </summary>
-    Overridable Function Fill(ByVal dataSet As InvoicePrint3DataSet, ByVal clientGUID As System.Guid) As Integer
+    Overridable Function Fill(ByVal dataSet As InvoicePrint3DataSet, ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.Fill
         Initialize()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -181,7 +181,7 @@ Public Class InvoicePrint3DataAdapter
     Overridable Function FillPage(ByVal dataSet As InvoicePrint3DataSet, _
     ByVal clientGUID As System.Guid, _
     ByVal startRow As Integer, _
-    ByVal maxRows As Integer) As Integer
+    ByVal maxRows As Integer) As Integer Implements IInvoicePrint3DataAdapter.FillPage
 
         Initialize()
 
@@ -209,7 +209,7 @@ Public Class InvoicePrint3DataAdapter
     ''' <summary>
     ''' Counts the client's rows over the same joins, but without the Filter condition.
     ''' </summary>
-    Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+    Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
             Return GetInternalRecordCount(clientGUID)
@@ -276,7 +276,7 @@ Public Class InvoicePrint3DataAdapter
 
     End Function
 
-    Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint3DataAdapter.FillPage
         Me.InvoicePrint3Set = TryCast(dataSet, InvoicePrint3DataSet)
 
         If Not Me.InvoicePrint3Set Is Nothing Then
@@ -450,7 +450,7 @@ Public Class InvoicePrint3DataAdapter
 
     ' Filtering of the resultset
 
-    Shadows Property Filter() As String
+    Shadows Property Filter() As String Implements IInvoicePrint3DataAdapter.Filter
 
         Get
             Return Me.filterCondition

@@ -19,7 +19,7 @@ Namespace MPBF.SQLCE
 ''' </summary>
 Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, IInvoicePrint5DataAdapter
 
-  Private InvoicePrint5Set As DL.SQLCE.InvoicePrint5DataSet	' Reference to our strongly typed dataset
+  Private InvoicePrint5Set As vellaLix.MPBF.InvoicePrint5DataSet	' Reference to our strongly typed dataset
 
 	Public Enum Attribute
 	  AppointmentReferralGUID
@@ -81,7 +81,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Private reverseOrderString As String ' for fetching previous record
 	Private orderArray As ArrayList ' actual array of attributes
 	Private fillDataParameters() as SqlCeParameter
-	Private rowAppointments As vellaLix.DL.SQLCE.InvoicePrint5DataSet.AppointmentsRow
+	Private rowAppointments As vellaLix.MPBF.InvoicePrint5DataSet.AppointmentsRow
 	Private m_RecordCount As Integer
 	Private scmdbuf As String
 
@@ -233,7 +233,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	''' </summary>
 	''' <param name="dataSet">The DataSet into which records should be inserted</param>
 	''' <param name="referralGUID"></param>
-  Public Overridable Overloads Function Fill ( ByVal dataSet As DL.SQLCE.InvoicePrint5DataSet _
+  Public Overridable Overloads Function Fill ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
 , ByVal referralGUID As System.Guid) As Integer
 
 
@@ -279,7 +279,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
   ''' <param name="startRow">The first row that should be returned by the SELECT</param>
   ''' <param name="maxRows">The maximum number of rows to be returned by the SELECT</param>
   Public Overridable Overloads Function FillPage  ( _
-     ByVal dataSet As DL.SQLCE.InvoicePrint5DataSet _
+     ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
  , ByVal referralGUID As Guid _
 , ByVal startRow As Integer _
 , ByVal  maxRows As Integer) As Integer
@@ -313,7 +313,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	'''<summary>
 	'''This method will not work correctly if you have PopulateObjects set to True because the Select gets all attributes
 	'''</summary>
-  Public Overridable Function GetRecordCount(ByVal referralGUID As System.GUID) As Integer
+  Public Overridable Function GetRecordCount(ByVal referralGUID As System.GUID) As Integer Implements IInvoicePrint5DataAdapter.GetRecordCount
     Try
             SetFillParameters(referralGUID)
             Return (GetInternalRecordCount(referralGUID))
@@ -368,11 +368,11 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 			 Implements System.Data.IDataAdapter.Fill, IInvoicePrint5DataAdapter.Fill
 		' A dataset of another type is filled through a temporary typed set and then merged into
 		' it. In that case the return value is 0.
-		Me.InvoicePrint5Set = TryCast(dataSet, DL.SQLCE.InvoicePrint5DataSet)
+		Me.InvoicePrint5Set = TryCast(dataSet, vellaLix.MPBF.InvoicePrint5DataSet)
 		If Not Me.InvoicePrint5Set Is Nothing Then
 			Return (Me.Fill(Me.InvoicePrint5Set))
 		Else
-			Me.InvoicePrint5Set = New DL.SQLCE.InvoicePrint5DataSet()
+			Me.InvoicePrint5Set = New vellaLix.MPBF.InvoicePrint5DataSet()
 			Call Me.Fill(Me.InvoicePrint5Set)
 			dataSet.Merge(Me.InvoicePrint5Set)
 			Return (0)
@@ -389,16 +389,16 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Public Overridable Overloads Function FillPage ( _
 			 ByVal dataSet As DataSet _
 	,  ByVal startRow As Integer _
-,  ByVal maxRows As Integer ) As Integer
+,  ByVal maxRows As Integer ) As Integer Implements IInvoicePrint5DataAdapter.FillPage
 			 
 			 
-		Me.InvoicePrint5Set = TryCast(dataSet, DL.SQLCE.InvoicePrint5DataSet)
+		Me.InvoicePrint5Set = TryCast(dataSet, vellaLix.MPBF.InvoicePrint5DataSet)
 		If Not Me.InvoicePrint5Set Is Nothing Then
 			Return (Me.FillPage(Me.InvoicePrint5Set, _
 					startRow, _
 					maxRows))
 		Else
-			Me.InvoicePrint5Set = New DL.SQLCE.InvoicePrint5DataSet()
+			Me.InvoicePrint5Set = New vellaLix.MPBF.InvoicePrint5DataSet()
 			Call Me.FillPage(Me.InvoicePrint5Set, startRow, maxRows)
 			dataSet.Merge(Me.InvoicePrint5Set)
 			Return (0)
@@ -409,7 +409,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	'''Fills an InvoicePrint5DataSet with all records in the Appointments table.
 	'''</summary>
 	Public Overridable Overloads Function Fill _
-	 ( ByVal dataSet As DL.SQLCE.InvoicePrint5DataSet ) As Integer
+	 ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet ) As Integer
 	' The referral GUID comes from the stored fill parameter. ArgumentException is thrown only
 	' when that parameter array has not been created yet.
 	If (Not (fillDataParameters) Is Nothing) Then
@@ -424,7 +424,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 #Region "Overriden Propeties & Methods"
 
 	Public Overridable Overloads Function FillPage _
-		   ( ByVal dataSet As DL.SQLCE.InvoicePrint5DataSet _
+		   ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
 		   , ByVal startRow As Integer _
 		   , ByVal  maxRows As Integer) As Integer
 	 If (Not (fillDataParameters) Is Nothing) Then

@@ -200,7 +200,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint6DataSet, _
                 ByVal gLReferencedClientGUID As System.Guid _
-        ) As Integer
+        ) As Integer Implements IInvoicePrint6DataAdapter.Fill
             Initialize()
             ' The connection joins daCurrentTransaction when one is set.
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -233,7 +233,7 @@ Namespace MPBF.SQLCE
                 ByVal gLReferencedClientGUID As System.Guid,  _
                 ByVal startRow As Integer, _
                 ByVal maxRows As Integer _
-        ) As Integer
+        ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             InvoicePrint6Set = dataSet
@@ -262,7 +262,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function GetRecordCount( _
                 ByVal gLReferencedClientGUID As System.Guid _
-        ) As Integer
+        ) As Integer Implements IInvoicePrint6DataAdapter.GetRecordCount
             Try
                 SetFillParameters(gLReferencedClientGUID)
                 GetRecordCount = GetInternalRecordCount(gLReferencedClientGUID)
@@ -320,7 +320,7 @@ Namespace MPBF.SQLCE
                  ByVal dataSet As System.Data.DataSet, _
                  ByVal startRow As Integer, _
                  ByVal maxRows As Integer _
-         ) As Integer
+         ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
             InvoicePrint6Set = CType(dataSet, InvoicePrint6DataSet )
             If Not InvoicePrint6Set Is Nothing Then
                 Return FillPage( InvoicePrint6Set, startRow, maxRows)
@@ -338,7 +338,7 @@ Namespace MPBF.SQLCE
         ''' Fill, otherwise it throws ArgumentException. Value is converted through ToString, so it
         ''' must be a Guid or a string that parses as one.
         ''' </summary>
-        Public Overridable Overloads Function Fill(dataSet As InvoicePrint6DataSet) As Integer
+        Public Overridable Overloads Function Fill(dataSet As InvoicePrint6DataSet) As Integer Implements IInvoicePrint6DataAdapter.Fill
             If not fillDataParameters Is Nothing Then
                 Fill( dataSet, _
                         new System.Guid(fillDataParameters(0).Value.ToString()))
@@ -354,7 +354,7 @@ Namespace MPBF.SQLCE
                  ByVal dataSet As  InvoicePrint6DataSet, _
                  ByVal startRow As Integer, _
                  ByVal maxRows As Integer _
-         ) As Integer
+         ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
 
             If not fillDataParameters Is Nothing Then
                 FillPage( dataSet, _
@@ -435,7 +435,7 @@ Namespace MPBF.SQLCE
         End Sub
 
  
-        Public Property Filter() As String 
+        Public Property Filter() As String Implements IInvoicePrint6DataAdapter.Filter
             Get
                 Return filterCondition
             End Get

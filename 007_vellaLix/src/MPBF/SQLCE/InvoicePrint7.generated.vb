@@ -188,7 +188,7 @@ End Function
     ''' Fills the Client table for one identifier, starting at the first row with no row limit.
     ''' Returns 0 whatever number of rows was added.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicePrint7DataSet, ByVal gLThirdPartyBillableGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicePrint7DataSet, ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.Fill
       Initialize()
       ' Initialize runs before the connection is taken, so a transaction from the thread's data
       ' slot is already in Transaction.
@@ -228,7 +228,7 @@ End Function
     ''' <summary>
     ''' Same as Fill, but startRow and maxRows are passed to executePrivate for paging.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint7DataSet, ByVal gLThirdPartyBillableGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint7DataSet, ByVal gLThirdPartyBillableGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
       Initialize()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -260,7 +260,7 @@ End Function
     ''' <summary>
     ''' Counts matching clients without filling a dataset. Filter is not applied to the count.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.GetRecordCount
 
       Dim count As Integer
 
@@ -294,7 +294,7 @@ End Function
       End If
 
       cmClientSelect1.SetParameter(0, gLThirdPartyBillableGUID)
-      cmClientSelect1.ErrorMask = cmClientSelect1.ErrorMask Or ErrorMask.Discard_Duplicate_or_NotFound
+      cmClientSelect1.ErrorMask = cmClientSelect1.ErrorMask Or Deklarit.Data.ErrorMask.Discard_Duplicate_or_NotFound
 
       ClientSelect1 = cmClientSelect1.FetchData
 
@@ -333,7 +333,7 @@ End Function
       End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
       Me.InvoicePrint7Set = dataSet
 
       If (Not Me.InvoicePrint7Set Is Nothing) Then
@@ -352,7 +352,7 @@ End Function
     ''' Reuses the identifier held in the fill parameters, parsed back from its string form. Throws
     ''' ArgumentException while the parameter array has not been created yet.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicePrint7DataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicePrint7DataSet) As Integer Implements IInvoicePrint7DataAdapter.Fill
 
       If (Not fillDataParameters Is Nothing) Then
         Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
@@ -365,7 +365,7 @@ End Function
       Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint7DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePrint7DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
 
       If (Not fillDataParameters Is Nothing) Then
         FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
@@ -397,7 +397,7 @@ End Function
       End If
 
       cmClientSelect2.SetParameter(0, AV8GLThird)
-      cmClientSelect2.ErrorMask = cmClientSelect2.ErrorMask Or ErrorMask.Discard_Duplicate_or_NotFound
+      cmClientSelect2.ErrorMask = cmClientSelect2.ErrorMask Or Deklarit.Data.ErrorMask.Discard_Duplicate_or_NotFound
 
 
       ClientSelect2 = cmClientSelect2.FetchData
@@ -459,7 +459,7 @@ End Function
     ''' <summary>
     ''' Keeps the raw condition and its converted form. The converted form is used by the next fill.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IInvoicePrint7DataAdapter.Filter
       Get
         Return filterCondition
       End Get

@@ -77,7 +77,7 @@ Namespace MPBF.SQLCE
       End If
 
       cmClientSelect3.SetParameter(0, gLThirdPartyBillableGUID)
-      cmClientSelect3.ErrorMask = cmClientSelect3.ErrorMask Or ErrorMask.Discard_Duplicate_or_NotFound
+      cmClientSelect3.ErrorMask = cmClientSelect3.ErrorMask Or Deklarit.Data.ErrorMask.Discard_Duplicate_or_NotFound
 
 
       ' With CloseConnection, closing the returned reader also closes its connection.

@@ -15,7 +15,7 @@ Namespace MPBF.SQLCE
 ''' read-only: Update always throws.
 ''' </summary>
 Public Class InvoicePrint8DataAdapter
-	Implements IDataAdapter, Global.vellaLix.MPBF.SQLCE.IInvoicePrint8DataAdapter
+	Implements IDataAdapter, Global.vellaLix.MPBF.IInvoicePrint8DataAdapter
 
 	Private InvoicePrint8Set As InvoicePrint8DataSet
 
@@ -286,7 +286,7 @@ Public Class InvoicePrint8DataAdapter
     Return m_RecordCount
   End Function 'GetInternalRecordCount
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, Global.vellaLix.MPBF.SQLCE.IInvoicePrint8DataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, Global.vellaLix.MPBF.IInvoicePrint8DataAdapter.Fill
 		' CType throws for any other DataSet type, so only a typed set or Nothing gets past this
 		' line.
 		InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)

@@ -200,7 +200,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         'Called by the Business Facade
-        Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid) As Integer Implements IInvoicePrint9DataAdapter.Fill
             Initialize()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -229,7 +229,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
             Initialize()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -254,7 +254,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IInvoicePrint9DataAdapter.GetRecordCount
             Try
                 ' Set local members
                 SetFillParameters(clientGUID)
@@ -308,7 +308,7 @@ Namespace MPBF.SQLCE
         End Function
 
         '.NET Framework Calls This
-        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
             InvoicePrint9Set = CType(dataSet, InvoicePrint9DataSet)
 
             If Not (InvoicePrint9Set Is Nothing) Then
@@ -325,7 +325,7 @@ Namespace MPBF.SQLCE
         End Function
 
         'Called when there are 0 parameters on a fill clause
-        Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet) As Integer Implements IInvoicePrint9DataAdapter.Fill
             If Not (fillDataParameters Is Nothing) Then
                 Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
@@ -334,7 +334,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
             If Not (fillDataParameters Is Nothing) Then
                 Me.FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
             Else

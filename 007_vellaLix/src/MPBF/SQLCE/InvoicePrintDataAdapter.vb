@@ -292,7 +292,7 @@ Public Class InvoicePrintDataAdapter
     ''' <param name="gLGUID">GUID identifier</param>
     ''' <returns>Number of rows affected.</returns>
     Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrintDataSet, _
-        ByVal gLGUID As System.Guid) As Integer
+        ByVal gLGUID As System.Guid) As Integer Implements IInvoicePrintDataAdapter.Fill
         ' Initialize runs before the connection is fetched because it may take the transaction
         ' from the thread slot, and the connection is obtained with that transaction.
         Initialize()
@@ -330,7 +330,7 @@ Public Class InvoicePrintDataAdapter
     ''' executePrivate for paging.
     ''' </summary>
     Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrintDataSet, _
-            ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+            ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
 
         Initialize()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
@@ -370,7 +370,7 @@ Public Class InvoicePrintDataAdapter
     ''' Only use this method if you intend the implement the functionality of
     ''' the FillPage method yourself.
     ''' </remarks>
-    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer Implements IInvoicePrintDataAdapter.GetRecordCount
         Try
             Me.SetFillParameters(gLGUID)
             Return Me.GetInternalRecordCount(gLGUID)
@@ -452,7 +452,7 @@ Public Class InvoicePrintDataAdapter
     ''' Delegates to the typed overload, which reads the GUID from parameter 0 of the fill
     ''' parameters.
     ''' </summary>
-    Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
         InvoicePrintSet = CType(dataSet, InvoicePrintDataSet)
 
         If Not InvoicePrintSet Is Nothing Then
@@ -475,7 +475,7 @@ Public Class InvoicePrintDataAdapter
     '''   the GetFillParameters() method and set any required parameters
     '''   on the returned array. 
     ''' </remarks>
-    Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrintDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrintDataSet) As Integer Implements IInvoicePrintDataAdapter.Fill
 
         ' The parameter array must already exist, created by GetFillParameters; otherwise
         ' ArgumentException is thrown. The Value of element 0 is turned into text and parsed back,
@@ -506,7 +506,7 @@ Public Class InvoicePrintDataAdapter
     ''' <param name="maxRows">Maximum number of rows to retrieve.</param>
     ''' <param name="dataSet">DataSet to be filled.</param>
     ''' <returns>Number of rows affected.</returns>
-    Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrintDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrintDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
 
         ' Same rules as the Fill overload above: the array must exist, and element 0 must hold a
         ' Guid or a GUID-formatted string.

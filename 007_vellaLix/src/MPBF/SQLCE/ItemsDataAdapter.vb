@@ -308,7 +308,7 @@ Public Class ItemsDataAdapter
 	''' Throws ItemsNotFoundException when no row has this ItemGUID. On success the return value is
 	''' always 0, not a row count.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As ItemsDataSet, ByVal itemGUID As Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ItemsDataSet, ByVal itemGUID As Guid) As Integer Implements IItemsDataAdapter.Fill
 
 		If Not FillByItemGUID(dataSet, itemGUID) Then
 			Throw New ItemsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Items")))
@@ -323,7 +323,7 @@ Public Class ItemsDataAdapter
 	''' loaded. The value is parsed through ToString, so it must be set to a GUID or its string
 	''' form. Otherwise every item is loaded.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As ItemsDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ItemsDataSet) As Integer Implements IItemsDataAdapter.Fill
 
 		If Not Me.fillDataParameters Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
@@ -346,7 +346,7 @@ Public Class ItemsDataAdapter
 	''' The new row only carries the ItemGUID key for the query. LoadByItemGUID fills that same row
 	''' and adds it to the table if a match exists.
 	''' </summary>
-	Public Overridable Function FillByItemGUID(ByVal dataSet As ItemsDataSet, ByVal itemGUID As Guid) As Boolean
+	Public Overridable Function FillByItemGUID(ByVal dataSet As ItemsDataSet, ByVal itemGUID As Guid) As Boolean Implements IItemsDataAdapter.FillByItemGUID
 		InitializeMembers
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		ItemsSet = dataSet
@@ -370,7 +370,7 @@ Public Class ItemsDataAdapter
 	''' As with FillByItemGUID, the probe row carries the AccountGUID parameter and becomes the
 	''' first loaded row.
 	''' </summary>
-	Public Overridable Overloads Function FillByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid) As Integer
+	Public Overridable Overloads Function FillByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid) As Integer Implements IItemsDataAdapter.FillByAccountGUID
 		InitializeMembers
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		ItemsSet = dataSet
@@ -389,7 +389,7 @@ Public Class ItemsDataAdapter
 	''' Loads at most maxRows items of the account, after skipping startRow items in ItemGUID order.
 	''' For example, startRow 20 and maxRows 10 loads the 21st through 30th items.
 	''' </summary>
-	Public Overridable Overloads Function FillPageByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid, startRow As Integer, maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPageByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPageByAccountGUID
 		InitializeMembers
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		ItemsSet = dataSet
@@ -404,7 +404,7 @@ Public Class ItemsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Overloads Function GetRecordCountByAccountGUID(ByVal accountGUID As Guid) As System.Int32
+	Public Overridable Overloads Function GetRecordCountByAccountGUID(ByVal accountGUID As Guid) As System.Int32 Implements IItemsDataAdapter.GetRecordCountByAccountGUID
 		Try
 			InitializeMembers
 			Return GetInternalRecordCountByAccountGUID(accountGUID)
@@ -453,7 +453,7 @@ Public Class ItemsDataAdapter
 	''' Pages over all items in ItemGUID order. Passing maxRows -1 (as Fill does) loads every row
 	''' after startRow.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As ItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPage
 		InitializeMembers
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		ItemsSet = dataSet
@@ -467,7 +467,7 @@ Public Class ItemsDataAdapter
 	End Function
 
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IItemsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers
 			Return GetInternalRecordCount

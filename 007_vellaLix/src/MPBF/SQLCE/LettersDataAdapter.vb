@@ -11,7 +11,7 @@ Imports Deklarit.Utils
 
 Namespace MPBF.SQLCE
 	  Public Class LettersDataAdapter
-		Implements System.Data.IDataAdapter, vellaLix.MPBF.SQLCE.ILettersDataAdapter
+		Implements System.Data.IDataAdapter, vellaLix.MPBF.ILettersDataAdapter
 
 		Private LettersSet As LettersDataSet
 

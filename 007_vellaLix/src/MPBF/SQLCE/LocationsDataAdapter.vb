@@ -124,7 +124,7 @@ Namespace MPBF.SQLCE
 
 		' Populates a LocationsDataSet.Locations record. 
 		' Throws LocationsNotFoundException when no record is found.
-		Public Overridable Function Fill(ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Integer
+		Public Overridable Function Fill(ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Integer Implements ILocationsDataAdapter.Fill
 			' FillByLocationID returns False when no row matched, and this overload turns that
 			' into LocationsNotFoundException.
 			If Not FillByLocationID(dataSet, locationID) Then
@@ -135,7 +135,7 @@ Namespace MPBF.SQLCE
 		End Function
         
 		' Populates a LocationsDataSet.
-		Public Overridable Function Fill(ByVal dataSet As LocationsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As LocationsDataSet) As Integer Implements ILocationsDataAdapter.Fill
 				' Once GetFillParameters has been called, this overload loads only the location
 				' whose ID is in the first parameter. It throws LocationsNotFoundException when no
 				' row matches. Otherwise it loads every location.
@@ -159,7 +159,7 @@ Namespace MPBF.SQLCE
 			Return (0)
 		End Function
 
-		Public Overridable Function FillByLocationID(dataSet As LocationsDataSet, locationID As Integer) As Boolean
+		Public Overridable Function FillByLocationID(dataSet As LocationsDataSet, locationID As Integer) As Boolean Implements ILocationsDataAdapter.FillByLocationID
             ' Each public call builds its own DataStore here, and Cleanup disposes it at the end
             ' of the call.
             Me.InitializeMembers
@@ -186,7 +186,7 @@ Namespace MPBF.SQLCE
         ''' Loads every location with this postcode. An empty result is not an error, and the return
         ''' value is always 0, not the row count.
         ''' </summary>
-        Public Overridable Function FillByPostcodeGUID(dataSet As LocationsDataSet, postcodeGUID As GUID) As Integer
+        Public Overridable Function FillByPostcodeGUID(dataSet As LocationsDataSet, postcodeGUID As GUID) As Integer Implements ILocationsDataAdapter.FillByPostcodeGUID
             Me.InitializeMembers
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -232,7 +232,7 @@ Namespace MPBF.SQLCE
         ''' Counts the locations with this postcode, e.g. for page counts with
         ''' FillPageByPostcodeGUID: 45 rows at 20 per page make 3 pages.
         ''' </summary>
-        Public Overridable Function GetRecordCountByPostcodeGUID(postcodeGUID As GUID) As Integer
+        Public Overridable Function GetRecordCountByPostcodeGUID(postcodeGUID As GUID) As Integer Implements ILocationsDataAdapter.GetRecordCountByPostcodeGUID
             Try
                 Me.InitializeMembers
                 Return (Me.GetInternalRecordCountByPostcodeGUID(postcodeGUID))
@@ -280,7 +280,7 @@ Namespace MPBF.SQLCE
         ''' Pages over all locations ordered by LocationID. startRow is zero-based, so startRow 0
         ''' with maxRows 25 loads the first 25.
         ''' </summary>
-        Public Overridable Function FillPage(dataSet As LocationsDataSet, startRow As Integer, maxRows As Integer) As Integer
+        Public Overridable Function FillPage(dataSet As LocationsDataSet, startRow As Integer, maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPage
             Me.InitializeMembers
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -298,7 +298,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Counts all locations, i.e. the rows that FillPage walks through.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements ILocationsDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers
                 Return (Me.GetInternalRecordCount())

@@ -205,7 +205,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         '''Starts processing using a set of DataAdapter parameters
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Integer Implements IMaintenanceItemsDataAdapter.Fill
 
             If Not FillByMaintenanceItemID(dataSet, maintenanceItemID) Then
                 ' Raised only after FillByMaintenanceItemID has disposed its data store.
@@ -220,7 +220,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         '''Stars processing, overloaded in Deklarit Objects to pass real primary key
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer Implements IMaintenanceItemsDataAdapter.Fill
 
             ' If we are processing using parameters, start with primary key
             If Not fillDataParameters Is Nothing Then
@@ -256,7 +256,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         '''Load passing the primary key
         ''' </summary>
-        Public Overridable Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean
+        Public Overridable Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean Implements IMaintenanceItemsDataAdapter.FillByMaintenanceItemID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -311,7 +311,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         '''Stars processing using STL - Extended DataAdapter API with start record and number
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaintenanceItemsDataAdapter.FillPage
             ' Select all Repeater ChildTable Rows based on a the input parameters 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -336,7 +336,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         '''Obtains the record count for the DataAdapter
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IMaintenanceItemsDataAdapter.GetRecordCount
             Dim result As Integer
             Try
                 InitializeMembers()

@@ -167,12 +167,12 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 	''' The record must have a MaritalStatusGUID field holding a Guid; DBNull or another type fails
 	''' the DirectCast.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal dataRecord As IDataRecord) As Integer Implements IMaritalStatusDataAdapter.Fill
+	Public Overridable Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal dataRecord As IDataRecord) As Integer
 
 		Return Me.Fill(dataSet, DirectCast(dataRecord("MaritalStatusGUID"), System.Guid))
 
 	End Function
-	Public Overridable Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal dataRecord As DataRow) As Integer Implements IMaritalStatusDataAdapter.Fill
+	Public Overridable Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal dataRecord As DataRow) As Integer
 
 		Return Me.Fill(dataSet, DirectCast(dataRecord("MaritalStatusGUID"), System.Guid))
 
@@ -290,7 +290,7 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 	''' startRow counts rows to skip and maxRows caps the rows added, with -1 for no limit. The
 	''' return value is always 0, not the number of rows added.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As MaritalStatusDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As MaritalStatusDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaritalStatusDataAdapter.FillPage
 
 		InitializeMembers()
 
@@ -318,7 +318,7 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 
 #Region "RecordCount Functions Implementation"
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IMaritalStatusDataAdapter.GetRecordCount
 
 		Try
 

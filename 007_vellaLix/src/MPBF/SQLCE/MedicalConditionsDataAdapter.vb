@@ -107,7 +107,7 @@ Namespace MPBF.SQLCE
             End Get
         End Property
 
-        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
             ' Returns the tables already in the data set. No schema is read from the database.
             Dim tables(dataSet.Tables.Count - 1) As DataTable
@@ -132,7 +132,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overloads Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Integer Implements IMedicalConditionsDataAdapter.Fill
 
             ' A missing GUID is an error for this overload. It returns 0 even when a row is
             ' loaded.
@@ -144,7 +144,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overloads Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet) As Integer Implements IMedicalConditionsDataAdapter.Fill
 
             ' Once GetFillParameters has been called, every Fill through this path becomes a
             ' single-key lookup. The parameter's Value must then hold a GUID or its string form,
@@ -182,7 +182,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Boolean
+        Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Boolean Implements IMedicalConditionsDataAdapter.FillByMedicalConditionGUID
 
             InitializeMembers()
 
@@ -232,7 +232,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As MedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As MedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicalConditionsDataAdapter.FillPage
 
             InitializeMembers()
 
@@ -255,7 +255,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IMedicalConditionsDataAdapter.GetRecordCount
 
             Try
 
@@ -293,7 +293,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Function GetFillParameters() As IDataParameter()
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 
             If (fillDataParameters Is Nothing) Then
                 ' Created once and handed out by reference. Callers set Value on the returned

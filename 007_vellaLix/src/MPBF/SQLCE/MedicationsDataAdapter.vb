@@ -98,7 +98,7 @@ Namespace MPBF.SQLCE
 			Return Fill(dataSet, CType(dataRecord.Item("MedicationGUID"), System.Guid))
 		End Function
 
-		Public Overloads Overridable Function Fill(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer
+		Public Overloads Overridable Function Fill(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer Implements IMedicationsDataAdapter.Fill
 			' A missing medication is an error here, unlike FillByMedicationGUID, which returns
 			' False.
 			If Not FillByMedicationGUID(dataSet, medicationGUID) Then
@@ -110,7 +110,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overloads Overridable Function Fill(ByVal dataSet As MedicationsDataSet) As Integer
+		Public Overloads Overridable Function Fill(ByVal dataSet As MedicationsDataSet) As Integer Implements IMedicationsDataAdapter.Fill
 			' Once GetFillParameters has been called, this overload loads only the medication
 			' whose GUID is in parameter 0. Its value must then be set to a GUID or its text, or
 			' the Guid constructor throws. A missing row raises MedicationsNotFoundException.
@@ -468,7 +468,7 @@ Namespace MPBF.SQLCE
 
 		End Sub
 
-		Public Overloads Overridable Function FillByMedicationGUID(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Boolean
+		Public Overloads Overridable Function FillByMedicationGUID(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Boolean Implements IMedicationsDataAdapter.FillByMedicationGUID
 
 			' The connection must be obtained after InitializeMembers, which replaces dsDefault.
 			InitializeMembers()
@@ -525,7 +525,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicationsDataAdapter.FillPage
 
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -544,7 +544,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IMedicationsDataAdapter.GetRecordCount
 			Dim result As Integer
 			Try
 				InitializeMembers()

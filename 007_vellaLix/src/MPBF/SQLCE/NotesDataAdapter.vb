@@ -144,7 +144,7 @@ Namespace MPBF.SQLCE
         ''' Returns True when at least one row was loaded. This is read from RcdFound50, which
         ''' LoadDataNotes leaves behind and Cleanup does not touch.
         ''' </summary>
-        Public Overridable Function FillByNoteGUID(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Boolean
+        Public Overridable Function FillByNoteGUID(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Boolean Implements INotesDataAdapter.FillByNoteGUID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -169,7 +169,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function FillBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer) As Integer
+        Public Overridable Function FillBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer) As Integer Implements INotesDataAdapter.FillBySendToUserID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -190,7 +190,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillPageBySendToUserID(ByVal dataSet As NotesDataSet, _
                                                            ByVal sendToUserID As Integer, _
                                                            ByVal startRow As Integer, _
-                                                           ByVal maxRows As Integer) As Integer
+                                                           ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -208,7 +208,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCountBySendToUserID(ByVal sendToUserID As Integer) As Integer
+        Public Overridable Function GetRecordCountBySendToUserID(ByVal sendToUserID As Integer) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserID
             ' The connection is opened inside the Try, so Cleanup disposes the DataStore even when
             ' the count query fails.
             Try
@@ -244,7 +244,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean) As Integer
+        Public Overridable Function FillBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledged
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -267,7 +267,7 @@ Namespace MPBF.SQLCE
                                                                            ByVal sendToUserID As Integer, _
                                                                            ByVal userAcknowledged As Boolean, _
                                                                            ByVal startRow As Integer, _
-                                                                           ByVal maxRows As Integer) As Integer
+                                                                           ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledged
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -286,7 +286,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledged(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean) As Integer
+        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledged(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledged
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountBySendToUserIDUserAcknowledged(sendToUserID, userAcknowledged)
@@ -318,7 +318,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer
+        Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopup
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -343,7 +343,7 @@ Namespace MPBF.SQLCE
                                                                                       ByVal userAcknowledged As Boolean, _
                                                                                       ByVal sendAsPopup As Boolean, _
                                                                                       ByVal startRow As Integer, _
-                                                                                      ByVal maxRows As Integer) As Integer
+                                                                                      ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopup
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -363,7 +363,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer
+        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(sendToUserID, userAcknowledged, sendAsPopup)
@@ -481,7 +481,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillByUserID(ByVal dataSet As NotesDataSet, ByVal userID As Integer) As Integer
+        Public Overridable Function FillByUserID(ByVal dataSet As NotesDataSet, ByVal userID As Integer) As Integer Implements INotesDataAdapter.FillByUserID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -502,7 +502,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillPageByUserID(ByVal dataSet As NotesDataSet, _
                                                      ByVal userID As Integer, _
                                                      ByVal startRow As Integer, _
-                                                     ByVal maxRows As Integer) As Integer
+                                                     ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageByUserID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -520,7 +520,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer
+        Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer Implements INotesDataAdapter.GetRecordCountByUserID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByUserID(userID)
@@ -563,7 +563,7 @@ Namespace MPBF.SQLCE
         End Function
 
         ' Fill a NotesDataSet with values from the data source
-        Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPage
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -579,7 +579,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements INotesDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCount()
@@ -602,7 +602,7 @@ Namespace MPBF.SQLCE
         End Function
 
         ' Get the Fill parameters
-        Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, INotesDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements INotesDataAdapter.GetFillParameters
             If fillDataParameters Is Nothing Then
                 Dim parameterNoteGUID As SqlCeParameter
                 parameterNoteGUID = New SqlCeParameter("NoteGUID", SqlDbType.UniqueIdentifier)

@@ -149,7 +149,7 @@ Public Class OccupationsDataAdapter
 	''' <param name="occupationGUID">The GUID of the occupation</param>
 	''' <returns>Always 0</returns>
 	''' <exception cref="DataNotFoundException">The requested data row does not exist</exception>
-	Public Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As Guid) As Integer Implements IOccupationsDataAdapter.Fill
 		If (Not (FillByOccupationGUID(dataSet, occupationGUID))) Then
 			Throw New OccupationsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture,
 							resourceManager.GetString("inex"), resourceManagerTables.GetString("Occupations")))
@@ -162,7 +162,7 @@ Public Class OccupationsDataAdapter
 	''' Once GetFillParameters has created the parameter, this overload loads only the row with that
 	''' GUID and throws OccupationsNotFoundException if it is absent.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet) As Integer Implements IOccupationsDataAdapter.Fill
 		If (Not (fillDataParameters) Is Nothing) Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Return 0
@@ -183,7 +183,7 @@ Public Class OccupationsDataAdapter
 	''' The key goes on a detached row because ScanByOccupationGUID reads its parameter from
 	''' rowOccupations.
 	''' </summary>
-	Public Overridable Overloads function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid ) As Boolean
+	Public Overridable Overloads function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid ) As Boolean Implements IOccupationsDataAdapter.FillByOccupationGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		OccupationsSet = dataSet
@@ -213,7 +213,7 @@ Public Class OccupationsDataAdapter
 		dataSet.Merge(OccupationsSet)
 		Return 0
 	End Function
-	Public Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOccupationsDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		OccupationsSet = dataSet
@@ -225,7 +225,7 @@ Public Class OccupationsDataAdapter
 		End Try
 		Return 0
 	End Function
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IOccupationsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCount()

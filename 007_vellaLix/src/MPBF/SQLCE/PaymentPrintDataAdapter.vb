@@ -221,7 +221,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrintDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -243,7 +243,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrintDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -262,7 +262,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrintDataAdapter.GetRecordCount
         Try
             SetFillParameters(gLGUID)
             GetRecordCount = GetInternalRecordCount(gLGUID)
@@ -323,7 +323,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrintDataAdapter.FillPage
         PaymentPrintSet = TryCast(dataSet, PaymentPrintDataSet)
 
         If PaymentPrintSet IsNot Nothing Then
@@ -342,7 +342,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
     ''' from an earlier fill with a GUID, or it throws ArgumentException. Parameter 0's Value must
     ''' hold text that parses as a GUID.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet) As Integer Implements IPaymentPrintDataAdapter.Fill
         If fillDataParameters IsNot Nothing Then
             Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString))
 
@@ -353,7 +353,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
     End Function
 
 
-    Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrintDataAdapter.FillPage
         If fillDataParameters IsNot Nothing Then
             FillPage(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString), startRow, maxRows)
         Else
@@ -514,7 +514,7 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
         rowGeneralLedger.AcceptChanges()
     End Sub
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IPaymentPrintDataAdapter.Filter
         Get
             Return filterCondition
         End Get

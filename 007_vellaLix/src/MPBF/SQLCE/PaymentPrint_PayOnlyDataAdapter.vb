@@ -298,7 +298,7 @@ Namespace MPBF.SQLCE
     ''' <summary>
     ''' The return value is always 0, not the number of rows read.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.Fill
 
       Initialize()
       Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -327,7 +327,7 @@ Namespace MPBF.SQLCE
 
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
 
       Initialize()
       Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -357,7 +357,7 @@ Namespace MPBF.SQLCE
     ''' <summary>
     ''' Unlike Fill, this does not run Initialize, so it uses whatever Transaction is already set.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.GetRecordCount
 
       Try
         ' We need to regenerate the parameters in case we change the action query
@@ -420,7 +420,7 @@ Namespace MPBF.SQLCE
       End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
       Me.PaymentPrint_PayOnlySet = CType(dataSet, PaymentPrint_PayOnlyDataSet)
       If Not Me.PaymentPrint_PayOnlySet Is Nothing Then
         Return FillPage(Me.PaymentPrint_PayOnlySet, startRow, maxRows)
@@ -436,7 +436,7 @@ Namespace MPBF.SQLCE
     ''' This needs a GUID already held in fillDataParameters, otherwise it throws ArgumentException.
     ''' The value round-trips through ToString into a new Guid.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.Fill
 
       If Not Me.fillDataParameters Is Nothing Then
         Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString()))
@@ -447,7 +447,7 @@ Namespace MPBF.SQLCE
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As PaymentPrint_PayOnlyDataSet, _
-      ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+      ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
       If Not Me.fillDataParameters Is Nothing Then
         FillPage(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString()), startRow, maxRows)
       Else
@@ -601,7 +601,7 @@ Namespace MPBF.SQLCE
     ''' Reading returns the raw text, while the converted filterString is what executePrivate puts
     ''' into the WHERE clause.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IPaymentPrint_PayOnlyDataAdapter.Filter
       Get
         Return filterCondition
       End Get

@@ -91,7 +91,7 @@ Public Class PaymentTypesDataAdapter
         Return Fill(dataSet, CType(dataRecord.Item("PaymentTypeGUID"), System.Guid))
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Int32
+    Public Overridable Overloads Function Fill(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Int32 Implements IPaymentTypesDataAdapter.Fill
         If Not FillByPaymentTypeGUID(dataSet, paymentTypeGUID) Then
             Throw New PaymentTypesNotFoundException(System.String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), _
                 resourceManagerTables.GetString("Payment Types")))
@@ -101,7 +101,7 @@ Public Class PaymentTypesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As PaymentTypesDataSet) As Int32
+    Public Overridable Overloads Function Fill(ByVal dataSet As PaymentTypesDataSet) As Int32 Implements IPaymentTypesDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             ' Once GetFillParameters has created the parameter array, this overload no longer
             ' loads the whole table. It loads only the key held in the first parameter, and throws
@@ -121,7 +121,7 @@ Public Class PaymentTypesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillByPaymentTypeGUID(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByPaymentTypeGUID(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Boolean Implements IPaymentTypesDataAdapter.FillByPaymentTypeGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PaymentTypesSet = dataSet
@@ -161,7 +161,7 @@ Public Class PaymentTypesDataAdapter
     ''' startRow is the number of rows to skip, so 0 starts at the first row; maxRows caps how many
     ''' are added. Rows are appended to whatever the DataSet already holds.
     ''' </summary>
-    Overridable Overloads Function FillPage(ByVal dataSet As PaymentTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Overloads Function FillPage(ByVal dataSet As PaymentTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentTypesDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             PaymentTypesSet = dataSet
@@ -179,7 +179,7 @@ Public Class PaymentTypesDataAdapter
     ''' <summary>
     ''' Counts the whole table; it does not depend on any page or key.
     ''' </summary>
-    Public Overridable Overloads Function GetRecordCount() As Integer
+    Public Overridable Overloads Function GetRecordCount() As Integer Implements IPaymentTypesDataAdapter.GetRecordCount
         Dim count As Integer
         Try
             InitializeMembers()

@@ -138,7 +138,7 @@ Public Class PhoneDataAdapter
 
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Integer Implements IPhoneDataAdapter.Fill
 
         ' Returns 0 when the record is found. Otherwise it throws PhoneNotFoundException rather
         ' than returning a value.
@@ -176,7 +176,7 @@ Public Class PhoneDataAdapter
        
     End Function
 
-    Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean
+    Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean Implements IPhoneDataAdapter.FillByPhoneGUID
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -201,7 +201,7 @@ Public Class PhoneDataAdapter
     ''' <summary>
     ''' Loads every phone of one phone type, adding the rows to dataSet and then accepting them.
     ''' </summary>
-    Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer
+    Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByPhoneTypeGUID
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -223,7 +223,7 @@ Public Class PhoneDataAdapter
     ''' Same as FillByPhoneTypeGUID, but loads only one page of results, with startRow and maxRows
     ''' passed on to LoadDataPhone.
     ''' </summary>
-    Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByPhoneTypeGUID
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -245,7 +245,7 @@ Public Class PhoneDataAdapter
     ''' This counts only phones whose PhoneTypeGUID equals the given value, and runs inside the
     ''' current transaction when there is one.
     ''' </summary>
-    Public Overridable Function GetRecordCountByPhoneTypeGUID(ByVal phoneTypeGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByPhoneTypeGUID(ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.GetRecordCountByPhoneTypeGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByPhoneTypeGUID(phoneTypeGUID)
@@ -281,7 +281,7 @@ Public Class PhoneDataAdapter
 
     End Function
 
-    Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByClientGUID
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -302,7 +302,7 @@ Public Class PhoneDataAdapter
     ''' <summary>
     ''' Loads one page of the given client's phones, in PhoneGUID order.
     ''' </summary>
-    Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByClientGUID
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -320,7 +320,7 @@ Public Class PhoneDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.GetRecordCountByClientGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByClientGUID(clientGUID)
@@ -370,7 +370,7 @@ Public Class PhoneDataAdapter
     ''' <summary>
     ''' Loads one page of all phones, in PhoneGUID order.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPage
         Me.InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -385,7 +385,7 @@ Public Class PhoneDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IPhoneDataAdapter.GetRecordCount
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCount()

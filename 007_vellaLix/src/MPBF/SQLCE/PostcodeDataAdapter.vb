@@ -156,7 +156,7 @@ Public Class PostcodeDataAdapter
     ''' <param name="dataSet">A PostcodeDataSet to be filled with data from the Postcode database table</param>
     ''' <param name="postcodeGUID">A Guid indicating the requested record whose data the PostcodeDataSet is filled with</param>
     ''' <returns>0</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid) As Integer Implements IPostcodeDataAdapter.Fill
 		' Turns the Boolean result of FillByPostcodeGUID into a PostcodeNotFoundException when no
 		' row matches.
 		If (Not Me.FillByPostcodeGUID(dataSet, postcodeGUID)) Then
@@ -178,7 +178,7 @@ Public Class PostcodeDataAdapter
     ''' </remarks>
     ''' <param name="dataSet">A PostcodeDataSet to be filled with data from the Postcode database table</param>
     ''' <returns>0</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer Implements IPostcodeDataAdapter.Fill
         ' The first fill parameter must hold a Guid string. New Guid throws a FormatException for
         ' any other text, and an unset value fails before that.
         If (Not (fillDataParameters Is Nothing)) Then
@@ -203,7 +203,7 @@ Public Class PostcodeDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid) As Boolean Implements IPostcodeDataAdapter.FillByPostcodeGUID
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PostcodeSet = dataSet
@@ -226,7 +226,7 @@ Public Class PostcodeDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer) As Integer
+    Public Overridable Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer) As Integer Implements IPostcodeDataAdapter.FillByStateID
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PostcodeSet = dataSet
@@ -246,7 +246,7 @@ Public Class PostcodeDataAdapter
     ''' Same paging rules as FillPage, limited to rows with the given StateID. A maxRows of -1 loads
     ''' every remaining match.
     ''' </summary>
-    Public Overridable Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPageByStateID
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PostcodeSet = dataSet
@@ -264,7 +264,7 @@ Public Class PostcodeDataAdapter
     ''' <summary>
     ''' Opens and closes its own data store; the count uses the adapter's current transaction.
     ''' </summary>
-    Public Overridable Function GetRecordCountByStateID(ByVal stateID As Integer) As Integer
+    Public Overridable Function GetRecordCountByStateID(ByVal stateID As Integer) As Integer Implements IPostcodeDataAdapter.GetRecordCountByStateID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByStateID(stateID)
@@ -310,7 +310,7 @@ Public Class PostcodeDataAdapter
     ''' <summary>
     ''' startRow is zero-based and counts rows in PostcodeGUID order; maxRows of -1 means no limit.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPage
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PostcodeSet = dataSet
@@ -326,7 +326,7 @@ Public Class PostcodeDataAdapter
     ''' <summary>
     ''' Counts every row in Postcode through the adapter's current transaction.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IPostcodeDataAdapter.GetRecordCount
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCount()
@@ -352,7 +352,7 @@ Public Class PostcodeDataAdapter
     ''' Created once and then reused. The caller sets the first parameter's value to choose the
     ''' single record that Fill(PostcodeDataSet) loads.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim postcodeGUIDParam As System.Data.SqlServerCe.SqlCeParameter
             postcodeGUIDParam = New System.Data.SqlServerCe.SqlCeParameter("PostcodeGUID", System.Data.SqlDbType.UniqueIdentifier)

@@ -144,7 +144,7 @@ Public Class PractitionerTypesDataAdapter
         Return Fill(dataSet, CInt(dataRecord("PractitionerTypeID")))
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IPractitionerTypesDataAdapter.Fill
         ' Throws rather than returning a flag when the key is not found.
         If Not FillByPractitionerTypeID(dataSet, practitionerTypeID) Then
             Throw New PractitionerTypesNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Practitioner Types")))
@@ -152,7 +152,7 @@ Public Class PractitionerTypesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer Implements IPractitionerTypesDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads only the row whose key is
         ' the first parameter's value, parsed as an integer, instead of all rows.
         If Not fillDataParameters Is Nothing Then
@@ -173,7 +173,7 @@ Public Class PractitionerTypesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean
+    Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean Implements IPractitionerTypesDataAdapter.FillByPractitionerTypeID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -205,7 +205,7 @@ Public Class PractitionerTypesDataAdapter
     ''' Pages through all rows in PractitionerTypeID order; see LoadDataPractitionertypes for how
     ''' startRow and maxRows are counted.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As PractitionerTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As PractitionerTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPractitionerTypesDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         PractitionerTypesSet = dataSet
@@ -219,7 +219,7 @@ Public Class PractitionerTypesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IPractitionerTypesDataAdapter.GetRecordCount
         Try
             ' The count runs on its own DataStore, created here and disposed in the Finally block.
             InitializeMembers()

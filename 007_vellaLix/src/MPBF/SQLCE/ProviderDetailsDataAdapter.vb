@@ -161,7 +161,7 @@ Namespace MPBF.SQLCE
     ''' <returns>The number of rows affected.</returns>
     ''' <remarks>Throws ProviderDetailsNotFoundException if not found.</remarks>
     Public Overridable Overloads Function Fill(ByVal dataSet As ProviderDetailsDataSet, _
-        ByVal providerDetailsGUID As Guid) As Integer
+        ByVal providerDetailsGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.Fill
       ' Unlike FillByProviderDetailsGUID, a missing record throws
       ' ProviderDetailsNotFoundException. When the record is found, 0 is returned.
       If Not FillByProviderDetailsGUID(dataSet, providerDetailsGUID) Then
@@ -174,7 +174,7 @@ Namespace MPBF.SQLCE
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As ProviderDetailsDataSet) _
-    As Integer
+    As Integer Implements IProviderDetailsDataAdapter.Fill
       ' fillDataParameters is set only by GetFillParameters. Before that call, Fill loads the
       ' whole table. Afterwards it loads only the record whose GUID is in the first parameter's
       ' Value, and throws ProviderDetailsNotFoundException when none matches.
@@ -203,7 +203,7 @@ Namespace MPBF.SQLCE
     ''' </summary>
     Public Overridable Function FillByProviderDetailsGUID(ByVal dataSet As _
         ProviderDetailsDataSet, _
-        ByVal providerDetailsGUID As Guid) As Boolean
+        ByVal providerDetailsGUID As Guid) As Boolean Implements IProviderDetailsDataAdapter.FillByProviderDetailsGUID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -230,7 +230,7 @@ Namespace MPBF.SQLCE
     ''' for a count.
     ''' </summary>
     Public Overridable Function FillByUserID(ByVal dataSet As ProviderDetailsDataSet, _
-        ByVal userID As Integer) As Integer
+        ByVal userID As Integer) As Integer Implements IProviderDetailsDataAdapter.FillByUserID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -252,7 +252,7 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPageByUserID(ByVal dataSet As ProviderDetailsDataSet, _
             ByVal userID As Integer, _
             ByVal startRow As Integer, _
-            ByVal maxRows As Integer) As Integer
+            ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByUserID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -271,7 +271,7 @@ Namespace MPBF.SQLCE
     ''' Opens and disposes its own data store. The count covers all matching rows, whatever page was
     ''' loaded.
     ''' </summary>
-    Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer
+    Public Overridable Function GetRecordCountByUserID(ByVal userID As Integer) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByUserID
       Try
         InitializeMembers()
         Return GetInternalRecordCountByUserID(userID)
@@ -303,7 +303,7 @@ Namespace MPBF.SQLCE
 
 
     Public Overridable Function FillByLocationID(ByVal dataSet As ProviderDetailsDataSet, _
-        ByVal locationID As Integer) As Integer
+        ByVal locationID As Integer) As Integer Implements IProviderDetailsDataAdapter.FillByLocationID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -324,7 +324,7 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPageByLocationID(ByVal dataSet As ProviderDetailsDataSet, _
             ByVal locationID As Integer, _
             ByVal startRow As Integer, _
-            ByVal maxRows As Integer) As Integer
+            ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByLocationID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -339,7 +339,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByLocationID(ByVal locationID As Integer) As Integer
+    Public Overridable Function GetRecordCountByLocationID(ByVal locationID As Integer) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByLocationID
       Try
         InitializeMembers()
         Return GetInternalRecordCountByLocationID(locationID)
@@ -370,7 +370,7 @@ Namespace MPBF.SQLCE
 
 
     Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, _
-        ByVal healthFundGUID As Guid) As Integer
+        ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.FillByHealthFundGUID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -391,7 +391,7 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, _
             ByVal healthFundGUID As Guid, _
             ByVal startRow As Integer, _
-            ByVal maxRows As Integer) As Integer
+            ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByHealthFundGUID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -406,7 +406,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByHealthFundGUID
       Try
         InitializeMembers()
         Return GetInternalRecordCountByHealthFundGUID(healthFundGUID)
@@ -455,7 +455,7 @@ Namespace MPBF.SQLCE
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As ProviderDetailsDataSet, _
             ByVal startRow As Integer, _
-            ByVal maxRows As Integer) As Integer
+            ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       ProviderDetailsSet = dataSet
@@ -468,7 +468,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IProviderDetailsDataAdapter.GetRecordCount
       Try
         InitializeMembers()
         Return GetInternalRecordCount()

@@ -116,13 +116,13 @@ Public Class ReferralDataAdapter
 		Return tables
 	End Function
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet, ByVal dataRecord As IDataRecord) As Integer Implements IReferralDataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet, ByVal dataRecord As IDataRecord) As Integer
 		' Only the ReferralGUID column of the record is used. It must hold a Guid, or the CType
 		' cast throws.
 		Return Fill(dataSet, CType(dataRecord("ReferralGUID"), Guid) )
 	End Function
 	
-	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet, ByVal dataRecord As DataRow) As Integer Implements IReferralDataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet, ByVal dataRecord As DataRow) As Integer
 		Return Fill(dataSet, CType(dataRecord("ReferralGUID"), Guid) )
 	End Function
 
@@ -140,7 +140,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 	
-	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet) As Integer 
+	Public Overridable Overloads Function Fill(ByVal dataSet As ReferralDataSet) As Integer Implements IReferralDataAdapter.Fill
 		' Once GetFillParameters has been called, this overload fills a single referral by the
 		' Guid in parameter 0 instead of loading the whole table. It then throws
 		' ReferralNotFoundException when no row matches.
@@ -164,7 +164,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean
+	Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean Implements IReferralDataAdapter.FillByReferralGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -190,7 +190,7 @@ Public Class ReferralDataAdapter
 		End If
 	End Function
 	
-	Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer
+	Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferralReasonGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
 
@@ -212,7 +212,7 @@ Public Class ReferralDataAdapter
 	''' startRow rows are skipped and then at most maxRows are loaded. For example, startRow 20 and
 	''' maxRows 10 loads rows 21 to 30 of the ReferralGUID ordering.
 	''' </summary>
-	Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferralReasonGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -230,7 +230,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByReferralReasonGUID(ByVal referralReasonGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByReferralReasonGUID(ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByReferralReasonGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByReferralReasonGUID(referralReasonGUID)
@@ -271,7 +271,7 @@ Public Class ReferralDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer
+	Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferrerGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
 
@@ -289,7 +289,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferrerGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -307,7 +307,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByReferrerGUID(ByVal referrerGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByReferrerGUID(ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByReferrerGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByReferrerGUID(referrerGUID)
@@ -341,7 +341,7 @@ Public Class ReferralDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer
+	Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.FillByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
 
@@ -359,7 +359,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -377,7 +377,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByClientGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -411,7 +411,7 @@ Public Class ReferralDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer
+	Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.FillByInsuranceTypeID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
 
@@ -431,7 +431,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByInsuranceTypeID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -449,7 +449,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCountByInsuranceTypeID(ByVal insuranceTypeID As Integer) As Integer
+	Public Overridable Function GetRecordCountByInsuranceTypeID(ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.GetRecordCountByInsuranceTypeID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByInsuranceTypeID(insuranceTypeID)
@@ -500,7 +500,7 @@ Public Class ReferralDataAdapter
 	End Function
 
 
-	Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer 
+	Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -515,7 +515,7 @@ Public Class ReferralDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer 
+	Public Overridable Function GetRecordCount() As Integer Implements IReferralDataAdapter.GetRecordCount
 
 		Try
 			InitializeMembers()

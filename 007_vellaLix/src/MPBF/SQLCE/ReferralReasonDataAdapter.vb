@@ -15,7 +15,7 @@ Imports Deklarit.Data
 
 Namespace MPBF.SQLCE
 Public Class ReferralReasonDataAdapter
-    Implements System.Data.IDataAdapter, vellaLix.MPBF.SQLCE.IReferralReasonDataAdapter
+    Implements System.Data.IDataAdapter, vellaLix.MPBF.IReferralReasonDataAdapter
 
     Private ReferralReasonSet As ReferralReasonDataSet
     Private daCurrentTransaction As IDbTransaction
@@ -86,7 +86,7 @@ Public Class ReferralReasonDataAdapter
     ''' <summary>
     ''' The getter always returns Passthrough, and the setter ignores any value.
     ''' </summary>
-    Public Property MissingMappingAction As MissingMappingAction Implements IDataAdapter.MissingMappingAction, IReferralReasonDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction As MissingMappingAction Implements IReferralReasonDataAdapter.MissingMappingAction
         Get
             Return MissingMappingAction.Passthrough
         End Get
@@ -98,7 +98,7 @@ Public Class ReferralReasonDataAdapter
     ''' <summary>
     ''' The getter always returns Ignore, and the setter ignores any value.
     ''' </summary>
-    Public Property MissingSchemaAction As MissingSchemaAction Implements IDataAdapter.MissingSchemaAction, IReferralReasonDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction As MissingSchemaAction Implements IReferralReasonDataAdapter.MissingSchemaAction
         Get
             Return MissingSchemaAction.Ignore
         End Get
@@ -107,7 +107,7 @@ Public Class ReferralReasonDataAdapter
         End Set
     End Property
 
-    Public ReadOnly Property TableMappings As ITableMappingCollection Implements IDataAdapter.TableMappings, IReferralReasonDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings As ITableMappingCollection Implements IReferralReasonDataAdapter.TableMappings
         Get
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
@@ -253,7 +253,7 @@ Public Class ReferralReasonDataAdapter
         ReferralReasonSelect1.Close()
         Return recordCount
     End Function
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, vellaLix.MPBF.SQLCE.IReferralReasonDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, vellaLix.MPBF.IReferralReasonDataAdapter.GetFillParameters
         ' The parameter array is created once and kept; setting its value changes what
         ' Fill(dataSet) loads.
         If Me.fillDataParameters Is Nothing Then

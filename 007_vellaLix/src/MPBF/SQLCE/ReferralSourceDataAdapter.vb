@@ -120,7 +120,7 @@ Namespace MPBF.SQLCE
             Fill = Fill(dataSet, CType(dataRecord("ReferralSourceGUID"), Guid))
         End Function
 
-        Public Overridable Overloads Function Fill(dataSet As ReferralSourceDataSet, referralSourceGUID As Guid) As Integer
+        Public Overridable Overloads Function Fill(dataSet As ReferralSourceDataSet, referralSourceGUID As Guid) As Integer Implements IReferralSourceDataAdapter.Fill
             ' Loading by key throws ReferralSourceNotFoundException when no row matches. Use
             ' FillByReferralSourceGUID to get False instead.
             If Not FillByReferralSourceGUID(dataSet, referralSourceGUID) Then
@@ -129,7 +129,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function Fill(dataSet As ReferralSourceDataSet) As Integer
+        Public Overridable Overloads Function Fill(dataSet As ReferralSourceDataSet) As Integer Implements IReferralSourceDataAdapter.Fill
 
             ' When GetFillParameters has been called, Fill loads only the row whose key is in the
             ' first parameter's Value. A Value of Nothing fails on ToString, and text that is not
@@ -152,7 +152,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillByReferralSourceGUID(dataSet As ReferralSourceDataSet, referralSourceGUID As Guid) As Boolean
+        Public Overridable Function FillByReferralSourceGUID(dataSet As ReferralSourceDataSet, referralSourceGUID As Guid) As Boolean Implements IReferralSourceDataAdapter.FillByReferralSourceGUID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -190,7 +190,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillPage(dataSet As ReferralSourceDataSet, startRow As Integer, maxRows As Integer) As Integer
+        Public Overridable Function FillPage(dataSet As ReferralSourceDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IReferralSourceDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -206,7 +206,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IReferralSourceDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 GetRecordCount = GetInternalRecordCount()

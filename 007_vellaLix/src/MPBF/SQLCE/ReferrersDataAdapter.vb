@@ -167,7 +167,7 @@ Public Class ReferrersDataAdapter
     ''' Throws ReferrersNotFoundException when no row has this GUID. Otherwise returns 0, not a row
     ''' count.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Integer Implements IReferrersDataAdapter.Fill
         If Not FillByReferrerGUID(dataSet, referrerGUID) Then
             Throw New ReferrersNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Referrers")))
         End If
@@ -180,7 +180,7 @@ Public Class ReferrersDataAdapter
     ''' parameter array, only the referrer whose GUID is in the first parameter's Value is loaded.
     ''' That Value must then hold a GUID or its text form.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer Implements IReferrersDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
         Else
@@ -205,7 +205,7 @@ Public Class ReferrersDataAdapter
     ''' Returns True when a row was loaded. Changes are accepted afterwards, so loaded rows end up
     ''' Unchanged.
     ''' </summary>
-    Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Boolean
+    Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Boolean Implements IReferrersDataAdapter.FillByReferrerGUID
 
         InitializeMembers()
 
@@ -233,7 +233,7 @@ Public Class ReferrersDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid) As Integer
+    Public Overridable Function FillByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferralSourceGUID
 
         InitializeMembers()
 
@@ -259,7 +259,7 @@ Public Class ReferrersDataAdapter
     ''' Skips startRow rows, then loads up to maxRows rows; -1 loads all the rest. Returns 0, not
     ''' the row count; GetRecordCountByReferralSourceGUID gives the total.
     ''' </summary>
-    Public Overridable Function FillPageByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferralSourceGUID
 
         InitializeMembers()
 
@@ -285,7 +285,7 @@ Public Class ReferrersDataAdapter
     ''' <summary>
     ''' Counts matching referrers in the database, not in any dataset.
     ''' </summary>
-    Public Overridable Function GetRecordCountByReferralSourceGUID(ByVal referralSourceGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByReferralSourceGUID(ByVal referralSourceGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferralSourceGUID
         Try
             InitializeMembers()
 
@@ -321,7 +321,7 @@ Public Class ReferrersDataAdapter
 
 
 
-    Public Overridable Function FillByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid) As Integer
+    Public Overridable Function FillByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferrerTitleGUID
 
         InitializeMembers()
 
@@ -344,7 +344,7 @@ Public Class ReferrersDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferrerTitleGUID
 
         InitializeMembers()
 
@@ -367,7 +367,7 @@ Public Class ReferrersDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByReferrerTitleGUID(ByVal referrerTitleGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByReferrerTitleGUID(ByVal referrerTitleGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferrerTitleGUID
         Try
             InitializeMembers()
 
@@ -400,7 +400,7 @@ Public Class ReferrersDataAdapter
 
 
 
-    Public Overridable Function FillByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid) As Integer
+    Public Overridable Function FillByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferrerPostcodeGUID
 
         InitializeMembers()
 
@@ -423,7 +423,7 @@ Public Class ReferrersDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferrerPostcodeGUID
 
         InitializeMembers()
 
@@ -446,7 +446,7 @@ Public Class ReferrersDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByReferrerPostcodeGUID(ByVal referrerPostcodeGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByReferrerPostcodeGUID(ByVal referrerPostcodeGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferrerPostcodeGUID
         Try
             InitializeMembers()
 
@@ -496,7 +496,7 @@ Public Class ReferrersDataAdapter
     ''' Pages over all referrers in ReferrerGUID order, with the same startRow and maxRows rules as
     ''' the other page methods.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ReferrersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ReferrersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPage
 
         InitializeMembers()
 
@@ -515,7 +515,7 @@ Public Class ReferrersDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IReferrersDataAdapter.GetRecordCount
         Try
             InitializeMembers()
 

@@ -110,7 +110,7 @@ Public Class ServeFrequencyDataAdapter
 	''' <summary>
 	''' Fills the data set with the record identified by the key, throws if it is not found
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Integer
+	Public Overridable Function Fill(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Integer Implements IServeFrequencyDataAdapter.Fill
 		' This overload throws ServeFrequencyNotFoundException when no row has the key, while
 		' FillByServeFrequencyID returns False instead.
 		If Not FillByServeFrequencyID(dataSet, serveFrequencyID) Then
@@ -123,7 +123,7 @@ Public Class ServeFrequencyDataAdapter
 	''' <summary>
 	''' GXGEN - @Link(Fill all records)
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As ServeFrequencyDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As ServeFrequencyDataSet) As Integer Implements IServeFrequencyDataAdapter.Fill
 		' After GetFillParameters has been called, Fill loads only the single record whose ID is
 		' held in the first parameter. That parameter's Value must then be set to text that parses
 		' as an Integer.
@@ -147,7 +147,7 @@ Public Class ServeFrequencyDataAdapter
 	''' Fill the data set with any record with the criteria
 	''' </summary>
 	''' <remarks>GXGEN - @Link(Fill the data set with any record with the criteria)</remarks>
-	Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Boolean
+	Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Boolean Implements IServeFrequencyDataAdapter.FillByServeFrequencyID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		ServeFrequencySet = dataSet
@@ -189,7 +189,7 @@ Public Class ServeFrequencyDataAdapter
 	''' <summary>
 	''' GXGEN - @Link(Fill a page of results depending on the paging parameters)
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As ServeFrequencyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ServeFrequencyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeFrequencyDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		ServeFrequencySet = dataSet
@@ -206,7 +206,7 @@ Public Class ServeFrequencyDataAdapter
 	''' <summary>
 	''' GXGEN - @Link(Return the total number of records)
 	''' </summary>
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IServeFrequencyDataAdapter.GetRecordCount
 		Dim retval As Integer
 		Try
 			InitializeMembers()

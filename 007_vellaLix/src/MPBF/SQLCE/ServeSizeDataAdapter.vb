@@ -168,7 +168,7 @@ Namespace MPBF.SQLCE
             Return Fill(dataSet, CType(dataRecord("ServeSizeID"), Integer))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Integer Implements IServeSizeDataAdapter.Fill
             If Not FillByServeSizeID(dataSet, serveSizeID) Then
                 ' A missing ID raises ServeSizeNotFoundException. Otherwise the result is always
                 ' 0, not a row count.
@@ -178,7 +178,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As ServeSizeDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ServeSizeDataSet) As Integer Implements IServeSizeDataAdapter.Fill
             ' Once GetFillParameters has been called, Fill loads only the row whose ServeSizeID is
             ' in the first parameter. Its value is parsed from text, so it must hold an integer
             ' before Fill runs.
@@ -208,7 +208,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Returns True only when at least one matching row was loaded.
         ''' </summary>
-        Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean
+        Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean Implements IServeSizeDataAdapter.FillByServeSizeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -232,7 +232,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer
+        Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.FillByFoodID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -254,7 +254,7 @@ Namespace MPBF.SQLCE
         ''' startRow is the number of rows to skip, and maxRows -1 means no limit. Results are
         ''' ordered by ServeSizeID.
         ''' </summary>
-        Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPageByFoodID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -276,7 +276,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' The total for one food, for use with FillPageByFoodID. An unknown FoodID counts 0.
         ''' </summary>
-        Public Overridable Function GetRecordCountByFoodID(ByVal foodID As String) As Integer
+        Public Overridable Function GetRecordCountByFoodID(ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.GetRecordCountByFoodID
             Dim recCount As Integer
             Try
                 InitializeMembers()
@@ -322,7 +322,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -339,7 +339,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IServeSizeDataAdapter.GetRecordCount
             Dim recCount As Integer
             Try
                 InitializeMembers()

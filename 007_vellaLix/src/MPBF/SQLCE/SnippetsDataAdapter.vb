@@ -121,7 +121,7 @@ Public Class SnippetsDataAdapter
 		Return Fill(dataSet, CType(dataRecord("SnippetGUID"),Guid))
 	End Function
 	
-	Overridable Function Fill(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Integer
+	Overridable Function Fill(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Integer Implements ISnippetsDataAdapter.Fill
 		If (Not FillBySnippetGUID(dataSet, snippetGUID)) Then
 			' Loading by key reports a missing row as an exception rather than returning an empty
 			' set.
@@ -130,7 +130,7 @@ Public Class SnippetsDataAdapter
 		Return 0
 	End Function
 	
-	Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer
+	Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer Implements ISnippetsDataAdapter.Fill
 		If ((Not fillDataParameters Is Nothing))  Then
 			' Once GetFillParameters has created the array, this overload loads one snippet by
 			' that parameter's value. Its text must parse as a Guid, or the Guid constructor
@@ -152,7 +152,7 @@ Public Class SnippetsDataAdapter
 		Return 0
 	End Function
 	
-	Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean 
+	Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean Implements ISnippetsDataAdapter.FillBySnippetGUID
 		InitializeMembers
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		SnippetsSet = dataSet
@@ -184,7 +184,7 @@ Public Class SnippetsDataAdapter
 		End If
 	End Function
 	
-	Overridable Function FillPage(ByVal dataSet As SnippetsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overridable Function FillPage(ByVal dataSet As SnippetsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISnippetsDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		SnippetsSet = dataSet
@@ -197,7 +197,7 @@ Public Class SnippetsDataAdapter
 		Return 0
 	End Function
 	
-	Overridable Function GetRecordCount() As Integer
+	Overridable Function GetRecordCount() As Integer Implements ISnippetsDataAdapter.GetRecordCount
 		Try 
 			InitializeMembers
 			Return GetInternalRecordCount
@@ -220,7 +220,7 @@ Public Class SnippetsDataAdapter
 		Return recordCount
 	End Function
 	
-	Overridable Function GetFillParameters() As System.Data.IDataParameter()
+	Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
 		If (fillDataParameters Is Nothing)  Then			
 			Dim parameterSnippetGUID As New System.Data.SqlServerCe.SQLCEParameter("SnippetGUID", System.Data.SqlDbType.UniqueIdentifier)
 			fillDataParameters = New System.Data.SqlServerCe.SQLCEParameter() {parameterSnippetGUID}

@@ -113,7 +113,7 @@ Namespace MPBF.SQLCE
     End Function
                   
     
-    Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet, ByVal supplementGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet, ByVal supplementGUID As Guid) As Integer Implements ISupplementsDataAdapter.Fill
       If Not FillBySupplementGUID(dataSet, supplementGUID) Then
         Throw New SupplementsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, _
           resourceManager.GetString("inex"), _
@@ -123,7 +123,7 @@ Namespace MPBF.SQLCE
       return 0
     End Function
         
-    Public Overridable Function FillBySupplementGUID(ByVal dataSet As SupplementsDataSet, ByVal supplementGUID As Guid) As Boolean
+    Public Overridable Function FillBySupplementGUID(ByVal dataSet As SupplementsDataSet, ByVal supplementGUID As Guid) As Boolean Implements ISupplementsDataAdapter.FillBySupplementGUID
       ' Every public entry point builds a new DataStore here and disposes it in Cleanup. Each call
       ' therefore works with its own store.
       InitializeMembers()
@@ -165,7 +165,7 @@ Namespace MPBF.SQLCE
       End If
     End Function
     
-    Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet) As Integer Implements ISupplementsDataAdapter.Fill
       If Not Me.fillDataParameters Is Nothing Then
       	' Once GetFillParameters has been called, Fill loads only the supplement whose GUID is in
       	' parameter 0. It throws SupplementsNotFoundException if that supplement is absent.
@@ -187,7 +187,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
     
-    Public Overridable Function FillPage(ByVal dataSet As SupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As SupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISupplementsDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       SupplementsSet = dataSet
@@ -200,7 +200,7 @@ Namespace MPBF.SQLCE
       Return 0
     End Function
 
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements ISupplementsDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCount()

@@ -39,7 +39,7 @@ Namespace MPBF.SQLCE
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         End Sub
 
-        Public Property Transaction() As System.Data.IDbTransaction
+        Public Property Transaction() As System.Data.IDbTransaction Implements ISyncGroupDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -114,7 +114,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncGroupDataAdapter.Fill
             If Not FillBySyncGroupID(dataSet, syncGroupID) Then
 
                 ' A missing ID is reported by throwing, not by returning a count.
@@ -125,7 +125,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet) As Integer Implements ISyncGroupDataAdapter.Fill
 
             ' Once GetFillParameters has been called, this overload loads only the group whose ID
             ' is in parameter 0. It throws SyncGroupNotFoundException if that ID is absent. The
@@ -153,7 +153,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean
+        Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean Implements ISyncGroupDataAdapter.FillBySyncGroupID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -200,7 +200,7 @@ Namespace MPBF.SQLCE
         ''' Rows are ordered by SyncGroupID. startRow 10 with maxRows 5 loads the 11th to the 15th
         ''' rows. maxRows 0 loads none, and a negative value loads all the rest.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncGroupDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             SyncGroupSet = dataSet
@@ -214,7 +214,7 @@ Namespace MPBF.SQLCE
         End Function
 
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements ISyncGroupDataAdapter.GetRecordCount
 
             Try
                 InitializeMembers()
@@ -246,7 +246,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetFillParameters() As IDataParameter()
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 
             If fillDataParameters Is Nothing Then
                 ' Created once. From then on, Fill(dataSet) works in single-ID mode.

@@ -45,7 +45,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Always reports Passthrough, and assignments are ignored.
 		''' </summary>
-		Public Property MissingMappingAction() As MissingMappingAction Implements IDataAdapter.MissingMappingAction, ISyncTableDataAdapter.MissingMappingAction
+		Public Property MissingMappingAction() As MissingMappingAction Implements ISyncTableDataAdapter.MissingMappingAction
 			Get
 				Return MissingMappingAction.Passthrough
 			End Get
@@ -57,7 +57,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Always reports Ignore, and assignments are ignored.
 		''' </summary>
-		Public Property MissingSchemaAction() As MissingSchemaAction Implements IDataAdapter.MissingSchemaAction, ISyncTableDataAdapter.MissingSchemaAction
+		Public Property MissingSchemaAction() As MissingSchemaAction Implements ISyncTableDataAdapter.MissingSchemaAction
 			Get
 				Return MissingSchemaAction.Ignore
 			End Get
@@ -69,14 +69,14 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' A new empty collection is returned on each call, so mappings added to it are not kept.
 		''' </summary>
-		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings, ISyncTableDataAdapter.TableMappings
+		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements ISyncTableDataAdapter.TableMappings
 			Get
 				Dim table As New DataTableMappingCollection()
 				Return table
 			End Get
 		End Property
 
-		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema, ISyncTableDataAdapter.FillSchema
+		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ISyncTableDataAdapter.FillSchema
 			Dim additionalTable(dataSet.Tables.Count) As DataTable
 			dataSet.Tables.CopyTo(additionalTable, dataSet.Tables.Count)
 			Return additionalTable
@@ -94,7 +94,7 @@ Namespace MPBF.SQLCE
 		''' Loads one row by key. SyncTableNotFoundException is thrown when no row has that key,
 		''' with the message built from the "inex" resource and the table name.
 		''' </summary>
-		Public Overridable Overloads Function Fill(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Integer Implements ISyncTableDataAdapter.Fill
 			If Not FillBySyncTableID(dataSet, syncTableID) Then
 				Throw New SyncTableNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture,
 					resourceManager.GetString("inex"), resourceManagerTables.GetString("SyncTable")))
@@ -130,7 +130,7 @@ Namespace MPBF.SQLCE
 		''' The row made here is never added to the table. It only carries the key into the query,
 		''' and the loaded row is added separately.
 		''' </summary>
-		Public Overridable Overloads Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean
+		Public Overridable Overloads Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean Implements ISyncTableDataAdapter.FillBySyncTableID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -153,7 +153,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Overloads Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer
+		Public Overridable Overloads Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.FillBySyncGroupID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -176,7 +176,7 @@ Namespace MPBF.SQLCE
 		''' Paging follows the same rules as LoadDataSynctable: startRow rows are skipped, and a
 		''' maxRows of -1 means no limit.
 		''' </summary>
-		Public Overridable Overloads Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Overloads Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPageBySyncGroupID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -195,7 +195,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Overloads Function GetRecordCountBySyncGroupID(ByVal syncGroupID As Integer) As Integer
+		Public Overridable Overloads Function GetRecordCountBySyncGroupID(ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.GetRecordCountBySyncGroupID
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCountBySyncGroupID(syncGroupID)
@@ -292,7 +292,7 @@ Namespace MPBF.SQLCE
 			Return recordCount
 		End Function
 
-		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, ISyncTableDataAdapter.GetFillParameters
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements ISyncTableDataAdapter.GetFillParameters
 			If fillDataParameters Is Nothing Then
 				Dim param1 As New SqlCeParameter("SyncTableID", SqlDbType.Int)
 

@@ -47,7 +47,7 @@ Namespace MPBF.SQLCE
 			End Set
 		End Property
 
-		Public Property MissingMappingAction() as MissingMappingAction Implements IDataAdapter.MissingMappingAction , ITemplateVariablesDataAdapter.MissingMappingAction 
+		Public Property MissingMappingAction() as MissingMappingAction Implements ITemplateVariablesDataAdapter.MissingMappingAction 
 			Get
                 ' Always Passthrough. The setter ignores its value.
                 MissingMappingAction = System.Data.MissingMappingAction.Passthrough
@@ -56,7 +56,7 @@ Namespace MPBF.SQLCE
 			End Set
 		End Property
 
-		Public Property MissingSchemaAction() as MissingSchemaAction Implements IDataAdapter.MissingSchemaAction , ITemplateVariablesDataAdapter.MissingSchemaAction 
+		Public Property MissingSchemaAction() as MissingSchemaAction Implements ITemplateVariablesDataAdapter.MissingSchemaAction 
 			Get
                 ' Always Ignore. The setter ignores its value.
                 MissingSchemaAction = System.Data.MissingSchemaAction.Ignore
@@ -65,7 +65,7 @@ Namespace MPBF.SQLCE
 			End Set
 		End Property
 
-		Public ReadOnly Property TableMappings() as ITableMappingCollection Implements IDataAdapter.TableMappings , ITemplateVariablesDataAdapter.TableMappings 
+		Public ReadOnly Property TableMappings() as ITableMappingCollection Implements ITemplateVariablesDataAdapter.TableMappings 
 			Get
 				' A new empty collection on every call, so mappings added to it are not kept.
 				Dim TableMappings_Ref As DataTableMappingCollection = new DataTableMappingCollection()
@@ -74,7 +74,7 @@ Namespace MPBF.SQLCE
 		End Property
 
 
-		Public Overridable Function FillSchema(DataSet As DataSet, SchemaType As SchemaType ) As DataTable() Implements IDataAdapter.FillSchema , ITemplateVariablesDataAdapter.FillSchema 
+		Public Overridable Function FillSchema(DataSet As DataSet, SchemaType As SchemaType ) As DataTable() Implements ITemplateVariablesDataAdapter.FillSchema 
 			Dim t(DataSet.Tables.Count) as DataTable
 			DataSet.Tables.CopyTo( t, DataSet.Tables.Count )
 			FillSchema = t
@@ -107,7 +107,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function Fill( _
             dataSet As TemplateVariablesDataSet, _
             templateVariableID As Integer _
-        ) As Integer
+        ) As Integer Implements ITemplateVariablesDataAdapter.Fill
 
             ' Unlike FillByTemplateVariableID, a missing key is an error here.
             If Not FillByTemplateVariableID(dataSet, templateVariableID) Then
@@ -123,7 +123,7 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function Fill( _
 			dataSet as TemplateVariablesDataSet _
-		) As Integer
+		) As Integer Implements ITemplateVariablesDataAdapter.Fill
             ' Once GetFillParameters has been called, Fill loads only the row whose key is in that
             ' parameter's Value, so it must hold an integer first. A key with no row throws
             ' TemplateVariablesNotFoundException.
@@ -149,7 +149,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByTemplateVariableID( _
             ByVal dataSet as TemplateVariablesDataSet, _
             ByVal templateVariableID as integer _
-        ) as boolean
+        ) as boolean Implements ITemplateVariablesDataAdapter.FillByTemplateVariableID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -196,7 +196,7 @@ Namespace MPBF.SQLCE
 			dataSet as TemplateVariablesDataSet, _
 			startRow as Integer, _
 			maxRows as Integer _
-		) As Integer
+		) As Integer Implements ITemplateVariablesDataAdapter.FillPage
 
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -211,7 +211,7 @@ Namespace MPBF.SQLCE
 			FillPage = 0
 		End Function
 
-		Public Overridable Function GetRecordCount () as integer
+		Public Overridable Function GetRecordCount () as integer Implements ITemplateVariablesDataAdapter.GetRecordCount
 			try
 				InitializeMembers()
 				GetRecordCount = GetInternalRecordCount()
@@ -241,7 +241,7 @@ Namespace MPBF.SQLCE
 		''' The same parameter array is handed out on every later call. Its first element's Value
 		''' drives Fill(dataSet).
 		''' </summary>
-		Public Overridable Function GetFillParameters() As IDataParameter()
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 			If Me.fillDataParameters Is Nothing Then
 				Me.fillDataParameters = New SqlCeParameter() { _
 					New SqlCeParameter("TemplateVariableID", SqlDbType.Int) _

@@ -143,7 +143,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''' <summary>
   ''' Throws TemplatesNotFoundException when no row has the key, and otherwise returns 0.
   ''' </summary>
-  Public Overridable Overloads Function Fill(dataSet As TemplatesDataSet, templateID as Integer) As Integer
+  Public Overridable Overloads Function Fill(dataSet As TemplatesDataSet, templateID as Integer) As Integer Implements ITemplatesDataAdapter.Fill
     If Not FillByTemplateID(dataSet, templateID) Then
       Throw New TemplatesNotFoundException(string.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Templates")))
     End If
@@ -156,7 +156,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''' parameter's value. That value's text must parse as an Int32, and a missing row throws
   ''' TemplatesNotFoundException.
   ''' </summary>
-  Public Overridable Overloads Function Fill(ByVal dataSet as TemplatesDataSet) As Integer
+  Public Overridable Overloads Function Fill(ByVal dataSet as TemplatesDataSet) As Integer Implements ITemplatesDataAdapter.Fill
     If Not fillDataParameters Is Nothing Then
        Me.Fill(dataSet, Int32.Parse(ctype(fillDataParameters(0).Value, Object).ToString()))
     Else
@@ -188,7 +188,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''<param Name="templateID">The value of the 'TemplateID' column.</param>
   '' @throws Exception if the Dataset is null or does not contain a Table
   ''</summary>  
-  Public Overridable function FillByTemplateID (dataSet As TemplatesDataSet, templateID as Integer) As Boolean
+  Public Overridable function FillByTemplateID (dataSet As TemplatesDataSet, templateID as Integer) As Boolean Implements ITemplatesDataAdapter.FillByTemplateID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
@@ -221,7 +221,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''<param Name="dataSet">A strongly-typed DataSet to be populated.</param>
   '' @throws Exception if the Dataset is null or does not contain a Table
   ''</summary>  
-  Public Overridable function FillByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer) As Integer
+  Public Overridable function FillByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer) As Integer Implements ITemplatesDataAdapter.FillByContactTypeID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
@@ -249,7 +249,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''<param Name="startRow">The starting row at which the data should be retrieved.</param>
   ''<param Name="maxRows">The maximum number of rows that should be retrieved.</param>
   ''</summary>
-  Public Overridable Function FillPageByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer, startRow As Integer, maxRows As Integer) As Integer
+  Public Overridable Function FillPageByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer, startRow As Integer, maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPageByContactTypeID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
@@ -278,7 +278,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''' <summary>
   ''' Cleanup disposes the data store even when the count query fails.
   ''' </summary>
-  Public Overridable Function GetRecordCountByContactTypeID(contactTypeID as Integer) As Integer
+  Public Overridable Function GetRecordCountByContactTypeID(contactTypeID as Integer) As Integer Implements ITemplatesDataAdapter.GetRecordCountByContactTypeID
     Try
     InitializeMembers()
     GetRecordCountByContactTypeID = GetInternalRecordCountByContactTypeID(contactTypeID)
@@ -334,7 +334,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   End Function
 
 
-  Public Overridable Function FillPage(dataSet As TemplatesDataSet, startRow As Integer, maxRows As Integer) As Integer
+  Public Overridable Function FillPage(dataSet As TemplatesDataSet, startRow As Integer, maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
@@ -349,7 +349,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
     Return 0
   End Function
 
-  Public Overridable Function GetRecordCount() as Integer
+  Public Overridable Function GetRecordCount() as Integer Implements ITemplatesDataAdapter.GetRecordCount
     Try
     InitializeMembers()
     GetRecordCount = GetInternalRecordCount()

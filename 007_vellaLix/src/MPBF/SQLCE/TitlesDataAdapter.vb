@@ -169,7 +169,7 @@ Namespace MPBF.SQLCE
 			Return Fill (dataSet, CType (dataRecord("TitleGUID"), System.Guid))
 		End Function
 
-		Public Overridable Overloads Function Fill (ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Integer
+		Public Overridable Overloads Function Fill (ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Integer Implements ITitlesDataAdapter.Fill
 			If Not FillByTitleGUID (dataSet, titleGUID) Then
 				Throw New TitlesNotFoundException ( _
 					String.Format (CultureInfo.InvariantCulture, resourceManager.GetString("inex"), _
@@ -180,7 +180,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Overloads Function Fill(ByVal dataSet As TitlesDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As TitlesDataSet) As Integer Implements ITitlesDataAdapter.Fill
 			' Once GetFillParameters has been called, every later Fill loads only the title whose
 			' GUID is in the first parameter's Value. It throws TitlesNotFoundException when no
 			' such title exists.
@@ -206,7 +206,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function FillByTitleGUID(ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Boolean
+		Public Overridable Function FillByTitleGUID(ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Boolean Implements ITitlesDataAdapter.FillByTitleGUID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
 			TitlesSet = dataSet
@@ -254,7 +254,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 
-		Public Overridable Function FillPage (ByVal dataSet As TitlesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage (ByVal dataSet As TitlesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITitlesDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
 			TitlesSet = dataSet
@@ -270,7 +270,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCount () As Integer
+		Public Overridable Function GetRecordCount () As Integer Implements ITitlesDataAdapter.GetRecordCount
 			Dim result As Integer
 			Try
 				InitializeMembers ()

@@ -119,7 +119,7 @@ Public Class UsersDataAdapter
 		Return Fill(dataSet, CInt(dataRecord.Item("UserID")))
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Integer
+	Public Overridable Function Fill(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Integer Implements IUsersDataAdapter.Fill
 
 		' FillByUserID reports a missing user as False. This overload turns that into
 		' UsersNotFoundException, so callers that need the row to exist should use it.
@@ -135,7 +135,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using data supplied by the UsersSelect PreparedStatement.
 	'</summary>
 	'	<param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-	Public Overridable Function Fill(ByVal dataSet As UsersDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As UsersDataSet) As Integer Implements IUsersDataAdapter.Fill
 
 		' After GetFillParameters has been called, this overload loads only the user whose ID is
 		' in the first parameter's Value. For example, setting that Value to 7 loads only user 7
@@ -169,7 +169,7 @@ Public Class UsersDataAdapter
 	'	<returns>True if the row was found in the data store</returns>
 	'	<param name="dataSet">A reference to the strongly typed UsersDataSet</param>
     '	<param name="UserID">Value for primary key dataSet </param>
-	Public Overridable Function FillByUserID(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Boolean
+	Public Overridable Function FillByUserID(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Boolean Implements IUsersDataAdapter.FillByUserID
 
 		' A new row carrying only the requested UserID is prepared here, and the scan reads its
 		' filter value from that row.
@@ -206,7 +206,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using data supplied by the UsersSelect PreparedStatement.
 	'</summary>
 	'	<param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-	Public Overridable Function FillByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid) As Integer
+	Public Overridable Function FillByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid) As Integer Implements IUsersDataAdapter.FillByUserTitleGUID
 
 		' The title filter value travels on the prepared row, as with the other filtered loads.
 		InitializeMembers()
@@ -233,7 +233,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using data supplied by the UsersSelect PreparedStatement.
 	'</summary>
 	' <param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-	Public Overridable Function FillPageByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPageByUserTitleGUID
 
 		' startRow rows are skipped and at most maxRows are loaded, counting in UserID order. A
 		' maxRows of -1 loads all remaining rows.
@@ -260,7 +260,7 @@ Public Class UsersDataAdapter
     '	<summary>
     'Retrieves the number of records in the Users table matching a given UserTitleGUID value
     '</summary>
-    Public Overridable Function GetRecordCountByUserTitleGUID(ByVal userTitleGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByUserTitleGUID(ByVal userTitleGUID As System.Guid) As Integer Implements IUsersDataAdapter.GetRecordCountByUserTitleGUID
         ' InitializeMembers creates the data store that Cleanup disposes, so every public entry
         ' point pairs the two.
         Try
@@ -307,7 +307,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using data supplied by the UsersSelect PreparedStatement.
 	'</summary>
 	'	<param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-	Public Overridable Function FillByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer) As Integer
+	Public Overridable Function FillByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer) As Integer Implements IUsersDataAdapter.FillByAccessLevelID
 
 		InitializeMembers()
 
@@ -333,7 +333,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using data supplied by the UsersSelect PreparedStatement.
 	'</summary>
 	' <param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-	Public Overridable Function FillPageByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPageByAccessLevelID
 
 		' Paging works as in FillPageByUserTitleGUID, counting matching rows in UserID order.
 		InitializeMembers()
@@ -359,7 +359,7 @@ Public Class UsersDataAdapter
 	'	<summary>
 	'Retrieves the number of records in the Users table matching a given AccessLevelID value
 	'</summary>
-	Public Overridable Function GetRecordCountByAccessLevelID(ByVal accessLevelID As Integer) As Integer
+	Public Overridable Function GetRecordCountByAccessLevelID(ByVal accessLevelID As Integer) As Integer Implements IUsersDataAdapter.GetRecordCountByAccessLevelID
 
 		Try
 
@@ -421,7 +421,7 @@ Public Class UsersDataAdapter
 	'Fills the given UsersDataSet using child data items loaded by the UsersSelect PreparedStatement.
 	'</summary>
 	'	<param name="dataSet">A reference to the strongly typed UsersDataSet</param>
-   Public Overridable Function FillPage(ByVal dataSet As UsersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overridable Function FillPage(ByVal dataSet As UsersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPage
 
 		' Loads users without a filter, skipping startRow rows and keeping at most maxRows. A
 		' maxRows of -1 means no limit.
@@ -444,7 +444,7 @@ Public Class UsersDataAdapter
 	'	<summary>
 	'Retrieves the number of records in the Users table.
 	'</summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IUsersDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()
@@ -483,7 +483,7 @@ Public Class UsersDataAdapter
 	'Returns the array of parameters for the Fill method.
 	'</summary>
 	'	<returns>Returns an array of SqlCeParameters.</returns>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 
         ' The parameter array is created once and the same array is returned afterwards. A Value
         ' set on it stays in effect for every later Fill(UsersDataSet) on this adapter.

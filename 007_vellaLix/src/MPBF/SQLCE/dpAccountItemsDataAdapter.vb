@@ -227,7 +227,7 @@ Public Class dpAccountItemsDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
         dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
         If Not (dpAccountItemsSet Is Nothing) Then
             Return Me.FillPage(dpAccountItemsSet, startRow, maxRows)
@@ -243,7 +243,7 @@ Public Class dpAccountItemsDataAdapter
     ''' startRow 0 and maxRows -1 read every row, because the counter never equals -1. Order strings
     ''' are rebuilt so changes to Order since construction apply.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpAccountItemsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAccountItemsDataSet) As Integer Implements IdpAccountItemsDataAdapter.Fill
         Call Initialize()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         dpAccountItemsSet = dataSet
@@ -265,7 +265,7 @@ Public Class dpAccountItemsDataAdapter
     ''' add rows 21 to 30 of the ordered result. maxRows -1 means no limit and 0 adds nothing. A
     ''' negative startRow skips nothing.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As dpAccountItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAccountItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
         Call Initialize()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         dpAccountItemsSet = dataSet
@@ -284,7 +284,7 @@ Public Class dpAccountItemsDataAdapter
     ''' The count uses only IsSaleable = 1 and ignores Filter. With a filter set, it can exceed the
     ''' rows Fill adds.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpAccountItemsDataAdapter.GetRecordCount
         Try
             GetRecordCount = GetInternalRecordCount()
         Finally

@@ -169,7 +169,7 @@ Namespace MPBF.SQLCE
 			GetOrderString = listOrderString
 		End Function
 
-		Public Property MissingMappingAction() As MissingMappingAction Implements IDataAdapter.MissingMappingAction, IdpAppointmentRemindersAllDataAdapter.MissingMappingAction
+		Public Property MissingMappingAction() As MissingMappingAction Implements IdpAppointmentRemindersAllDataAdapter.MissingMappingAction
 			Get
 				' Always reports Passthrough. The setter below discards the value it is given.
 				MissingMappingAction = System.Data.MissingMappingAction.Passthrough
@@ -178,7 +178,7 @@ Namespace MPBF.SQLCE
 			End Set
 		End Property
 
-		Public Property MissingSchemaAction() As MissingSchemaAction Implements IDataAdapter.MissingSchemaAction, IdpAppointmentRemindersAllDataAdapter.MissingSchemaAction
+		Public Property MissingSchemaAction() As MissingSchemaAction Implements IdpAppointmentRemindersAllDataAdapter.MissingSchemaAction
 			Get
 				MissingSchemaAction = System.Data.MissingSchemaAction.Ignore
 			End Get
@@ -189,7 +189,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Returns a new, empty collection on every read, so mappings added to it are not kept.
 		''' </summary>
-		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings, IdpAppointmentRemindersAllDataAdapter.TableMappings
+		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IdpAppointmentRemindersAllDataAdapter.TableMappings
 			Get
 				Dim MappingCollection As New System.Data.Common.DataTableMappingCollection
 
@@ -197,7 +197,7 @@ Namespace MPBF.SQLCE
 			End Get
 		End Property
 
-		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema, IdpAppointmentRemindersAllDataAdapter.FillSchema
+		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IdpAppointmentRemindersAllDataAdapter.FillSchema
 			Dim tableList(dataSet.Tables.Count) As DataTable
 
 			dataSet.Tables.CopyTo(tableList, dataSet.Tables.Count)
@@ -209,7 +209,7 @@ Namespace MPBF.SQLCE
 		''' The adapter only reads. Rows it loads are accepted as unchanged, so there is nothing for
 		''' it to save.
 		''' </summary>
-		Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, IdpAppointmentRemindersAllDataAdapter.Update
+		Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IdpAppointmentRemindersAllDataAdapter.Update
 			Throw New InvalidOperationException
 		End Function
 
@@ -305,7 +305,7 @@ Namespace MPBF.SQLCE
 		Private AppointmentsSelect2 As System.Data.IDataReader
 
 		' Get an array of parameters to use for the Fill method.
-		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IdpAppointmentRemindersAllDataAdapter.GetFillParameters
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements IdpAppointmentRemindersAllDataAdapter.GetFillParameters
 			' Created once and then reused. Callers can set Value on element 0 to supply the date
 			' used by the Fill and FillPage overloads that take no date.
 			If fillDataParameters Is Nothing Then
@@ -448,7 +448,7 @@ Namespace MPBF.SQLCE
 		''' when the parameter array was never created. The value goes through ToString and
 		''' DateTime.Parse, so it is parsed with the current culture.
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IdpAppointmentRemindersAllDataAdapter.Fill
 			If Not (fillDataParameters Is Nothing) Then
 				Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()))
 			Else
@@ -457,7 +457,7 @@ Namespace MPBF.SQLCE
 			Fill = 0
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentRemindersAllDataAdapter.FillPage
 			If Not (fillDataParameters Is Nothing) Then
 				FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 			Else
@@ -593,7 +593,7 @@ Namespace MPBF.SQLCE
 			rowAppointments.AcceptChanges()
 		End Sub
 
-		Public Property Filter() As String Implements FdpAppointmentRemindersAll.Filter
+		Public Property Filter() As String Implements FdpAppointmentRemindersAll.Filter, IdpAppointmentRemindersAllDataAdapter.Filter
 			Get
 				Filter = filterCondition
 			End Get

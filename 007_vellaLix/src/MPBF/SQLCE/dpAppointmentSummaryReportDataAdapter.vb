@@ -460,7 +460,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
   '---------------------------
   Overloads Public Overridable Function FillPage(dataSet As DataSet, _ 
       							startRow As Integer, maxRows As Integer  _
-      				) As Integer
+      				) As Integer Implements IdpAppointmentSummaryReportDataAdapter.FillPage
 
     dpAppointmentSummaryReportSet = dataSet
 
@@ -481,7 +481,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
 
   ' Function Fill
   '--------------
-  Overloads Public Overridable Function Fill(dataSet As dpAppointmentSummaryReportDataSet) As Integer
+  Overloads Public Overridable Function Fill(dataSet As dpAppointmentSummaryReportDataSet) As Integer Implements IdpAppointmentSummaryReportDataAdapter.Fill
     
     ' Needs the parameter array created by GetFillParameters or an earlier dated fill, else
     ' ArgumentException. The dates pass through ToString and DateTime.Parse, so they round-trip
@@ -501,7 +501,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
 
   ' Function FillPage
   '---------------------------
-  Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryReportDataSet, startRow As Integer, maxRows As Integer) As Integer
+  Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryReportDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IdpAppointmentSummaryReportDataAdapter.FillPage
         
     If Not fillDataParameters Is Nothing 
       ' Executes the main SQL statement		
@@ -669,7 +669,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
 	
   ' Property Filter
   '-----------------
-  Property Filter() As String
+  Property Filter() As String Implements IdpAppointmentSummaryReportDataAdapter.Filter
   Get
     Return filterCondition
   End Get

@@ -159,7 +159,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="dataSet">DataSet to be filled.</param>
     ''' <param name="schemaType">Schema type.</param>
     ''' <returns>Array of DataTable objects.</returns>
-    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         Dim oReturns(dataSet.Tables.Count) As DataTable
 
         dataSet.Tables.CopyTo(oReturns, 0)
@@ -169,13 +169,13 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <summary>Update: This method currently does not update the DataTable.
     '''          It will always throw an exception.</summary>
     ''' <param name="dataSet">DataSet to be filled.</param>
-    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer
+    Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update
         Throw New System.InvalidOperationException
     End Function
 
     ''' <summary>Get Fill parameters.</summary>
     ''' <returns>Array of Fill parameters.</returns>
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim parm_practitionerID As New SqlCeParameter("PractitionerID", SqlDbType.Int)
             Dim parm_appointmentDate As New SqlCeParameter("AppointmentDate", SqlDbType.DateTime)
@@ -337,7 +337,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="startRow">Start row.</param>
     ''' <param name="maxRows">Max rows to return.</param>
     ''' <returns>How many rows were filled.</returns>
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
 
         dpAppointmentsByPractitionerDateSet = TryCast(dataSet, dpAppointmentsByPractitionerDateDataSet)
             If Not dpAppointmentsByPractitionerDateSet Is Nothing Then
@@ -355,7 +355,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     '''          It calls the type safe Fill method.</summary>
     ''' <param name="dataSet">DataSet to be filled.</param>
     ''' <returns>How many rows were filled.</returns>
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
 
         If Not fillDataParameters Is Nothing Then
             Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString))
@@ -372,7 +372,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="startRow">Start row.</param>
     ''' <param name="maxRows">Max rows to return.</param>
     ''' <returns>How many rows were filled.</returns>
-    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString), startRow, maxRows)
         Else
@@ -473,7 +473,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <summary>Get/Set Filter.</summary>
     ''' <value>Filter.</value>
     ''' <returns>Filter.</returns>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpAppointmentsByPractitionerDateDataAdapter.Filter
         Get
             Filter = filterCondition
         End Get

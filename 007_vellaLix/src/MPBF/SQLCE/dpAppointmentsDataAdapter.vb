@@ -310,7 +310,7 @@ Public Class dpAppointmentsDataAdapter
         End If
     End Sub
 
-    Public Overloads Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpAppointmentsDataAdapter.Fill
         Initialize()
 
         'begin generated code
@@ -342,7 +342,7 @@ Public Class dpAppointmentsDataAdapter
         Return (0)
     End Function
     '------------------------------------------------------------------- 
-    Public Overloads Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
         Initialize()
 
 
@@ -366,7 +366,7 @@ Public Class dpAppointmentsDataAdapter
         Return (0)
     End Function
 
-    Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
+    Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpAppointmentsDataAdapter.GetRecordCount
         Try
             SetFillParameters(startDate, endDate)
             Return GetInternalRecordCount(startDate, endDate)
@@ -428,7 +428,7 @@ Public Class dpAppointmentsDataAdapter
         Return Fill(dataSet)
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
         Me.dpAppointmentsSet = CType(dataSet, AppointmentsDataSet)
 
         If Not Me.dpAppointmentsSet Is Nothing Then
@@ -445,7 +445,7 @@ Public Class dpAppointmentsDataAdapter
     
     '------------------------------------------------------------------- 
     
-    Public Overloads Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IdpAppointmentsDataAdapter.Fill
 		' Reuses the dates held in fillDataParameters, round-tripped through ToString and
 		' DateTime.Parse under the current culture. Throws ArgumentException when no parameter
 		' array exists yet, that is before any dated fill, GetRecordCount or GetFillParameters
@@ -458,7 +458,7 @@ Public Class dpAppointmentsDataAdapter
 		Return (0)
     End Function
     
-    Public Overloads Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
 		If Not fillDataParameters Is nothing Then
         	FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), startRow, maxRows)
 		Else
@@ -650,7 +650,7 @@ Public Class dpAppointmentsDataAdapter
         rowAppointments.AcceptChanges()
     End Sub
     '-------------------------------------------------------------------
-    public Property Filter() As String
+    public Property Filter() As String Implements IdpAppointmentsDataAdapter.Filter
         Get
             Filter = filterCondition
         End Get

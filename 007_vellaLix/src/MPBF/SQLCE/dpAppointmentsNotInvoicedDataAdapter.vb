@@ -250,7 +250,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
         dpAppointmentsNotInvoicedSet = CType(dataSet, dpAppointmentsNotInvoicedDataSet)
         If Not dpAppointmentsNotInvoicedSet Is Nothing Then
             Return FillPage(dpAppointmentsNotInvoicedSet, startRow, maxRows)
@@ -271,7 +271,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
     ''' Resets the per-row fields and the transaction, opens the connection and reads every
     ''' qualifying row. Cleanup runs even if the read throws.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsNotInvoicedDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsNotInvoicedDataSet) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.Fill
 
         Initialize()
 
@@ -296,7 +296,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
     ''' <summary>
     ''' Same as Fill, but skips startRow qualifying rows and then adds at most maxRows rows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsNotInvoicedDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsNotInvoicedDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
 
         Initialize()
 
@@ -316,7 +316,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.GetRecordCount
         Dim returnValue As Integer
         ' Cleanup runs even when the count query throws.
         Try
@@ -570,7 +570,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
     ''' Setting the filter also rebuilds filterString. That string is inserted ahead of the fixed
     ''' conditions in the main, client and item queries.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpAppointmentsNotInvoicedDataAdapter.Filter
         Get
             Return filterCondition
         End Get

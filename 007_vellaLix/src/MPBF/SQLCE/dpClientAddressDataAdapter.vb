@@ -203,7 +203,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	End Sub
 
 	' The Fill method for each pagination sheet.
-	Overridable Overloads Function Fill(dataSet As dpClientAddressDataSet, clientGUID As Guid) As Integer
+	Overridable Overloads Function Fill(dataSet As dpClientAddressDataSet, clientGUID As Guid) As Integer Implements IdpClientAddressDataAdapter.Fill
 
 		' Resets every per-row field and picks up the thread's transaction before the connection
 		' is taken.
@@ -234,7 +234,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 
 	' The Fill method for each pagination sheet.
-	Overridable Overloads Function FillPage(dataSet As dpClientAddressDataSet, clientGUID As Guid, startRow As Integer, maxRows As Integer) As Integer
+	Overridable Overloads Function FillPage(dataSet As dpClientAddressDataSet, clientGUID As Guid, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientAddressDataAdapter.FillPage
 
 		Initialize()
 
@@ -258,7 +258,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	End Function
 
 	' Returns the record count.
-	Overridable Overloads Function GetRecordCount(clientGUID As Guid) As Integer
+	Overridable Overloads Function GetRecordCount(clientGUID As Guid) As Integer Implements IdpClientAddressDataAdapter.GetRecordCount
 
 		Try
 			SetFillParameters(clientGUID)
@@ -308,7 +308,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 	End Function
 
-	Overridable Overloads Function FillPage(dataSet As DataSet, startRow As Integer, maxRows As Integer) As Integer
+	Overridable Overloads Function FillPage(dataSet As DataSet, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientAddressDataAdapter.FillPage
 
 		dpClientAddressSet = TryCast(dataSet, dpClientAddressDataSet)
 
@@ -323,7 +323,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 	End Function
 
-	Overridable Overloads Function Fill(dataSet As dpClientAddressDataSet) As Integer
+	Overridable Overloads Function Fill(dataSet As dpClientAddressDataSet) As Integer Implements IdpClientAddressDataAdapter.Fill
 
 		' Uses the GUID held in the fill parameter, so the parameter array must already exist.
 		' Otherwise ArgumentException is thrown.
@@ -336,7 +336,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 		Return 0
 	End Function
 
-	Overridable Overloads Function FillPage(dataSet As dpClientAddressDataSet, startRow As Integer, maxRows As Integer) As Integer
+	Overridable Overloads Function FillPage(dataSet As dpClientAddressDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientAddressDataAdapter.FillPage
 
 		If fillDataParameters IsNot Nothing Then
 			FillPage(dataSet, New Guid( fillDataParameters(0).Value.ToString()), startRow, maxRows)

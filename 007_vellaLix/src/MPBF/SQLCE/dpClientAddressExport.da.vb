@@ -180,7 +180,7 @@ End Sub
 	ByVal dataSet As dpClientAddressExportDataSet, _
 	ByVal clientEntryTypeID As Integer, _
 	ByVal addressTypeGUID As System.Guid _
-	) As Integer
+	) As Integer Implements IdpClientAddressExportDataAdapter.Fill
 		' Initialize resets AV8ClientE and AV9Address, so they must be assigned after it.
 		Me.Initialize()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -219,7 +219,7 @@ End Sub
 	ByVal addressTypeGUID As System.Guid, _
 	ByVal startRow As Integer, _
 	ByVal maxRows As Integer _
-	) As Integer
+	) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
 		Me.Initialize()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		dpClientAddressExportSet = dataSet
@@ -249,7 +249,7 @@ End Sub
 	Public Overridable Function GetRecordCount( _
 	ByVal clientEntryTypeID As Integer, _
 	ByVal addressTypeGUID As System.Guid _
-	) As Integer
+	) As Integer Implements IdpClientAddressExportDataAdapter.GetRecordCount
 		' Unlike Fill, this path does not call Initialize, so the thread's transaction is picked
 		' up only if Transaction was already set.
 		Try
@@ -317,7 +317,7 @@ End Sub
 	End Function
 
 	Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) _
-	As Integer
+	As Integer Implements IdpClientAddressExportDataAdapter.FillPage
 
 		dpClientAddressExportSet = TryCast(dataSet, dpClientAddressExportDataSet)
 		If Not dpClientAddressExportSet Is Nothing Then
@@ -343,7 +343,7 @@ End Sub
 	'''OrderBy: {O_NONE}
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet) _
-	As Integer
+	As Integer Implements IdpClientAddressExportDataAdapter.Fill
 	' Reuses the values stored in the parameter array by an earlier call; throws ArgumentException
 	' when no array exists yet.
 	If Not (fillDataParameters Is Nothing) Then
@@ -356,7 +356,7 @@ End Sub
 	End Function
 
 	Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) _
-	As Integer
+	As Integer Implements IdpClientAddressExportDataAdapter.FillPage
 	If Not (fillDataParameters Is Nothing) Then
 		Me.FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), New System.Guid(fillDataParameters(1).Value.ToString()), startRow, maxRows)
 	Else

@@ -184,7 +184,7 @@ Public Class dpClientContactsDataAdapter
     Me.fillDataParameters(0).Value = clientGUID
   End Sub
 
-  Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet, ByVal clientGUID As Guid) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpClientContactsDataAdapter.Fill
     Me.Initialize()
 
     'Init the DataStore object
@@ -208,7 +208,7 @@ Public Class dpClientContactsDataAdapter
 
   End Function
 
-  Public Overridable Function FillPage(ByVal dataSet As dpClientContactsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As dpClientContactsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientContactsDataAdapter.FillPage
     Me.Initialize()
 
     'Init the DataStore object
@@ -235,7 +235,7 @@ Public Class dpClientContactsDataAdapter
   ''' <summary>
   ''' Does not run Initialize, so it uses whatever Transaction is already set on the adapter.
   ''' </summary>
-  Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+  Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IdpClientContactsDataAdapter.GetRecordCount
     Try
       Me.SetFillParameters(clientGUID)
       Return Me.GetInternalRecordCount(clientGUID)
@@ -299,7 +299,7 @@ Public Class dpClientContactsDataAdapter
     End If
   End Function
 
-  Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientContactsDataAdapter.FillPage
     'Check this is a strong typed DataSet
     Me.dpClientContactsSet = TryCast(dataSet, dpClientContactsDataSet)
 
@@ -319,7 +319,7 @@ Public Class dpClientContactsDataAdapter
   ''' Reuses the GUID stored by the first Fill, FillPage or GetRecordCount call on this instance.
   ''' Before any such call, fillDataParameters is Nothing and this throws ArgumentException.
   ''' </summary>
-  Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet) As Integer Implements IdpClientContactsDataAdapter.Fill
     'Get parameters
     If Not Me.fillDataParameters Is Nothing Then
       Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString))
@@ -329,7 +329,7 @@ Public Class dpClientContactsDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillPage(ByVal dataSet As dpClientContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As dpClientContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientContactsDataAdapter.FillPage
     'Get parameters
     If Not Me.fillDataParameters Is Nothing Then
       Me.FillPage(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString), startRow, maxRows)
@@ -498,7 +498,7 @@ Public Class dpClientContactsDataAdapter
 
 #Region "Filters and Order"
   ' 
-  Public Property Filter() As String
+  Public Property Filter() As String Implements IdpClientContactsDataAdapter.Filter
     Get
       Filter = Me.filterCondition
     End Get

@@ -313,7 +313,7 @@ Public Class dpClientEmailsDataAdapter
       Return 0
    End Function
 
-   Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientEmailsDataAdapter.FillPage
       dpClientEmailsSet = TryCast(dataSet, dpClientEmailsDataSet)
 
       If dpClientEmailsSet IsNot Nothing Then
@@ -334,7 +334,7 @@ Public Class dpClientEmailsDataAdapter
    '
    ' Fill method for database table(s)
    '
-   Public Overloads Overridable Function Fill(ByVal dataSet As dpClientEmailsDataSet) As Integer
+   Public Overloads Overridable Function Fill(ByVal dataSet As dpClientEmailsDataSet) As Integer Implements IdpClientEmailsDataAdapter.Fill
       Dim lastApptDate As DateTime
 
       ' The date-less overload relies on a stored parameter, which an earlier dated Fill, FillPage
@@ -358,7 +358,7 @@ Public Class dpClientEmailsDataAdapter
    ' FillPage method for database table(s)
    '
 
-   Public Overloads Overridable Function FillPage(ByVal dataSet As dpClientEmailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overloads Overridable Function FillPage(ByVal dataSet As dpClientEmailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientEmailsDataAdapter.FillPage
       Dim lastApptDate As DateTime
 
       If fillDataParameters Is Nothing Then
@@ -516,7 +516,7 @@ EndDo_1:
 
    ' manage Filtering (Where Clause) we add the unknown object to be able to compose the 
    ' where clause depending of the user filtering 
-   Overloads Property Filter() As String
+   Overloads Property Filter() As String Implements IdpClientEmailsDataAdapter.Filter
       Get
          Return filterCondition
       End Get

@@ -295,7 +295,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' <summary>
 	''' Same dispatch as Fill, limited to the requested page of rows.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 		
 		dpClientInvoicesSet = CType(dataSet, dpClientInvoicesDataSet)
 
@@ -313,7 +313,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' integer. The values are converted to text and parsed back. Throws ArgumentException if the
 	''' parameter array was never created.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As dpClientInvoicesDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As dpClientInvoicesDataSet) As Integer Implements IdpClientInvoicesDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString), Integer.Parse(fillDataParameters(1).Value.ToString))
 		Else
@@ -321,7 +321,7 @@ Public Class dpClientInvoicesDataAdapter
 		End If
 		Return 0
 	End Function
-	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), Integer.Parse(fillDataParameters(1).Value.ToString), startRow, maxRows)
 		Else
@@ -465,7 +465,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' Setting a condition converts it through QueryHelper; the new filter applies from the next
 	''' Fill, FillPage or Open.
 	''' </summary>
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpClientInvoicesDataAdapter.Filter
 		Get
 			Return filterCondition
 		End Get

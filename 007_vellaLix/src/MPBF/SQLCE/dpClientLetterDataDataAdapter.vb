@@ -527,7 +527,7 @@ Public Class dpClientLetterDataDataAdapter
     '''<summary>
     ''' Fills the provided DataSet with items resulting from the Query defined in the DataAdapter in th Console.
     '''</summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet) As Integer Implements IdpClientLetterDataDataAdapter.Fill
         ' Requires GetFillParameters to have been called and element 0 to hold a Guid or its
         ' string form. Without the array an ArgumentException is thrown, and a badly formed string
         ' makes New Guid throw FormatException.
@@ -545,7 +545,7 @@ Public Class dpClientLetterDataDataAdapter
     '''</summary>
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, _
                                                    ByVal startRow As Integer, _
-                                                   ByVal maxRows As Integer) As Integer
+                                                   ByVal maxRows As Integer) As Integer Implements IdpClientLetterDataDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
         Else

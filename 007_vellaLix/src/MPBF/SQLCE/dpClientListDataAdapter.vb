@@ -400,7 +400,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Fills a <see cref="System.Data.DataSet"/>.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientListDataAdapter.FillPage
             ' A typed set is paged directly. Any other DataSet receives a page filled into a new
             ' typed set and merged in.
             dpClientListSet = TryCast(dataSet, dpClientListDataSet)
@@ -419,7 +419,7 @@ Namespace MPBF.SQLCE
         ''' Fills a <see cref="dpClientListDataSet"/>.
         ''' </summary>
         ''' <remarks>The returnedValue will always be 0.</remarks>
-        Public Overridable Function Fill(ByVal dataSet As dpClientListDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpClientListDataSet) As Integer Implements IdpClientListDataAdapter.Fill
             ' This reuses the values already stored in the fill parameters, which the typed
             ' overload sets. Without them, an ArgumentException is thrown. The values are
             ' round-tripped through ToString and Parse.
@@ -440,7 +440,7 @@ Namespace MPBF.SQLCE
         ''' Fills a page of a <see cref="dpClientListDataSet"/>.
         ''' </summary>
         ''' <remarks>The returnedValue will always be 0.</remarks>
-        Public Overridable Function FillPage(ByVal dataSet As dpClientListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpClientListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientListDataAdapter.FillPage
             ' This reuses the stored fill parameter values and throws ArgumentException if none
             ' were ever set.
             If Not fillDataParameters Is Nothing Then

@@ -203,7 +203,7 @@ Public Class dpClientReferralsDataAdapter
         End If
     End Sub
 
-    Overridable Overloads Function Fill(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid) As Integer
+    Overridable Overloads Function Fill(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IdpClientReferralsDataAdapter.Fill
         Initialize()
 
         ' The current transaction is passed in so the read joins it when one exists.
@@ -223,7 +223,7 @@ Public Class dpClientReferralsDataAdapter
         Return 0
     End Function
 
-    Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReferralsDataAdapter.FillPage
         Initialize()
 
         connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
@@ -244,7 +244,7 @@ Public Class dpClientReferralsDataAdapter
     ''' This path does not call Initialize, so it uses Transaction as it is already set and does not
     ''' look at the thread's data slot.
     ''' </summary>
-    Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+    Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpClientReferralsDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
             Return Me.GetInternalRecordCount(clientGUID)
@@ -308,7 +308,7 @@ Public Class dpClientReferralsDataAdapter
     ''' Needs fill parameters to exist, otherwise an ArgumentException is thrown; the client GUID is
     ''' read back through its string form.
     ''' </summary>
-    Overridable Overloads Function Fill(ByVal dataSet As dpClientReferralsDataSet) As Integer
+    Overridable Overloads Function Fill(ByVal dataSet As dpClientReferralsDataSet) As Integer Implements IdpClientReferralsDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
@@ -317,7 +317,7 @@ Public Class dpClientReferralsDataAdapter
         Return 0
     End Function
 
-    Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReferralsDataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
         Else
@@ -408,7 +408,7 @@ Public Class dpClientReferralsDataAdapter
         rowReferral.AcceptChanges()
     End Sub
 
-    Property Filter() As String
+    Property Filter() As String Implements IdpClientReferralsDataAdapter.Filter
         Get
             Return filterCondition
         End Get

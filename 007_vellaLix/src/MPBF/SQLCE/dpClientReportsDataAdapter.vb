@@ -380,7 +380,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Paged Fill of the given dataset
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReportsDataAdapter.FillPage
 			Me.dpClientReportsSet = CType(dataSet, dpClientReportsDataSet)
 			If Not Me.dpClientReportsSet Is Nothing Then
 				Return FillPage(Me.dpClientReportsSet, startRow, maxRows)
@@ -398,7 +398,7 @@ Namespace MPBF.SQLCE
 		''' Standard Fill method that starts off the processing 
 		''' for the filling of the dataSet
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As dpClientReportsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As dpClientReportsDataSet) As Integer Implements IdpClientReportsDataAdapter.Fill
 			Initialize()
 			' Initialize must run before this line so that Transaction has already fallen back to
 			' the thread slot when the connection is requested.
@@ -425,7 +425,7 @@ Namespace MPBF.SQLCE
 		''' Standard Paged Fill method that starts off the processing 
 		''' for the filling of the dataSet
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As dpClientReportsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As dpClientReportsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReportsDataAdapter.FillPage
 			Initialize()
 			Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
 			Me.dpClientReportsSet = dataSet
@@ -444,7 +444,7 @@ Namespace MPBF.SQLCE
 		''' Gets the total number of records in the
 		''' Table if we want to add paging
 		''' </summary>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IdpClientReportsDataAdapter.GetRecordCount
 			Dim returnRecordCount As Integer 
 			
 			Try
@@ -640,7 +640,7 @@ Namespace MPBF.SQLCE
 		End Sub
 		
 		'''<summary>Represents a property called Filter</summary>
-		Public Property Filter() As String
+		Public Property Filter() As String Implements IdpClientReportsDataAdapter.Filter
 			Get
 				Return filterCondition
 			End Get

@@ -162,7 +162,7 @@ Public Class dpClientSearchDataAdapter
 	''' Needs the same arguments as FillPage so the count matches the pages. Cleanup runs even if
 	''' the query throws.
 	''' </summary>
-	Public Overridable Function GetRecordCount(clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String) As Integer
+	Public Overridable Function GetRecordCount(clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.GetRecordCount
 		Try
 			SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
 			Return Me.GetInternalRecordCount(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
@@ -257,7 +257,7 @@ Public Class dpClientSearchDataAdapter
 	''' Uses the stored fill parameters, so GetFillParameters must have been called and all six
 	''' values set. A missing value fails in ToString or in New Guid.
 	''' </summary>
-	Public Overridable Function Fill(dataSet As dpClientSearchDataSet) As Integer
+	Public Overridable Function Fill(dataSet As dpClientSearchDataSet) As Integer Implements IdpClientSearchDataAdapter.Fill
 		If Me.fillDataParameters IsNot Nothing Then
 			Me.Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString())
 		Else
@@ -266,7 +266,7 @@ Public Class dpClientSearchDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, startRow As Integer, maxRows As Integer) As Integer
+	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
 		If Me.fillDataParameters IsNot Nothing Then
 			Me.FillPage(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString(), startRow, maxRows)
 		Else
@@ -294,7 +294,7 @@ Public Class dpClientSearchDataAdapter
 	''' <summary>
 	''' Reads every matching row: startRow 0, maxRows -1.
 	''' </summary>
-	Public Overridable Function Fill(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String) As Integer
+	Public Overridable Function Fill(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.Fill
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.dpClientSearchSet = dataSet
@@ -320,7 +320,7 @@ Public Class dpClientSearchDataAdapter
 	''' <summary>
 	''' startRow rows are skipped and at most maxRows are added. A negative maxRows means no limit.
 	''' </summary>
-	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String, startRow As Integer, maxRows As Integer) As Integer
+	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.dpClientSearchSet = dataSet

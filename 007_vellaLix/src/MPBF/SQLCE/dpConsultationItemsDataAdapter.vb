@@ -207,7 +207,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage
             dpConsultationItemsSet = CType(dataSet, dpConsultationItemsDataSet)
             If Not (dpConsultationItemsSet Is Nothing) Then
                 Return FillPage(dpConsultationItemsSet, startRow, maxRows)
@@ -223,7 +223,7 @@ Namespace MPBF.SQLCE
         ''' Loads every matching row: startRow 0 skips nothing, and maxRows -1 never equals the
         ''' running count. Returns 0, not the number of rows added.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As dpConsultationItemsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpConsultationItemsDataSet) As Integer Implements IdpConsultationItemsDataAdapter.Fill
             Initialize()
 
             ' Uses the explicit Transaction if set. Otherwise it uses the one Initialize took from
@@ -251,7 +251,7 @@ Namespace MPBF.SQLCE
         ''' Pages are only repeatable when Order is set, because without ORDER BY SQL gives no
         ''' defined row order.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage
             Initialize()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -276,7 +276,7 @@ Namespace MPBF.SQLCE
         ''' Filter. With a filter set it can differ from what Fill adds. Initialize is not called
         ''' here, so the current Transaction property is used as is.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IdpConsultationItemsDataAdapter.GetRecordCount
             Try
                 Return GetInternalRecordCount()
             Finally
@@ -379,7 +379,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         ' Document-level filter property
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IdpConsultationItemsDataAdapter.Filter
             Get
                 ' Setting Filter also rebuilds filterString. The new filter is used by the next
                 ' Fill or FillPage, but not by GetRecordCount.

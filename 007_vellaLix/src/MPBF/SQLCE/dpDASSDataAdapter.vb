@@ -229,7 +229,7 @@ Public Class dpDASSDataAdapter
         End Try
         Return 0
     End Function
-    Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As System.Int32
+    Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As System.Int32 Implements IdpDASSDataAdapter.GetRecordCount
 
         Try
             SetFillParameters(clientGUID)
@@ -530,7 +530,7 @@ Public Class dpDASSDataAdapter
     ''	@version	3.0.4	Fix Bug#745891
     ''	@since	3.0.4
     ''
-    Property Filter() As String
+    Property Filter() As String Implements IdpDASSDataAdapter.Filter
         Get
             Return filterCondition
         End Get

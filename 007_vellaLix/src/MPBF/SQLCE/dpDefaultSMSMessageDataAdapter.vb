@@ -216,7 +216,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
 			dpDefaultSMSMessageSet = CType(dataSet, TemplatesDataSet)
 			If Not dpDefaultSMSMessageSet Is Nothing Then
 				Return FillPage(dpDefaultSMSMessageSet, startRow, maxRows)
@@ -232,7 +232,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Always returns 0, not the number of rows loaded.
 		''' </summary>
-		Overridable Overloads Function Fill(ByVal dataSet As TemplatesDataSet) As Integer
+		Overridable Overloads Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements IdpDefaultSMSMessageDataAdapter.Fill
 			Initialize()
 			' The connection is obtained with the current transaction, so reads run inside it when
 			' one is set.
@@ -252,7 +252,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Overridable Overloads Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Overridable Overloads Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
 			Initialize()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			dpDefaultSMSMessageSet = dataSet
@@ -267,7 +267,7 @@ Namespace MPBF.SQLCE
 			Return 0
 		End Function
 
-		Overridable Function GetRecordCount() As Integer
+		Overridable Function GetRecordCount() As Integer Implements IdpDefaultSMSMessageDataAdapter.GetRecordCount
 			Try
 				Return GetInternalRecordCount()
 			Finally

@@ -233,7 +233,7 @@ Public Class dpDietChartsDataAdapter
         ' a row count.
         Return 0
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
 
         ' Init
         Initialize()
@@ -259,7 +259,7 @@ Public Class dpDietChartsDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IdpDietChartsDataAdapter.GetRecordCount
         ' set parameters
         Try
             SetFillParameters(clientGUID)
@@ -333,7 +333,7 @@ Public Class dpDietChartsDataAdapter
             Return 0
         End If
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
         ' Init
         Me.dpDietChartsSet = TryCast(dataSet, dpDietChartsDataSet)
 
@@ -481,7 +481,7 @@ Public Class dpDietChartsDataAdapter
 
 
     ' filter condition
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpDietChartsDataAdapter.Filter
         Get
             Filter = filterCondition
         End Get

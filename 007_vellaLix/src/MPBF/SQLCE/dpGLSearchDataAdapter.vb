@@ -67,7 +67,7 @@ Public Class dpGLSearchDataAdapter
     Return orderString
   End Function
 
-  Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction, IdpGLSearchDataAdapter.MissingMappingAction
+  Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IdpGLSearchDataAdapter.MissingMappingAction
     Get
       ' The setter ignores its value; missing mappings are always passed through.
       Return System.Data.MissingMappingAction.Passthrough
@@ -76,7 +76,7 @@ Public Class dpGLSearchDataAdapter
     End Set
   End Property
 
-  Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction, IdpGLSearchDataAdapter.MissingSchemaAction
+  Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IdpGLSearchDataAdapter.MissingSchemaAction
     Get
       ' The setter ignores its value; missing schema is always ignored.
       Return System.Data.MissingSchemaAction.Ignore
@@ -85,7 +85,7 @@ Public Class dpGLSearchDataAdapter
     End Set
   End Property
 
-  Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings, IdpGLSearchDataAdapter.TableMappings
+  Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IdpGLSearchDataAdapter.TableMappings
     Get
       ' A new empty collection is returned on every call, so mappings added to it are not kept.
       Dim mappings As System.Data.Common.DataTableMappingCollection
@@ -137,7 +137,7 @@ Public Class dpGLSearchDataAdapter
   ''' Always returns 0, not the number of rows loaded. A maxRows of -1 never equals the running row
   ''' count, so every matching row is loaded.
   ''' </summary>
-  Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid) As Integer Implements IdpGLSearchDataAdapter.Fill
     Initialize()
 
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -167,7 +167,7 @@ Public Class dpGLSearchDataAdapter
   ''' Skips startRow rows, then adds up to maxRows rows. Example: startRow 20 and maxRows 10 load
   ''' matching rows 21 to 30, or fewer near the end.
   ''' </summary>
-  Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
     Initialize()
 
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -188,7 +188,7 @@ Public Class dpGLSearchDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function GetRecordCount(ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid) As Integer
+  Public Overridable Function GetRecordCount(ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid) As Integer Implements IdpGLSearchDataAdapter.GetRecordCount
     Try
       SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
       Return GetInternalRecordCount(gLTransactionTypeID, gLID, gLGUID)
@@ -267,7 +267,7 @@ Public Class dpGLSearchDataAdapter
 
     Return 0
   End Function
-  Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet) As Integer
+  Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet) As Integer Implements IdpGLSearchDataAdapter.Fill
     If Not IsNothing(fillDataParameters) Then
       ' Stored values are converted back from their text form to Integer and Guid.
       Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), Integer.Parse(fillDataParameters(1).Value.ToString()), CType(New System.Guid(fillDataParameters(2).Value.ToString), System.Guid))
@@ -276,7 +276,7 @@ Public Class dpGLSearchDataAdapter
     End If
     Return 0
   End Function
-  Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
     If Not IsNothing(fillDataParameters) Then
       FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), Integer.Parse(fillDataParameters(1).Value.ToString()), CType(New System.Guid(fillDataParameters(2).Value.ToString), System.Guid), startRow, maxRows)
     Else

@@ -103,7 +103,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
     ' Public properties
 
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IdpGeneralLedgerPaymentsDataAdapter.Transaction
 
         Get
             Return daCurrentTransaction
@@ -116,7 +116,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     End Property
 
 
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpGeneralLedgerPaymentsDataAdapter.Order
 
         Get
             Return orderArray
@@ -264,7 +264,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As Guid) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill
         Initialize()
 
 
@@ -297,7 +297,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     ''' startRow is the number of leading rows to skip, and maxRows is the most rows to add, with -1
     ''' meaning all.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
         Initialize()
 
 
@@ -327,7 +327,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     ''' Initialize is not called here, so the thread-slot transaction is used only if a Fill already
     ''' picked it up or Transaction was set.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal invoiceGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal invoiceGUID As Guid) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.GetRecordCount
 
         Try
             SetFillParameters(invoiceGUID)
@@ -414,7 +414,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 
 
         dpGeneralLedgerPaymentsSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
@@ -439,7 +439,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill
 
         If Not (fillDataParameters Is Nothing) Then
             ' A Fill, FillPage or GetRecordCount call with an invoice GUID must come first. With
@@ -452,7 +452,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 
         If Not (fillDataParameters Is Nothing) Then
             ' Reuses the GUID stored by the first Fill, FillPage or GetRecordCount call. With no
@@ -574,7 +574,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
     End Sub
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpGeneralLedgerPaymentsDataAdapter.Filter
 
         Get
             Return filterCondition

@@ -166,7 +166,7 @@ Public Class dpHonosDataAdapter
 
 #Region "Fill"
     Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, _
-     ByVal clientGUID As System.Guid) As Integer
+     ByVal clientGUID As System.Guid) As Integer Implements IdpHonosDataAdapter.Fill
 
 #Region "Set Datastore stuff"
 
@@ -196,7 +196,7 @@ Public Class dpHonosDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, _
      ByVal clientGUID As System.Guid, _
      ByVal startRow As Integer, _
-     ByVal maxRows As Integer) As Integer
+     ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
 #Region "Set Datastore stuff"
 
@@ -223,7 +223,7 @@ Public Class dpHonosDataAdapter
 #End Region 'FillPage
 
 #Region "GetRecordCount"
-	Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpHonosDataAdapter.GetRecordCount
 		Dim rowCount As Integer
 		Try
 			Me.SetFillParameters(clientGUID)
@@ -282,7 +282,7 @@ Public Class dpHonosDataAdapter
 #End Region 'Fill (3)
 
 #Region "FillPage (3)"
-	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
 		dpHonosSet = CType(dataSet, dpHonosDataSet)
 
@@ -298,7 +298,7 @@ Public Class dpHonosDataAdapter
 #End Region 'FillPage (3)
 
 #Region "Fill (2)"
-	Public Overridable Overloads Function Fill(ByVal dataSet As dpHonosDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As dpHonosDataSet) As Integer Implements IdpHonosDataAdapter.Fill
 
 		If Not fillDataParameters Is Nothing Then
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
@@ -310,7 +310,7 @@ Public Class dpHonosDataAdapter
 #End Region 'Fill (2)
 
 #Region "FillPage (2)"
-	Public Overridable Overloads Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 		Else
@@ -378,7 +378,7 @@ Public Class dpHonosDataAdapter
 #End Region 'AddRow
 
 #Region "Filter Property"
-		Public Property Filter() As String
+		Public Property Filter() As String Implements IdpHonosDataAdapter.Filter
 			Get 
 				Return filterCondition
 			End Get 

@@ -220,7 +220,7 @@ Namespace MPBF.SQLCE
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
         Me.dpItemSalesReportSet = TryCast(dataSet, dpItemSalesReportDataSet)
         If Not Me.dpItemSalesReportSet Is Nothing Then
             Return Me.FillPage(dpItemSalesReportSet, startRow, maxRows)
@@ -233,7 +233,7 @@ Namespace MPBF.SQLCE
         End If
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet) As Integer Implements IdpItemSalesReportDataAdapter.Fill
         If Not Me.fillDataParameters Is Nothing Then
             Me.Fill(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString()), DateTime.Parse(Me.fillDataParameters(1).Value.ToString()))
         Else
@@ -242,7 +242,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
         If Not Me.fillDataParameters Is Nothing Then
 		Me.FillPage(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString()), DateTime.Parse(Me.fillDataParameters(1).Value.ToString()), startRow, maxRows)
         Else

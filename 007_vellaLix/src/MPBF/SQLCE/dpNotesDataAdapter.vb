@@ -113,7 +113,7 @@ Namespace MPBF.SQLCE
 
         End Sub
 
-        Public Shadows Property Transaction() As System.Data.IDbTransaction
+        Public Shadows Property Transaction() As System.Data.IDbTransaction Implements IdpNotesDataAdapter.Transaction
             Get
                 Return Me.daCurrentTransaction
             End Get
@@ -134,7 +134,7 @@ Namespace MPBF.SQLCE
         ''' The values of the Attribute enumeration can be used in conjunction with the 
         ''' OrderAttribute class to get the correct ordering of the attributes.
         ''' </remarks>
-        Public Shadows Property Order() As System.Collections.ArrayList
+        Public Shadows Property Order() As System.Collections.ArrayList Implements IdpNotesDataAdapter.Order
             Get
                 Return Me.orderArray
             End Get
@@ -361,7 +361,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             Me.dpNotesSet = dataSet
             If Not (Me.dpNotesSet Is Nothing) Then
                 Return FillPage(Me.dpNotesSet, startRow, maxRows)
@@ -489,7 +489,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         ' Filter
-        Public Shadows Property Filter() As String
+        Public Shadows Property Filter() As String Implements IdpNotesDataAdapter.Filter
             Get
                 Return Me.filterCondition
             End Get

@@ -189,7 +189,7 @@ Public Class dpOpenInvoicesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpOpenInvoicesDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpOpenInvoicesDataSet) As Integer Implements IdpOpenInvoicesDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpOpenInvoicesSet = dataSet
@@ -204,7 +204,7 @@ Public Class dpOpenInvoicesDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpOpenInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpOpenInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpOpenInvoicesDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpOpenInvoicesSet = dataSet

@@ -404,7 +404,7 @@ cmGeneralLedgerSelect1.FetchData()
     Public Overridable Overloads Function FillPage( _
         ByVal dataSet As DataSet, _
         ByVal startRow As Integer, _
-        ByVal maxRows As Integer) As Integer
+        ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
         dpPaymentSummarySet = CType(dataSet, GeneralLedgerDataSet)
         If Not dpPaymentSummarySet Is Nothing Then
             Return FillPage(dpPaymentSummarySet, startRow, maxRows)
@@ -426,7 +426,7 @@ cmGeneralLedgerSelect1.FetchData()
     ''' parameters exist yet.
     ''' </summary>
     Public Overridable Overloads Function Fill( _
-    ByVal dataSet As GeneralLedgerDataSet) As Integer
+    ByVal dataSet As GeneralLedgerDataSet) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString), Boolean.Parse(fillDataParameters(2).Value.ToString), Boolean.Parse(fillDataParameters(3).Value.ToString))
         Else
@@ -439,7 +439,7 @@ cmGeneralLedgerSelect1.FetchData()
     ByVal dataSet As GeneralLedgerDataSet, _
     ByVal startRow As Integer, _
     ByVal maxRows As Integer _
-  ) As Integer
+  ) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString), DateTime.Parse(fillDataParameters(1).Value.ToString), Boolean.Parse(fillDataParameters(2).Value.ToString), Boolean.Parse(fillDataParameters(3).Value.ToString), startRow, maxRows)
         Else

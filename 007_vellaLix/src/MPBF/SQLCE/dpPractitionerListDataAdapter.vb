@@ -245,7 +245,7 @@ Public Class dpPractitionerListDataAdapter
 
     Public Overridable Function Fill( _
         ByVal dataSet As dpPractitionerListDataSet, _
-        ByVal enabledUsersOnly As Boolean) As Integer
+        ByVal enabledUsersOnly As Boolean) As Integer Implements IdpPractitionerListDataAdapter.Fill
 
         ' Resets per-call state and picks up the thread's current transaction, which the
         ' connection below then joins.
@@ -286,7 +286,7 @@ Public Class dpPractitionerListDataAdapter
         ByVal dataSet As dpPractitionerListDataSet, _
         ByVal enabledUsersOnly As Boolean, _
         ByVal startRow As Integer, _
-        ByVal maxRows As Integer) As Integer
+        ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
 
         Me.Initialize()
 
@@ -317,7 +317,7 @@ Public Class dpPractitionerListDataAdapter
     ' Obtiene el número de registros que serían leidos para los filtros establecido, es decir, el
     ' máximo número de registros.
     Public Overridable Function GetRecordCount( _
-            ByVal enabledUsersOnly As Boolean) As Integer
+            ByVal enabledUsersOnly As Boolean) As Integer Implements IdpPractitionerListDataAdapter.GetRecordCount
 
         Try
             ' Save parameters.
@@ -386,7 +386,7 @@ Public Class dpPractitionerListDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
     
         Me.dpPractitionerListSet = CType(dataSet, dpPractitionerListDataSet)
 
@@ -401,7 +401,7 @@ Public Class dpPractitionerListDataAdapter
         End If
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet) As Integer Implements IdpPractitionerListDataAdapter.Fill
    
         ' These overloads take the enabled filter from the stored fill parameter, parsed from its
         ' text ("True" or "False"). If no parameters exist yet, ArgumentException is thrown.
@@ -417,7 +417,7 @@ Public Class dpPractitionerListDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpPractitionerListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpPractitionerListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
     
         ' Same rule as Fill: the filter comes from the stored parameter, and ArgumentException is
         ' thrown without one.

@@ -262,7 +262,7 @@ Namespace MPBF.SQLCE
         ''' Always returns 0, not the number of rows loaded. Use GetRecordCount or the table's row
         ''' count instead.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpReferralListDataAdapter.Fill
 
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -294,7 +294,7 @@ Namespace MPBF.SQLCE
         ''' startRow rows are skipped before reading. maxRows -1 reads to the end, and maxRows 0
         ''' adds no rows. Always returns 0.
         ''' </summary>
-        Public Overridable Overloads Function FillPage(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpReferralListDataAdapter.FillPage
 
             Initialize()
 
@@ -325,7 +325,7 @@ Namespace MPBF.SQLCE
         ''' Counts rows whose ReferralDate is between the two dates, using the same joins as the
         ''' fill query. The Filter property is not applied here.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
+        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpReferralListDataAdapter.GetRecordCount
 
 
             Try
@@ -383,7 +383,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpReferralListDataAdapter.FillPage
             dpReferralListSet = dataSet
             If Not dpReferralListSet Is Nothing Then
                 Return Me.FillPage(dpReferralListSet, startRow, maxRows)
@@ -399,7 +399,7 @@ Namespace MPBF.SQLCE
         ''' The date range comes from fillDataParameters, which a dated Fill, FillPage or
         ''' GetRecordCount call stores. When none are stored, this throws ArgumentException.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet) As Integer Implements IdpReferralListDataAdapter.Fill
             If Not Me.fillDataParameters Is Nothing Then
                 ' The stored dates are turned into strings and parsed back in the current culture.
                 Me.Fill(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString), DateTime.Parse(Me.fillDataParameters(1).Value.ToString))
@@ -409,7 +409,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As dpReferralListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As dpReferralListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpReferralListDataAdapter.FillPage
             If Not Me.fillDataParameters Is Nothing Then
                 Me.FillPage(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString), DateTime.Parse(Me.fillDataParameters(1).Value.ToString), startRow, maxRows)
             Else
@@ -575,7 +575,7 @@ Namespace MPBF.SQLCE
             rowReferral.AcceptChanges()
         End Sub
 
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IdpReferralListDataAdapter.Filter
             Get
                 Return filterCondition
             End Get

@@ -340,7 +340,7 @@ Public Class dpSMSResultsDataAdapter
         dataSet.Merge(dpSMSResultsSet)
         Return 0
     End Function
-    Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet) As Integer Implements IdpSMSResultsDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             ' Reuses the dates held in the fill parameters, so a call with explicit dates must
             ' come first. Without parameters this throws ArgumentException. The values go through
@@ -350,7 +350,7 @@ Public Class dpSMSResultsDataAdapter
         End If
         Return 0
     End Function
-    Public Overridable Overloads Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             FillPage(dataSet, DirectCast(System.DateTime.Parse(fillDataParameters(0).Value.ToString), System.DateTime), DirectCast(System.DateTime.Parse(fillDataParameters(1).Value.ToString), System.DateTime), startRow, maxRows)
         Else : Throw New System.ArgumentException

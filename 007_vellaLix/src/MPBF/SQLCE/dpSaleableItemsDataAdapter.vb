@@ -197,7 +197,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSaleableItemsDataAdapter.FillPage
             Dim result As Integer
             dpSaleableItemsSet = TryCast(dataSet, dpSaleableItemsDataSet)
             If Not (dpSaleableItemsSet Is Nothing) Then
@@ -214,7 +214,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As dpSaleableItemsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpSaleableItemsDataSet) As Integer Implements IdpSaleableItemsDataAdapter.Fill
 
             'Local Variables
 
@@ -247,7 +247,7 @@ Namespace MPBF.SQLCE
         ''' maxRows 10 add the 21st to 30th rows in order. startRow 0 or less skips nothing; maxRows
         ''' 0 adds nothing; a negative maxRows adds every remaining row.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As dpSaleableItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpSaleableItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSaleableItemsDataAdapter.FillPage
 
             'Local Variables
 
@@ -277,7 +277,7 @@ Namespace MPBF.SQLCE
         ''' number of rows Fill returns. Initialize is not called here, so Transaction is only what
         ''' a caller or an earlier Fill set.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IdpSaleableItemsDataAdapter.GetRecordCount
             Dim result As Integer = 0
 
             Try
@@ -314,7 +314,7 @@ Namespace MPBF.SQLCE
             Return result
         End Function
 
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IdpSaleableItemsDataAdapter.Filter
 
             Get
                 Return filterCondition

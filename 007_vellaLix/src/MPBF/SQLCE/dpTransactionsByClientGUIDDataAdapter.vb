@@ -302,7 +302,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
 #End Region
 
 #Region " Filling by Client "
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal clientGUID As System.Guid) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.Fill
         ' Initialize must run first. It resets the per-row fields and resolves Transaction before
         ' the connection is requested.
         Initialize()
@@ -325,7 +325,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         Return 0 ' In PB there is no value to return
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.FillPage
         ' Before executing SQL: Initialize class!
         ' After execute SQL: Cleanup class!
         Initialize()
@@ -351,7 +351,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     ''' This does not call Initialize. It therefore picks up the thread-slot transaction only if an
     ''' earlier Fill already stored it in Transaction.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
             Dim ri As Integer = GetInternalRecordCount(clientGUID)
@@ -408,7 +408,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.FillPage
         dpTransactionsByClientGUIDSet = CType(dataSet, dpTransactionsByClientGUIDDataSet)
         If Not dpTransactionsByClientGUIDSet Is Nothing Then
             Return FillPage(dpTransactionsByClientGUIDSet, startRow, maxRows)
@@ -420,7 +420,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpTransactionsByClientGUIDDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpTransactionsByClientGUIDDataSet) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.Fill
         ' Without a client GUID this relies on the parameter array created by an earlier call with
         ' one. If there has been no such call, it throws ArgumentException.
         If Not fillDataParameters Is Nothing Then
@@ -432,7 +432,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpTransactionsByClientGUIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString()), startRow, maxRows)
         Else

@@ -427,7 +427,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
     ''' This overload reuses the dates and type held in fillDataParameters. If none are held yet it
     ''' throws ArgumentException, so an overload that takes dates and a type must be called first.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill
 
         If (Not fillDataParameters Is Nothing) Then
             Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), CType(CInt(fillDataParameters(2).Value), TransactionType))
@@ -439,7 +439,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
     End Function
 
 
-    Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
 
         If (Not fillDataParameters Is Nothing) Then
             FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), CType(CInt(fillDataParameters(2).Value), TransactionType), startRow, maxRows)

@@ -241,7 +241,7 @@ Public Class dpUserListDataAdapter
     End If
   End Sub
 
-  Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.Fill
 
     ' Initialize has to run before the connection is requested. If no transaction was set, it
     ' takes the one from the thread's data slot, and the connection is then requested with it.
@@ -270,7 +270,7 @@ Public Class dpUserListDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
 
     Initialize()
 
@@ -299,7 +299,7 @@ Public Class dpUserListDataAdapter
   ''' Counts users with the same enabled filter as Fill, ignoring Order and paging. It does not call
   ''' Initialize, so it uses whatever Transaction already holds.
   ''' </summary>
-  Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer
+  Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.GetRecordCount
     Try
       SetFillParameters(enabledUsersOnly)
       Return GetInternalRecordCount(enabledUsersOnly)
@@ -362,7 +362,7 @@ Public Class dpUserListDataAdapter
   End Function
 
 
-  Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
     dpUserListSet = TryCast(dataSet, dpUserListDataSet)
     If Not (dpUserListSet Is Nothing) Then
 
@@ -376,7 +376,7 @@ Public Class dpUserListDataAdapter
     End If
   End Function
 
-  Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet) As Integer Implements IdpUserListDataAdapter.Fill
     If Not (fillDataParameters Is Nothing) Then
       ' The value goes through ToString and Boolean.Parse, so it must be a Boolean or the text
       ' "True" or "False". An unset value makes this throw.
@@ -389,7 +389,7 @@ Public Class dpUserListDataAdapter
     Return 0
   End Function
 
-  Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
     If Not (fillDataParameters Is Nothing) Then
       FillPage(dataSet, Boolean.Parse((CType(fillDataParameters(0).Value, System.Object)).ToString()), startRow, maxRows)
     Else

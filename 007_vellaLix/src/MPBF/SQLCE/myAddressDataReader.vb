@@ -23,19 +23,19 @@ Public Class myAddressDataReader
         Return ADR.Open
     End Function
 
-    Public Function OpenByAddressGUID(ByVal addressGUID As System.Guid) As IDataReader
+    Public Function OpenByAddressGUID(ByVal addressGUID As System.Guid) As IDataReader Implements IAddressDataReader.OpenByAddressGUID
         Return ADR.OpenByAddressGUID(addressGUID)
     End Function
 
-    Public Function OpenByAddressTypeGUID(ByVal addressTypeGUID As System.Guid) As IDataReader
+    Public Function OpenByAddressTypeGUID(ByVal addressTypeGUID As System.Guid) As IDataReader Implements IAddressDataReader.OpenByAddressTypeGUID
         Return ADR.OpenByAddressTypeGUID(addressTypeGUID)
     End Function
 
-    Public Function OpenByClientGUID(ByVal clientGUID As System.Guid) As IDataReader
+    Public Function OpenByClientGUID(ByVal clientGUID As System.Guid) As IDataReader Implements IAddressDataReader.OpenByClientGUID
         Return ADR.OpenByClientGUID(clientGUID)
     End Function
 
-    Public Function OpenByPostcodeGUID(ByVal postcodeGUID As System.Guid) As IDataReader
+    Public Function OpenByPostcodeGUID(ByVal postcodeGUID As System.Guid) As IDataReader Implements IAddressDataReader.OpenByPostcodeGUID
         Return ADR.OpenByPostcodeGUID(postcodeGUID)
     End Function
 End Class

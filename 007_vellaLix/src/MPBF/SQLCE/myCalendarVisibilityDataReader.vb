@@ -33,7 +33,7 @@ Public Class myCalendarVisibilityDataReader
     ''' Not part of ICalendarVisibilityDataReader, so code holding the factory's interface must cast
     ''' to this type to call it.
     ''' </summary>
-    Public Function OpenByUserID(ByVal userID As Integer) As IDataReader
+    Public Function OpenByUserID(ByVal userID As Integer) As IDataReader Implements ICalendarVisibilityDataReader.OpenByUserID
         Return CVDR.OpenByUserID(userID)
     End Function
 End Class

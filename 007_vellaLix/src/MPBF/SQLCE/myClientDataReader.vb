@@ -23,14 +23,14 @@ Public Class myClientDataReader
         Return CDR.Open
     End Function
 
-    Public Function OpenByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As IDataReader
+    Public Function OpenByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As IDataReader Implements IClientDataReader.OpenByBenefitTypeGUID
         Return CDR.OpenByBenefitTypeGUID(benefitTypeGUID)
     End Function
 
     ''' <summary>
     ''' Integer key, unlike the Guid-keyed lookups around it.
     ''' </summary>
-    Public Function OpenByClientCreatedBy(ByVal clientCreatedBy As Integer) As IDataReader
+    Public Function OpenByClientCreatedBy(ByVal clientCreatedBy As Integer) As IDataReader Implements IClientDataReader.OpenByClientCreatedBy
         Return CDR.OpenByClientCreatedBy(clientCreatedBy)
     End Function
 
@@ -38,23 +38,23 @@ Public Class myClientDataReader
         Return CDR.OpenByClientGUID(clientGUID)
     End Function
 
-    Public Function OpenByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As IDataReader
+    Public Function OpenByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As IDataReader Implements IClientDataReader.OpenByClientLastUpdatedBy
         Return CDR.OpenByClientLastUpdatedBy(clientLastUpdatedBy)
     End Function
 
-    Public Function OpenByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As IDataReader
+    Public Function OpenByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As IDataReader Implements IClientDataReader.OpenByClientTitleGUID
         Return CDR.OpenByClientTitleGUID(clientTitleGUID)
     End Function
 
-    Public Function OpenByHealthFundGUID(ByVal healthFundGUID As System.Guid) As IDataReader
+    Public Function OpenByHealthFundGUID(ByVal healthFundGUID As System.Guid) As IDataReader Implements IClientDataReader.OpenByHealthFundGUID
         Return CDR.OpenByHealthFundGUID(healthFundGUID)
     End Function
 
-    Public Function OpenByOccupationGUID(ByVal occupationGUID As System.Guid) As IDataReader
+    Public Function OpenByOccupationGUID(ByVal occupationGUID As System.Guid) As IDataReader Implements IClientDataReader.OpenByOccupationGUID
         Return CDR.OpenByOccupationGUID(occupationGUID)
     End Function
 
-    Public Function OpenByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As IDataReader
+    Public Function OpenByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As IDataReader Implements IClientDataReader.OpenByPreferredPaymentTypeGUID
         Return CDR.OpenByPreferredPaymentTypeGUID(preferredPaymentTypeGUID)
     End Function
 End Class

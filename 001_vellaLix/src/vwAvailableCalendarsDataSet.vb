@@ -1,3 +1,4 @@
+Namespace MPBF
 '''<summary>
 '''Represents a strongly typed in-memory cache of data.
 '''</summary>
@@ -7,7 +8,7 @@
  Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema"),  _
  Global.System.Xml.Serialization.XmlRootAttribute("vwAvailableCalendarsDataSet"),  _
  Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")>  _
-Public Class vwAvailableCalendarsDataSet
+Public Class vwAvailableCalendarsDataSet_1
     Inherits Global.System.Data.DataSet
     
     ''' <summary>
@@ -145,7 +146,7 @@ Public Class vwAvailableCalendarsDataSet
     Public Overrides Function Clone() As Global.System.Data.DataSet
         ' The cast holds because the base Clone creates the new instance through this class.
         ' InitVars then points the clone's field at its own table instead of leaving it unset.
-        Dim cln As vwAvailableCalendarsDataSet = CType(MyBase.Clone,vwAvailableCalendarsDataSet)
+        Dim cln As vwAvailableCalendarsDataSet_1 = CType(MyBase.Clone,vwAvailableCalendarsDataSet_1)
         cln.InitVars
         ' The mode lives in this class's own field, so it is set on the clone here.
         cln.SchemaSerializationMode = Me.SchemaSerializationMode
@@ -265,7 +266,7 @@ Public Class vwAvailableCalendarsDataSet
     Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
         ' A fresh instance supplies the schema, so the result does not depend on any existing
         ' data.
-        Dim ds As vwAvailableCalendarsDataSet = New vwAvailableCalendarsDataSet()
+        Dim ds As vwAvailableCalendarsDataSet_1 = New vwAvailableCalendarsDataSet_1()
         Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
         Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
         Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
@@ -677,7 +678,7 @@ Public Class vwAvailableCalendarsDataSet
         Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
             Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
             Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
-            Dim ds As vwAvailableCalendarsDataSet = New vwAvailableCalendarsDataSet()
+            Dim ds As vwAvailableCalendarsDataSet_1 = New vwAvailableCalendarsDataSet_1()
             Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
             ' Any number of elements from the XML Schema namespace, such as an inline schema, may
             ' precede the data. Lax means they are validated only where a declaration is known.
@@ -907,3 +908,4 @@ Public Class vwAvailableCalendarsDataSet
         End Property
     End Class
 End Class
+End Namespace

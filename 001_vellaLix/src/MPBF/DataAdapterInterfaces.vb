@@ -6,6 +6,7 @@ Namespace MPBF
     ''' forces every implementing class to add it too, and renaming one breaks them all.
     ''' </summary>
     Public Interface IProviderDetailsDataAdapter
+        Inherits System.Data.IDataAdapter
         
         ''' <summary>
         ''' Update takes the base DataSet in every adapter here, including those whose fill methods
@@ -79,6 +80,8 @@ Namespace MPBF
     End Interface
 
     Public Interface IInvoicesItemsDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As InvoicesItemsDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -106,6 +109,7 @@ Namespace MPBF
     End Interface
 
     Public Interface IItemsDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As ItemsDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -134,6 +138,7 @@ Namespace MPBF
     End Interface
 
     Public Interface ILocationsDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As LocationsDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -157,6 +162,8 @@ Namespace MPBF
     End Interface
 
     Public Interface IMaritalStatusDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As MaritalStatusDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -167,6 +174,7 @@ Namespace MPBF
     End Interface
 
     Public Interface IMedicalConditionsDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As MedicalConditionsDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -192,6 +200,8 @@ Namespace MPBF
     ''' new variant should follow that order so that the groups still line up.
     ''' </summary>
     Public Interface INotesDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As NotesDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -257,6 +267,7 @@ Namespace MPBF
     End Interface
 
     Public Interface IPhoneDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As PhoneDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -310,6 +321,7 @@ Namespace MPBF
     ''' keys are Guid, so a Guid cannot be passed to the insurance-type members by mistake.
     ''' </summary>
     Public Interface IReferralDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As ReferralDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -332,6 +344,8 @@ Namespace MPBF
     End Interface
 
     Public Interface IReferralReasonDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As ReferralReasonDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -426,6 +440,8 @@ Namespace MPBF
     End Interface
 
     Public Interface ISyncGroupDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As SyncGroupDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -436,6 +452,7 @@ Namespace MPBF
     End Interface
 
     Public Interface ISyncTableDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As SyncTableDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -449,6 +466,7 @@ Namespace MPBF
     End Interface
 
     Public Interface ITemplateVariablesDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As TemplateVariablesDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -472,6 +490,7 @@ Namespace MPBF
     End Interface
 
     Public Interface ITitlesDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(dataSet As TitlesDataSet, startRow As Integer, maxRows As Integer) As Integer
@@ -539,6 +558,8 @@ Namespace MPBF
     ''' GetRecordCount(appointmentDate) pairs only with the FillPage that takes the same date.
     ''' </summary>
     Public Interface IdpAppointmentRemindersAllDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
         Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer
         Function FillPage(dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

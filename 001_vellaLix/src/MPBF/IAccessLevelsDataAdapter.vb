@@ -5,6 +5,8 @@ Namespace MPBF
     ''' declared As DataSet binds to Fill(DataSet), never to the typed Fill.
     ''' </summary>
     Public Interface IAccessLevelsDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As AccessLevelsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' returns Integer, so callers that test the result can't swap them.
     ''' </summary>
     Public Interface IAccountDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As AccountDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' because overloads resolve by declared type at compile time.
     ''' </summary>
     Public Interface IAddressTypeDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -1,6 +1,8 @@
 Namespace MPBF
 
     Public Interface IAppointmentAlterationsDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         ''' <summary>

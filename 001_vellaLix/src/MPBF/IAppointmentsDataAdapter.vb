@@ -5,6 +5,8 @@ Namespace MPBF
     ''' (client, item, cancellation reason). Each has count, page and full-fill forms.
     ''' </summary>
     Public Interface IAppointmentsDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         ''' <summary>
@@ -48,6 +50,8 @@ Namespace MPBF
         ''' holding the base interface sees only Update.
         ''' </summary>
         Function Update_Override(ByVal dataSet As DataSet) As Integer
+        Overloads Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
+        Overloads Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
 
     End Interface
 

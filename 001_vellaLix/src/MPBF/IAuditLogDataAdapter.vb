@@ -4,6 +4,7 @@ Namespace MPBF
     ''' Audit entries key on auditID, a Guid, and filter by an Integer user ID or a client Guid.
     ''' </summary>
     Public Interface IAuditLogDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

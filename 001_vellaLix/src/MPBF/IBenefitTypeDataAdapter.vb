@@ -5,6 +5,7 @@ Namespace MPBF
     ''' DataSet variable reaches Fill(DataSet) only.
     ''' </summary>
     Public Interface IBenefitTypeDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As BenefitTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,8 @@ Namespace MPBF
     ''' Each filter has count, page and full-fill forms.
     ''' </summary>
     Public Interface ICalendarVisibilityDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,8 @@ Namespace MPBF
     ''' with the same Guid returns Integer.
     ''' </summary>
     Public Interface ICancellationReasonDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,8 @@ Namespace MPBF
     ''' and two String names. Every filter has count, page and full-fill forms.
     ''' </summary>
     Public Interface IClientDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         ''' <summary>
         ''' Update takes a plain DataSet, so unlike the typed Fill methods, the compiler won't catch
         ''' a dataset of the wrong kind.

@@ -5,6 +5,8 @@ Namespace MPBF
     ''' separate, so adding a filter to one does not add it to the other.
     ''' </summary>
     Public Interface IClientDetailsDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         ''' <summary>
         ''' Takes a plain DataSet, so passing a ClientDataSet here compiles just as a
         ''' ClientDetailsDataSet does.

@@ -5,6 +5,8 @@ Namespace MPBF
     ''' appointment Guid, but not by client.
     ''' </summary>
     Public Interface IClientFoodAnalysisDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

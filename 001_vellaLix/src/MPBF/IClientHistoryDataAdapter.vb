@@ -5,6 +5,7 @@ Namespace MPBF
     ''' count, page and full-fill forms.
     ''' </summary>
     Public Interface IClientHistoryDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' filter has count, page and full-fill forms.
     ''' </summary>
     Public Interface IClientMedicalConditionsDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' clientMedicationGUID as the row key.
     ''' </summary>
     Public Interface IClientMedicationsDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' go through their appointments first.
     ''' </summary>
     Public Interface IConsultationDataAdapter
+        Inherits System.Data.IDataAdapter
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -5,6 +5,7 @@ Namespace MPBF
     ''' its contactTypeID methods.
     ''' </summary>
     Public Interface IContactTypesDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As ContactTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

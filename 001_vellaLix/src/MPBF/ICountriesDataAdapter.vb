@@ -5,6 +5,8 @@ Namespace MPBF
     ''' the typed overload.
     ''' </summary>
     Public Interface ICountriesDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

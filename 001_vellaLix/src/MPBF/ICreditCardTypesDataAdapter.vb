@@ -5,6 +5,7 @@ Namespace MPBF
     ''' same ID returns Integer.
     ''' </summary>
     Public Interface ICreditCardTypesDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

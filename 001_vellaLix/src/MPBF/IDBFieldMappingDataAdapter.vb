@@ -5,6 +5,8 @@ Namespace MPBF
     ''' count, page and full-fill forms.
     ''' </summary>
     Public Interface IDBFieldMappingDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer
         Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

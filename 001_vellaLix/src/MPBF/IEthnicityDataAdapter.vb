@@ -13,6 +13,7 @@ Namespace MPBF
     ''' Update.
     ''' </summary>
     Public Interface IEthnicityDataAdapter
+        Inherits System.Data.IDataAdapter
         ' Methods
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer

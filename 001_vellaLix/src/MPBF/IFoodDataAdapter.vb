@@ -1,5 +1,6 @@
 Namespace MPBF
     Public Interface IFoodDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         ' Methods
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer

@@ -4,6 +4,7 @@ Namespace MPBF
     ''' three in step when a key is added or renamed.
     ''' </summary>
     Public Interface IGeneralLedgerDataAdapter
+        Inherits System.Data.IDataAdapter
         ' Methods
         Function Update(ByVal dataSet As DataSet) As Integer
         ''' <summary>
@@ -37,6 +38,12 @@ Namespace MPBF
         Function FillByGLGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As Guid) As Boolean
         Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
         Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As Guid) As Integer
+        Function GetNextInvoiceID() As Integer
+        Function GetNextInvoiceIDByLocationID(ByVal LocationID As Integer) As Integer
+        Function GetNextPaymentID() As Integer
+        Function GetNextPaymentIDByLocationID(ByVal LocationID As Integer) As Integer
+        Function GetRecordCountByGLGUID(ByVal GLGUID As Guid) As Integer
+        Function GetInvoiceNumberingPerLocation() As Boolean
     End Interface
 
 End Namespace

@@ -5,24 +5,20 @@ Namespace MPBF
     ''' </summary>
     Public Interface IGeneralLedgerDataAdapter1
         Inherits IGeneralLedgerDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
+        Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
 
         ' Methods
         Function GetMultipleClientsPerInvoice() As Boolean
-        Function GetNextInvoiceID() As Integer
         ''' <summary>
         ''' Location-scoped counterpart of GetNextInvoiceID; GetNextPaymentIDByLocationID pairs with
         ''' GetNextPaymentID the same way.
         ''' </summary>
-        Function GetNextInvoiceIDByLocationID(ByVal LocationID As Integer) As Integer
-        Function GetNextPaymentID() As Integer
-        Function GetNextPaymentIDByLocationID(ByVal LocationID As Integer) As Integer
-        Function GetRecordCountByGLGUID(ByVal GLGUID As Guid) As Integer
         Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean)
         ''' <summary>
         ''' Declared beside the inherited Update, which takes the same DataSet parameter.
         ''' </summary>
         Function Update_Override(ByVal dataSet As DataSet) As Integer
-        Function GetInvoiceNumberingPerLocation() As Boolean
         Function GetAllowInvoicePriceEditing() As Boolean
         Function GetConfirmInvoicePrintedOK() As Boolean
         Function GetBaseLocationID() As Integer

@@ -4,6 +4,8 @@ Namespace MPBF
     ''' IDs.
     ''' </summary>
     Public Interface IGeneralLedgerNextIDDataAdapter
+        Inherits System.Data.IDataAdapter
+        Property Transaction() As System.Data.IDbTransaction
         ' Methods
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer

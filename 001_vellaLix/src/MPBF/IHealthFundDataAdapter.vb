@@ -1,5 +1,6 @@
 Namespace MPBF
     Public Interface IHealthFundDataAdapter
+        Inherits System.Data.IDataAdapter
         ' Methods
         Function Update(ByVal dataSet As DataSet) As Integer
         Function GetRecordCount() As Integer

@@ -12,6 +12,8 @@ Namespace MPBF
     ''' Keyed loads need both locationID and userID together. No overload takes just one of them.
     ''' </summary>
     Public Interface IInvoicePrint4DataAdapter
+        Property Transaction() As System.Data.IDbTransaction
+        Property Order() As System.Collections.ArrayList
         ' Methods
         Function Fill(ByVal dataSet As InvoicePrint4DataSet) As Integer
         Function Fill(ByVal dataSet As DataSet) As Integer

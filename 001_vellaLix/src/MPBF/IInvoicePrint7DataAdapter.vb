@@ -12,6 +12,7 @@ Namespace MPBF
     ''' Filters by the Guid gLThirdPartyBillableGUID; no Update is declared.
     ''' </summary>
     Public Interface IInvoicePrint7DataAdapter
+        Inherits System.Data.IDataAdapter
         ' Methods
         Function Fill(ByVal dataSet As InvoicePrint7DataSet) As Integer
         Function Fill(ByVal dataSet As DataSet) As Integer

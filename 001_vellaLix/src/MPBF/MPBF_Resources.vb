@@ -42,6 +42,8 @@ End Interface
 ''' addressTypeGUID.
 ''' </summary>
 Public Interface IdpClientAddressExportDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpClientAddressExportDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -145,6 +147,9 @@ Public Interface IdpClientInvoicesDataAdapter
 End Interface
 
 Public Interface IdpClientLetterDataDataAdapter
+    Inherits System.Data.IDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpClientLetterDataDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -159,6 +164,7 @@ End Interface
 ''' No Filter; scope comes only from the four parameters, two of which are Boolean switches.
 ''' </summary>
 Public Interface IdpClientListDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
 	Function FillPage(ByVal dataSet As dpClientListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpClientListDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -197,6 +203,8 @@ End Interface
 ''' No Filter; the search is driven only by its parameters.
 ''' </summary>
 Public Interface IdpClientSearchDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpClientSearchDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -211,6 +219,7 @@ Public Interface IdpClientSearchDataAdapter
 End Interface
 
 Public Interface IdpConsultationItemsDataAdapter
+    Inherits System.Data.IDataAdapter
 	Function GetRecordCount() As Integer
 	Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpConsultationItemsDataSet) As Integer
@@ -234,6 +243,8 @@ Public Interface IdpConsultationItemsDataReader
 End Interface
 
 Public Interface IdpDASSDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpDASSDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -278,6 +289,8 @@ Public Interface IdpDietChartsDataAdapter
 End Interface
 
 Public Interface IdpGLSearchDataAdapter
+    Inherits System.Data.IDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
 	Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpGLSearchDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -288,6 +301,8 @@ Public Interface IdpGLSearchDataAdapter
 End Interface
 
 Public Interface IdpGeneralLedgerPaymentsDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -313,6 +328,8 @@ Public Interface IdpHonosDataAdapter
 End Interface
 
 Public Interface IdpInvoiceListDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function GetRecordCount() As Integer
 	Function FillPage(ByVal dataSet As dpInvoiceListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpInvoiceListDataSet) As Integer
@@ -333,6 +350,9 @@ Public Interface IdpItemSalesReportDataAdapter
 End Interface
 
 Public Interface IdpNotesDataAdapter
+    Inherits System.Data.IDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As NotesDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -347,6 +367,8 @@ Public Interface IdpNotesDataAdapter
 End Interface
 
 Public Interface IdpOpenInvoicesDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function GetRecordCount() As Integer
 	Function FillPage(ByVal dataSet As dpOpenInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpOpenInvoicesDataSet) As Integer
@@ -356,6 +378,7 @@ Public Interface IdpOpenInvoicesDataAdapter
 End Interface
 
 Public Interface IdpPaymentSummaryDataAdapter
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -392,6 +415,8 @@ Public Interface IdpPractitionerListDataReader
 End Interface
 
 Public Interface IdpPsych_MHS_ProgressReportDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -417,6 +442,8 @@ End Interface
 ''' SMS results fill ContactsDataSet. This contract has no Filter.
 ''' </summary>
 Public Interface IdpSMSResultsDataAdapter
+    Inherits System.Data.IDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
 	Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As ContactsDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
@@ -440,6 +467,7 @@ Public Interface IdpSaleableItemsDataAdapter
 End Interface
 
 Public Interface IdpThirdPartyBillersDataAdapter
+    Inherits System.Data.IDataAdapter
 	Function GetRecordCount() As Integer
 	Function FillPage(ByVal dataSet As dpThirdPartyBillersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpThirdPartyBillersDataSet) As Integer
@@ -487,6 +515,8 @@ Public Interface IdpUserListDataAdapter
 End Interface
 
 Public Interface IdpUserPasswordDataAdapter
+    Property Transaction() As System.Data.IDbTransaction
+    Property Order() As System.Collections.ArrayList
 	Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
 	Function Fill(ByVal dataSet As dpUserPasswordDataSet) As Integer
 	Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer

@@ -279,6 +279,7 @@ Public Class InvoicesItemsDataSet
             Me.columnInvoiceItemGUID.Caption = "Invoice Item GUID"
             Me.Columns.Add(Me.columnInvoiceItemGUID)
             Me.columnGLGUID = New DataColumn("GLGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnGLGUID.DefaultValue = System.Guid.Empty
             Me.Columns.Add(Me.columnGLGUID)
             Me.columnInvoiceItemSellPrice = New DataColumn("InvoiceItemSellPrice", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnInvoiceItemSellPrice.Caption = "Invoice Item Sell Price"
@@ -301,9 +302,11 @@ Public Class InvoicesItemsDataSet
             Me.columnInvoiceItemDescription.MaxLength = 250
             Me.Columns.Add(Me.columnInvoiceItemDescription)
             Me.columnItemGUID = New DataColumn("ItemGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnItemGUID.DefaultValue = System.Guid.Empty
             Me.columnItemGUID.Caption = "Item GUID"
             Me.Columns.Add(Me.columnItemGUID)
             Me.columnInvoiceItemAppointmentGUID = New DataColumn("InvoiceItemAppointmentGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnInvoiceItemAppointmentGUID.DefaultValue = System.Guid.Empty
             Me.columnInvoiceItemAppointmentGUID.Caption = "Invoice Item Appointment GUID"
             Me.Columns.Add(Me.columnInvoiceItemAppointmentGUID)
             Me.columnConsultationTypeColour = New DataColumn("ConsultationTypeColour", GetType(System.Int32), Nothing, MappingType.Element)
@@ -324,7 +327,7 @@ Public Class InvoicesItemsDataSet
             Me.columnItemDiscountTotal = New DataColumn("ItemDiscountTotal", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnItemDiscountTotal.Caption = "Item Discount Total"
             Me.Columns.Add(Me.columnItemDiscountTotal)
-            Me.columnItemSellPriceLessDiscount = New DataColumn("ItemSellPriceLessDiscount", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnItemSellPriceLessDiscount = New DataColumn("ItemSellPriceLessDiscount", GetType(System.Decimal), Nothing, MappingType.Element)
             Me.columnItemSellPriceLessDiscount.Caption = "Item Sell Price Less Discount"
             Me.Columns.Add(Me.columnItemSellPriceLessDiscount)
             Me.columnItemGSTAmountTotal = New DataColumn("ItemGSTAmountTotal", GetType(System.Decimal), Nothing, MappingType.Element)
@@ -693,15 +696,15 @@ Public Class InvoicesItemsDataSet
             Me(Me.tableInvoicesItems.ItemDiscountTotalColumn) = System.Convert.DBNull
         End Sub
 
-        Public Property ItemSellPriceLessDiscount() As String
+        Public Property ItemSellPriceLessDiscount() As Decimal
             Get
                 Try
-                    Return CType(Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn), String)
+                    Return CType(Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn), Decimal)
                 Catch e As InvalidCastException
                     Throw New StrongTypingException("Cannot get value ItemSellPriceLessDiscount because it is DBNull.", e)
                 End Try
             End Get
-            Set(ByVal value As String)
+            Set(ByVal value As Decimal)
                 Me(Me.tableInvoicesItems.ItemSellPriceLessDiscountColumn) = value
             End Set
         End Property

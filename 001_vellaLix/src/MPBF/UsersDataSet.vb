@@ -414,10 +414,12 @@ Public Class UsersDataSet
             Me.columnUserEnabled.Caption = "User Enabled"
             Me.Columns.Add(Me.columnUserEnabled)
             Me.columnUserFirstname = New DataColumn("UserFirstname", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnUserFirstname.DefaultValue = ""
             Me.columnUserFirstname.Caption = "User Firstname"
             Me.columnUserFirstname.MaxLength = 40
             Me.Columns.Add(Me.columnUserFirstname)
             Me.columnUserLastName = New DataColumn("UserLastName", GetType(System.String), Nothing, MappingType.Element)
+            Me.columnUserLastName.DefaultValue = ""
             Me.columnUserLastName.Caption = "User Last Name"
             Me.columnUserLastName.MaxLength = 40
             Me.Columns.Add(Me.columnUserLastName)
@@ -506,6 +508,7 @@ Public Class UsersDataSet
             Me.columnAccessLevelID.Caption = "Access Level ID"
             Me.Columns.Add(Me.columnAccessLevelID)
             Me.columnUserTitleGUID = New DataColumn("UserTitleGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnUserTitleGUID.DefaultValue = System.Guid.Empty
             Me.columnUserTitleGUID.Caption = "User Title GUID"
             Me.Columns.Add(Me.columnUserTitleGUID)
             Me.columnUserFullName = New DataColumn("UserFullName", GetType(System.String), Nothing, MappingType.Element)

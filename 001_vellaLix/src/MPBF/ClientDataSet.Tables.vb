@@ -46,7 +46,6 @@ Partial Public Class ClientDataSet
         Me.Namespace = "http://www.tempuri.org/Client"
         Me.tableClient = New ClientDataTable()
         MyBase.Tables.Add(Me.tableClient)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientDataTable

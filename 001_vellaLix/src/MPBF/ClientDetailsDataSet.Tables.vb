@@ -158,7 +158,6 @@ Partial Public Class ClientDetailsDataSet
         MyBase.Tables.Add(Me.tableContacts)
         Me.tableClientMedications = New ClientMedicationsDataTable()
         MyBase.Tables.Add(Me.tableClientMedications)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientDataTable
@@ -627,10 +626,6 @@ Partial Public Class ClientDetailsDataSet
             Return CType(Me.NewRow(), ClientMedicalConditionsRow)
         End Function
 
-        Public Sub RemoveClientMedicalConditionsRow(ByVal row As ClientMedicalConditionsRow)
-            Me.Rows.Remove(row)
-        End Sub
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ClientMedicalConditionsRow(builder)
         End Function
@@ -762,10 +757,6 @@ Partial Public Class ClientDetailsDataSet
         Public Function NewClientSupplementsRow() As ClientSupplementsRow
             Return CType(Me.NewRow(), ClientSupplementsRow)
         End Function
-
-        Public Sub RemoveClientSupplementsRow(ByVal row As ClientSupplementsRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ClientSupplementsRow(builder)
@@ -964,10 +955,6 @@ Partial Public Class ClientDetailsDataSet
             Me.Rows.Remove(row)
         End Sub
 
-        Public Function FindByReferralGUID(ByVal referralGUID As System.Guid) As ReferralRow
-            Return CType(Me.Rows.Find(New Object() {referralGUID}), ReferralRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ReferralRow(builder)
         End Function
@@ -1066,10 +1053,6 @@ Partial Public Class ClientDetailsDataSet
         Public Sub RemoveEmailRow(ByVal row As EmailRow)
             Me.Rows.Remove(row)
         End Sub
-
-        Public Function FindByEmailGUID(ByVal emailGUID As System.Guid) As EmailRow
-            Return CType(Me.Rows.Find(New Object() {emailGUID}), EmailRow)
-        End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New EmailRow(builder)
@@ -1402,10 +1385,6 @@ Partial Public Class ClientDetailsDataSet
             Me.Rows.Remove(row)
         End Sub
 
-        Public Function FindByAddressGUID(ByVal addressGUID As System.Guid) As AddressRow
-            Return CType(Me.Rows.Find(New Object() {addressGUID}), AddressRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New AddressRow(builder)
         End Function
@@ -1717,10 +1696,6 @@ Partial Public Class ClientDetailsDataSet
         Public Function NewClientMedicationsRow() As ClientMedicationsRow
             Return CType(Me.NewRow(), ClientMedicationsRow)
         End Function
-
-        Public Sub RemoveClientMedicationsRow(ByVal row As ClientMedicationsRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ClientMedicationsRow(builder)

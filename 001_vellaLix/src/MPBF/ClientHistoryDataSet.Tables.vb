@@ -46,7 +46,6 @@ Partial Public Class ClientHistoryDataSet
         Me.Namespace = "http://www.tempuri.org/ClientHistory"
         Me.tableClientHistory = New ClientHistoryDataTable()
         MyBase.Tables.Add(Me.tableClientHistory)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientHistoryDataTable
@@ -132,10 +131,6 @@ Partial Public Class ClientHistoryDataSet
         Public Function NewClientHistoryRow() As ClientHistoryRow
             Return CType(Me.NewRow(), ClientHistoryRow)
         End Function
-
-        Public Sub RemoveClientHistoryRow(ByVal row As ClientHistoryRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ClientHistoryRow(builder)

@@ -46,7 +46,6 @@ Partial Public Class ConsultationDataSet
         Me.Namespace = "http://www.tempuri.org/Consultation"
         Me.tableConsultation = New ConsultationDataTable()
         MyBase.Tables.Add(Me.tableConsultation)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ConsultationDataTable

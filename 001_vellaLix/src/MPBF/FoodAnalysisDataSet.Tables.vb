@@ -283,10 +283,6 @@ Partial Public Class FoodAnalysisDataSet
             Return CType(Me.NewRow(), FoodRow)
         End Function
 
-        Public Sub RemoveFoodRow(ByVal row As FoodRow)
-            Me.Rows.Remove(row)
-        End Sub
-
         Public Function FindByFoodID(ByVal foodID As String) As FoodRow
             Return CType(Me.Rows.Find(New Object() {foodID}), FoodRow)
         End Function
@@ -412,10 +408,6 @@ Partial Public Class FoodAnalysisDataSet
         Public Function NewFoodCategoryRow() As FoodCategoryRow
             Return CType(Me.NewRow(), FoodCategoryRow)
         End Function
-
-        Public Sub RemoveFoodCategoryRow(ByVal row As FoodCategoryRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Public Function FindByFoodCategoryID(ByVal foodCategoryID As String) As FoodCategoryRow
             Return CType(Me.Rows.Find(New Object() {foodCategoryID}), FoodCategoryRow)
@@ -547,10 +539,6 @@ Partial Public Class FoodAnalysisDataSet
         Public Function NewFoodGroupsRow() As FoodGroupsRow
             Return CType(Me.NewRow(), FoodGroupsRow)
         End Function
-
-        Public Sub RemoveFoodGroupsRow(ByVal row As FoodGroupsRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New FoodGroupsRow(builder)

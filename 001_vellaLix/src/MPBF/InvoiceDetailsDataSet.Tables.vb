@@ -60,7 +60,6 @@ Partial Public Class InvoiceDetailsDataSet
         MyBase.Tables.Add(Me.tableGeneralLedger)
         Me.tableInvoicesItems = New InvoicesItemsDataTable()
         MyBase.Tables.Add(Me.tableInvoicesItems)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class GeneralLedgerDataTable

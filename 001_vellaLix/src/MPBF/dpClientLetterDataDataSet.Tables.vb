@@ -88,7 +88,6 @@ Partial Public Class dpClientLetterDataDataSet
         MyBase.Tables.Add(Me.tableEmail)
         Me.tableAddress = New AddressDataTable()
         MyBase.Tables.Add(Me.tableAddress)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientDataTable
@@ -496,10 +495,6 @@ Partial Public Class dpClientLetterDataDataSet
             Me.Rows.Remove(row)
         End Sub
 
-        Public Function FindByEmailGUID(ByVal emailGUID As System.Guid) As EmailRow
-            Return CType(Me.Rows.Find(New Object() {emailGUID}), EmailRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New EmailRow(builder)
         End Function
@@ -658,10 +653,6 @@ Partial Public Class dpClientLetterDataDataSet
         Public Sub RemoveAddressRow(ByVal row As AddressRow)
             Me.Rows.Remove(row)
         End Sub
-
-        Public Function FindByAddressGUID(ByVal addressGUID As System.Guid) As AddressRow
-            Return CType(Me.Rows.Find(New Object() {addressGUID}), AddressRow)
-        End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New AddressRow(builder)

@@ -9,7 +9,7 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 mkdir -p TestResults
 export MONO_IOMAP=all
 set +e
-xvfb-run -a mono "$runner" bin/vellaLix.Tests.dll -noshadow -xml TestResults/results.xml "$@" 2>&1 | tee TestResults/output.txt
+xvfb-run -a -n $((100 + RANDOM % 800)) mono "$runner" bin/vellaLix.Tests.dll -noshadow -xml TestResults/results.xml "$@" 2>&1 | tee TestResults/output.txt
 code=${PIPESTATUS[0]}
 set -e
 summary=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' TestResults/output.txt | tail -n 1)

@@ -82,7 +82,9 @@ Public Class FileSyncTests
                                               .SyncLog = Path.Combine(folder, "logs"), .ApptCheckFreq = 300}
         sync.Startup(New SyncView() With {.Settings = settings}, False)
 
-        File.WriteAllText(Path.Combine(local, "12", "report.txt"), "Progress report")
+        ' Written beside the folder and moved in whole, as a saved document arrives.
+        File.WriteAllText(Path.Combine(folder, "report.txt"), "Progress report")
+        File.Move(Path.Combine(folder, "report.txt"), Path.Combine(local, "12", "report.txt"))
 
         Dim uploaded As String = Path.Combine(network, "12", "report.txt")
         For i As Integer = 1 To 100

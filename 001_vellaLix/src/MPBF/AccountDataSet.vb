@@ -203,6 +203,7 @@ Public Class AccountDataSet
         Private Sub InitClass()
             Me.columnAccountGUID = New DataColumn("AccountGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnAccountGUID.AllowDBNull = False
+            Me.columnAccountGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAccountGUID)
             Me.columnAccountName = New DataColumn("AccountName", GetType(System.String), Nothing, MappingType.Element)
             Me.columnAccountName.MaxLength = 50

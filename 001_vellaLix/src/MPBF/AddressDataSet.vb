@@ -203,6 +203,7 @@ Public Class AddressDataSet
         Private Sub InitClass()
             Me.columnAddressGUID = New DataColumn("AddressGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnAddressGUID.AllowDBNull = False
+            Me.columnAddressGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAddressGUID)
             Me.columnAddressLine1 = New DataColumn("AddressLine1", GetType(System.String), Nothing, MappingType.Element)
             Me.columnAddressLine1.MaxLength = 200
@@ -211,10 +212,13 @@ Public Class AddressDataSet
             Me.columnAddressLine2.MaxLength = 200
             MyBase.Columns.Add(Me.columnAddressLine2)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnAddressTypeGUID = New DataColumn("AddressTypeGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAddressTypeGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAddressTypeGUID)
             Me.columnPostcodeGUID = New DataColumn("PostcodeGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnPostcodeGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnPostcodeGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnAddressGUID}
         End Sub

@@ -171,6 +171,7 @@ Public Class AddressTypeDataSet
         Private Sub InitClass()
             Me.columnAddressTypeGUID = New DataColumn("AddressTypeGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnAddressTypeGUID.AllowDBNull = False
+            Me.columnAddressTypeGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAddressTypeGUID)
             Me.columnAddressType = New DataColumn("AddressType", GetType(System.String), Nothing, MappingType.Element)
             Me.columnAddressType.MaxLength = 50

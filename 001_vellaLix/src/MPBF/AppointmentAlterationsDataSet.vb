@@ -226,6 +226,7 @@ Public Class AppointmentAlterationsDataSet
             Me.columnAppointmentAlterationReason = New DataColumn("AppointmentAlterationReason", GetType(System.Int32), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnAppointmentAlterationReason)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnAppointmentAlterationID}
         End Sub

@@ -437,6 +437,7 @@ Public Class AppointmentsDataSet
             MyBase.Columns.Add(Me.columnAppointmentDate)
             Me.columnAppointmentGUID = New DataColumn("AppointmentGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnAppointmentGUID.AllowDBNull = False
+            Me.columnAppointmentGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentGUID)
             Me.columnAppointmentCreated = New DataColumn("AppointmentCreated", GetType(System.DateTime), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnAppointmentCreated)
@@ -478,12 +479,16 @@ Public Class AppointmentsDataSet
             Me.columnOutlookEntryID.MaxLength = 256
             MyBase.Columns.Add(Me.columnOutlookEntryID)
             Me.columnAppointmentReferralGUID = New DataColumn("AppointmentReferralGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAppointmentReferralGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentReferralGUID)
             Me.columnAppointmentGLGUID = New DataColumn("AppointmentGLGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAppointmentGLGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentGLGUID)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnCancellationReasonGUID = New DataColumn("CancellationReasonGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnCancellationReasonGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnCancellationReasonGUID)
             Me.columnAppointmentCreatedBy = New DataColumn("AppointmentCreatedBy", GetType(System.Int32), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnAppointmentCreatedBy)
@@ -492,6 +497,7 @@ Public Class AppointmentsDataSet
             Me.columnLabelID = New DataColumn("LabelID", GetType(System.Int32), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnLabelID)
             Me.columnAppointmentItemGUID = New DataColumn("AppointmentItemGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAppointmentItemGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentItemGUID)
             Me.columnClientFirstLastName = New DataColumn("ClientFirstLastName", GetType(System.String), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnClientFirstLastName)

@@ -227,6 +227,7 @@ Public Class AuditLogDataSet
         Private Sub InitClass()
             Me.columnAuditID = New DataColumn("AuditID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnAuditID.AllowDBNull = False
+            Me.columnAuditID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAuditID)
             Me.columnAuditDateTime = New DataColumn("AuditDateTime", GetType(System.DateTime), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnAuditDateTime)
@@ -239,6 +240,7 @@ Public Class AuditLogDataSet
             Me.columnAuditAction.MaxLength = 1
             MyBase.Columns.Add(Me.columnAuditAction)
             Me.columnAuditClientGUID = New DataColumn("AuditClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAuditClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAuditClientGUID)
             Me.columnAuditFieldName = New DataColumn("AuditFieldName", GetType(System.String), Nothing, MappingType.Element)
             Me.columnAuditFieldName.MaxLength = 100

@@ -171,6 +171,7 @@ Public Class BenefitTypeDataSet
         Private Sub InitClass()
             Me.columnBenefitTypeGUID = New DataColumn("BenefitTypeGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnBenefitTypeGUID.AllowDBNull = False
+            Me.columnBenefitTypeGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnBenefitTypeGUID)
             Me.columnBenefitType = New DataColumn("BenefitType", GetType(System.String), Nothing, MappingType.Element)
             Me.columnBenefitType.MaxLength = 100

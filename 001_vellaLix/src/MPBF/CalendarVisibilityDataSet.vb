@@ -211,6 +211,7 @@ Public Class CalendarVisibilityDataSet
         Private Sub InitClass()
             Me.columnUserCalendarViewGUID = New DataColumn("UserCalendarViewGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnUserCalendarViewGUID.AllowDBNull = False
+            Me.columnUserCalendarViewGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnUserCalendarViewGUID)
             Me.columnShowCalendar = New DataColumn("ShowCalendar", GetType(System.Boolean), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnShowCalendar)

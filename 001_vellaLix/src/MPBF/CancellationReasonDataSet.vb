@@ -171,6 +171,7 @@ Public Class CancellationReasonDataSet
         Private Sub InitClass()
             Me.columnCancellationReasonGUID = New DataColumn("CancellationReasonGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnCancellationReasonGUID.AllowDBNull = False
+            Me.columnCancellationReasonGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnCancellationReasonGUID)
             Me.columnCancellationReason = New DataColumn("CancellationReason", GetType(System.String), Nothing, MappingType.Element)
             Me.columnCancellationReason.MaxLength = 50

@@ -467,6 +467,7 @@ Public Class ClientFoodAnalysisDataSet
         Private Sub InitClass()
             Me.columnClientFoodAnalysisGUID = New DataColumn("ClientFoodAnalysisGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnClientFoodAnalysisGUID.AllowDBNull = False
+            Me.columnClientFoodAnalysisGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientFoodAnalysisGUID)
             Me.columnServeQty = New DataColumn("ServeQty", GetType(System.Decimal), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnServeQty)
@@ -535,6 +536,7 @@ Public Class ClientFoodAnalysisDataSet
             Me.columnSODIUM = New DataColumn("SODIUM", GetType(System.Decimal), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnSODIUM)
             Me.columnAppointmentGUID = New DataColumn("AppointmentGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnAppointmentGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentGUID)
             Me.columnServeSizeID = New DataColumn("ServeSizeID", GetType(System.Int32), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnServeSizeID)

@@ -179,10 +179,13 @@ Public Class ClientMedicalConditionsDataSet
         Private Sub InitClass()
             Me.columnClientMedicalConditionGUID = New DataColumn("ClientMedicalConditionGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnClientMedicalConditionGUID.AllowDBNull = False
+            Me.columnClientMedicalConditionGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientMedicalConditionGUID)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnMedicalConditionGUID = New DataColumn("MedicalConditionGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnMedicalConditionGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnMedicalConditionGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnClientMedicalConditionGUID}
         End Sub

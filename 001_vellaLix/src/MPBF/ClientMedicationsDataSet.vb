@@ -187,13 +187,16 @@ Public Class ClientMedicationsDataSet
         Private Sub InitClass()
             Me.columnClientMedicationGUID = New DataColumn("ClientMedicationGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnClientMedicationGUID.AllowDBNull = False
+            Me.columnClientMedicationGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientMedicationGUID)
             Me.columnMedicationNotes = New DataColumn("MedicationNotes", GetType(System.String), Nothing, MappingType.Element)
             Me.columnMedicationNotes.MaxLength = 250
             MyBase.Columns.Add(Me.columnMedicationNotes)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnMedicationGUID = New DataColumn("MedicationGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnMedicationGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnMedicationGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnClientMedicationGUID}
         End Sub

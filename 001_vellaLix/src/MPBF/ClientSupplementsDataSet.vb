@@ -187,13 +187,16 @@ Public Class ClientSupplementsDataSet
         Private Sub InitClass()
             Me.columnClientSupplementGUID = New DataColumn("ClientSupplementGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnClientSupplementGUID.AllowDBNull = False
+            Me.columnClientSupplementGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientSupplementGUID)
             Me.columnSupplementQty = New DataColumn("SupplementQty", GetType(System.String), Nothing, MappingType.Element)
             Me.columnSupplementQty.MaxLength = 400
             MyBase.Columns.Add(Me.columnSupplementQty)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnSupplementGUID = New DataColumn("SupplementGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnSupplementGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnSupplementGUID)
             Me.PrimaryKey = New DataColumn() {Me.columnClientSupplementGUID}
         End Sub

@@ -259,6 +259,7 @@ Public Class ContactsDataSet
         Private Sub InitClass()
             Me.columnContactGUID = New DataColumn("ContactGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnContactGUID.AllowDBNull = False
+            Me.columnContactGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnContactGUID)
             Me.columnContactDate = New DataColumn("ContactDate", GetType(System.DateTime), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnContactDate)
@@ -283,6 +284,7 @@ Public Class ContactsDataSet
             Me.columnReminderAppointmentDate = New DataColumn("ReminderAppointmentDate", GetType(System.DateTime), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnReminderAppointmentDate)
             Me.columnClientGUID = New DataColumn("ClientGUID", GetType(System.Guid), Nothing, MappingType.Element)
+            Me.columnClientGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnContactTypeID = New DataColumn("ContactTypeID", GetType(System.Int32), Nothing, MappingType.Element)
             MyBase.Columns.Add(Me.columnContactTypeID)

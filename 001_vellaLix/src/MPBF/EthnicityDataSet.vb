@@ -171,6 +171,7 @@ Public Class EthnicityDataSet
         Private Sub InitClass()
             Me.columnEthnicityGUID = New DataColumn("EthnicityGUID", GetType(System.Guid), Nothing, MappingType.Element)
             Me.columnEthnicityGUID.AllowDBNull = False
+            Me.columnEthnicityGUID.DefaultValue = System.Guid.Empty
             MyBase.Columns.Add(Me.columnEthnicityGUID)
             Me.columnEthnicity = New DataColumn("Ethnicity", GetType(System.String), Nothing, MappingType.Element)
             Me.columnEthnicity.MaxLength = 50

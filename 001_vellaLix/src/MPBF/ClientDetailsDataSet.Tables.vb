@@ -642,10 +642,13 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnClientMedicalConditionGUID = New Global.System.Data.DataColumn("ClientMedicalConditionGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientMedicalConditionGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientMedicalConditionGUID)
             Me.columnMedicalConditionGUID = New Global.System.Data.DataColumn("MedicalConditionGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnMedicalConditionGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnMedicalConditionGUID)
         End Sub
 
@@ -775,10 +778,13 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnClientSupplementGUID = New Global.System.Data.DataColumn("ClientSupplementGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientSupplementGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientSupplementGUID)
             Me.columnSupplementGUID = New Global.System.Data.DataColumn("SupplementGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnSupplementGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnSupplementGUID)
             Me.columnSupplementQty = New Global.System.Data.DataColumn("SupplementQty", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnSupplementQty)
@@ -1071,8 +1077,10 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnEmailGUID = New Global.System.Data.DataColumn("EmailGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnEmailGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnEmailGUID.AllowDBNull = False
             Me.columnEmailGUID.Unique = True
             MyBase.Columns.Add(Me.columnEmailGUID)
@@ -1237,12 +1245,15 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnPhoneGUID = New Global.System.Data.DataColumn("PhoneGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnPhoneGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnPhoneGUID.AllowDBNull = False
             Me.columnPhoneGUID.Unique = True
             MyBase.Columns.Add(Me.columnPhoneGUID)
             Me.columnPhoneTypeGUID = New Global.System.Data.DataColumn("PhoneTypeGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnPhoneTypeGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnPhoneTypeGUID)
             Me.columnPhoneNo = New Global.System.Data.DataColumn("PhoneNo", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnPhoneNo)
@@ -1405,8 +1416,10 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnAddressGUID = New Global.System.Data.DataColumn("AddressGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAddressGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnAddressGUID.AllowDBNull = False
             Me.columnAddressGUID.Unique = True
             MyBase.Columns.Add(Me.columnAddressGUID)
@@ -1415,10 +1428,12 @@ Partial Public Class ClientDetailsDataSet
             Me.columnAddressLine2 = New Global.System.Data.DataColumn("AddressLine2", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnAddressLine2)
             Me.columnPostcodeGUID = New Global.System.Data.DataColumn("PostcodeGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnPostcodeGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnPostcodeGUID)
             Me.columnStateID = New Global.System.Data.DataColumn("StateID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnStateID)
             Me.columnAddressTypeGUID = New Global.System.Data.DataColumn("AddressTypeGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAddressTypeGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnAddressTypeGUID)
             Me.PrimaryKey = New Global.System.Data.DataColumn() {Me.columnAddressGUID}
         End Sub
@@ -1573,8 +1588,10 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnContactGUID = New Global.System.Data.DataColumn("ContactGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnContactGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnContactGUID)
             Me.columnContactTypeID = New Global.System.Data.DataColumn("ContactTypeID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnContactTypeID)
@@ -1714,10 +1731,13 @@ Partial Public Class ClientDetailsDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnClientMedicationGUID = New Global.System.Data.DataColumn("ClientMedicationGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientMedicationGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientMedicationGUID)
             Me.columnMedicationGUID = New Global.System.Data.DataColumn("MedicationGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnMedicationGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnMedicationGUID)
             Me.columnMedicationNotes = New Global.System.Data.DataColumn("MedicationNotes", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnMedicationNotes)

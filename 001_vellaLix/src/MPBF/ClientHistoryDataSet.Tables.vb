@@ -332,10 +332,12 @@ Partial Public Class ClientHistoryDataSet
             Me.columnHText59 = New Global.System.Data.DataColumn("HText59", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHText59)
             Me.columnClientHistoryGUID = New Global.System.Data.DataColumn("ClientHistoryGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientHistoryGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnClientHistoryGUID.AllowDBNull = False
             Me.columnClientHistoryGUID.Unique = True
             MyBase.Columns.Add(Me.columnClientHistoryGUID)
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnHNumeric1 = New Global.System.Data.DataColumn("HNumeric1", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHNumeric1)

@@ -899,10 +899,12 @@ Partial Public Class ConsultationDataSet
             Me.columnCBool88 = New Global.System.Data.DataColumn("CBool88", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCBool88)
             Me.columnConsultationGUID = New Global.System.Data.DataColumn("ConsultationGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnConsultationGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnConsultationGUID.AllowDBNull = False
             Me.columnConsultationGUID.Unique = True
             MyBase.Columns.Add(Me.columnConsultationGUID)
             Me.columnAppointmentGUID = New Global.System.Data.DataColumn("AppointmentGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAppointmentGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnAppointmentGUID)
             Me.columnCNumeric1 = New Global.System.Data.DataColumn("CNumeric1", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCNumeric1)

@@ -370,8 +370,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnPhoneGUID = New Global.System.Data.DataColumn("PhoneGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnPhoneGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnPhoneGUID.AllowDBNull = False
             Me.columnPhoneGUID.Unique = True
             MyBase.Columns.Add(Me.columnPhoneGUID)
@@ -512,8 +514,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnEmailGUID = New Global.System.Data.DataColumn("EmailGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnEmailGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnEmailGUID.AllowDBNull = False
             Me.columnEmailGUID.Unique = True
             MyBase.Columns.Add(Me.columnEmailGUID)
@@ -674,8 +678,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnAddressGUID = New Global.System.Data.DataColumn("AddressGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAddressGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnAddressGUID.AllowDBNull = False
             Me.columnAddressGUID.Unique = True
             MyBase.Columns.Add(Me.columnAddressGUID)

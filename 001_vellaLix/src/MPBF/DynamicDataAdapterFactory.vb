@@ -461,5 +461,11 @@ Public Class DynamicDataAdapterFactory
     Public Function GetDoctorLetterDataDataAdapter() As IDoctorLetterDataDataAdapter Implements IDataAdapterFactory.GetDoctorLetterDataDataAdapter
         Return dataAdapterFactory.GetDoctorLetterDataDataAdapter()
     End Function
+    Public Function GetDeklaritTransaction() As Deklarit.Data.IDeklaritTransaction Implements IDataAdapterFactory.GetDeklaritTransaction
+        Return dataAdapterFactory.GetDeklaritTransaction()
+    End Function
+    Public Function GetDeklaritTransaction(ByVal level As System.Data.IsolationLevel) As Deklarit.Data.IDeklaritTransaction Implements IDataAdapterFactory.GetDeklaritTransaction
+        Return dataAdapterFactory.GetDeklaritTransaction(level)
+    End Function
 End Class
 End Namespace

@@ -191,6 +191,8 @@ Namespace MPBF
         ''' IDataReaderFactory separately offers IdpUserPasswordDataReader under the same name.
         ''' </summary>
         Function GetdpUserPasswordDataAdapter() As IdpUserPasswordDataAdapter
+        Function GetDeklaritTransaction() As Deklarit.Data.IDeklaritTransaction
+        Function GetDeklaritTransaction(ByVal level As System.Data.IsolationLevel) As Deklarit.Data.IDeklaritTransaction
 
     End Interface
 

@@ -71,7 +71,15 @@ Public Class FileSyncTests
         Assert.Equal("scanned referral", File.ReadAllText(Path.Combine(local, "scan.pdf")))
         Assert.False(File.Exists(Path.Combine(network, "draft.tmp")))
 
-        File.WriteAllText(Path.Combine(local, "12", "letter.txt"), "Dear Dr Smith, thank you")
+        ' The folder's watcher may still be uploading the letter: the user saves once it lets go.
+        For i As Integer = 1 To 50
+            Try
+                File.WriteAllText(Path.Combine(local, "12", "letter.txt"), "Dear Dr Smith, thank you")
+                Exit For
+            Catch ex As IOException
+                Thread.Sleep(100)
+            End Try
+        Next
         Assert.True(SyncDocuments(view))
         Assert.Equal("Dear Dr Smith, thank you", File.ReadAllText(Path.Combine(network, "12", "letter.txt")))
     End Sub

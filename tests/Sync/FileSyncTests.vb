@@ -71,7 +71,15 @@ Public Class FileSyncTests
         Assert.Equal("scanned referral", File.ReadAllText(Path.Combine(local, "scan.pdf")))
         Assert.False(File.Exists(Path.Combine(network, "draft.tmp")))
 
-        File.WriteAllText(Path.Combine(local, "12", "letter.txt"), "Dear Dr Smith, thank you")
+        ' The folder's watcher may still be uploading the letter: the user saves once it lets go.
+        For i As Integer = 1 To 50
+            Try
+                File.WriteAllText(Path.Combine(local, "12", "letter.txt"), "Dear Dr Smith, thank you")
+                Exit For
+            Catch ex As IOException
+                Thread.Sleep(100)
+            End Try
+        Next
         Assert.True(SyncDocuments(view))
         Assert.Equal("Dear Dr Smith, thank you", File.ReadAllText(Path.Combine(network, "12", "letter.txt")))
     End Sub
@@ -82,7 +90,9 @@ Public Class FileSyncTests
                                               .SyncLog = Path.Combine(folder, "logs"), .ApptCheckFreq = 300}
         sync.Startup(New SyncView() With {.Settings = settings}, False)
 
-        File.WriteAllText(Path.Combine(local, "12", "report.txt"), "Progress report")
+        ' Written beside the folder and moved in whole, as a saved document arrives.
+        File.WriteAllText(Path.Combine(folder, "report.txt"), "Progress report")
+        File.Move(Path.Combine(folder, "report.txt"), Path.Combine(local, "12", "report.txt"))
 
         Dim uploaded As String = Path.Combine(network, "12", "report.txt")
         For i As Integer = 1 To 100

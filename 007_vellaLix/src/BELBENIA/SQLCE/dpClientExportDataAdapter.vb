@@ -170,7 +170,7 @@ Public Class dpClientExportDataAdapter
 	Public Overloads Function FillReport(ByVal dataSet As dpClientExportDataSet, _
 																				ByVal clientEntryTypeID As Integer, _
 																				ByVal startDate As DateTime, _
-																				ByVal endDate As DateTime) As Integer
+																				ByVal endDate As DateTime) As Integer Implements IdpClientExportDataAdapter1.FillReport
 		Call Initialize()
 
 		' Create all connection objects
@@ -446,7 +446,7 @@ Public Class dpClientExportDataAdapter
 
 	Public Overridable Function GetRecordCount(ByVal clientEntryTypeID As Integer, _
 	ByVal startDate As DateTime, _
-	ByVal endDate As DateTime) As Integer
+	ByVal endDate As DateTime) As Integer Implements IdpClientExportDataAdapter.GetRecordCount
 
 		Try
 			' Retrieving record count. Need to setup the parameters
@@ -534,7 +534,7 @@ Public Class dpClientExportDataAdapter
 	''' <summary>
 	''' The same runtime cast and overload binding apply here, reaching the typed FillPage.
 	''' </summary>
-	Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientExportDataAdapter.FillPage
 		dpClientExportSet = dataSet
 
 		If dpClientExportSet IsNot Nothing Then
@@ -550,7 +550,7 @@ Public Class dpClientExportDataAdapter
 		Return (0)
 	End Function
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As dpClientExportDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As dpClientExportDataSet) As Integer Implements IdpClientExportDataAdapter.Fill
 		If fillDataParameters IsNot Nothing Then
 			' Replays the values stored by SetFillParameters into the four-argument Fill. They
 			' round-trip through ToString and Parse, both in the current culture.
@@ -562,7 +562,7 @@ Public Class dpClientExportDataAdapter
 		Return (0)
 	End Function
 
-	Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientExportDataAdapter.FillPage
 		If fillDataParameters IsNot Nothing Then
 			FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), DateTime.Parse(fillDataParameters(2).Value.ToString()), startRow, maxRows)
 		Else
@@ -583,7 +583,7 @@ Public Class dpClientExportDataAdapter
 Public Overridable Overloads Function Fill(ByVal dataSet As dpClientExportDataSet, _
 																		ByVal clientEntryTypeID As Integer, _
 																		ByVal startDate As DateTime, _
-																		ByVal endDate As DateTime) As Integer
+																		ByVal endDate As DateTime) As Integer Implements IdpClientExportDataAdapter.Fill
 	Call Initialize()
 
 	' Create all connection objects
@@ -626,7 +626,7 @@ Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientExportDa
 																				ByVal startDate As DateTime, _
 																				ByVal endDate As DateTime, _
 																				ByVal startRow As Integer, _
-																				ByVal maxRows As Integer) As Integer
+																				ByVal maxRows As Integer) As Integer Implements IdpClientExportDataAdapter.FillPage
 	Call Initialize()
 
 	' Create all connection objects

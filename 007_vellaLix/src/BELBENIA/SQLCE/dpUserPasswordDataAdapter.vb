@@ -217,7 +217,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 		Return 0
 	End Function
 	
-	Public Overridable Function FillPage(dataSet As dpUserPasswordDataSet, userID As Integer, startRow As System.Int32, maxRows As System.Int32) As System.Int32
+	Public Overridable Function FillPage(dataSet As dpUserPasswordDataSet, userID As Integer, startRow As System.Int32, maxRows As System.Int32) As System.Int32 Implements IdpUserPasswordDataAdapter.FillPage
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		dpUserPasswordSet = dataSet
@@ -295,7 +295,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
         Return Fill(dataSet)
     End Function
 
-	Public Overridable Function FillPage(dataSet As System.Data.DataSet, startRow As System.Int32, maxRows As System.Int32) As Integer
+	Public Overridable Function FillPage(dataSet As System.Data.DataSet, startRow As System.Int32, maxRows As System.Int32) As Integer Implements IdpUserPasswordDataAdapter.FillPage
 		dpUserPasswordSet = TryCast(dataSet,dpUserPasswordDataSet)
 		If Not dpUserPasswordSet Is Nothing Then
 			Return FillPage(dpUserPasswordSet, startRow, maxRows)

@@ -69,7 +69,7 @@ IAddressTypeDataAdapter
             dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         End Sub
 
-        Public Property Transaction As IDbTransaction
+        Public Property Transaction As IDbTransaction Implements IAddressTypeDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get

@@ -266,7 +266,7 @@ Namespace MPBF.SQLCE
         ''' Adds every record for the user to dataSet in AuditID order. Finding none still returns
         ''' 0.
         ''' </summary>
-        Public Overridable Overloads Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Int32) As Integer
+        Public Overridable Overloads Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Int32) As Integer Implements IAuditLogDataAdapter.FillByAuditUserID
             Initializemembers()
             'Get read-write connection
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -286,7 +286,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillPageByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPageByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditUserID
             Initializemembers()
 
             'Get read-write connection
@@ -311,7 +311,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Counts the user's records, for sizing the pages of FillPageByAuditUserID.
         ''' </summary>
-        Public Overridable Overloads Function GetRecordCountByAuditUserID(ByVal auditUserID As Int32) As Integer
+        Public Overridable Overloads Function GetRecordCountByAuditUserID(ByVal auditUserID As Int32) As Integer Implements IAuditLogDataAdapter.GetRecordCountByAuditUserID
             'Initialize properties
             Try
                 Initializemembers()

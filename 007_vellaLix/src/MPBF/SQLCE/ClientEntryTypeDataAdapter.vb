@@ -93,7 +93,7 @@ Public Class ClientEntryTypeDataAdapter
     ''' <summary>
     ''' Returns 0 on success. A missing row throws instead of returning a count.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Int32) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Int32) As Integer Implements IClientEntryTypeDataAdapter.Fill
         If Not FillByClientEntryTypeID(dataSet, clientEntryTypeID) Then
             Throw New ClientEntryTypeNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ClientEntryType")))
         End If

@@ -100,7 +100,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' A transaction set here is used by every connection this instance opens.
 		''' </summary>
-		Public Property Transaction As IDbTransaction
+		Public Property Transaction As IDbTransaction Implements IContactsDataAdapter.Transaction
 			Set(ByVal value As IDbTransaction)
 				daCurrentTransaction = value
 			End Set

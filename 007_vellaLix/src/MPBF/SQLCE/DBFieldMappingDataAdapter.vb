@@ -358,7 +358,7 @@ Public Class DBFieldMappingDataAdapter
    ''' Pages through the whole table in key order; see LoadDataDbfieldmapping for how startRow and
    ''' maxRows are applied.
    ''' </summary>
-   Public Overridable Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As Integer
+   Public Overridable Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As Integer Implements IDBFieldMappingDataAdapter.FillPage
       InitializeMembers()
       connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       Me.DBFieldMappingSet = dataSet

@@ -412,7 +412,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByGLPractitionerID( _
             ByVal dataSet As InvoiceDetailsDataSet, _
             ByVal gLPractitionerID As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillByGLPractitionerID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -434,7 +434,7 @@ Namespace MPBF.SQLCE
             ByVal gLPractitionerID As System.Int32, _
             ByVal startRow As Integer, _
             ByVal maxRows As Integer _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillPageByGLPractitionerID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -453,7 +453,7 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function GetRecordCountByGLPractitionerID( _
             ByVal gLPractitionerID As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.GetRecordCountByGLPractitionerID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByGLPractitionerID(gLPractitionerID)
@@ -489,7 +489,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByGLEntryCreatedBy( _
             ByVal dataSet As InvoiceDetailsDataSet, _
             ByVal gLEntryCreatedBy As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillByGLEntryCreatedBy
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -511,7 +511,7 @@ Namespace MPBF.SQLCE
             ByVal gLEntryCreatedBy As System.Int32, _
             ByVal startRow As Integer, _
             ByVal maxRows As Integer _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillPageByGLEntryCreatedBy
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -530,7 +530,7 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function GetRecordCountByGLEntryCreatedBy( _
             ByVal gLEntryCreatedBy As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.GetRecordCountByGLEntryCreatedBy
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByGLEntryCreatedBy(gLEntryCreatedBy)
@@ -566,7 +566,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByGLLocationID( _
             ByVal dataSet As InvoiceDetailsDataSet, _
             ByVal gLLocationID As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillByGLLocationID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -588,7 +588,7 @@ Namespace MPBF.SQLCE
             ByVal gLLocationID As System.Int32, _
             ByVal startRow As Integer, _
             ByVal maxRows As Integer _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.FillPageByGLLocationID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -607,7 +607,7 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function GetRecordCountByGLLocationID( _
             ByVal gLLocationID As System.Int32 _
-        ) As Integer
+        ) As Integer Implements IInvoiceDetailsDataAdapter.GetRecordCountByGLLocationID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByGLLocationID(gLLocationID)

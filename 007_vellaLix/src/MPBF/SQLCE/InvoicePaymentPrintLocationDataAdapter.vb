@@ -260,7 +260,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' <summary>
     ''' startRow rows are skipped before any are added. A maxRows of 0 adds no rows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Me.InvoicePaymentPrintLocationSet = dataSet
@@ -279,7 +279,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' <summary>
     ''' Only the LocationID condition is applied here. Filter and Order play no part in the count.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal locationID As Int32) As Int32
+    Public Overridable Function GetRecordCount(ByVal locationID As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.GetRecordCount
         Dim recCount As Int32
         Try
             SetFillParameters(locationID)
@@ -328,7 +328,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     End Function
 
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
         Me.InvoicePaymentPrintLocationSet = dataSet
         If Not (Me.InvoicePaymentPrintLocationSet Is Nothing) Then
             Return FillPage(Me.InvoicePaymentPrintLocationSet, startRow, maxRows)
@@ -350,7 +350,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
         End If
         Return 0
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+    Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             FillPage(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()), startRow, maxRows)
         Else

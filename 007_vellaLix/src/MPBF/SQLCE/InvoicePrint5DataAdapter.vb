@@ -234,7 +234,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	''' <param name="dataSet">The DataSet into which records should be inserted</param>
 	''' <param name="referralGUID"></param>
   Public Overridable Overloads Function Fill ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
-, ByVal referralGUID As System.Guid) As Integer
+, ByVal referralGUID As System.Guid) As Integer Implements IInvoicePrint5DataAdapter.Fill
 
 
         ' Initialize resets AV8Referra to Guid.Empty, so it must run before the referral is
@@ -282,7 +282,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
      ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
  , ByVal referralGUID As Guid _
 , ByVal startRow As Integer _
-, ByVal  maxRows As Integer) As Integer
+, ByVal  maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
 
 
     Call Initialize()

@@ -186,7 +186,7 @@ Public Class InvoicePrint8DataAdapter
 
 
 	'  Fill
-	Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As System.Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As System.Guid) As Integer Implements IInvoicePrint8DataAdapter.Fill
 		' Must run first. It resets AV8Appoint and the host variables, and takes the transaction
 		' from the thread data slot when none is set, before the connection is requested.
 		Initialize()
@@ -218,7 +218,7 @@ Public Class InvoicePrint8DataAdapter
 	End Function 'Fill
 
   'Fill Page
-	Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
     Initialize()
 
     ' Initialize connexion to the database
@@ -242,7 +242,7 @@ Public Class InvoicePrint8DataAdapter
 	End Function 'FillPage
 
 	'  Get total number of records from the query without retrieving records (cursor = empty select)
-  Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer
+  Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer Implements IInvoicePrint8DataAdapter.GetRecordCount
 		' Initialize is not called here, so only a transaction already assigned to Transaction is
 		' used.
 		Try
@@ -302,7 +302,7 @@ Public Class InvoicePrint8DataAdapter
 	' ------------------------------------------------------------------------
 	'   FillPage for DataSet
 	' ------------------------------------------------------------------------
-	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
 		InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
 		If Not (InvoicePrint8Set Is Nothing) Then
 			Return FillPage(InvoicePrint8Set, startRow, maxRows)
@@ -313,7 +313,7 @@ Public Class InvoicePrint8DataAdapter
 		Return 0
 	End Function 'FillPage
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint8DataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint8DataSet) As Integer Implements IInvoicePrint8DataAdapter.Fill
 		' Reuses the GUID kept in the fill parameters from an earlier call, and throws
 		' ArgumentException when no parameters were ever created.
 		If Not (fillDataParameters Is Nothing) Then
@@ -325,7 +325,7 @@ Public Class InvoicePrint8DataAdapter
 		Return 0
 	End Function 'Fill
 
-	Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
 		If Not (fillDataParameters Is Nothing) Then
 			FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 		Else
@@ -408,7 +408,7 @@ Public Class InvoicePrint8DataAdapter
 	End Sub
 
   'Filter condition
-  Public Property Filter() As String
+  Public Property Filter() As String Implements IInvoicePrint8DataAdapter.Filter
     Get
       Return filterCondition
     End Get

@@ -124,7 +124,7 @@ Namespace MPBF.SQLCE
 		''' <summary>
 		''' Throws LettersNotFoundException when no letter has this ID; otherwise always returns 0.
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As LettersDataSet, ByVal letterID As Int32) As Integer
+		Public Overridable Function Fill(ByVal dataSet As LettersDataSet, ByVal letterID As Int32) As Integer Implements ILettersDataAdapter.Fill
 			If FillByLetterID(dataSet, letterID) Then
 			Else
 				Throw new LettersNotFoundException( _
@@ -141,7 +141,7 @@ Namespace MPBF.SQLCE
 		''' Once GetFillParameters has been called, this overload always loads the single letter
 		''' whose ID is that parameter's value. The value is read through its string form.
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As LettersDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As LettersDataSet) As Integer Implements ILettersDataAdapter.Fill
 			If Not fillDataParameters Is Nothing Then
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 				Exit Function
@@ -161,7 +161,7 @@ Namespace MPBF.SQLCE
 		''' The ID is set on a row that is never added, only so the keyed scan can read its
 		''' parameter from it. The return value reports whether a match was found.
 		''' </summary>
-		Public Overridable Function FillByLetterID(ByVal dataSet As LettersDataSet, ByVal letterID As Int32) As Boolean
+		Public Overridable Function FillByLetterID(ByVal dataSet As LettersDataSet, ByVal letterID As Int32) As Boolean Implements ILettersDataAdapter.FillByLetterID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			LettersSet = dataSet
@@ -198,7 +198,7 @@ Namespace MPBF.SQLCE
 			End If
 		End Function
 #End Region
-		Public Overridable Function FillPage(ByVal dataSet As LettersDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As LettersDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Integer Implements ILettersDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			LettersSet = dataSet
@@ -210,7 +210,7 @@ Namespace MPBF.SQLCE
 			End Try
 			Return 0
 		End Function
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements ILettersDataAdapter.GetRecordCount
 			Dim Tmp As Integer
 			Try
 				InitializeMembers()

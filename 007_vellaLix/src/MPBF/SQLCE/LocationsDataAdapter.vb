@@ -58,7 +58,7 @@ Namespace MPBF.SQLCE
 			dsDefault = New DataStore(new Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		End Sub
 
-		Public Property Transaction As IDbTransaction
+		Public Property Transaction As IDbTransaction Implements ILocationsDataAdapter.Transaction
 			Get
 				Return daCurrentTransaction
 			End Get

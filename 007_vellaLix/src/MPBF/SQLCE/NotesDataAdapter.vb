@@ -396,7 +396,7 @@ Namespace MPBF.SQLCE
             Return recordCount
         End Function
 
-        Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As DateTime) As Integer
+        Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As DateTime) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -425,7 +425,7 @@ Namespace MPBF.SQLCE
                                                                                                ByVal sendAsPopup As Boolean, _
                                                                                                ByVal noteDate As DateTime, _
                                                                                                ByVal startRow As Integer, _
-                                                                                               ByVal maxRows As Integer) As Integer
+                                                                                               ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             NotesSet = dataSet
@@ -446,7 +446,7 @@ Namespace MPBF.SQLCE
 
         End Function
 
-        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As DateTime) As Integer
+        Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As DateTime) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(sendToUserID, userAcknowledged, sendAsPopup, noteDate)

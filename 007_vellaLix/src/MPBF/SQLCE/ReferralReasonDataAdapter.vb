@@ -132,7 +132,7 @@ Public Class ReferralReasonDataAdapter
     ''' <summary>
     ''' Throws a not-found exception when no row has this key; otherwise returns 0.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralReasonDataAdapter.Fill
         If Not FillByReferralReasonGUID(dataSet, referralReasonGUID) Then
             Throw New ReferralReasonNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ReferralReason")))
         Else
@@ -140,7 +140,7 @@ Public Class ReferralReasonDataAdapter
         End If
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer Implements IReferralReasonDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in parameter 0, so the string form of that value must parse as a Guid.
         If Not Me.fillDataParameters Is Nothing Then
@@ -162,7 +162,7 @@ Public Class ReferralReasonDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean
+    Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean Implements IReferralReasonDataAdapter.FillByReferralReasonGUID
         InitializeMembers()
         Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -210,7 +210,7 @@ Public Class ReferralReasonDataAdapter
     ''' startRow 20 with maxRows 10 loads the 21st to 30th rows, and maxRows -1 loads all remaining
     ''' rows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralReasonDataAdapter.FillPage
         InitializeMembers()
         Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -225,7 +225,7 @@ Public Class ReferralReasonDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IReferralReasonDataAdapter.GetRecordCount
 
         Dim recordCount As Integer
         ' return the number of records available with the current query
@@ -253,7 +253,7 @@ Public Class ReferralReasonDataAdapter
         ReferralReasonSelect1.Close()
         Return recordCount
     End Function
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, vellaLix.MPBF.IReferralReasonDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements vellaLix.MPBF.IReferralReasonDataAdapter.GetFillParameters
         ' The parameter array is created once and kept; setting its value changes what
         ' Fill(dataSet) loads.
         If Me.fillDataParameters Is Nothing Then

@@ -523,7 +523,7 @@ Namespace MPBF.SQLCE
             Return Microsoft.Practices.EnterpriseLibrary.PolicyInjection.PolicyInjection.Create(Of dpClientBirthdaysDataAdapter, IdpClientBirthdaysDataAdapter)()
         End Function
 
-        Public Overridable Function GetdpClientAppointmentsDataAdapter() As IdpClientAppointmentsDataAdapter
+        Public Overridable Function GetdpClientAppointmentsDataAdapter() As IdpClientAppointmentsDataAdapter Implements IDataAdapterFactory.GetdpClientAppointmentsDataAdapter
             Return Microsoft.Practices.EnterpriseLibrary.PolicyInjection.PolicyInjection.Create(Of dpClientAppointmentsDataAdapter, IdpClientAppointmentsDataAdapter)()
         End Function
 
@@ -574,7 +574,7 @@ Namespace MPBF.SQLCE
         ''' responsible for committing or rolling it back. Each call returns a separate transaction;
         ''' two calls do not join.
         ''' </summary>
-        Public Function GetDeklaritTransaction(ByVal level As System.Data.IsolationLevel) As Deklarit.Data.IDeklaritTransaction
+        Public Function GetDeklaritTransaction(ByVal level As System.Data.IsolationLevel) As Deklarit.Data.IDeklaritTransaction Implements IDataAdapterFactory.GetDeklaritTransaction
             Return New DeklaritTransaction(level)
         End Function
 
@@ -583,7 +583,7 @@ Namespace MPBF.SQLCE
         ''' parameterless constructor chooses. Use the other overload when a specific level is
         ''' needed.
         ''' </summary>
-        Public Function GetDeklaritTransaction() As Deklarit.Data.IDeklaritTransaction
+        Public Function GetDeklaritTransaction() As Deklarit.Data.IDeklaritTransaction Implements IDataAdapterFactory.GetDeklaritTransaction
             Return New DeklaritTransaction()
         End Function
 

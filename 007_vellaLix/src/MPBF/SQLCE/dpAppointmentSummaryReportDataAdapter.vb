@@ -280,7 +280,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
   
   ' Function Fill
   '--------------
-  Overloads Public Overridable Function Fill(dataSet As dpAppointmentSummaryReportDataSet, startDate As DateTime, endDate As DateTime) As Integer
+  Overloads Public Overridable Function Fill(dataSet As dpAppointmentSummaryReportDataSet, startDate As DateTime, endDate As DateTime) As Integer Implements IdpAppointmentSummaryReportDataAdapter.Fill
 
     ' Initialisation
     Initialize()
@@ -328,7 +328,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
                                  endDate As DateTime, _
                                  startRow As Integer, _
                                  maxRows As Integer _
-     ) As Integer
+     ) As Integer Implements IdpAppointmentSummaryReportDataAdapter.FillPage
     
     ' Initialisation
     Initialize()
@@ -370,7 +370,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
   '---------------------------
   ' Returns the number of data rows 
   '
-  Public Overridable Function GetRecordCount(startDate As DateTime, endDate As DateTime) As Integer 
+  Public Overridable Function GetRecordCount(startDate As DateTime, endDate As DateTime) As Integer Implements IdpAppointmentSummaryReportDataAdapter.GetRecordCount
     
     Try
       

@@ -202,7 +202,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="practitionerID">Input parameter of type Int.</param>
     ''' <param name="appointmentDate">Input parameter of type DateTime.</param>
     ''' <returns>How many rows were filled.</returns>
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         
             Initialize()
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -237,7 +237,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="startRow">Start row.</param>
     ''' <param name="maxRows">Max rows to return.</param>
     ''' <returns>How many rows were filled.</returns>
-    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         
             Initialize()
        
@@ -269,7 +269,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="practitionerID">Input parameter of type Int.</param>
     ''' <param name="appointmentDate">Input parameter of type DateTime.</param>
     ''' <returns>Record count.</returns>
-    Public Overridable Function GetRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
+    Public Overridable Function GetRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.GetRecordCount
         
         Try
             Me.SetFillParameters(practitionerID, appointmentDate)

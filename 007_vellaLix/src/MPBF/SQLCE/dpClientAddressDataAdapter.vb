@@ -453,7 +453,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	''' The raw condition is kept as given. The derived strings come from QueryHelper, and
 	''' filterString is the one appended to the select.
 	''' </summary>
-	Public Overloads Property Filter As String
+	Public Overloads Property Filter As String Implements IdpClientAddressDataAdapter.Filter
 		Get
 			return filterCondition
 		End Get

@@ -192,7 +192,7 @@ Public Class dpClientEmailsDataAdapter
    ' Fill method for database table(s)
    '
 
-   Public Overloads Overridable Function Fill(ByVal dataSet As dpClientEmailsDataSet, ByVal lastApptDate As DateTime) As Integer
+   Public Overloads Overridable Function Fill(ByVal dataSet As dpClientEmailsDataSet, ByVal lastApptDate As DateTime) As Integer Implements IdpClientEmailsDataAdapter.Fill
       ' Initialize non Readonly Attribute to ReadOnly default value
       Initialize()
 
@@ -225,7 +225,7 @@ Public Class dpClientEmailsDataAdapter
    ' FillPage method for database table(s)
    '
 
-   Public Overloads Overridable Function FillPage(ByVal dataSet As dpClientEmailsDataSet, ByVal lastApptDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Public Overloads Overridable Function FillPage(ByVal dataSet As dpClientEmailsDataSet, ByVal lastApptDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientEmailsDataAdapter.FillPage
       ' Initialize non Readonly Attribute to ReadOnly default value
 
       Initialize()
@@ -255,7 +255,7 @@ Public Class dpClientEmailsDataAdapter
    
    
    ' method for return the total row numbers that match the SQL SELECT Statement
-   Public Overridable Function GetRecordCount(ByVal lastApptDate As DateTime) As Integer
+   Public Overridable Function GetRecordCount(ByVal lastApptDate As DateTime) As Integer Implements IdpClientEmailsDataAdapter.GetRecordCount
       Try
       ' Set where clause if any to get the correct count of the rows
       SetFillParameters(lastApptDate)

@@ -241,7 +241,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' <summary>
 	''' Cleanup runs in Finally, so the data store is disposed even when the count query throws.
 	''' </summary>
-	Public Overridable Function GetRecordCount(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Int32
+	Public Overridable Function GetRecordCount(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Int32 Implements IdpClientInvoicesDataAdapter.GetRecordCount
 		Try
 			SetFillParameters(clientGUID, gLTransactionTypeID)
 			Return GetInternalRecordCount(clientGUID, gLTransactionTypeID)
@@ -333,7 +333,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' <summary>
 	''' Loads every matching row in the current Order.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Integer
+	Public Overridable Function Fill(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Integer Implements IdpClientInvoicesDataAdapter.Fill
 
 		Initialize()
 		' Must follow Initialize, because Initialize may take daCurrentTransaction from the
@@ -361,7 +361,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' Skips startRow rows, then loads at most maxRows rows. Example: startRow 20 and maxRows 10
 	''' load rows 21 to 30 of the ordered result. A maxRows of 0 loads nothing.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -211,7 +211,7 @@ Namespace MPBF.SQLCE
                 , clientPractitionerID As Int32 _
                 , includeInactiveClients As Boolean _
                 , clientAndThirdParty As Boolean _
-            ) As Integer
+            ) As Integer Implements IdpClientListDataAdapter.Fill
             ' Initialize resets the values left by any earlier call before this fill's arguments
             ' are stored.
             Initialize()
@@ -252,7 +252,7 @@ Namespace MPBF.SQLCE
                 , clientAndThirdParty As Boolean _
                 , ByVal startRow As Integer _
                 , ByVal maxRows As Integer _
-            ) As Integer
+            ) As Integer Implements IdpClientListDataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             dpClientListSet = dataSet
@@ -292,7 +292,7 @@ Namespace MPBF.SQLCE
                 , clientPractitionerID As Int32 _
                 , includeInactiveClients As Boolean _
                 , clientAndThirdParty As Boolean _
-            ) As Integer
+            ) As Integer Implements IdpClientListDataAdapter.GetRecordCount
             Dim i As Integer
             Try
                 SetFillParameters( _

@@ -297,7 +297,7 @@ Public Class dpDASSDataAdapter
     ''	@version	2.5.2	Order Collection
     ''	@since	2.5.2
     ''->
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IdpDASSDataAdapter.FillPage
 
         Me.dpDASSSet = CType(dataSet, dpDASSDataSet)
 

@@ -127,7 +127,7 @@ Namespace MPBF.SQLCE
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill
 		Initialize()
 		Me.connDefault = Me.DefaultDS.GetReadWriteConnection(Me.daCurrentTransaction)
 		
@@ -150,7 +150,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
 		Initialize()
         Me.connDefault = Me.DefaultDS.GetReadWriteConnection(Me.daCurrentTransaction)
 	
@@ -172,7 +172,7 @@ Namespace MPBF.SQLCE
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate as DateTime) As Integer
+    Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate as DateTime) As Integer Implements IdpItemSalesReportDataAdapter.GetRecordCount
         Try
             SetFillParameters(startDate, endDate)
             Return Me.GetInternalRecordCount(startDate, endDate)
@@ -365,7 +365,7 @@ Namespace MPBF.SQLCE
         Me.rowInvoicesItems.AcceptChanges()
     End Sub
 
-    Public Property Filter As String
+    Public Property Filter As String Implements IdpItemSalesReportDataAdapter.Filter
         Get
             Return filterCondition
         End Get

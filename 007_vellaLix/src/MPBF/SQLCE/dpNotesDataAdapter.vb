@@ -250,7 +250,7 @@ Namespace MPBF.SQLCE
         ''' Rows are appended to dataSet.Notes. The return value is always 0, not the number of rows
         ''' added.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer
+        Public Overridable Function Fill(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer Implements IdpNotesDataAdapter.Fill
             Initialize()
             Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.dpNotesSet = dataSet
@@ -274,7 +274,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' startRow is the number of matching rows to skip. maxRows caps the number of rows added.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             Initialize()
             Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.dpNotesSet = dataSet
@@ -299,7 +299,7 @@ Namespace MPBF.SQLCE
         ''' <remarks>
         ''' This function returns the number of records matching the given arguments.
         ''' </remarks>
-        Public Overridable Function GetRecordCount(ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer
+        Public Overridable Function GetRecordCount(ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer Implements IdpNotesDataAdapter.GetRecordCount
 
             Try
                 Me.SetFillParameters(userID, sendToUserID, noteDate)
@@ -378,7 +378,7 @@ Namespace MPBF.SQLCE
         ''' throws ArgumentException. The values round-trip through ToString and Parse, so the date
         ''' text is formatted and parsed with the current culture.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet) As Integer Implements IdpNotesDataAdapter.Fill
             If Not (fillDataParameters Is Nothing) Then
                 Dim returnValue as Integer
                 Dim userID as Integer = Integer.Parse(fillDataParameters(0).Value.ToString)
@@ -391,7 +391,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             If Not (fillDataParameters Is Nothing) Then
                 Dim userID as Integer = Integer.Parse(fillDataParameters(0).Value.ToString)
                 Dim sendToUserID as Integer = Integer.Parse(fillDataParameters(1).Value.ToString)

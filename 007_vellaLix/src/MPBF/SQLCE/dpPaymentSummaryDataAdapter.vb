@@ -266,7 +266,7 @@ ByVal startDate As System.DateTime, _
 ByVal endDate As System.DateTime, _
 ByVal bankedPayments As Boolean, _
         ByVal allPayments As Boolean _
-  ) As Integer
+  ) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
     	Initialize()
         connDefault = _
 	dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -299,7 +299,7 @@ ByVal bankedPayments As Boolean, _
         ByVal allPayments As Boolean, _
        ByVal startRow As Integer, _
        ByVal maxRows As Integer _
-     ) As Integer
+     ) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
     	Initialize()
 	    connDefault = _
 	dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -326,7 +326,7 @@ ByVal startDate As System.DateTime, _
 ByVal endDate As System.DateTime, _
 ByVal bankedPayments As Boolean, _
         ByVal allPayments As Boolean _
-  ) As Integer
+  ) As Integer Implements IdpPaymentSummaryDataAdapter.GetRecordCount
 		Try
     		SetFillParameters(startDate, endDate, bankedPayments, allPayments)
         	Return GetInternalRecordCount(startDate, endDate, bankedPayments, _

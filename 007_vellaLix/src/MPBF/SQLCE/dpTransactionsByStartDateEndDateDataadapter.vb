@@ -291,7 +291,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill
 
         ' Initialize must run before the connection is opened, because it may pick up the
         ' transaction from the thread slot that GetReadWriteConnection is given.
@@ -321,7 +321,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -346,7 +346,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCount(ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType) As Integer
+    Public Overridable Function GetRecordCount(ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.GetRecordCount
 
         Try
             SetFillParameters(startDate, endDate, transactionTypeID)

@@ -39,7 +39,7 @@ Namespace Deklarit.Data
             Return GetString(reader, ordinal)
         End Function
 
-        Public Function GetStringNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetStringNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As String
             Return GetString(reader, ordinal, isNull)
         End Function
 
@@ -63,7 +63,7 @@ Namespace Deklarit.Data
             Return GetInt32(reader, ordinal)
         End Function
 
-        Public Function GetInt32NE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetInt32NE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Integer
             Return GetInt32(reader, ordinal, isNull)
         End Function
 
@@ -82,7 +82,7 @@ Namespace Deklarit.Data
             Return GetDecimal(reader, ordinal)
         End Function
 
-        Public Function GetDecimalNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetDecimalNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Decimal
             Return GetDecimal(reader, ordinal, isNull)
         End Function
 
@@ -106,7 +106,7 @@ Namespace Deklarit.Data
             Return GetBoolean(reader, ordinal)
         End Function
 
-        Public Function GetBooleanNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetBooleanNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Boolean
             Return GetBoolean(reader, ordinal, isNull)
         End Function
 
@@ -128,7 +128,7 @@ Namespace Deklarit.Data
             Return GetGuid(reader, ordinal)
         End Function
 
-        Public Function GetGuidNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetGuidNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Guid
             Return GetGuid(reader, ordinal, isNull)
         End Function
 
@@ -149,7 +149,7 @@ Namespace Deklarit.Data
             Return GetDateTime(reader, ordinal)
         End Function
 
-        Public Function GetDateTimeNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Object
+        Public Function GetDateTimeNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Date
             Return GetDateTime(reader, ordinal, isNull)
         End Function
 

@@ -67,6 +67,10 @@ Namespace Deklarit.Data
             DirectCast(m_Command.Parameters(index), IDataParameter).Value = If(value, DBNull.Value)
         End Sub
 
+        Public Sub SetParameter(ByVal index As Integer, ByVal value As Object, ByVal isNull As Boolean)
+            SetParameter(index, If(isNull, DBNull.Value, value))
+        End Sub
+
         Public Sub SetParameterGuid(ByVal index As Integer, ByVal value As Object)
             SetParameter(index, value)
         End Sub
@@ -88,13 +92,13 @@ Namespace Deklarit.Data
         End Sub
 
         ''' <summary>A date column: the time of day is dropped.</summary>
-        Public Sub SetParameterDate(ByVal index As Integer, ByVal value As Date)
-            SetParameter(index, value.Date)
+        Public Sub SetParameterDate(ByVal index As Integer, ByVal value As Object)
+            If TypeOf value Is Date Then value = DirectCast(value, Date).Date
+            SetParameter(index, value)
         End Sub
 
         Public Sub SetParameterDateObject(ByVal index As Integer, ByVal value As Object)
-            If TypeOf value Is Date Then value = DirectCast(value, Date).Date
-            SetParameter(index, value)
+            SetParameterDate(index, value)
         End Sub
 
         ''' <summary>Runs the query and moves to its first row; HasMoreRows tells whether there is one.</summary>

@@ -96,7 +96,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
             Get
-                Dim mappings As New DataTableMappingCollection
+                Dim mappings As New System.Data.Common.DataTableMappingCollection
                 Return mappings
             End Get
         End Property

@@ -398,7 +398,7 @@ Public Class dpThirdPartyBillersDataAdapter
     End Function
 
     Private Sub Initialize()
-        m_ResourceManager = ResourceManager.Instance
+        m_ResourceManager = Deklarit.Utils.ResourceManager.Instance
         resourceManagerTables = New System.Resources.ResourceManager("Tables", _
                                 System.Reflection.Assembly.GetExecutingAssembly())
 

@@ -126,7 +126,7 @@ Namespace MPBF.SQLCE
             ' parameter's value is loaded. That value must be set and its text must parse as a
             ' Guid, and a missing record throws.
             If Not (fillDataParameters Is Nothing) Then
-                Fill(dataSet, New System.Guid(fillDataParameters.Item(0).Value.ToString))
+                Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
                     ' Each public call builds a new DataStore here and disposes it in Cleanup, so

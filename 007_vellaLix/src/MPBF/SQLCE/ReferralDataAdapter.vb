@@ -104,8 +104,8 @@ Public Class ReferralDataAdapter
 		Get
 			' A new empty collection is returned on each read, so mappings added to it are not
 			' kept.
-			Dim ColMappings As DataTableMappingCollection
-			ColMappings = New DataTableMappingCollection()
+			Dim ColMappings As System.Data.Common.DataTableMappingCollection
+			ColMappings = New System.Data.Common.DataTableMappingCollection()
 			Return ColMappings
 		End Get
 	End Property

@@ -33,7 +33,7 @@ Namespace MPBF.SQLCE
 			TemplateVariablesSet = New TemplateVariablesDataSet()
 			Initialize()
 			dsDefault = New DeKalritLib.DataStore( _
-				new DeKalritLib.SqlCeHandler(), vellaLix.MPBF.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
+				new DeKalritLib.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
 		End Sub
 #End Region
 

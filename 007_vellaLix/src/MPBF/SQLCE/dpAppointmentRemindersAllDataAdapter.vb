@@ -593,7 +593,7 @@ Namespace MPBF.SQLCE
 			rowAppointments.AcceptChanges()
 		End Sub
 
-		Public Property Filter() As String Implements FdpAppointmentRemindersAll.Filter, IdpAppointmentRemindersAllDataAdapter.Filter
+		Public Property Filter() As String Implements IdpAppointmentRemindersAllDataAdapter.Filter
 			Get
 				Filter = filterCondition
 			End Get

@@ -679,7 +679,7 @@ Namespace MPBF.SQLCE
 
 		Private Sub Initialize()
 			'Init of the resource managers
-			Me.resourceManager = ResourceManager.Instance
+			Me.resourceManager = Deklarit.Utils.ResourceManager.Instance
 			Me.resourceManagerTables = New System.Resources.ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly())
 	
 			'Init scmdbuf, where and record count

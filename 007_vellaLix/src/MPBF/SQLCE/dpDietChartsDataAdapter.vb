@@ -27,7 +27,7 @@ Public Class dpDietChartsDataAdapter
     Private reverseOrderString As String
     Private orderArray As ArrayList
     Private fillDataParameters() As SqlCeParameter
-    Private rowConsultation As MPBF.SQLCE.dpDietChartsDataSet.ConsultationRow
+    Private rowConsultation As dpDietChartsDataSet.ConsultationRow
     Private m_RecordCount As Integer
     Private m_CNumeric1 As [Decimal]
     Private m_CNumeric2 As [Decimal]

@@ -8,7 +8,6 @@ Imports Deklarit
 Imports Deklarit.Data
 Imports Deklarit.Data.QueryHelper
 Imports Deklarit.Utils
-Imports vellaLix.MPBF.SQLCE
 
 Namespace MPBF.SQLCE
 Public Class dpHonosDataAdapter
@@ -158,14 +157,14 @@ Public Class dpHonosDataAdapter
 	Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters.Item(0).Value = clientGUID
+			fillDataParameters(0).Value = clientGUID
 		End If
 
 	End Sub
 #End Region 'SetFillParameters
 
 #Region "Fill"
-    Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, _
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpHonosDataSet, _
      ByVal clientGUID As System.Guid) As Integer Implements IdpHonosDataAdapter.Fill
 
 #Region "Set Datastore stuff"
@@ -193,7 +192,7 @@ Public Class dpHonosDataAdapter
 #End Region 'Fill
 
 #Region "FillPage"
-    Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, _
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpHonosDataSet, _
      ByVal clientGUID As System.Guid, _
      ByVal startRow As Integer, _
      ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage

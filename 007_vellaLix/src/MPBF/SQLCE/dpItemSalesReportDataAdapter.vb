@@ -129,7 +129,7 @@ Namespace MPBF.SQLCE
 
     Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill
 		Initialize()
-		Me.connDefault = Me.DefaultDS.GetReadWriteConnection(Me.daCurrentTransaction)
+		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		
 		Me.dpItemSalesReportSet = dataSet
 		SetFillParameters(startDate, endDate)
@@ -152,7 +152,7 @@ Namespace MPBF.SQLCE
 
     Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
 		Initialize()
-        Me.connDefault = Me.DefaultDS.GetReadWriteConnection(Me.daCurrentTransaction)
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 	
         Me.dpItemSalesReportSet = dataSet
 		SetFillParameters(startDate, endDate)
@@ -183,7 +183,7 @@ Namespace MPBF.SQLCE
 
     Private Function GetInternalRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
 
-        Me.connDefault = Me.DefaultDS.GetReadWriteConnection(Me.daCurrentTransaction)
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Dim whereString As String = " WHERE T4.[GLTransactionDateTime] >= ? and T4.[GLTransactionDateTime] <= ?"
         Me.scmdbuf = "SELECT COUNT(*) FROM (((([InvoicesItems] T1 INNER JOIN [Items] T2 ON T2.[ItemGUID] = T1.[ItemGUID]) LEFT JOIN [Account] T3 ON T3.[AccountGUID] = T2.[AccountGUID]) INNER JOIN [GeneralLedger] T4 ON T4.[GLGUID] = T1.[GLGUID]) INNER JOIN [Client] T5 ON T5.[ClientGUID] = T4.[ClientGUID])" & whereString & "  "
         Me.cmInvoicesItemsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)

@@ -15,7 +15,7 @@ Namespace MPBF.SQLCE
         Implements IdpNotesDataAdapter
 
         ' Privates Data
-        Private dpNotesSet As vellaLix.MPBF.SQLCE.NotesDataSet
+        Private dpNotesSet As vellaLix.MPBF.NotesDataSet
         Private daCurrentTransaction As System.Data.IDbTransaction
         Private filterCondition As String
         Private filterString As String
@@ -26,7 +26,7 @@ Namespace MPBF.SQLCE
         Private fillDataParameters As SqlCeParameter()
 
         ' For data readers
-        private rowNotes as vellaLix.MPBF.SQLCE.NotesDataSet.NotesRow
+        private rowNotes as vellaLix.MPBF.NotesDataSet.NotesRow
         private AV8UserID as Integer
         private AV9SendToU as Integer
         
@@ -250,7 +250,7 @@ Namespace MPBF.SQLCE
         ''' Rows are appended to dataSet.Notes. The return value is always 0, not the number of rows
         ''' added.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer Implements IdpNotesDataAdapter.Fill
+        Public Overridable Overloads Function Fill(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer Implements IdpNotesDataAdapter.Fill
             Initialize()
             Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.dpNotesSet = dataSet
@@ -274,7 +274,7 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' startRow is the number of matching rows to skip. maxRows caps the number of rows added.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
+        Public Overridable Overloads Function FillPage(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             Initialize()
             Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.dpNotesSet = dataSet
@@ -378,7 +378,7 @@ Namespace MPBF.SQLCE
         ''' throws ArgumentException. The values round-trip through ToString and Parse, so the date
         ''' text is formatted and parsed with the current culture.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet) As Integer Implements IdpNotesDataAdapter.Fill
+        Public Overridable Overloads Function Fill(ByVal dataSet As vellaLix.MPBF.NotesDataSet) As Integer Implements IdpNotesDataAdapter.Fill
             If Not (fillDataParameters Is Nothing) Then
                 Dim returnValue as Integer
                 Dim userID as Integer = Integer.Parse(fillDataParameters(0).Value.ToString)
@@ -391,7 +391,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Overloads Function FillPage(ByVal dataSet As vellaLix.MPBF.SQLCE.NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
+        Public Overridable Overloads Function FillPage(ByVal dataSet As vellaLix.MPBF.NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             If Not (fillDataParameters Is Nothing) Then
                 Dim userID as Integer = Integer.Parse(fillDataParameters(0).Value.ToString)
                 Dim sendToUserID as Integer = Integer.Parse(fillDataParameters(1).Value.ToString)

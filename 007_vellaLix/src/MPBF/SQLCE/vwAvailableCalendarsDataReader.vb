@@ -1,5 +1,5 @@
 Imports vellaLix.MPBF
-Imports System.Data.IDbConnection
+Imports System.Data
 Imports Deklarit.Data
 Imports Deklarit.EnterpriseLibrary.Security
 Imports System.Security.Cryptography

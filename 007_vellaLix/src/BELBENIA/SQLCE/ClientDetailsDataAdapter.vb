@@ -11,31 +11,18 @@ Partial Public Class ClientDetailsDataAdapter
     Implements IClientDetailsDataAdapter
 
 #Region "Variables declaration"
-    Private ClientDetailsSet As ClientDetailsDataSet
-    Private rowReferral As ClientDetailsDataSet.ReferralRow
-    Private rowEmail As ClientDetailsDataSet.EmailRow
 
-    Private RcdFound60 As Short
 
-    Private _Gxremove144 As Boolean
 
-    Private dsDefault As DataStore
-    Private resourceManager As System.Resources.ResourceManager
-    Private resourceManagerTables As System.Resources.ResourceManager
 
-    Private Gx_mode As StatementType
-    Private sMode60 As StatementType
 #End Region
 
 #Region "Design Time Code"
 #Region "Generated Code for Public DataStore, ReadWriteTransaction, ReadWriteConnection and ReadWriteCommands"
-    Private connDefault As ReadWriteConnection
-    Private cmReferralSelect1 As ReadWriteCommand
 
 #End Region
 
 #Region "Generated Code for Data Reader"
-    Private ReferralSelect1 As IDataReader
 
 
 #End Region
@@ -424,9 +411,6 @@ Partial Public Class ClientDetailsDataAdapter
 
     End Sub
 
-    Private m__ClientGUIDOriginal As System.Object
-    Private m__PrimaryEmailOriginal As System.Object
-    Private m__EmailAddressOriginal As System.Object
     Private Sub ReadRowEmail()
         ' The insert, update or delete mode for the email row comes from its DataRow state.
         Gx_mode = DeKlarit.Utils.Mode.FromRowState(rowEmail.RowState)

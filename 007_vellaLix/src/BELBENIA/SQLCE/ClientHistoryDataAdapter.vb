@@ -3,10 +3,6 @@ Partial Public Class ClientHistoryDataAdapter
     Implements System.Data.IDataAdapter
     Implements IClientHistoryDataAdapter
 
-    Private rowClientHistory As ClientHistoryDataSet.ClientHistoryRow
-    Private resourceManager As System.Resources.ResourceManager
-    Private resourceManagerTables As System.Resources.ResourceManager
-    Private connDefault As Deklarit.Data.ReadWriteConnection
 
 
     ''' <summary>

@@ -230,7 +230,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return dt
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As IDataRecord) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As IDataRecord) As Integer
 		Dim clientGUID As Guid
 
 		' With Option Strict Off this is a late-bound conversion, so a DBNull or non-GUID value in
@@ -240,7 +240,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return Fill(dataSet, clientGUID)
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
 		Dim clientGUID As Guid
 
 		clientGUID = dataRecord.Item("ClientGUID")
@@ -248,7 +248,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return Fill(dataSet, clientGUID)
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientDetailsDataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientDetailsDataAdapter.Fill
 		If FillByClientGUID(dataSet, clientGUID) = False Then
 			' The message is built with the invariant culture from the "inex" resource, with the
 			' localized "Client" table name filled in.
@@ -260,7 +260,7 @@ Partial Public Class ClientDetailsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientDetailsDataSet) As Integer Implements IClientDetailsDataAdapter.Fill
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet) As Integer Implements IClientDetailsDataAdapter.Fill
 
 		' When fill parameters have been set, the first parameter's value is read back as text and
 		' parsed as the client GUID. This path goes through the throwing overload, so a missing

@@ -7,20 +7,13 @@ Namespace MPBF.SQLCE
 	Partial Public Class ClientHistoryDataAdapter
 		Implements System.Data.IDataAdapter, IClientHistoryDataAdapter
 
-		Private ClientHistorySet As ClientHistoryDataSet
 
-		Private daCurrentTransaction As System.Data.IDbTransaction
 
-		Private rowClientHistory As ClientHistoryDataSet.ClientHistoryRow
 
-		Private _Gxremove As [Boolean]
-		Private dsDefault As Deklarit.Data.DataStore
-		Private resourceManager As ResourceManager
 
 
 #Region " IDataAdapter Implementation "
 
-		Private connDefault As ReadWriteConnection
 		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Int32 Implements System.Data.IDataAdapter.Update, IClientHistoryDataAdapter.Update
 			InitializeMembers()
 			' A null data set stays Nothing through this cast and is rejected below; any other

@@ -15,10 +15,6 @@ Partial Public Class ConsultationDataAdapter
     Implements IDataAdapter
     Implements IConsultationDataAdapter
 
-    Private rowConsultation As ConsultationDataSet.ConsultationRow
-    Private resourceManager As Resources.ResourceManager
-    Private resourceManagerTables As Resources.ResourceManager
-    Private connDefault As ReadWriteConnection
 
 #Region " Private Methods "
     Private Sub CheckIntegrityErrorsConsultation()

@@ -110,14 +110,6 @@ Namespace MPBF.SQLCE
         End Sub
 
 		
-		Private ReadOnly m_SelectString25 As String 
-		Dim  RcdFound25 As Short 
-		Dim  IsModified As Short 
-		Dim  m_WhereString As String 
-		Dim  cmConsultationSelect4 As Deklarit.Data.ReadWriteCommand 
-		Dim  ConsultationSelect4 As System.Data.IDataReader 
-        Dim Gx_mode As StatementType
-        Dim sMode25 As StatementType 
 		
 		
     End Class 

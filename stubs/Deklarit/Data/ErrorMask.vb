@@ -9,6 +9,7 @@ Namespace Deklarit.Data
 
         ' A record asked for is not there, or a statement touched no row (1).
         NotFound = 1
+        NoRecordOnFetch = 1
         RecordNotFound = 1
         NoRowsAffected = 1
         NoMoreRows = 1

@@ -15,16 +15,6 @@ Namespace MPBF.SQLCE
 
 #Region " InvoicePrint4DataAdapter "
 
-Public Interface IInvoicePrint4DataAdapter
-
-    Inherits IDataAdapter
-
-    Shadows Function Fill(ByVal dataSet As DataSet) As Int32
-    Function Fill(ByVal dataSet As InvoicePrint4DataSet) As Int32
-    Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
-    Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
-
-End Interface
 
 ''' <summary>
 ''' Read-only adapter that fills InvoicePrint4DataSet.ProviderDetails with one user's provider
@@ -140,7 +130,7 @@ Public Class InvoicePrint4DataAdapter
 
 #Region "  Transaction "
 
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IInvoicePrint4DataAdapter.Transaction
         Get
             Return Me.daCurrentTransaction
         End Get
@@ -152,7 +142,7 @@ Public Class InvoicePrint4DataAdapter
 #End Region ' Transaction
 #Region " Order "
 
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IInvoicePrint4DataAdapter.Order
         Get
             Return Me.orderArray
         End Get
@@ -272,7 +262,7 @@ Public Class InvoicePrint4DataAdapter
     ''' Returns 0 whatever the number of rows added; the rows themselves land in
     ''' dataSet.ProviderDetails.
     ''' </summary>
-    Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32) As Int32
+    Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.Fill
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -304,7 +294,7 @@ Public Class InvoicePrint4DataAdapter
     End Function
 
 
-    Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32
+    Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -340,7 +330,7 @@ Public Class InvoicePrint4DataAdapter
     ''' join it therefore matches an unfiltered Fill. Providers whose HealthFundGUID has no
     ''' HealthFund row are left out of both.
     ''' </summary>
-    Overridable Function GetRecordCount(ByVal locationID As Int32, ByVal userID As Int32) As Int32
+    Overridable Function GetRecordCount(ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.GetRecordCount
         Try
             SetFillParameters(locationID, userID)
             Return GetInternalRecordCount(locationID, userID)
@@ -546,7 +536,7 @@ Public Class InvoicePrint4DataAdapter
 #End Region
 
 #Region " Filter "
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IInvoicePrint4DataAdapter.Filter
         Get
             Return Me.filterCondition
         End Get

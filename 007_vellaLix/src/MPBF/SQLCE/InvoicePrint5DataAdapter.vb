@@ -409,7 +409,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	'''Fills an InvoicePrint5DataSet with all records in the Appointments table.
 	'''</summary>
 	Public Overridable Overloads Function Fill _
-	 ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet ) As Integer
+	 ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet ) As Integer Implements IInvoicePrint5DataAdapter.Fill
 	' The referral GUID comes from the stored fill parameter. ArgumentException is thrown only
 	' when that parameter array has not been created yet.
 	If (Not (fillDataParameters) Is Nothing) Then
@@ -426,7 +426,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Public Overridable Overloads Function FillPage _
 		   ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
 		   , ByVal startRow As Integer _
-		   , ByVal  maxRows As Integer) As Integer
+		   , ByVal  maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
 	 If (Not (fillDataParameters) Is Nothing) Then
 		  Call Me.FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 	 Else

@@ -210,7 +210,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByPostcodeGUID(dataSet As LocationsDataSet,
                                                                postcodeGUID As GUID, startRow As Integer,
-                                                               maxRows As Integer) As Integer
+                                                               maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPageByPostcodeGUID
             Me.InitializeMembers
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

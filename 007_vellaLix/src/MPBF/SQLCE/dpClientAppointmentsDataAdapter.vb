@@ -222,7 +222,7 @@ Namespace MPBF.SQLCE
             End If
         End Sub
 
-        Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpClientAppointmentsDataAdapter.Fill
             ' Initialize must run before the connection is taken, because it picks up the thread's
             ' transaction that GetReadWriteConnection enlists in.
             Initialize()
@@ -243,7 +243,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             dpClientAppointmentsSet = dataSet
@@ -264,7 +264,7 @@ Namespace MPBF.SQLCE
         ''' Initialize is not called here, so Transaction is whatever was set or picked up by an
         ''' earlier fill, possibly Nothing.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IdpClientAppointmentsDataAdapter.GetRecordCount
             Try
                 SetFillParameters(clientGUID)
                 return GetInternalRecordCount(clientGUID)
@@ -320,7 +320,7 @@ Namespace MPBF.SQLCE
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As DataSet, startRow as Integer, maxRows as Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DataSet, startRow as Integer, maxRows as Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
             dpClientAppointmentsSet = dataSet
             If dpClientAppointmentsSet IsNot Nothing Then
                 Return FillPage(dpClientAppointmentsSet, startRow, maxRows)
@@ -336,7 +336,7 @@ Namespace MPBF.SQLCE
         ''' Needs fill parameters created by an earlier call; with none, ArgumentException is
         ''' thrown.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet) As Integer Implements IdpClientAppointmentsDataAdapter.Fill
             If fillDataParameters IsNot Nothing Then
                 Fill(dataSet, new Guid(fillDataParameters(0).Value.ToString()))
             Else
@@ -345,7 +345,7 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, startRow as Integer, maxRows as Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, startRow as Integer, maxRows as Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
             If fillDataParameters IsNot Nothing Then
                 FillPage(dataSet, new Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
             Else
@@ -423,7 +423,7 @@ Namespace MPBF.SQLCE
         End Sub
 
 
-        Public Property Filter As String
+        Public Property Filter As String Implements IdpClientAppointmentsDataAdapter.Filter
             get
                 return filterCondition
             end get

@@ -170,7 +170,7 @@ Public Class dpDASSDataAdapter
     ''	@version	2.5.2	Order Collection
     ''	@since	2.5.2
     ''->
-    Public Overridable Function [Fill](ByVal dataSet As dpDASSDataSet, ByVal clientGUID As System.Guid) As System.Int32
+    Public Overridable Function [Fill](ByVal dataSet As dpDASSDataSet, ByVal clientGUID As System.Guid) As System.Int32 Implements IdpDASSDataAdapter.Fill
 
         ' Initialize must run first. It resets av8ClientG to Guid.Empty and may pick up the
         ' ambient transaction that the connection on the next line joins.
@@ -205,7 +205,7 @@ Public Class dpDASSDataAdapter
     ''	@version	2.5.2	Order Collection
     ''	@since	2.5.2
     ''->
-    Public Overridable Function [FillPage](ByVal dataSet As dpDASSDataSet, ByVal clientGUID As System.Guid, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32
+    Public Overridable Function [FillPage](ByVal dataSet As dpDASSDataSet, ByVal clientGUID As System.Guid, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IdpDASSDataAdapter.FillPage
 
         Initialize()
 
@@ -322,7 +322,7 @@ Public Class dpDASSDataAdapter
     ''	@version	2.5.2	Order Collection
     ''	@since	2.5.2
     ''->
-    Public Overridable Function [Fill](ByVal dataSet As dpDASSDataSet) As System.Int32
+    Public Overridable Function [Fill](ByVal dataSet As dpDASSDataSet) As System.Int32 Implements IdpDASSDataAdapter.Fill
         ' Reuses the client GUID held in the first fill parameter, so an earlier call must have
         ' created the parameters; otherwise an ArgumentException is thrown.
         If (Me.fillDataParameters IsNot Nothing) Then
@@ -344,7 +344,7 @@ Public Class dpDASSDataAdapter
     ''	@version	2.5.2	Order Collection
     ''	@since	2.5.2
     ''->
-    Public Overridable Function [FillPage](ByVal dataSet As dpDASSDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32
+    Public Overridable Function [FillPage](ByVal dataSet As dpDASSDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IdpDASSDataAdapter.FillPage
         If (Me.fillDataParameters IsNot Nothing) Then
             FillPage(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString()), startRow, maxRows)
         Else

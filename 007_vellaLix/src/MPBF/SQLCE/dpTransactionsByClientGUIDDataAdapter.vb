@@ -564,7 +564,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
 #End Region
 
 #Region " Accept Filter and Order "
-    Public Property [Filter]() As String
+    Public Property [Filter]() As String Implements IdpTransactionsByClientGUIDDataAdapter.Filter
 
         Get
             [Filter] = filterCondition

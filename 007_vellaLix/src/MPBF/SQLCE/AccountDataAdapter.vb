@@ -45,7 +45,7 @@ Public Class AccountDataAdapter
 
     Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction
         Get
-            Return Data.MissingMappingAction.Passthrough
+            Return System.Data.MissingMappingAction.Passthrough
         End Get
         Set(ByVal Value As System.Data.MissingMappingAction)
         End Set
@@ -53,7 +53,7 @@ Public Class AccountDataAdapter
 
     Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction
         Get
-            Return Data.MissingSchemaAction.Ignore
+            Return System.Data.MissingSchemaAction.Ignore
         End Get
         Set(ByVal Value As System.Data.MissingSchemaAction)
         End Set
@@ -61,13 +61,13 @@ Public Class AccountDataAdapter
 
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim dtms As New Data.Common.DataTableMappingCollection
+            Dim dtms As New System.Data.Common.DataTableMappingCollection
             Return dtms
         End Get
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dt(dataSet.Tables.Count) As Data.DataTable
+        Dim dt(dataSet.Tables.Count) As System.Data.DataTable
         dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
         Return dt
     End Function

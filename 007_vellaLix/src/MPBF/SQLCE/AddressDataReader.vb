@@ -35,7 +35,7 @@ Public Class AddressDataReader
         cmAddressSelect7 = connDefault.GetNewCommand("SELECT TM1.[AddressGUID], TM1.[AddressLine1], TM1.[AddressLine2], TM1.[ClientGUID], TM1.[AddressTypeGUID], TM1.[PostcodeGUID] FROM [Address] TM1 ORDER BY TM1.[AddressGUID] ", False)
         ' CloseConnection makes closing the reader also close the connection. Dispose still closes
         ' the connection itself.
-        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), Data.IDataReader)
+        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), System.Data.IDataReader)
         ' The caller reads this reader, but this class closes it in Dispose.
         Return AddressSelect7
     End Function
@@ -50,7 +50,7 @@ Public Class AddressDataReader
             cmAddressSelect7.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("AddressGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
         cmAddressSelect7.SetParameterGuid(0, addressGUID)
-        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), Data.IDataReader)
+        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), System.Data.IDataReader)
         Return AddressSelect7
     End Function
     Public Function OpenByPostcodeGUID(ByVal postcodeGUID As System.Guid) As System.Data.IDataReader
@@ -62,7 +62,7 @@ Public Class AddressDataReader
             cmAddressSelect7.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("PostcodeGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
         cmAddressSelect7.SetParameterGuid(0, postcodeGUID)
-        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), Data.IDataReader)
+        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), System.Data.IDataReader)
         Return AddressSelect7
     End Function
     Public Function OpenByAddressTypeGUID(ByVal addressTypeGUID As System.Guid) As System.Data.IDataReader
@@ -74,7 +74,7 @@ Public Class AddressDataReader
             cmAddressSelect7.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("AddressTypeGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
         cmAddressSelect7.SetParameter(0, addressTypeGUID)
-        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), Data.IDataReader)
+        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), System.Data.IDataReader)
         Return AddressSelect7
     End Function
     Public Function OpenByClientGUID(ByVal clientGUID As System.Guid) As System.Data.IDataReader
@@ -86,7 +86,7 @@ Public Class AddressDataReader
             cmAddressSelect7.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("ClientGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
         cmAddressSelect7.SetParameterGuid(0, clientGUID)
-        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), Data.IDataReader)
+        AddressSelect7 = CType(cmAddressSelect7.ExecuteReader(System.Data.CommandBehavior.CloseConnection), System.Data.IDataReader)
         Return AddressSelect7
     End Function
 

@@ -16,14 +16,14 @@ Namespace MPBF.SQLCE
 ''' public call sets up its own state and releases it in Cleanup.
 ''' </summary>
 Public Class AppointmentAlterationsDataAdapter
-    Implements Data.IDataAdapter,
+    Implements System.Data.IDataAdapter,
         IAppointmentAlterationsDataAdapter
 
 #Region " Variable Declarations "
     '**************************************
     ' Member variables associated with the DataSet
     Private AppointmentAlterationsSet As AppointmentAlterationsDataSet
-    Private daCurrentTransaction As Data.IDbTransaction
+    Private daCurrentTransaction As System.Data.IDbTransaction
     Private rowAppointmentAlterations As AppointmentAlterationsDataSet.AppointmentAlterationsRow
     '**************************************
 
@@ -109,12 +109,12 @@ Public Class AppointmentAlterationsDataAdapter
         Get
             Return daCurrentTransaction
         End Get
-        Set(ByVal Value As Data.IDbTransaction)
+        Set(ByVal Value As System.Data.IDbTransaction)
             daCurrentTransaction = Value
         End Set
     End Property
 
-    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements Data.IDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction
         Get
             ' Assigned values are discarded. The getter always returns Passthrough.
             Return System.Data.MissingMappingAction.Passthrough
@@ -123,7 +123,7 @@ Public Class AppointmentAlterationsDataAdapter
         End Set
     End Property
 
-    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements Data.IDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction
         Get
             ' Assigned values are discarded. The getter always returns Ignore.
             Return System.Data.MissingSchemaAction.Ignore
@@ -132,7 +132,7 @@ Public Class AppointmentAlterationsDataAdapter
         End Set
     End Property
 
-    Public ReadOnly Property TableMappings() As Data.ITableMappingCollection Implements Data.IDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             ' Each read returns a new, empty collection, so mappings added to it are not kept.
             Dim mappings As New System.Data.Common.DataTableMappingCollection
@@ -460,12 +460,12 @@ Public Class AppointmentAlterationsDataAdapter
             If Not (rowAppointmentAlterations.RowState = DataRowState.Added) Then
                 ' For rows that already exist, the values are taken as they were loaded, not as
                 ' edited.
-                m__AppointmentID_OriginalOriginal = rowAppointmentAlterations.Item("AppointmentID_Original", Data.DataRowVersion.Original)
-                m__AppointmentID_NewOriginal = rowAppointmentAlterations.Item("AppointmentID_New", Data.DataRowVersion.Original)
-                m__AppointmentAlteredDateOriginal = rowAppointmentAlterations.Item("AppointmentAlteredDate", Data.DataRowVersion.Original)
-                m__AppointmentAlteredByOriginal = rowAppointmentAlterations.Item("AppointmentAlteredBy", Data.DataRowVersion.Original)
-                m__AppointmentAlterationReasonOriginal = rowAppointmentAlterations.Item("AppointmentAlterationReason", Data.DataRowVersion.Original)
-                m__ClientGUIDOriginal = rowAppointmentAlterations.Item("ClientGUID", Data.DataRowVersion.Original)
+                m__AppointmentID_OriginalOriginal = rowAppointmentAlterations.Item("AppointmentID_Original", System.Data.DataRowVersion.Original)
+                m__AppointmentID_NewOriginal = rowAppointmentAlterations.Item("AppointmentID_New", System.Data.DataRowVersion.Original)
+                m__AppointmentAlteredDateOriginal = rowAppointmentAlterations.Item("AppointmentAlteredDate", System.Data.DataRowVersion.Original)
+                m__AppointmentAlteredByOriginal = rowAppointmentAlterations.Item("AppointmentAlteredBy", System.Data.DataRowVersion.Original)
+                m__AppointmentAlterationReasonOriginal = rowAppointmentAlterations.Item("AppointmentAlterationReason", System.Data.DataRowVersion.Original)
+                m__ClientGUIDOriginal = rowAppointmentAlterations.Item("ClientGUID", System.Data.DataRowVersion.Original)
             Else
                 m__AppointmentID_OriginalOriginal = rowAppointmentAlterations.Item("AppointmentID_Original")
                 m__AppointmentID_NewOriginal = rowAppointmentAlterations.Item("AppointmentID_New")

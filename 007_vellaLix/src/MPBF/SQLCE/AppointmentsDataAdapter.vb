@@ -19,7 +19,7 @@ Namespace MPBF.SQLCE
 ''' row, connection, readers, mode flags), so one instance must run only one operation at a time.
 ''' </summary>
 Public Class AppointmentsDataAdapter
-	Implements System.Data.IDataAdapter, IAppointmentsDataAdapter
+	Implements System.Data.IDataAdapter, IAppointmentsDataAdapter, IAppointmentsDataAdapter1
 
 	Private AppointmentsSet As AppointmentsDataSet ' Data set that will be filled by Fill() and sent to Update()
 	Private daCurrentTransaction As IDbTransaction ' Holds current transaction
@@ -109,7 +109,7 @@ Public Class AppointmentsDataAdapter
 	''' Same flow as Update, but it uses the _Override insert and update steps. These take client
 	''' names as read and bind AppointmentLastUpdated with SetParameterDateTimeObject.
 	''' </summary>
-	Public Function Update_Override(ByVal dataSet As DataSet) As Integer
+	Public Function Update_Override(ByVal dataSet As DataSet) As Integer Implements IAppointmentsDataAdapter1.Update_Override
 		Dim row As AppointmentsDataSet.AppointmentsRow
 		InitializeMembers()
 		AppointmentsSet = dataSet
@@ -731,11 +731,11 @@ Public Class AppointmentsDataAdapter
 	''' Looks the appointment up again by the record's AppointmentGUID column. It throws
 	''' AppointmentsNotFoundException when no matching row exists.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
+	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements IAppointmentsDataAdapter1.Fill
 		Return Fill(dataSet, dataRecord("AppointmentGUID"))
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
+	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements IAppointmentsDataAdapter1.Fill
 		Return Fill(dataSet, dataRecord("AppointmentGUID"))
 	End Function
 #End Region

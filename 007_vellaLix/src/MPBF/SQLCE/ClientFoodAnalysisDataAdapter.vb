@@ -106,7 +106,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             Dim mappings As ITableMappingCollection
-            Dim coll As New Data.Common.DataTableMappingCollection()
+            Dim coll As New System.Data.Common.DataTableMappingCollection()
             mappings = coll
             Return mappings
         End Get

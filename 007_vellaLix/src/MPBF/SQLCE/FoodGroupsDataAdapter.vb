@@ -83,7 +83,7 @@ Public Class FoodGroupsDataAdapter
    ''' </summary>
    Property MissingMappingAction() As MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction
       Get
-         Return Data.MissingMappingAction.Passthrough
+         Return System.Data.MissingMappingAction.Passthrough
       End Get
       Set(ByVal Value As System.Data.MissingMappingAction)
       End Set
@@ -94,7 +94,7 @@ Public Class FoodGroupsDataAdapter
    ''' </summary>
    Property MissingSchemaAction() As MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction
       Get
-         Return Data.MissingSchemaAction.Ignore
+         Return System.Data.MissingSchemaAction.Ignore
       End Get
       Set(ByVal Value As System.Data.MissingSchemaAction)
       End Set

@@ -4,42 +4,32 @@ Imports Xunit
 Imports vellaLix.MPBF
 Imports vellaLix.MPBF.SQLCE
 
-' The solo version's data layer (007, MPBFSQLCE) on the Deklarit stand-in, over a fresh database file.
+' The solo version's data layer (007, MPBFSQLCE) on the Deklarit stand-in, over a fresh solo database made
+' from the shipped schema, with the adapters handed out by the factory the program registers.
 Public Class SqlCeDataLayerTests
     Implements IDisposable
 
-    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly connectionString As String
+    Private ReadOnly connectionString As String = SoloDatabase.NewConnectionString()
+    Private ReadOnly con As New SqlCeConnection(connectionString)
 
     Public Sub New()
-        Directory.CreateDirectory(folder)
-        connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
+        MPLicense.Config.CreateSoloDatabase(connectionString)
+        con.Open()
         Dim provider As New DefaultConfigurationProvider()
         provider.SetConnectionString(connectionString)
         Configuration.ConfigurationProvider = provider
-        Execute("CREATE TABLE [MaritalStatus] ([MaritalStatusGUID] uniqueidentifier NOT NULL PRIMARY KEY, [MaritalStatus] nvarchar(50))")
+        DataAdapterFactory.Provider = New SimpleDataAdapterFactory()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(folder, True)
-    End Sub
-
-    Private Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using connection As New SqlCeConnection(connectionString)
-            connection.Open()
-            Using command As IDbCommand = connection.CreateCommand()
-                command.CommandText = sql
-                For Each value As Object In values
-                    command.Parameters.Add(New SqlCeParameter("", SqlDbType.NVarChar) With {.Value = value})
-                Next
-                command.ExecuteNonQuery()
-            End Using
-        End Using
+        con.Close()
+        Dim builder As New System.Data.Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}
+        Directory.Delete(Path.GetDirectoryName(CStr(builder("Data Source"))), True)
     End Sub
 
     Private Function Stored() As MaritalStatusDataSet
         Dim data As New MaritalStatusDataSet()
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
         adapter.Fill(data)
         Return data
     End Function
@@ -47,8 +37,8 @@ Public Class SqlCeDataLayerTests
     <Fact>
     Public Sub ReaderOpensTheRowOfItsKey()
         Dim married As Guid = Guid.NewGuid()
-        Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", Guid.NewGuid(), "Single")
-        Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", married, "Married")
+        SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", Guid.NewGuid(), "Single")
+        SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", married, "Married")
 
         Dim reader As New MaritalStatusDataReader()
         Dim rows As IDataReader = reader.OpenByMaritalStatusGUID(married)
@@ -63,7 +53,7 @@ Public Class SqlCeDataLayerTests
         Dim data As New MaritalStatusDataSet()
         Dim married As Guid = data.MaritalStatus.AddMaritalStatusRow("Married").MaritalStatusGUID
         data.MaritalStatus.AddMaritalStatusRow("Single")
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
         adapter.Update(data)
 
         Dim one As New MaritalStatusDataSet()
@@ -78,12 +68,12 @@ Public Class SqlCeDataLayerTests
     Public Sub ChangedAndDeletedRowsAreSaved()
         Dim widowed As Guid = Guid.NewGuid()
         Dim unmarried As Guid = Guid.NewGuid()
-        Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", widowed, "Widow")
-        Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", unmarried, "Single")
+        SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", widowed, "Widow")
+        SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", unmarried, "Single")
         Dim data As MaritalStatusDataSet = Stored()
         data.MaritalStatus.FindByMaritalStatusGUID(widowed).MaritalStatus = "Widowed"
         data.MaritalStatus.FindByMaritalStatusGUID(unmarried).Delete()
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
         adapter.Update(data)
 
         Dim saved As MaritalStatusDataSet = Stored()
@@ -96,11 +86,11 @@ Public Class SqlCeDataLayerTests
         Dim keys As New List(Of Guid)
         For i As Integer = 1 To 5
             keys.Add(Guid.NewGuid())
-            Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", keys(i - 1), "Status " & i)
+            SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", keys(i - 1), "Status " & i)
         Next
         keys.Sort(Function(a, b) String.CompareOrdinal(a.ToString(), b.ToString()))
         Dim data As New MaritalStatusDataSet()
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
         adapter.FillPage(data, 1, 2)
 
         Assert.Equal(2, data.MaritalStatus.Count)
@@ -110,7 +100,7 @@ Public Class SqlCeDataLayerTests
 
     <Fact>
     Public Sub MissingKeyIsNotFound()
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
         Dim data As New MaritalStatusDataSet()
         Assert.False(adapter.FillByMaritalStatusGUID(data, Guid.NewGuid()))
         Dim refused = Assert.Throws(Of MaritalStatusDataAdapter.MaritalStatusNotFoundException)(Sub() adapter.Fill(data, Guid.NewGuid()))
@@ -120,16 +110,41 @@ Public Class SqlCeDataLayerTests
     <Fact>
     Public Sub DuplicateKeyIsRefusedAndTheWholeSaveRolledBack()
         Dim married As Guid = Guid.NewGuid()
-        Execute("INSERT INTO [MaritalStatus] VALUES (?, ?)", married, "Married")
+        SoloDatabase.Execute(con, "INSERT INTO [MaritalStatus] VALUES (?, ?)", married, "Married")
         Dim data As New MaritalStatusDataSet()
         data.MaritalStatus.AddMaritalStatusRow("Single")
         data.MaritalStatus.AddMaritalStatusRow("Married again").MaritalStatusGUID = married
-        Dim adapter As IMaritalStatusDataAdapter = New MaritalStatusDataAdapter()
+        Dim adapter As IMaritalStatusDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
 
         Assert.Throws(Of MaritalStatusDataAdapter.MaritalStatusDuplicateKeyException)(Sub() adapter.Update(data))
         Dim saved As MaritalStatusDataSet = Stored()
         Assert.Equal(1, saved.MaritalStatus.Count)
         Assert.Equal("Married", saved.MaritalStatus(0).MaritalStatus)
+    End Sub
+
+    <Fact>
+    Public Sub ContactTypesAreSavedBesideTheShippedOnesAndTheirKeysKept()
+        Dim adapter As IContactTypesDataAdapter = DataAdapterFactory.GetContactTypesDataAdapter()
+        Dim data As New ContactTypesDataSet()
+        adapter.Fill(data)
+        Dim shipped As Integer = data.ContactTypes.Count
+        Dim fax As ContactTypesDataSet.ContactTypesRow = data.ContactTypes.NewContactTypesRow()
+        fax.ContactTypeID = 90
+        fax.ContactType = "Fax"
+        data.ContactTypes.AddContactTypesRow(fax)
+        adapter.Update(data)
+
+        Dim one As New ContactTypesDataSet()
+        Assert.True(adapter.FillByContactTypeID(one, 90))
+        Assert.Equal("Fax", one.ContactTypes(0).ContactType)
+        Assert.Equal(shipped + 1, adapter.GetRecordCount())
+
+        Dim again As New ContactTypesDataSet()
+        Dim clash As ContactTypesDataSet.ContactTypesRow = again.ContactTypes.NewContactTypesRow()
+        clash.ContactTypeID = 90
+        clash.ContactType = "Telefax"
+        again.ContactTypes.AddContactTypesRow(clash)
+        Assert.Throws(Of ContactTypesDataAdapter.ContactTypesDuplicateKeyException)(Sub() adapter.Update(again))
     End Sub
 
 End Class

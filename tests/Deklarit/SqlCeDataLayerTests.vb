@@ -147,4 +147,22 @@ Public Class SqlCeDataLayerTests
         Assert.Throws(Of ContactTypesDataAdapter.ContactTypesDuplicateKeyException)(Sub() adapter.Update(again))
     End Sub
 
+    <Fact>
+    Public Sub ClientListKeepsTheEntryTypePractitionerAndLivingClientsAskedFor()
+        Dim insert As String = "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [ClientPractitionerID], [Deceased]) VALUES (?, ?, ?, ?, ?, ?)"
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), "Ann", "Lee", 1, 5, False)
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), "Bob", "Ray", 1, DBNull.Value, True)
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), "Cy", "Orr", 2, 7, False)
+        Dim adapter As IdpClientListDataAdapter = DataAdapterFactory.GetdpClientListDataAdapter()
+
+        Dim living As New dpClientListDataSet()
+        adapter.Fill(living, 1, 5, False, False)
+        Assert.Equal(1, living.Client.Count)
+        Assert.Equal("Lee, Ann", living.Client(0).ClientLastFirstName)
+
+        Dim all As New dpClientListDataSet()
+        adapter.Fill(all, 1, 5, True, False)
+        Assert.Equal(2, all.Client.Count)
+    End Sub
+
 End Class

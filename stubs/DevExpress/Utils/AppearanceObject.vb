@@ -36,6 +36,32 @@ Namespace DevExpress.Utils
         Bottom
     End Enum
 
+    Public Class OptionsColumnLayout
+        Public Property StoreAllOptions As Boolean
+        Public Property StoreAppearance As Boolean
+        Public Property StoreLayout As Boolean = True
+    End Class
+
+    Public Class OptionsLayoutGrid
+        Public ReadOnly Property Columns As New OptionsColumnLayout
+        Public Property StoreAllOptions As Boolean
+        Public Property StoreAppearance As Boolean
+        Public Property StoreDataSettings As Boolean = True
+        Public Property StoreVisualOptions As Boolean = True
+    End Class
+
+    Public Class LayoutUpgadeEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal previousVersion As String)
+            Me.PreviousVersion = previousVersion
+        End Sub
+
+        Public ReadOnly Property PreviousVersion As String
+    End Class
+
+    Public Delegate Sub LayoutUpgadeEventHandler(ByVal sender As Object, ByVal e As LayoutUpgadeEventArgs)
+
     Public Class AppearanceOptions
         Public Property UseFont As Boolean
         Public Property UseForeColor As Boolean
@@ -58,7 +84,19 @@ Namespace DevExpress.Utils
         Public Property BackColor2 As Color = Color.Empty
         Public Property BorderColor As Color = Color.Empty
         Public Property Image As Image
+        Public Property ImageAlign As ContentAlignment
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
     End Class
+End Namespace
+
+Namespace DevExpress.Utils.Drawing
+    Public Enum ImageLayoutMode
+        [Default]
+        Stretch
+        ZoomInside
+        ZoomOutside
+        Squeeze
+        MiddleCenter
+    End Enum
 End Namespace

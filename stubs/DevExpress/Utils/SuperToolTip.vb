@@ -5,6 +5,13 @@ Namespace DevExpress.Utils
     Public Class BaseToolTipItem
         Public Property Text As String = ""
         Public Property LeftIndent As Integer
+        Public Property Image As System.Drawing.Image
+        Public Property ImageToTextDistance As Integer
+        Public ReadOnly Property Appearance As New AppearanceObject
+    End Class
+
+    Public Class ToolTipSeparatorItem
+        Inherits BaseToolTipItem
     End Class
 
     Public Class ToolTipItem
@@ -17,6 +24,8 @@ Namespace DevExpress.Utils
 
     Public Class SuperToolTip
         Public ReadOnly Property Items As New Collection(Of BaseToolTipItem)
+        Public Property AllowHtmlText As DefaultBoolean
+        Public Property MaxWidth As Integer
 
         Public Overrides Function ToString() As String
             Return String.Join(Environment.NewLine, Items.Select(Function(i) i.Text))

@@ -1,10 +1,13 @@
-' Stand-in for DevExpress.XtraEditors.CheckEdit: a Windows Forms CheckBox whose EditValue is its checked state.
+' Stand-in for DevExpress.XtraEditors.CheckEdit: a Windows Forms CheckBox whose EditValue is Properties.ValueChecked or
+' ValueUnchecked as it is checked or not.
 Imports System.Windows.Forms
+Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
     Public Class CheckEdit
         Inherits CheckBox
+        Implements BaseEdit
 
         Private ReadOnly _properties As New RepositoryItemCheckEdit
 
@@ -21,19 +24,59 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Property StyleController As IStyleController
+        Public Property ToolTipTitle As String = ""
+        Public Property ToolTipIconType As ToolTipIconType
+        Public Property MenuManager As Object
+        Public Property AutoSizeInLayoutControl As Boolean
 
-        Public Property EditValue As Object
+        Public Event EditValueChanging As Controls.ChangingEventHandler
+
+        Public Property ErrorText As String
             Get
-                Return Checked
+                Return GetErrorText(Me)
+            End Get
+            Set(ByVal value As String)
+                SetErrorText(Me, value)
+            End Set
+        End Property
+
+        Public Function DoValidate() As Boolean
+            Dim e As New System.ComponentModel.CancelEventArgs
+            OnValidating(e)
+            If Not e.Cancel Then OnValidated(EventArgs.Empty)
+            Return Not e.Cancel
+        End Function
+
+        ' A click asks the EditValueChanging handlers first; one of them may cancel the change.
+        Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            Dim args As New Controls.ChangingEventArgs(EditValue, If(Checked, Properties.ValueUnchecked, Properties.ValueChecked))
+            RaiseEvent EditValueChanging(Me, args)
+            If Not args.Cancel Then MyBase.OnClick(e)
+        End Sub
+        Public Property SuperTip As SuperToolTip
+
+        Public Property ToolTip As String
+            Get
+                Return GetToolTip(Me)
+            End Get
+            Set(ByVal value As String)
+                SetToolTip(Me, value)
+            End Set
+        End Property
+
+        Public Property EditValue As Object Implements BaseEdit.EditValue
+            Get
+                Return If(Checked, Properties.ValueChecked, Properties.ValueUnchecked)
             End Get
             Set(ByVal value As Object)
-                Checked = value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso CBool(value)
+                Checked = Not IsEmpty(value) AndAlso (Object.Equals(value, Properties.ValueChecked) OrElse (TypeOf value Is Boolean AndAlso CBool(value) AndAlso TypeOf Properties.ValueChecked Is Boolean))
             End Set
         End Property
 
         Protected Overrides Sub OnCheckedChanged(ByVal e As EventArgs)
             MyBase.OnCheckedChanged(e)
             RaiseEvent EditValueChanged(Me, e)
+            Properties.RaiseEditValueChanged(Me, e)
         End Sub
     End Class
 End Namespace

@@ -27,6 +27,21 @@ Namespace DevExpress.XtraEditors
         BottomRight
     End Enum
 
+    Public Enum LineLocation
+        [Default]
+        Top
+        Bottom
+        Center
+        Left
+        Right
+    End Enum
+
+    Public Enum LabelLineOrientation
+        [Default]
+        Horizontal
+        Vertical
+    End Enum
+
     Public Enum ImageLocation
         [Default]
         TopCenter

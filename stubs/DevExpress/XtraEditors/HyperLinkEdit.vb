@@ -6,6 +6,7 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class HyperLinkEdit
         Inherits LinkLabel
+        Implements BaseEdit
 
         Private _editValue As Object
 
@@ -15,7 +16,7 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Properties As New RepositoryItemHyperLinkEdit
         Public Property StyleController As IStyleController
 
-        Public Property EditValue As Object
+        Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue
             End Get

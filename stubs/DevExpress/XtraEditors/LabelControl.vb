@@ -27,6 +27,12 @@ Namespace DevExpress.XtraEditors
 
         Public Property ImageAlignToText As ImageAlignToText
         Public Property StyleController As IStyleController
+        Public Property SuperTip As SuperToolTip
+        Public Property AllowHtmlString As Boolean
+        Public Property LineVisible As Boolean
+        Public Property LineLocation As LineLocation
+        Public Property LineColor As Color
+        Public Property LineOrientation As LabelLineOrientation
 
         Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
             If Appearance.Font IsNot Nothing Then Font = Appearance.Font

@@ -7,6 +7,7 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class RadioGroup
         Inherits Panel
+        Implements BaseEdit
 
         Private _editValue As Object
         Private ReadOnly _buttons As New List(Of RadioButton)
@@ -20,8 +21,9 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property Properties As New RepositoryItemRadioGroup
         Public Property StyleController As IStyleController
+        Public Property MenuManager As Object
 
-        Public Property EditValue As Object
+        Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue
             End Get

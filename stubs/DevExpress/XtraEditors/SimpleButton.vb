@@ -11,6 +11,27 @@ Namespace DevExpress.XtraEditors
 
         Public Property ImageLocation As ImageLocation
         Public Property StyleController As IStyleController
+        Public Property ToolTipTitle As String = ""
+        Public Property ToolTipIconType As ToolTipIconType
+        Public ReadOnly Property Appearance As New AppearanceObject
+
+        Public Shadows Property ImageList As Object
+            Get
+                Return MyBase.ImageList
+            End Get
+            Set(ByVal value As Object)
+                If TypeOf value Is ImageCollection Then MyBase.ImageList = CType(value, ImageCollection).List Else MyBase.ImageList = TryCast(value, ImageList)
+            End Set
+        End Property
+
+        Public Property ToolTip As String
+            Get
+                Return GetToolTip(Me)
+            End Get
+            Set(ByVal value As String)
+                SetToolTip(Me, value)
+            End Set
+        End Property
 
         Public Property SuperTip As SuperToolTip
             Get

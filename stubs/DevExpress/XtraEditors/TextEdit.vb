@@ -1,10 +1,14 @@
-' Stand-in for DevExpress.XtraEditors.TextEdit: a Windows Forms TextBox whose EditValue and Text are kept in step.
+' Stand-in for DevExpress.XtraEditors.TextEdit (and MemoEdit, ButtonEdit): a Windows Forms TextBox whose EditValue and
+' Text are kept in step; a ButtonEdit shows its buttons inside the box and raises ButtonClick.
 Imports System.Windows.Forms
+Imports DevExpress.Utils
+Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
     Public Class TextEdit
         Inherits TextBox
+        Implements IPropertiesOwner, BaseEdit
 
         Private _editValue As Object
         Private _settingValue As Boolean
@@ -28,8 +32,45 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Property StyleController As IStyleController
+        Public Property ToolTipTitle As String = ""
+        Public Property ToolTipIconType As ToolTipIconType
+        Public Property SuperTip As SuperToolTip
+        Public Property IsModified As Boolean
+        Public Property MenuManager As Object
 
-        Public Property EditValue As Object
+        ' The box the text is typed in (the editor itself here).
+        Public ReadOnly Property MaskBox As TextBoxBase
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Function DoValidate() As Boolean
+            Dim e As New System.ComponentModel.CancelEventArgs
+            OnValidating(e)
+            If Not e.Cancel Then OnValidated(EventArgs.Empty)
+            Return Not e.Cancel
+        End Function
+
+        Public Property ToolTip As String
+            Get
+                Return GetToolTip(Me)
+            End Get
+            Set(ByVal value As String)
+                SetToolTip(Me, value)
+            End Set
+        End Property
+
+        Public Property ErrorText As String
+            Get
+                Return GetErrorText(Me)
+            End Get
+            Set(ByVal value As String)
+                SetErrorText(Me, value)
+            End Set
+        End Property
+
+        Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue
             End Get
@@ -44,20 +85,93 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Protected Overridable Function FormatEditValue(ByVal value As Object) As String
+            If Properties.DisplayFormat.FormatString <> "" Then Return Properties.DisplayFormat.GetDisplayText(value)
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
             Return value.ToString()
+        End Function
+
+        ' The EditValue that typed text stands for.
+        Protected Overridable Function ParseEditText(ByVal text As String) As Object
+            Return text
         End Function
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
             If Not _settingValue Then
-                _editValue = Text
+                _editValue = ParseEditText(Text)
+                IsModified = True
                 OnEditValueChanged(EventArgs.Empty)
             End If
         End Sub
 
         Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
             RaiseEvent EditValueChanged(Me, e)
+            Properties.RaiseEditValueChanged(Me, e)
+        End Sub
+
+        Protected Overridable Sub PropertiesChanged() Implements IPropertiesOwner.PropertiesChanged
+        End Sub
+    End Class
+
+    Public Class MemoEdit
+        Inherits TextEdit
+
+        Public Sub New()
+            Multiline = True
+            ScrollBars = ScrollBars.Vertical
+            AcceptsReturn = True
+        End Sub
+
+        Protected Overrides Function CreateProperties() As RepositoryItemTextEdit
+            Return New RepositoryItemMemoEdit()
+        End Function
+
+        Public Shadows ReadOnly Property Properties As RepositoryItemMemoEdit
+            Get
+                Return CType(MyBase.Properties, RepositoryItemMemoEdit)
+            End Get
+        End Property
+    End Class
+
+    Public Class ButtonEdit
+        Inherits TextEdit
+
+        Private ReadOnly _buttons As New List(Of Button)
+
+        Public Event ButtonClick As ButtonPressedEventHandler
+
+        Public Property AllowHtmlTextInToolTip As DefaultBoolean
+
+        Protected Overrides Function CreateProperties() As RepositoryItemTextEdit
+            Return New RepositoryItemButtonEdit()
+        End Function
+
+        Public Shadows ReadOnly Property Properties As RepositoryItemButtonEdit
+            Get
+                Return CType(MyBase.Properties, RepositoryItemButtonEdit)
+            End Get
+        End Property
+
+        ' Shows one small button inside the box, at its right, for each visible editor button.
+        Protected Overrides Sub PropertiesChanged()
+            For Each b As Button In _buttons
+                Controls.Remove(b)
+                b.Dispose()
+            Next
+            _buttons.Clear()
+            For Each eb As EditorButton In Properties.Buttons
+                If Not eb.Visible Then Continue For
+                Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False}
+                AddHandler b.Click, Sub(s, e) PerformClick(CType(CType(s, Button).Tag, EditorButton))
+                _buttons.Add(b)
+                Controls.Add(b)
+            Next
+        End Sub
+
+        Public Sub PerformClick(ByVal button As EditorButton)
+            Dim args As New ButtonPressedEventArgs(button)
+            RaiseEvent ButtonClick(Me, args)
+            Properties.RaiseButtonClick(Me, args)
         End Sub
     End Class
 End Namespace

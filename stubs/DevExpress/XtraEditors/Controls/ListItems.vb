@@ -1,0 +1,181 @@
+' Stand-in for DevExpress.XtraEditors.Controls list items: lookup columns, image combo items, combo and checked list items.
+Imports System.Collections.ObjectModel
+Imports System.Windows.Forms
+Imports DevExpress.Data
+Imports DevExpress.Utils
+
+Namespace DevExpress.XtraEditors.Controls
+    ' A collection that tells its owner when it changes.
+    Public Class NotifyingCollection(Of T)
+        Inherits Collection(Of T)
+
+        Public Event CollectionChanged As EventHandler
+
+        Public Sub AddRange(ByVal items As IEnumerable(Of T))
+            For Each item As T In items
+                Add(item)
+            Next
+        End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            MyBase.InsertItem(index, item)
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
+            MyBase.SetItem(index, item)
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    Public Class LookUpColumnInfo
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal fieldName As String, ByVal caption As String)
+            Me.FieldName = fieldName
+            Me.Caption = caption
+        End Sub
+
+        Public Sub New(ByVal fieldName As String, ByVal width As Integer, ByVal caption As String)
+            Me.New(fieldName, caption)
+            Me.Width = width
+        End Sub
+
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment)
+            Me.New(fieldName, caption)
+            Me.Width = width
+            Me.FormatType = formatType
+            Me.FormatString = formatString
+            Me.Visible = visible
+            Me.Alignment = alignment
+        End Sub
+
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment, ByVal sortOrder As ColumnSortOrder)
+            Me.New(fieldName, caption, width, formatType, formatString, visible, alignment)
+            Me.SortOrder = sortOrder
+        End Sub
+
+        Public Property FieldName As String = ""
+        Public Property Caption As String = ""
+        Public Property Width As Integer = 20
+        Public Property FormatType As FormatType
+        Public Property FormatString As String = ""
+        Public Property Visible As Boolean = True
+        Public Property Alignment As HorzAlignment
+        Public Property SortOrder As ColumnSortOrder
+    End Class
+
+    Public Class LookUpColumnInfoCollection
+        Inherits NotifyingCollection(Of LookUpColumnInfo)
+
+        Public Overloads Sub AddRange(ByVal columns As LookUpColumnInfo())
+            MyBase.AddRange(columns)
+        End Sub
+
+        Default Public Overloads ReadOnly Property Item(ByVal fieldName As String) As LookUpColumnInfo
+            Get
+                Return Me.FirstOrDefault(Function(c) c.FieldName = fieldName)
+            End Get
+        End Property
+    End Class
+
+    Public Class ImageComboBoxItem
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal description As String, ByVal value As Object, ByVal imageIndex As Integer)
+            Me.Description = description
+            Me.Value = value
+            Me.ImageIndex = imageIndex
+        End Sub
+
+        Public Property Description As String = ""
+        Public Property Value As Object
+        Public Property ImageIndex As Integer = -1
+
+        Public Overrides Function ToString() As String
+            Return Description
+        End Function
+    End Class
+
+    Public Class ImageComboBoxItemCollection
+        Inherits NotifyingCollection(Of ImageComboBoxItem)
+
+        Public Overloads Sub AddRange(ByVal items As ImageComboBoxItem())
+            MyBase.AddRange(items)
+        End Sub
+    End Class
+
+    Public Class ComboBoxItemCollection
+        Inherits NotifyingCollection(Of Object)
+
+        Public Overloads Sub AddRange(ByVal items As Object())
+            MyBase.AddRange(items)
+        End Sub
+    End Class
+
+    Public Class CheckedListBoxItem
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal value As Object)
+            Me.Value = value
+        End Sub
+
+        Public Sub New(ByVal value As Object, ByVal description As String)
+            Me.Value = value
+            Me.Description = description
+        End Sub
+
+        Public Sub New(ByVal value As Object, ByVal isChecked As Boolean)
+            Me.Value = value
+            CheckState = If(isChecked, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
+        End Sub
+
+        Public Property Value As Object
+        Public Property Description As String
+        Public Property CheckState As CheckState
+        Public Property Enabled As Boolean = True
+
+        Public Overrides Function ToString() As String
+            Return If(Description, If(Value Is Nothing, "", Value.ToString()))
+        End Function
+    End Class
+
+    Public Class CheckedListBoxItemCollection
+        Inherits NotifyingCollection(Of CheckedListBoxItem)
+
+        Public Overloads Sub AddRange(ByVal items As CheckedListBoxItem())
+            MyBase.AddRange(items)
+        End Sub
+
+        Public Overloads Sub Add(ByVal value As Object)
+            MyBase.Add(If(TypeOf value Is CheckedListBoxItem, CType(value, CheckedListBoxItem), New CheckedListBoxItem(value)))
+        End Sub
+
+        Public Overloads Sub Add(ByVal value As Object, ByVal isChecked As Boolean)
+            MyBase.Add(New CheckedListBoxItem(value, isChecked))
+        End Sub
+
+        Public Overloads Sub Add(ByVal value As Object, ByVal description As String)
+            MyBase.Add(New CheckedListBoxItem(value, description))
+        End Sub
+    End Class
+End Namespace

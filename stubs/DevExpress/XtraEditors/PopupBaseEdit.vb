@@ -1,0 +1,362 @@
+' Stand-in for the DevExpress.XtraEditors drop-down editors (LookUpEdit, GridLookUpEdit, ComboBoxEdit, ImageComboBoxEdit,
+' CheckedComboBoxEdit): Windows Forms ComboBoxes whose EditValue is the value of the chosen item.
+Imports System.Windows.Forms
+Imports DevExpress.Utils
+Imports DevExpress.XtraEditors.Controls
+Imports DevExpress.XtraEditors.Repository
+
+Namespace DevExpress.XtraEditors
+    Public MustInherit Class PopupBaseEdit
+        Inherits ComboBox
+        Implements IPropertiesOwner, BaseEdit
+
+        Private _editValue As Object
+        Private _updating As Boolean
+        Private ReadOnly _properties As RepositoryItem
+
+        Public Event EditValueChanged As EventHandler
+
+        Protected Sub New()
+            DropDownStyle = ComboBoxStyle.DropDownList
+            _properties = CreateProperties()
+            _properties.OwnerEdit = Me
+        End Sub
+
+        Protected MustOverride Function CreateProperties() As RepositoryItem
+
+        Protected ReadOnly Property BaseProperties As RepositoryItem
+            Get
+                Return _properties
+            End Get
+        End Property
+
+        Public Property StyleController As IStyleController
+        Public Property ToolTipTitle As String = ""
+        Public Property ToolTipIconType As ToolTipIconType
+        Public Property SuperTip As SuperToolTip
+        Public Property IsModified As Boolean
+        Public Property MenuManager As Object
+
+        Public Function DoValidate() As Boolean
+            Dim e As New System.ComponentModel.CancelEventArgs
+            OnValidating(e)
+            If Not e.Cancel Then OnValidated(EventArgs.Empty)
+            Return Not e.Cancel
+        End Function
+
+        Public Sub CancelPopup()
+            DroppedDown = False
+        End Sub
+
+        Public Property ToolTip As String
+            Get
+                Return GetToolTip(Me)
+            End Get
+            Set(ByVal value As String)
+                SetToolTip(Me, value)
+            End Set
+        End Property
+
+        Public Property ErrorText As String
+            Get
+                Return GetErrorText(Me)
+            End Get
+            Set(ByVal value As String)
+                SetErrorText(Me, value)
+            End Set
+        End Property
+
+        Public Property EditValue As Object Implements BaseEdit.EditValue
+            Get
+                Return _editValue
+            End Get
+            Set(ByVal value As Object)
+                If Object.Equals(value, _editValue) Then Return
+                _editValue = value
+                ShowEditValue()
+                OnEditValueChanged(EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Sub ShowPopup()
+            DroppedDown = True
+        End Sub
+
+        Public Sub ClosePopup()
+            DroppedDown = False
+        End Sub
+
+        ' Selects the item that holds the EditValue (none when there is no such item).
+        Protected Sub ShowEditValue()
+            _updating = True
+            Try
+                SelectItemFor(_editValue)
+            Finally
+                _updating = False
+            End Try
+        End Sub
+
+        Protected Overridable Sub SelectItemFor(ByVal value As Object)
+            SelectedIndex = If(IsEmpty(value), -1, Items.IndexOf(value))
+        End Sub
+
+        Protected Overridable Function ValueOfSelection() As Object
+            Return SelectedItem
+        End Function
+
+        ' Fills the list again from the Properties, keeping the EditValue.
+        Protected Overridable Sub FillItems()
+        End Sub
+
+        Protected Sub PropertiesChanged() Implements IPropertiesOwner.PropertiesChanged
+            _updating = True
+            Try
+                FillItems()
+            Finally
+                _updating = False
+            End Try
+            ShowEditValue()
+        End Sub
+
+        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+            _updating = True
+            Try
+                MyBase.OnBindingContextChanged(e)
+            Finally
+                _updating = False
+            End Try
+            ShowEditValue()
+        End Sub
+
+        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
+            MyBase.OnSelectedIndexChanged(e)
+            If _updating OrElse SelectedIndex < 0 Then Return
+            _editValue = ValueOfSelection()
+            IsModified = True
+            OnEditValueChanged(EventArgs.Empty)
+        End Sub
+
+        ' Typed text (in an editable box) is the EditValue.
+        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            MyBase.OnTextChanged(e)
+            If _updating OrElse DropDownStyle = ComboBoxStyle.DropDownList OrElse SelectedIndex >= 0 Then Return
+            _editValue = Text
+            OnEditValueChanged(EventArgs.Empty)
+        End Sub
+
+        Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
+            RaiseEvent EditValueChanged(Me, e)
+            _properties.RaiseEditValueChanged(Me, e)
+        End Sub
+    End Class
+
+    Public Class LookUpEditBase
+        Inherits PopupBaseEdit
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemLookUpEdit()
+        End Function
+
+        Protected Overridable ReadOnly Property LookUpProperties As RepositoryItemLookUpEditBase
+            Get
+                Return CType(BaseProperties, RepositoryItemLookUpEditBase)
+            End Get
+        End Property
+
+        Protected Overrides Sub FillItems()
+            DataSource = Nothing
+            DisplayMember = LookUpProperties.DisplayMember
+            ValueMember = LookUpProperties.ValueMember
+            If LookUpProperties.DataSource IsNot Nothing Then DataSource = LookUpProperties.DataSource
+        End Sub
+
+        Protected Overrides Sub SelectItemFor(ByVal value As Object)
+            Dim row As Object = If(IsEmpty(value), Nothing, LookUpProperties.GetDataSourceRowByKeyValue(value))
+            Dim index As Integer = -1
+            If row IsNot Nothing Then
+                For i As Integer = 0 To Items.Count - 1
+                    If Object.Equals(RepositoryItemLookUpEditBase.FieldValue(Items(i), ValueMember), value) Then index = i : Exit For
+                Next
+            End If
+            SelectedIndex = index
+        End Sub
+
+        Protected Overrides Function ValueOfSelection() As Object
+            Return RepositoryItemLookUpEditBase.FieldValue(SelectedItem, LookUpProperties.ValueMember)
+        End Function
+
+        ' A field of the chosen row.
+        Public Function GetColumnValue(ByVal fieldName As String) As Object
+            Dim row As Object = GetSelectedDataRow()
+            Return If(row Is Nothing, Nothing, RepositoryItemLookUpEditBase.FieldValue(row, fieldName))
+        End Function
+
+        Public Function GetSelectedDataRow() As Object
+            Return If(IsEmpty(EditValue), Nothing, LookUpProperties.GetDataSourceRowByKeyValue(EditValue))
+        End Function
+    End Class
+
+    Public Class LookUpEdit
+        Inherits LookUpEditBase
+
+        Public ReadOnly Property Properties As RepositoryItemLookUpEdit
+            Get
+                Return CType(BaseProperties, RepositoryItemLookUpEdit)
+            End Get
+        End Property
+    End Class
+
+    Public Class GridLookUpEdit
+        Inherits LookUpEditBase
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemGridLookUpEdit()
+        End Function
+
+        Public ReadOnly Property Properties As RepositoryItemGridLookUpEdit
+            Get
+                Return CType(BaseProperties, RepositoryItemGridLookUpEdit)
+            End Get
+        End Property
+    End Class
+
+    Public Class ComboBoxEdit
+        Inherits PopupBaseEdit
+
+        Public Sub New()
+            DropDownStyle = ComboBoxStyle.DropDown
+        End Sub
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemComboBox()
+        End Function
+
+        Public ReadOnly Property Properties As RepositoryItemComboBox
+            Get
+                Return CType(BaseProperties, RepositoryItemComboBox)
+            End Get
+        End Property
+
+        Protected Overrides Sub FillItems()
+            DropDownStyle = If(Properties.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+            Items.Clear()
+            For Each item As Object In Properties.Items
+                Items.Add(item)
+            Next
+        End Sub
+
+        Protected Overrides Sub SelectItemFor(ByVal value As Object)
+            MyBase.SelectItemFor(value)
+            If SelectedIndex < 0 AndAlso DropDownStyle <> ComboBoxStyle.DropDownList Then Text = If(IsEmpty(value), "", value.ToString())
+        End Sub
+    End Class
+
+    Public Class MRUEdit
+        Inherits ComboBoxEdit
+    End Class
+
+    Public Class ImageComboBoxEdit
+        Inherits PopupBaseEdit
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemImageComboBox()
+        End Function
+
+        Public ReadOnly Property Properties As RepositoryItemImageComboBox
+            Get
+                Return CType(BaseProperties, RepositoryItemImageComboBox)
+            End Get
+        End Property
+
+        Public ReadOnly Property SelectedItemValue As Object
+            Get
+                Return EditValue
+            End Get
+        End Property
+
+        Protected Overrides Sub FillItems()
+            Items.Clear()
+            For Each item As ImageComboBoxItem In Properties.Items
+                Items.Add(item)
+            Next
+        End Sub
+
+        Protected Overrides Sub SelectItemFor(ByVal value As Object)
+            SelectedIndex = If(IsEmpty(value), -1, Properties.Items.ToList().FindIndex(Function(i) Object.Equals(i.Value, value)))
+        End Sub
+
+        Protected Overrides Function ValueOfSelection() As Object
+            Return CType(SelectedItem, ImageComboBoxItem).Value
+        End Function
+    End Class
+
+    ' The list drops down as a checked list; the EditValue is the checked values joined with the separator.
+    Public Class CheckedComboBoxEdit
+        Inherits PopupBaseEdit
+
+        Protected Overrides Function CreateProperties() As RepositoryItem
+            Return New RepositoryItemCheckedComboBoxEdit()
+        End Function
+
+        Public ReadOnly Property Properties As RepositoryItemCheckedComboBoxEdit
+            Get
+                Return CType(BaseProperties, RepositoryItemCheckedComboBoxEdit)
+            End Get
+        End Property
+
+        Public Sub RefreshEditValue()
+            ShowEditValue()
+        End Sub
+
+        Public Sub SetEditValue(ByVal value As Object)
+            EditValue = value
+        End Sub
+
+        Public Sub CheckAll()
+            For Each item As CheckedListBoxItem In Properties.Items
+                item.CheckState = CheckState.Checked
+            Next
+            EditValue = Properties.GetCheckedItems()
+        End Sub
+
+        Protected Overrides Sub FillItems()
+            If Properties.DataSource IsNot Nothing AndAlso Properties.Items.Count = 0 Then
+                Dim source As New RepositoryItemLookUpEdit With {.DataSource = Properties.DataSource}
+                For Each row As Object In source.ListItems()
+                    Properties.Items.Add(New CheckedListBoxItem(RepositoryItemLookUpEditBase.FieldValue(row, Properties.ValueMember), Convert.ToString(RepositoryItemLookUpEditBase.FieldValue(row, Properties.DisplayMember))))
+                Next
+            End If
+        End Sub
+
+        ' Checks the items whose values the EditValue lists, and shows their names.
+        Protected Overrides Sub SelectItemFor(ByVal value As Object)
+            Dim values As String() = If(IsEmpty(value), New String() {}, value.ToString().Split(Properties.SeparatorChar).Select(Function(v) v.Trim()).ToArray())
+            For Each item As CheckedListBoxItem In Properties.Items
+                item.CheckState = If(values.Contains(Convert.ToString(item.Value)), CheckState.Checked, CheckState.Unchecked)
+            Next
+            Items.Clear()
+            Items.Add(String.Join(Properties.SeparatorChar & " ", Properties.Items.Where(Function(i) i.CheckState = CheckState.Checked).Select(Function(i) i.ToString())))
+            SelectedIndex = 0
+        End Sub
+
+        Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
+            MyBase.OnDropDown(e)
+            BeginInvoke(New MethodInvoker(AddressOf ShowCheckedList))
+        End Sub
+
+        Private Sub ShowCheckedList()
+            DroppedDown = False
+            Dim list As New CheckedListBox With {.CheckOnClick = True, .Width = Width, .Height = Math.Min(200, 18 * Math.Max(1, Properties.Items.Count) + 4)}
+            For Each item As CheckedListBoxItem In Properties.Items
+                list.Items.Add(item, item.CheckState = CheckState.Checked)
+            Next
+            AddHandler list.ItemCheck, Sub(s, e)
+                                           CType(list.Items(e.Index), CheckedListBoxItem).CheckState = e.NewValue
+                                           EditValue = Properties.GetCheckedItems()
+                                       End Sub
+            Dim popup As New ToolStripDropDown With {.Padding = Padding.Empty}
+            popup.Items.Add(New ToolStripControlHost(list) With {.Padding = Padding.Empty})
+            popup.Show(Me, 0, Height)
+        End Sub
+    End Class
+End Namespace

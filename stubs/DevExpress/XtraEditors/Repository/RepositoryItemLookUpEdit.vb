@@ -1,0 +1,170 @@
+' Stand-in for DevExpress.XtraEditors.Repository lookup properties: the data source whose DisplayMember a lookup shows and
+' whose ValueMember it gives back, and the popup's columns (plain settings).
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports DevExpress.XtraEditors.Controls
+
+Namespace DevExpress.XtraEditors.Repository
+    Public Class RepositoryItemLookUpEditBase
+        Inherits RepositoryItemButtonEdit
+
+        Private _dataSource As Object
+        Private _displayMember As String = ""
+        Private _valueMember As String = ""
+
+        Public Property DataSource As Object
+            Get
+                Return _dataSource
+            End Get
+            Set(ByVal value As Object)
+                _dataSource = value
+                OnChanged()
+            End Set
+        End Property
+
+        Public Property DisplayMember As String
+            Get
+                Return _displayMember
+            End Get
+            Set(ByVal value As String)
+                _displayMember = If(value, "")
+                OnChanged()
+            End Set
+        End Property
+
+        Public Property ValueMember As String
+            Get
+                Return _valueMember
+            End Get
+            Set(ByVal value As String)
+                _valueMember = If(value, "")
+                OnChanged()
+            End Set
+        End Property
+
+        Public Property PopupWidth As Integer
+        Public Property PopupFormMinSize As System.Drawing.Size
+        Public Property ImmediatePopup As Boolean
+        Public Property BestFitMode As BestFitMode
+        Public Property ShowDropDown As ShowDropDown
+        Public Property PopupSizeable As Boolean = True
+        Public Property BestFitRowCount As Integer
+
+        Public Sub ForceInitialize()
+            OnChanged()
+        End Sub
+
+        Public Function GetDataSourceValue(ByVal fieldName As String, ByVal rowIndex As Integer) As Object
+            Dim list As IList = ListItems()
+            If rowIndex < 0 OrElse rowIndex >= list.Count Then Return Nothing
+            Return FieldValue(list(rowIndex), fieldName)
+        End Function
+
+        Public Function GetDataSourceRowIndex(ByVal fieldName As String, ByVal value As Object) As Integer
+            Dim list As IList = ListItems()
+            For i As Integer = 0 To list.Count - 1
+                If Object.Equals(FieldValue(list(i), fieldName), value) Then Return i
+            Next
+            Return -1
+        End Function
+
+        Public Function GetDataSourceValue(ByVal column As LookUpColumnInfo, ByVal rowIndex As Integer) As Object
+            Return GetDataSourceValue(column.FieldName, rowIndex)
+        End Function
+
+        Public Function GetDataSourceRowIndex(ByVal column As LookUpColumnInfo, ByVal value As Object) As Integer
+            Return GetDataSourceRowIndex(column.FieldName, value)
+        End Function
+
+        ' The text a lookup shows for a key value.
+        Public Function GetDisplayText(ByVal keyValue As Object) As String
+            Dim display As Object = GetDisplayValueByKeyValue(keyValue)
+            Return If(display Is Nothing OrElse IsDBNull(display), NullText, display.ToString())
+        End Function
+
+        Public Function GetKeyValueByDisplayText(ByVal displayText As String) As Object
+            For Each item As Object In ListItems()
+                If Convert.ToString(FieldValue(item, DisplayMember)) = displayText Then Return FieldValue(item, ValueMember)
+            Next
+            Return Nothing
+        End Function
+
+        ' The rows of the data source.
+        Friend Function ListItems() As IList
+            If DataSource Is Nothing Then Return New Object() {}
+            Return ListBindingHelper.GetList(DataSource)
+        End Function
+
+        ' A field of a data source row (the row itself when no field is named).
+        Friend Shared Function FieldValue(ByVal item As Object, ByVal field As String) As Object
+            If item Is Nothing OrElse field = "" Then Return item
+            Dim prop As PropertyDescriptor = TypeDescriptor.GetProperties(item).Find(field, True)
+            Return If(prop Is Nothing, Nothing, prop.GetValue(item))
+        End Function
+
+        Public Function GetDataSourceRowByKeyValue(ByVal keyValue As Object) As Object
+            For Each item As Object In ListItems()
+                If Object.Equals(FieldValue(item, ValueMember), keyValue) Then Return item
+            Next
+            Return Nothing
+        End Function
+
+        Public Function GetDisplayValueByKeyValue(ByVal keyValue As Object) As Object
+            Dim row As Object = GetDataSourceRowByKeyValue(keyValue)
+            Return If(row Is Nothing, Nothing, FieldValue(row, DisplayMember))
+        End Function
+
+        Public Function GetKeyValueByDisplayValue(ByVal displayValue As Object) As Object
+            For Each item As Object In ListItems()
+                If Object.Equals(FieldValue(item, DisplayMember), displayValue) Then Return FieldValue(item, ValueMember)
+            Next
+            Return Nothing
+        End Function
+    End Class
+
+    Public Class RepositoryItemLookUpEdit
+        Inherits RepositoryItemLookUpEditBase
+
+        Public ReadOnly Property Columns As New LookUpColumnInfoCollection
+        Public Property ShowHeader As Boolean = True
+        Public Property ShowFooter As Boolean = True
+        Public Property ShowLines As Boolean = True
+        Public Property DropDownRows As Integer = 7
+        Public Property SearchMode As Integer
+        Public Property AutoSearchColumnIndex As Integer
+        Public Property HeaderClickMode As Integer
+        Public Property SortColumnIndex As Integer
+        Public Property CaseSensitiveSearch As Boolean
+
+        ' One column for each field of the data source's rows.
+        Public Sub PopulateColumns()
+            Columns.Clear()
+            For Each prop As PropertyDescriptor In ListBindingHelper.GetListItemProperties(DataSource)
+                Columns.Add(New LookUpColumnInfo(prop.Name, prop.DisplayName))
+            Next
+        End Sub
+    End Class
+
+    Public Enum GridLookUpViewType
+        [Default]
+        GridView
+        BandedView
+        AdvBandedView
+    End Enum
+
+    Public Class RepositoryItemGridLookUpEdit
+        Inherits RepositoryItemLookUpEditBase
+
+        ' The grid view the popup shows (a DevExpress.XtraGrid view, held as it is given).
+        Public Property View As Object
+        Public Property PopupViewType As GridLookUpViewType
+        Public Property ShowFooter As Boolean = True
+        Public Property ViewType As GridLookUpViewType
+        Public Property PopupFormSize As System.Drawing.Size
+        Public ReadOnly Property RepositoryItems As New List(Of RepositoryItem)
+
+        Public Function GetRowByKeyValue(ByVal keyValue As Object) As Object
+            Return GetDataSourceRowByKeyValue(keyValue)
+        End Function
+    End Class
+End Namespace

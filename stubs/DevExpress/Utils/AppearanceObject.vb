@@ -85,6 +85,7 @@ Namespace DevExpress.Utils
         Public Property BorderColor As Color = Color.Empty
         Public Property Image As Image
         Public Property ImageAlign As ContentAlignment
+        Public Property GradientMode As System.Drawing.Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
     End Class

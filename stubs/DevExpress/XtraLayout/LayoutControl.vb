@@ -1,11 +1,61 @@
-' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer gave them;
-' its layout items hold their control and caption, and the panel paints each shown caption left of its control.
+' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
+' gave them. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
+' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
+' tabbed group shows the controls of its selected page only. Appearance and customization settings are plain.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
+Imports System.Xml.Linq
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors
+Imports DevExpress.XtraLayout.Utils
+
+Namespace DevExpress.XtraLayout.Utils
+    Public Enum LayoutVisibility
+        Always
+        Never
+        OnlyInCustomization
+        OnlyInRuntime
+    End Enum
+
+    Public Enum InsertType
+        Left
+        Top
+        Right
+        Bottom
+    End Enum
+
+    Public Class LayoutGroupEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal group As LayoutGroup)
+            Me.Group = group
+        End Sub
+
+        Public ReadOnly Property Group As LayoutGroup
+    End Class
+
+    Public Delegate Sub LayoutGroupEventHandler(ByVal sender As Object, ByVal e As LayoutGroupEventArgs)
+
+    Public Structure Padding
+        Public Sub New(ByVal all As Integer)
+            Me.New(all, all, all, all)
+        End Sub
+
+        Public Sub New(ByVal left As Integer, ByVal right As Integer, ByVal top As Integer, ByVal bottom As Integer)
+            Me.Left = left
+            Me.Right = right
+            Me.Top = top
+            Me.Bottom = bottom
+        End Sub
+
+        Public Property Left As Integer
+        Public Property Right As Integer
+        Public Property Top As Integer
+        Public Property Bottom As Integer
+    End Structure
+End Namespace
 
 Namespace DevExpress.XtraLayout
     Public Enum SizeConstraintsType
@@ -14,46 +64,118 @@ Namespace DevExpress.XtraLayout
         Custom
     End Enum
 
-    Public Class LayoutControl
-        Inherits Panel
-        Implements ISupportInitialize, IStyleController
+    Public Enum TextAlignModeItem
+        UseParentOptions
+        AutoSize
+        CustomSize
+    End Enum
 
-        Public Property Root As LayoutControlGroup
-        Public Property AllowCustomizationMenu As Boolean = True
+    Public Enum TextAlignMode
+        AlignInLayoutControl
+        AlignInGroups
+        AlignInGroupsRecursive
+        CustomSize
+        AutoSize
+    End Enum
 
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+    Public Enum TextAlignModeGroup
+        UseParentOptions
+        AlignLocal
+        AlignWithChildren
+    End Enum
+
+    Public Enum ItemDragDropMode
+        [Default]
+        Allow
+        Disable
+    End Enum
+
+    Public Class OptionsItemText
+        Public Property TextToControlDistance As Integer
+        Public Property TextAlignMode As TextAlignMode
+    End Class
+
+    Public Class OptionsItemTextGroup
+        Public Property TextToControlDistance As Integer
+        Public Property TextAlignMode As TextAlignModeGroup
+    End Class
+
+    Public Class TabPageAppearance
+        Public ReadOnly Property Header As New AppearanceObject
+        Public ReadOnly Property HeaderActive As New AppearanceObject
+        Public ReadOnly Property HeaderHotTracked As New AppearanceObject
+        Public ReadOnly Property HeaderDisabled As New AppearanceObject
+        Public ReadOnly Property PageClient As New AppearanceObject
+    End Class
+
+    Public Class BaseLayoutItemOptionsToolTip
+        Public Property ToolTip As String = ""
+        Public Property ToolTipTitle As String = ""
+        Public Property ToolTipIconType As ToolTipIconType
+        Public Property IconToolTip As String = ""
+        Public Property IconToolTipTitle As String = ""
+        Public Property IconToolTipIconType As ToolTipIconType
+    End Class
+
+    Public Class BaseLayoutItemCustomizationOptions
+        Public Property AllowDrag As ItemDragDropMode
+        Public Property AllowDrop As ItemDragDropMode
+    End Class
+
+    Public Class LayoutAppearanceCollection
+        Public ReadOnly Property Control As New AppearanceObject
+        Public ReadOnly Property ControlDisabled As New AppearanceObject
+        Public ReadOnly Property ControlFocused As New AppearanceObject
+        Public ReadOnly Property ControlReadOnly As New AppearanceObject
+        Public ReadOnly Property DisabledLayoutItem As New AppearanceObject
+        Public ReadOnly Property DisabledLayoutGroupCaption As New AppearanceObject
+    End Class
+
+    Public Class OptionsCustomizationForm
+        Public Property DesignTimeCustomizationFormPositionAndSize As Rectangle
+        Public Property DefaultSaveDirectory As String = ""
+        Public Property DefaultRestoreDirectory As String = ""
+        Public Property ShowPropertyGrid As Boolean
+    End Class
+
+    Public Class OptionsSerialization
+        Public Property DiscardOldItems As Boolean
+        Public Property RestoreAppearanceItemCaption As Boolean
+        Public Property RestoreAppearanceTabPage As Boolean
+        Public Property RestoreLayoutGroupAppearanceGroup As Boolean
+    End Class
+
+    Public Class OptionsView
+        Public Property AllowHotTrack As Boolean
+        Public Property UseParentAutoScaleFactor As Boolean
+        Public Property DrawItemBorders As Boolean
+    End Class
+
+    Public Class LayoutItemCollection
+        Inherits Collection(Of BaseLayoutItem)
+
+        Private ReadOnly _owner As LayoutGroup
+
+        Public Sub New()
         End Sub
 
-        ' The layout shows every control that one of its items holds.
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-            For Each item As LayoutControlItem In ControlItems(Root)
-                item.Control.Visible = True
+        Friend Sub New(ByVal owner As LayoutGroup)
+            _owner = owner
+        End Sub
+
+        Public Sub AddRange(ByVal items As BaseLayoutItem())
+            For Each item As BaseLayoutItem In items
+                Add(item)
             Next
         End Sub
 
-        Private Shared Iterator Function ControlItems(ByVal group As LayoutControlGroup) As IEnumerable(Of LayoutControlItem)
-            If group Is Nothing Then Return
-            For Each item As BaseLayoutItem In group.Items
-                If TypeOf item Is LayoutControlGroup Then
-                    For Each inner As LayoutControlItem In ControlItems(CType(item, LayoutControlGroup))
-                        Yield inner
-                    Next
-                ElseIf TypeOf item Is LayoutControlItem AndAlso CType(item, LayoutControlItem).Control IsNot Nothing Then
-                    Yield CType(item, LayoutControlItem)
-                End If
-            Next
+        Public Function FindByName(ByVal name As String) As BaseLayoutItem
+            Return Me.FirstOrDefault(Function(i) i.Name = name)
         End Function
 
-        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            For Each item As LayoutControlItem In ControlItems(Root)
-                Dim c As Control = item.Control
-                If item.TextVisible AndAlso c.Visible AndAlso c.Parent Is Me AndAlso item.Text <> "" Then
-                    Dim width As Integer = Math.Max(item.TextSize.Width, 1)
-                    Dim area As New Rectangle(c.Left - item.TextToControlDistance - width, c.Top, width, c.Height)
-                    TextRenderer.DrawText(e.Graphics, item.Text, Font, area, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
-                End If
-            Next
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As BaseLayoutItem)
+            MyBase.InsertItem(index, item)
+            If _owner IsNot Nothing Then item.Parent = _owner
         End Sub
     End Class
 
@@ -61,8 +183,12 @@ Namespace DevExpress.XtraLayout
         Inherits Component
         Implements ISupportInitialize
 
+        Private _text As String = ""
+        Private _visibility As LayoutVisibility
+
+        Public Event TextChanged As EventHandler
+
         Public Property Name As String = ""
-        Public Property Text As String = ""
         Public Property CustomizationFormText As String = ""
         Public Property Location As Point
         Public Property Size As Size
@@ -72,7 +198,83 @@ Namespace DevExpress.XtraLayout
         Public Property TextVisible As Boolean = True
         Public Property TextLocation As Locations
         Public Property TextToControlDistance As Integer
+        Public Property TextAlignMode As TextAlignModeItem
         Public Property SizeConstraintsType As SizeConstraintsType
+        Public Property Spacing As Utils.Padding
+        Public Property Padding As Utils.Padding
+        Public Property AllowHotTrack As Boolean
+        Public Property AllowHide As Boolean = True
+        Public Property AllowHtmlStringInCaption As Boolean
+        Public Property ShowInCustomizationForm As Boolean = True
+        Public Property Tag As Object
+        Public Property Image As Image
+        Public Property ImageAlignment As ContentAlignment
+        Public ReadOnly Property AppearanceItemCaption As New AppearanceObject
+        Public ReadOnly Property OptionsToolTip As New BaseLayoutItemOptionsToolTip
+        Public ReadOnly Property OptionsCustomization As New BaseLayoutItemCustomizationOptions
+        Public Property Parent As LayoutGroup
+        Public Property Owner As LayoutControl
+        Friend TabParent As TabbedGroup
+
+        Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(ByVal value As String)
+                _text = value
+                RaiseEvent TextChanged(Me, EventArgs.Empty)
+                If Owner IsNot Nothing Then Owner.Invalidate()
+            End Set
+        End Property
+
+        Public Property Visibility As LayoutVisibility
+            Get
+                Return _visibility
+            End Get
+            Set(ByVal value As LayoutVisibility)
+                _visibility = value
+                ShowControls()
+            End Set
+        End Property
+
+        ' Whether the item is out of the layout (in its hidden list).
+        Public ReadOnly Property IsHidden As Boolean
+            Get
+                Return Owner IsNot Nothing AndAlso Owner.HiddenItems.Contains(Me)
+            End Get
+        End Property
+
+        ' Shown unless it, or a group it is in, is hidden or never visible at run time.
+        Friend Overridable ReadOnly Property Shown As Boolean
+            Get
+                If IsHidden OrElse Visibility = LayoutVisibility.Never OrElse Visibility = LayoutVisibility.OnlyInCustomization Then Return False
+                If TabParent IsNot Nothing Then Return TabParent.ShowsPage(Me)
+                Return Parent Is Nothing OrElse Parent.ShowsChild(Me)
+            End Get
+        End Property
+
+        ' Shows or hides the controls this item holds.
+        Friend Overridable Sub ShowControls()
+        End Sub
+
+        Public Sub HideToCustomization()
+            If Owner Is Nothing Then Return
+            If Parent IsNot Nothing Then Parent.Items.Remove(Me)
+            If Not Owner.HiddenItems.Contains(Me) Then Owner.HiddenItems.Add(Me)
+            ShowControls()
+        End Sub
+
+        Public Sub RestoreFromCustomization()
+            RestoreFromCustomization(Nothing, InsertType.Bottom)
+        End Sub
+
+        Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
+            If Owner Is Nothing Then Return
+            Owner.HiddenItems.Remove(Me)
+            Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, Owner.Root)
+            If group IsNot Nothing AndAlso Not group.Items.Contains(Me) Then group.Items.Add(Me)
+            ShowControls()
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -84,33 +286,404 @@ Namespace DevExpress.XtraLayout
     Public Class LayoutControlItem
         Inherits BaseLayoutItem
 
+        Private _control As Control
+
+        Public Property ControlAlignment As ContentAlignment
+        Public Property TrimClientAreaToControl As Boolean = True
+        Public Property FillControlToClientArea As Boolean = True
+
         Public Property Control As Control
+            Get
+                Return _control
+            End Get
+            Set(ByVal value As Control)
+                _control = value
+                ShowControls()
+            End Set
+        End Property
+
+        Public ReadOnly Property ControlName As String
+            Get
+                Return If(_control Is Nothing, "", _control.Name)
+            End Get
+        End Property
+
+        Friend Overrides Sub ShowControls()
+            If _control IsNot Nothing AndAlso Owner IsNot Nothing Then
+                _control.Visible = Shown
+                Owner.Invalidate()
+            End If
+        End Sub
     End Class
 
     Public Class EmptySpaceItem
-        Inherits BaseLayoutItem
+        Inherits LayoutControlItem
     End Class
 
-    Public Class OptionsItemText
-        Public Property TextToControlDistance As Integer
+    Public Class SimpleSeparator
+        Inherits EmptySpaceItem
+    End Class
+
+    Public Class SplitterItem
+        Inherits EmptySpaceItem
+    End Class
+
+    ' A caption on its own, painted by the layout at the item's place.
+    Public Class SimpleLabelItem
+        Inherits EmptySpaceItem
+    End Class
+
+    Public Class LayoutGroup
+        Inherits BaseLayoutItem
+
+        Public Sub New()
+            Items = New LayoutItemCollection(Me)
+        End Sub
+
+        Public ReadOnly Property Items As LayoutItemCollection
+        Public Property GroupBordersVisible As Boolean = True
+        Public Property EnableIndentsWithoutBorders As DefaultBoolean
+        Public Property AllowDrawBackground As Boolean = True
+        Public Property Enabled As Boolean = True
+        Public Property CaptionImage As Image
+        Public Property CaptionImageVisible As Boolean = True
+        Public Property CaptionImagePadding As Utils.Padding
+        Public Property ContentImageAlignment As ContentAlignment
+        Public Property ExpandButtonVisible As Boolean
+        Public Property ExpandButtonLocation As GroupElementLocation
+        Public Property ExpandButtonMode As DevExpress.Utils.Controls.ExpandButtonMode
+        Public Property ExpandOnDoubleClick As Boolean
+        Public Property Expanded As Boolean = True
+        Public ReadOnly Property OptionsItemText As New OptionsItemTextGroup
+        Public ReadOnly Property AppearanceGroup As New AppearanceObject
+        Public ReadOnly Property AppearanceTabPage As New TabPageAppearance
+
+        Friend Overridable Function ShowsChild(ByVal child As BaseLayoutItem) As Boolean
+            Return Shown
+        End Function
+
+        Friend Overrides Sub ShowControls()
+            For Each item As BaseLayoutItem In Items
+                item.Owner = Owner
+                item.ShowControls()
+            Next
+        End Sub
+
+        Public Function AddItem() As LayoutControlItem
+            Return AddItem(New LayoutControlItem(), Nothing, InsertType.Bottom)
+        End Function
+
+        Public Function AddItem(ByVal item As BaseLayoutItem) As BaseLayoutItem
+            Return AddItem(item, Nothing, InsertType.Bottom)
+        End Function
+
+        Public Function AddItem(ByVal item As BaseLayoutItem, ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType) As BaseLayoutItem
+            item.Owner = Owner
+            Dim index As Integer = If(baseItem Is Nothing, -1, Items.IndexOf(baseItem))
+            If index < 0 Then Items.Add(item) Else Items.Insert(If(insertType = InsertType.Right OrElse insertType = InsertType.Bottom, index + 1, index), item)
+            If TypeOf item Is LayoutControlItem AndAlso Owner IsNot Nothing AndAlso CType(item, LayoutControlItem).Control IsNot Nothing Then
+                Owner.Controls.Add(CType(item, LayoutControlItem).Control)
+            End If
+            item.ShowControls()
+            Return item
+        End Function
+
+        Public Sub Remove(ByVal item As BaseLayoutItem)
+            Items.Remove(item)
+            If TypeOf item Is LayoutControlItem AndAlso CType(item, LayoutControlItem).Control IsNot Nothing Then CType(item, LayoutControlItem).Control.Visible = False
+        End Sub
     End Class
 
     Public Class LayoutControlGroup
-        Inherits BaseLayoutItem
+        Inherits LayoutGroup
 
-        Public ReadOnly Property Items As New LayoutItemCollection
-        Public Property GroupBordersVisible As Boolean = True
-        Public Property EnableIndentsWithoutBorders As DefaultBoolean
-        Public ReadOnly Property OptionsItemText As New OptionsItemText
+        Public ReadOnly Property OptionsToolTipGroup As New BaseLayoutItemOptionsToolTip
     End Class
 
-    Public Class LayoutItemCollection
-        Inherits Collection(Of BaseLayoutItem)
+    Public Class TabbedGroup
+        Inherits BaseLayoutItem
 
-        Public Sub AddRange(ByVal items As BaseLayoutItem())
-            For Each item As BaseLayoutItem In items
-                Add(item)
+        Private _selected As LayoutGroup
+
+        Public Event SelectedPageChanged As EventHandler
+
+        Public ReadOnly Property TabPages As New TabbedGroupPages
+        Public Property MultiLine As DefaultBoolean
+        Public Property ShowTabHeader As DefaultBoolean
+        Public Property HeaderAutoFill As DefaultBoolean
+        Public ReadOnly Property AppearanceTabPage As New TabPageAppearance
+
+        Public Function AddTabPage() As LayoutControlGroup
+            Dim page As New LayoutControlGroup With {.Owner = Owner, .TabParent = Me}
+            TabPages.Add(page)
+            Return page
+        End Function
+
+        Public Property SelectedTabPage As LayoutGroup
+            Get
+                Return If(_selected, TryCast(TabPages.FirstOrDefault(), LayoutGroup))
+            End Get
+            Set(ByVal value As LayoutGroup)
+                _selected = value
+                ShowControls()
+                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property SelectedTabPageIndex As Integer
+            Get
+                Return TabPages.IndexOf(SelectedTabPage)
+            End Get
+            Set(ByVal value As Integer)
+                SelectedTabPage = TabPages(value)
+            End Set
+        End Property
+
+        Friend Overrides Sub ShowControls()
+            For Each page As LayoutGroup In TabPages
+                page.TabParent = Me
+                page.Owner = Owner
             Next
+            For Each page As LayoutGroup In TabPages
+                page.ShowControls()
+            Next
+        End Sub
+
+        Friend Function ShowsPage(ByVal page As BaseLayoutItem) As Boolean
+            Return Shown AndAlso page Is SelectedTabPage
+        End Function
+    End Class
+
+    Public Class TabbedControlGroup
+        Inherits TabbedGroup
+    End Class
+
+    Public Class TabbedGroupPages
+        Inherits Collection(Of LayoutGroup)
+
+        Public Sub AddRange(ByVal pages As BaseLayoutItem())
+            For Each page As BaseLayoutItem In pages
+                Add(CType(page, LayoutGroup))
+            Next
+        End Sub
+
+        Public Function FindByName(ByVal name As String) As LayoutGroup
+            Return Me.FirstOrDefault(Function(p) p.Name = name)
+        End Function
+    End Class
+
+    ' What the program reads of a layout through this interface.
+    Public Interface ILayoutControl
+        Property EnableCustomizationMode As Boolean
+    End Interface
+
+    Public Class LayoutHitInfo
+        Public Property Item As BaseLayoutItem
+    End Class
+
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+
+        Public Property HitInfo As New LayoutHitInfo
+        Public Property Menu As DevExpress.Utils.Menu.DXPopupMenu
+        Public Property Allow As Boolean = True
+    End Class
+
+    Public Delegate Sub PopupMenuShowingEventHandler(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs)
+
+    Public Delegate Sub LayoutUpgradeEventHandler(ByVal sender As Object, ByVal e As LayoutUpgadeEventArgs)
+
+    Public Class LayoutControl
+        Inherits Panel
+        Implements ISupportInitialize, IStyleController, ILayoutControl
+
+        Private _root As LayoutControlGroup
+
+        Public Event LayoutUpgrade As LayoutUpgradeEventHandler
+        Public Event GroupExpandChanged As LayoutGroupEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+
+        Public Property EnableCustomizationMode As Boolean Implements ILayoutControl.EnableCustomizationMode
+
+        Public Property AllowCustomizationMenu As Boolean = True
+        Public ReadOnly Property HiddenItems As New LayoutItemCollection
+        Public ReadOnly Property Appearance As New LayoutAppearanceCollection
+        Public ReadOnly Property OptionsCustomizationForm As New OptionsCustomizationForm
+        Public ReadOnly Property OptionsSerialization As New OptionsSerialization
+        Public ReadOnly Property OptionsView As New OptionsView
+        Public ReadOnly Property OptionsItemText As New OptionsItemText
+        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
+        Public Property LayoutVersion As String = ""
+
+        Public Property Root As LayoutControlGroup
+            Get
+                Return _root
+            End Get
+            Set(ByVal value As LayoutControlGroup)
+                _root = value
+            End Set
+        End Property
+
+        ' Every item of the layout, hidden ones included.
+        Public ReadOnly Property Items As LayoutItemCollection
+            Get
+                Dim all As New LayoutItemCollection
+                For Each item As BaseLayoutItem In AllItems(_root).Concat(HiddenItems)
+                    all.Add(item)
+                Next
+                Return all
+            End Get
+        End Property
+
+        Friend Shared Iterator Function AllItems(ByVal item As BaseLayoutItem) As IEnumerable(Of BaseLayoutItem)
+            If item Is Nothing Then Return
+            Yield item
+            Dim children As IEnumerable(Of BaseLayoutItem) = If(TypeOf item Is LayoutGroup, CType(item, LayoutGroup).Items, If(TypeOf item Is TabbedGroup, CType(item, TabbedGroup).TabPages.Cast(Of BaseLayoutItem)(), Enumerable.Empty(Of BaseLayoutItem)()))
+            For Each child As BaseLayoutItem In children
+                For Each inner As BaseLayoutItem In AllItems(child)
+                    Yield inner
+                Next
+            Next
+        End Function
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        ' Every item learns its layout, and the controls are shown as their items say.
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            For Each item As BaseLayoutItem In Items
+                item.Owner = Me
+            Next
+            If _root IsNot Nothing Then _root.ShowControls()
+            For Each item As BaseLayoutItem In HiddenItems
+                item.ShowControls()
+            Next
+            If _defaultLayout Is Nothing Then _defaultLayout = LayoutXml()
+        End Sub
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout()
+            EndInit()
+        End Sub
+
+        Private _defaultLayout As XElement
+
+        ' The layout as the user left it: which items are hidden and which are not shown.
+        Private Function LayoutXml() As XElement
+            Return New XElement("Layout", New XAttribute("Version", LayoutVersion),
+                                Items.Where(Function(i) i.Name <> "").Select(Function(i) New XElement("Item", New XAttribute("Name", i.Name), New XAttribute("Hidden", i.IsHidden), New XAttribute("Visibility", i.Visibility.ToString()))))
+        End Function
+
+        Private Sub ApplyLayout(ByVal doc As XElement)
+            Dim version As String = CStr(doc.Attribute("Version"))
+            If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
+            Dim byName As Dictionary(Of String, BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").GroupBy(Function(i) i.Name).ToDictionary(Function(g) g.Key, Function(g) g.First())
+            For Each element As XElement In doc.Elements("Item")
+                Dim item As BaseLayoutItem = Nothing
+                If Not byName.TryGetValue(CStr(element.Attribute("Name")), item) Then Continue For
+                item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), CStr(element.Attribute("Visibility"))), LayoutVisibility)
+                If CBool(element.Attribute("Hidden")) AndAlso Not item.IsHidden Then item.HideToCustomization()
+                If Not CBool(element.Attribute("Hidden")) AndAlso item.IsHidden Then item.RestoreFromCustomization()
+            Next
+        End Sub
+
+        Public Sub SaveLayoutToXml(ByVal path As String)
+            LayoutXml().Save(path)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(ByVal path As String)
+            ApplyLayout(XElement.Load(path))
+        End Sub
+
+        ' Back to the layout the designer made.
+        Public Sub RestoreDefaultLayout()
+            If _defaultLayout IsNot Nothing Then ApplyLayout(_defaultLayout)
+        End Sub
+
+        Public Sub ShowCustomizationForm()
+        End Sub
+
+        Public ReadOnly Property IsPrintingAvailable As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Sub ShowPrintPreview()
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            For Each item As BaseLayoutItem In AllItems(_root)
+                If Not item.TextVisible OrElse item.Text = "" OrElse Not item.Shown Then Continue For
+                If TypeOf item Is SimpleLabelItem Then
+                    TextRenderer.DrawText(e.Graphics, item.Text, Font, New Rectangle(item.Location, item.Size), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.WordBreak)
+                ElseIf TypeOf item Is LayoutControlItem Then
+                    Dim c As Control = CType(item, LayoutControlItem).Control
+                    If c Is Nothing OrElse c.Parent IsNot Me Then Continue For
+                    Dim width As Integer = Math.Max(item.TextSize.Width, TextRenderer.MeasureText(item.Text, Font).Width)
+                    Dim area As New Rectangle(c.Left - item.TextToControlDistance - width, c.Top, width, c.Height)
+                    TextRenderer.DrawText(e.Graphics, item.Text, Font, area, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
+                End If
+            Next
+        End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraLayout.Helpers
+    Public Class FlatItemsList
+        ' The item and every item nested in it.
+        Public Function GetItemsList(ByVal item As BaseLayoutItem) As List(Of BaseLayoutItem)
+            Return LayoutControl.AllItems(item).ToList()
+        End Function
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraLayout.Customization
+    ' The window in which a user rearranges a layout: its parts are there for a form derived from it to set up.
+    Public Class CustomizationForm
+        Inherits XtraForm
+
+        Protected layoutControl1 As New LayoutControl With {.Dock = DockStyle.Fill}
+        Protected layoutControlGroup1 As New LayoutControlGroup
+        Protected tabbedControlGroup1 As New TabbedControlGroup
+        Protected layoutTreeViewGroup As New LayoutControlGroup
+        Protected hiddenItemsGroup As New LayoutControlGroup
+        Protected buttonsPanelItem As New LayoutControlItem
+        Protected layoutTreeViewItem As New LayoutControlItem
+        Protected hiddenItemsListItem As New LayoutControlItem
+        Protected propertyGridItem As New LayoutControlItem
+        Protected splitterItem1 As New SplitterItem
+        Protected buttonsPanel1 As New FlowLayoutPanel
+        Protected layoutTreeView1 As New LayoutTreeView
+        Protected hiddenItemsList1 As New HiddenItemsList
+        Protected customizationPropertyGrid1 As New PropertyGrid
+
+        Public Sub New()
+            layoutControl1.Root = layoutControlGroup1
+            layoutControl1.Controls.AddRange(New Control() {buttonsPanel1, layoutTreeView1, hiddenItemsList1, customizationPropertyGrid1})
+            Controls.Add(layoutControl1)
+        End Sub
+    End Class
+
+    Public Class LayoutTreeView
+        Inherits TreeView
+
+        Public Property ShowHiddenItemsInTreeView As Boolean
+    End Class
+
+    Public Class HiddenItemsList
+        Inherits ListBox
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 End Namespace

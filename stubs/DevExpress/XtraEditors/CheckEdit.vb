@@ -77,6 +77,7 @@ Namespace DevExpress.XtraEditors
             MyBase.OnCheckedChanged(e)
             RaiseEvent EditValueChanged(Me, e)
             Properties.RaiseEditValueChanged(Me, e)
+            Properties.RaiseCheckedChanged(Me, e)
         End Sub
     End Class
 End Namespace

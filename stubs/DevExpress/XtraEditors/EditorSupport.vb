@@ -22,6 +22,23 @@ Namespace DevExpress.XtraEditors
             Tips.SetToolTip(editor, text)
         End Sub
 
+        ' Shows one small button inside an editor, at its right, for each visible editor button (a drop-down
+        ' list's own Combo button aside); a click calls click.
+        Friend Sub ShowEditorButtons(ByVal editor As Control, ByVal buttons As Controls.EditorButtonCollection, ByVal shown As List(Of Button), ByVal click As Action(Of Controls.EditorButton))
+            For Each b As Button In shown
+                editor.Controls.Remove(b)
+                b.Dispose()
+            Next
+            shown.Clear()
+            For Each eb As Controls.EditorButton In buttons
+                If Not eb.Visible OrElse (TypeOf editor Is ComboBox AndAlso eb.Kind = Controls.ButtonPredefines.Combo) Then Continue For
+                Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False}
+                AddHandler b.Click, Sub(s, e) click(CType(CType(s, Button).Tag, Controls.EditorButton))
+                shown.Add(b)
+                editor.Controls.Add(b)
+            Next
+        End Sub
+
         ' The value an editor holds for an empty one (Nothing and DBNull both count as empty).
         Friend Function IsEmpty(ByVal value As Object) As Boolean
             Return value Is Nothing OrElse IsDBNull(value) OrElse (TypeOf value Is String AndAlso CStr(value) = "")

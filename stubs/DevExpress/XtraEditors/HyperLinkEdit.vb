@@ -12,6 +12,7 @@ Namespace DevExpress.XtraEditors
 
         Public Event EditValueChanged As EventHandler
         Public Event OpenLink As OpenLinkEventHandler
+        Public Event ButtonClick As ButtonPressedEventHandler
 
         Public ReadOnly Property Properties As New RepositoryItemHyperLinkEdit
         Public Property StyleController As IStyleController
@@ -41,6 +42,7 @@ Namespace DevExpress.XtraEditors
             MyBase.OnLinkClicked(e)
             Dim args As New OpenLinkEventArgs(_editValue)
             RaiseEvent OpenLink(Me, args)
+            Properties.RaiseOpenLink(Me, args)
             If Not args.Handled AndAlso args.EditValue IsNot Nothing Then Process.Start(args.EditValue.ToString())
         End Sub
     End Class

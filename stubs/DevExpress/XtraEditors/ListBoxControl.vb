@@ -41,13 +41,37 @@ Namespace DevExpress.XtraEditors
         Public Property ImageList As Object
     End Class
 
+    ' Its Items are CheckedListBoxItems, whose CheckState follows the list; ItemCheck comes after the change.
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
 
+        Private _filling As Boolean
+
+        Public Shadows Event ItemCheck As Controls.ItemCheckEventHandler
+
         Public Sub New()
             CheckOnClick = True
+            AddHandler Items.CollectionChanged, Sub(s, e) FillList()
         End Sub
 
+        Public Shadows ReadOnly Property Items As New CheckedListBoxItemCollection
         Public Property StyleController As IStyleController
+        Public Shadows Property BorderStyle As Controls.BorderStyles
+
+        Private Sub FillList()
+            _filling = True
+            MyBase.Items.Clear()
+            For Each item As CheckedListBoxItem In Items
+                MyBase.Items.Add(item, item.CheckState)
+            Next
+            _filling = False
+        End Sub
+
+        Protected Overrides Sub OnItemCheck(ByVal e As System.Windows.Forms.ItemCheckEventArgs)
+            MyBase.OnItemCheck(e)
+            If _filling Then Return
+            Items(e.Index).CheckState = e.NewValue
+            RaiseEvent ItemCheck(Me, New Controls.ItemCheckEventArgs(e.Index, e.NewValue))
+        End Sub
     End Class
 End Namespace

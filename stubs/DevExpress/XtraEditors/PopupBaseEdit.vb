@@ -15,6 +15,11 @@ Namespace DevExpress.XtraEditors
         Private ReadOnly _properties As RepositoryItem
 
         Public Event EditValueChanged As EventHandler
+        Public Event ButtonClick As ButtonPressedEventHandler
+        Public Event QueryPopUp As System.ComponentModel.CancelEventHandler
+        Public Event QueryCloseUp As System.ComponentModel.CancelEventHandler
+
+        Private ReadOnly _buttons As New List(Of Button)
 
         Protected Sub New()
             DropDownStyle = ComboBoxStyle.DropDownList
@@ -78,6 +83,23 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        Public Sub PerformClick(ByVal button As EditorButton)
+            Dim args As New ButtonPressedEventArgs(button)
+            RaiseEvent ButtonClick(Me, args)
+            BaseProperties.RaiseButtonClick(Me, args)
+        End Sub
+
+        Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
+            Dim args As New System.ComponentModel.CancelEventArgs
+            RaiseEvent QueryPopUp(Me, args)
+            If args.Cancel Then BeginInvoke(New MethodInvoker(Sub() DroppedDown = False)) Else MyBase.OnDropDown(e)
+        End Sub
+
+        Protected Overrides Sub OnDropDownClosed(ByVal e As EventArgs)
+            RaiseEvent QueryCloseUp(Me, New System.ComponentModel.CancelEventArgs)
+            MyBase.OnDropDownClosed(e)
+        End Sub
+
         Public Sub ShowPopup()
             DroppedDown = True
         End Sub
@@ -109,6 +131,7 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Sub PropertiesChanged() Implements IPropertiesOwner.PropertiesChanged
+            ShowEditorButtons(Me, BaseProperties.Buttons, _buttons, AddressOf PerformClick)
             _updating = True
             Try
                 FillItems()

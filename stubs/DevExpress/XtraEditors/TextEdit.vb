@@ -154,18 +154,7 @@ Namespace DevExpress.XtraEditors
 
         ' Shows one small button inside the box, at its right, for each visible editor button.
         Protected Overrides Sub PropertiesChanged()
-            For Each b As Button In _buttons
-                Controls.Remove(b)
-                b.Dispose()
-            Next
-            _buttons.Clear()
-            For Each eb As EditorButton In Properties.Buttons
-                If Not eb.Visible Then Continue For
-                Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False}
-                AddHandler b.Click, Sub(s, e) PerformClick(CType(CType(s, Button).Tag, EditorButton))
-                _buttons.Add(b)
-                Controls.Add(b)
-            Next
+            ShowEditorButtons(Me, Properties.Buttons, _buttons, AddressOf PerformClick)
         End Sub
 
         Public Sub PerformClick(ByVal button As EditorButton)

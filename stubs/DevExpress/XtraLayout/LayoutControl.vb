@@ -502,6 +502,8 @@ Namespace DevExpress.XtraLayout
         Public Event LayoutUpgrade As LayoutUpgradeEventHandler
         Public Event GroupExpandChanged As LayoutGroupEventHandler
         Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public Event ShowCustomization As EventHandler
+        Public Event HideCustomization As EventHandler
 
         Public Property EnableCustomizationMode As Boolean Implements ILayoutControl.EnableCustomizationMode
 
@@ -604,7 +606,14 @@ Namespace DevExpress.XtraLayout
             If _defaultLayout IsNot Nothing Then ApplyLayout(_defaultLayout)
         End Sub
 
+        ' There is no customization window here: the layout is only told that customizing began and ended.
         Public Sub ShowCustomizationForm()
+            RaiseEvent ShowCustomization(Me, EventArgs.Empty)
+            HideCustomizationForm()
+        End Sub
+
+        Public Sub HideCustomizationForm()
+            RaiseEvent HideCustomization(Me, EventArgs.Empty)
         End Sub
 
         Public ReadOnly Property IsPrintingAvailable As Boolean

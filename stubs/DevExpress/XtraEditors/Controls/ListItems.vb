@@ -72,6 +72,11 @@ Namespace DevExpress.XtraEditors.Controls
             Me.SortOrder = sortOrder
         End Sub
 
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment, ByVal sortOrder As ColumnSortOrder, ByVal allowSort As DefaultBoolean)
+            Me.New(fieldName, caption, width, formatType, formatString, visible, alignment, sortOrder)
+            Me.AllowSort = allowSort
+        End Sub
+
         Public Property FieldName As String = ""
         Public Property Caption As String = ""
         Public Property Width As Integer = 20
@@ -80,6 +85,7 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property Visible As Boolean = True
         Public Property Alignment As HorzAlignment
         Public Property SortOrder As ColumnSortOrder
+        Public Property AllowSort As DefaultBoolean
     End Class
 
     Public Class LookUpColumnInfoCollection
@@ -144,18 +150,40 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Description = description
         End Sub
 
+        Public Sub New(ByVal value As Object, ByVal description As String, ByVal checkState As CheckState, ByVal enabled As Boolean)
+            Me.New(value, description)
+            Me.CheckState = checkState
+            Me.Enabled = enabled
+        End Sub
+
+        Public Sub New(ByVal value As Object, ByVal checkState As CheckState)
+            Me.Value = value
+            Me.CheckState = checkState
+        End Sub
+
         Public Sub New(ByVal value As Object, ByVal isChecked As Boolean)
             Me.Value = value
             CheckState = If(isChecked, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
         End Sub
 
+        Private _description As String
+
         Public Property Value As Object
-        Public Property Description As String
         Public Property CheckState As CheckState
+
+        ' The text shown for the item: its value's text unless a description was given.
+        Public Property Description As String
+            Get
+                Return If(_description, If(Value Is Nothing, "", Value.ToString()))
+            End Get
+            Set(ByVal value As String)
+                _description = value
+            End Set
+        End Property
         Public Property Enabled As Boolean = True
 
         Public Overrides Function ToString() As String
-            Return If(Description, If(Value Is Nothing, "", Value.ToString()))
+            Return Description
         End Function
     End Class
 

@@ -11,6 +11,11 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Description = description
         End Sub
 
+        Public Sub New(ByVal value As Object, ByVal description As String, ByVal enabled As Boolean)
+            Me.New(value, description)
+            Me.Enabled = enabled
+        End Sub
+
         Public Property Value As Object
         Public Property Description As String = ""
         Public Property Enabled As Boolean = True

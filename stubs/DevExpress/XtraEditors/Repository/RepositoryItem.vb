@@ -30,6 +30,9 @@ Namespace DevExpress.XtraEditors.Repository
             Set(ByVal value As Control)
                 _ownerEdit = value
                 AddHandler Buttons.CollectionChanged, Sub(s, e) OnChanged()
+                AddHandler value.Click, Sub(s, e) RaiseEvent Click(s, e)
+                AddHandler value.DoubleClick, Sub(s, e) RaiseEvent DoubleClick(s, e)
+                AddHandler value.Enter, Sub(s, e) RaiseEvent Enter(s, e)
             End Set
         End Property
 
@@ -40,6 +43,9 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Event ButtonClick As ButtonPressedEventHandler
         Public Event EditValueChanged As EventHandler
+        Public Event Click As EventHandler
+        Public Event DoubleClick As EventHandler
+        Public Event Enter As EventHandler
 
         Friend Sub RaiseButtonClick(ByVal sender As Object, ByVal e As ButtonPressedEventArgs)
             RaiseEvent ButtonClick(sender, e)
@@ -186,6 +192,12 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property Caption As String = ""
         Public Property SingleClick As Boolean
         Public Property StartLinkOnClickingEmptySpace As Boolean = True
+
+        Public Event OpenLink As OpenLinkEventHandler
+
+        Friend Sub RaiseOpenLink(ByVal sender As Object, ByVal e As OpenLinkEventArgs)
+            RaiseEvent OpenLink(sender, e)
+        End Sub
         Public Property Image As Image
         Public Property LinkColor As Color
     End Class
@@ -212,6 +224,12 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property GlyphAlignment As HorzAlignment
         Public Property FullFocusRect As Boolean
         Public Property AutoWidth As Boolean
+        Public Event CheckedChanged As EventHandler
+
+        Friend Sub RaiseCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+            RaiseEvent CheckedChanged(sender, e)
+        End Sub
+
         Public Property DisplayValueChecked As String = ""
         Public Property DisplayValueUnchecked As String = ""
     End Class
@@ -349,6 +367,13 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class PersistentRepository
         Inherits Component
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container.Add(Me)
+        End Sub
 
         Public ReadOnly Property Items As New List(Of RepositoryItem)
     End Class

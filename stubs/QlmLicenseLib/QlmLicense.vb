@@ -7,7 +7,7 @@ Namespace QlmLicenseLib
     Public Class QlmLicense
         Implements IDisposable
 
-        Public Const Refusal As String = "The licence server refused the request."
+        Private Const Refusal As String = "The licence server refused the request."
 
         Private _status As Integer = LicStatusCodeEnum.LIC_FLAG_NOLICENSE
 

@@ -32,7 +32,7 @@ Namespace DevExpress.XtraEditors
             shown.Clear()
             For Each eb As Controls.EditorButton In buttons
                 If Not eb.Visible OrElse (TypeOf editor Is ComboBox AndAlso eb.Kind = Controls.ButtonPredefines.Combo) Then Continue For
-                Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False}
+                Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False, .FlatStyle = FlatStyle.Flat, .Padding = Padding.Empty}
                 AddHandler b.Click, Sub(s, e) click(CType(CType(s, Button).Tag, Controls.EditorButton))
                 shown.Add(b)
                 editor.Controls.Add(b)

@@ -33,7 +33,5 @@ Namespace DevExpress.Data
 
     Public Class SelectionChangedEventArgs
         Inherits EventArgs
-
-        Public Property ControllerRow As Integer
     End Class
 End Namespace

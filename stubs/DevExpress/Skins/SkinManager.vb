@@ -13,25 +13,17 @@ Namespace DevExpress.Skins
 
     Public Class SkinManager
         Public Shared ReadOnly Property [Default] As New SkinManager
-        Public Shared Property AllowFormSkins As Boolean
-        Public Shared Property AllowMdiFormSkins As Boolean
 
         ' The skins that can be chosen (none: nothing is painted from skins here).
         Public ReadOnly Property Skins As New List(Of SkinContainer)
 
         Public Shared Sub DisableMdiFormSkins()
-            AllowMdiFormSkins = False
         End Sub
 
         Public Shared Sub EnableFormSkins()
-            AllowFormSkins = True
         End Sub
 
         Public Shared Sub DisableFormSkins()
-            AllowFormSkins = False
-        End Sub
-
-        Public Sub RegisterAssembly(ByVal assembly As System.Reflection.Assembly)
         End Sub
     End Class
 End Namespace

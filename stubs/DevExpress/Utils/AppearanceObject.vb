@@ -39,15 +39,12 @@ Namespace DevExpress.Utils
     Public Class OptionsColumnLayout
         Public Property StoreAllOptions As Boolean
         Public Property StoreAppearance As Boolean
-        Public Property StoreLayout As Boolean = True
     End Class
 
     Public Class OptionsLayoutGrid
         Public ReadOnly Property Columns As New OptionsColumnLayout
         Public Property StoreAllOptions As Boolean
         Public Property StoreAppearance As Boolean
-        Public Property StoreDataSettings As Boolean = True
-        Public Property StoreVisualOptions As Boolean = True
     End Class
 
     Public Class LayoutUpgadeEventArgs
@@ -59,8 +56,6 @@ Namespace DevExpress.Utils
 
         Public ReadOnly Property PreviousVersion As String
     End Class
-
-    Public Delegate Sub LayoutUpgadeEventHandler(ByVal sender As Object, ByVal e As LayoutUpgadeEventArgs)
 
     Public Class AppearanceOptions
         Public Property UseFont As Boolean

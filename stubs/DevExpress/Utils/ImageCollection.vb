@@ -48,10 +48,6 @@ Namespace DevExpress.Utils
 
         Public Property ImageStream As ImageCollectionStreamer
 
-        Public Sub AddImage(ByVal image As Image)
-            List.Images.Add(image)
-        End Sub
-
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

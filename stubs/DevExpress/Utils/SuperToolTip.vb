@@ -6,7 +6,6 @@ Namespace DevExpress.Utils
         Public Property Text As String = ""
         Public Property LeftIndent As Integer
         Public Property Image As System.Drawing.Image
-        Public Property ImageToTextDistance As Integer
         Public ReadOnly Property Appearance As New AppearanceObject
     End Class
 

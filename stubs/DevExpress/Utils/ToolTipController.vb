@@ -24,7 +24,6 @@ Namespace DevExpress.Utils
         Public Property Title As String = ""
         Public Property SuperTip As SuperToolTip
         Public Property ToolTipType As ToolTipType
-        Public Property IconType As ToolTipIconType
     End Class
 
     Public Class ToolTipControllerGetActiveObjectInfoEventArgs
@@ -50,7 +49,6 @@ Namespace DevExpress.Utils
         Public Property SuperTip As SuperToolTip
         Public Property SelectedControl As Control
         Public Property ToolTipType As ToolTipType
-        Public Property IconType As ToolTipIconType
     End Class
 
     Public Delegate Sub ToolTipControllerBeforeShowEventHandler(ByVal sender As Object, ByVal e As ToolTipControllerShowEventArgs)
@@ -73,7 +71,6 @@ Namespace DevExpress.Utils
         Public Event BeforeShow As ToolTipControllerBeforeShowEventHandler
 
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceTitle As New AppearanceObject
         Public Property ToolTipType As ToolTipType
         Public Property Rounded As Boolean
         Public Property AllowHtmlText As Boolean

@@ -180,7 +180,7 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
-        Public Sub PerformClick(ByVal button As NavigatorButton)
+        Private Sub PerformClick(ByVal button As NavigatorButton)
             Dim args As New NavigatorButtonClickEventArgs(button)
             RaiseEvent ButtonClick(Me, args)
             Dim cm As CurrencyManager = Manager

@@ -1,7 +1,6 @@
 ' Stand-in for DevExpress.XtraEditors.DateEdit and TimeEdit: Windows Forms DateTimePickers whose EditValue is the date
 ' (or time) they show; an empty EditValue shows an empty box.
 Imports System.Windows.Forms
-Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
@@ -38,28 +37,6 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Property StyleController As IStyleController
-        Public Property ToolTipTitle As String = ""
-        Public Property ToolTipIconType As ToolTipIconType
-        Public Property SuperTip As SuperToolTip
-
-        Public Property ToolTip As String
-            Get
-                Return GetToolTip(Me)
-            End Get
-            Set(ByVal value As String)
-                SetToolTip(Me, value)
-            End Set
-        End Property
-
-        Public Property ErrorText As String
-            Get
-                Return GetErrorText(Me)
-            End Get
-            Set(ByVal value As String)
-                SetErrorText(Me, value)
-            End Set
-        End Property
-
         Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue

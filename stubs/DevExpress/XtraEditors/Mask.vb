@@ -23,10 +23,7 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property EditMask As String = ""
         Public Property UseMaskAsDisplayFormat As Boolean
         Public Property BeepOnError As Boolean
-        Public Property IgnoreMaskBlank As Boolean = True
-        Public Property PlaceHolder As Char = "_"c
         Public Property SaveLiteral As Boolean = True
-        Public Property ShowPlaceHolders As Boolean = True
         Public Property AutoComplete As AutoCompleteType
     End Class
 End Namespace

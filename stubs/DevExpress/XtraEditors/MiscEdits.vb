@@ -86,10 +86,6 @@ Namespace DevExpress.XtraEditors
                 Position = If(IsEmpty(v), 0, CInt(v))
             End Set
         End Property
-
-        Public Sub PerformStep()
-            Position += Properties.Step
-        End Sub
     End Class
 
     Public Class MarqueeProgressBarControl
@@ -110,6 +106,5 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property [Step] As Integer = 10
         Public Property ShowTitle As Boolean
         Public Property Stopped As Boolean
-        Public Property PercentView As Boolean = True
     End Class
 End Namespace

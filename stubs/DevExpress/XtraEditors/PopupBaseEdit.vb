@@ -36,8 +36,6 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Public Property StyleController As IStyleController
-        Public Property ToolTipTitle As String = ""
-        Public Property ToolTipIconType As ToolTipIconType
         Public Property SuperTip As SuperToolTip
         Public Property IsModified As Boolean
         Public Property MenuManager As Object
@@ -52,15 +50,6 @@ Namespace DevExpress.XtraEditors
         Public Sub CancelPopup()
             DroppedDown = False
         End Sub
-
-        Public Property ToolTip As String
-            Get
-                Return GetToolTip(Me)
-            End Get
-            Set(ByVal value As String)
-                SetToolTip(Me, value)
-            End Set
-        End Property
 
         Public Property ErrorText As String
             Get
@@ -83,7 +72,7 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        Public Sub PerformClick(ByVal button As EditorButton)
+        Private Sub PerformClick(ByVal button As EditorButton)
             Dim args As New ButtonPressedEventArgs(button)
             RaiseEvent ButtonClick(Me, args)
             BaseProperties.RaiseButtonClick(Me, args)
@@ -98,10 +87,6 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnDropDownClosed(ByVal e As EventArgs)
             RaiseEvent QueryCloseUp(Me, New System.ComponentModel.CancelEventArgs)
             MyBase.OnDropDownClosed(e)
-        End Sub
-
-        Public Sub ShowPopup()
-            DroppedDown = True
         End Sub
 
         Public Sub ClosePopup()
@@ -274,10 +259,6 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    Public Class MRUEdit
-        Inherits ComboBoxEdit
-    End Class
-
     Public Class ImageComboBoxEdit
         Inherits PopupBaseEdit
 
@@ -288,12 +269,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property Properties As RepositoryItemImageComboBox
             Get
                 Return CType(BaseProperties, RepositoryItemImageComboBox)
-            End Get
-        End Property
-
-        Public ReadOnly Property SelectedItemValue As Object
-            Get
-                Return EditValue
             End Get
         End Property
 
@@ -329,17 +304,6 @@ Namespace DevExpress.XtraEditors
 
         Public Sub RefreshEditValue()
             ShowEditValue()
-        End Sub
-
-        Public Sub SetEditValue(ByVal value As Object)
-            EditValue = value
-        End Sub
-
-        Public Sub CheckAll()
-            For Each item As CheckedListBoxItem In Properties.Items
-                item.CheckState = CheckState.Checked
-            Next
-            EditValue = Properties.GetCheckedItems()
         End Sub
 
         Protected Overrides Sub FillItems()

@@ -157,7 +157,7 @@ Namespace DevExpress.XtraEditors
             ShowEditorButtons(Me, Properties.Buttons, _buttons, AddressOf PerformClick)
         End Sub
 
-        Public Sub PerformClick(ByVal button As EditorButton)
+        Private Sub PerformClick(ByVal button As EditorButton)
             Dim args As New ButtonPressedEventArgs(button)
             RaiseEvent ButtonClick(Me, args)
             Properties.RaiseButtonClick(Me, args)

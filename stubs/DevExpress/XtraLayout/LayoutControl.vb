@@ -104,7 +104,6 @@ Namespace DevExpress.XtraLayout
         Public ReadOnly Property Header As New AppearanceObject
         Public ReadOnly Property HeaderActive As New AppearanceObject
         Public ReadOnly Property HeaderHotTracked As New AppearanceObject
-        Public ReadOnly Property HeaderDisabled As New AppearanceObject
         Public ReadOnly Property PageClient As New AppearanceObject
     End Class
 
@@ -124,9 +123,6 @@ Namespace DevExpress.XtraLayout
 
     Public Class LayoutAppearanceCollection
         Public ReadOnly Property Control As New AppearanceObject
-        Public ReadOnly Property ControlDisabled As New AppearanceObject
-        Public ReadOnly Property ControlFocused As New AppearanceObject
-        Public ReadOnly Property ControlReadOnly As New AppearanceObject
         Public ReadOnly Property DisabledLayoutItem As New AppearanceObject
         Public ReadOnly Property DisabledLayoutGroupCaption As New AppearanceObject
     End Class
@@ -147,8 +143,6 @@ Namespace DevExpress.XtraLayout
 
     Public Class OptionsView
         Public Property AllowHotTrack As Boolean
-        Public Property UseParentAutoScaleFactor As Boolean
-        Public Property DrawItemBorders As Boolean
     End Class
 
     Public Class LayoutItemCollection
@@ -396,8 +390,6 @@ Namespace DevExpress.XtraLayout
 
     Public Class LayoutControlGroup
         Inherits LayoutGroup
-
-        Public ReadOnly Property OptionsToolTipGroup As New BaseLayoutItemOptionsToolTip
     End Class
 
     Public Class TabbedGroup
@@ -609,10 +601,6 @@ Namespace DevExpress.XtraLayout
         ' There is no customization window here: the layout is only told that customizing began and ended.
         Public Sub ShowCustomizationForm()
             RaiseEvent ShowCustomization(Me, EventArgs.Empty)
-            HideCustomizationForm()
-        End Sub
-
-        Public Sub HideCustomizationForm()
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
         End Sub
 

@@ -1,11 +1,10 @@
-' Stand-in for DevExpress.XtraSplashScreen.SplashScreenManager: shows a wait or splash form and closes it again.
-Imports System.Windows.Forms
-
+' Stand-in for DevExpress.XtraSplashScreen.SplashScreenManager: the program only closes a wait form when one is shown,
+' and none is shown here, so Default stays Nothing.
 Namespace DevExpress.XtraSplashScreen
     Public Class SplashScreenManager
-        Private _form As Form
+        Private _form As System.Windows.Forms.Form
 
-        ' The manager of the form now shown (Nothing when none was shown).
+        ' The manager of the wait form now shown (Nothing when none is shown).
         Public Shared Property [Default] As SplashScreenManager
 
         Public ReadOnly Property IsSplashFormVisible As Boolean
@@ -13,12 +12,6 @@ Namespace DevExpress.XtraSplashScreen
                 Return _form IsNot Nothing AndAlso _form.Visible
             End Get
         End Property
-
-        Public Shared Sub ShowForm(ByVal formType As Type)
-            CloseForm(False)
-            [Default] = New SplashScreenManager With {._form = CType(Activator.CreateInstance(formType), Form)}
-            [Default]._form.Show()
-        End Sub
 
         Public Shared Sub CloseForm(ByVal throwExceptionIfAlreadyClosed As Boolean)
             If [Default] Is Nothing Then

@@ -20,10 +20,6 @@ Namespace DevExpress.XtraWizard
 
         Private _allowNext As Boolean = True
 
-        Public Property AllowBack As Boolean = True
-        Public Property AllowCancel As Boolean = True
-        Public Property DescriptionText As String = ""
-
         Public Property AllowNext As Boolean
             Get
                 Return _allowNext
@@ -43,14 +39,10 @@ Namespace DevExpress.XtraWizard
         Inherits BaseWizardPage
 
         Public Property IntroductionText As String = ""
-        Public Property ProceedText As String = ""
     End Class
 
     Public Class CompletionWizardPage
         Inherits BaseWizardPage
-
-        Public Property FinishText As String = ""
-        Public Property ProceedText As String = ""
     End Class
 
     Public Class WizardPageChangingEventArgs
@@ -106,25 +98,18 @@ Namespace DevExpress.XtraWizard
         Public Event SelectedPageChanging As WizardPageChangingEventHandler
         Public Event SelectedPageChanged As WizardPageChangedEventHandler
         Public Event FinishClick As CancelEventHandler
-        Public Event CancelClick As CancelEventHandler
-        Public Event NextClick As EventHandler
-        Public Event PrevClick As EventHandler
 
         Public Sub New()
             _buttons.Controls.AddRange(New Control() {_cancel, _next, _back})
             Controls.Add(_buttons)
-            AddHandler _back.Click, Sub(s, e)
-                                        RaiseEvent PrevClick(Me, EventArgs.Empty)
-                                        MoveTo(Pages.IndexOf(_selected) - 1, Direction.Backward)
-                                    End Sub
+            AddHandler _back.Click, Sub(s, e) MoveTo(Pages.IndexOf(_selected) - 1, Direction.Backward)
             AddHandler _next.Click, AddressOf NextButton_Click
-            AddHandler _cancel.Click, Sub(s, e) RaiseEvent CancelClick(Me, New CancelEventArgs())
+            AddHandler _cancel.Click, Sub(s, e) FindForm()?.Close()
         End Sub
 
         Public ReadOnly Property Pages As New WizardPageCollection
         Public Property WizardStyle As WizardStyle
         Public Property ShowHeaderImage As Boolean
-        Public Property HeaderImage As Image
         Public Property Image As Image
 
         Public Property SelectedPage As BaseWizardPage
@@ -140,7 +125,6 @@ Namespace DevExpress.XtraWizard
             If Pages.IndexOf(_selected) = Pages.Count - 1 Then
                 RaiseEvent FinishClick(Me, New CancelEventArgs())
             Else
-                RaiseEvent NextClick(Me, EventArgs.Empty)
                 MoveTo(Pages.IndexOf(_selected) + 1, Direction.Forward)
             End If
         End Sub
@@ -166,7 +150,7 @@ Namespace DevExpress.XtraWizard
 
         Friend Sub ShowButtons()
             Dim index As Integer = Pages.IndexOf(_selected)
-            _back.Enabled = index > 0 AndAlso _selected.AllowBack
+            _back.Enabled = index > 0
             _next.Enabled = _selected Is Nothing OrElse _selected.AllowNext
             _next.Text = If(index = Pages.Count - 1, "Finish", "Next >")
         End Sub

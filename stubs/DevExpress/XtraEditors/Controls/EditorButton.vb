@@ -1,5 +1,4 @@
 ' Stand-in for DevExpress.XtraEditors.Controls.EditorButton: the buttons of a ButtonEdit (shown inside it) and the event a click raises.
-Imports System.Collections.ObjectModel
 Imports System.Drawing
 Imports DevExpress.Utils
 
@@ -91,14 +90,10 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class EditorButtonCollection
-        Inherits Collection(Of EditorButton)
+        Inherits NotificationCollection(Of EditorButton)
 
-        Public Event CollectionChanged As EventHandler
-
-        Public Sub AddRange(ByVal buttons As EditorButton())
-            For Each b As EditorButton In buttons
-                Add(b)
-            Next
+        Public Overloads Sub AddRange(ByVal buttons As EditorButton())
+            MyBase.AddRange(buttons)
         End Sub
 
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As EditorButton)
@@ -115,12 +110,6 @@ Namespace DevExpress.XtraEditors.Controls
             For i As Integer = 0 To Count - 1
                 Items(i).Index = i
             Next
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
         End Sub
     End Class
 

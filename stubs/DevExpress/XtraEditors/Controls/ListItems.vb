@@ -1,49 +1,9 @@
 ' Stand-in for DevExpress.XtraEditors.Controls list items: lookup columns, image combo items, combo and checked list items.
-Imports System.Collections.ObjectModel
 Imports System.Windows.Forms
 Imports DevExpress.Data
 Imports DevExpress.Utils
 
 Namespace DevExpress.XtraEditors.Controls
-    ' A collection that tells its owner when it changes.
-    Public Class NotifyingCollection(Of T)
-        Inherits Collection(Of T)
-
-        Public Event CollectionChanged As EventHandler
-
-        Public Sub AddRange(ByVal items As IEnumerable(Of T))
-            For Each item As T In items
-                Add(item)
-            Next
-        End Sub
-
-        Public Sub BeginUpdate()
-        End Sub
-
-        Public Sub EndUpdate()
-        End Sub
-
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
-            MyBase.InsertItem(index, item)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
-            MyBase.SetItem(index, item)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            MyBase.RemoveItem(index)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-    End Class
-
     Public Class LookUpColumnInfo
         Public Sub New()
         End Sub
@@ -89,7 +49,7 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class LookUpColumnInfoCollection
-        Inherits NotifyingCollection(Of LookUpColumnInfo)
+        Inherits NotificationCollection(Of LookUpColumnInfo)
 
         Public Overloads Sub AddRange(ByVal columns As LookUpColumnInfo())
             MyBase.AddRange(columns)
@@ -122,7 +82,7 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class ImageComboBoxItemCollection
-        Inherits NotifyingCollection(Of ImageComboBoxItem)
+        Inherits NotificationCollection(Of ImageComboBoxItem)
 
         Public Overloads Sub AddRange(ByVal items As ImageComboBoxItem())
             MyBase.AddRange(items)
@@ -130,7 +90,7 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class ComboBoxItemCollection
-        Inherits NotifyingCollection(Of Object)
+        Inherits NotificationCollection(Of Object)
 
         Public Overloads Sub AddRange(ByVal items As Object())
             MyBase.AddRange(items)
@@ -188,7 +148,7 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class CheckedListBoxItemCollection
-        Inherits NotifyingCollection(Of CheckedListBoxItem)
+        Inherits NotificationCollection(Of CheckedListBoxItem)
 
         Public Overloads Sub AddRange(ByVal items As CheckedListBoxItem())
             MyBase.AddRange(items)

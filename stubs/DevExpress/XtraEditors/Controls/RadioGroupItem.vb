@@ -1,6 +1,4 @@
 ' Stand-in for DevExpress.XtraEditors.Controls.RadioGroupItem: a value and the text shown for it in a RadioGroup.
-Imports System.Collections.ObjectModel
-
 Namespace DevExpress.XtraEditors.Controls
     Public Class RadioGroupItem
         Public Sub New()
@@ -22,29 +20,10 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class RadioGroupItemCollection
-        Inherits Collection(Of RadioGroupItem)
+        Inherits DevExpress.Utils.NotificationCollection(Of RadioGroupItem)
 
-        Public Event CollectionChanged As EventHandler
-
-        Public Sub AddRange(ByVal items As RadioGroupItem())
-            For Each item As RadioGroupItem In items
-                Add(item)
-            Next
-        End Sub
-
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As RadioGroupItem)
-            MyBase.InsertItem(index, item)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            MyBase.RemoveItem(index)
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        Public Overloads Sub AddRange(ByVal items As RadioGroupItem())
+            MyBase.AddRange(items)
         End Sub
     End Class
 End Namespace

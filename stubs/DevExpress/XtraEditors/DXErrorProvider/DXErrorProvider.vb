@@ -49,10 +49,6 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
             SetError(control, GetError(control), type)
         End Sub
 
-        Public Function GetErrorType(ByVal control As Control) As ErrorType
-            Return If(_types.ContainsKey(control), _types(control), ErrorType.None)
-        End Function
-
         Public ReadOnly Property HasErrors As Boolean
             Get
                 Return _errors.Count > 0
@@ -210,7 +206,7 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
             _rules(control) = rule
         End Sub
 
-        Public Function GetValidationRule(ByVal control As Control) As ValidationRuleBase
+        Private Function GetValidationRule(ByVal control As Control) As ValidationRuleBase
             Return If(_rules.ContainsKey(control), _rules(control), Nothing)
         End Function
 
@@ -232,11 +228,7 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
             Return False
         End Function
 
-        Public Function GetInvalidControls() As IList(Of Control)
-            Return _rules.Keys.Where(Function(c) _errors.GetError(c) <> "").ToList()
-        End Function
-
-        Public Sub RemoveControlError(ByVal control As Control)
+        Private Sub RemoveControlError(ByVal control As Control)
             _errors.SetError(control, "")
         End Sub
 

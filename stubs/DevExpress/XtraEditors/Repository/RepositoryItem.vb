@@ -85,7 +85,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property NullValuePromptShowForEmptyValue As Boolean
         Public Property TextEditStyle As TextEditStyles
         Public Property EditValueChangedFiringMode As EditValueChangedFiringMode
-        Public Property EditValueChangedDelay As Integer
         Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
         Public Property ExportMode As ExportMode
         Public Property AllowFocused As Boolean = True
@@ -126,7 +125,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Private _passwordChar As Char
         Private _maxLength As Integer
-        Private _characterCasing As CharacterCasing
 
         Public Property PasswordChar As Char
             Get
@@ -147,18 +145,6 @@ Namespace DevExpress.XtraEditors.Repository
                 If TypeOf OwnerEdit Is TextBox Then CType(OwnerEdit, TextBox).MaxLength = If(value <= 0, 32767, value)
             End Set
         End Property
-
-        Public Property CharacterCasing As CharacterCasing
-            Get
-                Return _characterCasing
-            End Get
-            Set(ByVal value As CharacterCasing)
-                _characterCasing = value
-                If TypeOf OwnerEdit Is TextBox Then CType(OwnerEdit, TextBox).CharacterCasing = value
-            End Set
-        End Property
-
-        Public Property UseSystemPasswordChar As Boolean
     End Class
 
     Public Class RepositoryItemButtonEdit
@@ -172,8 +158,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Property ScrollBars As ScrollBars = ScrollBars.Vertical
         Public Property WordWrap As Boolean = True
-        Public Property AcceptsTab As Boolean
-        Public Property AcceptsReturn As Boolean = True
         Public Property LinesCount As Integer
         Public Property HideSelection As Boolean = True
     End Class
@@ -220,7 +204,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property NullStyle As StyleIndeterminate
         Public Property CheckStyle As CheckStyles
         Public Property RadioGroupIndex As Integer = -1
-        Public Property AllowGrayed As Boolean
         Public Property GlyphAlignment As HorzAlignment
         Public Property FullFocusRect As Boolean
         Public Property AutoWidth As Boolean
@@ -264,10 +247,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property NullDate As Object = DateTime.MinValue
         Public Property MinValue As DateTime = DateTime.MinValue
         Public Property MaxValue As DateTime = DateTime.MaxValue
-        Public Property VistaDisplayMode As DefaultBoolean
-        Public Property VistaEditTime As DefaultBoolean
-        Public Property ShowClear As Boolean = True
-        Public Property ShowToday As Boolean = True
     End Class
 
     Public Class RepositoryItemTimeEdit
@@ -290,7 +269,6 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
 
         Public Property ShowMenu As Boolean = True
-        Public Property PictureStoreMode As Integer
     End Class
 
     Public Class RepositoryItemImageComboBox
@@ -302,7 +280,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public ReadOnly Property Items As New ImageComboBoxItemCollection
         Public Property SmallImages As Object
-        Public Property LargeImages As Object
         Public Property DropDownRows As Integer = 7
         Public Property GlyphAlignment As HorzAlignment
     End Class
@@ -331,11 +308,10 @@ Namespace DevExpress.XtraEditors.Repository
         End Sub
 
         Public ReadOnly Property Items As New CheckedListBoxItemCollection
-        Public Property SeparatorChar As Char = ","c
+        Friend ReadOnly SeparatorChar As Char = ","c
         Public Property DataSource As Object
         Public Property DisplayMember As String = ""
         Public Property ValueMember As String = ""
-        Public Property SelectAllItemVisible As Boolean = True
         Public Property SelectAllItemCaption As String = ""
         Public Property ForceUpdateEditValue As DefaultBoolean
 

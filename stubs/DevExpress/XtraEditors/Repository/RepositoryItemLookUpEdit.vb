@@ -102,7 +102,7 @@ Namespace DevExpress.XtraEditors.Repository
             Return If(prop Is Nothing, Nothing, prop.GetValue(item))
         End Function
 
-        Public Function GetDataSourceRowByKeyValue(ByVal keyValue As Object) As Object
+        Friend Function GetDataSourceRowByKeyValue(ByVal keyValue As Object) As Object
             For Each item As Object In ListItems()
                 If Object.Equals(FieldValue(item, ValueMember), keyValue) Then Return item
             Next
@@ -128,13 +128,10 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property Columns As New LookUpColumnInfoCollection
         Public Property ShowHeader As Boolean = True
         Public Property ShowFooter As Boolean = True
-        Public Property ShowLines As Boolean = True
         Public Property DropDownRows As Integer = 7
         Public Property SearchMode As Integer
         Public Property AutoSearchColumnIndex As Integer
-        Public Property HeaderClickMode As Integer
         Public Property SortColumnIndex As Integer
-        Public Property CaseSensitiveSearch As Boolean
 
         ' One column for each field of the data source's rows.
         Public Sub PopulateColumns()
@@ -157,7 +154,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         ' The grid view the popup shows (a DevExpress.XtraGrid view, held as it is given).
         Public Property View As Object
-        Public Property PopupViewType As GridLookUpViewType
         Public Property ShowFooter As Boolean = True
         Public Property ViewType As GridLookUpViewType
         Public Property PopupFormSize As System.Drawing.Size

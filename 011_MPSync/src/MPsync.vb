@@ -480,6 +480,15 @@ Public Class MPSync
         Notes
         Maintenance
         Invoices
+        ' The names the screens ask for, each standing for the group that holds its tables.
+        AppointmentBook = Appointments
+        ServerGroup_W2_2 = Appointments
+        Addresses = Clients
+        Main = Clients
+        Notepad = Notes
+        NotesCriteria = Notes
+        SyncTransactions = Invoices
+        Practice = Others
     End Enum
 
     ''' <summary>
@@ -689,7 +698,7 @@ Public Class MPSync
 
         Try
 
-            Dim sFileArr() As String = Split(File, "\")
+            Dim sFileArr() As String = File.Split("\"c, "/"c)
             Dim FileName As String = sFileArr.Last
             Dim folderName As String = sFileArr.ElementAt(sFileArr.Count - 2)
             My.Computer.FileSystem.CopyFile(File, System.IO.Path.Combine(_QuadaLia.RemoteDocumentPath, String.Format("{0}\{1}", folderName, FileName)), True)

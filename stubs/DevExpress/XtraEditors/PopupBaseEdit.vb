@@ -126,16 +126,6 @@ Namespace DevExpress.XtraEditors
             ShowEditValue()
         End Sub
 
-        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
-            _updating = True
-            Try
-                MyBase.OnBindingContextChanged(e)
-            Finally
-                _updating = False
-            End Try
-            ShowEditValue()
-        End Sub
-
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             If _updating OrElse SelectedIndex < 0 Then Return
@@ -171,11 +161,26 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        Private _watched As System.ComponentModel.IBindingList
+
+        ' The rows are copied into the list (not bound to it), so that choosing one does not move the data
+        ' source's current row for other controls; the list is filled again when the rows change.
         Protected Overrides Sub FillItems()
-            DataSource = Nothing
+            Dim rows As IList = LookUpProperties.ListItems()
+            If _watched IsNot rows Then
+                If _watched IsNot Nothing Then RemoveHandler _watched.ListChanged, AddressOf Rows_ListChanged
+                _watched = TryCast(rows, System.ComponentModel.IBindingList)
+                If _watched IsNot Nothing Then AddHandler _watched.ListChanged, AddressOf Rows_ListChanged
+            End If
+            Items.Clear()
             DisplayMember = LookUpProperties.DisplayMember
-            ValueMember = LookUpProperties.ValueMember
-            If LookUpProperties.DataSource IsNot Nothing Then DataSource = LookUpProperties.DataSource
+            For Each row As Object In rows
+                Items.Add(row)
+            Next
+        End Sub
+
+        Private Sub Rows_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
+            PropertiesChanged()
         End Sub
 
         Protected Overrides Sub SelectItemFor(ByVal value As Object)
@@ -183,7 +188,7 @@ Namespace DevExpress.XtraEditors
             Dim index As Integer = -1
             If row IsNot Nothing Then
                 For i As Integer = 0 To Items.Count - 1
-                    If Object.Equals(RepositoryItemLookUpEditBase.FieldValue(Items(i), ValueMember), value) Then index = i : Exit For
+                    If Object.Equals(RepositoryItemLookUpEditBase.FieldValue(Items(i), LookUpProperties.ValueMember), value) Then index = i : Exit For
                 Next
             End If
             SelectedIndex = index

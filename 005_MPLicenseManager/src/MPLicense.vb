@@ -255,7 +255,7 @@ Public Class MPLicense
         Dim strMessage As String = String.Empty
         Dim objValue As Object
         strResponse = ""
-        lic.GetDataSet("http://activate.licensing.example/qlmservice.asmx", String.Format("ActivationKey='{0}'", Replace(_actkey, "'", "''")), strResponse, strMessage)
+        lic.GetDataSet(My.Settings.LicenseServerUrl, String.Format("ActivationKey='{0}'", Replace(_actkey, "'", "''")), strResponse, strMessage)
         Dim ds As DataSet
         Dim strRdr As New System.IO.StringReader(strResponse)
         ds = New DataSet
@@ -271,7 +271,7 @@ Public Class MPLicense
         Dim strMessage As String = String.Empty
         Dim strResponse As String
         strResponse = ""
-        lic.GetDataSet("http://activate.licensing.example/qlmservice.asmx", String.Format("ActivationKey='{0}'", Replace(_actkey, "'", "''")), strResponse, strMessage)
+        lic.GetDataSet(My.Settings.LicenseServerUrl, String.Format("ActivationKey='{0}'", Replace(_actkey, "'", "''")), strResponse, strMessage)
         Dim ds As DataSet
         Dim strRdr As New System.IO.StringReader(strResponse)
         ds = New DataSet
@@ -335,7 +335,7 @@ Public Class MPLicense
         SetProxyServer()
         Dim response As String = ""
         Try
-            lic.CreateActivationKeyWithExpiryDate("http://activate.licensing.example/qlmservice.asmx", "", 0, 1, False, "5.0.0", "", "", "Trial", Nothing, 31, response)
+            lic.CreateActivationKeyWithExpiryDate(My.Settings.LicenseServerUrl, "", 0, 1, False, "5.0.0", "", "", "Trial", Nothing, 31, response)
 
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & ex.StackTrace)
@@ -367,7 +367,7 @@ Public Class MPLicense
         response = String.Empty
         msg = String.Empty
         SetProxyServer()
-        lic.ReleaseLicense("http://activate.licensing.example/qlmservice.asmx", _actkey, My.Computer.Name, response)
+        lic.ReleaseLicense(My.Settings.LicenseServerUrl, _actkey, My.Computer.Name, response)
         If (lic.ParseResults(response, licenseInfo, msg)) Then
             ReleaseKeys()
             If Not Auto Then
@@ -429,7 +429,7 @@ Public Class MPLicense
                 End If
             Else
                 If internetActivation = ret Then
-                    lic.ActivateLicenseForUser("http://activate.licensing.example/qlmservice.asmx", ActiVationKey, Email, My.Computer.Name, My.Computer.Name, "5.0.0", Screen.PrimaryScreen.Bounds.ToString, "", response)
+                    lic.ActivateLicenseForUser(My.Settings.LicenseServerUrl, ActiVationKey, Email, My.Computer.Name, My.Computer.Name, "5.0.0", Screen.PrimaryScreen.Bounds.ToString, "", response)
                     If (lic.ParseResults(response, licenseInfo, message)) Then
                         _actkey = ActiVationKey.Replace("-", "")
                         _compkey = licenseInfo.ComputerKey
@@ -449,7 +449,7 @@ Public Class MPLicense
         Dim response As String = String.Empty
         Dim ret As Boolean = False
         Dim message As String = String.Empty
-        lic.ActivateLicenseForUser("http://activate.licensing.example/qlmservice.asmx", _actkey, "", My.Computer.Name, My.Computer.Name, "5.0.0", "", "", response)
+        lic.ActivateLicenseForUser(My.Settings.LicenseServerUrl, _actkey, "", My.Computer.Name, My.Computer.Name, "5.0.0", "", "", response)
         If (lic.ParseResults(response, licenseInfo, message)) Then
             _compkey = licenseInfo.ComputerKey
             SetKeysCurrentUser()
@@ -462,7 +462,7 @@ Public Class MPLicense
     Private Function Activate_AddUser(ByVal FullName As String, ByVal Email As String, ByVal Phone As String, ByVal response As String, ByVal message As String, ByVal strCountry As String, ByVal FoundVia As String) As Boolean
         Activate_AddUser = False
         Try
-            lic.AddUser("http://activate.licensing.example/qlmservice.asmx", FullName, Email, Phone, "", "", "", "", "", "", "", "", strCountry, String.Format("{0} - Module {1}", Screen.PrimaryScreen.Bounds, GetPracticeType), FoundVia, True, response)
+            lic.AddUser(My.Settings.LicenseServerUrl, FullName, Email, Phone, "", "", "", "", "", "", "", "", strCountry, String.Format("{0} - Module {1}", Screen.PrimaryScreen.Bounds, GetPracticeType), FoundVia, True, response)
 
             Activate_AddUser = lic.ParseResults(response, licenseInfo, message)
             If Not Activate_AddUser Then
@@ -487,7 +487,7 @@ Public Class MPLicense
 
         Dim today As DateTime = DateTime.Now()
 
-        _maintenancePlanDate = lic.GetMaintenancePlanRenewalDate("http://activate.licensing.example/qlmservice.asmx", _actkey)
+        _maintenancePlanDate = lic.GetMaintenancePlanRenewalDate(My.Settings.LicenseServerUrl, _actkey)
 
         If _maintenancePlanDate > today Then
             Return True
@@ -506,7 +506,7 @@ Public Class MPLicense
 
         Dim today As DateTime = DateTime.Now()
         Dim maintenancePlanDate As DateTime
-        maintenancePlanDate = lic.GetMaintenancePlanRenewalDate("http://activate.licensing.example/qlmservice.asmx", _actkey)
+        maintenancePlanDate = lic.GetMaintenancePlanRenewalDate(My.Settings.LicenseServerUrl, _actkey)
 
         If maintenancePlanDate > today Then
             Return True
@@ -516,7 +516,7 @@ Public Class MPLicense
     End Function
     Public Function LicenseData() As String
         Dim response As String = ""
-        lic.GetUserData("http://activate.licensing.example/qlmservice.asmx", _actkey, response)
+        lic.GetUserData(My.Settings.LicenseServerUrl, _actkey, response)
         Return response
     End Function
 

@@ -1,5 +1,5 @@
-' The licence manager's settings: the proxy server that MPLicense.SetProxyServer hands to the licence client,
-' edited in the ProxyServer form and saved per user.
+' The licence manager's settings: the licence server's address (from the .config file), and the proxy server that
+' MPLicense.SetProxyServer hands to the licence client, edited in the ProxyServer form and saved per user.
 Namespace My
 
     Partial Friend NotInheritable Class MySettings
@@ -10,6 +10,13 @@ Namespace My
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 Return defaultInstance
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("http://activate.licensing.example/qlmservice.asmx")> _
+        Public ReadOnly Property LicenseServerUrl() As String
+            Get
+                Return CType(Me("LicenseServerUrl"), String)
             End Get
         End Property
 

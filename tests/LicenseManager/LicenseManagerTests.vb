@@ -49,20 +49,15 @@ Public Class LicenseManagerTests
         Return closed
     End Function
 
-    ' checklicense (exit 1011 only for a full, valid licence): a stored computer key is a full licence,
-    ' and the licence server refuses it, which Main reports as 1015.
-    <Fact>
-    Public Sub CheckLicenseFindsAStoredLicenceInvalid()
+    ' Runs action with a licence stored in the registry (Software\symeLin\vellaLix\Storage under
+    ' HKEY_LOCAL_MACHINE), and puts back what was there before.
+    Private Shared Sub WithStoredLicence(ByVal action As Action)
         Dim storage As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\symeLin\vellaLix\Storage")
         Dim oldKeys As Object() = {storage.GetValue("Act"), storage.GetValue("Comp")}
         storage.SetValue("Act", "ABCDE12345")
         storage.SetValue("Comp", "COMPUTERKEY1")
         Try
-            Dim checker As New MPLicenseManager.MPLicense(True)
-            Assert.True(checker.HasFullLicense)
-            Dim valid As Boolean = True
-            Assert.NotEmpty(CloseDialogsDuring(Nothing, Sub() valid = checker.HasValidLicense))
-            Assert.False(valid)
+            action()
         Finally
             For Each name As String In {"Act", "Comp"}
                 Dim old As Object = oldKeys(If(name = "Act", 0, 1))
@@ -70,6 +65,31 @@ Public Class LicenseManagerTests
             Next
             storage.Close()
         End Try
+    End Sub
+
+    ' checklicense (exit 1011 only for a full, valid licence): a stored computer key is a full licence,
+    ' and the licence server refuses it, which Main reports as 1015.
+    <Fact>
+    Public Sub CheckLicenseFindsAStoredLicenceInvalid()
+        WithStoredLicence(Sub()
+                              Dim checker As New MPLicenseManager.MPLicense(True)
+                              Assert.True(checker.HasFullLicense)
+                              Dim valid As Boolean = True
+                              Assert.NotEmpty(CloseDialogsDuring(Nothing, Sub() valid = checker.HasValidLicense))
+                              Assert.False(valid)
+                          End Sub)
+    End Sub
+
+    ' upgrade (exit 1 without a current maintenance plan): the licence server knows of no plan for the
+    ' stored key, so upgrading is refused.
+    <Fact>
+    Public Sub UpgradeIsRefusedWithoutAMaintenancePlan()
+        WithStoredLicence(Sub()
+                              Dim viewer As New MPLicenseManager.MPLicense(False)
+                              Dim allowed As Boolean = True
+                              Assert.NotEmpty(CloseDialogsDuring(Nothing, Sub() allowed = viewer.OKToUpgrade))
+                              Assert.False(allowed)
+                          End Sub)
     End Sub
 
     ' releaseimmediate (J07, silent): the licence server refuses the release, so the computer key stays.

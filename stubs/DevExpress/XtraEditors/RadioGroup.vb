@@ -57,6 +57,7 @@ Namespace DevExpress.XtraEditors
             For Each item As RadioGroupItem In Properties.Items
                 Dim b As New RadioButton With {.Text = item.Description, .Tag = item, .Enabled = item.Enabled, .AutoSize = False}
                 AddHandler b.CheckedChanged, AddressOf Button_CheckedChanged
+                AddHandler b.KeyDown, Sub(sender, e) OnKeyDown(e)
                 _buttons.Add(b)
                 Controls.Add(b)
             Next

@@ -90,8 +90,13 @@ Namespace DevExpress.XtraEditors
             Return value.ToString()
         End Function
 
-        ' The EditValue that typed text stands for.
+        ' The EditValue that typed text stands for: a number under a numeric mask, else the text.
         Protected Overridable Function ParseEditText(ByVal text As String) As Object
+            Dim number As Decimal
+            If Properties.Mask.MaskType = Mask.MaskType.Numeric Then
+                If Decimal.TryParse(text, Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, number) Then Return number
+                Return Nothing
+            End If
             Return text
         End Function
 

@@ -627,6 +627,45 @@ Namespace DevExpress.XtraLayout
                     TextRenderer.DrawText(e.Graphics, item.Text, Font, area, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
                 End If
             Next
+            For Each header As KeyValuePair(Of LayoutGroup, Rectangle) In TabHeaders()
+                Dim selected As Boolean = header.Key.TabParent.SelectedTabPage Is header.Key
+                e.Graphics.FillRectangle(If(selected, SystemBrushes.ControlLightLight, SystemBrushes.Control), header.Value)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, header.Value)
+                TextRenderer.DrawText(e.Graphics, header.Key.Text, New Font(Font, If(selected, FontStyle.Bold, FontStyle.Regular)), header.Value, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.SingleLine)
+            Next
+        End Sub
+
+        ' The headers of the shown tabbed groups' pages, in a row just above the place their controls take.
+        Private Function TabHeaders() As List(Of KeyValuePair(Of LayoutGroup, Rectangle))
+            Dim headers As New List(Of KeyValuePair(Of LayoutGroup, Rectangle))
+            For Each group As TabbedGroup In AllItems(_root).OfType(Of TabbedGroup)()
+                If Not group.Shown Then Continue For
+                Dim area As Rectangle = Rectangle.Empty
+                For Each item As LayoutControlItem In group.TabPages.SelectMany(Function(p) AllItems(p)).OfType(Of LayoutControlItem)()
+                    If item.Control Is Nothing OrElse item.Control.Parent IsNot Me Then Continue For
+                    Dim bounds As Rectangle = item.Control.Bounds
+                    If item.TextVisible AndAlso item.Text <> "" Then bounds = Rectangle.Union(bounds, New Rectangle(bounds.Left - item.TextToControlDistance - TextRenderer.MeasureText(item.Text, Font).Width, bounds.Top, 1, 1))
+                    area = If(area.IsEmpty, bounds, Rectangle.Union(area, bounds))
+                Next
+                If area.IsEmpty Then Continue For
+                Dim x As Integer = area.Left
+                For Each page As LayoutGroup In group.TabPages
+                    If page.Visibility = LayoutVisibility.Never OrElse page.Visibility = LayoutVisibility.OnlyInCustomization Then Continue For
+                    Dim width As Integer = TextRenderer.MeasureText(page.Text, Font).Width + 12
+                    headers.Add(New KeyValuePair(Of LayoutGroup, Rectangle)(page, New Rectangle(x, Math.Max(0, area.Top - 24), width, 20)))
+                    x += width + 2
+                Next
+            Next
+            Return headers
+        End Function
+
+        ' A click on a tab header shows that page.
+        Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            For Each header As KeyValuePair(Of LayoutGroup, Rectangle) In TabHeaders()
+                If header.Value.Contains(e.Location) Then header.Key.TabParent.SelectedTabPage = header.Key
+            Next
+            Invalidate()
         End Sub
     End Class
 End Namespace

@@ -114,7 +114,9 @@ Namespace DevExpress.XtraEditors
             Properties.RaiseEditValueChanged(Me, e)
         End Sub
 
+        ' Text that the editor's style keeps from being typed is read-only.
         Protected Overridable Sub PropertiesChanged() Implements IPropertiesOwner.PropertiesChanged
+            If Properties.TextEditStyle <> TextEditStyles.Standard Then [ReadOnly] = True
         End Sub
     End Class
 
@@ -159,6 +161,7 @@ Namespace DevExpress.XtraEditors
 
         ' Shows one small button inside the box, at its right, for each visible editor button.
         Protected Overrides Sub PropertiesChanged()
+            MyBase.PropertiesChanged()
             ShowEditorButtons(Me, Properties.Buttons, _buttons, AddressOf PerformClick)
         End Sub
 

@@ -83,7 +83,17 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property NullText As String = ""
         Public Property NullValuePrompt As String = ""
         Public Property NullValuePromptShowForEmptyValue As Boolean
+        Private _textEditStyle As TextEditStyles
+
         Public Property TextEditStyle As TextEditStyles
+            Get
+                Return _textEditStyle
+            End Get
+            Set(ByVal value As TextEditStyles)
+                _textEditStyle = value
+                OnChanged()
+            End Set
+        End Property
         Public Property EditValueChangedFiringMode As EditValueChangedFiringMode
         Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
         Public Property ExportMode As ExportMode

@@ -63,7 +63,9 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides Function ExecuteNonQuery() As Integer
             Try
-                Return ToSqlite().ExecuteNonQuery()
+                Using command As SqliteCommand = ToSqlite()
+                    Return command.ExecuteNonQuery()
+                End Using
             Catch ex As SqliteException
                 Throw New SqlCeException(ex.Message, ex)
             End Try
@@ -71,7 +73,9 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides Function ExecuteScalar() As Object
             Try
-                Return ToSqlite().ExecuteScalar()
+                Using command As SqliteCommand = ToSqlite()
+                    Return command.ExecuteScalar()
+                End Using
             Catch ex As SqliteException
                 Throw New SqlCeException(ex.Message, ex)
             End Try

@@ -29,7 +29,8 @@ Namespace System.Data.SqlServerCe
                 If Not builder.TryGetValue("Data Source", file) Then builder.TryGetValue("DataSource", file)
                 Dim path As String = CStr(If(file, ""))
                 If Global.System.IO.Path.DirectorySeparatorChar = "/"c Then path = path.Replace("\"c, "/"c)
-                Inner.ConnectionString = "Data Source=" & path
+                ' SQL Server Compact lets one connection write while another reads: SQLite does so in WAL mode.
+                Inner.ConnectionString = "Data Source=" & path & ";Journal Mode=Wal"
             End Set
         End Property
 

@@ -21,7 +21,7 @@ Friend Module SoloDatabase
 
     ' Runs sql with its "?" marks bound by position, as the solo adapters do.
     Friend Sub Execute(ByVal con As SqlCeConnection, ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cmd As New SqlCeCommand(sql, con)
+        Using cmd As New SqlCeCommand With {.CommandText = sql, .Connection = con}
             For Each value As Object In values
                 cmd.Parameters.Add(New SqlCeParameter("p", SqlDbType.NVarChar) With {.Value = value})
             Next
@@ -32,7 +32,7 @@ Friend Module SoloDatabase
     Friend Function Query(ByVal con As SqlCeConnection, ByVal sql As String) As DataTable
         Dim table As New DataTable()
         Using adapter As New SqlCeDataAdapter()
-            adapter.SelectCommand = New SqlCeCommand(sql, con)
+            adapter.SelectCommand = New SqlCeCommand With {.CommandText = sql, .Connection = con}
             adapter.Fill(table)
         End Using
         Return table

@@ -7,7 +7,7 @@ Public Class SqlCeConnectionTests
     ' still reads.
     <Fact>
     Public Sub SecondConnection_WritesWhileTheFirstIsReading()
-        Using reading As SqlCeConnection = SoloDatabase.Open(), reader As IDataReader = New SqlCeCommand("SELECT [ContactTypeID] FROM [ContactTypes]", reading).ExecuteReader()
+        Using reading As SqlCeConnection = SoloDatabase.Open(), reader As IDataReader = New SqlCeCommand With {.CommandText = "SELECT [ContactTypeID] FROM [ContactTypes]", .Connection = reading}.ExecuteReader()
             Assert.True(reader.Read())
             Using writing As New SqlCeConnection(reading.ConnectionString)
                 writing.Open()

@@ -1,6 +1,7 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: puts the T-SQL the program sends
 ' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF,
-' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets) and gives values their stored forms: GUIDs as
+' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets, a date written
+' without its time meaning midnight) and gives values their stored forms: GUIDs as
 ' lowercase text, dates as ISO text, booleans as 0/1.
 Imports System.Collections.Generic
 Imports System.Globalization
@@ -152,6 +153,7 @@ Namespace System.Data.SqlServerCe
                         Continue While
                     End If
                 End If
+                If Regex.IsMatch(token, "^'\d{4}-\d{2}-\d{2}'$") Then token = token.Insert(11, " 00:00:00")
                 If token = "+" Then
                     Dim before As Integer = NextWord(tokens, i, -1)
                     Dim after As Integer = NextWord(tokens, i, 1)

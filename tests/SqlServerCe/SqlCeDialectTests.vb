@@ -218,6 +218,38 @@ Public Class SqlCeDialectTests
         Assert.Equal("Main", result.Rows(0)("Location"))
     End Sub
 
+    ' ClientExportExtended's clients seen in a period, the To day included as T-SQL reads a date
+    ' without a time (midnight); also TOP (100) PERCENT.
+    <Fact>
+    Public Sub DateWithoutTime_ClientExportThroughTheToDay()
+        Dim lastDayClient As Guid = NewClient("Ann", "Lee")
+        For Each appointment In {Tuple.Create(lastDayClient, #3/31/2024#), Tuple.Create(NewClient("Bob", "Ray"), #4/1/2024#)}
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentCancelled]) VALUES (?, ?, ?, ?, ?)", Guid.NewGuid(), appointment.Item1, appointment.Item2, appointment.Item2.AddHours(9), False)
+        Next
+        Const strSQL_ClientsByDatePeriod As String = "SELECT DISTINCT TOP (100) PERCENT T1.ClientGUID, T3.FirstName, T3.LastName, T3.DateOfBirth, T3.Gender, T3.FriendlyClientID AS ClientID, T3.MailingList, " _
+                                        & "T3.ClientEntryTypeID, T3.ThirdPartyBillableGUID, T3.Deceased, " _
+                                        & " T4.Ethnicity, T2.UserFirstname + ' ' + T2.UserLastName AS PractitionerFullName, a.AppointmentsThisYear, " _
+                                        & "B.AppointmentQty, B.FirstAppointmentDate, B.LastAppointmentDate, " _
+                                        & " COALESCE (c.AppointmentCancelled, 0) AS AppointmentsCancelled, T6.MaritalStatus " _
+                                        & "FROM  MaritalStatus AS T6 RIGHT OUTER JOIN  Client AS T3 ON T6.MaritalStatusGUID = T3.MaritalStatusGUID LEFT OUTER JOIN  Users AS T2 ON T3.ClientPractitionerID = T2.UserID " _
+                                        & "LEFT OUTER JOIN (SELECT ClientGUID, COUNT(AppointmentGUID) AS AppointmentQty, MIN(AppointmentStartTime) AS FirstAppointmentDate, MAX(AppointmentStartTime) AS LastAppointmentDate FROM  Appointments AS Appointments_2 " _
+                                        & "GROUP BY ClientGUID) AS B ON B.ClientGUID = T3.ClientGUID LEFT OUTER JOIN " _
+                                        & "(SELECT ClientGUID, COUNT(AppointmentGUID) AS AppointmentsThisYear FROM  Appointments WHERE (AppointmentDate >= '{2}') AND (AppointmentDate < '{3}') " _
+                                        & "AND (AppointmentCancelled = 0) GROUP BY ClientGUID) AS a ON T3.ClientGUID = a.ClientGUID LEFT OUTER JOIN " _
+                                        & " Ethnicity AS T4 ON T4.EthnicityGUID = T3.EthnicityGUID RIGHT OUTER JOIN  Appointments AS T1 ON T3.ClientGUID = T1.ClientGUID LEFT OUTER JOIN " _
+                                        & "(SELECT ClientGUID, COUNT(AppointmentCancelled) AS AppointmentCancelled FROM  Appointments AS Appointments_1 WHERE (AppointmentCancelled = 1) " _
+                                        & "GROUP BY ClientGUID) AS c ON c.ClientGUID = T3.ClientGUID " _
+                                        & "WHERE (T3.ClientEntryTypeID = 1) AND (T1.AppointmentDate >= '{0}') AND (T1.AppointmentDate <= '{1}') AND (T1.AppointmentCancelled = 0) " _
+                                        & "ORDER BY T3.LastName "
+        Dim FromDate As Date = #3/1/2024#
+        Dim ToDate As Date = DateAdd(DateInterval.Second, 86399, #3/31/2024#)
+
+        Dim result As DataTable = SoloDatabase.Query(con, String.Format(strSQL_ClientsByDatePeriod, Format(FromDate, "yyyy-MM-dd"), Format(ToDate, "yyyy-MM-dd"), "2024-01-01", "2025-01-01"))
+
+        Assert.Equal({lastDayClient}, result.Rows.Cast(Of DataRow)().Select(Function(r) CType(r("ClientGUID"), Guid)).ToArray())
+        Assert.Equal(1L, result.Rows(0)("AppointmentsThisYear"))
+    End Sub
+
     ' Config.setDBOptionValue falls back on a SqlCeException when its statement fails.
     <Fact>
     Public Sub FailingStatement_RaisesSqlCeException()

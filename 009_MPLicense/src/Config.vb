@@ -161,6 +161,8 @@ Public Class Config
         Dim provider As String = US("")
         Dim password As String = US("")
         result = String.Format("", provider, dbFilePath, password)
+        ' Its format is not in this file: the solo database's connection string comes from the .config.
+        If result = String.Empty Then result = ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
         Return result
     End Function
 

@@ -1,3 +1,4 @@
+Imports System.Configuration
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports Xunit
@@ -24,6 +25,24 @@ Public Class SoloDatabaseTests
             con.Open()
             Assert.Equal("Ann", SoloDatabase.Query(con, "SELECT [UserFirstname] FROM [Users]").Rows(0)(0))
         End Using
+    End Sub
+
+    ' On a machine whose registry says solo, Config's own commands (invoice numbers, options, the
+    ' assessments) run on the solo database the .config names.
+    <Fact>
+    Public Sub SoloVersion_ConfigCommandsRunOnTheConfiguredDatabase()
+        Dim connectionString As String = ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+        Dim file As String = CStr(New Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}("Data Source"))
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.Delete(file)
+        MPLicense.Config.CreateSoloDatabase(connectionString)
+        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
+        Try
+            Assert.False(MPLicense.Config.getIsNetworkVersion())
+            Assert.True(MPLicense.Config.canConnectToLocalDatabase())
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests", False)
+        End Try
     End Sub
 
     ' Every column the solo adapters (007 SQLCE) insert, update or read through a table alias is in

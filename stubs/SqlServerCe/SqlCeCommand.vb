@@ -9,6 +9,14 @@ Namespace System.Data.SqlServerCe
 
         Private ReadOnly _parameters As New SqlCeParameterCollection()
 
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal commandText As String, ByVal connection As SqlCeConnection)
+            Me.CommandText = commandText
+            Me.Connection = connection
+        End Sub
+
         Public Overrides Property CommandText() As String = ""
         Public Overrides Property CommandTimeout() As Integer = 30
         Public Overrides Property CommandType() As CommandType = CommandType.Text

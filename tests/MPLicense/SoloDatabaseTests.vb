@@ -1,4 +1,3 @@
-Imports System.Configuration
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports Xunit
@@ -28,21 +27,41 @@ Public Class SoloDatabaseTests
     End Sub
 
     ' On a machine whose registry says solo, Config's own commands (invoice numbers, options, the
-    ' assessments) run on the solo database the .config names.
+    ' assessments) run on the solo database the .config names. The program's settings are given to a
+    ' domain of their own.
     <Fact>
     Public Sub SoloVersion_ConfigCommandsRunOnTheConfiguredDatabase()
-        Dim connectionString As String = ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
-        Dim file As String = CStr(New Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}("Data Source"))
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
-        IO.File.Delete(file)
+        Dim connectionString As String = SoloDatabase.NewConnectionString()
         MPLicense.Config.CreateSoloDatabase(connectionString)
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
+        Dim configFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
+        Dim settings As XElement =
+            <configuration>
+                <configSections>
+                    <section name="MPLicense.My.MySettings" type="System.Configuration.ClientSettingsSection, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"/>
+                </configSections>
+                <connectionStrings>
+                    <add name="ConnectionString" connectionString=<%= connectionString %>/>
+                </connectionStrings>
+                <MPLicense.My.MySettings>
+                    <setting name="" serializeAs="String">
+                        <value>HKEY_CURRENT_USER\Software\symeLin\vellaLix.Tests</value>
+                    </setting>
+                </MPLicense.My.MySettings>
+            </configuration>
+        settings.Save(configFile)
+        Dim domain As AppDomain = AppDomain.CreateDomain("solo", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
         Try
-            Assert.False(MPLicense.Config.getIsNetworkVersion())
-            Assert.True(MPLicense.Config.canConnectToLocalDatabase())
+            domain.DoCallBack(AddressOf ConnectAsSolo)
+            Assert.Equal(True, domain.GetData("connected"))
         Finally
+            AppDomain.Unload(domain)
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests", False)
         End Try
+    End Sub
+
+    Private Shared Sub ConnectAsSolo()
+        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
+        AppDomain.CurrentDomain.SetData("connected", Not MPLicense.Config.getIsNetworkVersion() AndAlso MPLicense.Config.canConnectToLocalDatabase())
     End Sub
 
     ' Every column the solo adapters (007 SQLCE) insert, update or read through a table alias is in

@@ -682,7 +682,7 @@ resultFound:
         Dim result As String
         Dim o As IDbCommand = getDBCommand()
 
-        sSQL = "SELECT OPTION_.VALUE FROM OPTIONS WHERE OPTION_ = @option"
+        sSQL = "SELECT OPTIONS.VALUE FROM OPTIONS WHERE OPTION_ = @option"
 
         With o
             Try

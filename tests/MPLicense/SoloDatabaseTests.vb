@@ -26,13 +26,17 @@ Public Class SoloDatabaseTests
         End Using
     End Sub
 
-    ' On a machine whose registry says solo, Config's own commands (invoice numbers, options, the
+    ' On a machine whose registry says solo, Config's own commands (options, invoice numbers, the
     ' assessments) run on the solo database the .config names. The program's settings are given to a
     ' domain of their own.
     <Fact>
-    Public Sub SoloVersion_ConfigCommandsRunOnTheConfiguredDatabase()
+    Public Sub SoloVersion_ConfigReadsItsOptionsFromTheConfiguredDatabase()
         Dim connectionString As String = SoloDatabase.NewConnectionString()
         MPLicense.Config.CreateSoloDatabase(connectionString)
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(connectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [OPTIONS] ([OPTION_], [VALUE]) VALUES (?, ?)", "ClientIDFormat", "MP_{0}")
+        End Using
         Dim configFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
         Dim settings As XElement =
             <configuration>
@@ -52,7 +56,7 @@ Public Class SoloDatabaseTests
         Dim domain As AppDomain = AppDomain.CreateDomain("solo", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
         Try
             domain.DoCallBack(AddressOf ConnectAsSolo)
-            Assert.Equal(True, domain.GetData("connected"))
+            Assert.Equal("MP_{0}", domain.GetData("ClientIDFormat"))
         Finally
             AppDomain.Unload(domain)
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests", False)
@@ -61,7 +65,7 @@ Public Class SoloDatabaseTests
 
     Private Shared Sub ConnectAsSolo()
         Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
-        AppDomain.CurrentDomain.SetData("connected", Not MPLicense.Config.getIsNetworkVersion() AndAlso MPLicense.Config.canConnectToLocalDatabase())
+        AppDomain.CurrentDomain.SetData("ClientIDFormat", MPLicense.Config.getDBOptionValue("ClientIDFormat"))
     End Sub
 
     ' Every column the solo adapters (007 SQLCE) insert, update or read through a table alias is in

@@ -161,8 +161,8 @@ Public Class Config
         Dim provider As String = US("")
         Dim password As String = US("")
         result = String.Format("", provider, dbFilePath, password)
-        ' Its format is not in this file: the solo database's connection string comes from the .config.
-        If result = String.Empty Then result = ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+        ' Its format is not in this file: the .config's connection string, for the solo database file.
+        If result = String.Empty Then result = getConfiguredConnection("Data Source", dbFilePath)
         Return result
     End Function
 
@@ -562,7 +562,17 @@ resultFound:
     End Function
 
     Private Shared Function getDefaultSoloDBFilePath() As String
-        Return System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "")
+        Return System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "", getConfiguredConnection("Data Source"))
+    End Function
+
+    ' The .config's connection string ("ConnectionString"): one of its values, or the string with one
+    ' value set.
+    Private Shared Function getConfiguredConnection(ByVal key As String, Optional ByVal value As String = Nothing) As String
+        Dim builder As New System.Data.Common.DbConnectionStringBuilder()
+        builder.ConnectionString = ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+        If value Is Nothing Then Return CStr(builder(key))
+        builder(key) = value
+        Return builder.ConnectionString
     End Function
 
     Public Shared Function getIsNetworkVersion() As Boolean

@@ -27,8 +27,8 @@ Public Class SoloDatabaseTests
     End Sub
 
     ' On a machine whose registry says solo, Config's own commands (options, invoice numbers, the
-    ' assessments) run on the solo database the .config names. The program's settings are given to a
-    ' domain of their own.
+    ' assessments) run on the solo database the .config names, and the Deklarit and XPO data layers are
+    ' given the same file. The program's settings are given to a domain of their own.
     <Fact>
     Public Sub SoloVersion_ConfigReadsItsOptionsFromTheConfiguredDatabase()
         Dim connectionString As String = SoloDatabase.NewConnectionString()
@@ -57,6 +57,9 @@ Public Class SoloDatabaseTests
         Try
             domain.DoCallBack(AddressOf ConnectAsSolo)
             Assert.Equal("MP_{0}", domain.GetData("ClientIDFormat"))
+            Dim file As String = CStr(New Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}("Data Source"))
+            Assert.Contains("Data Source=" & file, CStr(domain.GetData("Deklarit")), StringComparison.OrdinalIgnoreCase)
+            Assert.Contains("Data Source=" & file, CStr(domain.GetData("XPO")), StringComparison.OrdinalIgnoreCase)
         Finally
             AppDomain.Unload(domain)
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests", False)
@@ -66,6 +69,8 @@ Public Class SoloDatabaseTests
     Private Shared Sub ConnectAsSolo()
         Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
         AppDomain.CurrentDomain.SetData("ClientIDFormat", MPLicense.Config.getDBOptionValue("ClientIDFormat"))
+        AppDomain.CurrentDomain.SetData("Deklarit", New MPLicense.Config().ConnectionString)
+        AppDomain.CurrentDomain.SetData("XPO", MPLicense.Config.GetXPOConn(False))
     End Sub
 
     ' Every column the solo adapters (007 SQLCE) insert, update or read through a table alias is in

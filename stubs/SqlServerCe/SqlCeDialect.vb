@@ -1,8 +1,8 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: puts the T-SQL the program sends
 ' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF,
 ' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets, a date written
-' without its time meaning midnight) and gives values their stored forms: GUIDs as
-' lowercase text, dates as ISO text, booleans as 0/1.
+' without its time meaning midnight) and gives values their stored forms: GUIDs as lowercase text, dates
+' as ISO text, booleans as 0/1.
 Imports System.Collections.Generic
 Imports System.Globalization
 Imports System.Text.RegularExpressions

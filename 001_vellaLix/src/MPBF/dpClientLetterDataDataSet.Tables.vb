@@ -88,7 +88,6 @@ Partial Public Class dpClientLetterDataDataSet
         MyBase.Tables.Add(Me.tableEmail)
         Me.tableAddress = New AddressDataTable()
         MyBase.Tables.Add(Me.tableAddress)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientDataTable
@@ -371,8 +370,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnPhoneGUID = New Global.System.Data.DataColumn("PhoneGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnPhoneGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnPhoneGUID.AllowDBNull = False
             Me.columnPhoneGUID.Unique = True
             MyBase.Columns.Add(Me.columnPhoneGUID)
@@ -496,10 +497,6 @@ Partial Public Class dpClientLetterDataDataSet
             Me.Rows.Remove(row)
         End Sub
 
-        Public Function FindByEmailGUID(ByVal emailGUID As System.Guid) As EmailRow
-            Return CType(Me.Rows.Find(New Object() {emailGUID}), EmailRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New EmailRow(builder)
         End Function
@@ -517,8 +514,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnEmailGUID = New Global.System.Data.DataColumn("EmailGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnEmailGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnEmailGUID.AllowDBNull = False
             Me.columnEmailGUID.Unique = True
             MyBase.Columns.Add(Me.columnEmailGUID)
@@ -659,10 +658,6 @@ Partial Public Class dpClientLetterDataDataSet
             Me.Rows.Remove(row)
         End Sub
 
-        Public Function FindByAddressGUID(ByVal addressGUID As System.Guid) As AddressRow
-            Return CType(Me.Rows.Find(New Object() {addressGUID}), AddressRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New AddressRow(builder)
         End Function
@@ -683,8 +678,10 @@ Partial Public Class dpClientLetterDataDataSet
 
         Private Sub InitClass()
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnAddressGUID = New Global.System.Data.DataColumn("AddressGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnAddressGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnAddressGUID.AllowDBNull = False
             Me.columnAddressGUID.Unique = True
             MyBase.Columns.Add(Me.columnAddressGUID)

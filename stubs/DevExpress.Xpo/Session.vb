@@ -278,15 +278,19 @@ Namespace DevExpress.Xpo
 
         ''' <summary>Writes the new, changed and deleted objects in one transaction.</summary>
         Public Overridable Sub CommitChanges()
-            Commit(New List(Of PersistentBase)(_toSave), New List(Of PersistentBase)(_toDelete))
+            Commit(New List(Of PersistentBase)(_toSave), New List(Of PersistentBase)(_toDelete), True)
         End Sub
 
-        Private Sub Commit(ByVal saving As List(Of PersistentBase), ByVal deleting As List(Of PersistentBase))
+        Private Sub Commit(ByVal saving As List(Of PersistentBase), ByVal deleting As List(Of PersistentBase), Optional ByVal everything As Boolean = False)
             If saving.Count = 0 AndAlso deleting.Count = 0 Then Return
-            For Each target As PersistentBase In saving
-                target.OnSaving()
-                AssignKey(target)
-            Next
+            Dim i As Integer = 0
+            While i < saving.Count
+                saving(i).OnSaving()
+                AssignKey(saving(i))
+                i += 1
+                ' Objects that OnSaving made (such as audit rows) are written in the same commit.
+                If i = saving.Count AndAlso everything Then saving.AddRange(_toSave.FindAll(Function(pending) Not saving.Contains(pending)))
+            End While
             Layer.Run(Function(command)
                           For Each target As PersistentBase In deleting
                               Dim key As XPMemberInfo = target.ClassInfo.KeyProperty

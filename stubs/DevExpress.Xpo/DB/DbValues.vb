@@ -20,6 +20,7 @@ Namespace DevExpress.Xpo.DB
             End If
             If TypeOf value Is Boolean Then Return If(CBool(value), 1, 0)
             If TypeOf value Is [Enum] Then Return Convert.ToInt32(value)
+            If TypeOf value Is Char Then Return value.ToString()
             If TypeOf value Is Decimal Then Return Convert.ToDouble(value)
             If TypeOf value Is TimeSpan Then Return DirectCast(value, TimeSpan).TotalSeconds
             Return value
@@ -53,6 +54,10 @@ Namespace DevExpress.Xpo.DB
                     Return Boolean.Parse(text)
                 End If
                 Return Convert.ToDecimal(value, CultureInfo.InvariantCulture) <> 0
+            End If
+            If type Is GetType(Char) Then
+                Dim text As String = Convert.ToString(value, CultureInfo.InvariantCulture)
+                Return If(text.Length = 0, ChrW(0), text(0))
             End If
             If type.IsEnum Then Return [Enum].ToObject(type, Convert.ToInt32(value, CultureInfo.InvariantCulture))
             If type Is GetType(TimeSpan) Then Return TimeSpan.FromSeconds(Convert.ToDouble(value, CultureInfo.InvariantCulture))

@@ -1,5 +1,5 @@
 ' Tests of the XPO stand-in through the program's own persistent classes (001_vellaLix/src/Data) on a
-' fresh SQLite database in a temporary folder.
+' fresh solo database made from the shipped schema (Config.CreateSoloDatabase) in a temporary folder.
 Imports DevExpress.Data.Filtering
 Imports DevExpress.Xpo
 Imports System.Data.SqlServerCe
@@ -17,13 +17,11 @@ Namespace Xpo
 
         Public Sub New()
             IO.Directory.CreateDirectory(_folder)
-            Dim file As String = IO.Path.Combine(_folder, "solo.sdf")
+            Dim file As String = IO.Path.Combine(_folder, "vellaLix.sdf")
+            MPLicense.Config.CreateSoloDatabase("Data Source=" & file & ";Password=x")
             _connection = New SqlCeConnection("Data Source=" & file)
             _connection.Open()
-            Run("CREATE TABLE Notes (NoteGUID TEXT PRIMARY KEY, UserID INTEGER, NoteText TEXT, NoteCreated TEXT, IsPublic INTEGER, NoteDate TEXT, SendToUserID INTEGER, SendAsPopup INTEGER, UserAcknowledged INTEGER, UserAcknowledgedTime TEXT)")
-            Run("CREATE TABLE Medications (MedicationGUID TEXT PRIMARY KEY, Medication TEXT)")
-            Run("CREATE TABLE ClientMedications (ClientMedicationGUID TEXT PRIMARY KEY, MedicationGUID TEXT, MedicationNotes TEXT, ClientGUID TEXT, MedicationCurrent INTEGER, MedicationPast INTEGER, MedicationPastDate TEXT)")
-            XpoDefault.DataLayer = XpoDefault.GetDataLayer(DevExpress.Xpo.DB.MSSqlCEConnectionProvider.GetConnectionString(file, ""), AutoCreateOption.None)
+            XpoDefault.DataLayer = XpoDefault.GetDataLayer(DevExpress.Xpo.DB.MSSqlCEConnectionProvider.GetConnectionString(file, "x"), AutoCreateOption.None)
             Session.DefaultSession = Nothing
         End Sub
 
@@ -53,9 +51,9 @@ Namespace Xpo
                 Assert.NotEqual(Guid.Empty, key)
                 Assert.Equal(0, uow.GetObjectsToSave().Count)
             End Using
-            Assert.Equal(key.ToString(), Run("SELECT NoteGUID FROM Notes"))
-            Assert.Equal("2024-05-06 09:30:00", Run("SELECT NoteDate FROM Notes"))
-            Assert.Equal(1L, Run("SELECT SendAsPopup FROM Notes"))
+            Assert.Equal(key.ToString(), Run("SELECT CAST(NoteGUID AS TEXT) FROM Notes"))
+            Assert.Equal("2024-05-06 09:30:00", Run("SELECT CAST(NoteDate AS TEXT) FROM Notes"))
+            Assert.Equal(1L, Run("SELECT CAST(SendAsPopup AS INTEGER) FROM Notes"))
             Assert.Equal(DBNull.Value, Run("SELECT UserAcknowledgedTime FROM Notes"))
 
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
@@ -67,7 +65,7 @@ Namespace Xpo
                 byKey.UserAcknowledged = True
                 uow.CommitChanges()
             End Using
-            Assert.Equal(1L, Run("SELECT UserAcknowledged FROM Notes"))
+            Assert.Equal(1L, Run("SELECT CAST(UserAcknowledged AS INTEGER) FROM Notes"))
 
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
                 Dim list As New XPCollection(Of Notes)(uow)
@@ -82,37 +80,55 @@ Namespace Xpo
         End Sub
 
         <Fact>
-        Public Sub AssociationCollectionLoadsItemsAndAggregates()
-            Dim aspirin As Guid = Guid.NewGuid()
-            Run("INSERT INTO Medications VALUES ('" & aspirin.ToString() & "', 'Aspirin')")
+        Public Sub ClientCountsItsAppointmentsAndAuditsItsSaves()
+            Dim key As Guid
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
-                Dim medication As Medications = uow.GetObjectByKey(Of Medications)(aspirin)
-                For Each current As Boolean In {True, False, True}
-                    Dim item As New ClientMedications(uow) With {.MedicationCurrent = current, .MedicationNotes = If(current, "daily", "stopped")}
-                    item.Medications = medication
+                Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee", .ClientLastUpdatedBy = 2}
+                For Each start As Date In {#2024-03-04 10:15:00#, #2024-01-02 09:00:00#, #2024-05-06 11:00:00#}
+                    Dim appointment As New Appointments(uow) With {.AppointmentStartTime = start, .AppointmentCancelled = (start.Month = 5)}
+                    appointment.Client = client
                 Next
-                Assert.Equal(3, medication.ClientMedications.Count)
+                Assert.Equal(2, client.AppointmentsAttended)
+                uow.CommitChanges()
+                key = client.ClientGUID
+            End Using
+            Assert.Equal(3L, Run("SELECT COUNT(*) FROM AuditLog WHERE AuditAction = 'I' AND AuditItem = 'Client' AND AuditUserID = 2"))
+
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim client As Client = uow.GetObjectByKey(Of Client)(key)
+                Assert.Equal(2, client.AppointmentsAttended)
+                Assert.Equal(#2024-01-02#, client.FirstAppointmentDate)
+                Assert.Equal(#2024-05-06#, client.LastAppointmentDate)
+                Dim later As New XPCollection(Of Appointments)(uow, CriteriaOperator.Parse("[Client].[FirstName] = ? AND AppointmentStartTime >= '2024-02-01'", "Ann"), New SortProperty("AppointmentStartTime", DevExpress.Xpo.DB.SortingDirection.Descending))
+                Assert.Equal(2, later.Count)
+                Assert.Equal(#2024-05-06 11:00:00#, later(0).AppointmentStartTime)
+                Assert.Same(client, later(0).Client)
+                client.LastName = "Lim"
                 uow.CommitChanges()
             End Using
-            Using uow As New UnitOfWork(XpoDefault.DataLayer)
-                Dim medication As Medications = uow.FindObject(Of Medications)(CriteriaOperator.Parse("Medication = ?", "Aspirin"))
-                Assert.Equal(aspirin, medication.MedicationGUID)
-                Assert.Equal(3, medication.ClientMedications.Count)
-                Assert.Same(medication, medication.ClientMedications(0).Medications)
-                Assert.Equal(2, medication.Evaluate(New AggregateOperand("ClientMedications", Aggregate.Count, CriteriaOperator.Parse("MedicationCurrent = True"))))
-                Dim current As New XPCollection(Of ClientMedications)(uow, CriteriaOperator.Parse("Medications.Medication = 'Aspirin' AND MedicationCurrent = 1"))
-                Assert.Equal(2, current.Count)
-            End Using
+            Assert.Equal("Lim", Run("SELECT LastName FROM Client"))
+            Assert.Equal(1L, Run("SELECT COUNT(*) FROM AuditLog WHERE AuditAction = 'U' AND AuditFieldName = 'LastName'"))
         End Sub
 
         <Fact>
         Public Sub UserListIsAViewOfEnabledUsersSortedByFullName()
-            Run("CREATE TABLE Users (UserID int PRIMARY KEY, UserFirstname nvarchar(40), UserLastName nvarchar(40), UserEnabled bit)")
-            Run("INSERT INTO Users VALUES (1, 'Zoe', 'Adams', 1), (2, 'Anna', 'Young', 1), (3, 'Bob', 'Gone', 0)")
+            Run("INSERT INTO Users (UserID, UserFirstname, UserLastName, UserEnabled) VALUES (2, 'Zoe', 'Adams', 1), (3, 'Anna', 'Young', 1), (4, 'Bob', 'Gone', 0)")
             Dim list As XPView = vwUsers.GetList()
-            Assert.Equal(2, list.Count)
+            Assert.Equal(3, list.Count)
             Assert.Equal("Anna Young", list(0)("UserFirstLastName"))
-            Assert.Equal(1, list(1)(0))
+            Assert.Equal("Default User", list(1)("UserFirstLastName"))
+            Assert.Equal(2, list(2)(0))
+        End Sub
+
+        <Fact>
+        Public Sub ChangingAStoredUserGivesThemOneCalendar()
+            Run("INSERT INTO Users (UserID, UserFirstname, UserLastName, UserEnabled) VALUES (5, 'Zoe', 'Adams', 1)")
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim user As Users = uow.GetObjectByKey(Of Users)(5)
+                user.UserLastName = "Brown"
+                user.UserFirstname = "Zoey"
+            End Using
+            Assert.Equal(1L, Run("SELECT COUNT(*) FROM CalendarVisibility WHERE UserID = 5 AND PractitionerID = 5 AND ShowCalendar = 1"))
         End Sub
     End Class
 End Namespace

@@ -154,17 +154,28 @@ Namespace DevExpress.Xpo
             For Each member As XPMemberInfo In members
                 columns.Add("N0.[" & member.MappingField & "]")
             Next
-            Dim where As String = builder.Where(criteria)
+            Dim where As String = Nothing
+            Dim inMemory As CriteriaOperator = Nothing
+            Try
+                where = builder.Where(criteria)
+            Catch ex As NotStoredException
+                ' A member with no column: every row is loaded and the criteria evaluated on the objects.
+                builder = New SqlBuilder(info, Layer.IsSqlServer)
+                inMemory = criteria
+            End Try
             Dim orderBy As New List(Of String)
             If sorting IsNot Nothing Then
                 For Each sort As SortProperty In sorting
                     orderBy.Add(builder.Sort(sort))
                 Next
             End If
-            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, top), builder.Parameters)
+            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, If(inMemory Is Nothing, top, 0)), builder.Parameters)
             Dim result As New List(Of PersistentBase)
             For Each row As Object() In rows
-                result.Add(Materialize(info, members, row))
+                Dim item As PersistentBase = Materialize(info, members, row)
+                If inMemory IsNot Nothing AndAlso Not CriteriaParser.IsTrue(CriteriaEvaluator.Evaluate(item, inMemory)) Then Continue For
+                result.Add(item)
+                If top > 0 AndAlso result.Count = top Then Exit For
             Next
             Return result
         End Function

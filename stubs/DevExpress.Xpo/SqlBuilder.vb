@@ -6,6 +6,15 @@ Imports DevExpress.Xpo.Metadata
 
 Namespace DevExpress.Xpo
 
+    ''' <summary>A criteria or view names a member that has no column; it is then evaluated on the loaded objects.</summary>
+    Friend Class NotStoredException
+        Inherits InvalidOperationException
+
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+    End Class
+
     Friend Class SqlBuilder
         Private ReadOnly _root As XPClassInfo
         Private ReadOnly _sqlServer As Boolean
@@ -72,7 +81,7 @@ Namespace DevExpress.Xpo
             Next
             Dim member As XPMemberInfo = info.GetMember(parts(parts.Length - 1))
             If member.IsAlias Then Return Expression(member.AliasCriteria, walked, type)
-            If Not member.IsPersistent Then Throw New InvalidOperationException(member.Name & " of " & info.ClassType.Name & " is not stored, so it cannot be queried")
+            If Not member.IsPersistent Then Throw New NotStoredException(member.Name & " of " & info.ClassType.Name & " is not stored, so it cannot be queried")
             type = member.MemberType
             Return tableAlias & ".[" & member.MappingField & "]"
         End Function

@@ -181,37 +181,70 @@ Namespace DevExpress.Xpo
                 If _rows IsNot Nothing Then Return _rows
                 _rows = New List(Of ViewRecord)
                 If _objectType Is Nothing OrElse Properties.Count = 0 Then Return _rows
-                Dim session As Session = Me.Session
-                Dim info As XPClassInfo = session.GetClassInfo(_objectType)
-                Dim builder As New SqlBuilder(info, TypeOf session.DataLayer Is SimpleDataLayer AndAlso DirectCast(session.DataLayer, SimpleDataLayer).IsSqlServer)
-                Dim columns As New List(Of String), groupBy As New List(Of String), orderBy As New List(Of String)
                 Dim names As New List(Of String)
+                For Each viewProperty As ViewProperty In Properties
+                    names.Add(viewProperty.Name)
+                Next
                 _types = New Type(Properties.Count - 1) {}
-                For i As Integer = 0 To Properties.Count - 1
-                    Dim expression As String = builder.Expression(Properties(i).Property, "", _types(i))
-                    columns.Add(expression)
-                    names.Add(Properties(i).Name)
-                    If Properties(i).Group Then groupBy.Add(expression)
-                Next
-                Dim where As String = builder.Where(_criteria)
-                For Each sort As SortProperty In Sorting
-                    orderBy.Add(builder.Sort(sort))
-                Next
-                For i As Integer = 0 To Properties.Count - 1
-                    If Properties(i).Sorting <> SortDirection.None Then orderBy.Add(columns(i) & If(Properties(i).Sorting = SortDirection.Descending, " DESC", ""))
-                Next
-                Dim data As SelectedData = session.ExecuteQuery(builder.BuildSelect(columns, where, groupBy, orderBy, TopReturnedRecords), builder.Parameters)
-                For Each row As SelectStatementResultRow In data.ResultSet(0).Rows
-                    Dim values(Properties.Count - 1) As Object
-                    For i As Integer = 0 To values.Length - 1
-                        Dim reference As XPClassInfo = session.Dictionary.QueryClassInfo(_types(i))
-                        values(i) = If(reference IsNot Nothing, session.GetObjectByKey(reference.ClassType, row.Values(i)), Coerce(row.Values(i), _types(i)))
-                    Next
-                    _rows.Add(New ViewRecord(names, values))
-                Next
+                Try
+                    LoadFromQuery(names)
+                Catch ex As NotStoredException
+                    _rows.Clear()
+                    LoadFromObjects(names)
+                End Try
                 Return _rows
             End Get
         End Property
+
+        Private Sub LoadFromQuery(ByVal names As List(Of String))
+            Dim session As Session = Me.Session
+            Dim info As XPClassInfo = session.GetClassInfo(_objectType)
+            Dim builder As New SqlBuilder(info, TypeOf session.DataLayer Is SimpleDataLayer AndAlso DirectCast(session.DataLayer, SimpleDataLayer).IsSqlServer)
+            Dim columns As New List(Of String), groupBy As New List(Of String), orderBy As New List(Of String)
+            For i As Integer = 0 To Properties.Count - 1
+                Dim expression As String = builder.Expression(Properties(i).Property, "", _types(i))
+                columns.Add(expression)
+                If Properties(i).Group Then groupBy.Add(expression)
+            Next
+            Dim where As String = builder.Where(_criteria)
+            For Each sort As SortProperty In Sorting
+                orderBy.Add(builder.Sort(sort))
+            Next
+            For i As Integer = 0 To Properties.Count - 1
+                If Properties(i).Sorting <> SortDirection.None Then orderBy.Add(columns(i) & If(Properties(i).Sorting = SortDirection.Descending, " DESC", ""))
+            Next
+            Dim data As SelectedData = session.ExecuteQuery(builder.BuildSelect(columns, where, groupBy, orderBy, TopReturnedRecords), builder.Parameters)
+            For Each row As SelectStatementResultRow In data.ResultSet(0).Rows
+                Dim values(Properties.Count - 1) As Object
+                For i As Integer = 0 To values.Length - 1
+                    Dim reference As XPClassInfo = session.Dictionary.QueryClassInfo(_types(i))
+                    values(i) = If(reference IsNot Nothing, session.GetObjectByKey(reference.ClassType, row.Values(i)), Coerce(row.Values(i), _types(i)))
+                Next
+                _rows.Add(New ViewRecord(names, values))
+            Next
+        End Sub
+
+        ''' <summary>A view over members with no column: the objects are loaded and the expressions evaluated on them.</summary>
+        Private Sub LoadFromObjects(ByVal names As List(Of String))
+            Dim info As XPClassInfo = Session.GetClassInfo(_objectType)
+            Dim objects As List(Of PersistentBase) = Session.LoadObjects(info, _criteria, Sorting, 0)
+            Dim records As New List(Of Object())
+            For Each item As PersistentBase In objects
+                Dim values(Properties.Count - 1) As Object
+                For i As Integer = 0 To values.Length - 1
+                    values(i) = CriteriaEvaluator.Evaluate(item, Properties(i).Property)
+                    If values(i) IsNot Nothing Then _types(i) = values(i).GetType()
+                Next
+                records.Add(values)
+            Next
+            For i As Integer = Properties.Count - 1 To 0 Step -1
+                Dim index As Integer = i, direction As Integer = If(Properties(i).Sorting = SortDirection.Descending, -1, 1)
+                If Properties(i).Sorting <> SortDirection.None Then records = records.OrderBy(Function(values) values(index), Comparer(Of Object).Create(Function(a, b) direction * CriteriaEvaluator.Compare(a, b))).ToList()
+            Next
+            For Each values As Object() In records.Take(If(TopReturnedRecords > 0, TopReturnedRecords, records.Count))
+                _rows.Add(New ViewRecord(names, values))
+            Next
+        End Sub
 
         Public Overrides Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection
             Dim columns As New List(Of PropertyDescriptor)

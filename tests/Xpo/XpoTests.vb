@@ -111,6 +111,21 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub PractitionerAppointmentsViewNamesTheClientsInItsWindow()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee"}
+                For Each days As Integer In {-2, 3, 30}
+                    Dim appointment As New Appointments(uow) With {.AppointmentStartTime = Today.AddDays(days).AddHours(9), .PractitionerID = 1}
+                    appointment.Client = client
+                Next
+                uow.CommitChanges()
+            End Using
+            Dim view As XPView = vwUserAppointments.GetList(1, 7, 14)
+            Assert.Equal(2, view.Count)
+            Assert.Equal("Ann Lee", view(0)("ClientFirstLastName"))
+        End Sub
+
+        <Fact>
         Public Sub UserListIsAViewOfEnabledUsersSortedByFullName()
             Run("INSERT INTO Users (UserID, UserFirstname, UserLastName, UserEnabled) VALUES (2, 'Zoe', 'Adams', 1), (3, 'Anna', 'Young', 1), (4, 'Bob', 'Gone', 0)")
             Dim list As XPView = vwUsers.GetList()

@@ -85,7 +85,7 @@ Namespace DevExpress.Xpo.Metadata
                     Add(New XPMemberInfo(Me, prop, prop.PropertyType, dictionary))
                 Next
                 For Each field As FieldInfo In type.GetFields(flags)
-                    If _byName.ContainsKey(field.Name) OrElse field.GetCustomAttributes(GetType(PersistentAttribute), True).Length = 0 Then Continue For
+                    If _byName.ContainsKey(field.Name) OrElse Not (field.IsPublic OrElse field.IsDefined(GetType(PersistentAttribute), True) OrElse field.IsDefined(GetType(KeyAttribute), True)) Then Continue For
                     Add(New XPMemberInfo(Me, field, field.FieldType, dictionary))
                 Next
                 type = type.BaseType

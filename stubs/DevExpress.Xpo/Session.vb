@@ -183,7 +183,11 @@ Namespace DevExpress.Xpo
         Private Function Materialize(ByVal info As XPClassInfo, ByVal members As IList(Of XPMemberInfo), ByVal row As Object()) As PersistentBase
             Dim known As PersistentBase = Nothing
             Dim key As String = MapKey(info, row(0))
-            If _identityMap.TryGetValue(key, known) Then Return known
+            If _identityMap.TryGetValue(key, known) Then
+                ' An object this session holds takes the row's current values unless it has unsaved changes.
+                If Not known.IsLoading AndAlso Not _toSave.Contains(known) AndAlso Not _toDelete.Contains(known) Then Fill(known, members, row)
+                Return known
+            End If
             _loadingDepth += 1
             Try
                 Dim created As PersistentBase = DirectCast(info.CreateNewObject(Me), PersistentBase)

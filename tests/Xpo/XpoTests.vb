@@ -60,7 +60,9 @@ Namespace Xpo
                 Dim byKey As Notes = uow.GetObjectByKey(Of Notes)(key)
                 Assert.Equal("Call back", byKey.NoteText)
                 Assert.Equal(Date.MinValue, byKey.UserAcknowledgedTime)
+                Run("UPDATE Notes SET NoteText = 'Moved'")
                 Assert.Same(byKey, uow.FindObject(Of Notes)(CriteriaOperator.Parse("NoteGUID = '" & key.ToString().ToUpper() & "' AND SendAsPopup = 1 AND NoteDate >= ?", #2024-05-06#)))
+                Assert.Equal("Moved", byKey.NoteText)
                 Assert.Null(uow.FindObject(Of Notes)(New BinaryOperator("UserID", 4)))
                 byKey.UserAcknowledged = True
                 uow.CommitChanges()

@@ -36,7 +36,6 @@ Namespace DevExpress.Xpo
     Public Class SizeAttribute
         Inherits Attribute
         Public Const Unlimited As Integer = -1
-        Public Const DefaultStringMappingFieldSize As Integer = 100
         Public ReadOnly Property Size As Integer
 
         Public Sub New(ByVal size As Integer)

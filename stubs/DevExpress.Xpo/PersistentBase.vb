@@ -68,28 +68,13 @@ Namespace DevExpress.Xpo
             End Get
         End Property
 
-        Public ReadOnly Property IsDeleted As Boolean
-
-        Friend Sub MarkDeleted()
-            _IsDeleted = True
-        End Sub
-
         Public Overridable Sub AfterConstruction()
         End Sub
 
         Protected Friend Overridable Sub OnSaving()
         End Sub
 
-        Protected Friend Overridable Sub OnSaved()
-        End Sub
-
         Protected Friend Overridable Sub OnDeleting()
-        End Sub
-
-        Protected Friend Overridable Sub OnDeleted()
-        End Sub
-
-        Protected Friend Overridable Sub OnLoaded()
         End Sub
 
         Protected Overridable Sub OnChanged(ByVal propertyName As String, ByVal oldValue As Object, ByVal newValue As Object)
@@ -113,10 +98,6 @@ Namespace DevExpress.Xpo
             _session.MarkChanged(Me)
             OnChanged(propertyName, oldValue, newValue)
             Return True
-        End Function
-
-        Protected Function GetPropertyValue(Of T)(ByVal propertyName As String) As T
-            Return CType(GetMemberValue(propertyName), T)
         End Function
 
         Friend Sub AssociatedCollectionChanged(ByVal associationName As String, ByVal item As PersistentBase, ByVal added As Boolean)
@@ -144,10 +125,6 @@ Namespace DevExpress.Xpo
             Return DirectCast(collection, XPCollection)
         End Function
 
-        Public Function GetMemberValue(ByVal propertyName As String) As Object
-            Return ClassInfo.GetMember(propertyName).GetValue(Me)
-        End Function
-
         Public Sub SetMemberValue(ByVal propertyName As String, ByVal newValue As Object)
             Dim member As XPMemberInfo = ClassInfo.GetMember(propertyName)
             Dim oldValue As Object = member.GetValue(Me)
@@ -163,20 +140,12 @@ Namespace DevExpress.Xpo
             Return CriteriaEvaluator.Evaluate(Me, expression)
         End Function
 
-        Public Function Evaluate(ByVal expression As String) As Object
-            Return Evaluate(CriteriaOperator.Parse(expression))
-        End Function
-
         Public Overridable Sub Save()
             _session.Save(Me)
         End Sub
 
         Public Overridable Sub Delete()
             _session.Delete(Me)
-        End Sub
-
-        Public Sub Reload()
-            _session.Reload(Me)
         End Sub
 
         ''' <summary>Base of the generated classes whose properties give criteria operands (paths from a start).</summary>

@@ -31,11 +31,6 @@ Namespace DevExpress.Xpo
             _dataLayer = layer
         End Sub
 
-        Public Sub New(ByVal container As IContainer)
-            Me.New()
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
-
         ''' <summary>The session objects made without one belong to; it uses XpoDefault.DataLayer.</summary>
         Public Shared Property DefaultSession As Session
             Get
@@ -99,10 +94,6 @@ Namespace DevExpress.Xpo
             Return _newObjects.Contains(TryCast(theObject, PersistentBase))
         End Function
 
-        Public Function IsObjectToSave(ByVal theObject As Object) As Boolean
-            Return _toSave.Contains(TryCast(theObject, PersistentBase))
-        End Function
-
         Public Function IsObjectToDelete(ByVal theObject As Object) As Boolean
             Return _toDelete.Contains(TryCast(theObject, PersistentBase))
         End Function
@@ -142,10 +133,6 @@ Namespace DevExpress.Xpo
             Return FindObject(type, New BinaryOperator(New OperandProperty(info.KeyProperty.Name), New OperandValue(Coerce(id, info.KeyProperty.MemberType)), BinaryOperatorType.Equal))
         End Function
 
-        Public Function GetObjects(ByVal info As XPClassInfo, ByVal criteria As CriteriaOperator, ByVal sorting As SortingCollection, ByVal topSelectedRecords As Integer) As ICollection
-            Return LoadObjects(info, criteria, sorting, topSelectedRecords)
-        End Function
-
         ''' <summary>Selects the rows that meet the criteria; a row already loaded gives the object this session holds.</summary>
         Friend Function LoadObjects(ByVal info As XPClassInfo, ByVal criteria As CriteriaOperator, ByVal sorting As IEnumerable(Of SortProperty), ByVal top As Integer) As List(Of PersistentBase)
             Dim builder As New SqlBuilder(info, Layer.IsSqlServer)
@@ -164,19 +151,33 @@ Namespace DevExpress.Xpo
                 inMemory = criteria
             End Try
             Dim orderBy As New List(Of String)
-            If sorting IsNot Nothing Then
-                For Each sort As SortProperty In sorting
+            Dim sortInMemory As Boolean = False
+            Try
+                For Each sort As SortProperty In If(sorting, New SortProperty() {})
                     orderBy.Add(builder.Sort(sort))
                 Next
-            End If
-            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, If(inMemory Is Nothing, top, 0)), builder.Parameters)
+            Catch ex As NotStoredException
+                ' Sorted by a member with no column: the loaded objects are sorted instead.
+                orderBy.Clear()
+                sortInMemory = True
+            End Try
+            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, If(inMemory Is Nothing AndAlso Not sortInMemory, top, 0)), builder.Parameters)
             Dim result As New List(Of PersistentBase)
             For Each row As Object() In rows
                 Dim item As PersistentBase = Materialize(info, members, row)
-                If inMemory IsNot Nothing AndAlso Not CriteriaParser.IsTrue(CriteriaEvaluator.Evaluate(item, inMemory)) Then Continue For
-                result.Add(item)
-                If top > 0 AndAlso result.Count = top Then Exit For
+                If inMemory Is Nothing OrElse CriteriaParser.IsTrue(CriteriaEvaluator.Evaluate(item, inMemory)) Then result.Add(item)
             Next
+            If sortInMemory Then
+                Dim sorted As IOrderedEnumerable(Of PersistentBase) = Nothing
+                For Each sort As SortProperty In sorting
+                    Dim expression As CriteriaOperator = sort.Property
+                    Dim direction As Integer = If(sort.Direction = SortingDirection.Descending, -1, 1)
+                    Dim order As IComparer(Of Object) = Comparer(Of Object).Create(Function(a, b) direction * CriteriaEvaluator.Compare(a, b))
+                    sorted = If(sorted Is Nothing, result.OrderBy(Function(item) CriteriaEvaluator.Evaluate(item, expression), order), sorted.ThenBy(Function(item) CriteriaEvaluator.Evaluate(item, expression), order))
+                Next
+                result = sorted.ToList()
+            End If
+            If top > 0 AndAlso result.Count > top Then result.RemoveRange(top, result.Count - top)
             Return result
         End Function
 
@@ -215,12 +216,10 @@ Namespace DevExpress.Xpo
             Finally
                 target.IsLoading = False
             End Try
-            target.OnLoaded()
         End Sub
 
         ''' <summary>Reads the object's row again, dropping its unsaved changes.</summary>
-        Public Sub Reload(ByVal theObject As Object)
-            Dim target As PersistentBase = DirectCast(theObject, PersistentBase)
+        Private Sub Reload(ByVal target As PersistentBase)
             Dim info As XPClassInfo = target.ClassInfo
             Dim members As IList(Of XPMemberInfo) = info.PersistentProperties
             Dim builder As New SqlBuilder(info, Layer.IsSqlServer)
@@ -270,11 +269,7 @@ Namespace DevExpress.Xpo
                 End If
             Next
             _toSave.Remove(target)
-            If _newObjects.Remove(target) Then
-                target.MarkDeleted()
-            Else
-                _toDelete.Add(target)
-            End If
+            If Not _newObjects.Remove(target) Then _toDelete.Add(target)
             RaiseEvent ObjectDeleted(target, EventArgs.Empty)
             For Each member As XPMemberInfo In target.ClassInfo.Members
                 If member.AssociationName IsNot Nothing AndAlso member.ReferenceType IsNot Nothing Then
@@ -320,14 +315,11 @@ Namespace DevExpress.Xpo
             For Each target As PersistentBase In deleting
                 _toDelete.Remove(target)
                 _identityMap.Remove(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target)))
-                target.MarkDeleted()
-                target.OnDeleted()
             Next
             For Each target As PersistentBase In saving
                 _toSave.Remove(target)
                 _newObjects.Remove(target)
                 _identityMap(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target))) = target
-                target.OnSaved()
             Next
         End Sub
 
@@ -374,14 +366,6 @@ Namespace DevExpress.Xpo
                 SimpleDataLayer.Prepare(command, "UPDATE [" & info.TableName & "] SET " & String.Join(", ", assignments) & " WHERE [" & key.MappingField & "] = @p" & (values.Count - 1), values)
                 command.ExecuteNonQuery()
             End If
-        End Sub
-
-        Public Sub RollbackTransaction()
-            For Each created As PersistentBase In _newObjects
-                _toSave.Remove(created)
-            Next
-            ReloadChangedObjects()
-            _newObjects.Clear()
         End Sub
 #End Region
 
@@ -447,13 +431,6 @@ Namespace DevExpress.Xpo
                                  Return command.ExecuteNonQuery()
                              End Function)
         End Function
-
-        Public Function ExecuteScalar(ByVal sql As String) As Object
-            Return Layer.Run(Function(command)
-                                 SimpleDataLayer.Prepare(command, sql, Nothing)
-                                 Return command.ExecuteScalar()
-                             End Function)
-        End Function
 #End Region
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -474,10 +451,6 @@ Namespace DevExpress.Xpo
 
         Public Sub New(ByVal layer As IDataLayer)
             MyBase.New(layer)
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            MyBase.New(container)
         End Sub
 
         Public Overrides Sub Save(ByVal theObject As Object)

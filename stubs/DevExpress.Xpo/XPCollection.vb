@@ -11,38 +11,19 @@ Namespace DevExpress.Xpo
         Public Property [Property] As CriteriaOperator
         Public Property Direction As SortingDirection
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal propertyName As String, ByVal direction As SortingDirection)
-            Me.New(New OperandProperty(propertyName), direction)
+            Me.New(CriteriaOperator.Parse(propertyName), direction)
         End Sub
 
         Public Sub New(ByVal [property] As CriteriaOperator, ByVal direction As SortingDirection)
             Me.Property = [property]
             Me.Direction = direction
         End Sub
-
-        Public Property PropertyName As String
-            Get
-                Return If(TypeOf [Property] Is OperandProperty, DirectCast([Property], OperandProperty).PropertyName, [Property].ToString())
-            End Get
-            Set(ByVal value As String)
-                [Property] = New OperandProperty(value)
-            End Set
-        End Property
     End Class
 
     Public Class SortingCollection
         Inherits ObjectModel.Collection(Of SortProperty)
         Friend Event Changed As EventHandler
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal ParamArray sortProperties() As SortProperty)
-            AddRange(sortProperties)
-        End Sub
 
         Public Sub AddRange(ByVal sortProperties() As SortProperty)
             For Each sort As SortProperty In sortProperties
@@ -170,13 +151,6 @@ Namespace DevExpress.Xpo
 
         Public Property DeleteObjectOnRemove As Boolean
         Public Property DisplayableProperties As String
-        Public Property LoadingEnabled As Boolean = True
-
-        Public ReadOnly Property IsLoaded As Boolean
-            Get
-                Return _loaded IsNot Nothing
-            End Get
-        End Property
 
         Private Sub SortingChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _sorting.Changed
             Reset()
@@ -184,12 +158,6 @@ Namespace DevExpress.Xpo
 
         Private Sub Reset()
             If _loaded Is Nothing Then Return
-            _loaded = Nothing
-            _visible = Nothing
-            OnListChanged(ListChangedType.Reset, -1)
-        End Sub
-
-        Public Sub Reload()
             _loaded = Nothing
             _visible = Nothing
             OnListChanged(ListChangedType.Reset, -1)
@@ -211,7 +179,7 @@ Namespace DevExpress.Xpo
                             If _objectType.IsInstanceOfType(pending) AndAlso reference.GetValue(pending) Is _owner AndAlso Not _loaded.Contains(pending) Then _loaded.Add(pending)
                         Next
                         _loaded.RemoveAll(Function(item) Session.IsObjectToDelete(item) OrElse reference.GetValue(item) IsNot _owner)
-                    ElseIf _objectType IsNot Nothing AndAlso LoadingEnabled Then
+                    ElseIf _objectType IsNot Nothing Then
                         _loaded.AddRange(Session.LoadObjects(ObjectClassInfo, _criteria, _sorting, _topReturnedObjects))
                     End If
                 End If
@@ -322,22 +290,6 @@ Namespace DevExpress.Xpo
         Public Sub New(ByVal container As IContainer)
             Me.New()
             container.Add(Me)
-        End Sub
-
-        Public Sub New(ByVal session As Session, ByVal objectType As Type)
-            MyBase.New(session, objectType, Nothing, Nothing)
-        End Sub
-
-        Public Sub New(ByVal session As Session, ByVal objectType As Type, ByVal criteria As CriteriaOperator, ByVal ParamArray sortProperties() As SortProperty)
-            MyBase.New(session, objectType, criteria, sortProperties)
-        End Sub
-
-        Public Sub New(ByVal objectType As Type)
-            MyBase.New(Nothing, objectType, Nothing, Nothing)
-        End Sub
-
-        Public Sub New(ByVal objectType As Type, ByVal criteria As CriteriaOperator, ByVal ParamArray sortProperties() As SortProperty)
-            MyBase.New(Nothing, objectType, criteria, sortProperties)
         End Sub
 
         Friend Sub New(ByVal owner As PersistentBase, ByVal member As XPMemberInfo)

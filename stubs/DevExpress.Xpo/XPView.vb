@@ -45,20 +45,6 @@ Namespace DevExpress.Xpo
             Next
         End Sub
 
-        Public Overloads Function Add(ByVal name As String, ByVal sorting As SortDirection, ByVal [property] As String, ByVal group As Boolean, ByVal fetch As Boolean) As ViewProperty
-            Dim added As New ViewProperty(name, sorting, [property], group, fetch)
-            Add(added)
-            Return added
-        End Function
-
-        Default Public Overloads ReadOnly Property Item(ByVal name As String) As ViewProperty
-            Get
-                For Each viewProperty As ViewProperty In Me
-                    If String.Equals(viewProperty.Name, name, StringComparison.OrdinalIgnoreCase) Then Return viewProperty
-                Next
-                Return Nothing
-            End Get
-        End Property
     End Class
 
     ''' <summary>One row of a view: its values by position or by property name.</summary>
@@ -108,21 +94,9 @@ Namespace DevExpress.Xpo
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal container As IContainer)
-            container.Add(Me)
-        End Sub
-
         Public Sub New(ByVal session As Session, ByVal objectType As Type)
             _session = session
             _objectType = objectType
-        End Sub
-
-        Public Sub New(ByVal session As Session, ByVal objectType As Type, ByVal properties As String, ByVal criteria As CriteriaOperator)
-            Me.New(session, objectType)
-            For Each name As String In properties.Split(";"c)
-                Me.Properties.Add(name, SortDirection.None, "[" & name & "]", False, True)
-            Next
-            _criteria = criteria
         End Sub
 
         Public Property Session As Session
@@ -164,7 +138,7 @@ Namespace DevExpress.Xpo
             End Set
         End Property
 
-        Public Sub Reload()
+        Private Sub Reload()
             _rows = Nothing
             OnListChanged(ListChangedType.Reset, -1)
         End Sub

@@ -113,6 +113,20 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub ClientListSortsByTheComputedLastFirstName()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                For Each name As String() In {New String() {"Ann", "Young"}, New String() {"Bob", "Adams"}, New String() {"Cy", "Moss"}}
+                    Dim client As New Client(uow) With {.FirstName = name(0), .LastName = name(1)}
+                Next
+                uow.CommitChanges()
+            End Using
+            Dim clients As New XPCollection(Of Client)(New UnitOfWork(XpoDefault.DataLayer))
+            clients.Sorting.Add(New SortProperty("ClientLastFirstName", DevExpress.Xpo.DB.SortingDirection.Ascending))
+            clients.TopReturnedObjects = 2
+            Assert.Equal({"Adams", "Moss"}, clients.Select(Function(client) client.LastName).ToArray())
+        End Sub
+
+        <Fact>
         Public Sub PractitionerAppointmentsViewNamesTheClientsInItsWindow()
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
                 Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee"}

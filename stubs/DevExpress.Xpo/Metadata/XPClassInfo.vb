@@ -41,12 +41,6 @@ Namespace DevExpress.Xpo.Metadata
             TableName = type.Name
         End Sub
 
-        Public ReadOnly Property FullName As String
-            Get
-                Return ClassType.FullName
-            End Get
-        End Property
-
         Public ReadOnly Property Members As IList(Of XPMemberInfo)
             Get
                 Return _members
@@ -122,7 +116,6 @@ Namespace DevExpress.Xpo.Metadata
         Public ReadOnly Property AssociationName As String
         Public ReadOnly Property CollectionElementType As Type
         Public ReadOnly Property AliasExpression As String
-        Public ReadOnly Property MappingFieldSize As Integer = SizeAttribute.DefaultStringMappingFieldSize
 
         Friend Sub New(ByVal owner As XPClassInfo, ByVal member As MemberInfo, ByVal memberType As Type, ByVal dictionary As XPDictionary)
             Me.Owner = owner
@@ -137,8 +130,6 @@ Namespace DevExpress.Xpo.Metadata
             IsAutoGenerate = IsKey AndAlso key.AutoGenerate
             Dim association As AssociationAttribute = Attribute(Of AssociationAttribute)()
             If association IsNot Nothing Then AssociationName = association.Name
-            Dim size As SizeAttribute = Attribute(Of SizeAttribute)()
-            If size IsNot Nothing Then MappingFieldSize = size.Size
             IsAggregated = Attribute(Of AggregatedAttribute)() IsNot Nothing
             Dim aliasAttribute As PersistentAliasAttribute = Attribute(Of PersistentAliasAttribute)()
             If aliasAttribute IsNot Nothing Then

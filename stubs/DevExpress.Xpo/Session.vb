@@ -208,7 +208,9 @@ Namespace DevExpress.Xpo
                     If member.IsReadOnly Then Continue For
                     Dim reference As XPClassInfo = member.ReferenceType
                     If reference IsNot Nothing Then
-                        member.SetValue(target, GetObjectByKey(reference.ClassType, If(TypeOf row(i) Is DBNull, Nothing, row(i))))
+                        ' An empty Guid (the adapters' default for an unset link) points at nothing.
+                        Dim key As Object = Coerce(row(i), reference.KeyProperty.MemberType)
+                        member.SetValue(target, If(key Is Nothing OrElse Guid.Empty.Equals(key), Nothing, GetObjectByKey(reference.ClassType, key)))
                     Else
                         member.SetValue(target, Coerce(row(i), member.MemberType))
                     End If

@@ -43,7 +43,7 @@ Namespace DevExpress.Xpo
         End Sub
 
         Protected Sub New(ByVal session As Session)
-            _session = If(session, Session.DefaultSession)
+            _session = If(session, Global.DevExpress.Xpo.Session.DefaultSession)
             If _session.IsObjectsLoading Then
                 IsLoading = True
             Else

@@ -101,7 +101,7 @@ Namespace DevExpress.Xpo
 
         Public Property Session As Session
             Get
-                Return If(_session, Session.DefaultSession)
+                Return If(_session, Global.DevExpress.Xpo.Session.DefaultSession)
             End Get
             Set(ByVal value As Session)
                 _session = value

@@ -82,6 +82,16 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub ObjectMadeWithoutASessionIsSavedAtOnceThroughTheDefaultSession()
+            Dim note As New Notes() With {.NoteText = "Ring the lab"}
+            note.Save()
+            Assert.Equal("Ring the lab", Run("SELECT NoteText FROM Notes"))
+            Dim designed As New XPCollection()
+            designed.ObjectType = GetType(Notes)
+            Assert.Same(note, designed(0))
+        End Sub
+
+        <Fact>
         Public Sub ClientCountsItsAppointmentsAndAuditsItsSaves()
             Dim key As Guid
             Using uow As New UnitOfWork(XpoDefault.DataLayer)

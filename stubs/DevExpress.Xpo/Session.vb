@@ -162,6 +162,7 @@ Namespace DevExpress.Xpo
                 sortInMemory = True
             End Try
             Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, If(inMemory Is Nothing AndAlso Not sortInMemory, top, 0)), builder.Parameters)
+            Prefetch(members, rows)
             Dim result As New List(Of PersistentBase)
             For Each row As Object() In rows
                 Dim item As PersistentBase = Materialize(info, members, row)
@@ -180,6 +181,27 @@ Namespace DevExpress.Xpo
             If top > 0 AndAlso result.Count > top Then result.RemoveRange(top, result.Count - top)
             Return result
         End Function
+
+        ''' <summary>Loads the objects the rows refer to that this session lacks, a batch at a time rather than one by one.</summary>
+        Private Sub Prefetch(ByVal members As IList(Of XPMemberInfo), ByVal rows As List(Of Object()))
+            For i As Integer = 0 To members.Count - 1
+                Dim reference As XPClassInfo = members(i).ReferenceType
+                If reference Is Nothing OrElse rows.Count < 2 Then Continue For
+                Dim keys As New List(Of Object)
+                For Each row As Object() In rows
+                    Dim key As Object = Coerce(row(i), reference.KeyProperty.MemberType)
+                    If key Is Nothing OrElse Guid.Empty.Equals(key) OrElse _identityMap.ContainsKey(MapKey(reference, key)) OrElse keys.Contains(key) Then Continue For
+                    keys.Add(key)
+                Next
+                For first As Integer = 0 To keys.Count - 1 Step 200
+                    Dim batch As New GroupOperator(GroupOperatorType.Or)
+                    For Each key As Object In keys.Skip(first).Take(200)
+                        batch.Operands.Add(New BinaryOperator(New OperandProperty(reference.KeyProperty.Name), New OperandValue(key), BinaryOperatorType.Equal))
+                    Next
+                    LoadObjects(reference, batch, Nothing, 0)
+                Next
+            Next
+        End Sub
 
         Private Function Materialize(ByVal info As XPClassInfo, ByVal members As IList(Of XPMemberInfo), ByVal row As Object()) As PersistentBase
             Dim known As PersistentBase = Nothing

@@ -148,20 +148,23 @@ Namespace DevExpress.Xpo
             _session.Delete(Me)
         End Sub
 
-        ''' <summary>Base of the generated classes whose properties give criteria operands (paths from a start).</summary>
+        ''' <summary>
+        ''' Base of the generated classes whose properties give criteria operands (paths from a start); made
+        ''' for a reference property, it is itself the operand of that reference.
+        ''' </summary>
         Public Class FieldsClass
-            Private ReadOnly _propertyName As String
+            Inherits OperandProperty
 
             Public Sub New()
             End Sub
 
             Public Sub New(ByVal propertyName As String)
-                _propertyName = propertyName
+                MyBase.New(propertyName)
             End Sub
 
             Protected Function GetNestedName(ByVal propertyName As String) As String
-                If String.IsNullOrEmpty(_propertyName) Then Return propertyName
-                Return _propertyName & "." & propertyName
+                If String.IsNullOrEmpty(Me.PropertyName) Then Return propertyName
+                Return Me.PropertyName & "." & propertyName
             End Function
         End Class
     End Class

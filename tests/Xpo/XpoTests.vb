@@ -123,6 +123,22 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub ClientPhonesAreFoundThroughTheGeneratedFieldsOperand()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim ann As New Client(uow) With {.FirstName = "Ann"}
+                Dim bob As New Client(uow) With {.FirstName = "Bob"}
+                For Each owner As Client In {ann, bob, ann}
+                    Dim phone As New Phone(uow) With {.PhoneNo = "0400 000 00" & owner.FirstName.Length}
+                    phone.Client = owner
+                Next
+                uow.CommitChanges()
+                Dim phones As New XPCollection(Of Phone)(uow, Phone.Fields.Client = ann)
+                Assert.Equal(2, phones.Count)
+                Assert.Equal(1, New XPCollection(Of Phone)(uow, Phone.Fields.Client.FirstName = "Bob").Count)
+            End Using
+        End Sub
+
+        <Fact>
         Public Sub ClientListSortsByTheComputedLastFirstName()
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
                 For Each name As String() In {New String() {"Ann", "Young"}, New String() {"Bob", "Adams"}, New String() {"Cy", "Moss"}}

@@ -13,6 +13,15 @@ Namespace DevExpress.Data.Filtering
             Return criteria.ToString()
         End Function
 
+        ''' <summary>Property = value, as in Phone.Fields.Client = someClient.</summary>
+        Public Shared Operator =(ByVal left As CriteriaOperator, ByVal right As Object) As BinaryOperator
+            Return New BinaryOperator(left, If(TryCast(right, CriteriaOperator), New OperandValue(right)), BinaryOperatorType.Equal)
+        End Operator
+
+        Public Shared Operator <>(ByVal left As CriteriaOperator, ByVal right As Object) As BinaryOperator
+            Return New BinaryOperator(left, If(TryCast(right, CriteriaOperator), New OperandValue(right)), BinaryOperatorType.NotEqual)
+        End Operator
+
         Protected Shared Function Quote(ByVal value As Object) As String
             If value Is Nothing Then Return "Null"
             If TypeOf value Is String OrElse TypeOf value Is Guid Then Return "'" & value.ToString().Replace("'", "''") & "'"

@@ -31,11 +31,6 @@ Namespace DevExpress.Xpo
             _dataLayer = layer
         End Sub
 
-        Public Sub New(ByVal container As IContainer)
-            Me.New()
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
-
         ''' <summary>The session objects made without one belong to; it uses XpoDefault.DataLayer.</summary>
         Public Shared Property DefaultSession As Session
             Get
@@ -99,10 +94,6 @@ Namespace DevExpress.Xpo
             Return _newObjects.Contains(TryCast(theObject, PersistentBase))
         End Function
 
-        Public Function IsObjectToSave(ByVal theObject As Object) As Boolean
-            Return _toSave.Contains(TryCast(theObject, PersistentBase))
-        End Function
-
         Public Function IsObjectToDelete(ByVal theObject As Object) As Boolean
             Return _toDelete.Contains(TryCast(theObject, PersistentBase))
         End Function
@@ -142,10 +133,6 @@ Namespace DevExpress.Xpo
             Return FindObject(type, New BinaryOperator(New OperandProperty(info.KeyProperty.Name), New OperandValue(Coerce(id, info.KeyProperty.MemberType)), BinaryOperatorType.Equal))
         End Function
 
-        Public Function GetObjects(ByVal info As XPClassInfo, ByVal criteria As CriteriaOperator, ByVal sorting As SortingCollection, ByVal topSelectedRecords As Integer) As ICollection
-            Return LoadObjects(info, criteria, sorting, topSelectedRecords)
-        End Function
-
         ''' <summary>Selects the rows that meet the criteria; a row already loaded gives the object this session holds.</summary>
         Friend Function LoadObjects(ByVal info As XPClassInfo, ByVal criteria As CriteriaOperator, ByVal sorting As IEnumerable(Of SortProperty), ByVal top As Integer) As List(Of PersistentBase)
             Dim builder As New SqlBuilder(info, Layer.IsSqlServer)
@@ -154,25 +141,76 @@ Namespace DevExpress.Xpo
             For Each member As XPMemberInfo In members
                 columns.Add("N0.[" & member.MappingField & "]")
             Next
-            Dim where As String = builder.Where(criteria)
+            Dim where As String = Nothing
+            Dim inMemory As CriteriaOperator = Nothing
+            Try
+                where = builder.Where(criteria)
+            Catch ex As NotStoredException
+                ' A member with no column: every row is loaded and the criteria evaluated on the objects.
+                builder = New SqlBuilder(info, Layer.IsSqlServer)
+                inMemory = criteria
+            End Try
             Dim orderBy As New List(Of String)
-            If sorting IsNot Nothing Then
-                For Each sort As SortProperty In sorting
+            Dim sortInMemory As Boolean = False
+            Try
+                For Each sort As SortProperty In If(sorting, New SortProperty() {})
                     orderBy.Add(builder.Sort(sort))
                 Next
-            End If
-            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, top), builder.Parameters)
+            Catch ex As NotStoredException
+                ' Sorted by a member with no column: the loaded objects are sorted instead.
+                orderBy.Clear()
+                sortInMemory = True
+            End Try
+            Dim rows As List(Of Object()) = Query(builder.BuildSelect(columns, where, Nothing, orderBy, If(inMemory Is Nothing AndAlso Not sortInMemory, top, 0)), builder.Parameters)
+            Prefetch(members, rows)
             Dim result As New List(Of PersistentBase)
             For Each row As Object() In rows
-                result.Add(Materialize(info, members, row))
+                Dim item As PersistentBase = Materialize(info, members, row)
+                If inMemory Is Nothing OrElse CriteriaParser.IsTrue(CriteriaEvaluator.Evaluate(item, inMemory)) Then result.Add(item)
             Next
+            If sortInMemory Then
+                Dim sorted As IOrderedEnumerable(Of PersistentBase) = Nothing
+                For Each sort As SortProperty In sorting
+                    Dim expression As CriteriaOperator = sort.Property
+                    Dim direction As Integer = If(sort.Direction = SortingDirection.Descending, -1, 1)
+                    Dim order As IComparer(Of Object) = Comparer(Of Object).Create(Function(a, b) direction * CriteriaEvaluator.Compare(a, b))
+                    sorted = If(sorted Is Nothing, result.OrderBy(Function(item) CriteriaEvaluator.Evaluate(item, expression), order), sorted.ThenBy(Function(item) CriteriaEvaluator.Evaluate(item, expression), order))
+                Next
+                result = sorted.ToList()
+            End If
+            If top > 0 AndAlso result.Count > top Then result.RemoveRange(top, result.Count - top)
             Return result
         End Function
+
+        ''' <summary>Loads the objects the rows refer to that this session lacks, a batch at a time rather than one by one.</summary>
+        Private Sub Prefetch(ByVal members As IList(Of XPMemberInfo), ByVal rows As List(Of Object()))
+            For i As Integer = 0 To members.Count - 1
+                Dim reference As XPClassInfo = members(i).ReferenceType
+                If reference Is Nothing OrElse rows.Count < 2 Then Continue For
+                Dim keys As New List(Of Object)
+                For Each row As Object() In rows
+                    Dim key As Object = Coerce(row(i), reference.KeyProperty.MemberType)
+                    If key Is Nothing OrElse Guid.Empty.Equals(key) OrElse _identityMap.ContainsKey(MapKey(reference, key)) OrElse keys.Contains(key) Then Continue For
+                    keys.Add(key)
+                Next
+                For first As Integer = 0 To keys.Count - 1 Step 200
+                    Dim batch As New GroupOperator(GroupOperatorType.Or)
+                    For Each key As Object In keys.Skip(first).Take(200)
+                        batch.Operands.Add(New BinaryOperator(New OperandProperty(reference.KeyProperty.Name), New OperandValue(key), BinaryOperatorType.Equal))
+                    Next
+                    LoadObjects(reference, batch, Nothing, 0)
+                Next
+            Next
+        End Sub
 
         Private Function Materialize(ByVal info As XPClassInfo, ByVal members As IList(Of XPMemberInfo), ByVal row As Object()) As PersistentBase
             Dim known As PersistentBase = Nothing
             Dim key As String = MapKey(info, row(0))
-            If _identityMap.TryGetValue(key, known) Then Return known
+            If _identityMap.TryGetValue(key, known) Then
+                ' An object this session holds takes the row's current values unless it has unsaved changes.
+                If Not known.IsLoading AndAlso Not _toSave.Contains(known) AndAlso Not _toDelete.Contains(known) Then Fill(known, members, row)
+                Return known
+            End If
             _loadingDepth += 1
             Try
                 Dim created As PersistentBase = DirectCast(info.CreateNewObject(Me), PersistentBase)
@@ -192,7 +230,9 @@ Namespace DevExpress.Xpo
                     If member.IsReadOnly Then Continue For
                     Dim reference As XPClassInfo = member.ReferenceType
                     If reference IsNot Nothing Then
-                        member.SetValue(target, GetObjectByKey(reference.ClassType, If(TypeOf row(i) Is DBNull, Nothing, row(i))))
+                        ' An empty Guid (the adapters' default for an unset link) points at nothing.
+                        Dim key As Object = Coerce(row(i), reference.KeyProperty.MemberType)
+                        member.SetValue(target, If(key Is Nothing OrElse Guid.Empty.Equals(key), Nothing, GetObjectByKey(reference.ClassType, key)))
                     Else
                         member.SetValue(target, Coerce(row(i), member.MemberType))
                     End If
@@ -200,12 +240,10 @@ Namespace DevExpress.Xpo
             Finally
                 target.IsLoading = False
             End Try
-            target.OnLoaded()
         End Sub
 
         ''' <summary>Reads the object's row again, dropping its unsaved changes.</summary>
-        Public Sub Reload(ByVal theObject As Object)
-            Dim target As PersistentBase = DirectCast(theObject, PersistentBase)
+        Private Sub Reload(ByVal target As PersistentBase)
             Dim info As XPClassInfo = target.ClassInfo
             Dim members As IList(Of XPMemberInfo) = info.PersistentProperties
             Dim builder As New SqlBuilder(info, Layer.IsSqlServer)
@@ -255,11 +293,7 @@ Namespace DevExpress.Xpo
                 End If
             Next
             _toSave.Remove(target)
-            If _newObjects.Remove(target) Then
-                target.MarkDeleted()
-            Else
-                _toDelete.Add(target)
-            End If
+            If Not _newObjects.Remove(target) Then _toDelete.Add(target)
             RaiseEvent ObjectDeleted(target, EventArgs.Empty)
             For Each member As XPMemberInfo In target.ClassInfo.Members
                 If member.AssociationName IsNot Nothing AndAlso member.ReferenceType IsNot Nothing Then
@@ -278,15 +312,19 @@ Namespace DevExpress.Xpo
 
         ''' <summary>Writes the new, changed and deleted objects in one transaction.</summary>
         Public Overridable Sub CommitChanges()
-            Commit(New List(Of PersistentBase)(_toSave), New List(Of PersistentBase)(_toDelete))
+            Commit(New List(Of PersistentBase)(_toSave), New List(Of PersistentBase)(_toDelete), True)
         End Sub
 
-        Private Sub Commit(ByVal saving As List(Of PersistentBase), ByVal deleting As List(Of PersistentBase))
+        Private Sub Commit(ByVal saving As List(Of PersistentBase), ByVal deleting As List(Of PersistentBase), Optional ByVal everything As Boolean = False)
             If saving.Count = 0 AndAlso deleting.Count = 0 Then Return
-            For Each target As PersistentBase In saving
-                target.OnSaving()
-                AssignKey(target)
-            Next
+            Dim i As Integer = 0
+            While i < saving.Count
+                saving(i).OnSaving()
+                AssignKey(saving(i))
+                i += 1
+                ' Objects that OnSaving made (such as audit rows) are written in the same commit.
+                If i = saving.Count AndAlso everything Then saving.AddRange(_toSave.FindAll(Function(pending) Not saving.Contains(pending)))
+            End While
             Layer.Run(Function(command)
                           For Each target As PersistentBase In deleting
                               Dim key As XPMemberInfo = target.ClassInfo.KeyProperty
@@ -301,14 +339,11 @@ Namespace DevExpress.Xpo
             For Each target As PersistentBase In deleting
                 _toDelete.Remove(target)
                 _identityMap.Remove(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target)))
-                target.MarkDeleted()
-                target.OnDeleted()
             Next
             For Each target As PersistentBase In saving
                 _toSave.Remove(target)
                 _newObjects.Remove(target)
                 _identityMap(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target))) = target
-                target.OnSaved()
             Next
         End Sub
 
@@ -355,14 +390,6 @@ Namespace DevExpress.Xpo
                 SimpleDataLayer.Prepare(command, "UPDATE [" & info.TableName & "] SET " & String.Join(", ", assignments) & " WHERE [" & key.MappingField & "] = @p" & (values.Count - 1), values)
                 command.ExecuteNonQuery()
             End If
-        End Sub
-
-        Public Sub RollbackTransaction()
-            For Each created As PersistentBase In _newObjects
-                _toSave.Remove(created)
-            Next
-            ReloadChangedObjects()
-            _newObjects.Clear()
         End Sub
 #End Region
 
@@ -428,13 +455,6 @@ Namespace DevExpress.Xpo
                                  Return command.ExecuteNonQuery()
                              End Function)
         End Function
-
-        Public Function ExecuteScalar(ByVal sql As String) As Object
-            Return Layer.Run(Function(command)
-                                 SimpleDataLayer.Prepare(command, sql, Nothing)
-                                 Return command.ExecuteScalar()
-                             End Function)
-        End Function
 #End Region
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -455,10 +475,6 @@ Namespace DevExpress.Xpo
 
         Public Sub New(ByVal layer As IDataLayer)
             MyBase.New(layer)
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            MyBase.New(container)
         End Sub
 
         Public Overrides Sub Save(ByVal theObject As Object)

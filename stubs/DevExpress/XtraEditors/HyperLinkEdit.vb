@@ -6,16 +6,18 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class HyperLinkEdit
         Inherits LinkLabel
+        Implements BaseEdit
 
         Private _editValue As Object
 
         Public Event EditValueChanged As EventHandler
         Public Event OpenLink As OpenLinkEventHandler
+        Public Event ButtonClick As ButtonPressedEventHandler
 
         Public ReadOnly Property Properties As New RepositoryItemHyperLinkEdit
         Public Property StyleController As IStyleController
 
-        Public Property EditValue As Object
+        Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue
             End Get
@@ -40,6 +42,7 @@ Namespace DevExpress.XtraEditors
             MyBase.OnLinkClicked(e)
             Dim args As New OpenLinkEventArgs(_editValue)
             RaiseEvent OpenLink(Me, args)
+            Properties.RaiseOpenLink(Me, args)
             If Not args.Handled AndAlso args.EditValue IsNot Nothing Then Process.Start(args.EditValue.ToString())
         End Sub
     End Class

@@ -7,6 +7,7 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class RadioGroup
         Inherits Panel
+        Implements BaseEdit
 
         Private _editValue As Object
         Private ReadOnly _buttons As New List(Of RadioButton)
@@ -20,8 +21,9 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property Properties As New RepositoryItemRadioGroup
         Public Property StyleController As IStyleController
+        Public Property MenuManager As Object
 
-        Public Property EditValue As Object
+        Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
                 Return _editValue
             End Get
@@ -55,6 +57,7 @@ Namespace DevExpress.XtraEditors
             For Each item As RadioGroupItem In Properties.Items
                 Dim b As New RadioButton With {.Text = item.Description, .Tag = item, .Enabled = item.Enabled, .AutoSize = False}
                 AddHandler b.CheckedChanged, AddressOf Button_CheckedChanged
+                AddHandler b.KeyDown, Sub(sender, e) OnKeyDown(e)
                 _buttons.Add(b)
                 Controls.Add(b)
             Next

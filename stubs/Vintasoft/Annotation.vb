@@ -233,3 +233,19 @@ Namespace Vintasoft.Annotation
     End Class
 
 End Namespace
+
+' The annotation library's file filters: the program names them Imaging.Codecs.CodecsFileFilters under
+' Imports Vintasoft.Annotation.
+Namespace Vintasoft.Annotation.Imaging.Codecs
+
+    Public NotInheritable Class CodecsFileFilters
+        Private Sub New()
+        End Sub
+
+        ''' <summary>Sets the dialog's filter to the formats the encoders write.</summary>
+        Public Shared Sub SetFiltersWithAnnotations(dialog As System.Windows.Forms.FileDialog, allFormatsFilter As Boolean)
+            dialog.Filter = "JPEG (*.jpg;*.jpeg)|*.jpg;*.jpeg|PNG (*.png)|*.png|BMP (*.bmp)|*.bmp|TIFF (*.tif;*.tiff)|*.tif;*.tiff"
+        End Sub
+    End Class
+
+End Namespace

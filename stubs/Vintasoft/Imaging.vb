@@ -97,17 +97,3 @@ Namespace Vintasoft.Imaging.Codecs.Encoders
     End Class
 
 End Namespace
-
-Namespace Vintasoft.Imaging.Codecs
-
-    Public NotInheritable Class CodecsFileFilters
-        Private Sub New()
-        End Sub
-
-        ''' <summary>Sets the dialog's filter to the formats the encoders write.</summary>
-        Public Shared Sub SetFiltersWithAnnotations(dialog As System.Windows.Forms.FileDialog, allFormatsFilter As Boolean)
-            dialog.Filter = "JPEG (*.jpg;*.jpeg)|*.jpg;*.jpeg|PNG (*.png)|*.png|BMP (*.bmp)|*.bmp|TIFF (*.tif;*.tiff)|*.tif;*.tiff"
-        End Sub
-    End Class
-
-End Namespace

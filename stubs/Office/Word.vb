@@ -1,5 +1,5 @@
-' Stand-in for Microsoft.Office.Interop.Word. Word is a host program these machines lack: this Word opens
-' a document by name and holds the compatibility mode the program sets; it changes no file.
+' Stand-in for Microsoft.Office.Interop.Word. Word is a host program these machines lack: a document this
+' Word opens holds the compatibility mode the program sets; it changes no file.
 Namespace Microsoft.Office.Interop.Word
 
     Public Class Application
@@ -15,7 +15,7 @@ Namespace Microsoft.Office.Interop.Word
                              Optional passwordTemplate As Object = Nothing, Optional revert As Object = Nothing,
                              Optional writePasswordDocument As Object = Nothing, Optional writePasswordTemplate As Object = Nothing,
                              Optional format As Object = Nothing, Optional encoding As Object = Nothing, Optional visible As Object = Nothing) As Document
-            Return New Document With {.FullName = CStr(fileName)}
+            Return New Document
         End Function
 
         Public Sub Save(Optional noPrompt As Object = Nothing, Optional originalFormat As Object = Nothing)
@@ -26,7 +26,6 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Document
-        Public Property FullName As String
         Public ReadOnly Property CompatibilityMode As Integer
 
         Public Sub Activate()

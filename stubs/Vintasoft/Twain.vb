@@ -10,13 +10,10 @@ Namespace Vintasoft.Twain
         Public Shared Sub Register(user As String, email As String, registrationCode As String)
         End Sub
 
-        ''' <summary>The file the TWAIN log goes to.</summary>
-        Public Shared Property DebugFileName As String
-
         Public Shared Property DebugLevel As DebugLevel
 
+        ''' <summary>Starts the TWAIN log; with no TWAIN source there is nothing to write to it.</summary>
         Public Shared Sub EnableDebugging(fileName As String)
-            DebugFileName = fileName
         End Sub
     End Class
 

@@ -56,7 +56,7 @@ Namespace Vintasoft.Annotation
         End Sub
 
         ''' <summary>Image pixels per screen pixel is 1 / scale; the image is fitted and centred.</summary>
-        Private Function Scale(ByRef offset As PointF) As Single
+        Private Function FitScale(ByRef offset As PointF) As Single
             Dim s As Single = Math.Min(ClientSize.Width / CSng(_image.Bitmap.Width), ClientSize.Height / CSng(_image.Bitmap.Height))
             offset = New PointF((ClientSize.Width - _image.Bitmap.Width * s) / 2, (ClientSize.Height - _image.Bitmap.Height * s) / 2)
             Return s
@@ -64,7 +64,7 @@ Namespace Vintasoft.Annotation
 
         Private Function ToImage(p As Point) As PointF
             Dim offset As PointF
-            Dim s As Single = Scale(offset)
+            Dim s As Single = FitScale(offset)
             Return New PointF((p.X - offset.X) / s, (p.Y - offset.Y) / s)
         End Function
 
@@ -100,7 +100,7 @@ Namespace Vintasoft.Annotation
             MyBase.OnPaint(e)
             If _image Is Nothing Then Return
             Dim offset As PointF
-            Dim s As Single = Scale(offset)
+            Dim s As Single = FitScale(offset)
             e.Graphics.Clear(BackColor)
             e.Graphics.TranslateTransform(offset.X, offset.Y)
             e.Graphics.ScaleTransform(s, s)

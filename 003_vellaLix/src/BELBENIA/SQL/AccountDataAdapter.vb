@@ -9,7 +9,7 @@ Imports Deklarit.Utils
 Imports Deklarit.Data
 Imports Deklarit.Diagnostics
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 	''' <summary>
 	''' Reads and writes the Account table through the DeKlarit data store. Fill, FillPage and
 	''' GetRecordCount are read-only, and Update writes all pending changes in one transaction.
@@ -143,7 +143,7 @@ Namespace BELBENIA.SQL
 		' SectionType: Routine
 		' ReferenceKey: Routine61EE519A-BD24-4CBE-9BFA-2A46E67135BC
 		'************************************************************************
-		Public Overridable Overloads Function Fill(ByVal dataSet As AccountDataSet, ByVal accountGUID As System.Guid) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As AccountDataSet, ByVal accountGUID As System.Guid) As Integer Implements IAccountDataAdapter.Fill
 			If Not Me.FillByAccountGUID(dataSet, accountGUID) Then
 				' This overload never returns a not-found result. A missing account always ends in
 				' AccountNotFoundException, and success returns 0.
@@ -157,7 +157,7 @@ Namespace BELBENIA.SQL
 		' SectionType: Routine
 		' ReferenceKey: RoutineE0615516-DAF4-4C17-9A93-8416099A3EFA
 		'************************************************************************
-		Public Overridable Overloads Function Fill(ByVal dataSet As AccountDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As AccountDataSet) As Integer Implements IAccountDataAdapter.Fill
 			' After GetFillParameters has been called, this overload loads only the account whose
 			' GUID is in that parameter's Value. The Value must therefore be a GUID, or a string
 			' that parses as one, before Fill is called.
@@ -182,7 +182,7 @@ Namespace BELBENIA.SQL
 		' SectionType: Routine
 		' ReferenceKey: RoutineFDFC1FA5-DEEA-4EEE-9423-315A96002CC3
 		'************************************************************************
-		Public Overridable Function FillByAccountGUID(ByVal dataSet As AccountDataSet, ByVal accountGUID As System.Guid) As Boolean
+		Public Overridable Function FillByAccountGUID(ByVal dataSet As AccountDataSet, ByVal accountGUID As System.Guid) As Boolean Implements IAccountDataAdapter.FillByAccountGUID
 			Me.InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -238,7 +238,7 @@ Namespace BELBENIA.SQL
 		''' startRow is zero-based and maxRows caps the page. A negative maxRows loads every account
 		''' from startRow on.
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As AccountDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As AccountDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountDataAdapter.FillPage
 			Me.InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -261,7 +261,7 @@ Namespace BELBENIA.SQL
 		
 		#Region " GetRecordCount "
 		
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IAccountDataAdapter.GetRecordCount
 			Try
 				Me.InitializeMembers()
 				Return GetInternalRecordCount()

@@ -10,7 +10,7 @@ Imports System.Data.SqlTypes
 Imports Deklarit.Data
 Imports vellaLix.BELBENIA
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Public Class AddressTypeDataReader
 		Implements IDisposable
 

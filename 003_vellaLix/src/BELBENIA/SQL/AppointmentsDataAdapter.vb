@@ -10,7 +10,7 @@ Imports Deklarit.Web
 Imports System.ComponentModel
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Partial Public Class AppointmentsDataAdapter
     Implements IAppointmentsDataAdapter1, System.Data.IDataAdapter, IAppointmentsDataAdapter
 

@@ -4,7 +4,7 @@ Imports System.Data
 Imports Deklarit.Data
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
     ''' <summary>
     ''' Opens a forward-only reader over CalendarVisibility rows. Call one Open method per instance,

@@ -9,7 +9,7 @@ Imports System.Data.SqlClient
 Imports DeklaritLibrary
 Imports DeklaritLibrary.TimeRecorder
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     Partial Public Class ClientDataAdapter
         Implements System.Data.IDataAdapter,
                    IClientDataAdapter

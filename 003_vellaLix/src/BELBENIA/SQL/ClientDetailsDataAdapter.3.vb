@@ -5,7 +5,7 @@ Imports Microsoft.Practices.EnterpriseLibrary.PolicyInjection
 Imports System.Runtime.CompilerServices
 Imports Deklarit.EnterpriseLibrary.Security
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
    Partial Public Class ClientDetailsDataAdapter
    Implements System.Data.IDataAdapter, IClientDetailsDataAdapter
 #Region "Database Objects Data Members"

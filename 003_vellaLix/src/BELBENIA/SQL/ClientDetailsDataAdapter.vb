@@ -7,7 +7,7 @@ Imports Microsoft.Practices.EnterpriseLibrary.PolicyInjection
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
     Partial Public Class ClientDetailsDataAdapter
         Implements System.Data.IDataAdapter, IClientDetailsDataAdapter

@@ -9,7 +9,7 @@ Option Explicit On
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Gives forward-only access to Client rows, each joined to its title. Each Open method creates its
 ''' own store, connection and command, then returns a live IDataReader. The caller reads the rows

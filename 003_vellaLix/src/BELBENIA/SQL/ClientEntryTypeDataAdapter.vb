@@ -9,7 +9,7 @@ Imports System.Resources
 Imports System.Reflection
 Imports System.Text
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
 
 ''' <summary>
@@ -118,7 +118,7 @@ Public Class ClientEntryTypeDataAdapter
 		Return Fill(dataSet, CType(dataRecord("ClientEntryTypeID"), Integer))
 	End Function
 	''' <summary>Loads the data source with a single row from the 'ClientEntryType' table that matches a specific primary key.</summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientEntryTypeDataAdapter.Fill
 		Dim result As Boolean
 		result = FillByClientEntryTypeID(dataSet, clientEntryTypeID)
 		If (Not result) Then
@@ -129,7 +129,7 @@ Public Class ClientEntryTypeDataAdapter
 	End Function
 	''' <summary>Loads the data source with records from the database table 'ClientEntryType' passing the parameters 'as they have been declared in the historic program'.</summary>
 	''' <remarks>Use GetFillParameters() to examine the parameters.</remarks>
-	Public Overridable Overloads Function Fill(ByVal dataSet As ClientEntryTypeDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientEntryTypeDataSet) As Integer Implements IClientEntryTypeDataAdapter.Fill
 		If Not (fillDataParameters Is Nothing) Then
 			' Once fill parameters exist, the first parameter's Value must hold an integer key.
 			' Only that one row is then loaded, and ClientEntryTypeNotFoundException is thrown if
@@ -154,7 +154,7 @@ Public Class ClientEntryTypeDataAdapter
 	End Function
 
 	''' <summary>Loads the data source with a single row from the 'ClientEntryType' table that matches a specific primary key.</summary>
-	Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Boolean
+	Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Boolean Implements IClientEntryTypeDataAdapter.FillByClientEntryTypeID
 		InitializeMembers()
 
 
@@ -206,7 +206,7 @@ Public Class ClientEntryTypeDataAdapter
 	''' <param name="startRow">Record number where to start retrieving records.</param>
 	''' <param name="maxRows">Number of records to retrieve.</param>
 	''' <returns>Zero.</returns>
-	Public Overridable Function FillPage(ByVal dataSet As ClientEntryTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ClientEntryTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientEntryTypeDataAdapter.FillPage
 		InitializeMembers()
 
 
@@ -230,7 +230,7 @@ Public Class ClientEntryTypeDataAdapter
 
 	''' <summary>Obtains the number of rows in the underlying table.</summary>
 	''' <returns>Returns the record count.</returns>
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IClientEntryTypeDataAdapter.GetRecordCount
 
 		Try
 				InitializeMembers()

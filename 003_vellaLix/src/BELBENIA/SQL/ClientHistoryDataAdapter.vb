@@ -10,7 +10,7 @@ Imports Deklarit.EnterpriseLibrary.Security
 Imports Deklarit
 #End Region
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Partial Public Class ClientHistoryDataAdapter 
 	Implements IDataAdapter, IClientHistoryDataAdapter
 

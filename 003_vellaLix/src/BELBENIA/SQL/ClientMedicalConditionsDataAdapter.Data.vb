@@ -11,7 +11,7 @@ Imports Deklarit.Utils
 Imports Deklarit.Data.Sql
 Imports Deklarit.Security
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Partial Public Class ClientMedicalConditionsDataAdapter
 
 	Private connDefault As ReadWriteConnection
@@ -43,14 +43,14 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' Throws ClientMedicalConditionsNotFoundException rather than returning a flag. The return
 	''' value is always 0.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
 		If Not FillByClientMedicalConditionGUID(dataSet, clientMedicalConditionGUID) Then
 			Throw New ClientMedicalConditionsNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ClientMedicalConditions")))
 		End If
 		Return 0
 	End Function
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
 		' The parameter value's text must parse as a Guid.
 		If Not fillDataParameters Is Nothing Then
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
@@ -74,7 +74,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' Returns False when no row matches. In that case the detached key row is never added to the
 	''' table.
 	''' </summary>
-	Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Boolean
+	Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Boolean Implements IClientMedicalConditionsDataAdapter.FillByClientMedicalConditionGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -96,7 +96,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		End If
 	End Function
 
-	Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid) As Integer
+	Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByMedicalConditionGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -115,7 +115,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' startRow is zero-based. For example, startRow 20 with maxRows 10 loads rows 21 to 30 in key
 	''' order.
 	''' </summary>
-	Public Overridable Function FillPageByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByMedicalConditionGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -130,7 +130,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Return 0
 	End Function
 
- 	Public Overridable Overloads Function GetRecordCountByMedicalConditionGUID(ByVal medicalConditionGUID As System.Guid) As Integer
+ 	Public Overridable Overloads Function GetRecordCountByMedicalConditionGUID(ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCountByMedicalConditionGUID
 		Dim retVal As Integer
 		Try
 			InitializeMembers()
@@ -161,7 +161,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Return recordCount
 	End Function
 
-	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -176,7 +176,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByClientGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -191,7 +191,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Return 0
 	End Function
 
- 	Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+ 	Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCountByClientGUID
 		Dim retVal As Integer
 		Try
 			InitializeMembers()
@@ -237,7 +237,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' <summary>
 	''' A maxRows of 0 loads nothing. A negative maxRows loads every row and ignores startRow.
 	''' </summary>
-	Public Overridable Overloads Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
 		ClientMedicalConditionsSet = dataSet
@@ -250,7 +250,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Return 0
  	End Function
 
- 	Public Overridable Overloads Function GetRecordCount() As Integer
+ 	Public Overridable Overloads Function GetRecordCount() As Integer Implements IClientMedicalConditionsDataAdapter.GetRecordCount
 		Dim retVal As Integer
 		Try
 			InitializeMembers()

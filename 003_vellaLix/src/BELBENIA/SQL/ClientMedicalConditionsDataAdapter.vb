@@ -8,7 +8,7 @@ Imports Deklarit.Data.Sql
 Imports Deklarit.Utils
 Imports Deklarit.Security
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Partial Public Class ClientMedicalConditionsDataAdapter
 	Implements System.Data.IDataAdapter
 	Implements IClientMedicalConditionsDataAdapter

@@ -1,4 +1,4 @@
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     Partial Public Class ConsultationDataAdapter
         Implements System.Data.IDataAdapter, IConsultationDataAdapter
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlTypes
 Imports Deklarit
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
 ''' <summary>
 ''' Implements a data forward-only &amp; read-only data reader for the [dbo].[CreditCardTypes] table.

@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Imports System.Text
 Imports Deklarit.Data.DBCompatibility
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 	
 	''' <summary>
 	''' Represents a set of data commands and a database connection that are used to fill a dataset and update a SQL Server database.
@@ -184,7 +184,7 @@ Namespace BELBENIA.SQL
         ''' <summary>
         ''' Throws when the ID has no row. It returns 0 whether or not a row was found.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Integer Implements IDBFieldMappingDataAdapter.Fill
             If Not FillByDBFieldMappingID(dataSet, dBFieldMappingID) Then
                 Throw New DBFieldMappingNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, Me.resourceManager.GetString("inex"), Me.resourceManagerTables.GetString("DBFieldMapping")))
             End If
@@ -193,7 +193,7 @@ Namespace BELBENIA.SQL
 		
 		'COMPLEX STATEMENT
 		
-		Public Overridable Overloads Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer Implements IDBFieldMappingDataAdapter.Fill
 			' Once GetFillParameters has been called, this overload loads the single row whose ID
 			' is in the first parameter instead of all rows. That value must hold text that parses
 			' as an integer.
@@ -222,7 +222,7 @@ Namespace BELBENIA.SQL
 		''' Returns False rather than throwing when no row has the given ID. The key is set on a
 		''' detached new row, and the scan query reads it from there.
 		''' </summary>
-		Public Overridable Overloads Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean
+		Public Overridable Overloads Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean Implements IDBFieldMappingDataAdapter.FillByDBFieldMappingID
 			InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -249,7 +249,7 @@ Namespace BELBENIA.SQL
 		''' Loads every mapping for the practitioner type. The type ID is passed to the scan through
 		''' a detached new row.
 		''' </summary>
-		Public Overridable Overloads Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer
+		Public Overridable Overloads Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillByPractitionerTypeID
 			InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -272,7 +272,7 @@ Namespace BELBENIA.SQL
 		''' startRow is zero-based and maxRows is the page size. A negative maxRows loads every
 		''' matching row.
 		''' </summary>
-		Public Overridable Overloads Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Overloads Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPageByPractitionerTypeID
 			InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -291,7 +291,7 @@ Namespace BELBENIA.SQL
 		End Function
 		
 		'Record Count Complex Statement
-		Public Overridable Overloads Function GetRecordCountByPractitionerTypeID(ByVal practitionerTypeID As Integer) As Integer
+		Public Overridable Overloads Function GetRecordCountByPractitionerTypeID(ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.GetRecordCountByPractitionerTypeID
 			Try
 				InitializeMembers()
 				
@@ -348,7 +348,7 @@ Namespace BELBENIA.SQL
 		
 		'Complex DBfieldmapping Pagging Statement()
 		
-		Public Overridable Overloads Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Overloads Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPage
 			InitializeMembers()
 			
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -364,7 +364,7 @@ Namespace BELBENIA.SQL
 			Return 0
 		End Function
 		
-		Public Overridable Overloads Function GetRecordCount() As Integer
+		Public Overridable Overloads Function GetRecordCount() As Integer Implements IDBFieldMappingDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				
@@ -394,7 +394,7 @@ Namespace BELBENIA.SQL
 		''' The parameter is created on first call and then kept. Its presence changes what
 		''' Fill(DBFieldMappingDataSet) loads.
 		''' </summary>
-		Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IDBFieldMappingDataAdapter.GetFillParameters
+		Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDBFieldMappingDataAdapter.GetFillParameters
 			If fillDataParameters Is Nothing Then
 				Dim factory As System.Data.Common.DbProviderFactory
 				factory = System.Data.Common.DbProviderFactories.GetFactory("System.Data.SqlClient")

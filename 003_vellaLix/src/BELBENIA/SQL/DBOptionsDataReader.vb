@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Each instance holds one reader at a time; each Open call overwrites the fields Dispose releases,
 ''' so use one instance per Open and dispose it when the returned reader is no longer needed.

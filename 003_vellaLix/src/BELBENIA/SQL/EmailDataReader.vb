@@ -2,7 +2,7 @@ Imports System.Data
 Imports Deklarit.Data
 Imports Deklarit
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Public Class EmailDataReader
 
   Implements IDisposable

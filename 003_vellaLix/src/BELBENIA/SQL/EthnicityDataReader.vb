@@ -9,7 +9,7 @@ Imports System.Data
 Imports Deklarit.Data
 #End Region
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 Public Class EthnicityDataReader
 	Implements IDisposable
 

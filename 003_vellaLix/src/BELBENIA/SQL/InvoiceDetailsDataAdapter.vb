@@ -9,7 +9,7 @@ Imports System.Text
 
 Imports FSPackage
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
     Partial Public Class InvoiceDetailsDataAdapter
         Implements IInvoiceDetailsDataAdapter1, IInvoiceDetailsDataAdapter, IDataAdapter

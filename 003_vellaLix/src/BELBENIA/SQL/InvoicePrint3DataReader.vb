@@ -9,7 +9,7 @@ Imports System.Data
 Imports Deklarit.Data
 #End Region
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
 ''' <summary>
 ''' Reads a non-parameterized dataset.  You can supply the where condition as a string but the attribute values are hardcoded.  

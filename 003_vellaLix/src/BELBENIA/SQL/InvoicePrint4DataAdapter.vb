@@ -7,7 +7,7 @@ Imports System.Reflection
 Imports System.Threading
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
 ''' <summary>
 ''' Reads a non-parameterized dataset.  You can supply the where condition as a string but the attribute values are hardcoded.  
@@ -175,7 +175,7 @@ Public Class InvoicePrint4DataAdapter
     ''' The value 0 is returned if the number of rows processed is unknown.  The actual table fill occurs in a inner method, executePrivate.  
     ''' You use FillPage if you are going to return only a subset of the number of rows in the table.  
     ''' The parameters for the SQL statement are managed by the Reader.</remarks>
-    Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer) As Integer Implements IInvoicePrint4DataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
         Me.InvoicePrint4Set = dataSet
@@ -200,7 +200,7 @@ Public Class InvoicePrint4DataAdapter
     ''' <param name="startRow">Starting point in the result set. startRow = 0 means that you read from the first row that meets the where condition.</param>
     ''' <param name="dataSet">The dataset being filled by the adapter.</param>
     ''' <returns>Number of rows processed (the value is always 0 since the total number of records is unknown. </returns>
-    Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
         Me.InvoicePrint4Set = dataSet
@@ -225,7 +225,7 @@ Public Class InvoicePrint4DataAdapter
     ''' The recommended approach is to run getRecfordCount first to get the total number of records that satisfy the where condition.
     ''' </summary>
     ''' <returns>Total number of records for the query.</returns>
-    Public Overridable Function GetRecordCount(ByVal locationID As Integer, ByVal userID As Integer) As Integer
+    Public Overridable Function GetRecordCount(ByVal locationID As Integer, ByVal userID As Integer) As Integer Implements IInvoicePrint4DataAdapter.GetRecordCount
         Try
             Me.SetFillParameters(locationID, userID)
             Return Me.GetInternalRecordCount(locationID, userID)
@@ -287,7 +287,7 @@ Public Class InvoicePrint4DataAdapter
     ''' <param name="startRow">Starting point in the result set. startRow = 0 means that you read from the first row that meets the where condition.</param>
     ''' <param name="dataSet">The dataset being filled by the adapter.</param>
     ''' <returns>Number of rows processed (the value is always 0 since the total number of records is unknown. </returns>
-    Public Overridable Overloads Function FillPage(ByVal dataSet As system.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As system.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
 
         InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
         If Not InvoicePrint4Set Is Nothing Then
@@ -305,7 +305,7 @@ Public Class InvoicePrint4DataAdapter
     ''' </summary>
     ''' <param name="dataSet"></param>
     ''' <returns>Normally the number of records, but this is not possible at the moment</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet) As Integer Implements IInvoicePrint4DataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString), integer.Parse(fillDataParameters(1).Value.ToString))
         Else
@@ -319,7 +319,7 @@ Public Class InvoicePrint4DataAdapter
     ''' </summary>
     ''' <param name="dataSet"></param>
     ''' <returns>0 since total number of records is unknown</returns>
-    Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString), integer.Parse(fillDataParameters(1).Value.ToString), startRow, maxRows)
         Else

@@ -9,7 +9,7 @@ Imports Microsoft.Practices.EnterpriseLibrary.Common
 Imports vellaLix.BELBENIA
 Imports System.Resources
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     ''' <summary>
     ''' Reads one client's name and ID fields by GUID; Open hands back a live reader, and Dispose or
     ''' Close must follow to release it, the connection and the data store.

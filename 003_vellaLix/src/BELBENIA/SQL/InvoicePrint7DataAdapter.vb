@@ -12,7 +12,7 @@ Imports Microsoft.Practices.EnterpriseLibrary.Common
 Imports vellaLix.BELBENIA
 Imports System.Resources
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     ''' <summary>
     ''' Read-only adapter that fills InvoicePrint7DataSet.Client with rows whose ClientGUID equals
     ''' the given GUID and whose ClientEntryTypeID is 4, with optional paging and a separate count.
@@ -165,18 +165,18 @@ Namespace BELBENIA.SQL
             End Get
         End Property
         Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() _
-            Implements IDataAdapter.FillSchema, IInvoicePrint7DataAdapter.FillSchema
+            Implements IInvoicePrint7DataAdapter.FillSchema
             Dim tabResults(dataSet.Tables.Count) As DataTable
             dataSet.Tables.CopyTo(tabResults, dataSet.Tables.Count)
             Return tabResults
         End Function
         Public Overridable Function Update(dataSet As DataSet) As Integer _
-            Implements IDataAdapter.Update, IInvoicePrint7DataAdapter.Update
+            Implements IInvoicePrint7DataAdapter.Update
             ' The adapter is read-only, so Update always throws.
             Throw New InvalidOperationException
         End Function
         Public Overridable Function GetFillParameters() As IDataParameter() _
-            Implements IDataAdapter.GetFillParameters, IInvoicePrint7DataAdapter.GetFillParameters
+            Implements IInvoicePrint7DataAdapter.GetFillParameters
             If fillDataParameters Is Nothing Then
                 Dim dbProviderFactory As DbProviderFactory = DbProviderFactories.GetFactory("System.Data.SqlClient")
                 Dim parameter As DbParameter = dbProviderFactory.CreateParameter
@@ -197,7 +197,7 @@ Namespace BELBENIA.SQL
         ''' Returns 0 whatever the number of rows read; GetRecordCount gives the count.
         ''' </summary>
         Public Overridable Function Fill(dataSet As InvoicePrint7DataSet, _
-          ByVal gLThirdPartyBillableGUID As System.Guid) As Integer
+          ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.Fill
             Me.Initialize()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.InvoicePrint7Set = dataSet
@@ -220,7 +220,7 @@ Namespace BELBENIA.SQL
         ''' </summary>
         Public Overridable Function FillPage(dataSet As InvoicePrint7DataSet, _
             ByVal gLThirdPartyBillableGUID As System.Guid, startRow As Integer, _
-            maxRows As Integer) As Integer
+            maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
             Me.Initialize()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.InvoicePrint7Set = dataSet
@@ -239,7 +239,7 @@ Namespace BELBENIA.SQL
         ''' The count applies the GUID and ClientEntryTypeID conditions but not Filter, so with a
         ''' filter set it can differ from the rows a fill returns.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.GetRecordCount
             Try
                 SetFillParameters(gLThirdPartyBillableGUID)
                 Return Me.GetInternalRecordCount(gLThirdPartyBillableGUID)
@@ -298,7 +298,7 @@ Namespace BELBENIA.SQL
         ''' Takes the GUID from a parameter set by an earlier call; with none yet, it throws
         ''' ArgumentException. The value round-trips through ToString to become a Guid.
         ''' </summary>
-        Public Overridable Function Fill(dataSet As InvoicePrint7DataSet) As Integer
+        Public Overridable Function Fill(dataSet As InvoicePrint7DataSet) As Integer Implements IInvoicePrint7DataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
             Else
@@ -307,7 +307,7 @@ Namespace BELBENIA.SQL
             Return 0
         End Function
         Public Overridable Function FillPage(dataSet As InvoicePrint7DataSet, _
-            startRow As Integer, maxRows As Integer) As Integer
+            startRow As Integer, maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
             If Not fillDataParameters Is Nothing Then
                 FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, _
                     maxRows)

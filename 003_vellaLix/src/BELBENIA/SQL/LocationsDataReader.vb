@@ -1,6 +1,6 @@
 Imports vellaLix.BELBENIA.BusinessFramework
 Imports vellaLix.BELBENIA.BusinessFramework.ReadRules
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     ''' <summary>
     ''' Holds one open reader at a time, and each Open call replaces the previous one.
     ''' </summary>

@@ -5,7 +5,7 @@ Imports Deklarit.Utils.StringUtil
 Imports vellaLix.BELBENIA
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     ''' <summary>
     ''' Reads, pages and counts MedicalConditions rows and writes DataSet changes back, checking
     ''' locks and concurrent edits before each change.
@@ -107,14 +107,14 @@ Namespace BELBENIA.SQL
             Return dataTables
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal dataRecord As IDataRecord) As Integer Implements IMedicalConditionsDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal dataRecord As IDataRecord) As Integer
             ' The record must have a MedicalConditionGUID column holding a Guid; a DBNull value
             ' fails the conversion.
             Return Me.Fill(dataSet, CType(dataRecord("MedicalConditionGUID"), Guid))
         End Function
 
 
-        Public Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal dataRecord As DataRow) As Integer Implements IMedicalConditionsDataAdapter.Fill
+        Public Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet, ByVal dataRecord As DataRow) As Integer
             Return Me.Fill(dataSet, CType(dataRecord("MedicalConditionGUID"), Guid))
         End Function
 
@@ -153,7 +153,7 @@ Namespace BELBENIA.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Boolean
+        Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Boolean Implements IMedicalConditionsDataAdapter.FillByMedicalConditionGUID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.MedicalConditionsSet = dataSet
@@ -191,7 +191,7 @@ Namespace BELBENIA.SQL
         End Function
 
 
-        Public Overridable Function FillPage(ByVal dataSet As MedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As MedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicalConditionsDataAdapter.FillPage
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.MedicalConditionsSet = dataSet
@@ -205,7 +205,7 @@ Namespace BELBENIA.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IMedicalConditionsDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers()
                 Return GetInternalRecordCount()
@@ -230,7 +230,7 @@ Namespace BELBENIA.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IMedicalConditionsDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IMedicalConditionsDataAdapter.GetFillParameters
             ' Created once and then returned each time, so a value set on the parameter is seen by
             ' a later Fill(dataSet).
             If (fillDataParameters Is Nothing) Then

@@ -1,7 +1,7 @@
 Imports Deklarit.Data
 Imports MPLicense
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
     Public Class MedicalConditionsDataReader
         Implements IDisposable
 
@@ -18,7 +18,7 @@ Namespace BELBENIA.SQL
         Private Sub init_reader()
             Initialize()
 
-            dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", vellaLix.BELBENIA.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+            dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
         End Sub
 

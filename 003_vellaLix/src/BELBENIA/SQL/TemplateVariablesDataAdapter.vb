@@ -7,7 +7,7 @@ Imports Deklarit
 Imports Deklarit.Utils
 Imports System.Threading
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
 Public Class TemplateVariablesDataAdapter
     Implements IDataAdapter, ITemplateVariablesDataAdapter
@@ -59,7 +59,7 @@ Public Class TemplateVariablesDataAdapter
     End Sub
 
 
-    Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction
+    Public Property Transaction() As System.Data.IDbTransaction
         Get
             Return daCurrentTransaction
         End Get
@@ -113,7 +113,7 @@ Public Class TemplateVariablesDataAdapter
         Return Fill(dataSet, CType(dataRecord("TemplateVariableID"), Integer))
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As TemplateVariablesDataSet, ByVal templateVariableID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As TemplateVariablesDataSet, ByVal templateVariableID As Integer) As Integer Implements ITemplateVariablesDataAdapter.Fill
         ' Throws when no row with this ID exists. Otherwise the row is loaded into dataSet.
         If Not FillByTemplateVariableID(dataSet, templateVariableID) Then
             Throw New TemplateVariablesNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("TemplateVariables")))
@@ -122,7 +122,7 @@ Public Class TemplateVariablesDataAdapter
     End Function
 
 
-    Public Overridable Function Fill(ByVal dataSet As TemplateVariablesDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As TemplateVariablesDataSet) As Integer Implements ITemplateVariablesDataAdapter.Fill
         If (Not (fillDataParameters Is Nothing)) Then
             ' Once GetFillParameters has been called, Fill loads only the row whose ID is in that
             ' parameter. Its Value must be set to something that parses as an integer.
@@ -146,7 +146,7 @@ Public Class TemplateVariablesDataAdapter
     ''' <summary>
     ''' Returns False instead of throwing when no row with this ID exists.
     ''' </summary>
-    Public Overridable Function FillByTemplateVariableID(ByVal dataSet As TemplateVariablesDataSet, ByVal templateVariableID As Integer) As Boolean
+    Public Overridable Function FillByTemplateVariableID(ByVal dataSet As TemplateVariablesDataSet, ByVal templateVariableID As Integer) As Boolean Implements ITemplateVariablesDataAdapter.FillByTemplateVariableID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         TemplateVariablesSet = dataSet
@@ -181,7 +181,7 @@ Public Class TemplateVariablesDataAdapter
     ''' Appends one page of rows to dataSet. The rules for startRow and maxRows are the same as in
     ''' the scan below.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As TemplateVariablesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As TemplateVariablesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplateVariablesDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         TemplateVariablesSet = dataSet
@@ -193,7 +193,7 @@ Public Class TemplateVariablesDataAdapter
         End Try
         Return 0
     End Function
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements ITemplateVariablesDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()
@@ -217,7 +217,7 @@ Public Class TemplateVariablesDataAdapter
         TemplateVariablesSelect1.Close()
         Return recordCount
     End Function
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
         If (fillDataParameters Is Nothing) Then
             fillDataParameters = New DbParameter() { _
                 DbProviderFactories.GetFactory("System.Data.SqlClient").CreateParameter()}

@@ -8,7 +8,7 @@ Imports Deklarit.Data
 #End Region 'Usings
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 
     ''' <summary>
     ''' Wraps one open reader over the Users table; call one Open method, read the rows, then

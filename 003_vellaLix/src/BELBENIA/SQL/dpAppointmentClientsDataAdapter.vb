@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Imports System.Resources
 Imports System.Reflection
 Imports vellaLix.BELBENIA
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Fills the Appointments table of dpAppointmentClientsDataSet with the client rows of one
 ''' appointment. It only reads and never writes back.
@@ -190,7 +190,7 @@ Public Class dpAppointmentClientsDataAdapter
         End If
     End Sub
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		dpAppointmentClientsSet = dataSet
@@ -209,7 +209,7 @@ Public Class dpAppointmentClientsDataAdapter
 		Return 0
 	End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpAppointmentClientsSet = dataSet
@@ -225,7 +225,7 @@ Public Class dpAppointmentClientsDataAdapter
         Return 0
     End Function
 
-	Public Overridable Overloads Function GetRecordCount(ByVal appointmentGUID As Guid) As Integer
+	Public Overridable Overloads Function GetRecordCount(ByVal appointmentGUID As Guid) As Integer Implements IdpAppointmentClientsDataAdapter.GetRecordCount
 		Try
             Me.SetFillParameters(appointmentGUID)
             ' Initialize is not run here, so the count uses whatever Transaction is already set on
@@ -272,7 +272,7 @@ Public Class dpAppointmentClientsDataAdapter
 		End If
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
         dpAppointmentClientsSet = CType(dataSet, dpAppointmentClientsDataSet)
         If Not dpAppointmentClientsSet Is Nothing Then
             Return FillPage(dpAppointmentClientsSet, startRow, maxRows)
@@ -284,7 +284,7 @@ Public Class dpAppointmentClientsDataAdapter
         End If
     End Function
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
 		' Relies on a GUID stored by an earlier call that built the fill parameters. Throws
 		' ArgumentException if none was built.
 		If Not Me.fillDataParameters Is Nothing Then
@@ -295,7 +295,7 @@ Public Class dpAppointmentClientsDataAdapter
 		Return 0
 	End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
         If Not Me.fillDataParameters Is Nothing Then
             Me.FillPage(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()), startRow, maxRows)
         Else
@@ -374,7 +374,7 @@ Public Class dpAppointmentClientsDataAdapter
 		rowAppointments.AcceptChanges()
 	End Sub
 
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpAppointmentClientsDataAdapter.Filter
 		Get
 			Return Me.filterCondition
 		End Get

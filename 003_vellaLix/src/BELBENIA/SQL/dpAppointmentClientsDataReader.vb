@@ -3,7 +3,7 @@ Imports Deklarit.Data
 Imports Deklarit.Utils
 Imports System.Resources
 Imports vellaLix.BELBENIA
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Opens a forward-only reader over the client rows of one appointment. The caller must call Close
 ''' or Dispose to release the reader, the connection and the data store.

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Data
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Opens a reader over one client's consultation values. It joins Appointments to reach ClientGUID
 ''' and AppointmentDate, so consultations with no matching appointment are not returned.

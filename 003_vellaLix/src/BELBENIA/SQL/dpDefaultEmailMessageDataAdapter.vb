@@ -3,7 +3,7 @@ Imports System
 Imports System.Data
 Imports Deklarit.Data
 Imports System.Resources
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Read-only adapter that loads the default e-mail templates into a TemplatesDataSet. Every query
 ''' keeps only rows with ContactTypeID 2 and DefaultTemplate 1. Filter can only narrow that set
@@ -253,7 +253,7 @@ Public Class dpDefaultEmailMessageDataAdapter
 #Region "dotnetPower legacy"
 
 #Region "FillPage of the dataset"
-  Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
     dpDefaultEmailMessageSet = CType(dataSet, TemplatesDataSet)
 
     If Not (dpDefaultEmailMessageSet Is Nothing) Then
@@ -273,7 +273,7 @@ Public Class dpDefaultEmailMessageDataAdapter
   ''' that is the connection opened with it. The ORDER BY strings are rebuilt so that a list
   ''' assigned to Order after construction takes effect.
   ''' </summary>
-  Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer
+  Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements IdpDefaultEmailMessageDataAdapter.Fill
     Initialize()
 
     Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -299,7 +299,7 @@ Public Class dpDefaultEmailMessageDataAdapter
   ''' Loads one page. startRow is the zero-based number of rows to skip and maxRows is the page
   ''' size. Returns 0.
   ''' </summary>
-  Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+  Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
     Initialize()
 
     Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -320,7 +320,7 @@ Public Class dpDefaultEmailMessageDataAdapter
 #End Region
 
 #Region "Get Templates record count"
-  Public Overridable Function GetRecordCount() As Integer
+  Public Overridable Function GetRecordCount() As Integer Implements IdpDefaultEmailMessageDataAdapter.GetRecordCount
     Dim theRecordCount As Integer
 
     Try

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Data
 Imports Deklarit.Data
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Opens a forward-only reader over the default e-mail templates (ContactTypeID 2, DefaultTemplate
 ''' 1), optionally narrowed by Filter. Dispose this object, not only the returned reader, so that

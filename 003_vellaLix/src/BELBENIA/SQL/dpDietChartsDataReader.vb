@@ -4,7 +4,7 @@ Imports System.Data
 Imports System.Data.SqlClient
 
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 '-----------------------
 'This class is used to open a data reader on the data of a chart
 '-----------------------

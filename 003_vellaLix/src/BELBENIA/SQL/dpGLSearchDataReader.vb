@@ -7,7 +7,7 @@ Imports Deklarit.Utils
 Imports System.Globalization
 Imports System.Resources
 
-	Namespace BELBENIA.SQL
+	Namespace MPBF.SQL
 	Public Class dpGLSearchDataReader
 		Implements System.IDisposable
 

@@ -4,7 +4,7 @@ Imports System.Resources
 Imports System.Configuration
 Imports System
 Imports System.Reflection
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 ''' <summary>
 ''' Fills a GeneralLedgerPaymentDataSet with the GeneralLedgerPayment rows whose GLGUID equals the
 ''' given invoice GUID. It is read only, and Update always throws.
@@ -197,7 +197,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	''' Returns 0 rather than a row count. A maxRows of -1 makes executePrivate load every matching
 	''' row.
 	''' </summary>
-	Overloads Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As [Guid]) As Integer
+	Overloads Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As [Guid]) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill
 		Initialize()
 		' This must run after Initialize, which may first take the transaction from the thread
 		' data slot.
@@ -219,7 +219,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	''' <summary>
 	''' startRow is zero based, and maxRows caps the number of rows loaded.
 	''' </summary>
-	Overloads Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As [Guid], ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As [Guid], ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 		Initialize()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		dpGeneralLedgerPaymentsSet = dataSet
@@ -237,7 +237,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	''' <summary>
 	''' Initialize is not called here, so only a transaction already set on this adapter is used.
 	''' </summary>
-	Overloads Overridable Function GetRecordCount(ByVal invoiceGUID As [Guid]) As Integer
+	Overloads Overridable Function GetRecordCount(ByVal invoiceGUID As [Guid]) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.GetRecordCount
 		Try
 			SetFillParameters(invoiceGUID)
 			GetRecordCount = GetInternalRecordCount(invoiceGUID)
@@ -284,7 +284,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
 	End Function
 
-	Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 		dpGeneralLedgerPaymentsSet = CType(dataSet, GeneralLedgerPaymentDataSet)
 		If Not dpGeneralLedgerPaymentsSet Is Nothing Then
 			Return FillPage(dpGeneralLedgerPaymentsSet, startRow, maxRows)
@@ -300,7 +300,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	''' The invoice comes from the cached fill parameter, parsed through its string form. If no
 	''' parameter was ever created, this throws ArgumentException.
 	''' </summary>
-	Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer
+	Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
 			Fill(dataSet, New Global.System.Guid(fillDataParameters(0).Value.ToString))
 		Else
@@ -308,7 +308,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 		End If
 		Return 0
 	End Function
-	Overridable Overloads Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overridable Overloads Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 		If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, New Global.System.Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
 		Else
@@ -382,7 +382,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 		rowGeneralLedgerPayment.AcceptChanges()
 	End Sub
 
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpGeneralLedgerPaymentsDataAdapter.Filter
 		Get
 			Return filterCondition
 		End Get

@@ -8,7 +8,7 @@ Imports System.Globalization
 Imports System.Reflection
 Imports System.Resources
 
-Namespace BELBENIA.SQL
+Namespace MPBF.SQL
 	Public Class dpHonosDataAdapter
 		Implements System.Data.IDataAdapter, IdpHonosDataAdapter
 
@@ -202,7 +202,7 @@ Namespace BELBENIA.SQL
 ''' Fills every matching row for the client by passing maxRows -1. Always returns 0, not the row
 ''' count.
 ''' </summary>
-Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGUID as System.Guid) As Integer
+Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGUID as System.Guid) As Integer Implements IdpHonosDataAdapter.Fill
 		Initialize()
 
 		connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -236,7 +236,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 		''' <summary>
 		''' Returns up to maxRows rows after skipping startRow rows. Always returns 0.
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal clientGUID as System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal clientGUID as System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
 	
 		Initialize()
@@ -265,7 +265,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 
 		End Function
 
-		Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+		Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpHonosDataAdapter.GetRecordCount
 			Try
 				SetFillParameters(ClientGUID)
 				Return GetInternalRecordCount(ClientGUID)
@@ -324,7 +324,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
 			dpHonosSet = dataSet
 
@@ -343,7 +343,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 			Return 0
 		End Function
 
-Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet) As Integer
+Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet) As Integer Implements IdpHonosDataAdapter.Fill
 			' Needs the cached parameter from an earlier call and throws ArgumentException without
 			' it. The value is parsed back into a Guid from its text.
 			If Not fillDataParameters Is Nothing Then
@@ -356,7 +356,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet) As Integer
 
 		End Function
 
-Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+Public Overridable Function FillPage(ByVal dataSet As dpHonosDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
 			If Not fillDataParameters Is Nothing Then
 			FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
@@ -469,7 +469,7 @@ Public Sub executePrivate(
 	
 		End Sub
 
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpHonosDataAdapter.Filter
 			Get
 				Return filterCondition
 			End Get

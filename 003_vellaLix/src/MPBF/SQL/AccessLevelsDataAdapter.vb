@@ -7,7 +7,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' The Deklarit DataSet.
         ''' </summary>
-        Private AccessLevelsSet As MPBF.SQL.AccessLevelsDataSet
+        Private AccessLevelsSet As MPBF.AccessLevelsDataSet
         ''' <summary>
         ''' Represents a current transaction for the database connection.
         ''' </summary>
@@ -15,7 +15,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Table Generic Interface
         ''' </summary>
-        Private rowAccessLevels As MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow ' For generic interface
+        Private rowAccessLevels As MPBF.AccessLevelsDataSet.AccessLevelsRow ' For generic interface
         ''' <summary>
         ''' Holds the parameters for Fill.
         ''' </summary>
@@ -31,17 +31,17 @@ Namespace MPBF.SQL
         Private Sub InitializeMembers()
             ' A fresh dataset is created on every call. The public methods then replace it with
             ' the caller's dataset.
-            AccessLevelsSet = New MPBF.SQL.AccessLevelsDataSet()
+            AccessLevelsSet = New MPBF.AccessLevelsDataSet()
             Initialize()
             ' The DataStore targets SQL Server through System.Data.SqlClient, using
             ' Configuration.ConnectionString and the shared transaction slot name.
-            dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, Deklarit.Data.DeklaritTransaction.TransactionSlotName)
+            dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         End Sub
 #Region "Interface implementation"
         ''' <summary>
         ''' Represents a database transaction.
         ''' </summary>
-        Public Property Transaction() As System.Data.IDbTransaction
+        Public Property Transaction() As System.Data.IDbTransaction Implements IAccessLevelsDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -95,7 +95,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The Dataset to Fill.</param>
         ''' <param name="dataRecord">A dataRecord supplying the information.</param>
         ''' <returns>An Integer representing the records filled.</returns>
-        Public Overridable Function Fill(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet, ByVal dataRecord As Data.IDataRecord) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal dataRecord As Data.IDataRecord) As Integer
             ' The record must contain an AccessLevelID value convertible to Integer.
             Return Fill(dataSet, CType(dataRecord("AccessLevelID"), Integer))
         End Function
@@ -105,7 +105,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <param name="dataRecord">A dataRecord supplying the information.</param>
         ''' <returns>An Integer representing the records filled.</returns>
-        Public Overridable Function Fill(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
             ' The row must contain an AccessLevelID value convertible to Integer.
             Return Fill(dataSet, CType(dataRecord("AccessLevelID"), Integer))
         End Function
@@ -115,7 +115,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <param name="accessLevelID">The accessLevelID of the record Filled</param>
         ''' <returns>An Integer representing the records filled.</returns>
-        Public Overridable Function Fill(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet, ByVal accessLevelID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal accessLevelID As Integer) As Integer Implements IAccessLevelsDataAdapter.Fill
             ' A key with no matching row raises AccessLevelsNotFoundException. On success the
             ' method returns 0, not a row count.
             If Not FillByAccessLevelID(dataSet, accessLevelID) Then
@@ -128,7 +128,7 @@ Namespace MPBF.SQL
         ''' </summary>
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <returns>An Integer representing the records filled.</returns>
-        Public Overridable Function Fill(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As MPBF.AccessLevelsDataSet) As Integer Implements IAccessLevelsDataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 ' After GetFillParameters has been called, Fill loads only the row whose key is in
                 ' the first parameter's Value, and that Value must hold an integer.
@@ -159,7 +159,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <param name="accessLevelID">Field value to fill.</param>
         ''' <returns>True if data were filled.</returns>
-        Public Overridable Function FillByAccessLevelID(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet, ByVal accessLevelID As Integer) As Boolean
+        Public Overridable Function FillByAccessLevelID(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal accessLevelID As Integer) As Boolean Implements IAccessLevelsDataAdapter.FillByAccessLevelID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -192,7 +192,7 @@ Namespace MPBF.SQL
                 ' A typed AccessLevelsDataSet is filled in place, and all rows are loaded.
                 Return Fill(AccessLevelsSet)
             Else
-                AccessLevelsSet = New MPBF.SQL.AccessLevelsDataSet()
+                AccessLevelsSet = New MPBF.AccessLevelsDataSet()
                 Fill(AccessLevelsSet)
                 dataSet.Merge(AccessLevelsSet)
                 Return 0
@@ -204,7 +204,7 @@ Namespace MPBF.SQL
         ''' startRow counts the rows to skip, starting from 0, and a negative maxRows loads all
         ''' rows. The return value is always 0.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As MPBF.SQL.AccessLevelsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccessLevelsDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             AccessLevelsSet = dataSet
@@ -220,7 +220,7 @@ Namespace MPBF.SQL
         ''' Get the number of total records.
         ''' </summary>
         ''' <returns>The number of total records.</returns>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IAccessLevelsDataAdapter.GetRecordCount
             Try
                 Dim localRecordCount As Integer
                 ' Each count builds its own DataStore, which Cleanup disposes.
@@ -257,7 +257,7 @@ Namespace MPBF.SQL
         ''' Get the necessary fill parameters.
         ''' </summary>
         ''' <returns>An array containing the necessary fill parameters</returns>
-        Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+        Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
             ' The parameter array is created once and cached. Callers set Value on the returned
             ' array, and Fill(dataSet) then reads it.
             If fillDataParameters Is Nothing Then
@@ -352,7 +352,7 @@ Namespace MPBF.SQL
                 ' The current values of a Deleted DataRow cannot be read. The row is therefore
                 ' replaced by a copy holding its Original values, and the concurrency check and
                 ' the DELETE read the key from that copy.
-                rowAccessLevels = CType(Deklarit.Utils.DataSetUtil.CloneOriginalDataRow(rowAccessLevels), MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow)
+                rowAccessLevels = CType(Deklarit.Utils.DataSetUtil.CloneOriginalDataRow(rowAccessLevels), MPBF.AccessLevelsDataSet.AccessLevelsRow)
             End If
         End Sub
         ''' <summary>
@@ -775,7 +775,7 @@ Namespace MPBF.SQL
                 ' If no transaction was set through the property, one is taken from the thread's
                 ' named data slot given by DeklaritTransaction.TransactionSlotName. It stays
                 ' Nothing if the slot is empty.
-                Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+                Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
             End If
         End Sub
 
@@ -786,8 +786,8 @@ Namespace MPBF.SQL
         Public Class AccessLevelsEventArgs
             Inherits EventArgs
             Private m_statementType As System.Data.StatementType
-            Private m_dataRow As MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow
-            Public Sub New(ByVal row As MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow, ByVal statementType As System.Data.StatementType)
+            Private m_dataRow As MPBF.AccessLevelsDataSet.AccessLevelsRow
+            Public Sub New(ByVal row As MPBF.AccessLevelsDataSet.AccessLevelsRow, ByVal statementType As System.Data.StatementType)
                 m_dataRow = row
                 m_statementType = statementType
             End Sub
@@ -796,11 +796,11 @@ Namespace MPBF.SQL
                     Return m_statementType
                 End Get
             End Property
-            Public Property Row() As MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow
+            Public Property Row() As MPBF.AccessLevelsDataSet.AccessLevelsRow
                 Get
                     Return m_dataRow
                 End Get
-                Set(ByVal Value As MPBF.SQL.AccessLevelsDataSet.AccessLevelsRow)
+                Set(ByVal Value As MPBF.AccessLevelsDataSet.AccessLevelsRow)
                     m_dataRow = Value
                 End Set
             End Property

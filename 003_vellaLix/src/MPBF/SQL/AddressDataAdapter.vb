@@ -117,7 +117,7 @@ Namespace MPBF.SQL
             Return Fill(dataSet, DirectCast(dataRecord("AddressGUID"), Guid))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Integer Implements IAddressDataAdapter.Fill
 
             If Not FillByAddressGUID(dataSet, addressGUID) Then
                 ' Fill by key turns a missing address into AddressNotFoundException, whereas
@@ -130,7 +130,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As AddressDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As AddressDataSet) As Integer Implements IAddressDataAdapter.Fill
 
             ' Once GetFillParameters has been called, this overload stops loading the whole table
             ' and loads a single address instead. The key comes from the string form of the first
@@ -157,7 +157,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByAddressGUID(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Boolean
+        Public Overridable Function FillByAddressGUID(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Boolean Implements IAddressDataAdapter.FillByAddressGUID
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -187,7 +187,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid) As Integer
+        Public Overridable Function FillByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByPostcodeGUID
 
 
             Me.InitializeMembers()
@@ -210,7 +210,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPageByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByPostcodeGUID
 
 
             Me.InitializeMembers()
@@ -233,7 +233,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByPostcodeGUID
 
             Dim recordCount As Integer
 
@@ -276,7 +276,7 @@ Namespace MPBF.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function FillByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid) As Integer
+        Public Overridable Function FillByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByAddressTypeGUID
 
 
             Me.InitializeMembers()
@@ -299,7 +299,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPageByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByAddressTypeGUID
 
 
             Me.InitializeMembers()
@@ -322,7 +322,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCountByAddressTypeGUID(ByVal addressTypeGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByAddressTypeGUID(ByVal addressTypeGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByAddressTypeGUID
 
             Dim recordCount As Integer
 
@@ -361,7 +361,7 @@ Namespace MPBF.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function FillByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function FillByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid) As Integer Implements IAddressDataAdapter.FillByClientGUID
 
 
             Me.InitializeMembers()
@@ -385,7 +385,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPageByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByClientGUID
 
 
             Me.InitializeMembers()
@@ -409,7 +409,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IAddressDataAdapter.GetRecordCountByClientGUID
 
             Dim recordCount As Integer
 
@@ -469,7 +469,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillPage(ByVal dataSet As AddressDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As AddressDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPage
 
             Me.InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -489,7 +489,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IAddressDataAdapter.GetRecordCount
 
             Dim recordCount As Integer
 

@@ -351,7 +351,7 @@ Namespace MPBF.SQL
         ''' Returns 0 even when the row is found. A missing key is reported only by
         ''' AddressTypeNotFoundException.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Integer Implements IAddressTypeDataAdapter.Fill
             If Not FillByAddressTypeGUID(dataSet, addressTypeGUID) Then
                 Throw New AddressTypeNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Address Type")))
             End If
@@ -364,7 +364,7 @@ Namespace MPBF.SQL
         ''' row. It loads only the key held in parameter 0, and that parameter's Value must then be
         ''' set to a GUID or its text form.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer Implements IAddressTypeDataAdapter.Fill
             If fillDataParameters Is Nothing Then
                 Try
                     InitializeMembers()
@@ -390,7 +390,7 @@ Namespace MPBF.SQL
         End Function 'Fill
 
 
-        Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean
+        Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean Implements IAddressTypeDataAdapter.FillByAddressTypeGUID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -438,7 +438,7 @@ Namespace MPBF.SQL
         ''' startRow is zero-based. A negative maxRows loads all rows, and 0 with startRow 0 loads
         ''' none. Always returns 0, so callers must read the loaded rows from the dataset.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressTypeDataAdapter.FillPage
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -459,7 +459,7 @@ Namespace MPBF.SQL
 
         End Function 'FillPage
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IAddressTypeDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
 

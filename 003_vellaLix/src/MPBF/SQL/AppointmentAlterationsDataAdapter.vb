@@ -26,7 +26,7 @@ Public Class AppointmentAlterationsDataAdapter
     ''' Set this to share an outer transaction. When left empty, Initialize looks for one in the
     ''' thread's data slot.
     ''' </summary>
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IAppointmentAlterationsDataAdapter.Transaction
         Get
             Dim dbTran As IDbTransaction
             dbTran = DaCurrentTransaction
@@ -85,7 +85,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return Fill(dataSet, CInt(dataRecord("AppointmentAlterationID")))
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.Fill
         If Not Me.FillByAppointmentAlterationID(dataSet, appointmentAlterationID) Then
             ' Fill by ID treats "no row" as an error, while FillByAppointmentAlterationID returns
             ' False for the same case.
@@ -97,7 +97,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As AppointmentAlterationsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As AppointmentAlterationsDataSet) As Integer Implements IAppointmentAlterationsDataAdapter.Fill
 
         ' Once GetFillParameters has been called, this overload loads a single row using the ID
         ' held in the first parameter's Value instead of loading the whole table.
@@ -123,7 +123,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean
+    Public Overridable Overloads Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean Implements IAppointmentAlterationsDataAdapter.FillByAppointmentAlterationID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
@@ -150,7 +150,7 @@ Public Class AppointmentAlterationsDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.FillByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
@@ -171,7 +171,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
@@ -190,7 +190,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.GetRecordCountByClientGUID
         Try
             InitializeMembers()
             Return Me.GetInternalRecordCountByClientGUID(clientGUID)
@@ -239,7 +239,7 @@ Public Class AppointmentAlterationsDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As AppointmentAlterationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As AppointmentAlterationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPage
         InitializeMembers()
 
         ' The set passed in replaces the empty one created by InitializeMembers, so it must be
@@ -258,7 +258,7 @@ Public Class AppointmentAlterationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAppointmentAlterationsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return Me.GetInternalRecordCount()
@@ -284,7 +284,7 @@ Public Class AppointmentAlterationsDataAdapter
     End Function
 
     Private fillDataParameters As DbParameter()
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IAppointmentAlterationsDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IAppointmentAlterationsDataAdapter.GetFillParameters
         If fillDataParameters Is Nothing Then
             Dim dbFactory As DbProviderFactory = DbProviderFactories.GetFactory("System.Data.SqlClient")
 

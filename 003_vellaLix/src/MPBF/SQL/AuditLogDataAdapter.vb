@@ -88,7 +88,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' <para>See <see cref="IDbDataAdapter.MissingMappingAction" /> for more information.</para>
 		''' </summary>
-        Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IDataAdapter.MissingMappingAction, IAuditLogDataAdapter.MissingMappingAction
+        Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IAuditLogDataAdapter.MissingMappingAction
             Get
                 ' Always Passthrough. The setter discards the value it is given.
                 Return System.Data.MissingMappingAction.Passthrough
@@ -101,7 +101,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' <para>See <see cref="IDbDataAdapter.MissingSchemaAction" /> for more information.</para>
 		''' </summary>
-        Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IDataAdapter.MissingSchemaAction, IAuditLogDataAdapter.MissingSchemaAction
+        Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IAuditLogDataAdapter.MissingSchemaAction
             Get
                 ' Always Ignore. The setter discards the value it is given.
                 Return System.Data.MissingSchemaAction.Ignore
@@ -114,7 +114,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' <para>See <see cref="IDbDataAdapter.TableMappings" /> for more information.</para>
 		''' </summary>
-        Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings, IAuditLogDataAdapter.TableMappings
+        Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IAuditLogDataAdapter.TableMappings
             Get
                 ' A new empty collection is returned on every call, so mappings added to it are
                 ' not kept.
@@ -125,7 +125,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' <para>See <see cref="IDbDataAdapter.FillSchema" /> for more information.</para>
 		''' </summary>
-        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema, IAuditLogDataAdapter.FillSchema
+        Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IAuditLogDataAdapter.FillSchema
             Dim addedTable(dataSet.Tables.Count) As DataTable
             dataSet.Tables.CopyTo(addedTable, dataSet.Tables.Count)
             Return addedTable
@@ -160,7 +160,7 @@ Namespace MPBF.SQL
 		''' <param name="dataSet">The <see cref="AuditLogDataSet" /> to add the data to.</param>
 		''' <param name="auditID" >Key parameter.</param>
 		''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-		Public Overridable Function Fill(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Integer
+		Public Overridable Function Fill(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Integer Implements IAuditLogDataAdapter.Fill
 			' A key with no stored entry raises AuditLogNotFoundException instead of leaving the
 			' data set unchanged. On success the return value is 0, not a row count.
 			If FillByAuditID(dataSet, auditID) = False Then
@@ -176,7 +176,7 @@ Namespace MPBF.SQL
 		''' </summary>
 		''' <param name="dataSet">The <see cref="AuditLogDataSet" /> to add the data to.</param>
 		''' <returns>Number of records affected.</returns>
-        Public Overridable Function Fill(ByVal dataSet As AuditLogDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As AuditLogDataSet) As Integer Implements IAuditLogDataAdapter.Fill
             Dim hasExplicitRowData As Boolean = False
 
             ' When GetFillParameters has been called, this Fill loads a single entry by the
@@ -214,7 +214,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The <see cref="AuditLogDataSet" /> to add the data to.</param>
         ''' <param name="auditID" >Key parameter.</param>
         ''' <returns>True if record found, false otherwise.</returns>
-        Public Overridable Function FillByAuditID(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Boolean
+        Public Overridable Function FillByAuditID(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Boolean Implements IAuditLogDataAdapter.FillByAuditID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -247,7 +247,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The <see cref="AuditLogDataSet" /> to add the data to.</param>
         ''' <param name="auditClientGUID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-        Public Overridable Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer
+        Public Overridable Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.FillByAuditClientGUID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -278,7 +278,7 @@ Namespace MPBF.SQL
         ''' <param name="maxRows">Maximum number of rows to retrieve from the start row (zero-based).</param>
         ''' <param name="auditClientGUID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-        Public Overridable Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditClientGUID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -303,7 +303,7 @@ Namespace MPBF.SQL
         ''' </summary>
         ''' <param name="auditClientGUID" >Key parameter.</param>
         ''' <returns>Number of records that would be filled.</returns>
-        Public Overridable Function GetRecordCountByAuditClientGUID(ByVal auditClientGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCountByAuditClientGUID(ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.GetRecordCountByAuditClientGUID
             Dim nCount As Integer
 
             Try
@@ -352,7 +352,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The <see cref="AuditLogDataSet" /> to add the data to.</param>
         ''' <param name="auditUserID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-        Public Overridable Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer) As Integer
+        Public Overridable Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer) As Integer Implements IAuditLogDataAdapter.FillByAuditUserID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -383,7 +383,7 @@ Namespace MPBF.SQL
         ''' <param name="maxRows">Maximum number of rows to retrieve from the start row (zero-based).</param>
         ''' <param name="auditUserID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-        Public Overridable Function FillPageByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditUserID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -408,7 +408,7 @@ Namespace MPBF.SQL
         ''' </summary>
         ''' <param name="auditUserID" >Key parameter.</param>
         ''' <returns>Number of records that would be filled.</returns>
-        Public Overridable Function GetRecordCountByAuditUserID(ByVal auditUserID As Integer) As Integer
+        Public Overridable Function GetRecordCountByAuditUserID(ByVal auditUserID As Integer) As Integer Implements IAuditLogDataAdapter.GetRecordCountByAuditUserID
             Dim nCount As Integer
 
             Try
@@ -474,7 +474,7 @@ Namespace MPBF.SQL
 		''' <param name="startRow">First row to retrieve from the result table (zero-based).</param>
 		''' <param name="maxRows">Maximum number of rows to retrieve from the start row (zero-based).</param>
 		''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
-		Public Overridable Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPage
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -496,7 +496,7 @@ Namespace MPBF.SQL
 		''' <para>See <see cref="IDataAdapter.Fill" /> for more information.</para>
 		''' </summary>
 		''' <returns>Number of records that would be filled.</returns>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IAuditLogDataAdapter.GetRecordCount
 			Dim nCount As Integer
 
 			Try
@@ -533,7 +533,7 @@ Namespace MPBF.SQL
 		''' <para>See <see cref="IDataAdapter.Fill" /> for more information.</para>
 		''' </summary>
 		''' <returns>Collection containing one parameter.</returns>
-        Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters, IAuditLogDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IAuditLogDataAdapter.GetFillParameters
             ' The parameter array is created once and cached. Setting its Value changes how the
             ' parameterless Fill behaves on later calls.
             If Me.fillDataParameters Is Nothing Then

@@ -19,7 +19,7 @@ Namespace MPBF.SQL
     ''' </summary>
     Public Class BenefitTypeDataAdapter
         Implements System.Data.IDataAdapter
-        Implements vellaLix.MPBF.SQL.IBenefitTypeDataAdapter
+        Implements vellaLix.MPBF.IBenefitTypeDataAdapter
 #Region " Member Variables "
         Private BenefitTypeSet As BenefitTypeDataSet
         Private daCurrentTransaction As System.Data.IDbTransaction
@@ -62,7 +62,7 @@ Namespace MPBF.SQL
         ''' Initialize fills it from the thread's named data slot, and that value is then kept for
         ''' later calls.
         ''' </summary>
-        Public Property Transaction() As System.Data.IDbTransaction
+        Public Property Transaction() As System.Data.IDbTransaction Implements IBenefitTypeDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -130,14 +130,14 @@ Namespace MPBF.SQL
         ''' Throws BenefitTypeNotFoundException when no row matches. The return value is always 0,
         ''' not a row count.
         ''' </summary>
-        Public Overloads Overridable Function Fill(ByVal dataSet As BenefitTypeDataSet, ByVal benefitTypeGUID As System.Guid) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As BenefitTypeDataSet, ByVal benefitTypeGUID As System.Guid) As Integer Implements IBenefitTypeDataAdapter.Fill
             If Not FillByBenefitTypeGUID(dataSet, benefitTypeGUID) Then
                 Throw New BenefitTypeNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("BenefitType")))
             End If
             Return 0
         End Function
 
-        Public Overloads Overridable Function Fill(ByVal dataSet As BenefitTypeDataSet) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As BenefitTypeDataSet) As Integer Implements IBenefitTypeDataAdapter.Fill
             ' Once GetFillParameters has been called, this overload loads only the record named by
             ' that parameter. Its Value must then be a Guid or its string form, otherwise the Guid
             ' constructor throws.
@@ -161,7 +161,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Returns False instead of throwing when the key is not found.
         ''' </summary>
-        Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As BenefitTypeDataSet, ByVal benefitTypeGUID As System.Guid) As Boolean
+        Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As BenefitTypeDataSet, ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             BenefitTypeSet = dataSet
@@ -199,7 +199,7 @@ Namespace MPBF.SQL
         ''' loads everything. Rows are ordered by BenefitTypeGUID so pages do not overlap. The
         ''' return value is always 0.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As BenefitTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As BenefitTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             BenefitTypeSet = dataSet
@@ -215,7 +215,7 @@ Namespace MPBF.SQL
         End Function
 #End Region
 #Region " DeklaritGetRecordCount "
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IBenefitTypeDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()

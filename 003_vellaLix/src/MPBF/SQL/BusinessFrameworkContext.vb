@@ -1,3 +1,4 @@
+Imports Deklarit.EnterpriseLibrary
 Namespace MPBF.SQL
 Public Class BusinessFrameworkContext
     Inherits Deklarit.Configuration.BusinessFrameworkContextBase
@@ -13,7 +14,7 @@ Public Class BusinessFrameworkContext
 
     Public Overrides ReadOnly Property DeklaritConfiguration() As Deklarit.Configuration.IDeklaritConfiguration
         Get
-            Return vellaLix.MPBF.Configuration.Instance
+            Return Configuration.Instance
         End Get
     End Property
 

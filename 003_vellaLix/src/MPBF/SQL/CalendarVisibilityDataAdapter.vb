@@ -49,7 +49,7 @@ Namespace MPBF.SQL
 		' /// <summary>
 		' /// This property represents the Transaction to use with the SqlClient or OleDb Data Adapter
 		' /// </summary>
-		Public Property Transaction() As IDbTransaction
+		Public Property Transaction() As IDbTransaction Implements ICalendarVisibilityDataAdapter.Transaction
 			Get
 				Return daCurrentTransaction
 			End Get
@@ -130,7 +130,7 @@ Namespace MPBF.SQL
 		'                ///	<param name="dataSet">The dataset to fill</params>
 		'					/// <param name="userCalendarViewGUID">the primary key value</param>
 		'                ///	<returns>0 for success, non-zero for failure </returns>
-		Public Overridable Overloads Function Fill(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As System.Guid) As System.Int32			
+		Public Overridable Overloads Function Fill(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As System.Guid) As System.Int32 Implements ICalendarVisibilityDataAdapter.Fill
 			If Not FillByUserCalendarViewGUID(dataSet, userCalendarViewGUID) Then
 				Throw New CalendarVisibilityNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Calendar Visibility")))
 			End If
@@ -141,7 +141,7 @@ Namespace MPBF.SQL
 		'                /// </summary>
 		'                ///	<param name="dataSet">The dataset to fill</params>
 		'                ///	<returns>0 for success, non-zero for failure </returns>
-		Public Overridable Overloads Function Fill(ByVal dataSet As CalendarVisibilityDataSet) As System.Int32
+		Public Overridable Overloads Function Fill(ByVal dataSet As CalendarVisibilityDataSet) As System.Int32 Implements ICalendarVisibilityDataAdapter.Fill
 			' After GetFillParameters has been called, its first parameter selects one row by key.
 			' Its Value must then hold a GUID or its string form, or the conversion throws.
 			' Without fill parameters the whole table is loaded.
@@ -167,7 +167,7 @@ Namespace MPBF.SQL
 		'                ///	<param name="dataSet">The dataset to fill</params>
 		'					/// <param name="userCalendarViewGUID">the primary key value</param>
 		'                ///	<returns>true if found, false otherwise </returns>
-        Public Overridable Overloads Function FillByUserCalendarViewGUID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As System.Guid) As Boolean
+        Public Overridable Overloads Function FillByUserCalendarViewGUID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As System.Guid) As Boolean Implements ICalendarVisibilityDataAdapter.FillByUserCalendarViewGUID
 			' The key goes into a detached scratch row, and the scan reads its parameter from that
 			' row. The row reaches the table only when a match is loaded into it.
 			InitializeMembers()
@@ -193,7 +193,7 @@ Namespace MPBF.SQL
 		''' Loads all settings for one practitioner. It returns 0 and raises no exception when
 		''' nothing matches.
 		''' </summary>
-		Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32) As System.Int32
+		Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillByPractitionerID
 			InitializeMembers()
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.CalendarVisibilitySet = dataSet
@@ -211,7 +211,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' One page for a practitioner; startRow is zero-based.
 		''' </summary>
-		Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByPractitionerID
 			InitializeMembers()
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.CalendarVisibilitySet = dataSet
@@ -229,7 +229,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' Counts a practitioner's rows with the same NOLOCK caveat.
 		''' </summary>
-		Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As System.Int32) As Integer
+		Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As System.Int32) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByPractitionerID
 			Try
 				InitializeMembers()
 				Dim tmp As Integer = Me.GetInternalRecordCountByPractitionerID(practitionerID)
@@ -263,7 +263,7 @@ Namespace MPBF.SQL
 		''' Loads all settings for one user. It returns 0 and raises no exception when nothing
 		''' matches.
 		''' </summary>
-		Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32) As System.Int32
+		Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillByUserID
 			InitializeMembers()
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.CalendarVisibilitySet = dataSet
@@ -281,7 +281,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' One page for a user; startRow is zero-based.
 		''' </summary>
-		Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByUserID
 			InitializeMembers()
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			Me.CalendarVisibilitySet = dataSet
@@ -299,7 +299,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' Counts a user's rows with the same NOLOCK caveat.
 		''' </summary>
-		Public Overridable Function GetRecordCountByUserID(ByVal userID As System.Int32) As Integer
+		Public Overridable Function GetRecordCountByUserID(ByVal userID As System.Int32) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByUserID
 			Try
 				InitializeMembers()
 				Dim tmp As Integer = Me.GetInternalRecordCountByUserID(userID)
@@ -350,7 +350,7 @@ Namespace MPBF.SQL
 		'                ///	<param name="startRow">The first row to retrieve</param>
 		'                ///	<param name="maxRows">The last row to retrieve</param>
 		'                ///	<returns>0 for success, non-zero for failure </returns>
-		Public Overridable Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32
+		Public Overridable Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillPage
 			' One page of the whole table.
 			InitializeMembers()
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -367,7 +367,7 @@ Namespace MPBF.SQL
 		'                /// This method returns the number of records for the table
 		'                /// </summary>
 		'                ///	<returns>The number of records</returns>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCount
 			' Counts the whole table with the same NOLOCK caveat.
 			Try
 				InitializeMembers()

@@ -56,7 +56,7 @@ Public Class CancellationReasonDataAdapter
     ' Transaction
     ' Get/Set the Transaction property used in batch update operations
     '----------------------------------------------------------------------
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements ICancellationReasonDataAdapter.Transaction
         Get
             Return (Me.daCurrentTransaction)
         End Get
@@ -138,7 +138,7 @@ Public Class CancellationReasonDataAdapter
     ' Fill
     ' Populate the dataset based on the primary key
     '----------------------------------------------------------------------
-    Public Overloads Overridable Function Fill(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Integer Implements ICancellationReasonDataAdapter.Fill
         ' Returning normally means the row was found; a missing key always throws.
         If Not Me.FillByCancellationReasonGUID(dataSet, cancellationReasonGUID) Then
             Throw New CancellationReasonNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("CancellationReason")))
@@ -149,7 +149,7 @@ Public Class CancellationReasonDataAdapter
     ' Fill
     ' Populate the dataset based onbuffer structure
     '----------------------------------------------------------------------
-    Public Overloads Overridable Function Fill(ByVal dataSet As CancellationReasonDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As CancellationReasonDataSet) As Integer Implements ICancellationReasonDataAdapter.Fill
         If Not Me.fillDataParameters Is Nothing Then
             ' After GetFillParameters, a caller that sets parameter 0 to a GUID, or its string
             ' form, gets a single-row Fill by key. A key that is not found throws
@@ -176,7 +176,7 @@ Public Class CancellationReasonDataAdapter
     '----------------------------------------------------------------------
     ' Fill by Key: CancellationReasonGUID
     '----------------------------------------------------------------------
-    Public Overloads Overridable Function FillByCancellationReasonGUID(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Boolean
+    Public Overloads Overridable Function FillByCancellationReasonGUID(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Boolean Implements ICancellationReasonDataAdapter.FillByCancellationReasonGUID
         Me.InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         CancellationReasonSet = dataSet
@@ -219,7 +219,7 @@ Public Class CancellationReasonDataAdapter
     ' FillPage
     ' Populate the dataset based on buffer structure
     '----------------------------------------------------------------------
-    Public Overloads Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICancellationReasonDataAdapter.FillPage
         Me.InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         CancellationReasonSet = dataSet
@@ -231,7 +231,7 @@ Public Class CancellationReasonDataAdapter
         End Try
         Return (0)
     End Function
-    Public Overridable Overloads Function GetRecordCount() As Integer
+    Public Overridable Overloads Function GetRecordCount() As Integer Implements ICancellationReasonDataAdapter.GetRecordCount
         Dim internalRecordCount As Integer
         Try
             Me.InitializeMembers()

@@ -1,7 +1,7 @@
 Imports Deklarit.Data
 Imports Deklarit.Utils.StringUtil
 
-Imports vellaLix.MPBF.SQL.ClientDetailsDataSet
+Imports vellaLix.MPBF.ClientDetailsDataSet
 
 Namespace MPBF.SQL
 

@@ -14,7 +14,7 @@ Namespace MPBF.SQL
 
 	Partial Public Class ClientDetailsDataAdapter
 		Implements System.Data.IDataAdapter
-		Implements vellaLix.MPBF.SQL.IClientDetailsDataAdapter
+		Implements vellaLix.MPBF.IClientDetailsDataAdapter
 
 		''' <summary>
 		''' Loads the clients whose PreferredPaymentTypeGUID matches rowClient, then each of their

@@ -91,7 +91,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		' Properties
-		Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction, IClientFoodAnalysisDataAdapter.Transaction
+		Public Property Transaction() As System.Data.IDbTransaction Implements IClientFoodAnalysisDataAdapter.Transaction
 			Get
 				' Assigning a transaction makes every later call on this instance use it,
 				' including the thread-slot lookup in Initialize being skipped.
@@ -102,7 +102,7 @@ Namespace MPBF.SQL
 			End Set
 		End Property
 
-		Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction, IClientFoodAnalysisDataAdapter.MissingMappingAction
+		Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IClientFoodAnalysisDataAdapter.MissingMappingAction
 			Get
 				' The setter ignores the value. Column mapping is fixed by the typed dataset.
 				Return System.Data.MissingMappingAction.Passthrough
@@ -112,7 +112,7 @@ Namespace MPBF.SQL
 			End Set
 		End Property
 
-		Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction, IClientFoodAnalysisDataAdapter.MissingSchemaAction
+		Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IClientFoodAnalysisDataAdapter.MissingSchemaAction
 			Get
 				' The setter ignores the value. Schema is never added to the target dataset.
 				Return System.Data.MissingSchemaAction.Ignore
@@ -122,7 +122,7 @@ Namespace MPBF.SQL
 			End Set
 		End Property
 
-		Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings, IClientFoodAnalysisDataAdapter.TableMappings
+		Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IClientFoodAnalysisDataAdapter.TableMappings
 			Get
 				' Returns a new empty collection on each call, so mappings added to it are not
 				' kept and have no effect.
@@ -134,7 +134,7 @@ Namespace MPBF.SQL
 			End Get
 		End Property
 
-		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()
+		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 			Dim val As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count) {}
 			dataSet.Tables.CopyTo(val, dataSet.Tables.Count)
 			Return val
@@ -150,7 +150,7 @@ Namespace MPBF.SQL
 			Return Me.Fill(dataSet, CType(dataRecord("ClientFoodAnalysisGUID"), Guid))
 		End Function
 
-		Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As Guid) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As Guid) As Integer Implements IClientFoodAnalysisDataAdapter.Fill
 			' Turns a missing record into ClientFoodAnalysisNotFoundException.
 			' FillByClientFoodAnalysisGUID returns False instead.
 			If Not (Me.FillByClientFoodAnalysisGUID(dataSet, clientFoodAnalysisGUID)) Then
@@ -161,7 +161,7 @@ Namespace MPBF.SQL
 			End If
 		End Function
 
-		Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet) As Integer Implements IClientFoodAnalysisDataAdapter.Fill
 			' Once GetFillParameters has created the parameter array, this overload loads the
 			' single record whose GUID is in the first parameter's Value. Otherwise it loads the
 			' whole table.
@@ -188,7 +188,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Public Overridable Function FillByClientFoodAnalysisGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As Guid) As Boolean
+		Public Overridable Function FillByClientFoodAnalysisGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As Guid) As Boolean Implements IClientFoodAnalysisDataAdapter.FillByClientFoodAnalysisGUID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -220,7 +220,7 @@ Namespace MPBF.SQL
 			End If
 		End Function
 
-		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid) As Integer
+		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid) As Integer Implements IClientFoodAnalysisDataAdapter.FillByAppointmentGUID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -244,7 +244,7 @@ Namespace MPBF.SQL
 		''' Paging follows ScanByAppointmentGUID: startRow is zero-based, and maxRows below 0 means
 		''' no limit. Returns 0, not the number of rows loaded.
 		''' </summary>
-		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByAppointmentGUID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -268,7 +268,7 @@ Namespace MPBF.SQL
 		''' ClientFoodAnalysis alone, so it can exceed the rows FillByAppointmentGUID returns when a
 		''' serve size or food row is missing.
 		''' </summary>
-		Public Overridable Function GetRecordCountByAppointmentGUID(ByVal appointmentGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByAppointmentGUID(ByVal appointmentGUID As Guid) As Integer Implements IClientFoodAnalysisDataAdapter.GetRecordCountByAppointmentGUID
 			Try
 				Me.InitializeMembers()
 
@@ -302,7 +302,7 @@ Namespace MPBF.SQL
 			Return Me.recordCount
 		End Function
 
-		Public Overridable Function FillByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer) As Integer
+		Public Overridable Function FillByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillByServeSizeID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -322,7 +322,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByServeSizeID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -344,7 +344,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' Same rules as GetRecordCountByAppointmentGUID, filtered on ServeSizeID.
 		''' </summary>
-		Public Overridable Function GetRecordCountByServeSizeID(ByVal serveSizeID As Integer) As Integer
+		Public Overridable Function GetRecordCountByServeSizeID(ByVal serveSizeID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.GetRecordCountByServeSizeID
 			Try
 				Me.InitializeMembers()
 
@@ -373,7 +373,7 @@ Namespace MPBF.SQL
 			Return Me.recordCount
 		End Function
 
-		Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer) As Integer
+		Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillByServeFrequencyID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -393,7 +393,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Public Overridable Function FillPageByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByServeFrequencyID
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -415,7 +415,7 @@ Namespace MPBF.SQL
 		''' <summary>
 		''' Same rules as GetRecordCountByAppointmentGUID, filtered on ServeFrequencyID.
 		''' </summary>
-		Public Overridable Function GetRecordCountByServeFrequencyID(ByVal serveFrequencyID As Integer) As Integer
+		Public Overridable Function GetRecordCountByServeFrequencyID(ByVal serveFrequencyID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.GetRecordCountByServeFrequencyID
 			Try
 				Me.InitializeMembers()
 
@@ -468,7 +468,7 @@ Namespace MPBF.SQL
 		''' Pages over all records in ClientFoodAnalysisGUID order. Example: startRow 0 and maxRows
 		''' 25 take the first 25 rows, and startRow 25 takes the next 25.
 		''' </summary>
-		Public Overridable Function FillPage(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPage
 			Me.InitializeMembers()
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -490,7 +490,7 @@ Namespace MPBF.SQL
 		''' Counts every ClientFoodAnalysis record with NOLOCK, with no join to ServeSize or Food.
 		''' Useful for sizing FillPage pages, but it can exceed the rows a full fill returns.
 		''' </summary>
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IClientFoodAnalysisDataAdapter.GetRecordCount
 			Try
 				Me.InitializeMembers()
 
@@ -520,7 +520,7 @@ Namespace MPBF.SQL
 		''' parameter, and later calls to Fill(dataSet) read it back. The name has no @ prefix and
 		''' is not bound to any command.
 		''' </summary>
-		Public Overridable Function GetFillParameters() As System.Data.IDataParameter()
+		Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IDataAdapter.GetFillParameters
 			If (Me.fillDataParameters Is Nothing) Then
 				Dim dbFactory As DbProviderFactory = DbProviderFactories.GetFactory("System.Data.SqlClient")
 				Dim guid As DbParameter = dbFactory.CreateParameter

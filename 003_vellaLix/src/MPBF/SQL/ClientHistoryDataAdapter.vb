@@ -1,6 +1,6 @@
 Namespace MPBF.SQL
 Partial Public Class ClientHistoryDataAdapter
-	Implements System.Data.IDataAdapter, vellaLix.MPBF.SQL.IClientHistoryDataAdapter
+	Implements System.Data.IDataAdapter, vellaLix.MPBF.IClientHistoryDataAdapter
 	Private ClientHistorySet As ClientHistoryDataSet
 	Private daCurrentTransaction As System.Data.IDbTransaction
 	Private rowClientHistory As ClientHistoryDataSet.ClientHistoryRow
@@ -388,7 +388,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' Every fill and count passes this to GetReadWriteConnection, so it must be set before the
 	''' call it should apply to.
 	''' </summary>
-	Public Property Transaction() As System.Data.IDbTransaction Implements vellaLix.MPBF.SQL.IClientHistoryDataAdapter.Transaction
+	Public Property Transaction() As System.Data.IDbTransaction Implements vellaLix.MPBF.IClientHistoryDataAdapter.Transaction
 		Get
 			Return Me.daCurrentTransaction
 		End Get
@@ -598,7 +598,7 @@ Partial Public Class ClientHistoryDataAdapter
 		Return Me.recordCount
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, vellaLix.MPBF.SQL.IClientHistoryDataAdapter.Fill
+	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, vellaLix.MPBF.IClientHistoryDataAdapter.Fill
 		' TryCast gives Nothing for an untyped set instead of throwing, which selects the merge
 		' branch.
 		Me.ClientHistorySet = TryCast(dataSet, ClientHistoryDataSet)

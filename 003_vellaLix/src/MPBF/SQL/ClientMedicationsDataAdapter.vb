@@ -155,7 +155,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.Fill
 
             ' A missing key throws rather than leaving the DataSet empty; on success the return
             ' value is 0.
@@ -174,7 +174,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicationsDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicationsDataSet) As Integer Implements IClientMedicationsDataAdapter.Fill
             ' After GetFillParameters has been called, this overload loads only the single record
             ' named by the parameter's Value, which must be a GUID or its text. An unset Value
             ' fails on ToString.
@@ -197,7 +197,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As Guid) As Boolean
+        Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As Guid) As Boolean Implements IClientMedicationsDataAdapter.FillByClientMedicationGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientMedicationsSet = dataSet
@@ -221,7 +221,7 @@ Namespace MPBF.SQL
                 Return True
             End If
         End Function
-        Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid) As Integer
+        Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.FillByMedicationGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientMedicationsSet = dataSet
@@ -245,7 +245,7 @@ Namespace MPBF.SQL
         ''' <param name="maxRows"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByMedicationGUID
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -263,7 +263,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByMedicationGUID(ByVal medicationGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByMedicationGUID(ByVal medicationGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.GetRecordCountByMedicationGUID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByMedicationGUID(medicationGUID)
@@ -306,7 +306,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.FillByClientGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ClientMedicationsSet = dataSet
@@ -330,7 +330,7 @@ Namespace MPBF.SQL
         ''' <param name="maxRows"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByClientGUID
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -348,7 +348,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.GetRecordCountByClientGUID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -404,7 +404,7 @@ Namespace MPBF.SQL
         ''' <param name="maxRows"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Function FillPage(ByVal dataSet As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPage
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -425,7 +425,7 @@ Namespace MPBF.SQL
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IClientMedicationsDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()
@@ -459,7 +459,7 @@ Namespace MPBF.SQL
         ' Return parameters info, used to support GEnerator Intelligence On Referential Integrity
         '****************************************************
 
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IClientMedicationsDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IClientMedicationsDataAdapter.GetFillParameters
             ' The array is created once and cached, and the same array is returned on later calls,
             ' so setting its Value changes what Fill(dataSet) loads.
             If fillDataParameters Is Nothing Then

@@ -143,7 +143,7 @@ Public Class ClientSupplementsDataAdapter
     ''' A missing row raises ClientSupplementsNotFoundException instead of returning a flag. The
     ''' return value is 0 either way.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.Fill
         If FillByClientSupplementGUID(dataSet, clientSupplementGUID) = False Then
             Throw (New ClientSupplementsDataAdapter.ClientSupplementsNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ClientSupplements"))))
         End If
@@ -154,7 +154,7 @@ Public Class ClientSupplementsDataAdapter
     ''' After GetFillParameters has been called, this loads only the row whose key is in parameter
     ''' 0. Otherwise it loads the whole table without paging.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer Implements IClientSupplementsDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             ' The parameter Value must be set to a GUID or its text form. Nothing fails on
             ' ToString, and other text fails in the Guid constructor.
@@ -180,7 +180,7 @@ Public Class ClientSupplementsDataAdapter
     ''' on a row that is never added; it only carries the parameter value to
     ''' ScanByClientSupplementGUID.
     ''' </summary>
-    Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As System.Guid) As Boolean
+    Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As System.Guid) As Boolean Implements IClientSupplementsDataAdapter.FillByClientSupplementGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -202,7 +202,7 @@ Public Class ClientSupplementsDataAdapter
     ''' <summary>
     ''' Loads every row for the supplement, unpaged. Always returns 0.
     ''' </summary>
-    Public Overridable Overloads Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid) As Integer
+    Public Overridable Overloads Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.FillBySupplementGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -220,7 +220,7 @@ Public Class ClientSupplementsDataAdapter
     ''' startRow is the zero-based number of rows to skip, and maxRows is the page size. For
     ''' example, startRow 20 with maxRows 10 loads rows 21 to 30 in ClientSupplementGUID order.
     ''' </summary>
-    Public Overridable Overloads Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageBySupplementGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -239,7 +239,7 @@ Public Class ClientSupplementsDataAdapter
     ''' <summary>
     ''' Counts through a new store that is disposed afterwards, so it can be called between fills.
     ''' </summary>
-    Public Overridable Overloads Function GetRecordCountBySupplementGUID(ByVal supplementGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountBySupplementGUID(ByVal supplementGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.GetRecordCountBySupplementGUID
         Dim vReturn As Integer
 
         Try
@@ -281,7 +281,7 @@ Public Class ClientSupplementsDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.FillByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -300,7 +300,7 @@ Public Class ClientSupplementsDataAdapter
     ''' Paging works as in FillPageBySupplementGUID. For example, startRow 0 with maxRows 25 becomes
     ''' a TOP 25 query.
     ''' </summary>
-    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageByClientGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -316,7 +316,7 @@ Public Class ClientSupplementsDataAdapter
     End Function
 
 
-    Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.GetRecordCountByClientGUID
         Dim vReturn As Integer
 
         Try
@@ -374,7 +374,7 @@ Public Class ClientSupplementsDataAdapter
     ''' startRow and maxRows follow the rules in ScanStartClientsupplements. A negative maxRows
     ''' loads every row from startRow on.
     ''' </summary>
-    Public Overridable Overloads Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ClientSupplementsSet = dataSet
@@ -388,7 +388,7 @@ Public Class ClientSupplementsDataAdapter
     End Function
 
 
-    Public Overridable Overloads Function GetRecordCount() As Integer
+    Public Overridable Overloads Function GetRecordCount() As Integer Implements IClientSupplementsDataAdapter.GetRecordCount
         Dim vReturn As Integer
 
         Try

@@ -347,7 +347,7 @@ Namespace MPBF.SQL
                 ' without one. A slot holding anything other than an IDbTransaction makes CType
                 ' throw InvalidCastException here. GetNamedDataSlot creates the slot the first
                 ' time the name is used, so asking for it never fails.
-                Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeKlarit.Lib.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+                Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
             End If
 
         End Sub

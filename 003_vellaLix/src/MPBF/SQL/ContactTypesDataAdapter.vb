@@ -152,7 +152,7 @@ Public Class ContactTypesDataAdapter
     ' <param name="dataSet">A DataSet instance of the type <see cref="ContactTypesDataSet">ContactTypesDataSet</see> or a typed subclass of it</param>
     ' <returns>The number of records returned by this method (always 0)</returns>
     '</summary> 
-    Public Overridable Overloads Function Fill(ByVal dataSet As ContactTypesDataSet, ByVal contactTypeID As Integer) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ContactTypesDataSet, ByVal contactTypeID As Integer) As Integer Implements IContactTypesDataAdapter.Fill
         ' Unlike FillByContactTypeID, a missing key is an error here. The return value is 0
         ' whether or not the record is found.
         If Not FillByContactTypeID(dataSet, contactTypeID) Then
@@ -168,7 +168,7 @@ Public Class ContactTypesDataAdapter
     '  <see cref="Fill()">Fill()</see> or <see cref="FillByPrimaryKey">FillByPrimaryKey(System.Int32 ContactTypeID)</see> depending on how the provided DataSet is configured.
     ' <returns>The number of records returned by this method (always 0)</returns>
     '</summary> 
-    Public Overridable Overloads Function Fill(ByVal dataSet As ContactTypesDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ContactTypesDataSet) As Integer Implements IContactTypesDataAdapter.Fill
 
         ' Once GetFillParameters has been called, Fill loads only the record whose key is in
         ' parameter 0. That parameter's Value must then hold an integer, or ToString or
@@ -204,7 +204,7 @@ Public Class ContactTypesDataAdapter
     '  This method executes the select query associated with the 
     '  specified table and returns whether the record was found
     '</summary> 
-    Public Overridable Overloads Function FillByContactTypeID(ByVal dataSet As ContactTypesDataSet, ByVal contactTypeID As Integer) As Boolean
+    Public Overridable Overloads Function FillByContactTypeID(ByVal dataSet As ContactTypesDataSet, ByVal contactTypeID As Integer) As Boolean Implements IContactTypesDataAdapter.FillByContactTypeID
         'Initializes common variables
         InitializeMembers()
         'Setup the connection to the database
@@ -257,7 +257,7 @@ Public Class ContactTypesDataAdapter
     '  Equivalent to the Fill() method.  The difference is that only a page of records
     '  starting at startRow (0-based) and containing maxRows are loaded into the dataset.
     '</summary> 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As ContactTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As ContactTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactTypesDataAdapter.FillPage
         'Initializes common variables
         InitializeMembers()
         'Setup the connection to the database
@@ -282,7 +282,7 @@ Public Class ContactTypesDataAdapter
     '  and returns the number of total records
     '  (and not the paging)
     '</summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IContactTypesDataAdapter.GetRecordCount
         Try
             'Initializes common variables
             InitializeMembers()

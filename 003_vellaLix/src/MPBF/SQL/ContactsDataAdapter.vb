@@ -179,7 +179,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactGUID As Guid) As Integer Implements IContactsDataAdapter.Fill
         ' FillByContactGUID returns False when no row matched. This overload turns that into
         ' ContactsNotFoundException.
         If Not FillByContactGUID(dataSet, contactGUID) Then
@@ -194,7 +194,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet) As Integer Implements IContactsDataAdapter.Fill
 
         ' Once GetFillParameters has been called, this overload always loads the single contact
         ' whose GUID is the parameter's Value. That Value must be set and must be a GUID string,
@@ -227,7 +227,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function FillByContactGUID(ByVal dataSet As ContactsDataSet, ByVal contactGUID As Guid) As Boolean
+    Public Overridable Function FillByContactGUID(ByVal dataSet As ContactsDataSet, ByVal contactGUID As Guid) As Boolean Implements IContactsDataAdapter.FillByContactGUID
 
         ' Initialize the DataSets and DataStore 
 
@@ -262,7 +262,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function FillByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function FillByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As Guid) As Integer Implements IContactsDataAdapter.FillByClientGUID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -289,7 +289,7 @@ Public Class ContactsDataAdapter
     ''' Fills the DataSet with a page of data from a table.
     ''' </summary>
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As Guid, _
-            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByClientGUID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -315,7 +315,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Gets the record count of a table.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IContactsDataAdapter.GetRecordCountByClientGUID
 
         Try
             InitializeMembers()
@@ -379,7 +379,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Int32) As Integer
+    Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Int32) As Integer Implements IContactsDataAdapter.FillByContactTypeID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -406,7 +406,7 @@ Public Class ContactsDataAdapter
     ''' Fills the DataSet with a page of data from a table.
     ''' </summary>
     Public Overridable Function FillPageByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Int32, _
-            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByContactTypeID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -432,7 +432,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Gets the record count of a table.
     ''' </summary>
-    Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Int32) As Integer
+    Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Int32) As Integer Implements IContactsDataAdapter.GetRecordCountByContactTypeID
 
         Try
             InitializeMembers()
@@ -488,7 +488,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with data from a table.
     ''' </summary>
-    Public Overridable Function FillByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Int32) As Integer
+    Public Overridable Function FillByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Int32) As Integer Implements IContactsDataAdapter.FillByLetterID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -515,7 +515,7 @@ Public Class ContactsDataAdapter
     ''' Fills the DataSet with a page of data from a table.
     ''' </summary>
     Public Overridable Function FillPageByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Int32, _
-            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByLetterID
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -541,7 +541,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Gets the record count of a table.
     ''' </summary>
-    Public Overridable Function GetRecordCountByLetterID(ByVal letterID As Int32) As Integer
+    Public Overridable Function GetRecordCountByLetterID(ByVal letterID As Int32) As Integer Implements IContactsDataAdapter.GetRecordCountByLetterID
 
         Try
             InitializeMembers()
@@ -618,7 +618,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Fills the DataSet with a page of data from a table.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPage
         ' Initialize the DataSets and DataStore 
 
         InitializeMembers()
@@ -641,7 +641,7 @@ Public Class ContactsDataAdapter
     ''' <summary>
     ''' Gets the record count of a table.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IContactsDataAdapter.GetRecordCount
 
         Try
             InitializeMembers()
@@ -1993,7 +1993,7 @@ Public Class ContactsDataAdapter
         ' When no Transaction has been set, the adapter takes the transaction held in this
         ' thread's Deklarit data slot. A transaction placed there on another thread is not seen.
         If Me.Transaction Is Nothing Then
-            Me.Transaction = CType(Thread.GetData(Thread.GetNamedDataSlot(Deklarit.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            Me.Transaction = CType(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
         End If
     End Sub
 

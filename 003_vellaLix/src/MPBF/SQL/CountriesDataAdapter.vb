@@ -286,7 +286,7 @@ Public Class CountriesDataAdapter
     'Notes   :
     'Status  : OK
     '*******************************************************************************
-    Public Overridable Overloads Function Fill(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Integer Implements ICountriesDataAdapter.Fill
         If Not FillByCountryID(dataSet, countryID) Then
             Throw New CountriesNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, m_ResourceManager.GetString("inex"), resourceManagerTables.GetString("Countries")))
         End If
@@ -299,7 +299,7 @@ Public Class CountriesDataAdapter
     'Notes   :
     'Status  : OK
     '*******************************************************************************
-    Public Overridable Overloads Function Fill(ByVal dataSet As CountriesDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As CountriesDataSet) As Integer Implements ICountriesDataAdapter.Fill
         'Check to see if we are doing a "Fill by primary key"
         If Not fillDataParameters Is Nothing Then
             ' The caller must set the parameter Value first. It is turned into text and parsed
@@ -327,7 +327,7 @@ Public Class CountriesDataAdapter
     'Notes   :
     'Status  : OK
     '*******************************************************************************
-    Public Overridable Overloads Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean
+    Public Overridable Overloads Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean Implements ICountriesDataAdapter.FillByCountryID
         'Add new row
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -382,7 +382,7 @@ Public Class CountriesDataAdapter
     '          effect as Fill.
     'Status  : OK
     '*******************************************************************************
-    Public Overridable Overloads Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICountriesDataAdapter.FillPage
         ' With startRow 20 and maxRows 10, this loads the 21st to 30th rows by CountryID. A
         ' maxRows of 0 loads nothing.
         InitializeMembers()
@@ -404,7 +404,7 @@ Public Class CountriesDataAdapter
     '           number of rows of the main result set.
     'Status  : OK
     '*******************************************************************************
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements ICountriesDataAdapter.GetRecordCount
         Dim iCount As Integer
         Try
             InitializeMembers()
@@ -974,7 +974,7 @@ Public Class CountriesDataAdapter
         Initialize()
         ' A new DataStore is built on every call. It shares the DeklaritTransaction slot name, so
         ' it can join a transaction that was started on the thread.
-        dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, Deklarit.Data.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     End Sub
 #End Region
 

@@ -125,7 +125,7 @@ Namespace MPBF.SQL
 			Return Me.Fill(dataSet, CType(dataRecord("CreditCardTypeID"),Integer))
 		End Function
 		
-		Public Overridable Overloads Function Fill(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Integer Implements ICreditCardTypesDataAdapter.Fill
 			' A missing ID raises CreditCardTypesNotFoundException instead of returning an empty
 			' set.
 			If (Not (Me.FillByCreditCardTypeID(dataSet, creditCardTypeID))) Then
@@ -134,7 +134,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 		
-		Public Overridable Overloads Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer Implements ICreditCardTypesDataAdapter.Fill
 			
 			If Not fillDataParameters Is Nothing Then
 				' Once GetFillParameters has been called, this overload loads only the ID in the
@@ -157,7 +157,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 		
-		Public Overridable Overloads Function FillByCreditCardTypeID(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Boolean
+		Public Overridable Overloads Function FillByCreditCardTypeID(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Boolean Implements ICreditCardTypesDataAdapter.FillByCreditCardTypeID
 			
 			Me.InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -198,7 +198,7 @@ Namespace MPBF.SQL
 			
 		End Function
 		
-		Public Overridable Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow as Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow as Integer, ByVal maxRows As Integer) As Integer Implements ICreditCardTypesDataAdapter.FillPage
 			
 			Me.InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -214,7 +214,7 @@ Namespace MPBF.SQL
 			
 		End Function
 		
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements ICreditCardTypesDataAdapter.GetRecordCount
 			
 			Try
 				Me.InitializeMembers()
@@ -250,7 +250,7 @@ Namespace MPBF.SQL
 		''' The parameter array is created once and the same instance is returned afterwards.
 		''' Setting its value changes what Fill(dataSet) loads.
 		''' </summary>
-		Public Overridable Function GetFillParameters() As IDataParameter()
+		Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 			
 			If Me.fillDataParameters Is Nothing Then
 				

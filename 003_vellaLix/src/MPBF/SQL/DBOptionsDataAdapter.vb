@@ -116,7 +116,7 @@ Namespace MPBF.SQL
 		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet, ByVal dataRecord As DataRow) As Integer
 			Return Fill(dataSet, CInt(dataRecord("DBOptionID")))
 		End Function
-		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet, ByVal dBOptionID As Integer) As Integer
+		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet, ByVal dBOptionID As Integer) As Integer Implements IDBOptionsDataAdapter.Fill
 
 			If (Not FillByDBOptionID(dataSet, dBOptionID)) Then
 				' Unlike FillByDBOptionID, this overload throws instead of returning False when no
@@ -128,7 +128,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet) As Integer
+		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet) As Integer Implements IDBOptionsDataAdapter.Fill
 			' Once GetFillParameters has been called, this overload loads only the row whose ID is
 			' in the first parameter's Value, which must then hold integer text; otherwise it
 			' loads all rows.
@@ -149,7 +149,7 @@ Namespace MPBF.SQL
 		End Function
 
 
-		Overridable Overloads Function FillByDBOptionID(ByVal dataSet As DBOptionsDataSet, ByVal dBOptionID As Integer) As Boolean
+		Overridable Overloads Function FillByDBOptionID(ByVal dataSet As DBOptionsDataSet, ByVal dBOptionID As Integer) As Boolean Implements IDBOptionsDataAdapter.FillByDBOptionID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			DBOptionsSet = dataSet
@@ -171,7 +171,7 @@ Namespace MPBF.SQL
 			End If
 		End Function
 
-		Overridable Overloads Function FillByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String) As Integer
+		Overridable Overloads Function FillByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String) As Integer Implements IDBOptionsDataAdapter.FillByDBOption
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			DBOptionsSet = dataSet
@@ -187,7 +187,7 @@ Namespace MPBF.SQL
 		End Function
 
 
-		Overridable Overloads Function FillPageByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Overridable Overloads Function FillPageByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPageByDBOption
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			DBOptionsSet = dataSet
@@ -201,7 +201,7 @@ Namespace MPBF.SQL
 			End Try
 			Return 0
 		End Function
-		Overridable Overloads Function GetRecordCountByDBOption(ByVal dBOption As String) As Integer
+		Overridable Overloads Function GetRecordCountByDBOption(ByVal dBOption As String) As Integer Implements IDBOptionsDataAdapter.GetRecordCountByDBOption
 			Dim count As Integer
 			Try
 				InitializeMembers()
@@ -252,7 +252,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Overridable Overloads Function FillPage(ByVal dataSet As DBOptionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Overridable Overloads Function FillPage(ByVal dataSet As DBOptionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			DBOptionsSet = dataSet
@@ -265,7 +265,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Overridable Overloads Function GetRecordCount() As Integer
+		Overridable Overloads Function GetRecordCount() As Integer Implements IDBOptionsDataAdapter.GetRecordCount
 			Dim count As Integer
 			Try
 				InitializeMembers()

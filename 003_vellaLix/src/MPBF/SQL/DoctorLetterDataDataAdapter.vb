@@ -304,7 +304,7 @@ Namespace MPBF.SQL
         ''' Loads every matching row. The return value is always 0, not a row count; callers read
         ''' the rows from the dataset.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid) As Integer Implements IDoctorLetterDataDataAdapter.Fill
             ' Initialize must run first. It clears AV8Appoint and takes the transaction from the
             ' thread slot, and the connection on the next line depends on that transaction.
             Initialize()
@@ -330,7 +330,7 @@ Namespace MPBF.SQL
         ''' startRow is zero-based. For example, startRow 20 and maxRows 10 load rows 21 to 30 of
         ''' the ordered result. A maxRows of 0 loads nothing.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             DoctorLetterDataSet = dataSet
@@ -350,7 +350,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Counts matching rows without filling the dataset. Filter and Order are not applied.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer Implements IDoctorLetterDataDataAdapter.GetRecordCount
             Try
                 SetFillParameters(appointmentGUID)
                 GetRecordCount = GetInternalRecordCount(appointmentGUID)
@@ -402,7 +402,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             Me.DoctorLetterDataSet = TryCast(dataSet, DoctorLetterDataDataSet)
 
             If Not Me.DoctorLetterDataSet Is Nothing Then
@@ -419,7 +419,7 @@ Namespace MPBF.SQL
         ''' Reuses the GUID held in the fill parameters. Throws ArgumentException when no parameters
         ''' have been created yet.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As DoctorLetterDataDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As DoctorLetterDataDataSet) As Integer Implements IDoctorLetterDataDataAdapter.Fill
             If (fillDataParameters IsNot Nothing) Then
                 Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
@@ -428,7 +428,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             If (fillDataParameters IsNot Nothing) Then
                 Me.FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
             Else
@@ -568,7 +568,7 @@ Namespace MPBF.SQL
         ''' Holds a raw SQL condition. Only the converted filterString is put into the query; the
         ''' getter returns the text as it was set.
         ''' </summary>
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IDoctorLetterDataDataAdapter.Filter
             Get
                 Return filterCondition
             End Get

@@ -11,6 +11,7 @@ Imports System.Resources
 Imports System.Reflection
 Imports System.Configuration
 
+Imports Deklarit
 Imports Deklarit.Data
 Imports Deklarit.Utils
 
@@ -146,7 +147,7 @@ Public Class EmailDataAdapter
 	''' <summary>
 	''' Throws EmailNotFoundException when no row matches. Otherwise it returns 0.
 	''' </summary>
-	Overloads Overridable Function Fill(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Integer
+	Overloads Overridable Function Fill(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Integer Implements IEmailDataAdapter.Fill
 		If (Not Me.FillByEmailGUID(dataSet, emailGUID)) Then
 			Throw New EmailDataAdapter.EmailNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Email")))
 		End If
@@ -155,7 +156,7 @@ Public Class EmailDataAdapter
 	End Function
 
 
-	Public Overloads Overridable Function Fill(ByVal dataSet As EmailDataSet) As Integer
+	Public Overloads Overridable Function Fill(ByVal dataSet As EmailDataSet) As Integer Implements IEmailDataAdapter.Fill
 		' After GetFillParameters, the first parameter's Value must hold a GUID, and that single
 		' record is loaded.
 		If fillDataParameters IsNot Nothing Then
@@ -180,7 +181,7 @@ Public Class EmailDataAdapter
 	''' Returns whether any row was loaded. The row created here is never added to the table; it
 	''' only carries the key to the scan.
 	''' </summary>
-	Overloads Overridable Function FillByEmailGUID(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Boolean
+	Overloads Overridable Function FillByEmailGUID(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Boolean Implements IEmailDataAdapter.FillByEmailGUID
 		Dim bFound As Boolean
 
 		Me.InitializeMembers()
@@ -209,7 +210,7 @@ Public Class EmailDataAdapter
 	''' Loads every email for the client. An unknown client leaves the set unchanged rather than
 	''' throwing.
 	''' </summary>
-	Overloads Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer
+	Overloads Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer Implements IEmailDataAdapter.FillByClientGUID
 
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -230,7 +231,7 @@ Public Class EmailDataAdapter
 	''' <summary>
 	''' startRow is zero-based; a negative maxRows loads everything from the query.
 	''' </summary>
-	Overloads Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overloads Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPageByClientGUID
 
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -248,7 +249,7 @@ Public Class EmailDataAdapter
 		Return 0
 	End Function
 
-	Overloads Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Int32
+	Overloads Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Int32 Implements IEmailDataAdapter.GetRecordCountByClientGUID
 		Dim recordCount As Int32
 
 		Try
@@ -303,7 +304,7 @@ Public Class EmailDataAdapter
 		
 #Region "FillPage"
 	
-	Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPage
 
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -317,7 +318,7 @@ Public Class EmailDataAdapter
 		Return 0
 	End Function
 
-	Overridable Function GetRecordCount() As Int32
+	Overridable Function GetRecordCount() As Int32 Implements IEmailDataAdapter.GetRecordCount
 		Dim recordCount As Int32
 
 		Try
@@ -1093,7 +1094,7 @@ Public Class EmailDataAdapter
 		' With no transaction assigned, one is taken from the thread's named data slot, so the
 		' adapter joins a transaction opened earlier on this thread.
 		If Transaction Is Nothing Then 
-			Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+			Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
 		End If
 
 

@@ -66,7 +66,7 @@ Public Class EthnicityDataAdapter
     ''' <summary>
     ''' The setter ignores its value, and Passthrough is always returned.
     ''' </summary>
-    Public Property MissingMappingAction() As MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction, IEthnicityDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As MissingMappingAction Implements IEthnicityDataAdapter.MissingMappingAction
         Get
             Return System.Data.MissingMappingAction.Passthrough
         End Get
@@ -76,7 +76,7 @@ Public Class EthnicityDataAdapter
     ''' <summary>
     ''' The setter ignores its value, and Ignore is always returned.
     ''' </summary>
-    Public Property MissingSchemaAction() As MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction, IEthnicityDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As MissingSchemaAction Implements IEthnicityDataAdapter.MissingSchemaAction
         Get
             Return System.Data.MissingSchemaAction.Ignore
         End Get
@@ -84,7 +84,7 @@ Public Class EthnicityDataAdapter
         End Set
     End Property
 
-    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema, IEthnicityDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements IEthnicityDataAdapter.FillSchema
       'Not Supported for this DataAdapter.
       Dim tables(dataSet.Tables.Count) As DataTable
       ' A VB array declared with Count as its upper bound has Count + 1 slots, so the last entry
@@ -103,7 +103,7 @@ Public Class EthnicityDataAdapter
       Return Fill(dataSet, CType(dataRecord("EthnicityGUID"), Guid))
     End Function
 
-    Public Overloads Overridable Function Fill(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As Guid) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IEthnicityDataAdapter.Fill
       If (Not Me.FillByEthnicityGUID(dataSet, ethnicityGUID)) Then
         ' Thrown when no row has the given key.
         Throw New EthnicityNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Ethnicity")))
@@ -114,7 +114,7 @@ Public Class EthnicityDataAdapter
     End Function
 
     'FillFull is called when a new DataSet is present
-    Public Overloads Overridable Function Fill(ByVal dataSet As EthnicityDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As EthnicityDataSet) As Integer Implements IEthnicityDataAdapter.Fill
       ' Once GetFillParameters has been called, Fill loads only the row whose key is in the first
       ' parameter. Its Value must hold a GUID or a GUID string.
       If (Not Me.fillDataParameters Is Nothing) Then
@@ -136,7 +136,7 @@ Public Class EthnicityDataAdapter
       Return 0
     End Function
 
-    Public Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As Guid) As Boolean
+    Public Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As Guid) As Boolean Implements IEthnicityDataAdapter.FillByEthnicityGUID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       EthnicitySet = dataSet
@@ -177,7 +177,7 @@ Public Class EthnicityDataAdapter
 	End Function
 
     'FillFull is called when a new DataSet is present
-    Public Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEthnicityDataAdapter.FillPage
 
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -193,7 +193,7 @@ Public Class EthnicityDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IEthnicityDataAdapter.GetRecordCount
       Try
         Me.InitializeMembers()
         Return Me.GetInternalRecordCount()
@@ -222,7 +222,7 @@ Public Class EthnicityDataAdapter
     ''' The parameter is created once and reused. Setting its Value makes Fill(dataSet) load one row
     ''' by key.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IEthnicityDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IEthnicityDataAdapter.GetFillParameters
       If (fillDataParameters Is Nothing) Then
         Dim factory As System.Data.Common.DbProviderFactory
         factory = System.Data.Common.DbProviderFactories.GetFactory("System.Data.SqlClient")

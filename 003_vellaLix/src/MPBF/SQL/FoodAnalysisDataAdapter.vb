@@ -76,7 +76,7 @@ Namespace MPBF.SQL
             Return [Fill](dataSet, CStr(dataRecord("FoodGroupID")))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Integer
+        Public Overridable Function Fill(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Integer Implements IFoodAnalysisDataAdapter.Fill
 
             If Not FillByFoodGroupID(dataSet, foodGroupID) Then
                 ' A missing group is reported only through this exception. The return value is 0
@@ -87,7 +87,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer Implements IFoodAnalysisDataAdapter.Fill
 
             ' Once GetFillParameters has created fillDataParameters, this overload always fills
             ' the single group whose key is in that parameter's Value. A Value of Nothing makes
@@ -117,7 +117,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean
+        Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodAnalysisDataAdapter.FillByFoodGroupID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -174,7 +174,7 @@ Namespace MPBF.SQL
         ''' their number. Children come only for those groups, and a negative maxRows loads every
         ''' group.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodAnalysisDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -198,7 +198,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Counts all rows of FoodGroups, for sizing pages of FillPage.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IFoodAnalysisDataAdapter.GetRecordCount
 
             Dim intCount As Integer
             Try

@@ -114,7 +114,7 @@ Namespace MPBF.SQL
       Return Me.Fill(dataSet, CStr(dataRecord("FoodCategoryID")))
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Integer
+    Public Overridable Function Fill(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodCategoryDataAdapter.Fill
       If Not Me.FillByFoodCategoryID(dataSet, foodCategoryID) Then
         Throw New FoodCategoryNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("FoodCategory")))
       Else
@@ -126,7 +126,7 @@ Namespace MPBF.SQL
 
 #Region "Multiple rows Fill Methods"
 
-    Public Overridable Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer Implements IFoodCategoryDataAdapter.Fill
       ' Once GetFillParameters has been called, this overload loads only the row whose key is in
       ' the first parameter's Value. It throws FoodCategoryNotFoundException when there is no such
       ' row, and the Value must be set before calling.
@@ -154,7 +154,7 @@ Namespace MPBF.SQL
 
 #Region "GetBY_..... methods"
 
-    Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Boolean
+    Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Boolean Implements IFoodCategoryDataAdapter.FillByFoodCategoryID
 
 
       Me.InitializeMembers()
@@ -187,7 +187,7 @@ Namespace MPBF.SQL
 
 #Region "vellaLix.MPBF.SQL"
 
-    Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String) As Integer
+    Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String) As Integer Implements IFoodCategoryDataAdapter.FillByFoodGroupID
 
       Me.InitializeMembers()
 
@@ -206,7 +206,7 @@ Namespace MPBF.SQL
       Return 0
     End Function
 
-    Public Overridable Function FillPageByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPageByFoodGroupID
 
       Me.InitializeMembers()
 
@@ -224,7 +224,7 @@ Namespace MPBF.SQL
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByFoodGroupID(ByVal foodGroupID As String) As Integer
+    Public Overridable Function GetRecordCountByFoodGroupID(ByVal foodGroupID As String) As Integer Implements IFoodCategoryDataAdapter.GetRecordCountByFoodGroupID
 
       Try
         Me.InitializeMembers()
@@ -283,7 +283,7 @@ Namespace MPBF.SQL
 
 #Region "Fill By Page"
 
-    Public Overridable Function FillPage(ByVal dataSet As FoodCategoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As FoodCategoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPage
 
       Me.InitializeMembers()
 
@@ -302,7 +302,7 @@ Namespace MPBF.SQL
 
 #Region "Get Rows Count"
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IFoodCategoryDataAdapter.GetRecordCount
 
       Try
         Me.InitializeMembers()

@@ -329,7 +329,7 @@ Namespace MPBF.SQL
             Return Fill(dataSet, CType(dataRecord("FoodID"), String))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Integer
+        Public Overridable Function Fill(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Integer Implements IFoodDataAdapter.Fill
             If Not FillByFoodID(dataSet, foodID) Then
                 ' A missing row is an exception here, whereas FillByFoodID returns False instead.
                 Throw New FoodNotFoundException(String.Format(CultureInfo.InvariantCulture, resManager.GetString("inex"), resourceManagerTables.GetString("Food")))
@@ -338,7 +338,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As FoodDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As FoodDataSet) As Integer Implements IFoodDataAdapter.Fill
             ' Once GetFillParameters has been called, Fill loads only the row whose FoodID is in
             ' the first parameter's Value. That Value must be set first, because ToString is
             ' called on it. An unknown FoodID throws FoodNotFoundException.
@@ -363,7 +363,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean
+        Public Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean Implements IFoodDataAdapter.FillByFoodID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             FoodSet = dataSet
@@ -387,7 +387,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer
+        Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.FillByFoodCategoryID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             FoodSet = dataSet
@@ -410,7 +410,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Follows the paging rules of ScanByFoodCategoryID; pass maxRows -1 to get all rows.
         ''' </summary>
-        Public Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPageByFoodCategoryID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             FoodSet = dataSet
@@ -427,7 +427,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByFoodCategoryID(ByVal foodCategoryID As String) As Integer
+        Public Overridable Function GetRecordCountByFoodCategoryID(ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.GetRecordCountByFoodCategoryID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByFoodCategoryID(foodCategoryID)
@@ -475,7 +475,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Follows the paging rules of ScanStartFood; startRow counts from 0 in FoodID order.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As FoodDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As FoodDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             FoodSet = dataSet
@@ -490,7 +490,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IFoodDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()

@@ -150,7 +150,7 @@ Namespace MPBF.SQL
         ''' Fills the DataSet passed as parameter with the values from the key specified
         ''' </summary>
         ''' <param name="dataSet">Dataset to be filled</param>
-        Public Overridable Overloads Function Fill(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Integer Implements IFoodGroupsDataAdapter.Fill
 
             ' A key with no matching row raises FoodGroupsNotFoundException. On success the method
             ' always returns 0, not a row count.
@@ -166,7 +166,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As FoodGroupsDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As FoodGroupsDataSet) As Integer Implements IFoodGroupsDataAdapter.Fill
 
             ' When fill parameters have been created, the first one is used as the key and only
             ' that row is loaded.
@@ -192,7 +192,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Overloads Function FillByFoodGroupID(ByVal dataSet As FoodGroupsDataSet, _
-                                                                ByVal foodGroupID As String) As Boolean
+                                                                ByVal foodGroupID As String) As Boolean Implements IFoodGroupsDataAdapter.FillByFoodGroupID
 
             InitializeMembers()
 
@@ -250,7 +250,7 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Overloads Function FillPage(ByVal dataSet As FoodGroupsDataSet, _
                                                       ByVal startRow As Integer, _
-                                                      ByVal maxRows As Integer) As Integer
+                                                      ByVal maxRows As Integer) As Integer Implements IFoodGroupsDataAdapter.FillPage
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(Transaction)
@@ -275,7 +275,7 @@ Namespace MPBF.SQL
 
 #Region " GetRecordCount "
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IFoodGroupsDataAdapter.GetRecordCount
 
             Try
                 InitializeMembers()
@@ -1077,7 +1077,7 @@ Namespace MPBF.SQL
             ' That lets this adapter take part in a transaction opened elsewhere on the same
             ' thread.
             If (Transaction Is Nothing) Then
-                Transaction = (CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.Data.DeklaritTransaction.TransactionSlotName)), IDbTransaction))
+                Transaction = (CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction))
             End If
 
         End Sub

@@ -351,7 +351,7 @@ Partial Public Class GeneralLedgerDataAdapter
     ''' GetReadWriteConnection receives this transaction on each later fill or count, so it must be
     ''' set before those calls to take part.
     ''' </summary>
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IGeneralLedgerDataAdapter1.Transaction
         Get
             Return Me.daCurrentTransaction
         End Get
@@ -408,7 +408,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal dataRecord As DataRow) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal dataRecord As DataRow) As Integer Implements IGeneralLedgerDataAdapter1.Fill
 
         Fill = Me.Fill(dataSet, CType(dataRecord.Item("GLGUID"), System.Guid))
 
@@ -418,7 +418,7 @@ Partial Public Class GeneralLedgerDataAdapter
     ''' Returns 0 on success rather than a row count; a key with no entry throws
     ''' GeneralLedgerNotFoundException.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As System.Guid) As Integer Implements IGeneralLedgerDataAdapter.Fill
 
         If Not Me.FillByGLGUID(dataSet, gLGUID) Then
 
@@ -429,7 +429,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer Implements IGeneralLedgerDataAdapter.Fill
 
         ' When fillDataParameters is set, its first value is parsed as a Guid string and only that
         ' entry is loaded, which throws if no such entry exists. Otherwise every entry is loaded.
@@ -457,7 +457,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillByGLGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByGLGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As System.Guid) As Boolean Implements IGeneralLedgerDataAdapter.FillByGLGUID
 
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -14,7 +14,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
 #Region "Select Methods"
 
-    Public Overridable Function GetRecordCountByGLPaymentTypeGUID(ByVal gLPaymentTypeGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByGLPaymentTypeGUID(ByVal gLPaymentTypeGUID As Guid) As Integer Implements IGeneralLedgerDataAdapter.GetRecordCountByGLPaymentTypeGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByGLPaymentTypeGUID(gLPaymentTypeGUID)
@@ -49,7 +49,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function FillByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid) As Integer Implements IGeneralLedgerDataAdapter.FillByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -73,7 +73,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -89,7 +89,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IGeneralLedgerDataAdapter.GetRecordCountByClientGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientGUID(clientGUID)
@@ -117,7 +117,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer) As Integer
+    Public Overridable Function FillByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLPractitionerID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -135,7 +135,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLPractitionerID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -151,7 +151,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByGLPractitionerID(ByVal gLPractitionerID As Integer) As Integer
+    Public Overridable Function GetRecordCountByGLPractitionerID(ByVal gLPractitionerID As Integer) As Integer Implements IGeneralLedgerDataAdapter.GetRecordCountByGLPractitionerID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByGLPractitionerID(gLPractitionerID)
@@ -179,7 +179,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer) As Integer
+    Public Overridable Function FillByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLEntryCreatedBy
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -195,7 +195,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLEntryCreatedBy
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -211,7 +211,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByGLEntryCreatedBy(ByVal gLEntryCreatedBy As Integer) As Integer
+    Public Overridable Function GetRecordCountByGLEntryCreatedBy(ByVal gLEntryCreatedBy As Integer) As Integer Implements IGeneralLedgerDataAdapter.GetRecordCountByGLEntryCreatedBy
         Try
             InitializeMembers()
             Return GetInternalRecordCountByGLEntryCreatedBy(gLEntryCreatedBy)
@@ -239,7 +239,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer) As Integer
+    Public Overridable Function FillByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLLocationID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -255,7 +255,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLLocationID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -271,7 +271,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByGLLocationID(ByVal gLLocationID As Integer) As Integer
+    Public Overridable Function GetRecordCountByGLLocationID(ByVal gLLocationID As Integer) As Integer Implements IGeneralLedgerDataAdapter.GetRecordCountByGLLocationID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByGLLocationID(gLLocationID)
@@ -316,7 +316,7 @@ Partial Public Class GeneralLedgerDataAdapter
     ''' No key is set here, so LoadChildGeneralledger pages across the whole table using the
     ''' caller's startRow and maxRows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPage
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -330,7 +330,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IGeneralLedgerDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

@@ -5,7 +5,7 @@ Namespace MPBF.SQL
     ''' class to manage 'GeneralLedger' table Database 
     '''</summary>
     Partial Public Class GeneralLedgerDataAdapter
-        Implements Global.MPBF.IGeneralLedgerDataAdapter
+        Implements Global.vellaLix.MPBF.IGeneralLedgerDataAdapter
 
 
 

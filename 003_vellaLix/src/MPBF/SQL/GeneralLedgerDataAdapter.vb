@@ -127,7 +127,7 @@ Partial Public Class GeneralLedgerDataAdapter
         End If
 
     End Function
-    Public Function GetBaseLocationID() As Integer
+    Public Function GetBaseLocationID() As Integer Implements IGeneralLedgerDataAdapter1.GetBaseLocationID
         Dim command As System.Data.IDbCommand = getDBCommand()
 
         Try
@@ -181,7 +181,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return m_invoiceNumberingPerLocation
     End Function
 
-    Public Sub SetInvoiceNumberingPerLocation(ByVal value As Boolean)
+    Public Sub SetInvoiceNumberingPerLocation(ByVal value As Boolean) Implements IGeneralLedgerDataAdapter1.SetInvoiceNumberingPerLocation
         Dim command As System.Data.IDbCommand = getDBCommand()
         Try
             With command
@@ -199,7 +199,7 @@ Partial Public Class GeneralLedgerDataAdapter
         End Try
     End Sub
 
-    Public Function GetAllowInvoicePriceEditing() As Boolean
+    Public Function GetAllowInvoicePriceEditing() As Boolean Implements IGeneralLedgerDataAdapter1.GetAllowInvoicePriceEditing
         Dim command As System.Data.IDbCommand = getDBCommand()
 
         Try
@@ -232,7 +232,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
         Return m_invoiceNumberingPerLocation
     End Function
-    Public Function GetConfirmInvoicePrintedOK() As Boolean
+    Public Function GetConfirmInvoicePrintedOK() As Boolean Implements IGeneralLedgerDataAdapter1.GetConfirmInvoicePrintedOK
         Dim command As System.Data.IDbCommand = getDBCommand()
 
         Try
@@ -263,7 +263,7 @@ Partial Public Class GeneralLedgerDataAdapter
         Return m_ConfirmInvoicePrintedOK
     End Function
 
-    Public Sub SetAllowInvoicePriceEditing(ByVal value As Boolean)
+    Public Sub SetAllowInvoicePriceEditing(ByVal value As Boolean) Implements IGeneralLedgerDataAdapter1.SetAllowInvoicePriceEditing
         Dim command As System.Data.IDbCommand = getDBCommand()
         Dim result As Integer
         Try
@@ -280,7 +280,7 @@ Partial Public Class GeneralLedgerDataAdapter
             command.Connection.Close()
         End Try
     End Sub
-    Public Sub SetConfirmInvoicePrintedOK(ByVal value As Boolean)
+    Public Sub SetConfirmInvoicePrintedOK(ByVal value As Boolean) Implements IGeneralLedgerDataAdapter1.SetConfirmInvoicePrintedOK
         Dim command As System.Data.IDbCommand = getDBCommand()
         Dim result As Integer
         Try
@@ -398,7 +398,7 @@ Partial Public Class GeneralLedgerDataAdapter
     '
     ' Subroutine Update
     '
-    Public Overridable Overloads Function Update_Override(ByVal dataSet As DataSet) As Integer
+    Public Overridable Overloads Function Update_Override(ByVal dataSet As DataSet) As Integer Implements IGeneralLedgerDataAdapter1.Update_Override
         InitializeMembers()
 
         ' The dataSet passed may contain several Tables. In case of SingleTable

@@ -66,7 +66,7 @@ Public Class GeneralLedgerNextIDDataAdapter
 
 #End Region
 
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IGeneralLedgerNextIDDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -90,7 +90,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     ''' <summary>
     ''' Always Ignore; the setter discards the value.
     ''' </summary>
-    Public Property MissingSchemaAction() As MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction, IGeneralLedgerNextIDDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As MissingSchemaAction Implements IGeneralLedgerNextIDDataAdapter.MissingSchemaAction
         Get
             Return MissingSchemaAction.Ignore
         End Get
@@ -100,7 +100,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Property
 
 
-    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings, IGeneralLedgerNextIDDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IGeneralLedgerNextIDDataAdapter.TableMappings
         Get
             ' Returns a new empty collection on each call, so mappings added to it are not kept.
             Return New DataTableMappingCollection()
@@ -129,14 +129,14 @@ Public Class GeneralLedgerNextIDDataAdapter
     ''' Throws GeneralLedgerNextIDNotFoundException when no row has the key. FillByPKGLNextID
     ''' returns False instead.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
         If Not FillByPKGLNextID(dataSet, pKGLNextID) Then
             Throw New GeneralLedgerNextIDNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("GeneralLedgerNextID")))
         End If
         Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload only loads the row whose key is in
         ' the first parameter's Value. That Value must hold a GUID or its string form.
         If Not (Me.fillDataParameters Is Nothing) Then
@@ -161,7 +161,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean
+    Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean Implements IGeneralLedgerNextIDDataAdapter.FillByPKGLNextID
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -190,7 +190,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32) As Integer
+    Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeID
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -215,7 +215,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     ''' <summary>
     ''' startRow and maxRows follow the paging rules described at ScanStartGeneralledgernextid.
     ''' </summary>
-    Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeID
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -237,7 +237,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCountByGLNextIDTransactionTypeID(ByVal gLNextIDTransactionTypeID As System.Int32) As Integer
+    Public Overridable Function GetRecordCountByGLNextIDTransactionTypeID(ByVal gLNextIDTransactionTypeID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCountByGLNextIDTransactionTypeID
 
         Try
             Call InitializeMembers()
@@ -279,7 +279,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32) As Integer
+    Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeIDGLNextIDLocationID
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -302,7 +302,7 @@ Public Class GeneralLedgerNextIDDataAdapter
 
     End Function
 
-    Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -325,7 +325,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32) As Integer
+    Public Overridable Function GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCountByGLNextIDTransactionTypeIDGLNextIDLocationID
 
         Try
             Call InitializeMembers()
@@ -383,7 +383,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPage
         Call InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -402,7 +402,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IGeneralLedgerNextIDDataAdapter.GetRecordCount
 
         Try
             Call InitializeMembers()

@@ -139,11 +139,11 @@ Namespace MPBF.SQL
         ''' Reads only the GeneralLedgerPaymentGUID field and passes it to the Guid overload, so
         ''' that field must hold a Guid.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
             Return Fill(dataSet, dataRecord.Item("GeneralLedgerPaymentGUID"))
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
             Return Fill(dataSet, dataRecord.Item("GeneralLedgerPaymentGUID"))
         End Function
 
@@ -151,8 +151,8 @@ Namespace MPBF.SQL
         ''' Raises GeneralLedgerPaymentNotFoundException when no row has the key. Returns 0, not a
         ''' row count.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, _
-            ByVal generalLedgerPaymentGUID As System.Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, _
+            ByVal generalLedgerPaymentGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 
 
             If Not FillByGeneralLedgerPaymentGUID(dataSet, generalLedgerPaymentGUID) Then _
@@ -168,7 +168,7 @@ Namespace MPBF.SQL
         ''' parameters on its first call, so once it has been called this overload switches to the
         ''' single-key path.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 
 
             If Not fillDataParameters Is Nothing Then
@@ -204,7 +204,7 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillByGeneralLedgerPaymentGUID( _
             ByVal dataSet As GeneralLedgerPaymentDataSet, _
-            ByVal generalLedgerPaymentGUID As System.Guid) As Boolean
+            ByVal generalLedgerPaymentGUID As System.Guid) As Boolean Implements IGeneralLedgerPaymentDataAdapter.FillByGeneralLedgerPaymentGUID
 
 
             InitializeMembers()
@@ -232,7 +232,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function FillByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid) As Integer
+        Public Overridable Function FillByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUID
 
             InitializeMembers()
 
@@ -257,7 +257,7 @@ Namespace MPBF.SQL
         ''' negative maxRows loads every match. For example, startRow 20 with maxRows 10 loads
         ''' matches 21 to 30 in key order.
         ''' </summary>
-        Public Overridable Function FillPageByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUID
 
             InitializeMembers()
 
@@ -283,7 +283,7 @@ Namespace MPBF.SQL
         ''' Counts with NOLOCK, so the number can include rows from uncommitted transactions and can
         ''' differ from what a later fill returns.
         ''' </summary>
-        Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLGUID
 
             Try
                 InitializeMembers()
@@ -319,7 +319,7 @@ Namespace MPBF.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function FillByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid) As Integer
+        Public Overridable Function FillByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUIDGLPaymentForGLGUID
 
             InitializeMembers()
 
@@ -340,7 +340,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUIDGLPaymentForGLGUID
 
             InitializeMembers()
 
@@ -361,7 +361,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByGLGUIDGLPaymentForGLGUID(ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCountByGLGUIDGLPaymentForGLGUID(ByVal gLGUID As System.Guid, ByVal gLPaymentForGLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLGUIDGLPaymentForGLGUID
 
             Try
                 InitializeMembers()
@@ -396,7 +396,7 @@ Namespace MPBF.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function FillByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As System.Guid) As Integer
+        Public Overridable Function FillByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLPaymentForGLGUID
 
             InitializeMembers()
 
@@ -416,7 +416,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLPaymentForGLGUID
 
             InitializeMembers()
 
@@ -436,7 +436,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByGLPaymentForGLGUID(ByVal gLPaymentForGLGUID As System.Guid) As Integer
+        Public Overridable Function GetRecordCountByGLPaymentForGLGUID(ByVal gLPaymentForGLGUID As System.Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCountByGLPaymentForGLGUID
 
             Try
                 InitializeMembers()
@@ -491,7 +491,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPage
 
             InitializeMembers()
 
@@ -509,7 +509,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IGeneralLedgerPaymentDataAdapter.GetRecordCount
 
             Try
                 InitializeMembers()

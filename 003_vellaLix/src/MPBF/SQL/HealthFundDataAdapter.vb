@@ -140,7 +140,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Unlike FillByHealthFundGUID, a missing fund is an error here rather than a False result.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Integer Implements IHealthFundDataAdapter.Fill
             If (Me.FillByHealthFundGUID(dataSet, healthFundGUID) = False) Then
                 Throw New HealthFundNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Health Fund")))
             End If
@@ -152,7 +152,7 @@ Namespace MPBF.SQL
         ''' When fill parameters exist, only the first is used, and its Value must be a GUID or a
         ''' string in GUID form. Without them every fund is loaded.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet) As Integer Implements IHealthFundDataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 Fill(dataSet, CType(New Guid(fillDataParameters(0).Value.ToString), System.Guid))
             Else
@@ -175,7 +175,7 @@ Namespace MPBF.SQL
         ''' Returns False when no fund has the key. The row built here is never added to the table;
         ''' it only carries the key for the query parameter.
         ''' </summary>
-        Public Overridable Overloads Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Boolean
+        Public Overridable Overloads Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Boolean Implements IHealthFundDataAdapter.FillByHealthFundGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.HealthFundSet = dataSet
@@ -210,7 +210,7 @@ Namespace MPBF.SQL
         ''' startRow is the number of rows to skip and maxRows the page size. A negative maxRows
         ''' loads every fund and ignores startRow.
         ''' </summary>
-        Public Overridable Overloads Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IHealthFundDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -225,7 +225,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Overloads Function GetRecordCount() As Integer
+        Public Overridable Overloads Function GetRecordCount() As Integer Implements IHealthFundDataAdapter.GetRecordCount
             Dim rc As Integer
             Try
                 InitializeMembers()

@@ -157,7 +157,7 @@ Namespace MPBF.SQL
     ''' <returns>0=OK.</returns>
 
     Public Overridable Overloads Function Fill(ByVal dataSet As InsuranceTypeDataSet, _
-         ByVal insuranceTypeID As Int32) As Integer
+         ByVal insuranceTypeID As Int32) As Integer Implements IInsuranceTypeDataAdapter.Fill
 
       ' A missing key is reported as an exception, not as a return value.
       If Not FillByInsuranceTypeID(dataSet, insuranceTypeID) Then
@@ -173,7 +173,7 @@ Namespace MPBF.SQL
     '
 
     Public Overridable Overloads Function Fill( _
-           ByVal dataSet As InsuranceTypeDataSet) As Integer
+           ByVal dataSet As InsuranceTypeDataSet) As Integer Implements IInsuranceTypeDataAdapter.Fill
 
       ' The InsuranceTypeDataAdapter's parameters where specified by now
       ' Call GetFillParameters() to check.
@@ -208,7 +208,7 @@ Namespace MPBF.SQL
 
     Public Overridable Overloads Function FillByInsuranceTypeID( _
            ByVal dataSet As InsuranceTypeDataSet, _
-           ByVal insuranceTypeID As Int32) As Boolean
+           ByVal insuranceTypeID As Int32) As Boolean Implements IInsuranceTypeDataAdapter.FillByInsuranceTypeID
 
       InitializeMembers()
       ' Fill data with the record found by the primary key value.
@@ -262,7 +262,7 @@ Namespace MPBF.SQL
     ' Fill overload which gets one page of records from the database.
     '
 
-    Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInsuranceTypeDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       InsuranceTypeSet = dataSet
@@ -279,7 +279,7 @@ Namespace MPBF.SQL
     ' Returns the number of records in the table.
     '
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IInsuranceTypeDataAdapter.GetRecordCount
       Dim count As Integer
       Try
         InitializeMembers()

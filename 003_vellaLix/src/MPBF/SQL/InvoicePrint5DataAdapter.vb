@@ -165,7 +165,7 @@ Namespace MPBF.SQL
         ''' Returns 0 whatever number of rows was loaded. The connection joins daCurrentTransaction,
         ''' which Initialize takes from the thread's named data slot when none is set.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As InvoicePrint5DataSet, ByVal referralGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As InvoicePrint5DataSet, ByVal referralGUID As Guid) As Integer Implements IInvoicePrint5DataAdapter.Fill
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -189,7 +189,7 @@ Namespace MPBF.SQL
         ''' Fill does.
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As InvoicePrint5DataSet, ByVal referralGUID As Guid, _
-                                                  ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                  ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -237,7 +237,7 @@ Namespace MPBF.SQL
 
         End Sub
 
-        Public Overridable Function GetRecordCount(ByVal referralGUID As Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal referralGUID As Guid) As Integer Implements IInvoicePrint5DataAdapter.GetRecordCount
             Try
                 SetFillParameters(referralGUID)
 
@@ -293,7 +293,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
             InvoicePrint5Set = CType(dataSet, InvoicePrint5DataSet)
 
             If Not InvoicePrint5Set Is Nothing Then
@@ -309,7 +309,7 @@ Namespace MPBF.SQL
         ''' The stored Value is turned into a Guid through its string form, so it must be a Guid or
         ''' a string that Guid can parse. Without fill parameters this throws ArgumentException.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As InvoicePrint5DataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As InvoicePrint5DataSet) As Integer Implements IInvoicePrint5DataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 'fill parmater is in use
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
@@ -319,7 +319,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As InvoicePrint5DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As InvoicePrint5DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
             If Not fillDataParameters Is Nothing Then
                 'fill parmater is in use
                 FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)

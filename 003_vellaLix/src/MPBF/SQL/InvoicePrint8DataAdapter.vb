@@ -198,7 +198,7 @@ Namespace MPBF.SQL
         End Sub
 
         ' Fills a DataSet from a database
-        Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid) As Integer Implements IInvoicePrint8DataAdapter.Fill
             Initialize()
             ' Initialize must run first, because it picks the transaction passed here.
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -229,7 +229,7 @@ Namespace MPBF.SQL
         End Function
 
         ' Fills a page of a DataSet from a database
-        Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ' add reference to transaction
@@ -253,7 +253,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount(ByVal appointmentGUID As Guid) As Integer
+        Public Overridable Function GetRecordCount(ByVal appointmentGUID As Guid) As Integer Implements IInvoicePrint8DataAdapter.GetRecordCount
             ' return a record count corresponding to a complete reading.
             ' set range on key attributes
             Try
@@ -317,7 +317,7 @@ Namespace MPBF.SQL
         End Function
 
         ' Fills a page of a DataSet from a database
-        Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
             InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
 
             If Not InvoicePrint8Set Is Nothing Then
@@ -331,7 +331,7 @@ Namespace MPBF.SQL
         End Function
 
         ' extract the appointmentGUID of fillDataParameters
-        Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint8DataSet) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint8DataSet) As Integer Implements IInvoicePrint8DataAdapter.Fill
             ' The keyless overloads reuse the GUID stored in fillDataParameters by an earlier
             ' keyed call. With none stored they throw ArgumentException.
             If (Not (fillDataParameters) Is Nothing) Then
@@ -343,7 +343,7 @@ Namespace MPBF.SQL
         End Function
 
         ' extract the appointmentGUID of fillDataParameters
-        Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
             If (Not (fillDataParameters) Is Nothing) Then
                 FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
             Else
@@ -455,7 +455,7 @@ Namespace MPBF.SQL
 
         ' handle the filter
 
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IInvoicePrint8DataAdapter.Filter
 
             Get
                 Filter = filterCondition

@@ -139,7 +139,7 @@ Private Sub InitializeMembers()
     ''' <summary>
     ''' Returns 0 rather than a row count, and throws when the key has no row.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.Fill
         If Not FillByInvoiceItemGUID(dataSet, invoiceItemGUID) Then
             Throw New InvoicesItemsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Invoices Items")))
         End If
@@ -150,7 +150,7 @@ Private Sub InitializeMembers()
     ''' Without fill parameters every row is loaded, with startRow 0 and maxRows -1 meaning no
     ''' limit.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet) As Integer Implements IInvoicesItemsDataAdapter.Fill
         If fillDataParameters IsNot Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
         Else
@@ -173,7 +173,7 @@ Private Sub InitializeMembers()
     ''' The new row is never added to the table. It only carries the key that the scan binds, and
     ''' the first result is written into that same row. Returns False when no row matched.
     ''' </summary>
-    Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean
+    Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean Implements IInvoicesItemsDataAdapter.FillByInvoiceItemGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -193,7 +193,7 @@ Private Sub InitializeMembers()
         Return True
     End Function
 
-    Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer
+    Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByInvoiceItemAppointmentGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -212,7 +212,7 @@ Private Sub InitializeMembers()
     ''' startRow is zero-based and maxRows limits the page; a negative maxRows returns all matching
     ''' rows.
     ''' </summary>
-    Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByInvoiceItemAppointmentGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -230,7 +230,7 @@ Private Sub InitializeMembers()
     ''' <summary>
     ''' Counts only rows already stored in the database, not rows pending in any DataSet.
     ''' </summary>
-    Public Overridable Function GetRecordCountByInvoiceItemAppointmentGUID(ByVal invoiceItemAppointmentGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByInvoiceItemAppointmentGUID(ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByInvoiceItemAppointmentGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByInvoiceItemAppointmentGUID(invoiceItemAppointmentGUID)
@@ -258,7 +258,7 @@ Private Sub InitializeMembers()
         Return recordCount
     End Function
 
-    Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer
+    Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByItemGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -273,7 +273,7 @@ Private Sub InitializeMembers()
         Return 0
     End Function
 
-    Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByItemGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -288,7 +288,7 @@ Private Sub InitializeMembers()
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByItemGUID(ByVal itemGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByItemGUID(ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByItemGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByItemGUID(itemGUID)
@@ -314,7 +314,7 @@ Private Sub InitializeMembers()
         Return recordCount
     End Function
 
-    Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer
+    Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -329,7 +329,7 @@ Private Sub InitializeMembers()
         Return 0
     End Function
 
-    Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByGLGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -344,7 +344,7 @@ Private Sub InitializeMembers()
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByGLGUID(ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.GetRecordCountByGLGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByGLGUID(gLGUID)
@@ -386,7 +386,7 @@ Private Sub InitializeMembers()
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         InvoicesItemsSet = dataSet
@@ -399,7 +399,7 @@ Private Sub InitializeMembers()
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IInvoicesItemsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

@@ -94,14 +94,14 @@ Public Class ItemsDataAdapter
     ''' Fill overload that accepts a dataRecord
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <param name="dataRecord">The records in dataSet.ItemsRow format to fill the dataset with</param>
-    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, dataRecord as IDataRecord) As [Integer]
+    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, dataRecord as IDataRecord) As Integer
         Return Me.Fill(dataSet, CType(dataRecord("ItemGUID"), System.Guid))
     End Function
 
     ''' Fill overload that accepts a dataRecord
     ''' <param name="dataSet">The dataset to fill</param>
     ''' <param name="dataRecord">The records in dataSet.ItemsRow format to fill the dataset with</param>
-    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, dataRecord as DataRow) As [Integer]
+    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, dataRecord as DataRow) As Integer
         Return Me.Fill(dataSet, CType(dataRecord("ItemGUID"), System.Guid))
     End Function
 
@@ -109,7 +109,7 @@ Public Class ItemsDataAdapter
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <param name="itemGUID">The primary key for the table</param>
 	''' <exception cref="ItemsDataAdapter+ItemsNotFoundException">Thrown when no rows in the data source correspond to the primary key.</exception>
-	 Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, itemGUID As System.Guid) As [Integer]
+	 Public Overridable Overloads Function Fill(dataSet As ItemsDataSet, itemGUID As System.Guid) As Integer Implements IItemsDataAdapter.Fill
 		' Unlike FillByItemGUID, a missing row is an error here, and the result is always 0 when
 		' no exception is thrown.
 		if Not Me.FillByItemGUID(dataSet, itemGUID) then
@@ -122,7 +122,7 @@ Public Class ItemsDataAdapter
     ''' Fill overload that accepts a Dataset
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <exception cref="ItemsDataAdapter+ItemsNotFoundException">Thrown when no rows in the data source correspond to the primary key.</exception>
-    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet) As [Integer]
+    Public Overridable Overloads Function Fill(dataSet As ItemsDataSet) As Integer Implements IItemsDataAdapter.Fill
          ' fillDataParameters exists only after GetFillParameters has been called. From then on,
          ' this overload loads the single item whose key is that parameter's value. The value must
          ' be set, and its text must parse as a Guid, or the conversion throws; an unknown key
@@ -153,7 +153,7 @@ Public Class ItemsDataAdapter
 	''' Fill a ItemsDataSet with the specified record
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <param name="itemGUID">The primary key for the table</param>
-	Public Overridable Overloads Function FillByItemGUID(dataSet As ItemsDataSet, itemGUID As System.Guid) As [Boolean]
+	Public Overridable Overloads Function FillByItemGUID(dataSet As ItemsDataSet, itemGUID As System.Guid) As [Boolean] Implements IItemsDataAdapter.FillByItemGUID
 		' A new Items row is made only to carry the key for ScanByItemGUID; it is never added to
 		' the table.
 		InitializeMembers()
@@ -182,7 +182,7 @@ Public Class ItemsDataAdapter
 	''' Fill a ItemsDataSet with the specified records
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <param name="accountGUID">foreign key field</param>
-	Public Overridable Overloads Function FillByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid) As [Integer]
+	Public Overridable Overloads Function FillByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid) As Integer Implements IItemsDataAdapter.FillByAccountGUID
 		InitializeMembers()
 		
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -208,7 +208,7 @@ Public Class ItemsDataAdapter
 	''' <param name="accountGUID">foreign key field</param>
 	''' <param name="startRow">The start row of this page</param>
 	''' <param name="maxRows">The number of rows in the page</param>
-	Public Overridable Overloads Function FillPageByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid, startRow As [Integer], maxRows As [Integer]) As [Integer]
+	Public Overridable Overloads Function FillPageByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPageByAccountGUID
 		InitializeMembers()
 		
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -229,19 +229,19 @@ Public Class ItemsDataAdapter
 
 	''' Count the number of rows in the underlying table.
 	''' <param name="accountGUID">foreign key field</param>
-	Public Overridable Overloads Function GetRecordCountByAccountGUID(accountGUID As System.Guid) As [Integer]
+	Public Overridable Overloads Function GetRecordCountByAccountGUID(accountGUID As System.Guid) As Integer Implements IItemsDataAdapter.GetRecordCountByAccountGUID
 		Try
 			InitializeMembers()
 			' Both the count and Cleanup run in the Try, so the DataStore is disposed even when
 			' the query fails.
-			Dim recordCount as [Integer] = GetInternalRecordCountByAccountGUID(accountGUID)
+			Dim recordCount As Integer = GetInternalRecordCountByAccountGUID(accountGUID)
 			Return recordCount
 		Finally
 			Cleanup()
 		End Try
 	End Function
 	
-	Private Function GetInternalRecordCountByAccountGUID(accountGUID As System.Guid) As [Integer]
+	Private Function GetInternalRecordCountByAccountGUID(accountGUID As System.Guid) As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		
 		' Build Command
@@ -269,7 +269,7 @@ Public Class ItemsDataAdapter
 	
 	''' Needed to implement IDataAdapter.Fill
 	''' <param name="dataSet">The dataset to fill</param>
-	Public Overridable Overloads Function Fill(dataSet As DataSet) As [Integer] Implements IDataAdapter.Fill, IItemsDataAdapter.Fill
+	Public Overridable Overloads Function Fill(dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IItemsDataAdapter.Fill
 		itemsSet = CType(dataSet, ItemsDataSet)
 		
 		If Not itemsSet Is Nothing Then
@@ -286,7 +286,7 @@ Public Class ItemsDataAdapter
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <param name="startRow">The start row of this page</param>
 	''' <param name="maxRows">The number of rows in the page</param>
-	Public Overridable Overloads Function FillPage(dataSet As ItemsDataSet, startRow As [Integer], maxRows As [Integer]) As [Integer]
+	Public Overridable Overloads Function FillPage(dataSet As ItemsDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPage
 		InitializeMembers()
 		
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -305,17 +305,17 @@ Public Class ItemsDataAdapter
 	
 		
 	''' Count the number of rows in the underlying table.
-	Public Overridable Overloads Function GetRecordCount() As [Integer]
+	Public Overridable Overloads Function GetRecordCount() As Integer Implements IItemsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
-			Dim recordCount as [Integer] = GetInternalRecordCount()
+			Dim recordCount As Integer = GetInternalRecordCount()
 			Return recordCount
 		Finally
 			Cleanup()
 		End Try
 	End Function
 	
-	Private Function GetInternalRecordCount() As [Integer]
+	Private Function GetInternalRecordCount() As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		
 		' Build Command
@@ -361,7 +361,7 @@ Public Class ItemsDataAdapter
 
 	''' Needed to implement IDataAdapter.Update
     '''<exception cref="System.ArgumentException">Thrown if Update is called with a non-Itemsdataset or null dataSet.</exception>
-    Public Overridable Overloads Function Update(dataSet As DataSet) As [Integer] Implements IDataAdapter.Update, IItemsDataAdapter.Update
+    Public Overridable Overloads Function Update(dataSet As DataSet) As Integer Implements IDataAdapter.Update, IItemsDataAdapter.Update
     	InitializeMembers()
 
         itemsSet = CType(dataSet, ItemsDataSet)
@@ -800,7 +800,7 @@ Public Class ItemsDataAdapter
 	
     'Load Methods
 
-    Private Sub ScanByItemGUID(startRow As [Integer], maxRows As [Integer])
+    Private Sub ScanByItemGUID(startRow As Integer, maxRows As Integer)
 		
 		' Build the where clause
 		m_WhereString = " WHERE TM1.[ItemGUID] = @ItemGUID"
@@ -836,7 +836,7 @@ Public Class ItemsDataAdapter
 		LoadDataItems(maxRows)
     End Sub
     
-    Private Sub ScanByAccountGUID(startRow As [Integer], maxRows As [Integer])
+    Private Sub ScanByAccountGUID(startRow As Integer, maxRows As Integer)
 		
 		' Build the where clause
 		m_WhereString = " WHERE TM1.[AccountGUID] = @AccountGUID"
@@ -868,7 +868,7 @@ Public Class ItemsDataAdapter
 		LoadDataItems(maxRows)
     End Sub
 
-    Private Sub ScanStartItems(startRow As [Integer], maxRows As [Integer])
+    Private Sub ScanStartItems(startRow As Integer, maxRows As Integer)
     	m_WhereString = ""
 
 	' Same paging rules with no filter, so the page covers the whole Items table.
@@ -946,7 +946,7 @@ Public Class ItemsDataAdapter
         rowItems = itemsSet.Items.NewItemsRow()
     End Sub
     
-    Private Sub LoadChildItems(startRow As [Integer], maxRows As [Integer])
+    Private Sub LoadChildItems(startRow As Integer, maxRows As Integer)
         CreateNewRowItems()
        
         Dim enforceConstraints as Boolean = itemsSet.EnforceConstraints
@@ -956,8 +956,8 @@ Public Class ItemsDataAdapter
         itemsSet.EnforceConstraints = EnforceConstraints
 	End Sub
 
-    Private Sub LoadDataItems(maxRows As [Integer])
-        Dim rowsLoaded as [Integer] = 0
+    Private Sub LoadDataItems(maxRows As Integer)
+        Dim rowsLoaded As Integer = 0
         If RcdFound113 <> 0 Then
             ScanLoadItems()
             ' maxRows is compared with <> rather than <. A negative maxRows never matches
@@ -990,7 +990,7 @@ Public Class ItemsDataAdapter
         End If
     End Sub
     
-	Private Sub LoadByItemGUID(startRow As [Integer], maxRows As [Integer])
+	Private Sub LoadByItemGUID(startRow As Integer, maxRows As Integer)
 		Dim enforceConstraints as Boolean = itemsSet.EnforceConstraints
 		itemsSet.Items.BeginLoadData()
 		ScanByItemGUID(startRow, maxRows)
@@ -1003,7 +1003,7 @@ Public Class ItemsDataAdapter
 		End If
 	End Sub
     
-	Private Sub LoadByAccountGUID(startRow As [Integer], maxRows As [Integer])
+	Private Sub LoadByAccountGUID(startRow As Integer, maxRows As Integer)
 		Dim enforceConstraints as Boolean = itemsSet.EnforceConstraints
 		itemsSet.Items.BeginLoadData()
 		ScanByAccountGUID(startRow, maxRows)

@@ -167,7 +167,7 @@ Namespace MPBF.SQL
             dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         End Sub
 
-        Public Property Transaction() As System.Data.IDbTransaction Implements System.Data.IDataAdapter.Transaction
+        Public Property Transaction() As System.Data.IDbTransaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -232,7 +232,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' A missing letter raises LettersNotFoundException. The return value is always 0.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As LettersDataSet, ByVal letterID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As LettersDataSet, ByVal letterID As Integer) As Integer Implements ILettersDataAdapter.Fill
 
             If Not FillByLetterID(dataSet, letterID) Then
                 Throw New LettersNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Letters")))
@@ -243,7 +243,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As LettersDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As LettersDataSet) As Integer Implements ILettersDataAdapter.Fill
 
             ' After GetFillParameters, a caller that sets the parameter's Value gets just that
             ' letter loaded. Value must hold an integer, because it is parsed from its string
@@ -274,7 +274,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillByLetterID(ByVal dataSet As LettersDataSet, ByVal letterID As Integer) As Boolean
+        Public Overridable Function FillByLetterID(ByVal dataSet As LettersDataSet, ByVal letterID As Integer) As Boolean Implements ILettersDataAdapter.FillByLetterID
 
             InitializeMembers()
 
@@ -319,7 +319,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As LettersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As LettersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILettersDataAdapter.FillPage
 
             InitializeMembers()
 
@@ -338,7 +338,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements ILettersDataAdapter.GetRecordCount
 
             Dim returnValue As Integer
 

@@ -19,7 +19,7 @@ Namespace MPBF.SQL
 
         Private Sub init_reader()
             Initialize()
-            dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", vellaLix.MPBF.DataObjects.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+            dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
         End Sub
 

@@ -116,7 +116,7 @@ Public Class LocationsDataAdapter
 	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet, ByVal dataRecord As DataRow) As Integer
 		Return [Fill](dataSet, CType(dataRecord("LocationID"), Integer))
 	End Function
-	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Integer
+	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Integer Implements ILocationsDataAdapter.Fill
 		Dim ret As Integer = 0
 		Dim loadOK As Boolean = [FillByLocationID](dataSet, locationID)
 		If (Not loadOK) Then
@@ -125,7 +125,7 @@ Public Class LocationsDataAdapter
 		End If
 		Return ret
 	End Function
-	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet) As Integer
+	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet) As Integer Implements ILocationsDataAdapter.Fill
 		' Once GetFillParameters has been called, this overload loads only the one LocationID held
 		' in that parameter. Its Value must be set to something whose text parses as an Int32.
 		If (Not fillDataParameters Is Nothing) Then
@@ -146,7 +146,7 @@ Public Class LocationsDataAdapter
 		End If
 		Return 0
 	End Function
-	Public Overridable Function FillByLocationID(ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Boolean
+	Public Overridable Function FillByLocationID(ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Boolean Implements ILocationsDataAdapter.FillByLocationID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.LocationsSet = dataSet
@@ -168,7 +168,7 @@ Public Class LocationsDataAdapter
 			Return True
 		End If
 	End Function
-	Public Overridable Function FillByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid) As Integer
+	Public Overridable Function FillByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid) As Integer Implements ILocationsDataAdapter.FillByPostcodeGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.LocationsSet = dataSet
@@ -184,7 +184,7 @@ Public Class LocationsDataAdapter
 		End Try
 		Return 0
 	End Function
-	Public Overridable Function FillPageByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPageByPostcodeGUID
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.LocationsSet = dataSet
@@ -198,7 +198,7 @@ Public Class LocationsDataAdapter
 		End Try
 		Return 0
 	End Function
-	Public Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer
+	Public Overridable Function GetRecordCountByPostcodeGUID(ByVal postcodeGUID As Guid) As Integer Implements ILocationsDataAdapter.GetRecordCountByPostcodeGUID
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCountByPostcodeGUID(postcodeGUID)
@@ -239,7 +239,7 @@ Public Class LocationsDataAdapter
 			Return 0
 		End If
 	End Function
-	Public Overridable Function FillPage(ByVal dataSet As LocationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As LocationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.LocationsSet = dataSet
@@ -251,7 +251,7 @@ Public Class LocationsDataAdapter
 		End Try
 		Return 0
 	End Function
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements ILocationsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
 			Return GetInternalRecordCount()

@@ -100,14 +100,14 @@ Namespace MPBF.SQL
     ''' <summary>
     ''' Throws MaintenanceItemsNotFoundException when the ID does not exist; otherwise returns 0.
     ''' </summary>
-    Public Overridable Overloads Function Fill(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Integer Implements IMaintenanceItemsDataAdapter.Fill
       If Not FillByMaintenanceItemID(dataSet, maintenanceItemID) Then
         Throw New MaintenanceItemsNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("MaintenanceItems")))
       End If
       Return 0
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer Implements IMaintenanceItemsDataAdapter.Fill
       ' Once GetFillParameters has been called, this loads only the row whose ID is in the first
       ' parameter. Its Value must be set and must parse as an integer.
       If Not Me.fillDataParameters Is Nothing Then
@@ -130,7 +130,7 @@ Namespace MPBF.SQL
     End Function
 
     ' FillByMaintenanceItemID
-    Public Overridable Overloads Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean
+    Public Overridable Overloads Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean Implements IMaintenanceItemsDataAdapter.FillByMaintenanceItemID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       MaintenanceItemsSet = dataSet
@@ -173,7 +173,7 @@ Namespace MPBF.SQL
     ''' <summary>
     ''' startRow is zero-based. A negative maxRows loads all rows from startRow.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaintenanceItemsDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       MaintenanceItemsSet = dataSet
@@ -186,7 +186,7 @@ Namespace MPBF.SQL
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IMaintenanceItemsDataAdapter.GetRecordCount
       Dim rc As Integer
       Try
         InitializeMembers()

@@ -106,7 +106,7 @@ Public Class MaritalStatusDataAdapter
     ''' <summary>
     ''' Always Passthrough. Values assigned to the property are ignored.
     ''' </summary>
-    Public Property MissingMappingAction() As MissingMappingAction Implements System.Data.IDataAdapter.MissingMappingAction, IMaritalStatusDataAdapter.MissingMappingAction
+    Public Property MissingMappingAction() As MissingMappingAction Implements IMaritalStatusDataAdapter.MissingMappingAction
         Get
             Return System.Data.MissingMappingAction.Passthrough
         End Get
@@ -118,7 +118,7 @@ Public Class MaritalStatusDataAdapter
     ''' <summary>
     ''' Always Ignore. Values assigned to the property are ignored.
     ''' </summary>
-    Public Property MissingSchemaAction() As MissingSchemaAction Implements System.Data.IDataAdapter.MissingSchemaAction, IMaritalStatusDataAdapter.MissingSchemaAction
+    Public Property MissingSchemaAction() As MissingSchemaAction Implements IMaritalStatusDataAdapter.MissingSchemaAction
         Get
             Return System.Data.MissingSchemaAction.Ignore
         End Get
@@ -136,7 +136,7 @@ Public Class MaritalStatusDataAdapter
     '     the returned records and the System.Data.DataTable. The default value is
     '     an empty collection. The default name is "Table". The first table is named
     '     "Table1", and so on.
-    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings, IMaritalStatusDataAdapter.TableMappings
+    Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IMaritalStatusDataAdapter.TableMappings
         Get
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
@@ -161,7 +161,7 @@ Public Class MaritalStatusDataAdapter
     ' Returns:
     '     A reference to a collection of System.Data.DataTable objects that were added
     '     to the System.Data.DataSet.
-    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema, IMaritalStatusDataAdapter.FillSchema
+    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IMaritalStatusDataAdapter.FillSchema
         ' This copies the tables already in the DataSet and does not read the data source or use
         ' schemaType. For example, with 2 tables the array bound is 1 and the length is 2. With no
         ' tables, the bound is -1 and the array is empty.
@@ -181,7 +181,7 @@ Public Class MaritalStatusDataAdapter
         Return Fill(dataSet, CType(dataRecord("MaritalStatusGUID"), System.Guid))
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal maritalStatusGUID As Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As MaritalStatusDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IMaritalStatusDataAdapter.Fill
 
         ' A missing key is reported by exception. Like the other Fill overloads, this one returns
         ' 0 rather than a row count.
@@ -228,7 +228,7 @@ Public Class MaritalStatusDataAdapter
     ''' A detached row carries the requested key into the parameterised scan and is never added to
     ''' the table. The method returns True only if a matching row was loaded.
     ''' </summary>
-    Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As MaritalStatusDataSet, ByVal maritalStatusGUID As Guid) As Boolean
+    Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As MaritalStatusDataSet, ByVal maritalStatusGUID As Guid) As Boolean Implements IMaritalStatusDataAdapter.FillByMaritalStatusGUID
 
 
         InitializeMembers()
@@ -326,7 +326,7 @@ Public Class MaritalStatusDataAdapter
 
     End Function
 
-    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters, IMaritalStatusDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements IMaritalStatusDataAdapter.GetFillParameters
 
         ' The parameter is created once and kept on the adapter, so callers set its Value and
         ' later Fill calls read it. The name has no @ prefix.

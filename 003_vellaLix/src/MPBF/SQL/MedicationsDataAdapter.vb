@@ -76,7 +76,7 @@ Public Class MedicationsDataAdapter
         Return Fill(dataSet, CType(dataRecord("MedicationGUID"), System.Guid))
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer Implements IMedicationsDataAdapter.Fill
         If Not FillByMedicationGUID(dataSet, medicationGUID) Then
             Throw New MedicationsNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, rmGlobal.GetString("inex"), rmTables.GetString("Medications")))
         End If
@@ -85,7 +85,7 @@ Public Class MedicationsDataAdapter
     End Function
 
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As MedicationsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As MedicationsDataSet) As Integer Implements IMedicationsDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads the single row named by that
         ' parameter instead of the whole list. The parameter Value must then hold a GUID or its
         ' string form.
@@ -105,7 +105,7 @@ Public Class MedicationsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByMedicationGUID(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Boolean
+    Public Overridable Function FillByMedicationGUID(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Boolean Implements IMedicationsDataAdapter.FillByMedicationGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         MedicationsSet = dataSet
@@ -142,7 +142,7 @@ Public Class MedicationsDataAdapter
 #End Region
 #Region " FillPage"
 
-    Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicationsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         MedicationsSet = dataSet
@@ -160,7 +160,7 @@ Public Class MedicationsDataAdapter
 #End Region
 #Region " GetRecordCount"
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IMedicationsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()
@@ -759,7 +759,7 @@ Public Class MedicationsDataAdapter
     ''' ends with Cleanup disposing the DataStore.
     ''' </summary>
     Private Sub InitializeMembers()
-        MedicationsSet = New vellaLix.MPBF.SQL.MedicationsDataSet
+        MedicationsSet = New vellaLix.MPBF.MedicationsDataSet
         Me.Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     End Sub

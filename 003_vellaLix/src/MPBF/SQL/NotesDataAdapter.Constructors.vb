@@ -89,7 +89,7 @@ Namespace MPBF.SQL
       Initialize()
       ' A new DataStore is created on every public call and disposed by Cleanup at the end of that
       ' call, so connections are not held between calls.
-      dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", vellaLix.Configuration.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+      dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     End Sub
 
     Private Sub Initialize()

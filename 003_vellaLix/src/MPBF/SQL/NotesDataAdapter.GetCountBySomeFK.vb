@@ -13,7 +13,7 @@ Namespace MPBF.SQL
 #Region " GetRecordCountBySendToUserID "
 
     ' retrieve the number of records in the table
-    Public Overridable Function GetRecordCountBySendToUserID(ByVal sendToUserID As System.Int32) As Integer
+    Public Overridable Function GetRecordCountBySendToUserID(ByVal sendToUserID As System.Int32) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserID
 
       ' InitializeMembers must run first because it creates the DataStore that the count query
       ' connects through. Cleanup disposes it even when the query throws.
@@ -62,7 +62,7 @@ Namespace MPBF.SQL
 #Region " GetRecordCountBySendToUserIDUserAcknowledged "
 
     ' retrieve the number of records in the table
-    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledged(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean) As Integer
+    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledged(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledged
 
       Try
         InitializeMembers()
@@ -107,7 +107,7 @@ Namespace MPBF.SQL
 #Region " GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup "
 
     ' retrieve the number of records in the table
-    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer
+    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopup
 
       Try
         InitializeMembers()
@@ -155,7 +155,7 @@ Namespace MPBF.SQL
 #Region " GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate "
 
     ' retrieve the number of records in the table
-    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal noteDate As System.DateTime) As Integer
+    Public Overridable Function GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal noteDate As System.DateTime) As Integer Implements INotesDataAdapter.GetRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
 
       Try
         InitializeMembers()

@@ -267,7 +267,7 @@ Namespace MPBF.SQL
     ''' When this is Nothing, Initialize fills it from the thread's transaction slot. Once set, it
     ''' is reused by every later call on this instance.
     ''' </summary>
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements INotesDataAdapter.Transaction
       Get
         Return daCurrentTransaction
       End Get
@@ -331,7 +331,7 @@ Namespace MPBF.SQL
     ''' Throws NotesNotFoundException when no note has this GUID, so callers that only want to test
     ''' for presence should use FillByNoteGUID.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Integer Implements INotesDataAdapter.Fill
 
       If Not FillByNoteGUID(dataSet, noteGUID) Then
         ' No records were found
@@ -343,7 +343,7 @@ Namespace MPBF.SQL
 
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As NotesDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As NotesDataSet) As Integer Implements INotesDataAdapter.Fill
 
       ' Once GetFillParameters has been called, Fill loads only the note whose GUID is in
       ' parameter 0. Its Value must then be a Guid or a GUID string, or the Guid constructor
@@ -374,7 +374,7 @@ Namespace MPBF.SQL
     End Function
 
     ' Load a single record in memory.
-    Public Overridable Function FillByNoteGUID(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Boolean
+    Public Overridable Function FillByNoteGUID(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Boolean Implements INotesDataAdapter.FillByNoteGUID
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -406,7 +406,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillByUserID(ByVal dataSet As NotesDataSet, ByVal userID As Int32) As Integer
+    Public Overridable Function FillByUserID(ByVal dataSet As NotesDataSet, ByVal userID As Int32) As Integer Implements INotesDataAdapter.FillByUserID
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -435,7 +435,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillPageByUserID(ByVal dataSet As NotesDataSet, ByVal userID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByUserID(ByVal dataSet As NotesDataSet, ByVal userID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageByUserID
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -461,7 +461,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32) As Integer
+    Public Overridable Function FillBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32) As Integer Implements INotesDataAdapter.FillBySendToUserID
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -487,7 +487,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillPageBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserID
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -513,7 +513,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As Boolean) As Integer
+    Public Overridable Function FillBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledged
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -540,7 +540,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillPageBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledged
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -567,7 +567,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer
+    Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopup
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -595,7 +595,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillPageBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopup
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -623,7 +623,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As Date) As Integer
+    Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As Date) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -654,7 +654,7 @@ Namespace MPBF.SQL
     End Function
 
     ' LoadByUsers - no query (but query required for paging)
-    Public Overridable Function FillPageBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal noteDate As System.DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal noteDate As System.DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
 
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
@@ -682,7 +682,7 @@ Namespace MPBF.SQL
 
     End Function
 
-    Public Overridable Function GetRecordCountByUserID(ByVal userID As System.Int32) As Integer
+    Public Overridable Function GetRecordCountByUserID(ByVal userID As System.Int32) As Integer Implements INotesDataAdapter.GetRecordCountByUserID
 
       Try
         InitializeMembers()
@@ -742,7 +742,7 @@ Namespace MPBF.SQL
     ''' <summary>
     ''' Same as the unfiltered Fill, with startRow counting from 0. A maxRows of 0 returns no rows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPage
 
       InitializeMembers()
 
@@ -763,7 +763,7 @@ Namespace MPBF.SQL
       Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements INotesDataAdapter.GetRecordCount
 
       Try
         InitializeMembers()

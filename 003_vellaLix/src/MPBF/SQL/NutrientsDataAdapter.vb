@@ -114,7 +114,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' <summary>
     ''' Unlike FillByNutrientID, a missing ID raises NutrientsNotFoundException.
     ''' </summary>
-    Public Overloads Overridable Function Fill(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Integer Implements INutrientsDataAdapter.Fill
         If Not FillByNutrientID(dataSet, nutrientID) Then
             Throw New NutrientsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Nutrients")))
         End If
@@ -124,7 +124,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' With fill parameters created, the first one's value is parsed as the NutrientID to load;
     ''' otherwise all rows are loaded.
     ''' </summary>
-    Public Overloads Overridable Function Fill(ByVal dataSet As NutrientsDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As NutrientsDataSet) As Integer Implements INutrientsDataAdapter.Fill
         If fillDataParameters IsNot Nothing Then
             ' The parameter value must hold text that parses as an Integer, or Integer.Parse
             ' throws.
@@ -146,7 +146,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' <summary>
     ''' Returns False when no row has that ID, leaving the data set without rows from this call.
     ''' </summary>
-    Public Overloads Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean
+    Public Overloads Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean Implements INutrientsDataAdapter.FillByNutrientID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NutrientsSet = dataSet
@@ -186,7 +186,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' <summary>
     ''' A negative maxRows loads every row from startRow on.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INutrientsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NutrientsSet = dataSet
@@ -201,7 +201,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements INutrientsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

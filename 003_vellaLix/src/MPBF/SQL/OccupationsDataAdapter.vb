@@ -127,13 +127,13 @@ Namespace MPBF.SQL
 
 #Region "IOccupationsDataAdapter Interface"
 
-        Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements IOccupationsDataAdapter.Fill
+        Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
             Return Fill(dataSet, CType(dataRecord.Item("OccupationGUID"), Guid))
         End Function
 
 #Region " rowFill "
 
-        Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements IOccupationsDataAdapter.Fill
+        Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
             Return Fill(dataSet, CType(dataRecord.Item("OccupationGUID"), Guid))
         End Function
 
@@ -178,7 +178,7 @@ Namespace MPBF.SQL
 #End Region
 
 #Region " fill by key "
-        Overridable Overloads Function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid) As Boolean
+        Overridable Overloads Function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid) As Boolean Implements IOccupationsDataAdapter.FillByOccupationGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -226,7 +226,7 @@ Namespace MPBF.SQL
         End Function
 #End Region
 
-        Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOccupationsDataAdapter.FillPage
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -246,7 +246,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IOccupationsDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
 

@@ -144,7 +144,7 @@ Public Class PaymentTypesDataAdapter
 
 #End Region
 
-	Public Overridable Function Fill(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Integer
+	Public Overridable Function Fill(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Integer Implements IPaymentTypesDataAdapter.Fill
 		If Not FillByPaymentTypeGUID(dataSet, paymentTypeGUID) Then
 			' Unlike FillByPaymentTypeGUID, a missing row is an error here rather than a False
 			' result.
@@ -153,7 +153,7 @@ Public Class PaymentTypesDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As PaymentTypesDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As PaymentTypesDataSet) As Integer Implements IPaymentTypesDataAdapter.Fill
 		If Not fillDataParameters Is Nothing Then
 			' When fill parameters exist, the caller is expected to have set the GUID value on the
 			' single parameter, and only that row is loaded.
@@ -176,7 +176,7 @@ Public Class PaymentTypesDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillByPaymentTypeGUID(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Boolean
+	Public Overridable Function FillByPaymentTypeGUID(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Boolean Implements IPaymentTypesDataAdapter.FillByPaymentTypeGUID
 
 		InitializeMembers() 'Initializes members
 
@@ -223,7 +223,7 @@ Public Class PaymentTypesDataAdapter
 
 #End Region
 
-	Public Overridable Function FillPage(ByVal dataSet As PaymentTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As PaymentTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentTypesDataAdapter.FillPage
 
 		InitializeMembers() 'Initializes members
 
@@ -241,7 +241,7 @@ Public Class PaymentTypesDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IPaymentTypesDataAdapter.GetRecordCount
 		Try
 			InitializeMembers() 'Initializes members
 

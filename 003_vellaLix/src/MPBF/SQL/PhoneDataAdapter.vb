@@ -80,7 +80,7 @@ Namespace MPBF.SQL
         ''' A transaction set here is passed to GetReadWriteConnection on every call. Left as
         ''' Nothing, Initialize fills it from the thread slot.
         ''' </summary>
-        Public Property Transaction() As IDbTransaction
+        Public Property Transaction() As IDbTransaction Implements IPhoneDataAdapter.Transaction
             Get
                 Return Me.daCurrentTransaction
             End Get
@@ -129,7 +129,7 @@ Namespace MPBF.SQL
         Public Overridable Function Fill(ByVal dataSet As PhoneDataSet, ByVal dataRecord As DataRow) As Integer
             Return Fill(dataSet, CType(dataRecord.Item("PhoneGUID"), Guid))
         End Function
-        Public Overridable Function Fill(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Integer Implements IPhoneDataAdapter.Fill
             ' FillByPhoneGUID returns False when no row matched. The return value is always 0.
             If Not FillByPhoneGUID(dataSet, phoneGUID) Then
                 Throw New PhoneNotFoundException(String.Format(CultureInfo.InvariantCulture(), resourceManager.GetString("inex"), resourceManagerTables.GetString("Phone")))
@@ -137,7 +137,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As PhoneDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As PhoneDataSet) As Integer Implements IPhoneDataAdapter.Fill
             ' If we have not been filled before and the parameters are set to lazy load all data
             ' we do this here.
             If Not fillDataParameters Is Nothing Then
@@ -165,7 +165,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean
+        Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean Implements IPhoneDataAdapter.FillByPhoneGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -187,7 +187,7 @@ Namespace MPBF.SQL
             Return True
         End Function
 
-        Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer
+        Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByPhoneTypeGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -207,7 +207,7 @@ Namespace MPBF.SQL
         ''' startRow is zero-based; for example, startRow 0 and maxRows 25 returns the first 25 rows
         ''' ordered by PhoneGUID.
         ''' </summary>
-        Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByPhoneTypeGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -225,7 +225,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Each count opens its own DataStore and disposes it.
         ''' </summary>
-        Public Overridable Function GetRecordCountByPhoneTypeGUID(ByVal phoneTypeGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByPhoneTypeGUID(ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.GetRecordCountByPhoneTypeGUID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByPhoneTypeGUID(phoneTypeGUID)
@@ -262,7 +262,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByClientGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -278,7 +278,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByClientGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -293,7 +293,7 @@ Namespace MPBF.SQL
             End Try
             Return 0
         End Function
-        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.GetRecordCountByClientGUID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountByClientGUID(clientGUID)
@@ -337,7 +337,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPage
             Me.InitializeMembers()
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -350,7 +350,7 @@ Namespace MPBF.SQL
             End Try
             Return 0
         End Function
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IPhoneDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCount()

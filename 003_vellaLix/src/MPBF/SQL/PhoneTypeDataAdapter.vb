@@ -137,7 +137,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As PhoneTypeDataSet, _
-            ByVal phoneTypeGUID As System.Guid) As Integer
+            ByVal phoneTypeGUID As System.Guid) As Integer Implements IPhoneTypeDataAdapter.Fill
 
             ' A missing key is an exception here. The returned 0 is not a row count.
             If Not FillByPhoneTypeGUID(dataSet, phoneTypeGUID) Then
@@ -147,7 +147,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer Implements IPhoneTypeDataAdapter.Fill
 
             If Not fillDataParameters Is Nothing Then
 
@@ -180,7 +180,7 @@ Namespace MPBF.SQL
 #Region "Select By Primary Keys"
 
         Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneTypeDataSet, _
-            ByVal phoneTypeGUID As System.Guid) As Boolean
+            ByVal phoneTypeGUID As System.Guid) As Boolean Implements IPhoneTypeDataAdapter.FillByPhoneTypeGUID
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -230,7 +230,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneTypeDataAdapter.FillPage
 
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -249,7 +249,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IPhoneTypeDataAdapter.GetRecordCount
 
             Try
                 InitializeMembers()

@@ -115,14 +115,14 @@ Public Class PostcodeDataAdapter
 	''' A missing key is turned into PostcodeNotFoundException. On success the return value is
 	''' always 0, not a row count.
 	''' </summary>
-	Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid ) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid ) As Integer Implements IPostcodeDataAdapter.Fill
 		If Not FillByPostcodeGUID( dataSet, postcodeGUID) Then
 			Throw New PostcodeNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object(){resourceManagerTables.GetString("Postcode")}))
 		End If
 		Return(0)
 	End Function
 
-	Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer
+	Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer Implements IPostcodeDataAdapter.Fill
 		' Once GetFillParameters has been called, Fill loads by key instead of loading every row.
 		' Parameter 0 must then hold a value whose text parses as a GUID.
 		If Not fillDataParameters Is Nothing Then
@@ -142,7 +142,7 @@ Public Class PostcodeDataAdapter
 		Return (0)
 	End Function
 
-	Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid ) As Boolean
+	Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid ) As Boolean Implements IPostcodeDataAdapter.FillByPostcodeGUID
 		InitializeMembers()
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		PostcodeSet = dataSet
@@ -170,7 +170,7 @@ Public Class PostcodeDataAdapter
 	''' No matching rows leaves the dataset unchanged and raises no exception. The return value is
 	''' always 0.
 	''' </summary>
-	Public Overridable Overloads Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 ) As Integer
+	Public Overridable Overloads Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 ) As Integer Implements IPostcodeDataAdapter.FillByStateID
 		InitializeMembers()
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		PostcodeSet = dataSet
@@ -186,7 +186,7 @@ Public Class PostcodeDataAdapter
 		Return (0)
 	End Function
 
-	Public Overridable Overloads Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 , ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 , ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPageByStateID
 		InitializeMembers()
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		PostcodeSet = dataSet
@@ -206,7 +206,7 @@ Public Class PostcodeDataAdapter
 	''' <summary>
 	''' The count comes from a fresh DataStore, which is disposed even when the query fails.
 	''' </summary>
-	Public Overridable Overloads Function GetRecordCountByStateID(ByVal stateID As Integer) As Integer
+	Public Overridable Overloads Function GetRecordCountByStateID(ByVal stateID As Integer) As Integer Implements IPostcodeDataAdapter.GetRecordCountByStateID
 		Dim rc As Integer
 		Try
 			InitializeMembers()
@@ -254,7 +254,7 @@ Public Class PostcodeDataAdapter
 		End If
 	End Function
 
-	Public Overridable Overloads Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Overloads Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPage
 		InitializeMembers()
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		PostcodeSet = dataSet
@@ -268,7 +268,7 @@ Public Class PostcodeDataAdapter
 		Return (0)
 	End Function
 
-	Public Overridable Overloads Function GetRecordCount() As Integer
+	Public Overridable Overloads Function GetRecordCount() As Integer Implements IPostcodeDataAdapter.GetRecordCount
 		Dim rc As Integer
 
 		Try

@@ -91,7 +91,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IPractitionerTypesDataAdapter.Fill
 
             ' Returns 0 whether or not a row was loaded; a missing ID raises
             ' PractitionerTypesNotFoundException instead.
@@ -101,7 +101,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer Implements IPractitionerTypesDataAdapter.Fill
 
             ' Once GetFillParameters has been called, this adapter instance only ever loads the
             ' single type whose ID is in parameter 0. The Value must parse as Int32, and a missing
@@ -131,7 +131,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean
+        Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean Implements IPractitionerTypesDataAdapter.FillByPractitionerTypeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             PractitionerTypesSet = dataSet
@@ -179,7 +179,7 @@ Namespace MPBF.SQL
         ''' startRow is zero-based. A negative maxRows loads every row from startRow's query without
         ''' a limit.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As PractitionerTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As PractitionerTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPractitionerTypesDataAdapter.FillPage
 
             InitializeMembers()
 
@@ -199,7 +199,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IPractitionerTypesDataAdapter.GetRecordCount
             Dim InternalRecordCount As Integer
             Try
                 InitializeMembers()
@@ -227,7 +227,7 @@ Namespace MPBF.SQL
             Return recordCount
         End Function
 
-        Public Overridable Function GetFillParameters() As IDataParameter()
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
             ' Parameters are created once and cached on the instance, so they switch Fill(dataSet)
             ' into single-row mode from then on.
             If fillDataParameters Is Nothing Then

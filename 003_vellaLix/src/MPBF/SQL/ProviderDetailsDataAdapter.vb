@@ -101,7 +101,7 @@ Namespace MPBF.SQL
         ''' Always returns 0. A GUID with no row raises ProviderDetailsNotFoundException instead of
         ''' returning a count.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As ProviderDetailsDataSet, ByVal providerDetailsGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ProviderDetailsDataSet, ByVal providerDetailsGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.Fill
             If (Not FillByProviderDetailsGUID(dataSet, providerDetailsGUID)) Then
                 Throw New ProviderDetailsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ProviderDetails")))
             End If
@@ -109,7 +109,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'Fill
 
-        Public Overridable Function Fill(ByVal dataSet As ProviderDetailsDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ProviderDetailsDataSet) As Integer Implements IProviderDetailsDataAdapter.Fill
             ' Once GetFillParameters has been called, this overload loads only the record whose
             ' GUID is in parameter 0. The parameter's Value must then hold a GUID or its string
             ' form. Otherwise the whole table is loaded.
@@ -137,7 +137,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Returns whether at least one row with the GUID was loaded into the dataset.
         ''' </summary>
-        Public Overridable Function FillByProviderDetailsGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal providerDetailsGUID As Guid) As Boolean
+        Public Overridable Function FillByProviderDetailsGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal providerDetailsGUID As Guid) As Boolean Implements IProviderDetailsDataAdapter.FillByProviderDetailsGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -170,7 +170,7 @@ Namespace MPBF.SQL
             'END FILL_RETURNS
         End Function 'FillByProviderDetailsGUID
 
-        Public Overridable Function FillByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32) As Integer
+        Public Overridable Function FillByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32) As Integer Implements IProviderDetailsDataAdapter.FillByUserID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -202,7 +202,7 @@ Namespace MPBF.SQL
         ''' startRow is a zero-based count of rows to skip. A negative maxRows returns all matching
         ''' rows.
         ''' </summary>
-        Public Overridable Function FillPageByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByUserID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -228,7 +228,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'FillPageByUserID
 
-        Public Overridable Function GetRecordCountByUserID(ByVal userID As Int32) As Integer
+        Public Overridable Function GetRecordCountByUserID(ByVal userID As Int32) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByUserID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByUserID(userID)
@@ -265,7 +265,7 @@ Namespace MPBF.SQL
             'END GET_RECORDCOUNT
         End Function 'GetInternalRecordCountByUserID
 
-        Public Overridable Function FillByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32) As Integer
+        Public Overridable Function FillByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32) As Integer Implements IProviderDetailsDataAdapter.FillByLocationID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -291,7 +291,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'FillByLocationID
 
-        Public Overridable Function FillPageByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByLocationID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -317,7 +317,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'FillPageByLocationID
 
-        Public Overridable Function GetRecordCountByLocationID(ByVal locationID As Int32) As Integer
+        Public Overridable Function GetRecordCountByLocationID(ByVal locationID As Int32) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByLocationID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByLocationID(locationID)
@@ -350,7 +350,7 @@ Namespace MPBF.SQL
             'END GET_RECORDCOUNT
         End Function 'GetInternalRecordCountByLocationID
 
-        Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid) As Integer
+        Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.FillByHealthFundGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -376,7 +376,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'FillByHealthFundGUID
 
-        Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByHealthFundGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -402,7 +402,7 @@ Namespace MPBF.SQL
             Return 0
         End Function 'FillPageByHealthFundGUID
 
-        Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.GetRecordCountByHealthFundGUID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByHealthFundGUID(healthFundGUID)
@@ -456,7 +456,7 @@ Namespace MPBF.SQL
         ''' Pages over the whole table. Like the other Fill methods, it always returns 0, whatever
         ''' the number of rows loaded.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As ProviderDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As ProviderDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             'END ASSIGN 'DEFAULT_CONNECTION'
@@ -475,7 +475,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Counts every row in the table, with the same NOLOCK reading as the filtered counts.
         ''' </summary>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IProviderDetailsDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()
@@ -504,7 +504,7 @@ Namespace MPBF.SQL
             'END GET_RECORDCOUNT
         End Function 'GetInternalRecordCount
 
-        Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IProviderDetailsDataAdapter.GetFillParameters
+        Public Overridable Function GetFillParameters() As IDataParameter() Implements IProviderDetailsDataAdapter.GetFillParameters
             ' The parameter is made once and kept. Its existence switches
             ' Fill(ProviderDetailsDataSet) to single-record mode for the life of this adapter.
             If fillDataParameters Is Nothing Then
@@ -1174,7 +1174,7 @@ Namespace MPBF.SQL
             m_WhereString = ""
             'END ASSIGN 'OLDMODE_DEFAULTS'
 
-            If Transaction Is Nothing Then Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(Deklarit.DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
+            If Transaction Is Nothing Then Transaction = CType(System.Threading.Thread.GetData(System.Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), System.Data.IDbTransaction)
         End Sub
 
         ''' <summary>

@@ -119,7 +119,7 @@ Namespace MPBF.SQL
         ''' Throws ReferralNotFoundException when the key is absent and does not return an empty
         ''' set.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Integer Implements IReferralDataAdapter.Fill
             If Not (FillByReferralGUID(dataSet, referralGUID)) Then
                 Throw New ReferralNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Referral")))
             End If
@@ -132,7 +132,7 @@ Namespace MPBF.SQL
         ''' ReferralNotFoundException is thrown if no such referral exists. Otherwise every referral
         ''' is loaded. The return value is always 0.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As ReferralDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As ReferralDataSet) As Integer Implements IReferralDataAdapter.Fill
             If Not Me.fillDataParameters Is Nothing Then
                 Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
                 Return 0
@@ -156,7 +156,7 @@ Namespace MPBF.SQL
         ''' Returns whether a row with this key was found. Unlike Fill, it does not throw when the
         ''' row is missing.
         ''' </summary>
-        Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean
+        Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean Implements IReferralDataAdapter.FillByReferralGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -188,7 +188,7 @@ Namespace MPBF.SQL
         ''' Loads every referral with this reason into the given DataSet. Returns 0 whatever the
         ''' number of rows; GetRecordCountByReferralReasonGUID gives the total.
         ''' </summary>
-        Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer
+        Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferralReasonGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -214,7 +214,7 @@ Namespace MPBF.SQL
         ''' startRow is zero-based and maxRows is the page size. ScanByReferralGUID describes how
         ''' they become SQL. Returns 0, not the number of rows loaded.
         ''' </summary>
-        Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferralReasonGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -238,7 +238,7 @@ Namespace MPBF.SQL
         ''' Opens its own DataStore and disposes it afterwards; the count uses the caller's
         ''' transaction if one is set.
         ''' </summary>
-        Public Overridable Function GetRecordCountByReferralReasonGUID(ByVal referralReasonGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByReferralReasonGUID(ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByReferralReasonGUID
 
             Dim result As Integer
 
@@ -275,7 +275,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer
+        Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferrerGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -295,7 +295,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferrerGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -315,7 +315,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByReferrerGUID(ByVal referrerGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByReferrerGUID(ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByReferrerGUID
 
             Dim result As Integer
 
@@ -350,7 +350,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer
+        Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.FillByClientGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -370,7 +370,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByClientGUID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -390,7 +390,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer
+        Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.GetRecordCountByClientGUID
 
             Dim result As Integer
 
@@ -425,7 +425,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer
+        Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.FillByInsuranceTypeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -445,7 +445,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByInsuranceTypeID
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -465,7 +465,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByInsuranceTypeID(ByVal insuranceTypeID As Integer) As Integer
+        Public Overridable Function GetRecordCountByInsuranceTypeID(ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.GetRecordCountByInsuranceTypeID
 
             Dim result As Integer
 
@@ -528,7 +528,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Pages over all referrals using the same rules as the filtered FillPage methods.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPage
             InitializeMembers()
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -544,7 +544,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IReferralDataAdapter.GetRecordCount
 
             Dim result As Integer
 

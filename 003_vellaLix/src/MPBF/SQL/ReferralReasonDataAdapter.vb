@@ -46,7 +46,7 @@ Public Class ReferralReasonDataAdapter
                                                 DeklaritTransaction.TransactionSlotName)
     End Sub
 
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IReferralReasonDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -96,14 +96,14 @@ Public Class ReferralReasonDataAdapter
     ''' <summary>
     ''' Throws ReferralReasonNotFoundException when no row has this key. Always returns 0.
     ''' </summary>
-    Public Overloads Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralReasonDataAdapter.Fill
         If Not FillByReferralReasonGUID(dataSet, referralReasonGUID) Then
             Throw New ReferralReasonNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ReferralReason")))
         End If
         Return 0
     End Function
 
-    Public Overloads Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer
+    Public Overloads Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer Implements IReferralReasonDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads only the row whose key is in
         ' that parameter. The parameter's value must then be a GUID or its string form.
         If Not fillDataParameters Is Nothing Then
@@ -123,7 +123,7 @@ Public Class ReferralReasonDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean
+    Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean Implements IReferralReasonDataAdapter.FillByReferralReasonGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ReferralReasonSet = dataSet
@@ -161,7 +161,7 @@ Public Class ReferralReasonDataAdapter
     ''' startRow is the number of rows skipped, counting from 0. A negative maxRows returns every
     ''' row from the start. Always returns 0, not the number of rows loaded.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralReasonDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ReferralReasonSet = dataSet
@@ -174,7 +174,7 @@ Public Class ReferralReasonDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IReferralReasonDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

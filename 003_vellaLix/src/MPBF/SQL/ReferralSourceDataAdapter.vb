@@ -143,7 +143,7 @@ Public Class ReferralSourceDataAdapter
     ''' <param name="dataSet">DataSet to fill.</param>
     ''' <param name="referralSourceGUID">Key value.</param>
     ''' <returns>The number 0.</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ReferralSourceDataSet, ByVal referralSourceGUID As System.Guid) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ReferralSourceDataSet, ByVal referralSourceGUID As System.Guid) As Integer Implements IReferralSourceDataAdapter.Fill
         ' A missing row raises an exception here, whereas FillByReferralSourceGUID returns False.
         If Not FillByReferralSourceGUID(dataSet, referralSourceGUID) Then
             Throw New ReferralSourceNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("ReferralSource")))
@@ -156,7 +156,7 @@ Public Class ReferralSourceDataAdapter
     ''' </summary>
     ''' <param name="dataSet">DataSet to fill.</param>
     ''' <returns>The number 0.</returns>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ReferralSourceDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ReferralSourceDataSet) As Integer Implements IReferralSourceDataAdapter.Fill
         ' After GetFillParameters has been called, this overload loads only the row whose key is
         ' in the first parameter. That value must be a GUID or its string form. A key that does
         ' not match raises ReferralSourceNotFoundException.
@@ -189,7 +189,7 @@ Public Class ReferralSourceDataAdapter
     ''' <param name="dataSet">DataSet to fill.</param>
     ''' <param name="referralSourceGUID">Key value.</param>
     ''' <returns>The boolean true if successful.</returns>
-    Public Overridable Overloads Function FillByReferralSourceGUID(ByVal dataSet As ReferralSourceDataSet, ByVal referralSourceGUID As System.Guid) As Boolean
+    Public Overridable Overloads Function FillByReferralSourceGUID(ByVal dataSet As ReferralSourceDataSet, ByVal referralSourceGUID As System.Guid) As Boolean Implements IReferralSourceDataAdapter.FillByReferralSourceGUID
 
         Me.InitializeMembers() 
         connDefault = dsDefault.getReadWriteConnection(daCurrentTransaction)
@@ -239,7 +239,7 @@ Public Class ReferralSourceDataAdapter
     ''' <param name="startRow">The start row number of the result set.</param>
     ''' <param name="maxRows">The number the rows in the current page.</param>
     ''' <returns>The number 0.</returns>
-    Public Overridable Function FillPage(ByVal dataSet As ReferralSourceDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer 
+    Public Overridable Function FillPage(ByVal dataSet As ReferralSourceDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralSourceDataAdapter.FillPage
 
         Me.InitializeMembers() 
         connDefault = dsDefault.getReadWriteConnection(daCurrentTransaction)
@@ -256,7 +256,7 @@ Public Class ReferralSourceDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IReferralSourceDataAdapter.GetRecordCount
         
         Try  
             Me.InitializeMembers()

@@ -135,7 +135,7 @@ Namespace MPBF.SQL
         ''' Loads one referrer by key and throws ReferrersNotFoundException when none matches. The
         ''' return value is always 0.
         ''' </summary>
-        Public Overloads Overridable Function Fill(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Integer Implements IReferrersDataAdapter.Fill
             If (FillByReferrerGUID(dataSet, referrerGUID) = False) Then
                 Throw New ReferrersNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Referrers")))
             End If
@@ -151,7 +151,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer
+        Public Overloads Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer Implements IReferrersDataAdapter.Fill
 
             ' Once GetFillParameters has been called, this overload loads only the referrer whose
             ' GUID is in the first parameter's Value, converted through its string form, and
@@ -188,7 +188,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Returns true if found.
         ''' </summary>
-        Public Overloads Overridable Function FillByReferrerGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Boolean
+        Public Overloads Overridable Function FillByReferrerGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerGUID As System.Guid) As Boolean Implements IReferrersDataAdapter.FillByReferrerGUID
             InitializeMembers()
 
             'Create connections etc.
@@ -218,7 +218,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid) As Integer
+        Public Overloads Overridable Function FillByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferralSourceGUID
             ' Loads every referrer linked to the referral source. It returns 0 even when none
             ' match.
             Me.InitializeMembers()
@@ -243,7 +243,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillPageByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPageByReferralSourceGUID(ByVal dataSet As ReferrersDataSet, ByVal referralSourceGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferralSourceGUID
             ' Loads at most maxRows referrers linked to the source, skipping the first startRow in
             ' ReferrerGUID order. A negative maxRows loads them all.
             Me.InitializeMembers()
@@ -265,7 +265,7 @@ Namespace MPBF.SQL
         End Function
 
         '''<exclude />
-        Public Overloads Overridable Function GetRecordCountByReferralSourceGUID(ByVal referralSourceGUID As System.Guid) As Integer
+        Public Overloads Overridable Function GetRecordCountByReferralSourceGUID(ByVal referralSourceGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferralSourceGUID
             ' Counts are read with NOLOCK, so they may include rows from transactions not yet
             ' committed and may differ from what a following page load returns.
             Dim recCount As Integer
@@ -301,7 +301,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid) As Integer
+        Public Overloads Overridable Function FillByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferrerTitleGUID
             Me.InitializeMembers()
 
             'Create connections etc.
@@ -324,7 +324,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillPageByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPageByReferrerTitleGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferrerTitleGUID
             Me.InitializeMembers()
 
             'Create connections etc.
@@ -344,7 +344,7 @@ Namespace MPBF.SQL
         End Function
 
         '''<exclude />
-        Public Overloads Overridable Function GetRecordCountByReferrerTitleGUID(ByVal referrerTitleGUID As System.Guid) As Integer
+        Public Overloads Overridable Function GetRecordCountByReferrerTitleGUID(ByVal referrerTitleGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferrerTitleGUID
             ' This count uses the same NOLOCK reading as GetRecordCountByReferralSourceGUID.
             Dim recCount As Integer
 
@@ -379,7 +379,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid) As Integer
+        Public Overloads Overridable Function FillByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid) As Integer Implements IReferrersDataAdapter.FillByReferrerPostcodeGUID
             Me.InitializeMembers()
 
             'Create connections etc.
@@ -402,7 +402,7 @@ Namespace MPBF.SQL
         ''' <remarks>Supports multithreading for different <paramref name="dataSet" /> objects.
         '''   Concurrent access to the same <paramref name="dataSet" /> object can
         '''   corrupt the data.</remarks>
-        Public Overloads Overridable Function FillPageByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPageByReferrerPostcodeGUID(ByVal dataSet As ReferrersDataSet, ByVal referrerPostcodeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPageByReferrerPostcodeGUID
             Me.InitializeMembers()
 
             'Create connections etc.
@@ -422,7 +422,7 @@ Namespace MPBF.SQL
         End Function
 
         '''<exclude />
-        Public Overloads Overridable Function GetRecordCountByReferrerPostcodeGUID(ByVal referrerPostcodeGUID As System.Guid) As Integer
+        Public Overloads Overridable Function GetRecordCountByReferrerPostcodeGUID(ByVal referrerPostcodeGUID As System.Guid) As Integer Implements IReferrersDataAdapter.GetRecordCountByReferrerPostcodeGUID
             ' This count uses the same NOLOCK reading as GetRecordCountByReferralSourceGUID.
             Dim recCount As Integer
 
@@ -469,7 +469,7 @@ Namespace MPBF.SQL
         ''' Paged load of all referrers in ReferrerGUID order, with startRow counting from 0. For
         ''' example, startRow 0 and maxRows 25 load the first 25 rows.
         ''' </summary>
-        Public Overloads Overridable Function FillPage(ByVal dataSet As ReferrersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overloads Overridable Function FillPage(ByVal dataSet As ReferrersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferrersDataAdapter.FillPage
 
             Me.InitializeMembers()
 
@@ -488,7 +488,7 @@ Namespace MPBF.SQL
         End Function
 
         '''<exclude />
-        Public Overloads Overridable Function GetRecordCount() As Integer
+        Public Overloads Overridable Function GetRecordCount() As Integer Implements IReferrersDataAdapter.GetRecordCount
 
             ' This count covers the whole table, with the same NOLOCK reading as the filtered
             ' counts.

@@ -112,7 +112,7 @@ Namespace MPBF.SQL
         ''' Loads one row into dataSet. Throws ServeSizeNotFoundException when no row has the ID.
         ''' The return value is always 0.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Integer Implements IServeSizeDataAdapter.Fill
             If Not FillByServeSizeID(dataSet, serveSizeID) Then
                 Throw New ServeSizeNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), New Object() {resourceManagerTables.GetString("ServeSize")}))
             End If
@@ -125,7 +125,7 @@ Namespace MPBF.SQL
         ''' ServeSizeID before Fill runs, because the parameter starts with no value. Without that
         ''' parameter, every row is loaded.
         ''' </summary>
-        Public Overridable Overloads Function Fill(ByVal dataSet As ServeSizeDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As ServeSizeDataSet) As Integer Implements IServeSizeDataAdapter.Fill
             If Not fillDataParameters Is Nothing Then
                 Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString))
             Else
@@ -148,7 +148,7 @@ Namespace MPBF.SQL
         ''' The detached row only carries the key for the query parameter, and the loaded row goes
         ''' into the table. Returns True when a row matched.
         ''' </summary>
-        Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean
+        Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean Implements IServeSizeDataAdapter.FillByServeSizeID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -173,7 +173,7 @@ Namespace MPBF.SQL
         ''' Loads every serve size for the food. FoodID is sent as a fixed-length 8-character ANSI
         ''' parameter.
         ''' </summary>
-        Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer
+        Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.FillByFoodID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -193,7 +193,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' startRow is zero-based, and maxRows -1 loads every row for the food.
         ''' </summary>
-        Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPageByFoodID
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -210,7 +210,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCountByFoodID(ByVal foodID As String) As Integer
+        Public Overridable Function GetRecordCountByFoodID(ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.GetRecordCountByFoodID
             Try
                 InitializeMembers()
                 Return GetInternalRecordCountByFoodID(foodID)
@@ -262,7 +262,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' startRow is zero-based, and maxRows -1 loads every row.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPage
             InitializeMembers()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -277,7 +277,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements IServeSizeDataAdapter.GetRecordCount
             Try
                 InitializeMembers()
                 Return GetInternalRecordCount()

@@ -6,7 +6,7 @@ Namespace MPBF.SQL
 ''' callers. Each caller closes or disposes what it receives.
 ''' </summary>
 Public Class SimpleDataReaderFactory
-    Implements MPBF.SQL.IDataReaderFactory
+    Implements MPBF.IDataReaderFactory
 
     ' Added for password processes 30th June 2013
     Public Function GetdpUserPasswordDataReader() As IdpUserPasswordDataReader Implements IDataReaderFactory.GetdpUserPasswordDataReader

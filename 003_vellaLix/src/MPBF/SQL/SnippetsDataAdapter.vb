@@ -385,7 +385,7 @@ Namespace MPBF.SQL
 		''' <param name="dataSet">The DataSet object which must be filled with the DataTable object.</param>
 		''' <param name="schemaType">A SchemaType value.</param>
 		''' <returns>DataTable[]: A DataTable object array.</returns>
-		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable()
+		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 			Dim DeklaritTables(dataSet.Tables.Count) As DataTable
 			dataSet.Tables.CopyTo(DeklaritTables, 0)
 			Return DeklaritTables
@@ -401,7 +401,7 @@ Namespace MPBF.SQL
 			Return Fill(dataSet, dataRecord("SnippetGUID"))
 		End Function
 
-		Public Overridable Function Fill(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Integer
+		Public Overridable Function Fill(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Integer Implements ISnippetsDataAdapter.Fill
 
 			If Not (FillBySnippetGUID(dataSet, snippetGUID)) Then
 				Throw New SnippetsNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, _
@@ -412,7 +412,7 @@ Namespace MPBF.SQL
 
 		End Function
 
-		Public Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer Implements ISnippetsDataAdapter.Fill
 			'Use command object if set
 			If (Not Me.fillDataParameters Is Nothing) Then
 				' GetFillParameters must have been called and the first parameter's Value set to
@@ -438,7 +438,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Public Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean
+		Public Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean Implements ISnippetsDataAdapter.FillBySnippetGUID
 			InitializeMembers()
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -478,7 +478,7 @@ Namespace MPBF.SQL
 			End If
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As SnippetsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As SnippetsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISnippetsDataAdapter.FillPage
 
 			InitializeMembers()
 
@@ -496,7 +496,7 @@ Namespace MPBF.SQL
 
 		End Function
 
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements ISnippetsDataAdapter.GetRecordCount
 
 			Try
 				InitializeMembers()

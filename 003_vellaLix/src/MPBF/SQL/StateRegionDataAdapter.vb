@@ -99,7 +99,7 @@ Namespace MPBF.SQL
 		''' Throws StateRegionNotFoundException when the key has no row. FillByStateID returns False
 		''' instead.
 		''' </summary>
-		Public Overridable Function Fill(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Integer
+		Public Overridable Function Fill(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Integer Implements IStateRegionDataAdapter.Fill
             If Not Me.FillByStateID(dataSet, stateID) Then
                 Throw New StateRegionNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, _
                     resourceManagerMessages.GetString("inex"), resourceManagerTables.GetString("StateRegion")))
@@ -107,7 +107,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-		Public Overridable Function Fill(ByVal dataSet As StateRegionDataSet) As Integer
+		Public Overridable Function Fill(ByVal dataSet As StateRegionDataSet) As Integer Implements IStateRegionDataAdapter.Fill
             Dim workingDs As StateRegionDataSet
             ' The cached parameter's Value must be set to an integer before Fill is called,
             ' otherwise ToString or Parse throws.
@@ -131,7 +131,7 @@ Namespace MPBF.SQL
         End Function
 
 		Public Overridable Function FillByStateID(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As _
-			Boolean
+			Boolean Implements IStateRegionDataAdapter.FillByStateID
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			
@@ -177,7 +177,7 @@ Namespace MPBF.SQL
 		''' loads everything from the start.
 		''' </summary>
 		Public Overridable Function FillPage(ByVal dataSet As StateRegionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As _
-			Integer
+			Integer Implements IStateRegionDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -191,7 +191,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 		
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IStateRegionDataAdapter.GetRecordCount
 			Try
 				InitializeMembers()
 				Return GetInternalRecordCount()

@@ -24,7 +24,7 @@ Public Class SupplementsDataReader
     Private Sub init_reader()
         Initialize()
 
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", vellaLix.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
 

@@ -130,16 +130,16 @@ Public Class SyncGroupDataAdapter
     ''' <summary>
     ''' CInt throws when the column holds DBNull.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal dataRecord As IDataRecord) As Integer Implements ISyncGroupDataAdapter.Fill
+    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal dataRecord As IDataRecord) As Integer
         Return Fill(dataSet, CInt(dataRecord.Item("SyncGroupID")))
     End Function
 
 
-    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements ISyncGroupDataAdapter.Fill
+    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
         Return Fill(dataSet, CType(dataRecord("SyncGroupID"), Integer))
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncGroupDataAdapter.Fill
 
         If Not FillBySyncGroupID(dataSet, syncGroupID) Then
             Throw New SyncGroupNotFoundException(String.Format(Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("SyncGroup")))
@@ -177,7 +177,7 @@ Public Class SyncGroupDataAdapter
     End Function
 
 
-    Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean
+    Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean Implements ISyncGroupDataAdapter.FillBySyncGroupID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         SyncGroupSet = dataSet
@@ -218,7 +218,7 @@ Public Class SyncGroupDataAdapter
     ''' startRow is zero-based and a negative maxRows loads every row. For example, startRow 20 and
     ''' maxRows 10 loads rows 21 through 30 in SyncGroupID order.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncGroupDataAdapter.FillPage
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -234,7 +234,7 @@ Public Class SyncGroupDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements ISyncGroupDataAdapter.GetRecordCount
 
         Try
             InitializeMembers()
@@ -266,7 +266,7 @@ Public Class SyncGroupDataAdapter
     ''' Created once on first call: a single Int32 SyncGroupID parameter whose Value selects the
     ''' record Fill(dataSet) loads.
     ''' </summary>
-    Public Overridable Function GetFillParameters() As IDataParameter() Implements ISyncGroupDataAdapter.GetFillParameters, IDataAdapter.GetFillParameters
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
 
         If fillDataParameters Is Nothing Then
             Dim factory As Common.DbProviderFactory

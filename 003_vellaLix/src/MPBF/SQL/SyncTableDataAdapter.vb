@@ -119,7 +119,7 @@ Namespace MPBF.SQL
         ''' <returns>Zero auto generated keys are not supported.</returns>
         ''' <exception cref="SyncTableNotFoundException">Thrown if no rows were retrieved.</exception>
         ''' <remarks>Auto generated key(s) is not supported; this method always returns zero.</remarks>
-        Public Overridable Function Fill(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Integer
+        Public Overridable Function Fill(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Integer Implements ISyncTableDataAdapter.Fill
             ' A missing row becomes SyncTableNotFoundException. Its message is the "inex" resource
             ' formatted with the localized table name.
             If Not (FillBySyncTableID(dataSet, syncTableID)) Then Throw New SyncTableNotFoundException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("SyncTable")))
@@ -133,7 +133,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">A populated SyncTableDataSet.</param>
         ''' <returns>Invariably zero. </returns>
         ''' <remarks>Auto generated key(s) is not supported; this method always returns zero.</remarks>
-        Public Overridable Function Fill(ByVal dataSet As SyncTableDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As SyncTableDataSet) As Integer Implements ISyncTableDataAdapter.Fill
             ' Once GetFillParameters has been called, this overload loads only the row whose key
             ' is in that parameter's Value. Value must then hold an integer, because Nothing or
             ' non-numeric text throws here. A missing row raises SyncTableNotFoundException.
@@ -162,7 +162,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">A populated <c>SyncTableDataSet</c>.</param>
         ''' <param name="syncTableID">The requested primary key value.</param>
         ''' <returns><c>True</c> if the requested row was found, <c>False</c> otherwise.</returns>
-        Public Overridable Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean
+        Public Overridable Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean Implements ISyncTableDataAdapter.FillBySyncTableID
             Me.InitializeMembers()
             connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             SyncTableSet = dataSet
@@ -190,7 +190,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">A populated <c>SyncTableDataSet</c>.</param>
         ''' <param name="syncGroupID">The value of the SyncGroupID column used as retrieval criteria.</param>
         ''' <returns>Invariably zero. </returns>
-        Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer
+        Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.FillBySyncGroupID
             Me.InitializeMembers()
             connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             SyncTableSet = dataSet
@@ -215,7 +215,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">A populated <c>SyncTableDataSet</c>.</param>
         ''' <param name="syncGroupID">The value of the SyncGroupID column used as retrieval criteria.</param>
         ''' <returns>Invariably zero. </returns>
-        Public Overridable Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPageBySyncGroupID
             Me.InitializeMembers()
             connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             SyncTableSet = dataSet
@@ -242,7 +242,7 @@ Namespace MPBF.SQL
         ''' </summary>
         ''' <param name="syncGroupID">The value of the SyncGroupID column used as retrieval criteria.</param>
         ''' <returns>The number of rows found.</returns>
-        Public Overridable Function GetRecordCountBySyncGroupID(ByVal syncGroupID As Integer) As Integer
+        Public Overridable Function GetRecordCountBySyncGroupID(ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.GetRecordCountBySyncGroupID
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCountBySyncGroupID(syncGroupID)
@@ -294,7 +294,7 @@ Namespace MPBF.SQL
         ''' Unlike Fill, this method does not apply a key set through GetFillParameters. Paging
         ''' follows the rules in ScanStartSynctable.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As SyncTableDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As SyncTableDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPage
             Me.InitializeMembers()
             connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             SyncTableSet = dataSet
@@ -312,7 +312,7 @@ Namespace MPBF.SQL
         ''' Retrieves the current number of rows in the SyncTable table, and returns the count.
         ''' </summary>
         ''' <returns>The number of rows found.</returns>
-        Public Overridable Function GetRecordCount() As Integer
+        Public Overridable Function GetRecordCount() As Integer Implements ISyncTableDataAdapter.GetRecordCount
             Try
                 Me.InitializeMembers()
                 Return Me.GetInternalRecordCount()

@@ -160,7 +160,7 @@ Namespace MPBF.SQL
 
     End Function ' Fill
 
-    Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet, ByVal templateID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet, ByVal templateID As Integer) As Integer Implements ITemplatesDataAdapter.Fill
       ' Unlike FillByTemplateID, a missing ID raises TemplatesNotFoundException instead of
       ' returning False.
       If Not FillByTemplateID(dataSet, templateID) Then
@@ -171,7 +171,7 @@ Namespace MPBF.SQL
     End Function ' Fill
 
 
-    Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements ITemplatesDataAdapter.Fill
 
       ' Once GetFillParameters has been called, this overload loads only the TemplateID held in
       ' parameter 0. Its Value must be set first, and a missing ID throws.
@@ -193,7 +193,7 @@ Namespace MPBF.SQL
 
     End Function ' Fill
 
-    Public Overridable Function FillByTemplateID(ByVal dataSet As TemplatesDataSet, ByVal templateID As Integer) As Boolean
+    Public Overridable Function FillByTemplateID(ByVal dataSet As TemplatesDataSet, ByVal templateID As Integer) As Boolean Implements ITemplatesDataAdapter.FillByTemplateID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -218,7 +218,7 @@ Namespace MPBF.SQL
       Return True
     End Function
 
-    Public Overridable Function FillByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer) As Integer
+    Public Overridable Function FillByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer) As Integer Implements ITemplatesDataAdapter.FillByContactTypeID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -238,7 +238,7 @@ Namespace MPBF.SQL
       Return 0
     End Function
 
-    Public Overridable Function FillPageByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPageByContactTypeID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -257,7 +257,7 @@ Namespace MPBF.SQL
     End Function
 
 
-    Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Integer) As Integer
+    Public Overridable Function GetRecordCountByContactTypeID(ByVal contactTypeID As Integer) As Integer Implements ITemplatesDataAdapter.GetRecordCountByContactTypeID
       Try	' Connect to database
         InitializeMembers()
         Return Me.GetInternalRecordCountByContactTypeID(contactTypeID)
@@ -313,7 +313,7 @@ Namespace MPBF.SQL
       End If
     End Function ' Fill
 
-    Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
@@ -327,7 +327,7 @@ Namespace MPBF.SQL
       Return 0
     End Function ' FillPage
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements ITemplatesDataAdapter.GetRecordCount
       Try	' Connect to database
         InitializeMembers()
         Return Me.GetInternalRecordCount()

@@ -470,7 +470,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' Returns 0 rather than the number of rows added.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.Fill
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(Transaction)
             dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
@@ -496,7 +496,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
             Initialize()
             connDefault = dsDefault.GetReadWriteConnection(Transaction)
             dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
@@ -522,7 +522,7 @@ Namespace MPBF.SQL
         ''' Counts with the same enabled filter that Fill applies. This path does not call
         ''' Initialize.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer
+        Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.GetRecordCount
             Try
                 SetFillParameters(enabledUsersOnly)
                 Return GetInternalRecordCount(enabledUsersOnly)
@@ -593,7 +593,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
             dpUserListSet = TryCast(dataSet, dpUserListDataSet)
             If (Not dpUserListSet Is Nothing) Then
                 Return FillPage(dpUserListSet, startRow, maxRows)
@@ -609,7 +609,7 @@ Namespace MPBF.SQL
         ''' Reuses the flag stored by an earlier call. An ArgumentException is thrown when no
         ''' parameter array exists yet.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet) As Integer Implements IdpUserListDataAdapter.Fill
             If (Not fillDataParameters Is Nothing) Then
                 Fill(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString()))
 
@@ -622,7 +622,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
             If (Not fillDataParameters Is Nothing) Then
                 FillPage(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 

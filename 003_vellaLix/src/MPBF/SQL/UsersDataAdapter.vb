@@ -258,7 +258,7 @@ Public Class UsersDataAdapter
     ''' This method is normally used on the DataGrid's DataGrid_SelectedIndexChanged event and 
     ''' populates dependant DataGrids and other controls.
     ''' </remarks>
-    Public Overridable Function Fill(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Integer Implements IUsersDataAdapter.Fill
 
         ' An unmatched key is an error here. Callers that want a True/False answer instead should
         ' call FillByUserID.
@@ -276,7 +276,7 @@ Public Class UsersDataAdapter
     ''' </summary>
     ''' <param name="dataSet">The <see cref="UsersDataSet"/> to fill.</param>
     ''' <returns>Always returns zero.</returns>
-    Public Overridable Function Fill(ByVal dataSet As UsersDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As UsersDataSet) As Integer Implements IUsersDataAdapter.Fill
 
         ' Once GetFillParameters has been called, fillDataParameters is never Nothing again. From
         ' then on this overload always fills a single user by key instead of loading every row.
@@ -323,7 +323,7 @@ Public Class UsersDataAdapter
     ''' <returns>
     ''' True if record was found, false otherwise.
     ''' </returns>
-    Public Overridable Function FillByUserID(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Boolean
+    Public Overridable Function FillByUserID(ByVal dataSet As UsersDataSet, ByVal userID As Integer) As Boolean Implements IUsersDataAdapter.FillByUserID
 
         InitializeMembers()
         'get database transaction
@@ -369,7 +369,7 @@ Public Class UsersDataAdapter
     ''' This method is normally used on the DataGrid's DataGrid_SelectedIndexChanged event and 
     ''' populates dependant DataGrids and other controls.
     ''' </remarks>
-    Public Overridable Function FillByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid) As Integer
+    Public Overridable Function FillByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid) As Integer Implements IUsersDataAdapter.FillByUserTitleGUID
 
         InitializeMembers()
         'get database transaction
@@ -410,7 +410,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  Rows
     ''' from startRow to startRow + maxRows are returned.
     ''' </remarks>
-    Public Overridable Function FillPageByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByUserTitleGUID(ByVal dataSet As UsersDataSet, ByVal userTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPageByUserTitleGUID
 
         InitializeMembers()
         'get database transaction
@@ -448,7 +448,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  It is used to create the
     ''' DataGrid's paging navigator.
     ''' </remarks>
-    Public Overridable Function GetRecordCountByUserTitleGUID(ByVal userTitleGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByUserTitleGUID(ByVal userTitleGUID As System.Guid) As Integer Implements IUsersDataAdapter.GetRecordCountByUserTitleGUID
 
         Try
             InitializeMembers()
@@ -507,7 +507,7 @@ Public Class UsersDataAdapter
     ''' This method is normally used on the DataGrid's DataGrid_SelectedIndexChanged event and 
     ''' populates dependant DataGrids and other controls.
     ''' </remarks>
-    Public Overridable Function FillByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer) As Integer
+    Public Overridable Function FillByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer) As Integer Implements IUsersDataAdapter.FillByAccessLevelID
 
         InitializeMembers()
         'get database transaction
@@ -546,7 +546,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  Rows
     ''' from startRow to startRow + maxRows are returned.
     ''' </remarks>
-    Public Overridable Function FillPageByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByAccessLevelID(ByVal dataSet As UsersDataSet, ByVal accessLevelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPageByAccessLevelID
 
         InitializeMembers()
         'get database transaction
@@ -582,7 +582,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  It is used to create the
     ''' DataGrid's paging navigator.
     ''' </remarks>
-    Public Overridable Function GetRecordCountByAccessLevelID(ByVal accessLevelID As Integer) As Integer
+    Public Overridable Function GetRecordCountByAccessLevelID(ByVal accessLevelID As Integer) As Integer Implements IUsersDataAdapter.GetRecordCountByAccessLevelID
 
         Try
             InitializeMembers()
@@ -663,7 +663,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  Rows
     ''' from startRow to startRow + maxRows are returned.
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As UsersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As UsersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IUsersDataAdapter.FillPage
 
         InitializeMembers()
         'get database transaction
@@ -692,7 +692,7 @@ Public Class UsersDataAdapter
     ''' This method should be used by a DataGrid that has AllowPaging set to true.  The information
     ''' obtained from this method is used to create the DataGrid's paging navigator.
     ''' </remarks>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IUsersDataAdapter.GetRecordCount
 
         Try
 

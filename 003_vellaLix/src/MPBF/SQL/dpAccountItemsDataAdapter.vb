@@ -225,7 +225,7 @@ Namespace MPBF.SQL
 
         End Function
 
-        Public Function GetRecordCount() As Integer
+        Public Function GetRecordCount() As Integer Implements IdpAccountItemsDataAdapter.GetRecordCount
 
             Dim iReturnCount As Integer
 

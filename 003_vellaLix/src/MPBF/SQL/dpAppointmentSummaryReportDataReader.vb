@@ -79,7 +79,7 @@ Public Class dpAppointmentSummaryReportDataReader
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
-        dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", MPBF.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+        dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = false
     End Sub
 

@@ -206,7 +206,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
             Return 0
         End If
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         Me.dpAppointmentsByPractitionerDateSet = CType(dataSet, dpAppointmentsByPractitionerDateDataSet)
         If (Not (Me.dpAppointmentsByPractitionerDateSet) Is Nothing) Then
             Return FillPage(Me.dpAppointmentsByPractitionerDateSet, startRow, maxRows)
@@ -241,7 +241,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
             fillDataParameters(1).Value = appointmentDate
         End If
     End Sub
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         ' Initialize must come first. It resets the per-row fields and picks up the thread's
         ' transaction before the connection is requested.
         Initialize()
@@ -262,7 +262,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         Initialize()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Me.dpAppointmentsByPractitionerDateSet = dataSet
@@ -279,7 +279,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
+    Public Overridable Function GetRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.GetRecordCount
         Dim l_recordcount As Integer
         Try
             SetFillParameters(practitionerID, appointmentDate)
@@ -318,7 +318,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         AppointmentsSelect1.Close()
         Return m_RecordCount
     End Function
-    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         If (Not (fillDataParameters) Is Nothing) Then
             ' The overloads without practitioner and date read them back from the stored fill
             ' parameters. Both ToString and Parse use the current culture, so the round trip holds
@@ -332,7 +332,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         ' The actual return value is not used here and need to be set to 0
         Return 0
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         If (Not (fillDataParameters) Is Nothing) Then
             FillPage(dataSet, System.Int32.Parse(fillDataParameters(0).Value.ToString), System.DateTime.Parse(fillDataParameters(1).Value.ToString), startRow, maxRows)
         Else
@@ -445,7 +445,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         ' Marks the row Unchanged so the loaded rows are not reported as pending additions.
         Me.rowAppointments.AcceptChanges()
     End Sub
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpAppointmentsByPractitionerDateDataAdapter.Filter
         Get
             Dim FilterReturnValue As String
             FilterReturnValue = Me.filterCondition

@@ -250,7 +250,7 @@ Public Class dpAppointmentsDataAdapter
     ''' Loads every matching row into dataSet.Appointments. The return value is always 0, not the
     ''' row count.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
+    Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpAppointmentsDataAdapter.Fill
 
         Initialize()
         ' Must follow Initialize, which may take the transaction from the thread slot that this
@@ -286,7 +286,7 @@ Public Class dpAppointmentsDataAdapter
     ''' startRow is zero-based, so startRow 0 with maxRows 10 returns the first ten rows in Order.
     ''' The return value is always 0, not the row count.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
 
         Initialize()
 
@@ -318,7 +318,7 @@ Public Class dpAppointmentsDataAdapter
     ''' Counts rows for the date range and TypeID test only. It does not call Initialize, so it uses
     ''' whatever Transaction is set at the time.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
+    Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpAppointmentsDataAdapter.GetRecordCount
 
         Try
             SetFillParameters(startDate, endDate)
@@ -374,7 +374,7 @@ Public Class dpAppointmentsDataAdapter
     ''' filled and then merged into it. Afterwards dpAppointmentsSet refers to that new set, not the
     ''' caller's.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, SQL.IdpAppointmentsDataAdapter.Fill
+    Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpAppointmentsDataAdapter.Fill
         dpAppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 
         If dpAppointmentsSet IsNot Nothing Then
@@ -396,7 +396,7 @@ Public Class dpAppointmentsDataAdapter
     ''' <summary>
     ''' Same handling of typed and untyped sets as Fill(DataSet), with paging.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
         dpAppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 
         If dpAppointmentsSet IsNot Nothing Then
@@ -420,7 +420,7 @@ Public Class dpAppointmentsDataAdapter
     ''' set through GetFillParameters. If the array is Nothing, it throws ArgumentException. If the
     ''' parameters exist but have no Value, ToString on Nothing throws.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IdpAppointmentsDataAdapter.Fill
 
         If fillDataParameters IsNot Nothing Then
             Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()))
@@ -432,7 +432,7 @@ Public Class dpAppointmentsDataAdapter
 
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
 
         If fillDataParameters IsNot Nothing Then
             FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), startRow, maxRows)
@@ -774,7 +774,7 @@ Public Class dpAppointmentsDataAdapter
     ''' The getter returns the raw condition. The setter also stores the derived text that
     ''' executePrivate places after " WHERE " in the fill query only.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpAppointmentsDataAdapter.Filter
         Get
             Return filterCondition
         End Get

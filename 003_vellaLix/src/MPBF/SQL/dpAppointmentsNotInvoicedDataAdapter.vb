@@ -233,7 +233,7 @@ Implements System.Data.IDataAdapter
         End If
     End Function
 
-    Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
         Me.dpAppointmentsNotInvoicedSet = dataSet
         If Not (Me.dpAppointmentsNotInvoicedSet Is Nothing) Then
             FillPage = FillPage(Me.dpAppointmentsNotInvoicedSet, startRow, maxRows)
@@ -248,7 +248,7 @@ Implements System.Data.IDataAdapter
 
 #End Region
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentsNotInvoicedDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentsNotInvoicedDataSet) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.Fill
 
         Initialize()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -274,7 +274,7 @@ Implements System.Data.IDataAdapter
     End Function
 
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentsNotInvoicedDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentsNotInvoicedDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
 
         Initialize()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
@@ -297,7 +297,7 @@ Implements System.Data.IDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.GetRecordCount
 
         Try
             GetRecordCount = Me.GetInternalRecordCount()
@@ -436,7 +436,7 @@ Implements System.Data.IDataAdapter
     End Sub
 
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpAppointmentsNotInvoicedDataAdapter.Filter
         Get
             Filter = Me.filterCondition
         End Get
@@ -536,7 +536,7 @@ Implements System.Data.IDataAdapter
         Me.m_ClientFirstLastName = ""
 
         If Me.Transaction Is Nothing Then
-            Me.Transaction = Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot(vellaLix.MPBF.DO.Common.DeklaritTransaction.TransactionSlotName))
+            Me.Transaction = Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName))
         End If
 
     End Sub

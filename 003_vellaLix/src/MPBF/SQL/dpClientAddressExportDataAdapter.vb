@@ -139,7 +139,7 @@ Public Class dpClientAddressExportDataAdapter
 
 #End Region
 
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IdpClientAddressExportDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -149,7 +149,7 @@ Public Class dpClientAddressExportDataAdapter
     End Property
         
     <CLSCompliantAttribute(False)> _
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpClientAddressExportDataAdapter.Order
         Get
             Return orderArray
         End Get
@@ -241,7 +241,7 @@ Public Class dpClientAddressExportDataAdapter
         End If
     End Sub
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer Implements IdpClientAddressExportDataAdapter.Fill
         ' Initialize clears the filter fields, so they are assigned after it runs.
         Me.Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -264,7 +264,7 @@ Public Class dpClientAddressExportDataAdapter
         Return 0
     End Function
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
         Me.Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Me.dpClientAddressExportSet = dataSet
@@ -283,7 +283,7 @@ Public Class dpClientAddressExportDataAdapter
         Return 0
     End Function
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function GetRecordCount(ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer Implements IdpClientAddressExportDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientEntryTypeID, addressTypeGUID)
             Return GetInternalRecordCount(clientEntryTypeID, addressTypeGUID)
@@ -337,7 +337,7 @@ Public Class dpClientAddressExportDataAdapter
         End If
     End Function
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
         dpClientAddressExportSet = CType(dataSet, dpClientAddressExportDataSet)
         Dim dataSetClientEntryTypeIDFound = (Not dpClientAddressExportSet Is Nothing)
 
@@ -355,7 +355,7 @@ Public Class dpClientAddressExportDataAdapter
     ''' has never been called.
     ''' </summary>
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet) As Integer Implements IdpClientAddressExportDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             ' Both parameter values must be set. The first must parse as Int32 and the second as a
             ' Guid, or parsing throws.
@@ -367,7 +367,7 @@ Public Class dpClientAddressExportDataAdapter
         Return 0
     End Function
     <CLSCompliantAttribute(False)> _
-    Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             Me.FillPage(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString), New Guid(fillDataParameters(1).Value.ToString), startRow, maxRows)
 

@@ -60,7 +60,7 @@ Public Class dpClientAppointmentsDataAdapter
     ''' The converted filter text is placed between WHERE and the ClientGUID test, so it has to join
     ''' onto that test. When Filter is never set, the + concatenation treats filterString as empty.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpClientAppointmentsDataAdapter.Filter
         Get
             Return filterCondition
         End Get
@@ -220,7 +220,7 @@ Public Class dpClientAppointmentsDataAdapter
   ''' of rows loaded.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet, _
-    ByVal clientGUID As System.Guid) As Integer
+    ByVal clientGUID As System.Guid) As Integer Implements IdpClientAppointmentsDataAdapter.Fill
 
 
     Initialize()
@@ -254,7 +254,7 @@ Public Class dpClientAppointmentsDataAdapter
   ''' </summary>
   Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, _
     ByVal clientGUID As System.Guid, ByVal startRow As Integer, _
-    ByVal maxRows As Integer) As Integer
+    ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
 
     Initialize()
 
@@ -276,7 +276,7 @@ Public Class dpClientAppointmentsDataAdapter
   End Function
 
   ' GetRecordCount
-  Public Overridable Function GetRecordCount(  ByVal clientGUID As System.Guid) As Integer
+  Public Overridable Function GetRecordCount(  ByVal clientGUID As System.Guid) As Integer Implements IdpClientAppointmentsDataAdapter.GetRecordCount
     Dim v_return As Integer
     Try
       SetFillParameters(clientGUID)
@@ -336,7 +336,7 @@ Public Class dpClientAppointmentsDataAdapter
   End Function
 
   Public Overridable Function FillPage(ByVal [dataSet] As DataSet, _
-    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
     dpClientAppointmentsSet = CType([dataSet],  dpClientAppointmentsDataSet )
     If Not dpClientAppointmentsSet Is Nothing Then
       Return FillPage(dpClientAppointmentsSet, startRow, maxRows)
@@ -352,7 +352,7 @@ Public Class dpClientAppointmentsDataAdapter
   ''' The fill parameters must already exist, or this throws ArgumentException. The GUID is rebuilt
   ''' from the parameter's value through ToString.
   ''' </summary>
-  Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet) As Integer
+  Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet) As Integer Implements IdpClientAppointmentsDataAdapter.Fill
     If ( Not (fillDataParameters Is Nothing) ) Then
         Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
     Else
@@ -362,7 +362,7 @@ Public Class dpClientAppointmentsDataAdapter
   End Function
 
   Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, _
-    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
     If ( Not (fillDataParameters Is Nothing) ) Then
       FillPage(dataSet, new System.Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
     Else

@@ -46,7 +46,7 @@ Namespace MPBF.SQL
 
         reverseOrderString = GetOrderString(Order, False)
 
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", vellaLix.Configuration.ConnectionString, vellaLix.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
         ' This resets the flag so the object can be opened again after Dispose. Each Open creates
         ' a new DataStore.

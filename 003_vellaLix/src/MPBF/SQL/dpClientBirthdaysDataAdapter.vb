@@ -217,7 +217,7 @@ Public Class dpClientBirthdaysDataAdapter
     ''' Fills every matching row (maxRows -1). Order is read again here, so changes made to Order
     ''' after construction take effect. The return value is always 0, not the row count.
     ''' </summary>
-    Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer
+    Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpClientBirthdaysSet = dataSet
@@ -243,7 +243,7 @@ Public Class dpClientBirthdaysDataAdapter
     ''' Loads up to maxRows rows after skipping startRow rows; for example, startRow 0 and maxRows
     ''' 25 gives the first 25. Returns 0.
     ''' </summary>
-    Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpClientBirthdaysSet = dataSet
@@ -268,7 +268,7 @@ Public Class dpClientBirthdaysDataAdapter
     ''' Runs COUNT(*) over the same filter, without order or paging, so pagers can be sized against
     ''' FillPage.
     ''' </summary>
-    Overridable Function GetRecordCount(ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer
+    Overridable Function GetRecordCount(ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.GetRecordCount
         Dim result As Integer
         Try
             SetFillParameters(startMonth, startDay, endMonth, endDay)
@@ -336,7 +336,7 @@ Public Class dpClientBirthdaysDataAdapter
 	    End If
     End Function
 
-    Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
 	    dpClientBirthdaysSet = TryCast(dataSet, dpClientBirthdaysDataSet)
 	    If Not (dpClientBirthdaysSet Is Nothing) Then
 		    Return FillPage(dpClientBirthdaysSet, startRow, maxRows)
@@ -353,7 +353,7 @@ Public Class dpClientBirthdaysDataAdapter
    ''' GetFillParameters has never run. Each Value must be set to something whose text parses as an
    ''' Int32.
    ''' </summary>
-   Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet) As Integer
+   Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
 
 	If Not (fillDataParameters Is Nothing) Then
 		Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()), Int32.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()), Int32.Parse(fillDataParameters(3).Value.ToString()))
@@ -363,7 +363,7 @@ Public Class dpClientBirthdaysDataAdapter
 	Return (0)
    End Function
 
-   Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+   Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
 	
 	If Not (fillDataParameters Is Nothing) Then
 		FillPage(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()), Int32.Parse(fillDataParameters(1).Value.ToString()), Int32.Parse(fillDataParameters(2).Value.ToString()), Int32.Parse(fillDataParameters(3).Value.ToString()), startRow, maxRows)

@@ -213,7 +213,7 @@ Namespace MPBF.SQL
 
 #Region " Transaction Member dpClientLetterDataDataAdapter "
 
-        Public Property Transaction() As System.Data.IDbTransaction
+        Public Property Transaction() As System.Data.IDbTransaction Implements IdpClientLetterDataDataAdapter.Transaction
             Get
                 Return daCurrentTransaction
             End Get
@@ -226,7 +226,7 @@ Namespace MPBF.SQL
 #End Region
 
 #Region " Order Member dpClientLetterDataDataAdapter "
-        Public Property Order() As ArrayList
+        Public Property Order() As ArrayList Implements IdpClientLetterDataDataAdapter.Order
             Get
                 Return orderArray
             End Get
@@ -366,7 +366,7 @@ Namespace MPBF.SQL
 #Region " DataSet methods dpClientLetterDataDataAdapter"
         '
         ' FillDS method that takes a DataSet, as well as the variables used in the WHERE clauses (DataSet).
-        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet, ByVal clientGUID As System.Guid) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet, ByVal clientGUID As System.Guid) As Integer Implements IdpClientLetterDataDataAdapter.Fill
             Initialize()
             ' The connection is taken with the current transaction, so these reads run inside it
             ' when one is set.
@@ -390,7 +390,7 @@ Namespace MPBF.SQL
 
         '
         ' GetRecordCount method (DataSet).
-        Public Overridable Overloads Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer
+        Public Overridable Overloads Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpClientLetterDataDataAdapter.GetRecordCount
             Try
                 SetFillParameters(clientGUID)
 
@@ -470,7 +470,7 @@ Namespace MPBF.SQL
 #Region " Paging DataSet methods dpClientLetterDataDataAdapter"
 
         'FillPageDS method that takes a DataSet, as well as the variables used in the WHERE clauses (DataSet).
-        Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientLetterDataDataAdapter.FillPage
 
             ' Same steps as Fill, except that startRow and maxRows choose the paged query shapes.
             Initialize()
@@ -519,7 +519,7 @@ Namespace MPBF.SQL
         '
         ' Page variables for WHERE clauses (DataSet).
         ' Paging Variable Fill Method
-        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientLetterDataDataSet) As Integer Implements IdpClientLetterDataDataAdapter.Fill
             ' The client GUID is taken from the stored fill parameter. Without one,
             ' ArgumentException is thrown.
             If Not (fillDataParameters Is Nothing) Then
@@ -531,7 +531,7 @@ Namespace MPBF.SQL
         End Function 'Fill
         '
         ' Paging Variable Fill Method
-        Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientLetterDataDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientLetterDataDataAdapter.FillPage
             ' Same as Fill: this needs a stored fill parameter and otherwise throws
             ' ArgumentException.
             If Not (fillDataParameters Is Nothing) Then
@@ -1079,7 +1079,7 @@ Namespace MPBF.SQL
         ''' Setting Filter recomputes filterString. executePrivate reads it on every fill, but the
         ''' record count does not.
         ''' </summary>
-        Public Property Filter() As String
+        Public Property Filter() As String Implements IdpClientLetterDataDataAdapter.Filter
             Get
                 Return filterCondition
             End Get

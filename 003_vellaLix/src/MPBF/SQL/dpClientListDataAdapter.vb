@@ -128,7 +128,7 @@ Namespace MPBF.SQL
 
         End Sub
 
-        Public Property Transaction() As System.Data.IDbTransaction
+        Public Property Transaction() As System.Data.IDbTransaction Implements IdpClientListDataAdapter.Transaction
             Get
                 Transaction = daCurrentTransaction
             End Get
@@ -266,7 +266,7 @@ Namespace MPBF.SQL
         ByVal clientEntryTypeID As Integer, _
         ByVal clientPractitionerID As Integer, _
         ByVal includeInactiveClients As Boolean, _
-        ByVal clientAndThirdParty As Boolean) As Integer
+        ByVal clientAndThirdParty As Boolean) As Integer Implements IdpClientListDataAdapter.Fill
 
             ' Must run before the connection is requested. It clears the previous fill's state,
             ' and when no transaction is set it takes one from the thread's named data slot.
@@ -304,7 +304,7 @@ Namespace MPBF.SQL
         ByVal includeInactiveClients As Boolean, _
         ByVal clientAndThirdParty As Boolean, _
         ByVal startRow As Integer, _
-        ByVal maxRows As Integer) As Integer
+        ByVal maxRows As Integer) As Integer Implements IdpClientListDataAdapter.FillPage
 
             Initialize()
 
@@ -332,7 +332,7 @@ Namespace MPBF.SQL
 
         '====UC=== <begin file="..\adgenblk\general_record_count_function_block.adgencon.ucf" segment="Section02">
         Public Overridable Function GetRecordCount(ByVal clientEntryTypeID As Integer,  ByVal clientPractitionerID As Integer,  _
-                                                   ByVal includeInactiveClients As Boolean,  ByVal clientAndThirdParty As Boolean) As Integer
+                                                   ByVal includeInactiveClients As Boolean,  ByVal clientAndThirdParty As Boolean) As Integer Implements IdpClientListDataAdapter.GetRecordCount
             Dim returnCount As Integer
 
             Try
@@ -447,7 +447,7 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function FillPage( _
         ByVal dataSet As DataSet, _
         ByVal startRow As Integer,  _
-        ByVal maxRows As Integer) As Integer
+        ByVal maxRows As Integer) As Integer Implements IdpClientListDataAdapter.FillPage
 
             ' Same handling as Fill: untyped sets are filled through a new typed set and merged,
             ' returning 0.
@@ -462,7 +462,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientListDataSet) As Integer
+        Public Overridable Overloads Function Fill(ByVal dataSet As dpClientListDataSet) As Integer Implements IdpClientListDataAdapter.Fill
             ' Takes its filter values from the fill parameters. GetFillParameters must have been
             ' called first, or ArgumentException is thrown. Each Value must be set to text that
             ' parses as the parameter's type. Returns 0, not the row count.
@@ -481,7 +481,7 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientListDataSet, _
                                                        ByVal startRow As Integer,  _
-                                                       ByVal maxRows As Integer) As Integer
+                                                       ByVal maxRows As Integer) As Integer Implements IdpClientListDataAdapter.FillPage
             ' Same rules as Fill: parameter values must be present and parseable, and 0 is
             ' returned.
             If Not (fillDataParameters) Is Nothing Then

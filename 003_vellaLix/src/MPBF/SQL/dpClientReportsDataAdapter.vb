@@ -672,7 +672,7 @@ Public Class dpClientReportsDataAdapter
     rowClient.AcceptChanges()
   End Sub
 
-  <CLSCompliant(False)> Public Property Filter() As String
+  <CLSCompliant(False)> Public Property Filter() As String Implements IdpClientReportsDataAdapter.Filter
     Get
       Return filterCondition
     End Get

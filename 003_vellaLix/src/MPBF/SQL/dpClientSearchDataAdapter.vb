@@ -30,7 +30,7 @@ Public Class dpClientSearchDataAdapter
 
     ' DbParameters used during Fill of the dataset.
     Private fillDataParameters() As System.Data.Common.DbParameter
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IdpClientSearchDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -38,7 +38,7 @@ Public Class dpClientSearchDataAdapter
             daCurrentTransaction = Value
         End Set
     End Property
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpClientSearchDataAdapter.Order
         Get
             Return orderArray
         End Get
@@ -147,7 +147,7 @@ Public Class dpClientSearchDataAdapter
 
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -174,7 +174,7 @@ Public Class dpClientSearchDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -204,7 +204,7 @@ Public Class dpClientSearchDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCount(ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
             Return GetInternalRecordCount(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
@@ -288,7 +288,7 @@ Public Class dpClientSearchDataAdapter
 
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
 
         dpClientSearchSet = TryCast(dataSet, dpClientSearchDataSet)
 
@@ -304,7 +304,7 @@ Public Class dpClientSearchDataAdapter
     End Function
 
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpClientSearchDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpClientSearchDataSet) As Integer Implements IdpClientSearchDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New System.Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString())
         Else
@@ -313,7 +313,7 @@ Public Class dpClientSearchDataAdapter
         Return 0
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
             FillPage(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New System.Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString(), startRow, maxRows)
         Else

@@ -284,7 +284,7 @@ Public Class dpDASSDataAdapter
         reverseOrderString = GetOrderString(Me.Order, False)
     End Sub
 
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IdpDASSDataAdapter.Transaction
         Set(ByVal Value As IDbTransaction)
             daCurrentTransaction = Value
         End Set
@@ -293,7 +293,7 @@ Public Class dpDASSDataAdapter
         End Get
     End Property
 
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpDASSDataAdapter.Order
         Get
             Return orderArray
         End Get
@@ -374,7 +374,7 @@ Public Class dpDASSDataAdapter
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDASSDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpDASSSet = dataSet
@@ -394,7 +394,7 @@ Public Class dpDASSDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDASSDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpDASSSet = dataSet
@@ -415,7 +415,7 @@ Public Class dpDASSDataAdapter
     End Function
 
 
-    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IdpDASSDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
 
@@ -461,7 +461,7 @@ Public Class dpDASSDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDASSDataAdapter.FillPage
         dpDASSSet = TryCast(dataSet, dpDASSDataSet)
         If (Not dpDASSSet Is Nothing) Then
             Return FillPage(dpDASSSet, startRow, maxRows)
@@ -474,7 +474,7 @@ Public Class dpDASSDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet) As Integer Implements IdpDASSDataAdapter.Fill
         If (Not fillDataParameters Is Nothing) Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
         Else
@@ -484,7 +484,7 @@ Public Class dpDASSDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDASSDataAdapter.FillPage
         If (Not fillDataParameters Is Nothing) Then
             FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
         Else

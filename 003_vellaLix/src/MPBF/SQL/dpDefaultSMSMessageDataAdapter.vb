@@ -168,7 +168,7 @@ Public Class dpDefaultSMSMessageDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
         dpDefaultSMSMessageSet = TryCast(dataSet, TemplatesDataSet)
         If (Not dpDefaultSMSMessageSet Is Nothing) Then
             Return FillPage(dpDefaultSMSMessageSet, startRow, maxRows)
@@ -180,7 +180,7 @@ Public Class dpDefaultSMSMessageDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As TemplatesDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements IdpDefaultSMSMessageDataAdapter.Fill
 
         Initialize()
 
@@ -205,7 +205,7 @@ Public Class dpDefaultSMSMessageDataAdapter
 
     End Function
 
-    Public Overridable Overloads Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Overloads Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
 
         Initialize()
 
@@ -230,7 +230,7 @@ Public Class dpDefaultSMSMessageDataAdapter
 
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpDefaultSMSMessageDataAdapter.GetRecordCount
         Try
             ' Execute defined CommandText
             Return GetInternalRecordCount()

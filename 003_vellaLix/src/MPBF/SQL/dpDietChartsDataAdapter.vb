@@ -271,11 +271,11 @@ Public Class dpDietChartsDataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters.Item(0).Value = clientGUID
+            fillDataParameters(0).Value = clientGUID
         End If
     End Sub
 
-    Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDietChartsDataAdapter.Fill
         ' Initialize runs first because it resets AV8ClientG and every column buffer. The client
         ' GUID is assigned after it.
         Initialize()
@@ -307,7 +307,7 @@ Public Class dpDietChartsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
         Initialize()
         'Get a connection object
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -339,7 +339,7 @@ Public Class dpDietChartsDataAdapter
     ''' <summary>
     ''' Cleanup runs in Finally, so the data store is disposed even when the count query fails.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal clientGUID As Guid) As Integer Implements IdpDietChartsDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
             Return GetInternalRecordCount(clientGUID)
@@ -401,7 +401,7 @@ Public Class dpDietChartsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
         'If types match, talk directly to the DataSet
         dpDietChartsSet = TryCast(dataSet, dpDietChartsDataSet)
         If Not (dpDietChartsSet Is Nothing) Then
@@ -415,7 +415,7 @@ Public Class dpDietChartsDataAdapter
         End If
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet) As Integer Implements IdpDietChartsDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             ' Uses the client GUID kept in the fill parameters. Throws ArgumentException when no
             ' parameters have been created.
@@ -426,7 +426,7 @@ Public Class dpDietChartsDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             ' Same rule as Fill: the client GUID comes from the fill parameters, and an
             ' ArgumentException is thrown when there are none.
@@ -581,7 +581,7 @@ Public Class dpDietChartsDataAdapter
         rowConsultation.AcceptChanges()
     End Sub
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpDietChartsDataAdapter.Filter
         Get
             Return filterCondition
         End Get

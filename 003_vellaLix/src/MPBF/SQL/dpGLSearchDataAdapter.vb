@@ -125,7 +125,7 @@ Public Class dpGLSearchDataAdapter
     ''' transaction objects is not part of the serialized form for the adapter.
     ''' </summary>
     '''<remarks> This property is not part of the .NET framework specs</remarks>
-    Public Property Transaction() As IDbTransaction
+    Public Property Transaction() As IDbTransaction Implements IdpGLSearchDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -310,7 +310,7 @@ Public Class dpGLSearchDataAdapter
     ''' Note that you can call most of the public load methods on the DataAdapter. 
     ''' <seealso cref="FillPage">FillPage method</seealso>
     ''' </remarks>
-    Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid) As Integer Implements IdpGLSearchDataAdapter.Fill
         ' Initialize comes first: it clears the AV fields before they are set below, and it picks
         ' up the thread's transaction before the connection is requested with it.
         Initialize()
@@ -349,7 +349,7 @@ Public Class dpGLSearchDataAdapter
     ''' <remarks>
     ''' Note that you can call the corresponding public load methods on the DataAdapter.
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpGLSearchSet = dataSet
@@ -372,7 +372,7 @@ Public Class dpGLSearchDataAdapter
     ''' <summary>
     ''' Reads record count from underlying data store
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid) As Integer
+    Public Overridable Function GetRecordCount(ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid) As Integer Implements IdpGLSearchDataAdapter.GetRecordCount
         Try
             ' SetFillParameters runs first because GetInternalRecordCount reads
             ' fillDataParameters. Initialize is not called here, so only a transaction already set
@@ -459,7 +459,7 @@ Public Class dpGLSearchDataAdapter
     ''' Most likely you will be using parameter based queries or any of the propertybased
     ''' load menthods instead of calling this method directly.
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
         dpGLSearchSet = dataSet
         If (Not dpGLSearchSet Is Nothing) Then
             Return FillPage(dpGLSearchSet, startRow, maxRows)
@@ -483,7 +483,7 @@ Public Class dpGLSearchDataAdapter
     ''' <remarks>
     ''' Note that you can call most of the public load methods on the DataAdapter.
     ''' </remarks>
-    Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet) As Integer Implements IdpGLSearchDataAdapter.Fill
         ' Do the actual loading
         If Not fillDataParameters Is Nothing Then
             ' The stored values are parsed back from their strings, so each must hold one: an
@@ -510,7 +510,7 @@ Public Class dpGLSearchDataAdapter
     ''' <remarks>
     ''' Note that you can call the corresponding public load methods on the DataAdapter.
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
         ' Do the actual loading
         If Not fillDataParameters Is Nothing Then
             ' Same rules as Fill: the stored parameter values must be set and parseable, and a

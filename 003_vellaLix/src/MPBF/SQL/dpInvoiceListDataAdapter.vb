@@ -46,7 +46,7 @@ Public Class dpInvoiceListDataAdapter
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
     End Sub
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IdpInvoiceListDataAdapter.Transaction
         Get
             Transaction = daCurrentTransaction
         End Get
@@ -55,7 +55,7 @@ Public Class dpInvoiceListDataAdapter
         End Set
     End Property
 
-    Public Property Order() As ArrayList
+    Public Property Order() As ArrayList Implements IdpInvoiceListDataAdapter.Order
         Get
             Return orderArray
         End Get
@@ -152,7 +152,7 @@ Public Class dpInvoiceListDataAdapter
             Return 0
         End If
     End Function
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpInvoiceListDataAdapter.FillPage
         dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
 
         If (Not dpInvoiceListSet Is Nothing) Then
@@ -168,7 +168,7 @@ Public Class dpInvoiceListDataAdapter
     ''' Order strings are rebuilt here, so changes made to Order after construction take effect.
     ''' Cleanup in Finally disposes the store even when the query throws.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpInvoiceListDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpInvoiceListDataSet) As Integer Implements IdpInvoiceListDataAdapter.Fill
         Initialize()
         ' The connection is taken after Initialize, so it uses the transaction from the thread
         ' slot when none was set.
@@ -191,7 +191,7 @@ Public Class dpInvoiceListDataAdapter
     ''' startRow is the number of rows to skip, counted from zero, and maxRows is the page size. A
     ''' negative maxRows reads every row.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As dpInvoiceListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpInvoiceListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpInvoiceListDataAdapter.FillPage
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -214,7 +214,7 @@ Public Class dpInvoiceListDataAdapter
     ''' Counts every row of type 2. The Filter text is not part of this query, so with a filter set
     ''' the count can be larger than what Fill returns.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IdpInvoiceListDataAdapter.GetRecordCount
         Dim retval As Integer
 
         Try

@@ -218,7 +218,7 @@ Public Class dpNotesDataAdapter
 	End Function
 
 
-	Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters, IdpNotesDataAdapter.GetFillParameters
+	Public Overridable Function GetFillParameters() As IDataParameter() Implements IdpNotesDataAdapter.GetFillParameters
 
 		' The array is created once and reused. The order of its entries is UserID, SendToUserID,
 		' NoteDate.
@@ -407,7 +407,7 @@ Public Class dpNotesDataAdapter
 	End Function
 
 
-	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
 
 		dpNotesSet = dataSet
 
@@ -434,7 +434,7 @@ Public Class dpNotesDataAdapter
 	''' otherwise it throws ArgumentException. Each value is turned back into its type by parsing
 	''' its ToString text.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As NotesDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As NotesDataSet) As Integer Implements IdpNotesDataAdapter.Fill
 
 		If (Not (fillDataParameters Is Nothing)) Then
 
@@ -453,7 +453,7 @@ Public Class dpNotesDataAdapter
 
 	' FillPage. The use of IdpNotesDataAdapter interface
 	' must be used for obtaining the parameter values
-	Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
 
 		If (Not (fillDataParameters Is Nothing)) Then
 
@@ -596,7 +596,7 @@ Public Class dpNotesDataAdapter
 
 
 	' Filter applied to the DataAdapter
-	Public Property Filter() As String
+	Public Property Filter() As String Implements IdpNotesDataAdapter.Filter
 		Get
 			Filter = filterCondition
 		End Get

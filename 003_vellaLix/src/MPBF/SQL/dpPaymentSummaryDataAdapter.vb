@@ -77,7 +77,7 @@ Namespace MPBF.SQL
             End Set
         End Property
 
-        Public Property Order() As ArrayList
+        Public Property Order() As ArrayList Implements IdpPaymentSummaryDataAdapter.Order
             Get
                 Return Me.orderArray
             End Get
@@ -324,7 +324,7 @@ Namespace MPBF.SQL
             End If
         End Sub
 
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean) As Integer
+        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
             Me.Initialize()
             ' The connection is taken inside the current transaction, if any, so the read sees
             ' that transaction's uncommitted changes.
@@ -354,7 +354,7 @@ Namespace MPBF.SQL
         ''' Same as Fill, but limited to maxRows rows starting after startRow rows, with zero-based
         ''' counting.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
             Me.Initialize()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.dpPaymentSummarySet = dataSet
@@ -374,7 +374,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean) As Integer
+        Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean) As Integer Implements IdpPaymentSummaryDataAdapter.GetRecordCount
             Try
                 Me.SetFillParameters(startDate, endDate, bankedPayments, allPayments)
                 Return Me.GetInternalRecordCount(startDate, endDate, bankedPayments, allPayments)
@@ -425,7 +425,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
             Me.dpPaymentSummarySet = DirectCast(dataSet, GeneralLedgerDataSet)
             If (Not (Me.dpPaymentSummarySet) Is Nothing) Then
                 Return Me.FillPage(Me.dpPaymentSummarySet, startRow, maxRows)
@@ -443,7 +443,7 @@ Namespace MPBF.SQL
         ''' ToString and is parsed back, so it must be a value that DateTime.Parse or Boolean.Parse
         ''' accepts. If GetFillParameters was never called, this throws ArgumentException.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
             If (Not (fillDataParameters) Is Nothing) Then
                 Me.Fill(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Boolean.Parse(fillDataParameters(2).Value.ToString()), Boolean.Parse(fillDataParameters(3).Value.ToString()))
             Else
@@ -453,7 +453,7 @@ Namespace MPBF.SQL
         End Function
 
 
-        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
             If (Not (fillDataParameters) Is Nothing) Then
                 Me.FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), Boolean.Parse(fillDataParameters(2).Value.ToString()), Boolean.Parse(fillDataParameters(3).Value.ToString()), startRow, maxRows)
             Else

@@ -193,7 +193,7 @@ Namespace MPBF.SQL
         End Sub
 
         Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet, _
-                             ByVal enabledUsersOnly As Boolean) As Integer
+                             ByVal enabledUsersOnly As Boolean) As Integer Implements IdpPractitionerListDataAdapter.Fill
 
             Initialize()
 
@@ -227,7 +227,7 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As dpPractitionerListDataSet, _
                              ByVal enabledUsersOnly As Boolean, _
                              ByVal startRow As Integer, _
-                             ByVal maxRows As Integer) As Integer
+                             ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
 
 
             Initialize()
@@ -251,7 +251,7 @@ Namespace MPBF.SQL
         ''' Counts with the same filter the fill uses. The flag is also stored as a fill parameter
         ''' if none exists yet.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer
+        Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer Implements IdpPractitionerListDataAdapter.GetRecordCount
             Try
                 SetFillParameters(enabledUsersOnly)
                 Return GetInternalRecordCount(enabledUsersOnly)
@@ -304,7 +304,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
             dpPractitionerListSet = dataSet
             If Not dpPractitionerListSet Is Nothing Then
                 Return FillPage(dpPractitionerListSet, startRow, maxRows)
@@ -316,7 +316,7 @@ Namespace MPBF.SQL
             End If
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet) As Integer Implements IdpPractitionerListDataAdapter.Fill
             ' fillDataParameters(0).Value must already be set, either by an earlier Fill, FillPage
             ' or GetRecordCount with a flag, or by the caller through GetFillParameters. With no
             ' parameter array, this throws ArgumentException.
@@ -328,7 +328,7 @@ Namespace MPBF.SQL
             Return Nothing
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpPractitionerListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpPractitionerListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
             If Not (fillDataParameters Is Nothing) Then
                 FillPage(dataSet, Boolean.Parse(fillDataParameters(0).Value.ToString()), startRow, maxRows)
             Else

@@ -27,7 +27,7 @@ Public Class dpSMSResultsDataAdapter
     ''' This property should be set before calling Fill, GetRecordCount, Insert, Update or Delete
     ''' </summary>
     ''' <value></value>
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IdpSMSResultsDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -318,7 +318,7 @@ Public Class dpSMSResultsDataAdapter
     ''' <returns>
     ''' Always 0.
     ''' </returns>
-    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime) As Integer Implements IdpSMSResultsDataAdapter.Fill
         ' Initialize must run first. It pulls the transaction from the thread slot before the
         ' connection is opened with it. It also resets AV8Contact and AV9Reminde, which are only
         ' set afterwards.
@@ -365,7 +365,7 @@ Public Class dpSMSResultsDataAdapter
     ''' an <code>ORDER</code> should be specified. If no order is specified the result set might not
     ''' be returned in the same order across different pages.
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Me.dpSMSResultsSet = dataSet
@@ -391,7 +391,7 @@ Public Class dpSMSResultsDataAdapter
     ''' The returned value takes into account all the records
     ''' satisfying the conditions of the query before paging
     ''' </remarks>
-    Public Overridable Function GetRecordCount(ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime) As Integer
+    Public Overridable Function GetRecordCount(ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime) As Integer Implements IdpSMSResultsDataAdapter.GetRecordCount
         Dim internalRetVal As Integer
         Try
             ' Initialize is not called here, so the transaction is whatever the Transaction
@@ -485,7 +485,7 @@ Public Class dpSMSResultsDataAdapter
     ''' an <code>ORDER</code> should be specified. If no order is specified the result set might not
     ''' be returned in the same order across different pages. 
     ''' </remarks>
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         dpSMSResultsSet = CType(dataSet, ContactsDataSet)
         If Not dpSMSResultsSet Is Nothing Then
             Return FillPage(dpSMSResultsSet, startRow, maxRows)
@@ -507,7 +507,7 @@ Public Class dpSMSResultsDataAdapter
     ''' <returns>
     ''' Always 0.
     ''' </returns>
-    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ContactsDataSet) As Integer Implements IdpSMSResultsDataAdapter.Fill
         If Not Me.fillDataParameters Is Nothing Then
             ' The dates are recovered from the stored parameter values through ToString and
             ' DateTime.Parse, both in the current culture. If no earlier call to
@@ -532,7 +532,7 @@ Public Class dpSMSResultsDataAdapter
     ''' <returns>
     ''' Always 0.
     ''' </returns>
-    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         If Not Me.fillDataParameters Is Nothing Then
             ' This reuses the stored dates the same way as the Fill overload above.
             Me.FillPage(dataSet, DateTime.Parse(Me.fillDataParameters(0).Value.ToString), DateTime.Parse(Me.fillDataParameters(1).Value.ToString), startRow, maxRows)
@@ -595,7 +595,7 @@ Public Class dpSMSResultsDataAdapter
     Public Sub New()
         MyBase.New()
         ' Each adapter instance gets one data store, built from the configured connection string.
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Deklarit.Utils.Configuration.ConnectionString, vellaLix.MPBF.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Deklarit.Utils.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         Init_order_Contacts()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)

@@ -161,7 +161,7 @@ Public Class dpSaleableItemsDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSaleableItemsDataAdapter.FillPage
         dpSaleableItemsSet = TryCast(dataSet, dpSaleableItemsDataSet)
         'If already dpSaleableItemsDataSet, don't transfer data from the generic dataset because this can destroy controls bound to the strongly-typed datasets 
         ' like datagrids
@@ -175,7 +175,7 @@ Public Class dpSaleableItemsDataAdapter
         End If
     End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As dpSaleableItemsDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As dpSaleableItemsDataSet) As Integer Implements IdpSaleableItemsDataAdapter.Fill
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -194,7 +194,7 @@ Public Class dpSaleableItemsDataAdapter
         Fill = 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpSaleableItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpSaleableItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSaleableItemsDataAdapter.FillPage
 
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -50,7 +50,7 @@ Public Class dpSaleableItemsDataReader
         Me.orderString = dpSaleableItemsDataReader.GetOrderString(Me.Order, True)
         Me.reverseOrderString = dpSaleableItemsDataReader.GetOrderString(Me.Order, False)
         Me.dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), _
-                                                   "System.Data.SqlClient", vellaLix.Configuration.ConnectionString, _
+                                                   "System.Data.SqlClient", Configuration.ConnectionString, _
                                                    DeklaritTransaction.TransactionSlotName)
         Me.m_Disposed = False
     End Sub

@@ -36,7 +36,7 @@ Partial Public Class dpTransactionsByClientGUIDDataReader
             Me.Initialize()
             Me.orderString  = GetOrderString(Order, True)
             Me.reverseOrderString  = GetOrderString(Order, False)
-        dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, MPBF.DeklaritTransaction.TransactionSlotName)
+        dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
         End Sub
 

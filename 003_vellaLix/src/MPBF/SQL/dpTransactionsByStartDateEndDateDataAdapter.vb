@@ -225,7 +225,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' This loads every matching row. The Order property decides the sort.
         ''' </summary>
-        Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill
             Initialize()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -256,7 +256,7 @@ Namespace MPBF.SQL
         ''' <summary>
         ''' startRow is zero-based, and a negative maxRows loads every row from the start.
         ''' </summary>
-        Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
             Initialize()
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -282,7 +282,7 @@ Namespace MPBF.SQL
         ''' This returns the number of rows a fill with the same arguments would load, ignoring
         ''' paging.
         ''' </summary>
-        Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType) As Integer
+        Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.GetRecordCount
 
             Dim RecordCount As Integer
 
@@ -361,7 +361,7 @@ Namespace MPBF.SQL
             Return Nothing
         End Function
 
-        Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet) As Integer
+        Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill
             ' Filling without explicit arguments needs fill parameters that already exist. Without
             ' them this throws ArgumentException.
             If (Not fillDataParameters Is Nothing) Then
@@ -374,7 +374,7 @@ Namespace MPBF.SQL
             Return Nothing
         End Function
 
-        Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+        Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
             If (Not fillDataParameters Is Nothing) Then
                 Me.FillPage(dataSet, DateTime.Parse(fillDataParameters(0).Value.ToString()), DateTime.Parse(fillDataParameters(1).Value.ToString()), CType(Integer.Parse(fillDataParameters(2).Value.ToString()), TransactionType), startRow, maxRows)
             Else

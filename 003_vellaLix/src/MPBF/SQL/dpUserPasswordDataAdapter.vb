@@ -205,7 +205,7 @@ Public Class dpUserPasswordDataAdapter
     ''' <summary>
     ''' Loads every row for userID. The return value is always 0, not the number of rows.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer) As Integer Implements IdpUserPasswordDataAdapter.Fill
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -228,7 +228,7 @@ Public Class dpUserPasswordDataAdapter
     ''' <summary>
     ''' startRow is zero-based. maxRows below zero loads every row. The return value is always 0.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -250,7 +250,7 @@ Public Class dpUserPasswordDataAdapter
     ''' <summary>
     ''' Cleanup runs in Finally, so the data store is disposed even when the count query fails.
     ''' </summary>
-    Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer
+    Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer Implements IdpUserPasswordDataAdapter.GetRecordCount
         Try
             SetFillParameters(userID)
             Return GetInternalRecordCount(userID)
@@ -310,7 +310,7 @@ Public Class dpUserPasswordDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
         Me.dpUserPasswordSet = CType(dataSet, dpUserPasswordDataSet)
         If Not (Me.dpUserPasswordSet Is Nothing) Then
             Return FillPage(Me.dpUserPasswordSet, startRow, maxRows)
@@ -326,7 +326,7 @@ Public Class dpUserPasswordDataAdapter
     ''' This relies on a fill parameter already existing. When there is none, an ArgumentException
     ''' is thrown.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As dpUserPasswordDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpUserPasswordDataSet) As Integer Implements IdpUserPasswordDataAdapter.Fill
         If Not (fillDataParameters Is Nothing) Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
         Else
@@ -335,7 +335,7 @@ Public Class dpUserPasswordDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
         If Not (fillDataParameters Is Nothing) Then
             FillPage(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString), startRow, maxRows)
         Else
@@ -455,7 +455,7 @@ Public Class dpUserPasswordDataAdapter
     ''' The processed filter text is placed before the UserID condition in executePrivate's WHERE
     ''' clause.
     ''' </summary>
-    Public Property Filter() As String
+    Public Property Filter() As String Implements IdpUserPasswordDataAdapter.Filter
         Get
             Return filterCondition
         End Get

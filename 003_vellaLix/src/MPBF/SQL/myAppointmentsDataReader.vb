@@ -6,19 +6,19 @@ Namespace MPBF.SQL
 ''' that reader.
 ''' </summary>
 Public Class myAppointmentsDataReader
-    Implements vellaLix.MPBF.SQL.IAppointmentsDataReader
+    Implements vellaLix.MPBF.IAppointmentsDataReader
 
     Private ApptDataReader As New vellaLix.MPBF.SQL.AppointmentsDataReader
 
-    Public Sub Close() Implements MPBF.SQL.IAppointmentsDataReader.Close
+    Public Sub Close() Implements MPBF.IAppointmentsDataReader.Close
         ApptDataReader.Close()
     End Sub
 
-    Public Function Open() As System.Data.IDataReader Implements MPBF.SQL.IAppointmentsDataReader.Open
+    Public Function Open() As System.Data.IDataReader Implements MPBF.IAppointmentsDataReader.Open
         Return ApptDataReader.Open()
     End Function
 
-    Public Function OpenByAppointmentGUID(ByVal appointmentGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IAppointmentsDataReader.OpenByAppointmentGUID
+    Public Function OpenByAppointmentGUID(ByVal appointmentGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IAppointmentsDataReader.OpenByAppointmentGUID
         Return ApptDataReader.OpenByAppointmentGUID(appointmentGUID)
     End Function
 

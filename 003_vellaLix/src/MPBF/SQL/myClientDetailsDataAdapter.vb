@@ -7,19 +7,19 @@ Namespace MPBF.SQL
 ''' acts on that single reader.
 ''' </summary>
 Public Class myClientDetailsDataAdapter
-    Implements vellaLix.MPBF.SQL.IClientDetailsDataReader
+    Implements vellaLix.MPBF.IClientDetailsDataReader
 
     Private CDDR As New vellaLix.MPBF.SQL.ClientDetailsDataReader
 
-    Public Sub Close() Implements MPBF.SQL.IClientDetailsDataReader.Close
+    Public Sub Close() Implements MPBF.IClientDetailsDataReader.Close
         CDDR.Close()
     End Sub
 
-    Public Function Open() As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.Open
+    Public Function Open() As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.Open
         Return CDDR.Open()
     End Function
 
-    Public Function OpenByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByBenefitTypeGUID
+    Public Function OpenByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByBenefitTypeGUID
         Return CDDR.OpenByBenefitTypeGUID(benefitTypeGUID)
     End Function
 
@@ -27,31 +27,31 @@ Public Class myClientDetailsDataAdapter
     ''' clientCreatedBy and clientLastUpdatedBy are Integer keys, unlike the Guid keys used by the
     ''' other lookups. They are passed through unchanged.
     ''' </summary>
-    Public Function OpenByClientCreatedBy(ByVal clientCreatedBy As Integer) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByClientCreatedBy
+    Public Function OpenByClientCreatedBy(ByVal clientCreatedBy As Integer) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByClientCreatedBy
         Return CDDR.OpenByClientCreatedBy(clientCreatedBy)
     End Function
 
-    Public Function OpenByClientGUID(ByVal clientGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByClientGUID
+    Public Function OpenByClientGUID(ByVal clientGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByClientGUID
         Return CDDR.OpenByClientGUID(clientGUID)
     End Function
 
-    Public Function OpenByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByClientLastUpdatedBy
+    Public Function OpenByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByClientLastUpdatedBy
         Return CDDR.OpenByClientLastUpdatedBy(clientLastUpdatedBy)
     End Function
 
-    Public Function OpenByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByClientTitleGUID
+    Public Function OpenByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByClientTitleGUID
         Return CDDR.OpenByClientTitleGUID(clientTitleGUID)
     End Function
 
-    Public Function OpenByHealthFundGUID(ByVal healthFundGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByHealthFundGUID
+    Public Function OpenByHealthFundGUID(ByVal healthFundGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByHealthFundGUID
         Return CDDR.OpenByHealthFundGUID(healthFundGUID)
     End Function
 
-    Public Function OpenByOccupationGUID(ByVal occupationGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByOccupationGUID
+    Public Function OpenByOccupationGUID(ByVal occupationGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByOccupationGUID
         Return CDDR.OpenByOccupationGUID(occupationGUID)
     End Function
 
-    Public Function OpenByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IClientDetailsDataReader.OpenByPreferredPaymentTypeGUID
+    Public Function OpenByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IClientDetailsDataReader.OpenByPreferredPaymentTypeGUID
         Return CDDR.OpenByPreferredPaymentTypeGUID(preferredPaymentTypeGUID)
     End Function
 

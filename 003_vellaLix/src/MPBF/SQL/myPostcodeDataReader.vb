@@ -6,19 +6,19 @@ Namespace MPBF.SQL
 ''' reader.
 ''' </summary>
 Public Class myPostcodeDataReader
-    Implements vellaLix.MPBF.SQL.IPostcodeDataReader
+    Implements vellaLix.MPBF.IPostcodeDataReader
 
     Private PDR As New vellaLix.MPBF.SQL.PostcodeDataReader
 
-    Public Sub Close() Implements MPBF.SQL.IPostcodeDataReader.Close
+    Public Sub Close() Implements MPBF.IPostcodeDataReader.Close
         PDR.Close()
     End Sub
 
-    Public Function Open() As System.Data.IDataReader Implements MPBF.SQL.IPostcodeDataReader.Open
+    Public Function Open() As System.Data.IDataReader Implements MPBF.IPostcodeDataReader.Open
         Return PDR.Open()
     End Function
 
-    Public Function OpenByPostcodeGUID(ByVal postcodeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.SQL.IPostcodeDataReader.OpenByPostcodeGUID
+    Public Function OpenByPostcodeGUID(ByVal postcodeGUID As System.Guid) As System.Data.IDataReader Implements MPBF.IPostcodeDataReader.OpenByPostcodeGUID
         Return PDR.OpenByPostcodeGUID(postcodeGUID)
     End Function
 

@@ -6,15 +6,15 @@ Namespace MPBF.SQL
 ''' Order set here therefore apply to that same reader's Open.
 ''' </summary>
 Public Class mydpConsultationItemsDataReader
-    Implements MPBF.SQL.IdpConsultationItemsDataReader
+    Implements MPBF.IdpConsultationItemsDataReader
 
     Private CIDR As New MPBF.SQL.dpConsultationItemsDataReader
 
-    Public Sub Close() Implements MPBF.SQL.IdpConsultationItemsDataReader.Close
+    Public Sub Close() Implements MPBF.IdpConsultationItemsDataReader.Close
         CIDR.Close()
     End Sub
 
-    Public Property Filter() As String Implements MPBF.SQL.IdpConsultationItemsDataReader.Filter
+    Public Property Filter() As String Implements MPBF.IdpConsultationItemsDataReader.Filter
         Get
             Return CIDR.Filter
         End Get
@@ -23,11 +23,11 @@ Public Class mydpConsultationItemsDataReader
         End Set
     End Property
 
-    Public Function Open() As System.Data.IDataReader Implements MPBF.SQL.IdpConsultationItemsDataReader.Open
+    Public Function Open() As System.Data.IDataReader Implements MPBF.IdpConsultationItemsDataReader.Open
         Return CIDR.Open()
     End Function
 
-    Public Property Order() As System.Collections.ArrayList Implements MPBF.SQL.IdpConsultationItemsDataReader.Order
+    Public Property Order() As System.Collections.ArrayList Implements MPBF.IdpConsultationItemsDataReader.Order
         Get
             Return CIDR.Order
         End Get

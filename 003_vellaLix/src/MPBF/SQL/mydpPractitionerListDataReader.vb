@@ -6,22 +6,22 @@ Namespace MPBF.SQL
 ''' before Open applies to that reader.
 ''' </summary>
 Public Class mydpPractitionerListDataReader
-    Implements MPBF.SQL.IdpPractitionerListDataReader
+    Implements MPBF.IdpPractitionerListDataReader
 
     Private PLDR As New MPBF.SQL.dpPractitionerListDataReader
 
-    Public Sub Close() Implements MPBF.SQL.IdpPractitionerListDataReader.Close
+    Public Sub Close() Implements MPBF.IdpPractitionerListDataReader.Close
         PLDR.Close()
     End Sub
 
     ''' <summary>
     ''' enabledUsersOnly is passed through unchanged.
     ''' </summary>
-    Public Function Open(ByVal enabledUsersOnly As Boolean) As System.Data.IDataReader Implements MPBF.SQL.IdpPractitionerListDataReader.Open
+    Public Function Open(ByVal enabledUsersOnly As Boolean) As System.Data.IDataReader Implements MPBF.IdpPractitionerListDataReader.Open
         Return PLDR.Open(enabledUsersOnly)
     End Function
 
-    Public Property Order() As System.Collections.ArrayList Implements MPBF.SQL.IdpPractitionerListDataReader.Order
+    Public Property Order() As System.Collections.ArrayList Implements MPBF.IdpPractitionerListDataReader.Order
         Get
             Return PLDR.Order
         End Get

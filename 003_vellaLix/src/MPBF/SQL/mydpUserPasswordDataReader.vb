@@ -6,15 +6,15 @@ Namespace MPBF.SQL
 ''' set here apply to that same reader when Open runs.
 ''' </summary>
 Public Class mydpUserPasswordDataReader
-    Implements MPBF.SQL.IdpUserPasswordDataReader
+    Implements MPBF.IdpUserPasswordDataReader
 
     Private UPDR As New MPBF.SQL.dpUserPasswordDataReader
     
-    Public Sub Close() Implements MPBF.SQL.IdpUserPasswordDataReader.Close
+    Public Sub Close() Implements MPBF.IdpUserPasswordDataReader.Close
         UPDR.Close()
     End Sub
     
-    Public Property Filter() As String Implements MPBF.SQL.IdpUserPasswordDataReader.Filter
+    Public Property Filter() As String Implements MPBF.IdpUserPasswordDataReader.Filter
         Get
             Return UPDR.Filter
         End Get
@@ -26,11 +26,11 @@ Public Class mydpUserPasswordDataReader
     ''' <summary>
     ''' userID is passed through unchanged to the wrapped reader.
     ''' </summary>
-    Public Function Open(ByVal userID As Integer) As System.Data.IDataReader Implements MPBF.SQL.IdpUserPasswordDataReader.Open
+    Public Function Open(ByVal userID As Integer) As System.Data.IDataReader Implements MPBF.IdpUserPasswordDataReader.Open
         Return UPDR.Open(userID)
     End Function
     
-    Public Property Order() As System.Collections.ArrayList Implements MPBF.SQL.IdpUserPasswordDataReader.Order
+    Public Property Order() As System.Collections.ArrayList Implements MPBF.IdpUserPasswordDataReader.Order
         Get
             Return UPDR.Order
         End Get

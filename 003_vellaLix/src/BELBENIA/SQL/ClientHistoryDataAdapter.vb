@@ -16,18 +16,6 @@ Partial Public Class ClientHistoryDataAdapter
 
 #Region "Fields"
 
-	Private rowClientHistory As ClientHistoryDataSet.ClientHistoryRow
-	Private ReadOnly m_SelectString21 As String
-	Private RcdFound21 As Int16
-	Private IsModified As Int16
-	Private scmdbuf As String
-	Private m_WhereString As String
-	Private dsDefault As DataStore
-	Private connDefault As ReadWriteConnection
-	Private cmClientHistorySelect5 As ReadWriteCommand
-	Private ClientHistorySelect5 As IDataReader
-	Private Gx_mode As StatementType
-	Private sMode21 As StatementType
 #End Region 'Fields
 
 #Region "Methods"

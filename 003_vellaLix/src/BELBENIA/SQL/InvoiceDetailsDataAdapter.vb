@@ -16,54 +16,30 @@ Namespace MPBF.SQL
 
 #Region "Private variables"
 
-        Private rowGeneralLedger As InvoiceDetailsDataSet.GeneralLedgerRow
 
-        Private RcdFound39 As Int16
 
-        Private _Condition As Boolean
 
-        Dim dsDefault As DataStore
 
-        Dim resourceManager As Resources.ResourceManager
 
-        Dim resourceManagerTables As Resources.ResourceManager
 
-        Dim connDefault As Deklarit.Data.ReadWriteConnection
 
-        Private Gx_mode As System.Data.StatementType
-        Private sMode39 As System.Data.StatementType
 
 #End Region
 
-        Private m__GLAmountOriginal As Object
 
-        Private m__GLEntryCreatedByOriginal As Object
 
-        Private m__GLFullPartialPaymentOriginal As Object
 
-        Private m__GLIDOriginal As Object
 
-        Private m__GLLocationIDOriginal As Object
 
-        Private m__GLPaidByClientEntryTypeIDOriginal As Object
 
-        Private m__GLPractitionerIDOriginal As Object
 
-        Private m__GLTransactionDateTimeOriginal As Object
 
-        Private m__GLTransactionNotesOriginal As Object
 
-        Private m__GLTransactionNotes_PrivateOriginal As Object
 
-        Private m__GLTransactionTypeIDOriginal As Object
 
-        Private m__ChequeNumberOriginal As Object
 
-        Private m__ClientGUIDOriginal As Object
 
-        Private m__InvoicePrintedOriginal As Object
 
-        Private m__InvoiceStatusOriginal As Object
 
 
 #Region "Primary Key Query"

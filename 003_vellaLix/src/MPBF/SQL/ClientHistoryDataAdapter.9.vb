@@ -12,6 +12,13 @@ Namespace MPBF.SQL
 	Partial Public Class ClientHistoryDataAdapter
 		Implements System.Data.IDataAdapter, IClientHistoryDataAdapter
 
+		''' <summary>The data store's typed readers, which ScanLoadClienthistory reads the columns with.</summary>
+		Private ReadOnly Property db() As Deklarit.Data.DbmsHandler
+			Get
+				Return dsDefault.Db
+			End Get
+		End Property
+
 #Region "ClientHistorySQLMethods"
 
 		''' <summary>

@@ -455,7 +455,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' <summary>
 	''' Returns 0 even when a row is loaded. A missing row is reported only through the exception.
 	''' </summary>
-	Public Overridable Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Integer
+	Public Overridable Function Fill(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.Fill
 		If Not Me.FillByClientHistoryGUID(dataSet, clientHistoryGUID) Then
 			' The message is formatted with InvariantCulture from the "inex" resource, with the
 			' table's resource name filled in.
@@ -464,7 +464,7 @@ Partial Public Class ClientHistoryDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function Fill(ByVal dataSet As ClientHistoryDataSet) As Integer
+	Public Overridable Function Fill(ByVal dataSet As ClientHistoryDataSet) As Integer Implements IClientHistoryDataAdapter.Fill
 		' Once GetFillParameters has been called, this overload always loads one record by key and
 		' never the whole table, because nothing resets fillDataParameters. The parameter's Value
 		' must be set first. If it is Nothing, the ToString call throws NullReferenceException. If
@@ -495,7 +495,7 @@ Partial Public Class ClientHistoryDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean
+	Public Overridable Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean Implements IClientHistoryDataAdapter.FillByClientHistoryGUID
 		' The connection is opened before the Try, so Cleanup runs only for failures inside the
 		' load itself.
 		Me.InitializeMembers()
@@ -523,7 +523,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' <summary>
 	''' Returns 0, not the number of rows loaded. Use GetRecordCountByClientGUID for the count.
 	''' </summary>
-	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.FillByClientGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientHistorySet = dataSet
@@ -542,7 +542,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' startRow and maxRows go straight to LoadByClientGUID. FillByClientGUID passes 0 and -1 in
 	''' their place.
 	''' </summary>
-	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPageByClientGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientHistorySet = dataSet
@@ -562,7 +562,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' <summary>
 	''' InitializeMembers is inside the Try, so Cleanup runs even when setup fails.
 	''' </summary>
-	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
+	Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.GetRecordCountByClientGUID
 		Try
 			Me.InitializeMembers()
 			Return Me.GetInternalRecordCountByClientGUID(clientGUID)
@@ -622,7 +622,7 @@ Partial Public Class ClientHistoryDataAdapter
 	''' Like Fill(ClientHistoryDataSet) without parameters, but it ignores fillDataParameters and
 	''' always pages over all rows.
 	''' </summary>
-	Public Overridable Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPage
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientHistorySet = dataSet
@@ -635,7 +635,7 @@ Partial Public Class ClientHistoryDataAdapter
 		Return 0
 	End Function
 
-	Public Overridable Function GetRecordCount() As Integer
+	Public Overridable Function GetRecordCount() As Integer Implements IClientHistoryDataAdapter.GetRecordCount
 		Try
 			Me.InitializeMembers()
 			Return Me.GetInternalRecordCount()

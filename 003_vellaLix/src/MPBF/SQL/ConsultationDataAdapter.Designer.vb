@@ -9,8 +9,8 @@ Partial Public Class ConsultationDataAdapter
 	Private rowConsultation As ConsultationDataSet.ConsultationRow
 	
 	
-	Public Event ConsultationUpdating As ConsultationUpdateEventHandler Implements IConsultationDataAdapter.ConsultationUpdating
-	Public Event ConsultationUpdated As ConsultationUpdateEventHandler Implements IConsultationDataAdapter.ConsultationUpdated
+	Public Event ConsultationUpdating As ConsultationUpdateEventHandler
+	Public Event ConsultationUpdated As ConsultationUpdateEventHandler
 	Private RcdFound25 As Short
 	Private dsDefault As Deklarit.Data.DataStore
 	Private ConsultationSelect5 As IDataReader

@@ -224,7 +224,7 @@ Namespace MPBF.SQL
 			Return Fill(dataSet, CType(dataRecord("ConsultationGUID"), Guid))
 		End Function
 
-		Public Overridable Overloads Function Fill(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Integer
+		Public Overridable Overloads Function Fill(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Integer Implements IConsultationDataAdapter.Fill
 			If Not FillByConsultationGUID(dataSet, consultationGUID) Then
 				' A missing record is an exception here, not a return value; the message combines
 				' the resource strings "inex" and "Consultation".
@@ -233,7 +233,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-    Public Overridable Overloads Function Fill(ByVal dataSet As ConsultationDataSet) As Integer
+    Public Overridable Overloads Function Fill(ByVal dataSet As ConsultationDataSet) As Integer Implements IConsultationDataAdapter.Fill
       ' A parameter list exists once GetFillParameters has been called; its first Value is then
       ' read as the single key to load, for example a Guid assigned by the caller.
       If fillDataParameters IsNot Nothing Then
@@ -273,7 +273,7 @@ Namespace MPBF.SQL
 		'
 		'************************************************************************
 
-		Public Overridable Function FillByConsultationGUID(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Boolean
+		Public Overridable Function FillByConsultationGUID(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Boolean Implements IConsultationDataAdapter.FillByConsultationGUID
 			' The connection is taken before the Try, so Cleanup runs only once the load has
 			' started.
 			InitializeMembers()
@@ -306,7 +306,7 @@ Namespace MPBF.SQL
 		'
 		'************************************************************************
 
-		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid) As Integer
+		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid) As Integer Implements IConsultationDataAdapter.FillByAppointmentGUID
 
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -336,7 +336,7 @@ Namespace MPBF.SQL
 		'
 		'************************************************************************
 
-		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPageByAppointmentGUID
 
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -364,7 +364,7 @@ Namespace MPBF.SQL
 		' Description: returns the total number of records.
 		'
 
-		Public Overridable Function GetRecordCountByAppointmentGUID(ByVal appointmentGUID As Guid) As Integer
+		Public Overridable Function GetRecordCountByAppointmentGUID(ByVal appointmentGUID As Guid) As Integer Implements IConsultationDataAdapter.GetRecordCountByAppointmentGUID
 
 			Dim res As Integer
 			Try
@@ -441,7 +441,7 @@ Namespace MPBF.SQL
             Return 0
 		End Function
 
-		Public Overridable Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+		Public Overridable Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPage
 			InitializeMembers()
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ConsultationSet = dataSet
@@ -455,7 +455,7 @@ Namespace MPBF.SQL
 			Return 0
 		End Function
 
-		Public Overridable Function GetRecordCount() As Integer
+		Public Overridable Function GetRecordCount() As Integer Implements IConsultationDataAdapter.GetRecordCount
 			Dim res As Integer
 			Try
 				InitializeMembers()

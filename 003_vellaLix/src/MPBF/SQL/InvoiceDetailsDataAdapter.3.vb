@@ -17,7 +17,7 @@ Namespace MPBF.SQL
     ''' </summary>
     ''' <param name="dataSet">Deklarit.MPBF.InvoiceDetailsDataSet object to load data into</param>
     ''' <returns></returns>
-    Public Overridable Function FillByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer) As Integer
+    Public Overridable Function FillByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillByGLLocationID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       Me.InvoiceDetailsSet = dataSet
@@ -37,7 +37,7 @@ Namespace MPBF.SQL
       ' Returns 0 whatever number of rows is loaded.
       Return 0
     End Function
-    Public Overridable Function FillPageByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillPageByGLLocationID
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       Me.InvoiceDetailsSet = dataSet
@@ -54,7 +54,7 @@ Namespace MPBF.SQL
     ''' <summary>
     ''' Counts the general ledger rows for one location; Cleanup runs even when the query throws.
     ''' </summary>
-    Public Overridable Function GetRecordCountByGLLocationID(ByVal gLLocationID As Integer) As Integer
+    Public Overridable Function GetRecordCountByGLLocationID(ByVal gLLocationID As Integer) As Integer Implements IInvoiceDetailsDataAdapter.GetRecordCountByGLLocationID
       Try
         InitializeMembers()
         Return GetInternalRecordCountByGLLocationID(gLLocationID)
@@ -106,7 +106,7 @@ Namespace MPBF.SQL
     ''' Loads a page of rows without a location filter and then accepts the changes, as the
     ''' per-location page load does.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As InvoiceDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As InvoiceDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillPage
       InitializeMembers()
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       Me.InvoiceDetailsSet = dataSet
@@ -122,7 +122,7 @@ Namespace MPBF.SQL
     ''' <summary>
     ''' Counts every general ledger row with the same NOLOCK read as the per-location count.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IInvoiceDetailsDataAdapter.GetRecordCount
       Try
         InitializeMembers()
         Return GetInternalRecordCount()

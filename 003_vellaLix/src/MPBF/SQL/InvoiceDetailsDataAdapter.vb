@@ -118,7 +118,7 @@ Partial Public Class InvoiceDetailsDataAdapter
 
     Private m_Command As ReadWriteCommand
 
-    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer
+    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer Implements IInvoiceDetailsDataAdapter1.Update_Override
 
         ' Current rows, modes and running totals live in instance fields, so one instance must not
         ' run two updates at the same time.

@@ -1,0 +1,82 @@
+' The presenters' data jobs (006) that run through XPO, on a fresh solo database made from the shipped
+' schema in a temporary folder.
+Imports DevExpress.Xpo
+Imports System.Data.SqlServerCe
+Imports vellaLix.Data
+Imports vellaLix.MPPresenter
+Imports Xunit
+
+Namespace Presenters
+
+    <Collection("XpoDefault")>
+    Public Class MaintenancePresenterTests
+        Implements IDisposable, ITitles, ICalendarManagement
+
+        Private ReadOnly _file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sdf")
+        Private ReadOnly _connectionString As String = "Data Source=" & _file
+
+        Public Sub New()
+            MPLicense.Config.CreateSoloDatabase(_connectionString)
+            XpoDefault.DataLayer = XpoDefault.GetDataLayer(DevExpress.Xpo.DB.MSSqlCEConnectionProvider.GetConnectionString(_file, ""), AutoCreateOption.None)
+            Session.DefaultSession = Nothing
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            XpoDefault.DataLayer = Nothing
+            IO.File.Delete(_file)
+        End Sub
+
+        Private Function Query(ByVal sql As String) As DataTable
+            Using con As New SqlCeConnection(_connectionString)
+                con.Open()
+                Return SoloDatabase.Query(con, sql)
+            End Using
+        End Function
+
+        Public Property TitlesList As XPCollection(Of Titles) Implements ITitles.TitlesList
+        Public Property UserList As XPCollection(Of Users) Implements ICalendarManagement.UserList
+        Public Property CalendarList As XPCollection(Of CalendarVisibility) Implements ICalendarManagement.CalendarList
+        Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID
+
+        ' J94: the titles list keeps a new title pending until Update saves it.
+        <Fact>
+        Public Sub Titles_NewTitleIsPendingUntilUpdateSavesIt()
+            Dim presenter As New TitlesPresenter(Me)
+            Assert.Same(presenter.TitlesList, TitlesList)
+            Assert.False(presenter.HasChanges())
+
+            TitlesList.Add(New Titles(TitlesList.Session) With {.Title = "Dr", .TitleGender = "F"})
+            Assert.True(presenter.HasChanges())
+            Assert.Equal(0, Query("SELECT * FROM [Titles]").Rows.Count)
+
+            presenter.Update()
+            Assert.False(presenter.HasChanges())
+            Assert.Equal("Dr", Query("SELECT [Title] FROM [Titles] WHERE [TitleGender] = 'F'").Rows(0)(0))
+            Assert.Equal(1, New TitlesPresenter(Me).TitlesList.Count)
+        End Sub
+
+        ' J106: a calendar given to a user is listed for that user with its practitioner, and its
+        ' settings are saved with SaveChanges; a disabled practitioner's calendar is left out.
+        <Fact>
+        Public Sub CalendarManagement_GivesAUserAPractitionersCalendarAndSavesItsSettings()
+            Using con As New SqlCeConnection(_connectionString)
+                con.Open()
+                SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname], [UserLastName], [UserEnabled]) VALUES (2, ?, ?, 0)", "Old", "Hand")
+            End Using
+            Dim presenter As New CalendarManagementPresenter(Me)
+
+            presenter.AddCV(1, 1)
+            presenter.AddCV(1, 2)
+            presenter.GetCalendars(1)
+            Dim calendar As CalendarVisibility = Assert.Single(CalendarList.Cast(Of CalendarVisibility))
+            Assert.Equal(1, calendar.Practitioner.UserID)
+
+            calendar.ShowCalendar = True
+            presenter.SaveChanges()
+            Assert.True(CBool(Query("SELECT [ShowCalendar] FROM [CalendarVisibility] WHERE [PractitionerID] = 1").Rows(0)(0)))
+            Assert.Equal(2, Query("SELECT * FROM [CalendarVisibility] WHERE [UserID] = 1").Rows.Count)
+        End Sub
+
+    End Class
+
+End Namespace

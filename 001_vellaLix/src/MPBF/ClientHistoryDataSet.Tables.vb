@@ -46,7 +46,6 @@ Partial Public Class ClientHistoryDataSet
         Me.Namespace = "http://www.tempuri.org/ClientHistory"
         Me.tableClientHistory = New ClientHistoryDataTable()
         MyBase.Tables.Add(Me.tableClientHistory)
-        Me.ExtendedProperties.Add("NameSpace", "vellaLix.MPBF.SQL")
     End Sub
 
     Partial Public Class ClientHistoryDataTable
@@ -132,10 +131,6 @@ Partial Public Class ClientHistoryDataSet
         Public Function NewClientHistoryRow() As ClientHistoryRow
             Return CType(Me.NewRow(), ClientHistoryRow)
         End Function
-
-        Public Sub RemoveClientHistoryRow(ByVal row As ClientHistoryRow)
-            Me.Rows.Remove(row)
-        End Sub
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
             Return New ClientHistoryRow(builder)
@@ -337,10 +332,12 @@ Partial Public Class ClientHistoryDataSet
             Me.columnHText59 = New Global.System.Data.DataColumn("HText59", GetType(String), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHText59)
             Me.columnClientHistoryGUID = New Global.System.Data.DataColumn("ClientHistoryGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientHistoryGUID.DefaultValue = Global.System.Guid.Empty
             Me.columnClientHistoryGUID.AllowDBNull = False
             Me.columnClientHistoryGUID.Unique = True
             MyBase.Columns.Add(Me.columnClientHistoryGUID)
             Me.columnClientGUID = New Global.System.Data.DataColumn("ClientGUID", GetType(System.Guid), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnClientGUID.DefaultValue = Global.System.Guid.Empty
             MyBase.Columns.Add(Me.columnClientGUID)
             Me.columnHNumeric1 = New Global.System.Data.DataColumn("HNumeric1", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnHNumeric1)

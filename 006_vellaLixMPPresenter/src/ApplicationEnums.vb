@@ -57,6 +57,17 @@ Public Class ApplicationEnums
         Open = 1
     End Enum
 
+    ' The stored InvoiceStatus values under the names the invoice presenter sets them by.
+    Public Enum InvoiceStatus
+        PaymentPending = InvoiceState.Closed
+        Open = InvoiceState.Open
+    End Enum
+
+    ' The screen a client list is asked for; its value is the client entry type that screen lists.
+    Public Enum vellaLixModules
+        DocumentAdd = ClientType.Client
+    End Enum
+
     Public Enum ClientDocumentSaveOptions
         ClientRecord
         Computer

@@ -172,11 +172,11 @@ Imports DevExpress.Data.Filtering
     ''' string when there is none.
     ''' </summary>
     Private Function GetClientEmailAddress() As String
-        Dim ClientEmail As Email
-        ClientEmail = _session.FindObject(Of Email)(CriteriaOperator.Parse("Client.ClientGUID = ? AND PrimaryEmail = ?", _view.ClientGUIDToBeCharged, True))
+        Dim ClientEmail As Data.Email
+        ClientEmail = _session.FindObject(Of Data.Email)(CriteriaOperator.Parse("Client.ClientGUID = ? AND PrimaryEmail = ?", _view.ClientGUIDToBeCharged, True))
         GetClientEmailAddress = ""
         If ClientEmail Is Nothing Then
-            ClientEmail = _session.FindObject(Of Email)(CriteriaOperator.Parse("Client.ClientGUID = ?", _view.ClientGUIDToBeCharged, True))
+            ClientEmail = _session.FindObject(Of Data.Email)(CriteriaOperator.Parse("Client.ClientGUID = ?", _view.ClientGUIDToBeCharged, True))
         End If
         If ClientEmail IsNot Nothing Then
             GetClientEmailAddress = ClientEmail.EmailAddress

@@ -423,7 +423,7 @@ Public Class TemplateEditorDXPresenter
         ' Returns Nothing, not an empty array, when the client is not found or has no email
         ' addresses, so callers must test for Nothing.
         If Not theClient Is Nothing AndAlso theClient.Emails.Count >= 1 Then
-            For Each clientemail As Email In theClient.Emails
+            For Each clientemail As Data.Email In theClient.Emails
                 retListStr.Add(clientemail.EmailAddress)
             Next
             Return retListStr.ToArray

@@ -12,6 +12,11 @@ Public Class uSMS
     Private SMSProvider As ApplicationEnums.SMSProvider
     Private _smsHelper As ISMSHelper
 
+    ' The reply options (the SMSGlobalReplies setting) that change how a reminder is sent: replies to
+    ' the registered e-mail address go out through the e-mail to SMS gateway.
+    Public Enum SMSReplyOptions
+        Email2SMS = 1
+    End Enum
 
     Public Property ClientGUID As System.Guid Implements ISMS.ClientGUID
 

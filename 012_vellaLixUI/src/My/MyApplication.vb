@@ -1,0 +1,96 @@
+' The program's start (the application framework's part of vellaLix.exe, MyType WindowsForms, that the
+' first commit does not hold): the settings, the splash, the licence check and the data settings, and
+' the members the screens read on My.Application.
+Imports System.Configuration
+Imports Microsoft.VisualBasic.ApplicationServices
+
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("vellaLix.Tests")>
+
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        ''' <summary>
+        ''' The program's settings, read from the registry at the start.
+        ''' </summary>
+        Public Shared ReadOnly LANNEVEL As New MPPresenter.QuadaLia
+
+        ''' <summary>
+        ''' True while the sync that the splash starts is running (SplashForm.SyncCompleted ends it).
+        ''' </summary>
+        Public Shared StartupSynch As Boolean
+
+        Public Shared NetworkVersion As Boolean
+
+        ''' <summary>
+        ''' Connected to the network database: the mode the program keeps in its settings.
+        ''' </summary>
+        Public Shared ReadOnly Property Online As Boolean
+            Get
+                Return My.Settings.Mode = "Online"
+            End Get
+        End Property
+
+        Public Sub New()
+            MyBase.New(AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutdownStyle = ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        ''' <summary>
+        ''' The start, in order: settings, splash, licence check, data settings, the sync a syncing
+        ''' network computer runs first. The splash stays open until the main window has loaded.
+        ''' Without a full, valid licence the program ends here.
+        ''' </summary>
+        Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As StartupEventArgs) Handles Me.Startup
+            LANNEVEL.LoadSettings()
+            Dim splash As New SplashForm
+            splash.Show()
+            DoEvents()
+
+            If Not MPLicense.MPLicense.CheckLicense2() Then
+                e.Cancel = True
+                Return
+            End If
+
+            Try
+                ConnectData()
+                RegisterDataFactories()
+            Catch ex As Exception
+                DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Error on startup", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                e.Cancel = True
+                Return
+            End Try
+
+            If NetworkVersion AndAlso LANNEVEL.ComputerSyncs Then
+                StartupSynch = True
+                splash.StartSync()
+                Do While StartupSynch
+                    DoEvents()
+                Loop
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' The data settings: the version the registry names, the solo database the .config names
+        ''' (created when it is missing) and XPO's data layer.
+        ''' </summary>
+        Friend Shared Sub ConnectData()
+            NetworkVersion = MPLicense.Config.getIsNetworkVersion()
+            If Not NetworkVersion Then MPLicense.Config.CreateSoloDatabase(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
+            MPLicense.XpoDataLayer.Connect(NetworkVersion)
+        End Sub
+
+        ''' <summary>
+        ''' The data adapters and readers of the data layer the .config names, for every screen.
+        ''' </summary>
+        Friend Shared Sub RegisterDataFactories()
+            MPBF.DataAdapterFactory.Provider = New MPBF.DynamicDataAdapterFactory()
+            MPBF.DataReaderFactory.Provider = New MPBF.DynamicDataReaderFactory(ConfigurationManager.AppSettings("DataReaderFactoryClass"))
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,38 @@
+' The program's own settings (the user section vellaLix.UI.My.MySettings of vellaLix.exe.config, which
+' the data layers also read by name), with the settings the screens in the build use.
+Namespace My
+
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' "Online" while the network database can be reached.
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property Mode() As String
+            Get
+                Return CType(Me("Mode"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("Mode") = value
+            End Set
+        End Property
+    End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.vellaLix.UI.My.MySettings
+            Get
+                Return Global.vellaLix.UI.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -45,20 +45,6 @@ Namespace DevExpress.Xpo
             Next
         End Sub
 
-        Public Overloads Function Add(ByVal name As String, ByVal sorting As SortDirection, ByVal [property] As String, ByVal group As Boolean, ByVal fetch As Boolean) As ViewProperty
-            Dim added As New ViewProperty(name, sorting, [property], group, fetch)
-            Add(added)
-            Return added
-        End Function
-
-        Default Public Overloads ReadOnly Property Item(ByVal name As String) As ViewProperty
-            Get
-                For Each viewProperty As ViewProperty In Me
-                    If String.Equals(viewProperty.Name, name, StringComparison.OrdinalIgnoreCase) Then Return viewProperty
-                Next
-                Return Nothing
-            End Get
-        End Property
     End Class
 
     ''' <summary>One row of a view: its values by position or by property name.</summary>
@@ -108,26 +94,14 @@ Namespace DevExpress.Xpo
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal container As IContainer)
-            container.Add(Me)
-        End Sub
-
         Public Sub New(ByVal session As Session, ByVal objectType As Type)
             _session = session
             _objectType = objectType
         End Sub
 
-        Public Sub New(ByVal session As Session, ByVal objectType As Type, ByVal properties As String, ByVal criteria As CriteriaOperator)
-            Me.New(session, objectType)
-            For Each name As String In properties.Split(";"c)
-                Me.Properties.Add(name, SortDirection.None, "[" & name & "]", False, True)
-            Next
-            _criteria = criteria
-        End Sub
-
         Public Property Session As Session
             Get
-                Return If(_session, Session.DefaultSession)
+                Return If(_session, Global.DevExpress.Xpo.Session.DefaultSession)
             End Get
             Set(ByVal value As Session)
                 _session = value
@@ -164,7 +138,7 @@ Namespace DevExpress.Xpo
             End Set
         End Property
 
-        Public Sub Reload()
+        Private Sub Reload()
             _rows = Nothing
             OnListChanged(ListChangedType.Reset, -1)
         End Sub
@@ -181,37 +155,70 @@ Namespace DevExpress.Xpo
                 If _rows IsNot Nothing Then Return _rows
                 _rows = New List(Of ViewRecord)
                 If _objectType Is Nothing OrElse Properties.Count = 0 Then Return _rows
-                Dim session As Session = Me.Session
-                Dim info As XPClassInfo = session.GetClassInfo(_objectType)
-                Dim builder As New SqlBuilder(info, TypeOf session.DataLayer Is SimpleDataLayer AndAlso DirectCast(session.DataLayer, SimpleDataLayer).IsSqlServer)
-                Dim columns As New List(Of String), groupBy As New List(Of String), orderBy As New List(Of String)
                 Dim names As New List(Of String)
+                For Each viewProperty As ViewProperty In Properties
+                    names.Add(viewProperty.Name)
+                Next
                 _types = New Type(Properties.Count - 1) {}
-                For i As Integer = 0 To Properties.Count - 1
-                    Dim expression As String = builder.Expression(Properties(i).Property, "", _types(i))
-                    columns.Add(expression)
-                    names.Add(Properties(i).Name)
-                    If Properties(i).Group Then groupBy.Add(expression)
-                Next
-                Dim where As String = builder.Where(_criteria)
-                For Each sort As SortProperty In Sorting
-                    orderBy.Add(builder.Sort(sort))
-                Next
-                For i As Integer = 0 To Properties.Count - 1
-                    If Properties(i).Sorting <> SortDirection.None Then orderBy.Add(columns(i) & If(Properties(i).Sorting = SortDirection.Descending, " DESC", ""))
-                Next
-                Dim data As SelectedData = session.ExecuteQuery(builder.BuildSelect(columns, where, groupBy, orderBy, TopReturnedRecords), builder.Parameters)
-                For Each row As SelectStatementResultRow In data.ResultSet(0).Rows
-                    Dim values(Properties.Count - 1) As Object
-                    For i As Integer = 0 To values.Length - 1
-                        Dim reference As XPClassInfo = session.Dictionary.QueryClassInfo(_types(i))
-                        values(i) = If(reference IsNot Nothing, session.GetObjectByKey(reference.ClassType, row.Values(i)), Coerce(row.Values(i), _types(i)))
-                    Next
-                    _rows.Add(New ViewRecord(names, values))
-                Next
+                Try
+                    LoadFromQuery(names)
+                Catch ex As NotStoredException
+                    _rows.Clear()
+                    LoadFromObjects(names)
+                End Try
                 Return _rows
             End Get
         End Property
+
+        Private Sub LoadFromQuery(ByVal names As List(Of String))
+            Dim session As Session = Me.Session
+            Dim info As XPClassInfo = session.GetClassInfo(_objectType)
+            Dim builder As New SqlBuilder(info, TypeOf session.DataLayer Is SimpleDataLayer AndAlso DirectCast(session.DataLayer, SimpleDataLayer).IsSqlServer)
+            Dim columns As New List(Of String), groupBy As New List(Of String), orderBy As New List(Of String)
+            For i As Integer = 0 To Properties.Count - 1
+                Dim expression As String = builder.Expression(Properties(i).Property, "", _types(i))
+                columns.Add(expression)
+                If Properties(i).Group Then groupBy.Add(expression)
+            Next
+            Dim where As String = builder.Where(_criteria)
+            For Each sort As SortProperty In Sorting
+                orderBy.Add(builder.Sort(sort))
+            Next
+            For i As Integer = 0 To Properties.Count - 1
+                If Properties(i).Sorting <> SortDirection.None Then orderBy.Add(columns(i) & If(Properties(i).Sorting = SortDirection.Descending, " DESC", ""))
+            Next
+            Dim data As SelectedData = session.ExecuteQuery(builder.BuildSelect(columns, where, groupBy, orderBy, TopReturnedRecords), builder.Parameters)
+            For Each row As SelectStatementResultRow In data.ResultSet(0).Rows
+                Dim values(Properties.Count - 1) As Object
+                For i As Integer = 0 To values.Length - 1
+                    Dim reference As XPClassInfo = session.Dictionary.QueryClassInfo(_types(i))
+                    values(i) = If(reference IsNot Nothing, session.GetObjectByKey(reference.ClassType, row.Values(i)), Coerce(row.Values(i), _types(i)))
+                Next
+                _rows.Add(New ViewRecord(names, values))
+            Next
+        End Sub
+
+        ''' <summary>A view over members with no column: the objects are loaded and the expressions evaluated on them.</summary>
+        Private Sub LoadFromObjects(ByVal names As List(Of String))
+            Dim info As XPClassInfo = Session.GetClassInfo(_objectType)
+            Dim objects As List(Of PersistentBase) = Session.LoadObjects(info, _criteria, Sorting, 0)
+            Dim records As New List(Of Object())
+            For Each item As PersistentBase In objects
+                Dim values(Properties.Count - 1) As Object
+                For i As Integer = 0 To values.Length - 1
+                    values(i) = CriteriaEvaluator.Evaluate(item, Properties(i).Property)
+                    If values(i) IsNot Nothing Then _types(i) = values(i).GetType()
+                Next
+                records.Add(values)
+            Next
+            For i As Integer = Properties.Count - 1 To 0 Step -1
+                Dim index As Integer = i, direction As Integer = If(Properties(i).Sorting = SortDirection.Descending, -1, 1)
+                If Properties(i).Sorting <> SortDirection.None Then records = records.OrderBy(Function(values) values(index), Comparer(Of Object).Create(Function(a, b) direction * CriteriaEvaluator.Compare(a, b))).ToList()
+            Next
+            For Each values As Object() In records.Take(If(TopReturnedRecords > 0, TopReturnedRecords, records.Count))
+                _rows.Add(New ViewRecord(names, values))
+            Next
+        End Sub
 
         Public Overrides Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection
             Dim columns As New List(Of PropertyDescriptor)

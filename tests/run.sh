@@ -8,6 +8,8 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 mkdir -p TestResults
 export MONO_IOMAP=all
+# The tests keep the machine-wide registry (HKEY_LOCAL_MACHINE) in a folder of their own.
+export MONO_REGISTRY_PATH=$(mktemp -d)
 set +e
 xvfb-run -a -n $((100 + RANDOM % 800)) mono "$runner" bin/vellaLix.Tests.dll -noshadow -xml TestResults/results.xml "$@" 2>&1 | tee TestResults/output.txt
 code=${PIPESTATUS[0]}

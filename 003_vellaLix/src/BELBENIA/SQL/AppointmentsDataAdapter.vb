@@ -19,71 +19,23 @@ Partial Public Class AppointmentsDataAdapter
     ''' rowAppointments is the current row. Scans write into it, and after a load it refers to the
     ''' table's last row.
     ''' </summary>
-    Private AppointmentsSet As AppointmentsDataSet
-    Private rowAppointments As AppointmentsDataSet.AppointmentsRow
 
     ''' <summary>
     ''' This is nonzero while the current scan has a record, and it is set to 1 only by the scan and
     ''' load code.
     ''' </summary>
-    Private RcdFound6 As Short
-    Private IsModified As Short
-    Private recordCount As Integer
 
-    Private scmdbuf As [String]
-    Private m_WhereString As [String]
-    Private _Gxremove As Boolean
-    Private m__LastNameIsNull As Boolean
-    Private m__FirstNameIsNull As Boolean
-    Private m__PreferredNameIsNull As Boolean
-    Private _Condition As Boolean
 
     ''' <summary>
     ''' These hold the client names from the last scanned record, with their null flags beside them.
     ''' </summary>
-    Private m_LastName As String
-    Private m_FirstName As String
-    Private m_PreferredName As String
 
-    Private dsDefault As DataStore
-    Private resourceManager As System.Resources.ResourceManager
 
-    Private resourceManagerTables As System.Resources.ResourceManager
 
-    Private cmAppointmentsSelect10 As ReadWriteCommand
-    Private AppointmentsSelect10 As System.Data.IDataReader
-    Private Gx_mode As System.Data.StatementType
 
     ''' <summary>
     ''' These hold original column values, set up in Initialize.
     ''' </summary>
-    Private m__AppointmentCreatedOriginal As Object
-    Private m__ReminderSentOriginal As Object
-    Private m__ClientHasArrivedOriginal As Object
-    Private m__AppointmentConfirmationLetterOriginal As Object
-    Private m__AppointmentConfirmationLetterSentOriginal As Object
-    Private m__AllDayOriginal As Object
-    Private m__TypeIDOriginal As Object
-    Private m__StatusIDOriginal As Object
-    Private m__AppointmentCancelledOriginal As Object
-    Private m__AppointmentTypeIDOriginal As Object
-    Private m__AppointmentInvoicedOriginal As Object
-    Private m__AppointmentLastUpdatedOriginal As Object
-    Private m__AppointmentNotesOriginal As Object
-    Private m__AppointmentStartTimeOriginal As Object
-    Private m__AppointmentEndTimeOriginal As Object
-    Private m__RecurrenceInfoOriginal As Object
-    Private m__ReminderInfoOriginal As Object
-    Private m__AppointmentConfirmationLetterDateOriginal As Object
-    Private m__OutlookEntryIDOriginal As Object
-    Private m__AppointmentReferralGUIDOriginal As Object
-    Private m__AppointmentGLGUIDOriginal As Object
-    Private m__ClientGUIDOriginal As Object
-    Private m__CancellationReasonGUIDOriginal As Object
-    Private m__AppointmentCreatedByOriginal As Object
-    Private m__PractitionerIDOriginal As Object
-    Private m__LabelIDOriginal As Object
-    Private m__AppointmentItemGUIDOriginal As Object
 #End Region
 
 
@@ -354,9 +306,7 @@ Partial Public Class AppointmentsDataAdapter
     End Sub
 
 
-    Public Event AppointmentsUpdated As AppointmentsUpdateEventHandler
 
-    Public Event AppointmentsUpdating As AppointmentsUpdateEventHandler
 
     ''' <summary>
     ''' When no handler is attached, nothing is raised.

@@ -16,74 +16,18 @@ Namespace MPBF.SQL
 
 #Region "Designer Generated Code"
 
-        Dim RcdFound11 As Short
-        Dim IsModified As Short
-        Dim recordCount As Integer
-        Dim Gx_cnt As Integer
-        Dim scmdbuf As String
-        Dim m_WhereString As String
-        Dim X38Appoint As DateTime
         ''' <summary>
         ''' These are per-instance flags and counters. Initialize sets them back to their start
         ''' values, so a reused adapter carries nothing over from earlier work past that call.
         ''' </summary>
-        Dim _Gxremove As Boolean
-        Dim _Condition As Boolean
-        Dim resourceManager As System.Resources.ResourceManager
         ''' <summary>
         ''' Kept apart from resourceManager: this one reads the "Tables" resources of this assembly,
         ''' while the other comes from Deklarit.Utils.
         ''' </summary>
-        Dim resourceManagerTables As System.Resources.ResourceManager
         ''' <summary>
         ''' Original values are typed as Object so one field can hold whatever the column yields,
         ''' whether a string, date, GUID, number or DBNull. Any code reading them has to cast.
         ''' </summary>
-        Dim m__AppointmentQtyOnLoadOriginal As Object
-        Dim m__MailingListOriginal As Object
-        Dim m__DeceasedOriginal As Object
-        Dim m__PrivacyFormSignedOriginal As Object
-        Dim m__FirstNameOriginal As Object
-        Dim m__LastNameOriginal As Object
-        Dim m__DateOfBirthOriginal As Object
-        Dim m__NotesOriginal As Object
-        Dim m__HealthFundMemberIDOriginal As Object
-        Dim m__MedicareNoOriginal As Object
-        Dim m__MedicareExpiryOriginal As Object
-        Dim m__SMS_ReminderOriginal As Object
-        Dim m__Email_ReminderOriginal As Object
-        Dim m__Phone_ReminderOriginal As Object
-        Dim m__ClientLastUpdatedOriginal As Object
-        Dim m__ClientCreatedOriginal As Object
-        Dim m__ClientPractitionerIDOriginal As Object
-        Dim m__OccupationDetailsOriginal As Object
-        Dim m__GenderOriginal As Object
-        Dim m__ThirdPartyBillableGUIDOriginal As Object
-        Dim m__ClientCustomText1Original As Object
-        Dim m__ClientCustomText2Original As Object
-        Dim m__ClientCustomCheck1Original As Object
-        Dim m__ClientCustomCheck2Original As Object
-        Dim m__ClientCustomCheck3Original As Object
-        Dim m__ClientCustomCheck4Original As Object
-        Dim m__ClientCustomCheck5Original As Object
-        Dim m__ClientCustomDate1Original As Object
-        Dim m__ClientCustomDate2Original As Object
-        Dim m__MedicareReferenceNumberOriginal As Object
-        Dim m__MedicareDetailsLastVerifiedDateOriginal As Object
-        Dim m__FriendlyClientIDOriginal As Object
-        Dim m__PreferredNameOriginal As Object
-        Dim m__RedFlagOriginal As Object
-        Dim m__RedFlagNoteOriginal As Object
-        Dim m__ClientEntryTypeIDOriginal As Object
-        Dim m__OccupationGUIDOriginal As Object
-        Dim m__HealthFundGUIDOriginal As Object
-        Dim m__EthnicityGUIDOriginal As Object
-        Dim m__BenefitTypeGUIDOriginal As Object
-        Dim m__MaritalStatusGUIDOriginal As Object
-        Dim m__ClientLastUpdatedByOriginal As Object
-        Dim m__ClientCreatedByOriginal As Object
-        Dim m__ClientTitleGUIDOriginal As Object
-        Dim m__PreferredPaymentTypeGUIDOriginal As Object
 
         ''' <summary>
         ''' Puts every tracking field back to its start value and then picks up the thread's

@@ -7,59 +7,12 @@ Partial Public Class ClientDetailsDataAdapter
     ''' Client row this adapter is working on. ReadRowClient may replace it with a clone when the
     ''' row is deleted.
     ''' </summary>
-    Private rowClient As ClientDetailsDataSet.ClientRow
 
-    Private _Gxremove As Boolean
 
     ''' <summary>
     ''' Snapshot of each field taken by ReadRowClient: the Original version for existing rows, or
     ''' the current value for added rows.
     ''' </summary>
-    Private m__MailingListOriginal As Object
-    Private m__DeceasedOriginal As Object
-    Private m__PrivacyFormSignedOriginal As Object
-    Private m__AppointmentQtyOnLoadOriginal As Object
-    Private m__FriendlyClientIDOriginal As Object
-    Private m__FirstNameOriginal As Object
-    Private m__LastNameOriginal As Object
-    Private m__PreferredNameOriginal As Object
-    Private m__DateOfBirthOriginal As Object
-    Private m__NotesOriginal As Object
-    Private m__HealthFundMemberIDOriginal As Object
-    Private m__MedicareNoOriginal As Object
-    Private m__MedicareExpiryOriginal As Object
-    Private m__SMS_ReminderOriginal As Object
-    Private m__Email_ReminderOriginal As Object
-    Private m__Phone_ReminderOriginal As Object
-    Private m__ClientLastUpdatedOriginal As Object
-    Private m__ClientCreatedOriginal As Object
-    Private m__ClientPractitionerIDOriginal As Object
-    Private m__OccupationDetailsOriginal As Object
-    Private m__GenderOriginal As Object
-    Private m__ThirdPartyBillableGUIDOriginal As Object
-    Private m__ClientCustomText1Original As Object
-    Private m__ClientCustomText2Original As Object
-    Private m__ClientCustomCheck1Original As Object
-    Private m__ClientCustomCheck2Original As Object
-    Private m__ClientCustomCheck3Original As Object
-    Private m__ClientCustomCheck4Original As Object
-    Private m__ClientCustomCheck5Original As Object
-    Private m__ClientCustomDate1Original As Object
-    Private m__ClientCustomDate2Original As Object
-    Private m__MedicareReferenceNumberOriginal As Object
-    Private m__MedicareDetailsLastVerifiedDateOriginal As Object
-    Private m__RedFlagOriginal As Object
-    Private m__RedFlagNoteOriginal As Object
-    Private m__ClientEntryTypeIDOriginal As Object
-    Private m__OccupationGUIDOriginal As Object
-    Private m__HealthFundGUIDOriginal As Object
-    Private m__EthnicityGUIDOriginal As Object
-    Private m__BenefitTypeGUIDOriginal As Object
-    Private m__MaritalStatusGUIDOriginal As Object
-    Private m__ClientLastUpdatedByOriginal As Object
-    Private m__ClientCreatedByOriginal As Object
-    Private m__ClientTitleGUIDOriginal As Object
-    Private m__PreferredPaymentTypeGUIDOriginal As Object
 
     Private Sub ReadRowClient()
 

@@ -9,7 +9,6 @@ Namespace MPBF.SQL
    Partial Public Class ClientDetailsDataAdapter
    Implements System.Data.IDataAdapter, IClientDetailsDataAdapter
 #Region "Database Objects Data Members"
-   Private _Condition As Boolean
 
 
 

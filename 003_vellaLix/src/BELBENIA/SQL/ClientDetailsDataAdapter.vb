@@ -12,29 +12,10 @@ Namespace MPBF.SQL
     Partial Public Class ClientDetailsDataAdapter
         Implements System.Data.IDataAdapter, IClientDetailsDataAdapter
 
-        Private ClientDetailsSet As ClientDetailsDataSet
-        Private rowClientMedications As ClientDetailsDataSet.ClientMedicationsRow
 
 
-        Private RcdFound23 As Short
 
-        Private scmdbuf As String
-        Private m_WhereStringSub As String
-        Private m_SubSelTopString23 As String
-        Private m_WhereString As String
-        Private _Gxremove119 As Boolean
 
-        Private dsDefault As DataStore
-        Private resourceManager As ResourceManager
-        Private resourceManagerTables As ResourceManager
-        Private connDefault As ReadWriteConnection
-        Private cmClientMedicationsSelect2 As ReadWriteCommand
-        Private ClientMedicationsSelect2 As IDataReader
-        Private Gx_mode As System.Data.StatementType
-        Private sMode23 As System.Data.StatementType
-        Private m__ClientGUIDOriginal As Object
-        Private m__MedicationNotesOriginal As Object
-        Private m__MedicationGUIDOriginal As Object
 
         Private Sub LoadRowClientmedications()
             AddRowClientmedications()

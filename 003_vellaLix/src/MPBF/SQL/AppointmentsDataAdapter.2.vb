@@ -165,7 +165,7 @@ Partial Public Class AppointmentsDataAdapter
     ''' Connections are obtained with this transaction, so set it before a fill or count for those
     ''' reads to run inside it.
     ''' </summary>
-    Public Property Transaction() As System.Data.IDbTransaction
+    Public Property Transaction() As System.Data.IDbTransaction Implements IAppointmentsDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -278,7 +278,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     ' Fill using accurate Key name, pass the key value(s).    
-    Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As Guid) As Boolean
+    Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As Guid) As Boolean Implements IAppointmentsDataAdapter.FillByAppointmentGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -302,7 +302,7 @@ Partial Public Class AppointmentsDataAdapter
     ''' <summary>
     ''' The return value is always 0, whatever the number of rows loaded.
     ''' </summary>
-    Public Overridable Function FillByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As Guid) As Integer
+    Public Overridable Function FillByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As Guid) As Integer Implements IAppointmentsDataAdapter.FillByCancellationReasonGUID
 
         InitializeMembers()
 
@@ -324,7 +324,7 @@ Partial Public Class AppointmentsDataAdapter
     ''' A maxRows of -1, as the unpaged fill passes, asks for no limit on rows.
     ''' </summary>
     Public Overridable Function FillPageByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As Guid _
-, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByCancellationReasonGUID
 
         InitializeMembers()
 
@@ -343,7 +343,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function GetRecordCountByCancellationReasonGUID(ByVal cancellationReasonGUID As Guid _
-    ) As Integer
+    ) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByCancellationReasonGUID
 
         ' Initialisation runs inside Try, so Cleanup still runs if it or the count fails.
         Try
@@ -390,7 +390,7 @@ Partial Public Class AppointmentsDataAdapter
 
     End Function
 
-    Public Overridable Function FillByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As Guid) As Integer
+    Public Overridable Function FillByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As Guid) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentItemGUID
 
         InitializeMembers()
 
@@ -409,7 +409,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function FillPageByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As Guid _
-, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentItemGUID
 
         InitializeMembers()
 
@@ -428,7 +428,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function GetRecordCountByAppointmentItemGUID(ByVal appointmentItemGUID As Guid _
-    ) As Integer
+    ) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByAppointmentItemGUID
 
         Try
             InitializeMembers()
@@ -470,7 +470,7 @@ Partial Public Class AppointmentsDataAdapter
 
     End Function
 
-    Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As Guid) As Integer Implements IAppointmentsDataAdapter.FillByClientGUID
 
         InitializeMembers()
 
@@ -489,7 +489,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As Guid _
-, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByClientGUID
 
         InitializeMembers()
 
@@ -508,7 +508,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function GetRecordCountByClientGUID(ByVal clientGUID As Guid _
-    ) As Integer
+    ) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByClientGUID
 
         Try
             InitializeMembers()
@@ -550,7 +550,7 @@ Partial Public Class AppointmentsDataAdapter
 
     End Function
 
-    Public Overridable Function FillByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Int32) As Integer
+    Public Overridable Function FillByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Int32) As Integer Implements IAppointmentsDataAdapter.FillByPractitionerID
 
         InitializeMembers()
 
@@ -569,7 +569,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function FillPageByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Int32 _
-, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByPractitionerID
 
         InitializeMembers()
 
@@ -588,7 +588,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As Int32 _
-    ) As Integer
+    ) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByPractitionerID
 
         Try
             InitializeMembers()

@@ -47,7 +47,7 @@ Partial Public Class AppointmentsDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32) As Integer
+    Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentCreatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         AppointmentsSet = dataSet
@@ -66,7 +66,7 @@ Partial Public Class AppointmentsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentCreatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         AppointmentsSet = dataSet
@@ -83,7 +83,7 @@ Partial Public Class AppointmentsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function GetRecordCountByAppointmentCreatedBy(ByVal appointmentCreatedBy As Int32) As Integer
+    Public Overridable Function GetRecordCountByAppointmentCreatedBy(ByVal appointmentCreatedBy As Int32) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByAppointmentCreatedBy
         Try
             InitializeMembers()
             GetRecordCountByAppointmentCreatedBy = GetInternalRecordCountByAppointmentCreatedBy(appointmentCreatedBy)
@@ -113,7 +113,7 @@ Partial Public Class AppointmentsDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32) As Integer
+    Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32) As Integer Implements IAppointmentsDataAdapter.FillByLabelID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         AppointmentsSet = dataSet
@@ -130,7 +130,7 @@ Partial Public Class AppointmentsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByLabelID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         AppointmentsSet = dataSet
@@ -145,7 +145,7 @@ Partial Public Class AppointmentsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function GetRecordCountByLabelID(ByVal labelID As Int32) As Integer
+    Public Overridable Function GetRecordCountByLabelID(ByVal labelID As Int32) As Integer Implements IAppointmentsDataAdapter.GetRecordCountByLabelID
         Try
             InitializeMembers()
             GetRecordCountByLabelID = GetInternalRecordCountByLabelID(labelID)
@@ -191,7 +191,7 @@ Partial Public Class AppointmentsDataAdapter
         End If
     End Function
 
-    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         AppointmentsSet = dataSet
@@ -204,7 +204,7 @@ Partial Public Class AppointmentsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IAppointmentsDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             GetRecordCount = GetInternalRecordCount()
@@ -230,7 +230,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
 
-    Public Overridable Function GetFillParameters() As IDataParameter()
+    Public Overridable Function GetFillParameters() As IDataParameter() Implements IDataAdapter.GetFillParameters
         ' The parameter array is built once and cached. It holds a single Guid parameter named
         ' AppointmentGUID, with no @ prefix.
         If fillDataParameters Is Nothing Then

@@ -3,7 +3,7 @@ Imports MPLicense.Lorlevik.MPBusinessFramework
 Namespace MPBF.SQL
 
   Partial Public Class AppointmentsDataAdapter
-    Implements System.Data.IDataAdapter, DataAdapters.Appointments.IAppointmentsDataAdapter
+    Implements System.Data.IDataAdapter, IAppointmentsDataAdapter
 
     ''' <summary>
     ''' Reads the stored row under an update lock and throws if it is locked or differs from the

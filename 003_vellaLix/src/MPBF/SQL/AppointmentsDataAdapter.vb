@@ -91,7 +91,7 @@ Partial Public Class AppointmentsDataAdapter
     ''' Writes every changed row of the dataset in one transaction and always returns 0, not a row
     ''' count.
     ''' </summary>
-    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer
+    Public Function Update_Override(ByVal dataSet As System.Data.DataSet) As Integer Implements IAppointmentsDataAdapter1.Update_Override
 
         InitializeMembers()
 

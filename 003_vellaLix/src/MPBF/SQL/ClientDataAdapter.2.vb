@@ -41,7 +41,7 @@ Partial Public Class ClientDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid) As Integer
+    Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByOccupationGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -66,7 +66,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByOccupationGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -83,7 +83,7 @@ Partial Public Class ClientDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer Implements IClientDataAdapter.GetRecordCountByOccupationGUID
         ' InitializeMembers is inside the Try, so Cleanup runs even if initialisation fails.
         Try
             InitializeMembers()
@@ -113,7 +113,7 @@ Partial Public Class ClientDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid) As Integer
+    Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByClientTitleGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -132,7 +132,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientTitleGUID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -149,7 +149,7 @@ Partial Public Class ClientDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDataAdapter.GetRecordCountByClientTitleGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientTitleGUID(clientTitleGUID)
@@ -176,7 +176,7 @@ Partial Public Class ClientDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer) As Integer
+    Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDataAdapter.FillByClientEntryTypeID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -195,7 +195,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientEntryTypeID
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -212,7 +212,7 @@ Partial Public Class ClientDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientEntryTypeID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientEntryTypeID(clientEntryTypeID)
@@ -239,7 +239,7 @@ Partial Public Class ClientDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer) As Integer
+    Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientCreatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -257,7 +257,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientCreatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -274,7 +274,7 @@ Partial Public Class ClientDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientCreatedBy
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientCreatedBy(clientCreatedBy)
@@ -301,7 +301,7 @@ Partial Public Class ClientDataAdapter
         Return recordCount
     End Function
 
-    Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer) As Integer
+    Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientLastUpdatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -319,7 +319,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientLastUpdatedBy
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -336,7 +336,7 @@ Partial Public Class ClientDataAdapter
 
         Return 0
     End Function
-    Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDataAdapter.GetRecordCountByClientLastUpdatedBy
         Try
             InitializeMembers()
             Return GetInternalRecordCountByClientLastUpdatedBy(clientLastUpdatedBy)
@@ -398,7 +398,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' With no key filter, LoadChildClient pages over the whole Client table.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ClientDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ClientDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPage
         InitializeMembers()
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         ClientSet = dataSet
@@ -411,7 +411,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IClientDataAdapter.GetRecordCount
         Try
             InitializeMembers()
             Return GetInternalRecordCount()

@@ -25,68 +25,16 @@ Namespace MPBF.SQL
     Implements IDataAdapter
     Implements IClientDataAdapter
 
-    Private rowClient As ClientDataSet.ClientRow
-    Private _Condition As Boolean
-    Private dsDefault As Deklarit.Data.DataStore
-    Private resourceManager As System.Resources.ResourceManager
-    Private resourceManagerTables As System.Resources.ResourceManager
-    Private connDefault As ReadWriteConnection
     ''' <summary>
     ''' When this is Insert the concurrency check is skipped entirely, since a new record has no
     ''' stored row to compare against.
     ''' </summary>
-    Private Gx_mode As System.Data.StatementType
     ''' <summary>
     ''' These hold the values as first loaded, boxed as Object. Non-string fields are compared with
     ''' Equals, so each must be set before the check runs (Nothing.Equals throws
     ''' NullReferenceException). The boxed type must also match the reader getter's type: a boxed
     ''' Int64 5 does not Equal an Int32 5.
     ''' </summary>
-    Private m__AppointmentQtyOnLoadOriginal As Object
-    Private m__MailingListOriginal As Object
-    Private m__DeceasedOriginal As Object
-    Private m__PrivacyFormSignedOriginal As Object
-    Private m__FirstNameOriginal As Object
-    Private m__LastNameOriginal As Object
-    Private m__DateOfBirthOriginal As Object
-    Private m__NotesOriginal As Object
-    Private m__HealthFundMemberIDOriginal As Object
-    Private m__MedicareNoOriginal As Object
-    Private m__MedicareExpiryOriginal As Object
-    Private m__SMS_ReminderOriginal As Object
-    Private m__Email_ReminderOriginal As Object
-    Private m__Phone_ReminderOriginal As Object
-    Private m__ClientLastUpdatedOriginal As Object
-    Private m__ClientCreatedOriginal As Object
-    Private m__ClientPractitionerIDOriginal As Object
-    Private m__OccupationDetailsOriginal As Object
-    Private m__GenderOriginal As Object
-    Private m__ThirdPartyBillableGUIDOriginal As Object
-    Private m__ClientCustomText1Original As Object
-    Private m__ClientCustomText2Original As Object
-    Private m__ClientCustomCheck1Original As Object
-    Private m__ClientCustomCheck2Original As Object
-    Private m__ClientCustomCheck3Original As Object
-    Private m__ClientCustomCheck4Original As Object
-    Private m__ClientCustomCheck5Original As Object
-    Private m__ClientCustomDate1Original As Object
-    Private m__ClientCustomDate2Original As Object
-    Private m__MedicareReferenceNumberOriginal As Object
-    Private m__MedicareDetailsLastVerifiedDateOriginal As Object
-    Private m__FriendlyClientIDOriginal As Object
-    Private m__PreferredNameOriginal As Object
-    Private m__RedFlagOriginal As Object
-    Private m__RedFlagNoteOriginal As Object
-    Private m__ClientEntryTypeIDOriginal As Object
-    Private m__OccupationGUIDOriginal As Object
-    Private m__HealthFundGUIDOriginal As Object
-    Private m__EthnicityGUIDOriginal As Object
-    Private m__BenefitTypeGUIDOriginal As Object
-    Private m__MaritalStatusGUIDOriginal As Object
-    Private m__ClientLastUpdatedByOriginal As Object
-    Private m__ClientCreatedByOriginal As Object
-    Private m__ClientTitleGUIDOriginal As Object
-    Private m__PreferredPaymentTypeGUIDOriginal As Object
 
 
     '

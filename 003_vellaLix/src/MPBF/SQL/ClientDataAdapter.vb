@@ -205,7 +205,7 @@ Partial Public Class ClientDataAdapter
     ''' Set this before calling a fill or count. The value is handed to GetReadWriteConnection each
     ''' time a connection is opened.
     ''' </summary>
-    Property Transaction() As System.Data.IDbTransaction
+    Property Transaction() As System.Data.IDbTransaction Implements IClientDataAdapter.Transaction
         Get
             Return daCurrentTransaction
         End Get
@@ -277,7 +277,7 @@ Partial Public Class ClientDataAdapter
     ''' Returns 0 on success. A GUID with no matching client raises ClientNotFoundException, whose
     ''' message is built from the "inex" resource and the "Client" table name.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Integer Implements IClientDataAdapter.Fill
 
         If Not FillByClientGUID(dataSet, clientGUID) Then
             Throw New ClientNotFoundException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("inex"), resourceManagerTables.GetString("Client")))
@@ -291,7 +291,7 @@ Partial Public Class ClientDataAdapter
     ''' Returns 0 in both branches. With fillDataParameters set, the call is the single-client fill,
     ''' which throws ClientNotFoundException when that GUID has no row.
     ''' </summary>
-    Public Overridable Function Fill(ByVal dataSet As ClientDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As ClientDataSet) As Integer Implements IClientDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
             ' The value is converted to text and parsed, so it may be a Guid or a GUID string.
             ' Anything else makes the Guid constructor throw FormatException.
@@ -324,7 +324,7 @@ Partial Public Class ClientDataAdapter
     ''' Returns False instead of throwing when no client matches. Fill(dataSet, clientGUID) turns
     ''' False into ClientNotFoundException.
     ''' </summary>
-    Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Boolean
+    Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Boolean Implements IClientDataAdapter.FillByClientGUID
         InitializeMembers()
 
         'Open connection
@@ -357,7 +357,7 @@ Partial Public Class ClientDataAdapter
     ''' Loads every client with this marital status into the caller's dataset. The result is always
     ''' 0, not the number of rows loaded.
     ''' </summary>
-    Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid) As Integer
+    Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IClientDataAdapter.FillByMaritalStatusGUID
         InitializeMembers()
 
         'Open connection
@@ -384,7 +384,7 @@ Partial Public Class ClientDataAdapter
     ''' FillByMaritalStatusGUID passes. Returns 0; use GetRecordCountByMaritalStatusGUID for the
     ''' total.
     ''' </summary>
-    Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByMaritalStatusGUID
         InitializeMembers()
 
         'Open connection
@@ -408,7 +408,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' InitializeMembers runs inside the Try here, so Cleanup runs even if setup fails.
     ''' </summary>
-    Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByMaritalStatusGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByMaritalStatusGUID(maritalStatusGUID)
@@ -457,7 +457,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid) As Integer
+    Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByBenefitTypeGUID
         InitializeMembers()
 
         'Open connection
@@ -481,7 +481,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' Paged form of FillByBenefitTypeGUID. It returns 0 whatever the page holds.
     ''' </summary>
-    Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByBenefitTypeGUID
         InitializeMembers()
 
         'Open connection
@@ -502,7 +502,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByBenefitTypeGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByBenefitTypeGUID(benefitTypeGUID)
@@ -541,7 +541,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer
+    Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDataAdapter.FillByThirdPartyBillableGUID
         InitializeMembers()
 
         'Open connection
@@ -565,7 +565,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' Paged form of FillByThirdPartyBillableGUID. It returns 0 whatever the page holds.
     ''' </summary>
-    Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByThirdPartyBillableGUID
         InitializeMembers()
 
         'Open connection
@@ -586,7 +586,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByThirdPartyBillableGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByThirdPartyBillableGUID(thirdPartyBillableGUID)
@@ -628,7 +628,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' Loads clients whose first name equals the given value. The result is always 0.
     ''' </summary>
-    Public Overridable Function FillByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String) As Integer
+    Public Overridable Function FillByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String) As Integer Implements IClientDataAdapter.FillByFirstName
         InitializeMembers()
 
         'Open connection
@@ -652,7 +652,7 @@ Partial Public Class ClientDataAdapter
     ''' <summary>
     ''' Paged form of FillByFirstName. GetRecordCountByFirstName gives the total for this name.
     ''' </summary>
-    Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByFirstName
         InitializeMembers()
 
         'Open connection
@@ -673,7 +673,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer
+    Public Overridable Function GetRecordCountByFirstName(ByVal firstName As String) As Integer Implements IClientDataAdapter.GetRecordCountByFirstName
         Try
             InitializeMembers()
             Return GetInternalRecordCountByFirstName(firstName)
@@ -715,7 +715,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Public Overridable Function FillByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String) As Integer
+    Public Overridable Function FillByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String) As Integer Implements IClientDataAdapter.FillByLastName
         InitializeMembers()
 
         'Open connection
@@ -736,7 +736,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByLastName
         InitializeMembers()
 
         'Open connection
@@ -757,7 +757,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer
+    Public Overridable Function GetRecordCountByLastName(ByVal lastName As String) As Integer Implements IClientDataAdapter.GetRecordCountByLastName
         Try
             InitializeMembers()
             Return GetInternalRecordCountByLastName(lastName)
@@ -797,7 +797,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid) As Integer
+    Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IClientDataAdapter.FillByEthnicityGUID
         InitializeMembers()
 
         'Open connection
@@ -818,7 +818,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByEthnicityGUID
         InitializeMembers()
 
         'Open connection
@@ -839,7 +839,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByEthnicityGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByEthnicityGUID(ethnicityGUID)
@@ -878,7 +878,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid) As Integer
+    Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid) As Integer Implements IClientDataAdapter.FillByHealthFundGUID
         InitializeMembers()
 
         'Open connection
@@ -899,7 +899,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByHealthFundGUID
         InitializeMembers()
 
         'Open connection
@@ -920,7 +920,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByHealthFundGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByHealthFundGUID(healthFundGUID)
@@ -963,7 +963,7 @@ Partial Public Class ClientDataAdapter
     ''' Loads every client with this preferred payment type. The result is always 0, not a row
     ''' count.
     ''' </summary>
-    Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer
+    Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByPreferredPaymentTypeGUID
         InitializeMembers()
 
         'Open connection
@@ -984,7 +984,7 @@ Partial Public Class ClientDataAdapter
         Return 0
     End Function
 
-    Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByPreferredPaymentTypeGUID
         InitializeMembers()
 
         'Open connection
@@ -1009,7 +1009,7 @@ Partial Public Class ClientDataAdapter
     ''' The count is taken in GetInternalRecordCountByPreferredPaymentTypeGUID, after
     ''' InitializeMembers has run inside the Try.
     ''' </summary>
-    Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer
+    Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDataAdapter.GetRecordCountByPreferredPaymentTypeGUID
         Try
             InitializeMembers()
             Return GetInternalRecordCountByPreferredPaymentTypeGUID(preferredPaymentTypeGUID)

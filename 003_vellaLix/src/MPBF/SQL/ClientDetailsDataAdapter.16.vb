@@ -121,8 +121,148 @@ Namespace MPBF.SQL
 
         End Class
 
+        Public Class ClientEventArgs
+            Inherits EventArgs
+
+            Private m_statementType As StatementType
+            Private m_dataRow As ClientDetailsDataSet.ClientRow
+
+            Public Sub New(ByVal row As ClientDetailsDataSet.ClientRow, ByVal statementType As StatementType)
+                m_dataRow = row
+                m_statementType = statementType
+            End Sub
+
+            Public ReadOnly Property StatementType() As StatementType
+                Get
+                    Return m_statementType
+                End Get
+            End Property
+
+            Public Property Row() As ClientDetailsDataSet.ClientRow
+                Get
+                    Return m_dataRow
+                End Get
+                Set(ByVal Value As ClientDetailsDataSet.ClientRow)
+                    m_dataRow = Value
+                End Set
+            End Property
+
+        End Class
+
+        Public Class PhoneEventArgs
+            Inherits EventArgs
+
+            Private m_statementType As StatementType
+            Private m_dataRow As ClientDetailsDataSet.PhoneRow
+
+            Public Sub New(ByVal row As ClientDetailsDataSet.PhoneRow, ByVal statementType As StatementType)
+                m_dataRow = row
+                m_statementType = statementType
+            End Sub
+
+            Public ReadOnly Property StatementType() As StatementType
+                Get
+                    Return m_statementType
+                End Get
+            End Property
+
+            Public Property Row() As ClientDetailsDataSet.PhoneRow
+                Get
+                    Return m_dataRow
+                End Get
+                Set(ByVal Value As ClientDetailsDataSet.PhoneRow)
+                    m_dataRow = Value
+                End Set
+            End Property
+
+        End Class
+
+        Public Class AddressEventArgs
+            Inherits EventArgs
+
+            Private m_statementType As StatementType
+            Private m_dataRow As ClientDetailsDataSet.AddressRow
+
+            Public Sub New(ByVal row As ClientDetailsDataSet.AddressRow, ByVal statementType As StatementType)
+                m_dataRow = row
+                m_statementType = statementType
+            End Sub
+
+            Public ReadOnly Property StatementType() As StatementType
+                Get
+                    Return m_statementType
+                End Get
+            End Property
+
+            Public Property Row() As ClientDetailsDataSet.AddressRow
+                Get
+                    Return m_dataRow
+                End Get
+                Set(ByVal Value As ClientDetailsDataSet.AddressRow)
+                    m_dataRow = Value
+                End Set
+            End Property
+
+        End Class
+
+        Public Class ContactsEventArgs
+            Inherits EventArgs
+
+            Private m_statementType As StatementType
+            Private m_dataRow As ClientDetailsDataSet.ContactsRow
+
+            Public Sub New(ByVal row As ClientDetailsDataSet.ContactsRow, ByVal statementType As StatementType)
+                m_dataRow = row
+                m_statementType = statementType
+            End Sub
+
+            Public ReadOnly Property StatementType() As StatementType
+                Get
+                    Return m_statementType
+                End Get
+            End Property
+
+            Public Property Row() As ClientDetailsDataSet.ContactsRow
+                Get
+                    Return m_dataRow
+                End Get
+                Set(ByVal Value As ClientDetailsDataSet.ContactsRow)
+                    m_dataRow = Value
+                End Set
+            End Property
+
+        End Class
+
+        Public Class ClientMedicationsEventArgs
+            Inherits EventArgs
+
+            Private m_statementType As StatementType
+            Private m_dataRow As ClientDetailsDataSet.ClientMedicationsRow
+
+            Public Sub New(ByVal row As ClientDetailsDataSet.ClientMedicationsRow, ByVal statementType As StatementType)
+                m_dataRow = row
+                m_statementType = statementType
+            End Sub
+
+            Public ReadOnly Property StatementType() As StatementType
+                Get
+                    Return m_statementType
+                End Get
+            End Property
+
+            Public Property Row() As ClientDetailsDataSet.ClientMedicationsRow
+                Get
+                    Return m_dataRow
+                End Get
+                Set(ByVal Value As ClientDetailsDataSet.ClientMedicationsRow)
+                    m_dataRow = Value
+                End Set
+            End Property
+
+        End Class
+
         ''' <summary>The Clientmedicalconditions updated event</summary>
-        Public Event ClientMedicalConditionsUpdated As ClientMedicalConditionsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientMedicalConditionsUpdated
+        Public Event ClientMedicalConditionsUpdated As ClientMedicalConditionsUpdateEventHandler
         ''' <summary>
         ''' ClientMedicalConditionsUpdatedEvent is the hidden field Visual Basic declares for the
         ''' event. It is Nothing while no handler is attached. Handlers run synchronously on the
@@ -135,7 +275,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The Clientmedicalconditions updating event</summary>
-        Public Event ClientMedicalConditionsUpdating As ClientMedicalConditionsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientMedicalConditionsUpdating
+        Public Event ClientMedicalConditionsUpdating As ClientMedicalConditionsUpdateEventHandler
         ''' <summary>
         ''' The Updating events fire before a row is saved and the Updated events after it.
         ''' </summary>
@@ -174,7 +314,7 @@ Namespace MPBF.SQL
         End Class
 
         ''' <summary>The clientsupplements updated event</summary>
-        Public Event ClientSupplementsUpdated As ClientSupplementsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientSupplementsUpdated
+        Public Event ClientSupplementsUpdated As ClientSupplementsUpdateEventHandler
         Private Sub OnClientSupplementsUpdated(ByVal e As ClientSupplementsEventArgs)
             If Not ClientSupplementsUpdatedEvent Is Nothing Then
                 RaiseEvent ClientSupplementsUpdated(Me, e)
@@ -182,7 +322,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The clientsupplements updating event</summary>
-        Public Event ClientSupplementsUpdating As ClientSupplementsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientSupplementsUpdating
+        Public Event ClientSupplementsUpdating As ClientSupplementsUpdateEventHandler
         Private Sub OnClientSupplementsUpdating(ByVal e As ClientSupplementsEventArgs)
             If Not ClientSupplementsUpdatingEvent Is Nothing Then
                 RaiseEvent ClientSupplementsUpdating(Me, e)
@@ -218,7 +358,7 @@ Namespace MPBF.SQL
         End Class
 
         ''' <summary>The referral updated event</summary>
-        Public Event ReferralUpdated As ReferralUpdateEventHandler Implements IClientDetailsDataAdapter.ReferralUpdated
+        Public Event ReferralUpdated As ReferralUpdateEventHandler
         Private Sub OnReferralUpdated(ByVal e As ReferralEventArgs)
             If Not ReferralUpdatedEvent Is Nothing Then
                 RaiseEvent ReferralUpdated(Me, e)
@@ -226,7 +366,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The referral updating event</summary>
-        Public Event ReferralUpdating As ReferralUpdateEventHandler Implements IClientDetailsDataAdapter.ReferralUpdating
+        Public Event ReferralUpdating As ReferralUpdateEventHandler
         Private Sub OnReferralUpdating(ByVal e As ReferralEventArgs)
             If Not ReferralUpdatingEvent Is Nothing Then
                 RaiseEvent ReferralUpdating(Me, e)
@@ -262,7 +402,7 @@ Namespace MPBF.SQL
         End Class
 
         ''' <summary>The email updated event</summary>
-        Public Event EmailUpdated As EmailUpdateEventHandler Implements IClientDetailsDataAdapter.EmailUpdated
+        Public Event EmailUpdated As EmailUpdateEventHandler
         Private Sub OnEmailUpdated(ByVal e As EmailEventArgs)
             If Not EmailUpdatedEvent Is Nothing Then
                 RaiseEvent EmailUpdated(Me, e)
@@ -270,7 +410,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The email updating event</summary>
-        Public Event EmailUpdating As EmailUpdateEventHandler Implements IClientDetailsDataAdapter.EmailUpdating
+        Public Event EmailUpdating As EmailUpdateEventHandler
         Private Sub OnEmailUpdating(ByVal e As EmailEventArgs)
             If Not EmailUpdatingEvent Is Nothing Then
                 RaiseEvent EmailUpdating(Me, e)
@@ -278,7 +418,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The phone updated event</summary>
-        Public Event PhoneUpdated As PhoneUpdateEventHandler Implements IClientDetailsDataAdapter.PhoneUpdated
+        Public Event PhoneUpdated As PhoneUpdateEventHandler
         Private Sub OnPhoneUpdated(ByVal e As PhoneEventArgs)
             If Not PhoneUpdatedEvent Is Nothing Then
                 RaiseEvent PhoneUpdated(Me, e)
@@ -286,7 +426,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The phone updating event</summary>
-        Public Event PhoneUpdating As PhoneUpdateEventHandler Implements IClientDetailsDataAdapter.PhoneUpdating
+        Public Event PhoneUpdating As PhoneUpdateEventHandler
         Private Sub OnPhoneUpdating(ByVal e As PhoneEventArgs)
             If Not PhoneUpdatingEvent Is Nothing Then
                 RaiseEvent PhoneUpdating(Me, e)
@@ -294,7 +434,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The address updated event</summary>
-        Public Event AddressUpdated As AddressUpdateEventHandler Implements IClientDetailsDataAdapter.AddressUpdated
+        Public Event AddressUpdated As AddressUpdateEventHandler
         Private Sub OnAddressUpdated(ByVal e As AddressEventArgs)
             If Not AddressUpdatedEvent Is Nothing Then
                 RaiseEvent AddressUpdated(Me, e)
@@ -302,7 +442,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The address updating event</summary>
-        Public Event AddressUpdating As AddressUpdateEventHandler Implements IClientDetailsDataAdapter.AddressUpdating
+        Public Event AddressUpdating As AddressUpdateEventHandler
         Private Sub OnAddressUpdating(ByVal e As AddressEventArgs)
             If Not AddressUpdatingEvent Is Nothing Then
                 RaiseEvent AddressUpdating(Me, e)
@@ -310,7 +450,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The contacts updated event</summary>
-        Public Event ContactsUpdated As ContactsUpdateEventHandler Implements IClientDetailsDataAdapter.ContactsUpdated
+        Public Event ContactsUpdated As ContactsUpdateEventHandler
         Private Sub OnContactsUpdated(ByVal e As ContactsEventArgs)
             If Not ContactsUpdatedEvent Is Nothing Then
                 RaiseEvent ContactsUpdated(Me, e)
@@ -318,7 +458,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The contacts updating event</summary>
-        Public Event ContactsUpdating As ContactsUpdateEventHandler Implements IClientDetailsDataAdapter.ContactsUpdating
+        Public Event ContactsUpdating As ContactsUpdateEventHandler
         Private Sub OnContactsUpdating(ByVal e As ContactsEventArgs)
             If Not ContactsUpdatingEvent Is Nothing Then
                 RaiseEvent ContactsUpdating(Me, e)
@@ -326,7 +466,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The clientmedications updated event</summary>
-        Public Event ClientMedicationsUpdated As ClientMedicationsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientMedicationsUpdated
+        Public Event ClientMedicationsUpdated As ClientMedicationsUpdateEventHandler
         Private Sub OnClientMedicationsUpdated(ByVal e As ClientMedicationsEventArgs)
             If Not ClientMedicationsUpdatedEvent Is Nothing Then
                 RaiseEvent ClientMedicationsUpdated(Me, e)
@@ -334,7 +474,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The clientmedications updating event</summary>
-        Public Event ClientMedicationsUpdating As ClientMedicationsUpdateEventHandler Implements IClientDetailsDataAdapter.ClientMedicationsUpdating
+        Public Event ClientMedicationsUpdating As ClientMedicationsUpdateEventHandler
         Private Sub OnClientMedicationsUpdating(ByVal e As ClientMedicationsEventArgs)
             If Not ClientMedicationsUpdatingEvent Is Nothing Then
                 RaiseEvent ClientMedicationsUpdating(Me, e)
@@ -342,7 +482,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The client updated event</summary>
-        Public Event ClientUpdated As ClientUpdateEventHandler Implements IClientDetailsDataAdapter.ClientUpdated
+        Public Event ClientUpdated As ClientUpdateEventHandler
         Private Sub OnClientUpdated(ByVal e As ClientEventArgs)
             If Not ClientUpdatedEvent Is Nothing Then
                 RaiseEvent ClientUpdated(Me, e)
@@ -350,7 +490,7 @@ Namespace MPBF.SQL
         End Sub
 
         ''' <summary>The client updating event</summary>
-        Public Event ClientUpdating As ClientUpdateEventHandler Implements IClientDetailsDataAdapter.ClientUpdating
+        Public Event ClientUpdating As ClientUpdateEventHandler
         Private Sub OnClientUpdating(ByVal e As ClientEventArgs)
             If Not ClientUpdatingEvent Is Nothing Then
                 RaiseEvent ClientUpdating(Me, e)

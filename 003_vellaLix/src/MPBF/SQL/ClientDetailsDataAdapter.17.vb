@@ -37,6 +37,10 @@ Namespace MPBF.SQL
             ''' instance, such as one crossing an application domain, cannot be rebuilt. The stored
             ''' state goes to the base so its fields are restored too.
             ''' </summary>
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+
             Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
                 MyBase.New(info, context)
             End Sub
@@ -44,6 +48,640 @@ Namespace MPBF.SQL
         End Class
 
 #End Region
+
+        <Serializable()> _
+        Public Class ClientDataLockedException
+            Inherits DataLockedException
+
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+
+            Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+
+        End Class
+
+        <Serializable()> _
+        Public Class AddressDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class AddressTypeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class BenefitTypeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ClientEntryTypeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ClientMedicalConditionsDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ClientMedicationsDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ClientNotFoundException
+            Inherits Deklarit.DataNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ClientSupplementsDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ContactTypesForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ContactsDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class EmailAddressInvalidValue
+            Inherits Deklarit.UserException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class EmailDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class EthnicityForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class HealthFundForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class InsuranceTypeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class LettersForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class MaritalStatusForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class MedicalConditionsForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class MedicationsForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class OccupationsForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class PaymentTypesForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class PhoneDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class PhoneTypeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class PostcodeForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ReferralDuplicateKeyException
+            Inherits Deklarit.DuplicateKeyException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ReferralReasonForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class ReferrersForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class SupplementsForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class TitlesForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
+
+        <Serializable()> _
+        Public Class UsersForeignKeyNotFoundException
+            Inherits Deklarit.ForeignKeyNotFoundException
+    
+            Public Sub New()
+            End Sub
+    
+            Public Sub New(ByVal message As String)
+                MyBase.New(message)
+            End Sub
+    
+            Public Sub New(ByVal message As String, ByVal inner As Exception)
+                MyBase.New(message, inner)
+            End Sub
+    
+            Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+                MyBase.New(info, context)
+            End Sub
+        End Class
 
 #Region "ClientDuplicateKeyException"
 

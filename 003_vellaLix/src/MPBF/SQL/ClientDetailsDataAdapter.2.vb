@@ -12,7 +12,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' This loads every client with the given ethnicity into the set; Cleanup runs even if the load
 	''' throws.
 	''' </summary>
-	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid) As Integer
+	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByEthnicityGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -38,7 +38,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByEthnicityGUID; the loaded rows are accepted as Unchanged.
 	''' </summary>
-	Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByEthnicityGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -56,7 +56,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' InitializeMembers sits inside the Try, so Cleanup runs even when initialisation fails.
     ''' </summary>
-    Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByEthnicityGUID(ByVal ethnicityGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByEthnicityGUID
         Try
             Me.InitializeMembers()
             ' The count is computed before the Finally block runs, so Cleanup never discards the
@@ -96,7 +96,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client with the given health fund into the set and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid) As Integer
+	Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByHealthFundGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -114,7 +114,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByHealthFundGUID.
 	''' </summary>
-	Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByHealthFundGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -132,7 +132,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients with the given health fund; Cleanup always runs.
     ''' </summary>
-    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByHealthFundGUID(ByVal healthFundGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByHealthFundGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByHealthFundGUID(healthFundGUID)
@@ -165,7 +165,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client with the given preferred payment type and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid) As Integer
+	Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByPreferredPaymentTypeGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -183,7 +183,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByPreferredPaymentTypeGUID.
 	''' </summary>
-	Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByPreferredPaymentTypeGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -201,7 +201,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients with the given preferred payment type.
     ''' </summary>
-    Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByPreferredPaymentTypeGUID(ByVal preferredPaymentTypeGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByPreferredPaymentTypeGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByPreferredPaymentTypeGUID(preferredPaymentTypeGUID)
@@ -233,7 +233,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client with the given occupation and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid) As Integer
+	Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByOccupationGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -251,7 +251,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByOccupationGUID.
 	''' </summary>
-	Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByOccupationGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -269,7 +269,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients with the given occupation.
     ''' </summary>
-    Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByOccupationGUID(ByVal occupationGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByOccupationGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByOccupationGUID(occupationGUID)
@@ -301,7 +301,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client with the given title and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid) As Integer
+	Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByClientTitleGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -319,7 +319,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByClientTitleGUID.
 	''' </summary>
-	Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientTitleGUID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -337,7 +337,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients with the given title.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer
+    Public Overridable Function GetRecordCountByClientTitleGUID(ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientTitleGUID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByClientTitleGUID(clientTitleGUID)
@@ -369,7 +369,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client with the given entry type and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer
+	Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientEntryTypeID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -387,7 +387,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByClientEntryTypeID.
 	''' </summary>
-	Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientEntryTypeID
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -405,7 +405,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients with the given entry type.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientEntryTypeID(ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientEntryTypeID
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByClientEntryTypeID(clientEntryTypeID)
@@ -437,7 +437,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client created by the given user id and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer
+	Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientCreatedBy
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -455,7 +455,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByClientCreatedBy.
 	''' </summary>
-	Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientCreatedBy
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -473,7 +473,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients created by the given user id.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientCreatedBy(ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientCreatedBy
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByClientCreatedBy(clientCreatedBy)
@@ -505,7 +505,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This loads every client last updated by the given user id and accepts the rows.
 	''' </summary>
-	Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer
+	Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientLastUpdatedBy
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -523,7 +523,7 @@ Partial Public Class ClientDetailsDataAdapter
 	''' <summary>
 	''' This is the paged form of FillByClientLastUpdatedBy.
 	''' </summary>
-	Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+	Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientLastUpdatedBy
 		Me.InitializeMembers()
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		Me.ClientDetailsSet = dataSet
@@ -541,7 +541,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' <summary>
     ''' This returns the number of clients last updated by the given user id.
     ''' </summary>
-    Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer
+    Public Overridable Function GetRecordCountByClientLastUpdatedBy(ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByClientLastUpdatedBy
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCountByClientLastUpdatedBy(clientLastUpdatedBy)
@@ -597,7 +597,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' This loads clients without a filter, limited by startRow and maxRows, and accepts the loaded
     ''' rows.
     ''' </summary>
-    Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPage
         Me.InitializeMembers()
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Me.ClientDetailsSet = dataSet
@@ -614,7 +614,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' This counts every client. Callers sizing pages for FillPage can divide it: 45 clients at
     ''' maxRows 20 gives three pages, the last holding 5.
     ''' </summary>
-    Public Overridable Function GetRecordCount() As Integer
+    Public Overridable Function GetRecordCount() As Integer Implements IClientDetailsDataAdapter.GetRecordCount
         Try
             Me.InitializeMembers()
             Return Me.GetInternalRecordCount()

@@ -22,39 +22,16 @@ Namespace MPBF.SQL
         ''' The DML and scan methods work on these row fields, not on arguments, so the right row
         ''' must be assigned before each call.
         ''' </summary>
-        Private ClientDetailsSet As ClientDetailsDataSet
-        Private rowPhone As ClientDetailsDataSet.PhoneRow
-        Private rowAddress As ClientDetailsDataSet.AddressRow
-
-        Private RcdFound54 As Short
-        Private scmdbuf As String
-        Private m_WhereStringSub As String
-        Private m_SubSelTopString54 As String
-        Private m_WhereString As String
-        Private _Gxremove130 As Boolean
 
 
-        Private dsDefault As Deklarit.Data.DataStore
-        Private resourceManager As System.Resources.ResourceManager
-        Private resourceManagerTables As System.Resources.ResourceManager
-        Private connDefault As Deklarit.Data.ReadWriteConnection
-        Private cmPhoneSelect2 As Deklarit.Data.ReadWriteCommand
 
-        Private PhoneSelect2 As IDataReader
-        Private Gx_mode As System.Data.StatementType
-        Private sMode54 As System.Data.StatementType
-        Private sMode3 As System.Data.StatementType
+
 
 #Region " Original field values "
         ''' <summary>
         ''' Filled by ReadRowAddress. For added rows they hold the current values, because no
         ''' original version exists.
         ''' </summary>
-        Private m__ClientGUIDOriginal As Object
-        Private m__AddressLine1Original As Object
-        Private m__AddressLine2Original As Object
-        Private m__AddressTypeGUIDOriginal As Object
-        Private m__PostcodeGUIDOriginal As Object
 #End Region
 
 #Region " DML Methods "

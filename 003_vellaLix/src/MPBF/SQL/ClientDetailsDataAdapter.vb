@@ -334,7 +334,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="dataSet">A <see cref="ClientDetailsDataSet" /> to fill.</param>
     ''' <param name="dataRecord">An <see cref="IDataRecord" /> for a Client record where the
     ''' Primary Key elements correspond to a valid record in the database.</param>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.Fill
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.IDataRecord) As Integer
         ' The record must expose a column named ClientGUID. A DBNull value there makes CType throw
         ' InvalidCastException before any database work starts.
         Return Fill(dataSet, CType(dataRecord("ClientGUID"), System.Guid))
@@ -346,7 +346,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="dataSet">A <see cref="ClientDetailsDataSet" /> to fill.</param>
     ''' <param name="dataRecord">A <see cref="DataRow" /> for a Client record where the
     ''' Primary Key elements correspond to a valid record in the database.</param>
-    Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.Fill
+    Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet, ByVal dataRecord As System.Data.DataRow) As Integer
         ' Same contract as the IDataRecord overload: the row needs a non-null ClientGUID column,
         ' and a missing row throws ClientNotFoundException.
         Return Fill(dataSet, CType(dataRecord("ClientGUID"), System.Guid))
@@ -498,7 +498,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="startRow">The given startRow, if only 5 rows should be returned, startRow would be 5.</param>
     ''' <param name="maxRows">The given maxRows, if only 5 rows should be returned, maxRows would be 5</param>
     Public Overridable Overloads Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As System.Guid, _
-                                                                      ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                                      ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByMaritalStatusGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -526,7 +526,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' Returns the number of client records that match the key values provided by the 'MaritalStatusGUID' value.
     ''' </summary>
     ''' <param name="maritalStatusGUID">The specified 'MaritalStatusGUID' value.</param>
-    Public Overridable Overloads Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountByMaritalStatusGUID(ByVal maritalStatusGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByMaritalStatusGUID
         ' InitializeMembers sits inside the Try, so Cleanup runs even when setup fails. The count
         ' is evaluated before the Finally block runs.
         Try
@@ -607,7 +607,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="startRow">The given startRow, if only 5 rows should be returned, startRow would be 5.</param>
     ''' <param name="maxRows">The given maxRows, if only 5 rows should be returned, maxRows would be 5</param>
     Public Overridable Overloads Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As System.Guid, _
-                                                                    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                                    ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByBenefitTypeGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -633,7 +633,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' Returns the number of client records that match the key values provided by the 'BenefitTypeGUID' value.
     ''' </summary>
     ''' <param name="benefitTypeGUID">The specified 'BenefitTypeGUID' value.</param>
-    Public Overridable Overloads Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountByBenefitTypeGUID(ByVal benefitTypeGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByBenefitTypeGUID
         Try
             InitializeMembers()
 
@@ -709,7 +709,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="startRow">The given startRow, if only 5 rows should be returned, startRow would be 5.</param>
     ''' <param name="maxRows">The given maxRows, if only 5 rows should be returned, maxRows would be 5</param>
     Public Overridable Overloads Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As System.Guid, _
-                                                                            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                                            ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByThirdPartyBillableGUID
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -736,7 +736,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' Returns the number of client records that match the key values provided by the 'ThirdPartyBillableGUID' value.
     ''' </summary>
     ''' <param name="thirdPartyBillableGUID">The specified 'ThirdPartyBillableGUID' value.</param>
-    Public Overridable Overloads Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As System.Guid) As Integer
+    Public Overridable Overloads Function GetRecordCountByThirdPartyBillableGUID(ByVal thirdPartyBillableGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByThirdPartyBillableGUID
         Try
             InitializeMembers()
 
@@ -811,7 +811,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="startRow">The given startRow, if only 5 rows should be returned, startRow would be 5.</param>
     ''' <param name="maxRows">The given maxRows, if only 5 rows should be returned, maxRows would be 5</param>
     Public Overridable Overloads Function FillPageByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As System.String, _
-                                                              ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                              ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByFirstName
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -837,7 +837,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' Returns the number of client records that match the key values provided by the 'FirstName' value.
     ''' </summary>
     ''' <param name="firstName">The specified 'FirstName' value.</param>
-    Public Overridable Overloads Function GetRecordCountByFirstName(ByVal firstName As System.String) As Integer
+    Public Overridable Overloads Function GetRecordCountByFirstName(ByVal firstName As System.String) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByFirstName
         Try
             InitializeMembers()
 
@@ -914,7 +914,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="startRow">The given startRow, if only 5 rows should be returned, startRow would be 5.</param>
     ''' <param name="maxRows">The given maxRows, if only 5 rows should be returned, maxRows would be 5</param>
     Public Overridable Overloads Function FillPageByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As System.String, _
-                                                             ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+                                                             ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByLastName
         InitializeMembers()
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -940,7 +940,7 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' Returns the number of client records that match the key values provided by the 'LastName' value.
     ''' </summary>
     ''' <param name="lastName">The specified 'LastName' value.</param>
-    Public Overridable Overloads Function GetRecordCountByLastName(ByVal lastName As System.String) As Integer
+    Public Overridable Overloads Function GetRecordCountByLastName(ByVal lastName As System.String) As Integer Implements IClientDetailsDataAdapter.GetRecordCountByLastName
         Try
             InitializeMembers()
 

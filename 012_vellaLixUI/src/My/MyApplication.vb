@@ -22,6 +22,18 @@ Namespace My
 
         Public Shared NetworkVersion As Boolean
 
+        ' The user who logged in.
+        Public Shared UserID As Integer
+
+        ''' <summary>
+        ''' "Solo" or "Network", as the settings name the installed version.
+        ''' </summary>
+        Public Shared ReadOnly Property VersionType As String
+            Get
+                Return LANNEVEL.VersionType
+            End Get
+        End Property
+
         ''' <summary>
         ''' Connected to the network database: the mode the program keeps in its settings.
         ''' </summary>

@@ -25,7 +25,7 @@ Namespace MPBF.SQL
 ''' </summary>
 Public Class dpConsultationItemsDataAdapter
     Implements System.Data.IDataAdapter
-    Implements IdpConsultationItemsDataAdapter
+    Implements IdpConsultationItemsDataAdapter, vellaLix.MPBF.IdpConsultationItemsDataAdapter
 
     ''' <summary>
     ''' The data store is created only here. Cleanup disposes it at the end of every fill and count.
@@ -131,7 +131,7 @@ Public Class dpConsultationItemsDataAdapter
         Return fillDataParameters
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpConsultationItemsDataAdapter.Fill
+    Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpConsultationItemsDataAdapter.Fill, vellaLix.MPBF.IdpConsultationItemsDataAdapter.Fill
         ' An untyped DataSet is filled through a new typed set that is then merged in. The return
         ' value is always 0, not a row count.
         dpConsultationItemsSet = TryCast(dataSet, dpConsultationItemsDataSet)
@@ -149,7 +149,7 @@ Public Class dpConsultationItemsDataAdapter
 
 
     ' Description: Fills a typed DataSet
-    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage
+    Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage, vellaLix.MPBF.IdpConsultationItemsDataAdapter.FillPage
         ' Same typed/untyped handling as Fill; the return value is always 0.
         dpConsultationItemsSet = TryCast(dataSet, dpConsultationItemsDataSet)
         If ((dpConsultationItemsSet Is Nothing) = False) Then
@@ -162,7 +162,7 @@ Public Class dpConsultationItemsDataAdapter
         End If
     End Function
 
-    Public Overridable Function Fill(ByVal dataSet As dpConsultationItemsDataSet) As Integer
+    Public Overridable Function Fill(ByVal dataSet As dpConsultationItemsDataSet) As Integer Implements vellaLix.MPBF.IdpConsultationItemsDataAdapter.Fill
         Initialize()
         ' The connection joins daCurrentTransaction, which Initialize may have taken from the
         ' thread's transaction slot.
@@ -184,7 +184,7 @@ Public Class dpConsultationItemsDataAdapter
     End Function
 
     ' Description: Fills a page in a DataSet
-    Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer
+    Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements vellaLix.MPBF.IdpConsultationItemsDataAdapter.FillPage
         Initialize()
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpConsultationItemsSet = dataSet
@@ -200,7 +200,7 @@ Public Class dpConsultationItemsDataAdapter
         End Try
     End Function
 
-    Public Overridable Function GetRecordCount() As Integer Implements IdpConsultationItemsDataAdapter.GetRecordCount
+    Public Overridable Function GetRecordCount() As Integer Implements IdpConsultationItemsDataAdapter.GetRecordCount, vellaLix.MPBF.IdpConsultationItemsDataAdapter.GetRecordCount
         ' The data store is disposed after counting, even if the count throws.
         Try
             Return GetInternalRecordCount()
@@ -320,7 +320,7 @@ Public Class dpConsultationItemsDataAdapter
 
 #Region " Filter Methods "
 
-    Public Property Filter() As String
+    Public Property Filter() As String Implements vellaLix.MPBF.IdpConsultationItemsDataAdapter.Filter
         Get
             Return filterCondition
         End Get

@@ -595,7 +595,7 @@ Public Class dpSMSResultsDataAdapter
     Public Sub New()
         MyBase.New()
         ' Each adapter instance gets one data store, built from the configured connection string.
-        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Deklarit.Utils.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
+        dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         Init_order_Contacts()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)

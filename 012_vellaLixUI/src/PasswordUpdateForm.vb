@@ -64,7 +64,7 @@ Public Class PasswordUpdateForm
         Me.BringToFront()
     End Sub
 
-    Public Sub SetPassword(NewPassword As String)
+    Public Sub SetPassword(NewPassword As String) Implements IAuthorise.SetPassword
         presenter.SetPassword(NewPassword)
     End Sub
 

@@ -1,5 +1,6 @@
-' The solo database's first start: the file named by the solo connection string is created from the
-' schema shipped in this assembly (SoloDatabase.sql) when it is missing.
+' The solo version's first start: the file named by the solo connection string is created from the
+' schema shipped in this assembly (SoloDatabase.sql) when it is missing, and the registry values a fresh
+' machine does not hold yet have their first-start values.
 Imports System.IO
 
 Partial Public Class Config
@@ -30,6 +31,19 @@ Partial Public Class Config
             End Using
         End Using
         Return True
+    End Function
+
+    ' A fresh machine's value where the registry holds none: a solo install, whose computer does not
+    ' sync, keeps its documents and user folders in My Documents, as it keeps its database there. Other
+    ' values have none.
+    Private Shared Function getFirstStartValue(ByVal key As String) As String
+        Select Case key
+            Case gk_IsNetworkVersion, gK_ComputerSyncs
+                Return Boolean.FalseString
+            Case gK_LocalDocumentStorage, gK_RemoteDocumentStorage, gK_UserFiles
+                Return My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        End Select
+        Return String.Empty
     End Function
 
 End Class

@@ -303,7 +303,7 @@ Public Class Config
         End Get
     End Property
     Public Shared Function GetRegistryValue(ByVal keyToRetrieve As String) As String
-        Return GetRegistryValue(RegistryBase_User, RegistryBase_App, keyToRetrieve, False)
+        Return GetRegistryValue(keyToRetrieve, getFirstStartValue(keyToRetrieve))
     End Function
     Public Shared Function GetRegistryValue(ByVal keyToRetrieve As String, ByVal defaultValue As String) As String
         Dim result As String

@@ -48,15 +48,13 @@ Public Class FreshMachineTests
         End Try
     End Sub
 
-    ' The start's data steps: the version, the solo database (Config's connection string) and XPO's
-    ' data layer; the solo adapters are given Config as their configuration provider.
+    ' The start's data steps: the version, the solo database (Config's connection string), the solo
+    ' adapters' configuration provider and XPO's data layer.
     Private Shared Sub SoloDataSteps()
         Dim settings As New vellaLix.MPPresenter.QuadaLia()
         settings.LoadSettings()
-        Dim network As Boolean = MPLicense.Config.getIsNetworkVersion()
-        MPLicense.Config.CreateSoloDatabase(New MPLicense.Config().ConnectionString)
-        MPLicense.XpoDataLayer.Connect(network)
-        vellaLix.MPBF.SQLCE.Configuration.ConfigurationProvider = New MPLicense.Config()
+        vellaLix.UI.My.MyApplication.ConnectData()
+        Dim network As Boolean = vellaLix.UI.My.MyApplication.NetworkVersion
 
         AppDomain.CurrentDomain.SetData("network", network)
         AppDomain.CurrentDomain.SetData("folders", Directory.Exists(settings.UserFiles) AndAlso Directory.Exists(MPLicense.Config.getDocumentStorageLocal()) AndAlso Directory.Exists(settings.RemoteDocumentPath))

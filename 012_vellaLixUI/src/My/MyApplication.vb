@@ -86,12 +86,13 @@ Namespace My
         End Sub
 
         ''' <summary>
-        ''' The data settings: the version the registry names, the solo database the .config names
-        ''' (created when it is missing) and XPO's data layer.
+        ''' The data settings: the version the registry names, the solo database Config names
+        ''' (created when it is missing), the adapters' connection from Config and XPO's data layer.
         ''' </summary>
         Friend Shared Sub ConnectData()
             NetworkVersion = MPLicense.Config.getIsNetworkVersion()
-            If Not NetworkVersion Then MPLicense.Config.CreateSoloDatabase(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
+            If Not NetworkVersion Then MPLicense.Config.CreateSoloDatabase(New MPLicense.Config().ConnectionString)
+            If NetworkVersion Then Global.vellaLix.MPBF.SQL.Configuration.ConfigurationProvider = New MPLicense.Config() Else Global.vellaLix.MPBF.SQLCE.Configuration.ConfigurationProvider = New MPLicense.Config()
             MPLicense.XpoDataLayer.Connect(NetworkVersion)
         End Sub
 

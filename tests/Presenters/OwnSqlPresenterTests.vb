@@ -1,11 +1,11 @@
-' The report presenters (006) that send their own SQL through the program's data settings (Config), on
+' The presenters and helpers (006) that send their own SQL through the program's data settings (Config), on
 ' a fresh solo database that the program's .config names, in a domain of their own as the start tests do.
 Imports System.IO
 Imports Xunit
 
 Namespace Presenters
 
-    Public Class ReportPresenterTests
+    Public Class OwnSqlPresenterTests
 
         Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
         Private Const RegistryKey As String = "Software\symeLin\vellaLix.Tests.Presenters"
@@ -69,6 +69,27 @@ Namespace Presenters
                 Assert.Equal("Ann Lee", row("ClientFirstLastName"))
                 Assert.Equal("Lee, Ann", row("ClientLastFirstName"))
                 Assert.Equal("Default User", row("PractitionerFullName"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J15: the refresh check reads when the appointments last changed, all of them or one.
+        <Fact>
+        Public Sub ClientState_ReadsWhenTheAppointmentsLastChanged()
+            InProgramSettings(AddressOf LastAppointmentUpdate)
+        End Sub
+
+        Private Shared Sub LastAppointmentUpdate()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Assert.Equal(Date.MinValue, vellaLix.MPPresenter.ClientState.getLastAppointmentUpdateTime())
+                Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentLastUpdated) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3311', '2024-03-01 09:15:00')")
+                Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentLastUpdated) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3312', '2024-05-02 10:30:00')")
+                Assert.Equal(#2024-05-02 10:30:00#, vellaLix.MPPresenter.ClientState.getLastAppointmentUpdateTime())
+                Assert.Equal(#2024-03-01 09:15:00#, vellaLix.MPPresenter.ClientState.getLastAppointmentUpdateTime(New Guid("3f2504e0-4f89-11d3-9a0c-0305e82c3311")))
             Catch ex As Exception
                 failure = ex.ToString()
             End Try

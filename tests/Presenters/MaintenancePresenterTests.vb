@@ -56,7 +56,7 @@ Namespace Presenters
         End Sub
 
         ' J106: a calendar given to a user is listed for that user with its practitioner, and its
-        ' settings are saved with SaveChanges; a disabled practitioner's calendar is left out.
+        ' settings are saved with SaveChanges; disabled practitioners are left out of both lists.
         <Fact>
         Public Sub CalendarManagement_GivesAUserAPractitionersCalendarAndSavesItsSettings()
             Using con As New SqlCeConnection(_connectionString)
@@ -64,6 +64,7 @@ Namespace Presenters
                 SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname], [UserLastName], [UserEnabled]) VALUES (2, ?, ?, 0)", "Old", "Hand")
             End Using
             Dim presenter As New CalendarManagementPresenter(Me)
+            Assert.Equal({1}, UserList.Cast(Of Users).Select(Function(u) u.UserID).ToArray())
 
             presenter.AddCV(1, 1)
             presenter.AddCV(1, 2)

@@ -1,0 +1,269 @@
+' Stand-in for DevExpress.XtraGrid.GridControl: a Windows Forms DataGridView that shows its DataSource through its
+' MainView: one grid column per visible view column (all of the source's fields when the view has none), and answers the
+' view's questions about the focused row and cell values. The row handle of a row is its index in the grid.
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Base
+Imports DevExpress.XtraGrid.Views.Grid
+
+Namespace DevExpress.XtraGrid
+    Public Class GridLevelNode
+        Public Property RelationName As String
+        Public Property LevelTemplate As BaseView
+        Public ReadOnly Property Nodes As New List(Of GridLevelNode)
+    End Class
+
+    Public Class GridControl
+        Inherits DataGridView
+
+        Public Const InvalidRowHandle As Integer = Integer.MinValue + 1
+        Public Const NewItemRowHandle As Integer = Integer.MinValue + 2
+        Public Const AutoFilterRowHandle As Integer = Integer.MinValue + 3
+
+        Private _mainView As BaseView
+        Private _lastRow As Integer = InvalidRowHandle
+
+        Public Sub New()
+            AutoGenerateColumns = False
+            AllowUserToAddRows = False
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            MyBase.ReadOnly = False
+            RowHeadersWidth = 24
+            BackgroundColor = System.Drawing.SystemColors.Window
+        End Sub
+
+        Public ReadOnly Property ViewCollection As New List(Of BaseView)
+        Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
+        Public ReadOnly Property LevelTree As New GridLevelNode()
+        Public Property UseEmbeddedNavigator As Boolean
+        Public Property ShowOnlyPredefinedDetails As Boolean
+        Public Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
+
+        Public Property MainView As BaseView
+            Get
+                Return _mainView
+            End Get
+            Set(ByVal value As BaseView)
+                _mainView = value
+                If value IsNot Nothing Then
+                    value.GridControl = Me
+                    If Not ViewCollection.Contains(value) Then ViewCollection.Add(value)
+                End If
+                ApplyColumns()
+            End Set
+        End Property
+
+        Public ReadOnly Property DefaultView As BaseView
+            Get
+                Return MainView
+            End Get
+        End Property
+
+        Public ReadOnly Property FocusedView As BaseView
+            Get
+                Return MainView
+            End Get
+        End Property
+
+        Public Shadows Property DataSource As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(ByVal value As Object)
+                MyBase.DataSource = value
+                ApplyColumns()
+            End Set
+        End Property
+
+        Public Shadows Property DataMember As String
+            Get
+                Return MyBase.DataMember
+            End Get
+            Set(ByVal value As String)
+                MyBase.DataMember = value
+                ApplyColumns()
+            End Set
+        End Property
+
+        ' The view's visible columns become the grid's columns; a view without columns is given one per field.
+        Friend Sub ApplyColumns()
+            Dim v = TryCast(_mainView, ColumnView)
+            If v Is Nothing Then Return
+            If v.Columns.Count = 0 AndAlso MyBase.DataSource IsNot Nothing Then PopulateViewColumns(v) : Return
+            Columns.Clear()
+            For Each c In v.VisibleColumns
+                Dim gc As New DataGridViewTextBoxColumn() With {.DataPropertyName = c.FieldName, .HeaderText = c.GetCaption(),
+                    .Name = If(c.Name, c.FieldName), .Width = c.Width, .Tag = c,
+                    .ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly}
+                If c.DisplayFormat.FormatString <> "" Then gc.DefaultCellStyle.Format = c.DisplayFormat.FormatString
+                Columns.Add(gc)
+            Next
+            If TypeOf v Is GridView Then
+                Dim g = CType(v, GridView)
+                RowHeadersVisible = g.OptionsView.ShowIndicator
+                ColumnHeadersVisible = g.OptionsView.ShowColumnHeaders
+                MultiSelect = g.OptionsSelection.MultiSelect
+                MyBase.ReadOnly = Not g.OptionsBehavior.Editable OrElse g.OptionsBehavior.ReadOnly
+            End If
+        End Sub
+
+        Friend Sub PopulateViewColumns(ByVal v As ColumnView)
+            v.Columns.Clear()
+            Dim props = ListBindingHelper.GetListItemProperties(MyBase.DataSource, MyBase.DataMember, Nothing)
+            Dim i = 0
+            For Each p As PropertyDescriptor In props
+                If GetType(System.Collections.IList).IsAssignableFrom(p.PropertyType) Then Continue For
+                Dim c As New GridColumn() With {.FieldName = p.Name, .Name = "col" & p.Name, .Caption = p.DisplayName}
+                c.VisibleIndex = i
+                i += 1
+                v.Columns.Add(c)
+            Next
+        End Sub
+
+        Public Sub RefreshDataSource()
+            Dim cm = TryCast(BindingContext?(MyBase.DataSource, MyBase.DataMember), CurrencyManager)
+            cm?.Refresh()
+            Refresh()
+        End Sub
+
+        Public Sub ForceInitialize()
+            ApplyColumns()
+        End Sub
+
+        Friend ReadOnly Property BoundRowCount As Integer
+            Get
+                Return Rows.Count - If(AllowUserToAddRows, 1, 0)
+            End Get
+        End Property
+
+        Friend ReadOnly Property FocusedRowIndex As Integer
+            Get
+                If CurrentCell IsNot Nothing Then Return CurrentCell.RowIndex
+                Return If(BoundRowCount > 0 AndAlso CurrentRow IsNot Nothing, CurrentRow.Index, InvalidRowHandle)
+            End Get
+        End Property
+
+        Friend Sub FocusRow(ByVal rowHandle As Integer)
+            If rowHandle < 0 OrElse rowHandle >= BoundRowCount Then Return
+            Dim col = If(CurrentCell IsNot Nothing, CurrentCell.ColumnIndex, FirstDisplayedColumn())
+            If col < 0 Then Return
+            CurrentCell = Rows(rowHandle).Cells(col)
+        End Sub
+
+        Private Function FirstDisplayedColumn() As Integer
+            For Each c As DataGridViewColumn In Columns
+                If c.Visible Then Return c.Index
+            Next
+            Return -1
+        End Function
+
+        Friend ReadOnly Property FocusedGridColumn As GridColumn
+            Get
+                If CurrentCell Is Nothing Then Return Nothing
+                Return TryCast(Columns(CurrentCell.ColumnIndex).Tag, GridColumn)
+            End Get
+        End Property
+
+        Friend Sub FocusColumn(ByVal column As GridColumn)
+            For Each c As DataGridViewColumn In Columns
+                If c.Tag Is column AndAlso CurrentCell IsNot Nothing Then CurrentCell = Rows(CurrentCell.RowIndex).Cells(c.Index)
+            Next
+        End Sub
+
+        Friend Function RowItem(ByVal rowHandle As Integer) As Object
+            If rowHandle < 0 OrElse rowHandle >= BoundRowCount Then Return Nothing
+            Return Rows(rowHandle).DataBoundItem
+        End Function
+
+        Private Function FieldProperty(ByVal item As Object, ByVal field As String) As PropertyDescriptor
+            If item Is Nothing OrElse String.IsNullOrEmpty(field) Then Return Nothing
+            Return TypeDescriptor.GetProperties(item).Find(field, True)
+        End Function
+
+        ' A cell value comes from the bound row; without a data source, from the grid's own cell.
+        Friend Function CellValue(ByVal rowHandle As Integer, ByVal field As String) As Object
+            Dim item = RowItem(rowHandle)
+            Dim prop = FieldProperty(item, field)
+            If prop IsNot Nothing Then Return prop.GetValue(item)
+            If rowHandle < 0 OrElse rowHandle >= Rows.Count Then Return Nothing
+            For Each c As DataGridViewColumn In Columns
+                If c.DataPropertyName = field OrElse c.Name = field Then Return Rows(rowHandle).Cells(c.Index).Value
+            Next
+            Return Nothing
+        End Function
+
+        Friend Sub SetCellValue(ByVal rowHandle As Integer, ByVal field As String, ByVal value As Object)
+            Dim item = RowItem(rowHandle)
+            Dim prop = FieldProperty(item, field)
+            If prop IsNot Nothing Then
+                prop.SetValue(item, If(value, DBNull.Value))
+                InvalidateRow(rowHandle)
+            End If
+        End Sub
+
+        Friend Function SelectedRowIndexes() As Integer()
+            Dim result = SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Index).ToList()
+            If result.Count = 0 AndAlso FocusedRowIndex >= 0 Then result.Add(FocusedRowIndex)
+            result.Sort()
+            Return result.ToArray()
+        End Function
+
+        Friend Sub DeleteRow(ByVal rowHandle As Integer)
+            Dim item = RowItem(rowHandle)
+            If TypeOf item Is DataRowView Then
+                CType(item, DataRowView).Delete()
+            ElseIf TypeOf MyBase.DataSource Is System.Collections.IList AndAlso item IsNot Nothing Then
+                CType(MyBase.DataSource, System.Collections.IList).Remove(item)
+            ElseIf rowHandle >= 0 AndAlso rowHandle < Rows.Count AndAlso MyBase.DataSource Is Nothing Then
+                Rows.RemoveAt(rowHandle)
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            Dim current = FocusedRowIndex
+            If current <> _lastRow Then
+                Dim previous = _lastRow
+                _lastRow = current
+                TryCast(_mainView, ColumnView)?.OnFocusedRowChanged(previous, current)
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        End Sub
+
+        Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
+            ' A value the column cannot show is left as it is rather than reported in a dialog.
+            e.ThrowException = False
+        End Sub
+
+        Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
+            MyBase.OnDoubleClick(e)
+            _mainView?.OnGridDoubleClick(e)
+        End Sub
+
+        Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            MyBase.OnClick(e)
+            _mainView?.OnGridClick(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            _mainView?.OnGridKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            _mainView?.OnGridMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            _mainView?.OnGridMouseUp(e)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,287 @@
+' Stand-in for DevExpress.XtraGrid.Views.Base and .Grid: a view holds the columns the designer adds and answers for the
+' rows its GridControl shows (a row handle is the row's index in the grid): focused row, cell values, data rows.
+' Option and appearance settings are plain properties.
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports DevExpress.Utils
+Imports DevExpress.XtraGrid.Columns
+
+Namespace DevExpress.XtraGrid.Views.Base
+    Public Class FocusedRowChangedEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal prevFocusedRowHandle As Integer, ByVal focusedRowHandle As Integer)
+            Me.PrevFocusedRowHandle = prevFocusedRowHandle
+            Me.FocusedRowHandle = focusedRowHandle
+        End Sub
+
+        Public ReadOnly Property PrevFocusedRowHandle As Integer
+        Public ReadOnly Property FocusedRowHandle As Integer
+    End Class
+
+    Public Delegate Sub FocusedRowChangedEventHandler(ByVal sender As Object, ByVal e As FocusedRowChangedEventArgs)
+
+    Public Class CellValueChangedEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
+            Me.RowHandle = rowHandle
+            Me.Column = column
+            Me.Value = value
+        End Sub
+
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property Value As Object
+    End Class
+
+    Public Delegate Sub CellValueChangedEventHandler(ByVal sender As Object, ByVal e As CellValueChangedEventArgs)
+
+    Public Class BaseView
+        Inherits Component
+        Implements ISupportInitialize
+
+        Public Property Name As String
+        Public Property Tag As Object
+        Public Property GridControl As GridControl
+        Public ReadOnly Property Appearance As New ViewAppearances()
+        Public ReadOnly Property AppearancePrint As New ViewAppearances()
+
+        Public Event DoubleClick As EventHandler
+        Public Event Click As EventHandler
+        Public Event KeyDown As KeyEventHandler
+        Public Event MouseDown As MouseEventHandler
+        Public Event MouseUp As MouseEventHandler
+
+        Friend Sub OnGridDoubleClick(ByVal e As EventArgs)
+            RaiseEvent DoubleClick(Me, e)
+        End Sub
+
+        Friend Sub OnGridClick(ByVal e As EventArgs)
+            RaiseEvent Click(Me, e)
+        End Sub
+
+        Friend Sub OnGridKeyDown(ByVal e As KeyEventArgs)
+            RaiseEvent KeyDown(Me, e)
+        End Sub
+
+        Friend Sub OnGridMouseDown(ByVal e As MouseEventArgs)
+            RaiseEvent MouseDown(Me, e)
+        End Sub
+
+        Friend Sub OnGridMouseUp(ByVal e As MouseEventArgs)
+            RaiseEvent MouseUp(Me, e)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        Public Sub RefreshData()
+            GridControl?.RefreshDataSource()
+        End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+    End Class
+
+    Public Class ViewAppearances
+        Public ReadOnly Property Row As New AppearanceObject()
+        Public ReadOnly Property EvenRow As New AppearanceObject()
+        Public ReadOnly Property OddRow As New AppearanceObject()
+        Public ReadOnly Property FocusedRow As New AppearanceObject()
+        Public ReadOnly Property FocusedCell As New AppearanceObject()
+        Public ReadOnly Property SelectedRow As New AppearanceObject()
+        Public ReadOnly Property HeaderPanel As New AppearanceObject()
+        Public ReadOnly Property GroupRow As New AppearanceObject()
+        Public ReadOnly Property FooterPanel As New AppearanceObject()
+        Public ReadOnly Property ViewCaption As New AppearanceObject()
+        Public ReadOnly Property Empty As New AppearanceObject()
+        Public ReadOnly Property Lines As New AppearanceObject()
+        Public ReadOnly Property HideSelectionRow As New AppearanceObject()
+    End Class
+
+    Public Class ColumnView
+        Inherits BaseView
+
+        Public Sub New()
+            Columns = New GridColumnCollection(Me)
+        End Sub
+
+        Public ReadOnly Property Columns As GridColumnCollection
+        Public Property ActiveFilterString As String
+
+        Public Event FocusedRowChanged As FocusedRowChangedEventHandler
+        Public Event CellValueChanged As CellValueChangedEventHandler
+
+        Friend Sub ColumnsChanged()
+            GridControl?.ApplyColumns()
+        End Sub
+
+        Friend Sub OnFocusedRowChanged(ByVal previous As Integer, ByVal current As Integer)
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(previous, current))
+        End Sub
+
+        Friend Sub OnCellValueChanged(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
+            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, value))
+        End Sub
+
+        Public ReadOnly Property VisibleColumns As List(Of GridColumn)
+            Get
+                Return Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).ToList()
+            End Get
+        End Property
+
+        Public ReadOnly Property RowCount As Integer
+            Get
+                Return If(GridControl Is Nothing, 0, GridControl.BoundRowCount)
+            End Get
+        End Property
+
+        Public ReadOnly Property DataRowCount As Integer
+            Get
+                Return RowCount
+            End Get
+        End Property
+
+        Public Property FocusedRowHandle As Integer
+            Get
+                Return If(GridControl Is Nothing, GridControl.InvalidRowHandle, GridControl.FocusedRowIndex)
+            End Get
+            Set(ByVal value As Integer)
+                GridControl?.FocusRow(value)
+            End Set
+        End Property
+
+        Public Property FocusedColumn As GridColumn
+            Get
+                Return GridControl?.FocusedGridColumn
+            End Get
+            Set(ByVal value As GridColumn)
+                GridControl?.FocusColumn(value)
+            End Set
+        End Property
+
+        Public Function GetRow(ByVal rowHandle As Integer) As Object
+            Return GridControl?.RowItem(rowHandle)
+        End Function
+
+        Public Function GetFocusedRow() As Object
+            Return GetRow(FocusedRowHandle)
+        End Function
+
+        Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
+            Dim view = TryCast(GetRow(rowHandle), DataRowView)
+            Return If(view Is Nothing, Nothing, view.Row)
+        End Function
+
+        Public Function GetFocusedDataRow() As DataRow
+            Return GetDataRow(FocusedRowHandle)
+        End Function
+
+        Private Function FieldOf(ByVal column As Object) As String
+            Return If(TypeOf column Is GridColumn, CType(column, GridColumn).FieldName, CStr(column))
+        End Function
+
+        Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal column As Object) As Object
+            Return GridControl?.CellValue(rowHandle, FieldOf(column))
+        End Function
+
+        Public Function GetFocusedRowCellValue(ByVal column As Object) As Object
+            Return GetRowCellValue(FocusedRowHandle, column)
+        End Function
+
+        Public Function GetRowCellDisplayText(ByVal rowHandle As Integer, ByVal column As Object) As String
+            Dim value = GetRowCellValue(rowHandle, column)
+            Return If(value Is Nothing OrElse IsDBNull(value), "", value.ToString())
+        End Function
+
+        Public Function GetFocusedRowCellDisplayText(ByVal column As Object) As String
+            Return GetRowCellDisplayText(FocusedRowHandle, column)
+        End Function
+
+        Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal column As Object, ByVal value As Object)
+            If GridControl Is Nothing Then Return
+            Dim field = FieldOf(column)
+            GridControl.SetCellValue(rowHandle, field, value)
+            OnCellValueChanged(rowHandle, Columns.ColumnByFieldName(field), value)
+        End Sub
+
+        Public Sub SetFocusedRowCellValue(ByVal column As Object, ByVal value As Object)
+            SetRowCellValue(FocusedRowHandle, column, value)
+        End Sub
+
+        Public Function GetSelectedRows() As Integer()
+            Return If(GridControl Is Nothing, New Integer() {}, GridControl.SelectedRowIndexes())
+        End Function
+
+        Public Function IsDataRow(ByVal rowHandle As Integer) As Boolean
+            Return rowHandle >= 0 AndAlso rowHandle < RowCount
+        End Function
+
+        Public Function IsValidRowHandle(ByVal rowHandle As Integer) As Boolean
+            Return IsDataRow(rowHandle)
+        End Function
+
+        Public Sub PopulateColumns()
+            GridControl?.PopulateViewColumns(Me)
+        End Sub
+
+        Public Sub MoveFirst()
+            FocusedRowHandle = 0
+        End Sub
+
+        Public Sub MoveLast()
+            FocusedRowHandle = RowCount - 1
+        End Sub
+
+        Public Sub MoveNext()
+            If FocusedRowHandle < RowCount - 1 Then FocusedRowHandle += 1
+        End Sub
+
+        Public Sub MovePrev()
+            If FocusedRowHandle > 0 Then FocusedRowHandle -= 1
+        End Sub
+
+        Public Sub DeleteRow(ByVal rowHandle As Integer)
+            GridControl?.DeleteRow(rowHandle)
+        End Sub
+
+        Public Sub DeleteSelectedRows()
+            For Each handle In GetSelectedRows().OrderByDescending(Function(h) h)
+                DeleteRow(handle)
+            Next
+        End Sub
+
+        Public Function PostEditor() As Boolean
+            Return If(GridControl Is Nothing, True, GridControl.EndEdit())
+        End Function
+
+        Public Function UpdateCurrentRow() As Boolean
+            Return PostEditor()
+        End Function
+
+        Public Sub CloseEditor()
+            PostEditor()
+        End Sub
+
+        Public Sub ClearColumnsFilter()
+            ActiveFilterString = Nothing
+        End Sub
+
+        Public Sub ExpandAllGroups()
+        End Sub
+
+        Public Sub CollapseAllGroups()
+        End Sub
+
+        Public Sub BestFitColumns()
+            GridControl?.AutoResizeColumns()
+        End Sub
+    End Class
+End Namespace

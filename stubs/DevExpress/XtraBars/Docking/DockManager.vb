@@ -1,0 +1,163 @@
+' Stand-in for DevExpress.XtraBars.Docking: a DockPanel is a Windows Forms Panel docked on its form's side, showing its
+' ControlContainer's controls under a caption; the DockManager holds the panels. Docking options are plain properties.
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Windows.Forms
+
+Namespace DevExpress.XtraBars.Docking
+    Public Enum DockingStyle
+        Float
+        Top
+        Bottom
+        Left
+        Right
+        Fill
+    End Enum
+
+    Public Enum DockVisibility
+        Visible
+        Hidden
+        AutoHide
+    End Enum
+
+    Public Class DockingOptions
+        Public Property ShowCloseButton As Boolean = True
+        Public Property ShowMaximizeButton As Boolean = True
+        Public Property ShowAutoHideButton As Boolean = True
+        Public Property HideImmediatelyOnAutoHide As Boolean
+        Public Property FloatOnDblClick As Boolean = True
+    End Class
+
+    Public Class DockPanelOptions
+        Public Property ShowCloseButton As Boolean = True
+        Public Property ShowMaximizeButton As Boolean = True
+        Public Property ShowAutoHideButton As Boolean = True
+        Public Property AllowFloating As Boolean = True
+        Public Property FloatOnDblClick As Boolean = True
+        Public Property AllowDockFill As Boolean = True
+    End Class
+
+    Public Class DockManager
+        Inherits Component
+        Implements ISupportInitialize
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container?.Add(Me)
+        End Sub
+
+        Public Property Form As Control
+        Public Property Images As Object
+        Public Property Controller As BarAndDockingController
+        Public Property MenuManager As Object
+        Public ReadOnly Property DockingOptions As New DockingOptions()
+        Public ReadOnly Property RootPanels As New List(Of DockPanel)
+        Public ReadOnly Property Panels As New List(Of DockPanel)
+        Public ReadOnly Property TopZIndexControls As New List(Of String)
+        Public ReadOnly Property AutoHideContainers As New List(Of AutoHideContainer)
+        Public Event ClosingPanel As DockPanelCancelEventHandler
+        Public Event ClosedPanel As DockPanelEventHandler
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        Public Function AddPanel(ByVal dock As DockingStyle) As DockPanel
+            Dim panel As New DockPanel() With {.Dock = dock}
+            RootPanels.Add(panel)
+            Form?.Controls.Add(panel)
+            Return panel
+        End Function
+    End Class
+
+    Public Class DockPanelEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal panel As DockPanel)
+            Me.Panel = panel
+        End Sub
+        Public ReadOnly Property Panel As DockPanel
+    End Class
+
+    Public Class DockPanelCancelEventArgs
+        Inherits DockPanelEventArgs
+        Public Sub New(ByVal panel As DockPanel)
+            MyBase.New(panel)
+        End Sub
+        Public Property Cancel As Boolean
+    End Class
+
+    Public Delegate Sub DockPanelEventHandler(ByVal sender As Object, ByVal e As DockPanelEventArgs)
+    Public Delegate Sub DockPanelCancelEventHandler(ByVal sender As Object, ByVal e As DockPanelCancelEventArgs)
+
+    Public Class DockPanel
+        Inherits Panel
+
+        Private _dock As DockingStyle
+        Private _visibility As DockVisibility
+
+        Public Sub New()
+            BorderStyle = BorderStyle.FixedSingle
+        End Sub
+
+        Public Property ID As Guid
+        Public Property FloatVertical As Boolean
+        Public Property OriginalSize As Size
+        Public Property SavedDock As DockingStyle
+        Public Property SavedIndex As Integer
+        Public Property SavedParent As DockPanel
+        Public Property FloatLocation As Point
+        Public Property FloatSize As Size
+        Public Property Image As Image
+        Public Property Hint As String
+        Public Property TabText As String
+        Public Property ControlContainer As ControlContainer
+        Public ReadOnly Property Options As New DockPanelOptions()
+
+        Public Shadows Property Dock As DockingStyle
+            Get
+                Return _dock
+            End Get
+            Set(ByVal value As DockingStyle)
+                _dock = value
+                MyBase.Dock = If(value = DockingStyle.Left, DockStyle.Left, If(value = DockingStyle.Right, DockStyle.Right,
+                    If(value = DockingStyle.Top, DockStyle.Top, If(value = DockingStyle.Bottom, DockStyle.Bottom,
+                    If(value = DockingStyle.Fill, DockStyle.Fill, DockStyle.None)))))
+            End Set
+        End Property
+
+        Public Property Visibility As DockVisibility
+            Get
+                Return _visibility
+            End Get
+            Set(ByVal value As DockVisibility)
+                _visibility = value
+                Visible = value <> DockVisibility.Hidden
+            End Set
+        End Property
+
+        Public Sub Close()
+            Visibility = DockVisibility.Hidden
+        End Sub
+
+        Public Sub Show()
+            Visibility = DockVisibility.Visible
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            e.Graphics.DrawString(Text, Font, SystemBrushes.ControlText, 2, 2)
+        End Sub
+    End Class
+
+    Public Class ControlContainer
+        Inherits Panel
+    End Class
+
+    Public Class AutoHideContainer
+        Inherits Panel
+    End Class
+End Namespace

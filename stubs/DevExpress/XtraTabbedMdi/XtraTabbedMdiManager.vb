@@ -1,0 +1,108 @@
+' Stand-in for DevExpress.XtraTabbedMdi: the manager follows the MDI children of its MdiParent form, keeps one page per
+' child (added when the child is shown, removed when it closes), shows each child maximized and raises PageAdded and
+' SelectedPageChanged as the children come and go and are activated. Tab header settings are plain properties.
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Windows.Forms
+
+Namespace DevExpress.XtraTabbedMdi
+    Public Class XtraMdiTabPage
+        Public Sub New(ByVal child As Form)
+            MdiChild = child
+        End Sub
+
+        Public ReadOnly Property MdiChild As Form
+        Public Property Image As Image
+        Public Property PageVisible As Boolean = True
+        Public Property ShowCloseButton As Utils.DefaultBoolean
+
+        Public Property Text As String
+            Get
+                Return MdiChild.Text
+            End Get
+            Set(ByVal value As String)
+                MdiChild.Text = value
+            End Set
+        End Property
+    End Class
+
+    Public Class MdiTabPageEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal page As XtraMdiTabPage)
+            Me.Page = page
+        End Sub
+
+        Public ReadOnly Property Page As XtraMdiTabPage
+    End Class
+
+    Public Delegate Sub MdiTabPageEventHandler(ByVal sender As Object, ByVal e As MdiTabPageEventArgs)
+
+    Public Class XtraTabbedMdiManager
+        Inherits Component
+
+        Private _mdiParent As Form
+        Private _selected As XtraMdiTabPage
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container?.Add(Me)
+        End Sub
+
+        Public ReadOnly Property Pages As New List(Of XtraMdiTabPage)
+        Public Property ClosePageButtonShowMode As XtraTab.ClosePageButtonShowMode
+        Public Property HeaderButtonsShowMode As XtraTab.TabButtonShowMode
+        Public Property FloatOnDoubleClick As Utils.DefaultBoolean
+        Public Property FloatOnDrag As Utils.DefaultBoolean
+        Public Property Controller As XtraBars.BarAndDockingController
+        Public Property ToolTipController As Utils.ToolTipController
+
+        Public Event PageAdded As MdiTabPageEventHandler
+        Public Event PageRemoved As MdiTabPageEventHandler
+        Public Event SelectedPageChanged As EventHandler
+
+        Public Property MdiParent As Form
+            Get
+                Return _mdiParent
+            End Get
+            Set(ByVal value As Form)
+                If _mdiParent IsNot Nothing Then RemoveHandler _mdiParent.MdiChildActivate, AddressOf ChildActivated
+                _mdiParent = value
+                If value IsNot Nothing Then AddHandler value.MdiChildActivate, AddressOf ChildActivated
+            End Set
+        End Property
+
+        Public Property SelectedPage As XtraMdiTabPage
+            Get
+                Return _selected
+            End Get
+            Set(ByVal value As XtraMdiTabPage)
+                If value IsNot Nothing Then value.MdiChild.Activate()
+            End Set
+        End Property
+
+        Private Sub ChildActivated(ByVal sender As Object, ByVal e As EventArgs)
+            Dim child = _mdiParent.ActiveMdiChild
+            Dim page As XtraMdiTabPage = Nothing
+            If child IsNot Nothing Then
+                page = Pages.FirstOrDefault(Function(p) p.MdiChild Is child)
+                If page Is Nothing Then
+                    page = New XtraMdiTabPage(child)
+                    Pages.Add(page)
+                    child.WindowState = FormWindowState.Maximized
+                    AddHandler child.FormClosed, Sub()
+                                                     Pages.Remove(page)
+                                                     RaiseEvent PageRemoved(Me, New MdiTabPageEventArgs(page))
+                                                 End Sub
+                    RaiseEvent PageAdded(Me, New MdiTabPageEventArgs(page))
+                End If
+            End If
+            If page IsNot _selected Then
+                _selected = page
+                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
+            End If
+        End Sub
+    End Class
+End Namespace

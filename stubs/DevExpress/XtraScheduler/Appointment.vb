@@ -1,0 +1,263 @@
+' Stand-in for DevExpress.XtraScheduler.Appointment: an appointment holds its times, subject, status, label, resource
+' and custom fields. An appointment that came from the storage's data source reads and writes its row through the
+' storage's mappings, so what the program changes lands in the data it bound.
+Imports System.Collections.ObjectModel
+
+Namespace DevExpress.XtraScheduler
+    Public Enum AppointmentType
+        Normal
+        Pattern
+        Occurrence
+        ChangedOccurrence
+        DeletedOccurrence
+    End Enum
+
+    Public Class RecurrenceInfo
+        Public Property Start As Date
+        Public Property [End] As Date
+        Public Property Periodicity As Integer = 1
+        Public Property OccurrenceCount As Integer
+    End Class
+
+    Public Class Appointment
+        Private ReadOnly _values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Private _customFields As CustomFieldCollection
+        Friend Storage As SchedulerStorageBase
+        Friend Row As Object
+
+        Public Sub New()
+            Me.New(AppointmentType.Normal)
+        End Sub
+
+        Public Sub New(ByVal type As AppointmentType)
+            _values("Type") = type
+        End Sub
+
+        Public Sub New(ByVal start As Date, ByVal [end] As Date, Optional ByVal subject As String = "")
+            Me.New(AppointmentType.Normal)
+            Me.Start = start
+            Me.End = [end]
+            Me.Subject = subject
+        End Sub
+
+        ' Reads a standard field: through the row when the storage maps it, else from the appointment itself.
+        Friend Function GetValue(ByVal field As String, Optional ByVal custom As Boolean = False) As Object
+            Dim member As String = If(Storage Is Nothing, Nothing, Storage.Appointments.MemberFor(field, custom))
+            If Row IsNot Nothing AndAlso Not String.IsNullOrEmpty(member) Then Return SchedulerStorageBase.ReadMember(Row, member)
+            Dim value As Object = Nothing
+            _values.TryGetValue(If(custom, "#", "") & field, value)
+            Return value
+        End Function
+
+        Friend Sub SetValue(ByVal field As String, ByVal value As Object, Optional ByVal custom As Boolean = False)
+            Dim member As String = If(Storage Is Nothing, Nothing, Storage.Appointments.MemberFor(field, custom))
+            If Row IsNot Nothing AndAlso Not String.IsNullOrEmpty(member) Then
+                SchedulerStorageBase.WriteMember(Row, member, value)
+            Else
+                _values(If(custom, "#", "") & field) = value
+            End If
+        End Sub
+
+        ' The custom fields the appointment holds itself (not through a row).
+        Friend Function LocalCustomFieldNames() As IEnumerable(Of String)
+            Return _values.Keys.Where(Function(k) k.StartsWith("#")).Select(Function(k) k.Substring(1)).ToArray()
+        End Function
+
+        Private Function GetDate(ByVal field As String) As Date
+            Dim v As Object = GetValue(field)
+            Return If(v Is Nothing OrElse IsDBNull(v), Date.MinValue, CDate(v))
+        End Function
+
+        Private Function GetInt(ByVal field As String) As Integer
+            Dim v As Object = GetValue(field)
+            Return If(v Is Nothing OrElse IsDBNull(v), 0, CInt(v))
+        End Function
+
+        Private Function GetText(ByVal field As String) As String
+            Dim v As Object = GetValue(field)
+            Return If(v Is Nothing OrElse IsDBNull(v), "", CStr(v))
+        End Function
+
+        Public Property Start As Date
+            Get
+                Return GetDate("Start")
+            End Get
+            Set(ByVal value As Date)
+                SetValue("Start", value)
+            End Set
+        End Property
+
+        Public Property [End] As Date
+            Get
+                Return GetDate("End")
+            End Get
+            Set(ByVal value As Date)
+                SetValue("End", value)
+            End Set
+        End Property
+
+        Public Property Duration As TimeSpan
+            Get
+                Return [End] - Start
+            End Get
+            Set(ByVal value As TimeSpan)
+                [End] = Start + value
+            End Set
+        End Property
+
+        Public Property Subject As String
+            Get
+                Return GetText("Subject")
+            End Get
+            Set(ByVal value As String)
+                SetValue("Subject", value)
+            End Set
+        End Property
+
+        Public Property Description As String
+            Get
+                Return GetText("Description")
+            End Get
+            Set(ByVal value As String)
+                SetValue("Description", value)
+            End Set
+        End Property
+
+        Public Property Location As String
+            Get
+                Return GetText("Location")
+            End Get
+            Set(ByVal value As String)
+                SetValue("Location", value)
+            End Set
+        End Property
+
+        Public Property StatusId As Integer
+            Get
+                Return GetInt("Status")
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("Status", value)
+            End Set
+        End Property
+
+        Public Property LabelId As Integer
+            Get
+                Return GetInt("Label")
+            End Get
+            Set(ByVal value As Integer)
+                SetValue("Label", value)
+            End Set
+        End Property
+
+        Public Property ResourceId As Object
+            Get
+                Return GetValue("ResourceId")
+            End Get
+            Set(ByVal value As Object)
+                SetValue("ResourceId", value)
+            End Set
+        End Property
+
+        Public Property AllDay As Boolean
+            Get
+                Dim v As Object = GetValue("AllDay")
+                Return v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CBool(v)
+            End Get
+            Set(ByVal value As Boolean)
+                SetValue("AllDay", value)
+            End Set
+        End Property
+
+        Public ReadOnly Property Type As AppointmentType
+            Get
+                Dim v As Object = GetValue("Type")
+                Return If(v Is Nothing OrElse IsDBNull(v), AppointmentType.Normal, CType(CInt(v), AppointmentType))
+            End Get
+        End Property
+
+        Public Property RecurrenceInfo As RecurrenceInfo
+
+        Public ReadOnly Property IsRecurring As Boolean
+            Get
+                Return Type <> AppointmentType.Normal
+            End Get
+        End Property
+
+        Public ReadOnly Property CustomFields As CustomFieldCollection
+            Get
+                If _customFields Is Nothing Then _customFields = New CustomFieldCollection(Me)
+                Return _customFields
+            End Get
+        End Property
+
+        ' A detached copy with the same values (what an edit form works on).
+        Public Function Copy() As Appointment
+            Dim result As New Appointment(Type)
+            result.Assign(Me)
+            Return result
+        End Function
+
+        Public Sub Assign(ByVal source As Appointment)
+            Start = source.Start
+            [End] = source.End
+            Subject = source.Subject
+            Description = source.Description
+            Location = source.Location
+            StatusId = source.StatusId
+            LabelId = source.LabelId
+            ResourceId = source.ResourceId
+            AllDay = source.AllDay
+            RecurrenceInfo = source.RecurrenceInfo
+            For Each name As String In source.CustomFields.Names
+                CustomFields(name) = source.CustomFields(name)
+            Next
+        End Sub
+
+        Public Sub Delete()
+            If Storage IsNot Nothing Then Storage.Appointments.Remove(Me)
+        End Sub
+    End Class
+
+    Public Class CustomFieldCollection
+        Private ReadOnly _owner As Appointment
+
+        Friend Sub New(ByVal owner As Appointment)
+            _owner = owner
+        End Sub
+
+        Default Public Property Item(ByVal name As String) As Object
+            Get
+                Return _owner.GetValue(name, True)
+            End Get
+            Set(ByVal value As Object)
+                _owner.SetValue(name, value, True)
+            End Set
+        End Property
+
+        ' The names of the mapped custom fields.
+        Friend ReadOnly Property Names As IEnumerable(Of String)
+            Get
+                Dim mapped As IEnumerable(Of String) = If(_owner.Storage Is Nothing, New String() {}, _owner.Storage.Appointments.CustomFieldMappings.Select(Function(m) m.Name))
+                Return mapped.Union(_owner.LocalCustomFieldNames, StringComparer.OrdinalIgnoreCase).ToArray()
+            End Get
+        End Property
+    End Class
+
+    Public Class AppointmentBaseCollection
+        Inherits Collection(Of Appointment)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub AddRange(ByVal items As IEnumerable(Of Appointment))
+            For Each a As Appointment In items
+                Add(a)
+            Next
+        End Sub
+    End Class
+
+    Public Class AppointmentCollection
+        Inherits AppointmentBaseCollection
+    End Class
+End Namespace

@@ -1,0 +1,402 @@
+' Stand-in for DevExpress.XtraScheduler.SchedulerStorage: holds the appointments and resources the program gives it.
+' With a data source bound, each row is an Appointment (or Resource) read and written through the mappings and custom
+' field mappings; appointments added or removed add or delete rows. It raises the storage events the program handles.
+Imports System.Collections.ObjectModel
+Imports System.ComponentModel
+
+Namespace DevExpress.XtraScheduler
+    Public Class AppointmentMappingInfo
+        Public Property AppointmentId As String
+        Public Property Start As String
+        Public Property [End] As String
+        Public Property Subject As String
+        Public Property Description As String
+        Public Property Location As String
+        Public Property Status As String
+        Public Property Label As String
+        Public Property ResourceId As String
+        Public Property AllDay As String
+        Public Property Type As String
+        Public Property RecurrenceInfo As String
+        Public Property ReminderInfo As String
+    End Class
+
+    Public Class ResourceMappingInfo
+        Public Property Id As String
+        Public Property Caption As String
+        Public Property Color As String
+        Public Property Image As String
+    End Class
+
+    Public Class AppointmentCustomFieldMapping
+        Public Property Name As String
+        Public Property Member As String
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal name As String, ByVal member As String)
+            Me.Name = name
+            Me.Member = member
+        End Sub
+    End Class
+
+    Public Class AppointmentCustomFieldMappingCollection
+        Inherits Collection(Of AppointmentCustomFieldMapping)
+
+        Public Sub AddRange(ByVal items As AppointmentCustomFieldMapping())
+            For Each m As AppointmentCustomFieldMapping In items
+                Add(m)
+            Next
+        End Sub
+    End Class
+
+    ' The rows of a bound data source: a DataView's DataRowViews, or the items of a list.
+    Public MustInherit Class PersistentObjectStorage
+        Private _dataSource As Object
+        Protected Dirty As Boolean = True
+
+        Public Property DataMember As String
+
+        Public Property DataSource As Object
+            Get
+                Return _dataSource
+            End Get
+            Set(ByVal value As Object)
+                Dim bound As IBindingList = TryCast(List, IBindingList)
+                If bound IsNot Nothing Then RemoveHandler bound.ListChanged, AddressOf OnListChanged
+                _dataSource = value
+                bound = TryCast(List, IBindingList)
+                If bound IsNot Nothing Then AddHandler bound.ListChanged, AddressOf OnListChanged
+                Dirty = True
+            End Set
+        End Property
+
+        Private Sub OnListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            Dirty = True
+        End Sub
+
+        Friend ReadOnly Property List As IList
+            Get
+                Dim source As Object = _dataSource
+                If TypeOf source Is DataSet AndAlso Not String.IsNullOrEmpty(DataMember) Then source = DirectCast(source, DataSet).Tables(DataMember)
+                If TypeOf source Is DataTable Then Return DirectCast(source, DataTable).DefaultView
+                If TypeOf source Is IListSource Then Return DirectCast(source, IListSource).GetList()
+                Return TryCast(source, IList)
+            End Get
+        End Property
+
+        ' Adds a row to the bound list; Nothing when no list is bound or it takes no new rows.
+        Friend Function AddRow() As Object
+            Dim list As IBindingList = TryCast(Me.List, IBindingList)
+            If list Is Nothing OrElse Not list.AllowNew Then Return Nothing
+            Return list.AddNew()
+        End Function
+    End Class
+
+    Public Class AppointmentStorage
+        Inherits PersistentObjectStorage
+        Implements IEnumerable(Of Appointment)
+
+        Private ReadOnly _storage As SchedulerStorageBase
+        Private ReadOnly _items As New AppointmentCollection()
+
+        Public ReadOnly Property Mappings As New AppointmentMappingInfo()
+        Public ReadOnly Property CustomFieldMappings As New AppointmentCustomFieldMappingCollection()
+        Public ReadOnly Property Labels As New AppointmentLabelCollection()
+        Public ReadOnly Property Statuses As New AppointmentStatusCollection()
+        Public Property ResourceSharing As Boolean
+        Public Property AutoReload As Boolean = True
+
+        Friend Sub New(ByVal storage As SchedulerStorageBase)
+            _storage = storage
+        End Sub
+
+        ' The data member that holds a standard field (by mapping name) or a custom field.
+        Friend Function MemberFor(ByVal field As String, ByVal custom As Boolean) As String
+            If custom Then
+                Dim m As AppointmentCustomFieldMapping = CustomFieldMappings.FirstOrDefault(Function(c) String.Equals(c.Name, field, StringComparison.OrdinalIgnoreCase))
+                Return If(m Is Nothing, Nothing, m.Member)
+            End If
+            Return CStr(GetType(AppointmentMappingInfo).GetProperty(field).GetValue(Mappings, Nothing))
+        End Function
+
+        Public ReadOnly Property Items As AppointmentCollection
+            Get
+                Dim list As IList = Me.List
+                If list IsNot Nothing AndAlso Dirty Then
+                    Dirty = False
+                    Dim kept As Dictionary(Of Object, Appointment) = _items.Where(Function(a) a.Row IsNot Nothing).ToDictionary(Function(a) a.Row)
+                    _items.Clear()
+                    For Each row As Object In list
+                        Dim apt As Appointment = Nothing
+                        If Not kept.TryGetValue(row, apt) Then
+                            apt = New Appointment() With {.Storage = _storage, .Row = row}
+                        End If
+                        _items.Add(apt)
+                    Next
+                End If
+                Return _items
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Appointment
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
+        ' Adds the appointment: a new row of the bound data gets its values, else the storage keeps it.
+        Public Function Add(ByVal apt As Appointment) As Integer
+            Dim values As Appointment = apt.Copy()
+            apt.Storage = _storage
+            apt.Row = AddRow()
+            apt.Assign(values)
+            Dim rowView As DataRowView = TryCast(apt.Row, DataRowView)
+            If rowView IsNot Nothing Then rowView.EndEdit()
+            Items.Remove(apt)
+            _items.Add(apt)
+            _storage.RaiseInserted(apt)
+            Return _items.Count - 1
+        End Function
+
+        Public Sub Remove(ByVal apt As Appointment)
+            If Not _storage.RaiseDeleting(apt) Then Return
+            Dim rowView As DataRowView = TryCast(apt.Row, DataRowView)
+            If rowView IsNot Nothing Then
+                rowView.Delete()
+            ElseIf apt.Row IsNot Nothing AndAlso List IsNot Nothing Then
+                List.Remove(apt.Row)
+            End If
+            _items.Remove(apt)
+            _storage.RaiseDeleted(apt)
+        End Sub
+
+        Public Function Contains(ByVal apt As Appointment) As Boolean
+            Return Items.Contains(apt)
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator(Of Appointment) Implements IEnumerable(Of Appointment).GetEnumerator
+            Return Items.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+    End Class
+
+    Public Class Resource
+        Public Property Id As Object
+        Public Property Caption As String
+        Public Property Color As Drawing.Color
+        Public Property Visible As Boolean = True
+        Friend Row As Object
+    End Class
+
+    Public Class ResourceBaseCollection
+        Inherits Collection(Of Resource)
+    End Class
+
+    Public Class ResourceStorage
+        Inherits PersistentObjectStorage
+        Implements IEnumerable(Of Resource)
+
+        Private ReadOnly _items As New ResourceBaseCollection()
+        Public ReadOnly Property Mappings As New ResourceMappingInfo()
+
+        Public ReadOnly Property Items As ResourceBaseCollection
+            Get
+                Dim list As IList = Me.List
+                If list IsNot Nothing AndAlso Dirty Then
+                    Dirty = False
+                    _items.Clear()
+                    For Each row As Object In list
+                        Dim r As New Resource() With {.Row = row, .Id = SchedulerStorageBase.ReadMember(row, Mappings.Id)}
+                        Dim caption As Object = SchedulerStorageBase.ReadMember(row, Mappings.Caption)
+                        r.Caption = If(caption Is Nothing OrElse IsDBNull(caption), "", CStr(caption))
+                        _items.Add(r)
+                    Next
+                End If
+                Return _items
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Resource
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
+        Public Sub Add(ByVal resource As Resource)
+            Items.Add(resource)
+        End Sub
+
+        Public Function GetResourceById(ByVal id As Object) As Resource
+            Return Items.FirstOrDefault(Function(r) Object.Equals(r.Id, id))
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator(Of Resource) Implements IEnumerable(Of Resource).GetEnumerator
+            Return Items.GetEnumerator()
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
+    End Class
+
+    Public Class PersistentObjectCancelEventArgs
+        Inherits CancelEventArgs
+
+        Public Sub New(ByVal obj As Object)
+            [Object] = obj
+        End Sub
+
+        Public ReadOnly Property [Object] As Object
+    End Class
+
+    Public Delegate Sub PersistentObjectCancelEventHandler(ByVal sender As Object, ByVal e As PersistentObjectCancelEventArgs)
+
+    Public Class PersistentObjectsEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal objects As IList)
+            Me.Objects = objects
+        End Sub
+
+        Public ReadOnly Property Objects As IList
+    End Class
+
+    Public Delegate Sub PersistentObjectsEventHandler(ByVal sender As Object, ByVal e As PersistentObjectsEventArgs)
+
+    Public Class FetchAppointmentsEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal interval As TimeInterval)
+            Me.Interval = interval
+        End Sub
+
+        Public ReadOnly Property Interval As TimeInterval
+        Public Property ForceReloadAppointments As Boolean
+    End Class
+
+    Public Delegate Sub FetchAppointmentsEventHandler(ByVal sender As Object, ByVal e As FetchAppointmentsEventArgs)
+
+    Public MustInherit Class SchedulerStorageBase
+        Inherits Component
+
+        Public ReadOnly Property Appointments As AppointmentStorage
+        Public ReadOnly Property Resources As New ResourceStorage()
+        Public Property EnableReminders As Boolean
+
+        Public Event AppointmentsInserted As PersistentObjectsEventHandler
+        Public Event AppointmentsChanged As PersistentObjectsEventHandler
+        Public Event AppointmentsDeleted As PersistentObjectsEventHandler
+        Public Event AppointmentChanging As PersistentObjectCancelEventHandler
+        Public Event AppointmentDeleting As PersistentObjectCancelEventHandler
+        Public Event FetchAppointments As FetchAppointmentsEventHandler
+
+        Protected Sub New()
+            Appointments = New AppointmentStorage(Me)
+        End Sub
+
+        Public Shared Function ReadMember(ByVal row As Object, ByVal member As String) As Object
+            If String.IsNullOrEmpty(member) OrElse row Is Nothing Then Return Nothing
+            If TypeOf row Is DataRowView Then Return DirectCast(row, DataRowView)(member)
+            If TypeOf row Is DataRow Then Return DirectCast(row, DataRow)(member)
+            Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row).Find(member, True)
+            Return If(p Is Nothing, Nothing, p.GetValue(row))
+        End Function
+
+        Public Shared Sub WriteMember(ByVal row As Object, ByVal member As String, ByVal value As Object)
+            If value Is Nothing Then value = DBNull.Value
+            If TypeOf row Is DataRowView Then
+                DirectCast(row, DataRowView)(member) = value
+            ElseIf TypeOf row Is DataRow Then
+                DirectCast(row, DataRow)(member) = value
+            Else
+                Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row).Find(member, True)
+                If p IsNot Nothing Then p.SetValue(row, If(IsDBNull(value), Nothing, value))
+            End If
+        End Sub
+
+        ' The data row (or list item) the appointment stands for; Nothing for an appointment the data does not hold.
+        Public Function GetObjectRow(ByVal obj As Object) As Object
+            If TypeOf obj Is Appointment Then Return DirectCast(obj, Appointment).Row
+            If TypeOf obj Is Resource Then Return DirectCast(obj, Resource).Row
+            Return Nothing
+        End Function
+
+        ' The appointments that overlap the interval (an appointment of no length counts at its start); FetchAppointments
+        ' is raised first so the program can load them.
+        Public Function GetAppointments(ByVal start As Date, ByVal [end] As Date) As AppointmentBaseCollection
+            Dim interval As New TimeInterval(start, [end])
+            RaiseEvent FetchAppointments(Me, New FetchAppointmentsEventArgs(interval))
+            Dim result As New AppointmentBaseCollection()
+            For Each apt As Appointment In Appointments.Items
+                If apt.Start < [end] AndAlso (apt.End > start OrElse apt.Start >= start) Then result.Add(apt)
+            Next
+            Return result
+        End Function
+
+        Public Function GetAppointments(ByVal interval As TimeInterval) As AppointmentBaseCollection
+            Return GetAppointments(interval.Start, interval.End)
+        End Function
+
+        Public Function CreateAppointment(ByVal type As AppointmentType) As Appointment
+            Return New Appointment(type)
+        End Function
+
+        Public Sub RefreshData()
+            Appointments.DataSource = Appointments.DataSource
+            Resources.DataSource = Resources.DataSource
+        End Sub
+
+        Friend Sub RaiseInserted(ByVal apt As Appointment)
+            RaiseEvent AppointmentsInserted(Me, New PersistentObjectsEventArgs(New Appointment() {apt}))
+        End Sub
+
+        Friend Function RaiseDeleting(ByVal apt As Appointment) As Boolean
+            Dim e As New PersistentObjectCancelEventArgs(apt)
+            RaiseEvent AppointmentDeleting(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        Friend Sub RaiseDeleted(ByVal apt As Appointment)
+            RaiseEvent AppointmentsDeleted(Me, New PersistentObjectsEventArgs(New Appointment() {apt}))
+        End Sub
+
+        ' Raised before a change is written to a stored appointment; False when a handler cancels it.
+        Friend Function RaiseChanging(ByVal apt As Appointment) As Boolean
+            Dim e As New PersistentObjectCancelEventArgs(apt)
+            RaiseEvent AppointmentChanging(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        Friend Sub RaiseChanged(ByVal apt As Appointment)
+            RaiseEvent AppointmentsChanged(Me, New PersistentObjectsEventArgs(New Appointment() {apt}))
+        End Sub
+    End Class
+
+    Public Class SchedulerStorage
+        Inherits SchedulerStorageBase
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container.Add(Me)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,356 @@
+' Stand-in for DevExpress.XtraRichEdit.RichEditControl, a renderer: a Windows Forms RichTextBox whose Document holds the
+' text. The program sets and reads it as plain text (Text), RTF (RtfText) or HTML (HtmlText), and loads and saves it as
+' RTF (also for .doc), plain text, HTML or a minimal Word document (.docx: one paragraph a line); ExportToPdf writes
+' its lines as a plain PDF. Text typed into the box goes back to the document.
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+Imports DevExpress.Utils
+Imports DevExpress.XtraRichEdit.API.Native
+
+Namespace DevExpress.XtraRichEdit
+    Public Enum DocumentFormat
+        Undefined
+        PlainText
+        Rtf
+        Html
+        OpenXml
+        Doc
+        Mht
+        OpenDocument
+        WordML
+        ePub
+    End Enum
+
+    Public Enum RichEditViewType
+        Simple
+        Draft
+        PrintLayout
+    End Enum
+
+    Public Enum RichEditRulerVisibility
+        Auto
+        Visible
+        Hidden
+    End Enum
+
+    Public Enum RichEditScrollbarVisibility
+        Auto
+        Visible
+        Hidden
+    End Enum
+
+    Public Enum DocumentLayoutUnit
+        Pixel
+        Document
+        Twip
+    End Enum
+
+    Public Class DocumentSaveOptions
+        Public Property CurrentFileName As String = ""
+        Public Property DefaultFileName As String = "Document"
+        Public Property CurrentFormat As DocumentFormat = DocumentFormat.Undefined
+        Public Property DefaultFormat As DocumentFormat = DocumentFormat.OpenXml
+    End Class
+
+    Public Class VisibilityOptions
+        Public Property Visibility As Object
+    End Class
+
+    Public Class MailMergeOptions
+        Public Property KeepLastParagraph As Boolean = True
+        Public Property DataSource As Object
+        Public Property ViewMergedData As Boolean
+    End Class
+
+    Public Class FieldOptions
+        Public Property UseCurrentCultureDateTimeFormat As Boolean = True
+    End Class
+
+    Public Class RichEditControlOptions
+        Public ReadOnly Property DocumentSaveOptions As New DocumentSaveOptions()
+        Public ReadOnly Property MailMerge As New MailMergeOptions()
+        Public ReadOnly Property Fields As New FieldOptions()
+        Public ReadOnly Property HorizontalRuler As New VisibilityOptions()
+        Public ReadOnly Property VerticalRuler As New VisibilityOptions()
+        Public ReadOnly Property HorizontalScrollbar As New VisibilityOptions()
+        Public ReadOnly Property VerticalScrollbar As New VisibilityOptions()
+    End Class
+
+    Public Class SimpleView
+        Public Property Padding As Padding
+    End Class
+
+    Public Class PrintLayoutView
+        Public Property CurrentPageIndex As Integer
+        Public ReadOnly Property PageCount As Integer = 1
+        Public Event PageCountChanged As EventHandler
+    End Class
+
+    Public Class RichEditViewRepository
+        Public ReadOnly Property SimpleView As New SimpleView()
+        Public ReadOnly Property PrintLayoutView As New PrintLayoutView()
+    End Class
+
+    Public Class RichEditAppearance
+        Public ReadOnly Property Text As New AppearanceObject()
+    End Class
+
+    Public Class RichEditControl
+        Inherits RichTextBox
+
+        Private _document As Document
+        Private _syncing As Boolean
+        Private ReadOnly _services As New Dictionary(Of Type, Object)()
+
+        Public ReadOnly Property Options As New RichEditControlOptions()
+        Public ReadOnly Property Views As New RichEditViewRepository()
+        Public ReadOnly Property Appearance As New RichEditAppearance()
+        Public Property ActiveViewType As RichEditViewType = RichEditViewType.PrintLayout
+        Public Property Unit As DevExpress.Office.DocumentUnit = DevExpress.Office.DocumentUnit.Document
+        Public Property LayoutUnit As DocumentLayoutUnit = DocumentLayoutUnit.Document
+        Public Property MenuManager As Object
+        Public Property SpellChecker As Object
+
+        Public Event DocumentLoaded As EventHandler
+
+        Public Sub New()
+            NewDocument()
+        End Sub
+
+        Private Sub NewDocument()
+            _document = New Document()
+            AddHandler _document.TextChanged, AddressOf OnDocumentTextChanged
+            ShowDocumentText()
+        End Sub
+
+        Public ReadOnly Property Document As Document
+            Get
+                Return _document
+            End Get
+        End Property
+
+        Private Sub OnDocumentTextChanged(ByVal sender As Object, ByVal e As EventArgs)
+            ShowDocumentText()
+            Modified = True
+        End Sub
+
+        Private Sub ShowDocumentText()
+            If _syncing Then Return
+            _syncing = True
+            Try
+                MyBase.Text = _document.Text.Replace(vbLf, vbCrLf)
+            Finally
+                _syncing = False
+            End Try
+        End Sub
+
+        ' Text typed into the box (or set through the box) becomes the document's text.
+        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            If Not _syncing AndAlso _document IsNot Nothing Then
+                _syncing = True
+                Try
+                    _document.SetText(MyBase.Text)
+                Finally
+                    _syncing = False
+                End Try
+            End If
+            MyBase.OnTextChanged(e)
+        End Sub
+
+        Public Property RtfText As String
+            Get
+                Return RichTextConverter.TextToRtf(_document.Text)
+            End Get
+            Set(ByVal value As String)
+                _document.Text = RichTextConverter.RtfToText(value)
+            End Set
+        End Property
+
+        Public Property HtmlText As String
+            Get
+                Return RichTextConverter.TextToHtml(_document.Text)
+            End Get
+            Set(ByVal value As String)
+                _document.Text = RichTextConverter.HtmlToText(value)
+            End Set
+        End Property
+
+        Public ReadOnly Property DpiX As Single
+            Get
+                Using g As Graphics = CreateGraphics()
+                    Return g.DpiX
+                End Using
+            End Get
+        End Property
+
+        Public ReadOnly Property DpiY As Single
+            Get
+                Using g As Graphics = CreateGraphics()
+                    Return g.DpiY
+                End Using
+            End Get
+        End Property
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+
+        Public Sub CreateNewDocument()
+            _document.Text = ""
+            Options.DocumentSaveOptions.CurrentFileName = ""
+            Modified = False
+        End Sub
+
+        Private Shared Function FormatOf(ByVal path As String, ByVal format As DocumentFormat) As DocumentFormat
+            If format <> DocumentFormat.Undefined Then Return format
+            Select Case IO.Path.GetExtension(path).ToLowerInvariant()
+                Case ".docx", ".dotx" : Return DocumentFormat.OpenXml
+                Case ".doc", ".dot" : Return DocumentFormat.Doc
+                Case ".htm", ".html" : Return DocumentFormat.Html
+                Case ".txt" : Return DocumentFormat.PlainText
+                Case Else : Return DocumentFormat.Rtf
+            End Select
+        End Function
+
+        Public Sub LoadDocument(ByVal path As String, Optional ByVal format As DocumentFormat = DocumentFormat.Undefined)
+            Using stream As New FileStream(path, FileMode.Open, FileAccess.Read)
+                LoadDocument(stream, FormatOf(path, format))
+            End Using
+            Options.DocumentSaveOptions.CurrentFileName = path
+        End Sub
+
+        Public Sub LoadDocument(ByVal stream As Stream, ByVal format As DocumentFormat)
+            Dim text As String
+            If format = DocumentFormat.OpenXml Then
+                text = ReadDocx(stream)
+            Else
+                text = New StreamReader(stream).ReadToEnd()
+                If text.StartsWith("{\rtf") Then
+                    text = RichTextConverter.RtfToText(text)
+                ElseIf format = DocumentFormat.Html Then
+                    text = RichTextConverter.HtmlToText(text)
+                End If
+            End If
+            _document.Text = text
+            Options.DocumentSaveOptions.CurrentFormat = format
+            Modified = False
+            RaiseEvent DocumentLoaded(Me, EventArgs.Empty)
+        End Sub
+
+        ' A template opens as a new, unnamed document with the template's text.
+        Public Sub LoadDocumentTemplate(ByVal path As String)
+            LoadDocument(path)
+            Options.DocumentSaveOptions.CurrentFileName = ""
+        End Sub
+
+        Public Sub SaveDocument(ByVal path As String, ByVal format As DocumentFormat)
+            Using stream As New FileStream(path, FileMode.Create, FileAccess.Write)
+                SaveDocument(stream, FormatOf(path, format))
+            End Using
+            Options.DocumentSaveOptions.CurrentFileName = path
+        End Sub
+
+        Public Sub SaveDocument(ByVal stream As Stream, ByVal format As DocumentFormat)
+            Select Case format
+                Case DocumentFormat.OpenXml
+                    WriteDocx(stream, _document.Text)
+                Case DocumentFormat.PlainText
+                    WriteText(stream, _document.Text)
+                Case DocumentFormat.Html
+                    WriteText(stream, HtmlText)
+                Case Else
+                    WriteText(stream, RtfText)
+            End Select
+            Options.DocumentSaveOptions.CurrentFormat = format
+            Modified = False
+        End Sub
+
+        ' Saves to the current file; a document without one asks for a name. False when nothing was saved.
+        Public Function SaveDocument() As Boolean
+            Dim path As String = Options.DocumentSaveOptions.CurrentFileName
+            If String.IsNullOrEmpty(path) Then Return SaveDocumentAs()
+            SaveDocument(path, FormatOf(path, DocumentFormat.Undefined))
+            Return True
+        End Function
+
+        Public Function SaveDocumentAs() As Boolean
+            Using dialog As New SaveFileDialog() With {.FileName = Options.DocumentSaveOptions.DefaultFileName,
+                    .Filter = "Word Document (*.docx)|*.docx|Rich Text Format (*.rtf)|*.rtf|Text (*.txt)|*.txt|HTML (*.htm)|*.htm"}
+                If dialog.ShowDialog() <> DialogResult.OK Then Return False
+                SaveDocument(dialog.FileName, DocumentFormat.Undefined)
+                Return True
+            End Using
+        End Function
+
+        Public Sub ExportToPdf(ByVal path As String)
+            DevExpress.XtraReports.UI.TextPdfWriter.Write(path, _document.Text.Split(ControlChars.Lf))
+        End Sub
+
+        Public Sub ExportToPdf(ByVal stream As Stream)
+            DevExpress.XtraReports.UI.TextPdfWriter.Write(stream, _document.Text.Split(ControlChars.Lf))
+        End Sub
+
+        Private Shared Sub WriteText(ByVal stream As Stream, ByVal text As String)
+            Dim w As New StreamWriter(stream)
+            w.Write(text)
+            w.Flush()
+        End Sub
+
+        Private Shared ReadOnly W As XNamespace = "http://schemas.openxmlformats.org/wordprocessingml/2006/main"
+
+        Private Shared Sub WriteDocx(ByVal stream As Stream, ByVal text As String)
+            Using zip As New ZipArchive(stream, ZipArchiveMode.Create, True)
+                AddEntry(zip, "[Content_Types].xml", "<?xml version=""1.0"" encoding=""UTF-8""?><Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/word/document.xml"" ContentType=""application/vnd.openxmlformats-officedocument.wordprocessingml.document.main+xml""/></Types>")
+                AddEntry(zip, "_rels/.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/officeDocument"" Target=""word/document.xml""/></Relationships>")
+                Dim body As New XElement(W + "body", text.Split(ControlChars.Lf).Select(Function(line) New XElement(W + "p", New XElement(W + "r", New XElement(W + "t", New XAttribute(XNamespace.Xml + "space", "preserve"), line)))))
+                AddEntry(zip, "word/document.xml", New XDocument(New XElement(W + "document", New XAttribute(XNamespace.Xmlns + "w", W.NamespaceName), body)).ToString())
+            End Using
+        End Sub
+
+        Private Shared Sub AddEntry(ByVal zip As ZipArchive, ByVal name As String, ByVal content As String)
+            Using w As New StreamWriter(zip.CreateEntry(name).Open())
+                w.Write(content)
+            End Using
+        End Sub
+
+        Private Shared Function ReadDocx(ByVal stream As Stream) As String
+            Using zip As New ZipArchive(stream, ZipArchiveMode.Read, True)
+                Dim entry As ZipArchiveEntry = zip.GetEntry("word/document.xml")
+                If entry Is Nothing Then Return ""
+                Using s As Stream = entry.Open()
+                    Dim doc As XDocument = XDocument.Load(s)
+                    Return String.Join(vbLf, doc.Descendants(W + "p").Select(Function(p) String.Concat(p.Descendants().Where(Function(e) e.Name = W + "t" OrElse e.Name = W + "tab").Select(Function(e) If(e.Name = W + "tab", vbTab, e.Value)))))
+                End Using
+            End Using
+        End Function
+
+        Public Function GetPositionFromPoint(ByVal point As Point) As DocumentPosition
+            Return _document.CreatePosition(GetCharIndexFromPosition(point))
+        End Function
+
+        Public Function GetBoundsFromPosition(ByVal pos As DocumentPosition) As Rectangle
+            Dim p As Point = GetPositionFromCharIndex(Math.Min(pos.ToInt(), Math.Max(TextLength - 1, 0)))
+            Return New Rectangle(p, New Size(1, Font.Height))
+        End Function
+
+        Public Sub AddService(ByVal serviceType As Type, ByVal service As Object)
+            _services(serviceType) = service
+        End Sub
+
+        Public Sub RemoveService(ByVal serviceType As Type)
+            _services.Remove(serviceType)
+        End Sub
+
+        Public Overloads Function GetService(ByVal serviceType As Type) As Object
+            Dim service As Object = Nothing
+            If _services.TryGetValue(serviceType, service) Then Return service
+            Return MyBase.GetService(serviceType)
+        End Function
+    End Class
+End Namespace

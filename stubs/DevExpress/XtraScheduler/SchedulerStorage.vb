@@ -126,11 +126,13 @@ Namespace DevExpress.XtraScheduler
                 Dim list As IList = Me.List
                 If list IsNot Nothing AndAlso Dirty Then
                     Dirty = False
-                    Dim kept As Dictionary(Of Object, Appointment) = _items.Where(Function(a) a.Row IsNot Nothing).ToDictionary(Function(a) a.Row)
+                    Dim kept As Dictionary(Of Object, Appointment) = _items.Where(Function(a) a.Row IsNot Nothing).GroupBy(Function(a) RowKey(a.Row)).ToDictionary(Function(g) g.Key, Function(g) g.First())
                     _items.Clear()
                     For Each row As Object In list
                         Dim apt As Appointment = Nothing
-                        If Not kept.TryGetValue(row, apt) Then
+                        If kept.TryGetValue(RowKey(row), apt) Then
+                            apt.Row = row
+                        Else
                             apt = New Appointment() With {.Storage = _storage, .Row = row}
                         End If
                         _items.Add(apt)
@@ -139,6 +141,11 @@ Namespace DevExpress.XtraScheduler
                 Return _items
             End Get
         End Property
+
+        ' A data row stands for the same appointment however the list hands it out.
+        Private Shared Function RowKey(ByVal row As Object) As Object
+            Return If(TypeOf row Is DataRowView, DirectCast(row, DataRowView).Row, row)
+        End Function
 
         Public ReadOnly Property Count As Integer
             Get
@@ -160,10 +167,9 @@ Namespace DevExpress.XtraScheduler
             apt.Assign(values)
             Dim rowView As DataRowView = TryCast(apt.Row, DataRowView)
             If rowView IsNot Nothing Then rowView.EndEdit()
-            Items.Remove(apt)
             _items.Add(apt)
             _storage.RaiseInserted(apt)
-            Return _items.Count - 1
+            Return Items.IndexOf(apt)
         End Function
 
         Public Sub Remove(ByVal apt As Appointment)

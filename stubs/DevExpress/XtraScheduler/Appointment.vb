@@ -214,6 +214,11 @@ Namespace DevExpress.XtraScheduler
             Next
         End Sub
 
+        ' The data row (or list item) the appointment stands for in the storage.
+        Public Function GetRow(ByVal storage As SchedulerStorageBase) As Object
+            Return storage.GetObjectRow(Me)
+        End Function
+
         Public Sub Delete()
             If Storage IsNot Nothing Then Storage.Appointments.Remove(Me)
         End Sub

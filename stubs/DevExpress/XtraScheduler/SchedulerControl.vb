@@ -1,5 +1,7 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl, a renderer: it shows the appointments its storage holds for
-' the day at Start, one line each ("09:00-09:30  Subject"), and raises the events the program handles.
+' the day at Start, one line each ("09:00-09:30  Subject", the text InitAppointmentDisplayText gives), leaving out those
+' of hidden resources. A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
+' AllowAppointmentDelete before removing it, and a right-click raises PopupMenuShowing before showing the menu.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -46,26 +48,140 @@ Namespace DevExpress.XtraScheduler
             End Set
         End Property
 
+        Private _viewType As SchedulerViewType = SchedulerViewType.Day
+
+        Public Event EditAppointmentFormShowing As AppointmentFormEventHandler
+        Public Event AllowAppointmentDelete As AppointmentOperationEventHandler
+        Public Event AllowAppointmentEdit As AppointmentOperationEventHandler
+        Public Event AllowAppointmentResize As AppointmentOperationEventHandler
+        Public Event AllowAppointmentDrag As AppointmentOperationEventHandler
+        Public Event AllowAppointmentDragBetweenResources As AppointmentOperationEventHandler
+        Public Event AllowAppointmentCreate As AppointmentOperationEventHandler
+        Public Event AllowAppointmentConflicts As AppointmentConflictEventHandler
+        Public Event InitAppointmentDisplayText As AppointmentDisplayTextEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public Event ActiveViewChanging As ActiveViewChangingEventHandler
+        Public Event ActiveViewChanged As EventHandler
+
         Public Property ActiveViewType As SchedulerViewType
+            Get
+                Return _viewType
+            End Get
+            Set(ByVal value As SchedulerViewType)
+                If value = _viewType Then Return
+                Dim e As New ActiveViewChangingEventArgs() With {.OldViewType = _viewType, .NewViewType = value}
+                RaiseEvent ActiveViewChanging(Me, e)
+                If e.Cancel Then Return
+                _viewType = value
+                RaiseEvent ActiveViewChanged(Me, EventArgs.Empty)
+                Invalidate()
+            End Set
+        End Property
+
+        ' The day's appointments of visible resources, earliest first.
+        Public Function GetVisibleAppointments() As Appointment()
+            If _storage Is Nothing Then Return New Appointment() {}
+            Return _storage.GetAppointments(_start, _start.AddDays(1)).Where(Function(a) IsResourceVisible(a.ResourceId)).OrderBy(Function(a) a.Start).ToArray()
+        End Function
+
+        Private Function IsResourceVisible(ByVal id As Object) As Boolean
+            Dim r As Resource = _storage.Resources.GetResourceById(id)
+            Return r Is Nothing OrElse (r.Visible AndAlso Not _storage.IsFilteredOut(r))
+        End Function
+
+        Private Function AppointmentAt(ByVal y As Integer) As Appointment
+            Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1
+            Dim apts As Appointment() = GetVisibleAppointments()
+            Return If(index >= 0 AndAlso index < apts.Length, apts(index), Nothing)
+        End Function
+
+        ' Raises EditAppointmentFormShowing; the program shows its own form and sets Handled.
+        Public Sub ShowEditAppointmentForm(ByVal apt As Appointment)
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt))
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
+            MyBase.OnDoubleClick(e)
+            Dim apt As Appointment = AppointmentAt(PointToClient(MousePosition).Y)
+            If apt Is Nothing AndAlso _storage IsNot Nothing Then
+                Dim args As New AppointmentOperationEventArgs(Nothing)
+                RaiseEvent AllowAppointmentCreate(Me, args)
+                If Not args.Allow Then Return
+                apt = _storage.CreateAppointment(AppointmentType.Normal)
+                apt.Start = _start.AddHours(9)
+                apt.End = apt.Start.AddMinutes(30)
+            End If
+            If apt IsNot Nothing Then ShowEditAppointmentForm(apt)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.Handled OrElse e.KeyCode <> Keys.Delete OrElse SelectedAppointment Is Nothing Then Return
+            Dim args As New AppointmentOperationEventArgs(SelectedAppointment)
+            RaiseEvent AllowAppointmentDelete(Me, args)
+            If args.Allow Then
+                _storage.Appointments.Remove(SelectedAppointment)
+                SelectedAppointment = Nothing
+                Invalidate()
+            End If
+        End Sub
+
+        Public Property SelectedAppointment As Appointment
+
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Focus()
+            SelectedAppointment = AppointmentAt(e.Y)
+            Invalidate()
+            If e.Button <> MouseButtons.Right Then Return
+            Dim menu As New SchedulerPopupMenu()
+            If SelectedAppointment Is Nothing Then
+                menu.Id = SchedulerMenuItemId.DefaultMenu
+                menu.Items.Add(New SchedulerMenuItem("New Appointment", SchedulerMenuItemId.NewAppointment))
+            Else
+                menu.Id = SchedulerMenuItemId.AppointmentMenu
+                menu.Items.Add(New SchedulerMenuItem("Open", SchedulerMenuItemId.OpenAppointment))
+                menu.Items.Add(New SchedulerMenuItem("Delete", SchedulerMenuItemId.DeleteAppointment))
+            End If
+            Dim apt As Appointment = SelectedAppointment
+            For Each item As SchedulerMenuItem In menu.Items.OfType(Of SchedulerMenuItem)()
+                Dim id As SchedulerMenuItemId = item.Id
+                AddHandler item.Click, Sub(s, a)
+                                           If id = SchedulerMenuItemId.DeleteAppointment Then
+                                               OnKeyDown(New KeyEventArgs(Keys.Delete))
+                                           Else
+                                               ShowEditAppointmentForm(If(apt, _storage.CreateAppointment(AppointmentType.Normal)))
+                                           End If
+                                       End Sub
+            Next
+            RaiseEvent PopupMenuShowing(Me, New PopupMenuShowingEventArgs(menu))
+            menu.ShowPopup(Me, e.Location)
+        End Sub
 
         Public Sub RefreshData()
             Invalidate()
         End Sub
 
-        ' The day's appointments, earliest first, as the lines the control shows.
+        ' The lines the control shows, one a visible appointment.
         Public Function GetDisplayLines() As String()
-            If _storage Is Nothing Then Return New String() {}
-            Return _storage.GetAppointments(_start, _start.AddDays(1)).OrderBy(Function(a) a.Start) _
-                .Select(Function(a) String.Format("{0:HH:mm}-{1:HH:mm}  {2}", a.Start, a.End, a.Subject)).ToArray()
+            Return GetVisibleAppointments().Select(Function(a) DisplayText(a)).ToArray()
+        End Function
+
+        Private Function DisplayText(ByVal apt As Appointment) As String
+            Dim e As New AppointmentDisplayTextEventArgs(apt, apt.Subject) With {.Description = apt.Description}
+            RaiseEvent InitAppointmentDisplayText(Me, e)
+            Return String.Format("{0:HH:mm}-{1:HH:mm}  {2}", apt.Start, apt.End, e.Text)
         End Function
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim y As Single = 2
             e.Graphics.DrawString(_start.ToLongDateString(), Font, SystemBrushes.ControlText, 2, y)
-            For Each line As String In GetDisplayLines()
+            For Each apt As Appointment In GetVisibleAppointments()
                 y += Font.Height + 2
-                e.Graphics.DrawString(line, Font, SystemBrushes.WindowText, 8, y)
+                If apt Is SelectedAppointment Then e.Graphics.FillRectangle(SystemBrushes.Highlight, 6, y, Width - 12, Font.Height)
+                e.Graphics.DrawString(DisplayText(apt), Font, If(apt Is SelectedAppointment, SystemBrushes.HighlightText, SystemBrushes.WindowText), 8, y)
             Next
         End Sub
     End Class

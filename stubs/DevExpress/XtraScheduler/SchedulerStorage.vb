@@ -312,6 +312,8 @@ Namespace DevExpress.XtraScheduler
         Public Event AppointmentChanging As PersistentObjectCancelEventHandler
         Public Event AppointmentDeleting As PersistentObjectCancelEventHandler
         Public Event FetchAppointments As FetchAppointmentsEventHandler
+        Public Event FilterAppointment As PersistentObjectCancelEventHandler
+        Public Event FilterResource As PersistentObjectCancelEventHandler
 
         Protected Sub New()
             Appointments = New AppointmentStorage(Me)
@@ -351,9 +353,16 @@ Namespace DevExpress.XtraScheduler
             RaiseEvent FetchAppointments(Me, New FetchAppointmentsEventArgs(interval))
             Dim result As New AppointmentBaseCollection()
             For Each apt As Appointment In Appointments.Items
-                If apt.Start < [end] AndAlso (apt.End > start OrElse apt.Start >= start) Then result.Add(apt)
+                If apt.Start < [end] AndAlso (apt.End > start OrElse apt.Start >= start) AndAlso Not IsFilteredOut(apt) Then result.Add(apt)
             Next
             Return result
+        End Function
+
+        ' FilterAppointment (FilterResource for resources) hides what a handler cancels.
+        Friend Function IsFilteredOut(ByVal obj As Object) As Boolean
+            Dim e As New PersistentObjectCancelEventArgs(obj)
+            If TypeOf obj Is Resource Then RaiseEvent FilterResource(Me, e) Else RaiseEvent FilterAppointment(Me, e)
+            Return e.Cancel
         End Function
 
         Public Function GetAppointments(ByVal interval As TimeInterval) As AppointmentBaseCollection

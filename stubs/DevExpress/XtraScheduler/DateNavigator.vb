@@ -1,0 +1,44 @@
+' Stand-in for DevExpress.XtraScheduler.DateNavigator: a Windows Forms MonthCalendar; picking a date moves the linked
+' scheduler to it and raises EditDateModified.
+Imports System.Windows.Forms
+
+Namespace DevExpress.XtraScheduler
+    Public Class DateNavigator
+        Inherits MonthCalendar
+
+        Public Event EditDateModified As EventHandler
+
+        Public Property SchedulerControl As SchedulerControl
+        Public Property HotDate As Date?
+        Public ReadOnly Property TodayButton As New Button() With {.Text = "Today"}
+
+        Public Sub New()
+            MaxSelectionCount = 1
+            AddHandler TodayButton.Click, Sub(s, e) DateTime = Date.Today
+        End Sub
+
+        Public Property DateTime As Date
+            Get
+                Return SelectionStart
+            End Get
+            Set(ByVal value As Date)
+                SetDate(value)
+            End Set
+        End Property
+
+        Public Property Multiselect As Boolean
+            Get
+                Return MaxSelectionCount > 1
+            End Get
+            Set(ByVal value As Boolean)
+                MaxSelectionCount = If(value, 42, 1)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnDateChanged(ByVal e As DateRangeEventArgs)
+            MyBase.OnDateChanged(e)
+            If SchedulerControl IsNot Nothing Then SchedulerControl.Start = e.Start
+            RaiseEvent EditDateModified(Me, EventArgs.Empty)
+        End Sub
+    End Class
+End Namespace

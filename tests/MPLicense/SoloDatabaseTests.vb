@@ -26,6 +26,53 @@ Public Class SoloDatabaseTests
         End Using
     End Sub
 
+    ' On a machine whose registry says solo, Config's own commands (options, invoice numbers, the
+    ' assessments) run on the solo database the .config names, and the Deklarit and XPO data layers are
+    ' given the same file. The program's settings are given to a domain of their own.
+    <Fact>
+    Public Sub SoloVersion_ConfigReadsItsOptionsFromTheConfiguredDatabase()
+        Dim connectionString As String = SoloDatabase.NewConnectionString()
+        MPLicense.Config.CreateSoloDatabase(connectionString)
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(connectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [OPTIONS] ([OPTION_], [VALUE]) VALUES (?, ?)", "ClientIDFormat", "MP_{0}")
+        End Using
+        Dim configFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".config")
+        Dim settings As XElement =
+            <configuration>
+                <configSections>
+                    <section name="MPLicense.My.MySettings" type="System.Configuration.ClientSettingsSection, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"/>
+                </configSections>
+                <connectionStrings>
+                    <add name="ConnectionString" connectionString=<%= connectionString %>/>
+                </connectionStrings>
+                <MPLicense.My.MySettings>
+                    <setting name="" serializeAs="String">
+                        <value>HKEY_CURRENT_USER\Software\symeLin\vellaLix.Tests</value>
+                    </setting>
+                </MPLicense.My.MySettings>
+            </configuration>
+        settings.Save(configFile)
+        Dim domain As AppDomain = AppDomain.CreateDomain("solo", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
+        Try
+            domain.DoCallBack(AddressOf ConnectAsSolo)
+            Assert.Equal("MP_{0}", domain.GetData("ClientIDFormat"))
+            Dim file As String = CStr(New Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}("Data Source"))
+            Assert.Contains("Data Source=" & file, CStr(domain.GetData("Deklarit")), StringComparison.OrdinalIgnoreCase)
+            Assert.Contains("Data Source=" & file, CStr(domain.GetData("XPO")), StringComparison.OrdinalIgnoreCase)
+        Finally
+            AppDomain.Unload(domain)
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests", False)
+        End Try
+    End Sub
+
+    Private Shared Sub ConnectAsSolo()
+        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
+        AppDomain.CurrentDomain.SetData("ClientIDFormat", MPLicense.Config.getDBOptionValue("ClientIDFormat"))
+        AppDomain.CurrentDomain.SetData("Deklarit", New MPLicense.Config().ConnectionString)
+        AppDomain.CurrentDomain.SetData("XPO", MPLicense.Config.GetXPOConn(False))
+    End Sub
+
     ' Every column the solo adapters (007 SQLCE) insert, update or read through a table alias is in
     ' the schema.
     <Fact>

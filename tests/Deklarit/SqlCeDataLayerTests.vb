@@ -165,4 +165,18 @@ Public Class SqlCeDataLayerTests
         Assert.Equal(2, all.Client.Count)
     End Sub
 
+    <Fact>
+    Public Sub SmsResultsOfADayAreTheTextMessagesSentThatDay()
+        Dim insert As String = "INSERT INTO [Contacts] ([ContactGUID], [ContactTypeID], [ContactDate], [MessageDetail]) VALUES (?, ?, ?, ?)"
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), 3, #3/2/2026#, "Reminder for Tuesday")
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), 3, #3/3/2026#, "Reminder for Wednesday")
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), 2, #3/2/2026#, "An e-mail")
+        Dim adapter As IdpSMSResultsDataAdapter = DataAdapterFactory.GetdpSMSResultsDataAdapter()
+
+        Dim data As New ContactsDataSet()
+        adapter.Fill(data, #3/2/2026#, Date.MinValue)
+        Assert.Equal(1, data.Contacts.Count)
+        Assert.Equal("Reminder for Tuesday", data.Contacts(0).MessageDetail)
+    End Sub
+
 End Class

@@ -1,5 +1,5 @@
 ' Stand-in for the Deklarit runtime: the date helpers the adapters call. DToC and TToC write dates as
-' ISO text, the form the database stores them in.
+' ISO text in the form the database stores them in, so that text comparisons in the SQL hold.
 Imports System.Globalization
 
 Namespace Deklarit.Utils
@@ -58,9 +58,9 @@ Namespace Deklarit.Utils
             Return Age(birthDate, Date.Today)
         End Function
 
-        ''' <summary>The date as text (yyyy-MM-dd).</summary>
+        ''' <summary>The day as text, at midnight (yyyy-MM-dd 00:00:00), as a stored date reads.</summary>
         Public Shared Function DToC(ByVal value As Date, ByVal format As Integer) As String
-            Return value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
+            Return value.Date.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
         End Function
 
         ''' <summary>The date and time as text (yyyy-MM-dd HH:mm:ss).</summary>

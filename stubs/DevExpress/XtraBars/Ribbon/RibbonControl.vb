@@ -355,7 +355,7 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
     End Class
 
-    Public Class Gallery
+    Public Class InDropDownGallery
         Public ReadOnly Property Groups As New GalleryItemGroupCollection()
         Public Property ColumnCount As Integer
         Public Property RowCount As Integer
@@ -363,6 +363,8 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property ShowItemText As Boolean
         Public Property FixedImageSize As Boolean
         Public Property AllowFilter As Boolean
+        Public Property ShowScrollBar As Gallery.ShowScrollBar
+        Public Property ItemCheckMode As Gallery.ItemCheckMode
     End Class
 
     Public Class GalleryDropDown
@@ -375,6 +377,21 @@ Namespace DevExpress.XtraBars.Ribbon
             MyBase.New(container)
         End Sub
 
-        Public ReadOnly Property Gallery As New Gallery()
+        Public ReadOnly Property Gallery As New InDropDownGallery()
     End Class
+End Namespace
+
+Namespace DevExpress.XtraBars.Ribbon.Gallery
+    Public Enum ShowScrollBar
+        Auto
+        Show
+        Hide
+    End Enum
+
+    Public Enum ItemCheckMode
+        None
+        SingleCheck
+        SingleRadio
+        Multiple
+    End Enum
 End Namespace

@@ -58,6 +58,18 @@ Namespace DevExpress.XtraBars
 
     Public Delegate Sub ItemClickEventHandler(ByVal sender As Object, ByVal e As ItemClickEventArgs)
 
+    Public Class ItemCancelEventArgs
+        Inherits System.ComponentModel.CancelEventArgs
+        Public Sub New(ByVal item As BarItem, ByVal link As BarItemLink)
+            Me.Item = item
+            Me.Link = link
+        End Sub
+        Public ReadOnly Property Item As BarItem
+        Public ReadOnly Property Link As BarItemLink
+    End Class
+
+    Public Delegate Sub ItemCancelEventHandler(ByVal sender As Object, ByVal e As ItemCancelEventArgs)
+
     Public Class BarItemLink
         Public Sub New(ByVal item As BarItem)
             Me.Item = item
@@ -234,8 +246,27 @@ Namespace DevExpress.XtraBars
 
     Public Class BarBaseButtonItem
         Inherits BarItem
+        Private _down As Boolean
+
         Public Property ButtonStyle As BarButtonStyle
+        Public Event DownChanged As ItemClickEventHandler
+
+        ' A check-style button toggles Down when clicked.
         Public Property Down As Boolean
+            Get
+                Return _down
+            End Get
+            Set(ByVal value As Boolean)
+                If value = _down Then Return
+                _down = value
+                RaiseEvent DownChanged(Me, New ItemClickEventArgs(Me, Nothing))
+            End Set
+        End Property
+
+        Friend Overrides Sub OnClick(ByVal link As BarItemLink)
+            If Enabled AndAlso (ButtonStyle = BarButtonStyle.Check OrElse ButtonStyle = BarButtonStyle.CheckDropDown) Then Down = Not Down
+            MyBase.OnClick(link)
+        End Sub
         Public Property GroupIndex As Integer
         Public Property AllowAllUp As Boolean
         Public Property ActAsDropDown As Boolean
@@ -402,6 +433,7 @@ Namespace DevExpress.XtraBars
         Public Property CanOpenEdit As Boolean = True
         Public Property CaptionAlignment As HorzAlignment
         Public Event EditValueChanged As EventHandler
+        Public Event ShowingEditor As ItemCancelEventHandler
         Public Event ShownEditor As ItemClickEventHandler
         Public Event HiddenEditor As ItemClickEventHandler
 

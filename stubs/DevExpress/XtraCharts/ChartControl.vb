@@ -271,9 +271,23 @@ Namespace DevExpress.XtraCharts
         Public Property Visible As Boolean = True
     End Class
 
+    Public Class HotTrackEventArgs
+        Inherits System.ComponentModel.CancelEventArgs
+        Public Sub New(ByVal obj As Object)
+            [Object] = obj
+        End Sub
+        Public ReadOnly Property [Object] As Object
+    End Class
+
+    Public Delegate Sub HotTrackEventHandler(ByVal sender As Object, ByVal e As HotTrackEventArgs)
+
     Public Class ChartControl
         Inherits Control
         Implements ISupportInitialize
+
+        Public Event ObjectSelected As HotTrackEventHandler
+        Public Event ObjectHotTracked As HotTrackEventHandler
+        Public Property RuntimeHitTesting As Boolean
 
         Private ReadOnly _series As New SeriesCollection()
 

@@ -236,6 +236,72 @@ Namespace DevExpress.XtraGrid
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         End Sub
 
+        Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            Dim v = TryCast(_mainView, ColumnView)
+            If v IsNot Nothing AndAlso Not v.OnShowingEditor() Then e.Cancel = True
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnRowValidating(ByVal e As DataGridViewCellCancelEventArgs)
+            MyBase.OnRowValidating(e)
+            Dim v = TryCast(_mainView, ColumnView)
+            If v Is Nothing OrElse e.RowIndex < 0 Then Return
+            If Not v.OnBeforeLeaveRow(e.RowIndex) Then e.Cancel = True : Return
+            If Not IsCurrentRowDirty Then Return
+            If Not v.OnValidateRow(e.RowIndex) Then e.Cancel = True
+        End Sub
+
+        Protected Overrides Sub OnRowValidated(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnRowValidated(e)
+            If e.RowIndex >= 0 Then TryCast(_mainView, ColumnView)?.OnRowUpdated(e.RowIndex)
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            TryCast(_mainView, ColumnView)?.OnSelectionChanged()
+        End Sub
+
+        Protected Overrides Sub OnDefaultValuesNeeded(ByVal e As DataGridViewRowEventArgs)
+            MyBase.OnDefaultValuesNeeded(e)
+            TryCast(_mainView, GridView)?.OnInitNewRow(e.Row.Index)
+        End Sub
+
+        Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            TryCast(_mainView, ColumnView)?.OnDataSourceChanged()
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            TryCast(_mainView, ColumnView)?.OnMouseMove(e)
+        End Sub
+
+        ' Rows take the colours their view's RowStyle handlers give them.
+        Protected Overrides Sub OnRowPrePaint(ByVal e As DataGridViewRowPrePaintEventArgs)
+            Dim g = TryCast(_mainView, GridView)
+            If g IsNot Nothing AndAlso e.RowIndex >= 0 Then
+                Dim appearance = g.GetRowAppearance(e.RowIndex)
+                If appearance.BackColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.BackColor = appearance.BackColor
+                If appearance.ForeColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.ForeColor = appearance.ForeColor
+            End If
+            MyBase.OnRowPrePaint(e)
+        End Sub
+
+        Protected Overrides Sub OnCellPainting(ByVal e As DataGridViewCellPaintingEventArgs)
+            Dim g = TryCast(_mainView, GridView)
+            If g IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, New Utils.AppearanceObject(), e.RowIndex,
+                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
+                If g.OnCustomDrawCell(args) Then e.Handled = True : Return
+            End If
+            MyBase.OnCellPainting(e)
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If BoundRowCount = 0 Then TryCast(_mainView, ColumnView)?.OnCustomDrawEmptyForeground(e.Graphics, ClientRectangle)
+        End Sub
+
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
             ' A value the column cannot show is left as it is rather than reported in a dialog.
             e.ThrowException = False

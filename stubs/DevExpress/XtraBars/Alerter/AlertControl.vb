@@ -32,6 +32,17 @@ Namespace DevExpress.XtraBars.Alerter
         Public ReadOnly Property Info As AlertInfo
     End Class
 
+    Public Class AlertButtonClickEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal buttonName As String, ByVal info As AlertInfo)
+            Me.ButtonName = buttonName
+            Me.Info = info
+        End Sub
+        Public ReadOnly Property ButtonName As String
+        Public ReadOnly Property Info As AlertInfo
+    End Class
+
+    Public Delegate Sub AlertButtonClickEventHandler(ByVal sender As Object, ByVal e As AlertButtonClickEventArgs)
     Public Delegate Sub AlertClickEventHandler(ByVal sender As Object, ByVal e As AlertClickEventArgs)
     Public Delegate Sub AlertFormClosingEventHandler(ByVal sender As Object, ByVal e As AlertFormClosingEventArgs)
 
@@ -53,6 +64,8 @@ Namespace DevExpress.XtraBars.Alerter
         Public ReadOnly Property AppearanceText As New Utils.AppearanceObject()
         Public Event AlertClick As AlertClickEventHandler
         Public Event FormClosing As AlertFormClosingEventHandler
+        Public Event ButtonClick As AlertButtonClickEventHandler
+        Public ReadOnly Property Buttons As New List(Of String)
 
         Public Sub Show(ByVal owner As Form, ByVal caption As String, ByVal text As String)
             Show(owner, New AlertInfo(caption, text))

@@ -59,6 +59,7 @@ Namespace DevExpress.XtraBars.Docking
         Public ReadOnly Property AutoHideContainers As New List(Of AutoHideContainer)
         Public Event ClosingPanel As DockPanelCancelEventHandler
         Public Event ClosedPanel As DockPanelEventHandler
+        Public Event LayoutUpgrade As XtraLayout.LayoutUpgradeEventHandler
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -35,6 +35,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Value As Object
     End Class
 
+    Public Delegate Sub SelectionChangedEventHandler(ByVal sender As Object, ByVal e As DevExpress.Data.SelectionChangedEventArgs)
     Public Delegate Sub CellValueChangedEventHandler(ByVal sender As Object, ByVal e As CellValueChangedEventArgs)
 
     Public Class BaseView
@@ -118,6 +119,64 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event ShowingEditor As CancelEventHandler
+        Public Event ValidateRow As ValidateRowEventHandler
+        Public Event RowUpdated As RowObjectEventHandler
+        Public Event InvalidRowException As InvalidRowExceptionEventHandler
+        Public Event DataSourceChanged As EventHandler
+        Public Event CustomDrawEmptyForeground As CustomDrawEventHandler
+        Public Event CustomColumnSort As CustomColumnSortEventHandler
+        Public Event CustomColumnGroup As CustomColumnSortEventHandler
+        Public Event LayoutUpgrade As XtraLayout.LayoutUpgradeEventHandler
+        Public Event MouseMove As MouseEventHandler
+        Public Event SelectionChanged As SelectionChangedEventHandler
+        Public Event BeforeLeaveRow As RowAllowEventHandler
+
+        Friend Function OnBeforeLeaveRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New RowAllowEventArgs(rowHandle, True)
+            RaiseEvent BeforeLeaveRow(Me, e)
+            Return e.Allow
+        End Function
+
+        Friend Sub OnSelectionChanged()
+            RaiseEvent SelectionChanged(Me, New DevExpress.Data.SelectionChangedEventArgs())
+        End Sub
+
+        Friend Function OnShowingEditor() As Boolean
+            Dim e As New CancelEventArgs()
+            RaiseEvent ShowingEditor(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        ' The row is validated by the ValidateRow handlers; an invalid row goes to InvalidRowException, whose
+        ' ExceptionMode says whether the row is kept (NoAction, the row stays in edit) or its changes are dropped.
+        Friend Function OnValidateRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New ValidateRowEventArgs(rowHandle, GetRow(rowHandle))
+            RaiseEvent ValidateRow(Me, e)
+            If e.Valid Then Return True
+            Dim ex As New InvalidRowExceptionEventArgs(rowHandle, e.Row, New Exception(e.ErrorText)) With {.ErrorText = e.ErrorText}
+            RaiseEvent InvalidRowException(Me, ex)
+            If ex.ExceptionMode = ExceptionMode.DisplayError Then MessageBox.Show(If(ex.ErrorText, "Invalid row"), If(ex.WindowCaption, "Error"))
+            Return ex.ExceptionMode = ExceptionMode.Ignore
+        End Function
+
+        Friend Sub OnRowUpdated(ByVal rowHandle As Integer)
+            RaiseEvent RowUpdated(Me, New RowObjectEventArgs(rowHandle, GetRow(rowHandle)))
+        End Sub
+
+        Friend Sub OnDataSourceChanged()
+            RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub OnMouseMove(ByVal e As MouseEventArgs)
+            RaiseEvent MouseMove(Me, e)
+        End Sub
+
+        Friend Function OnCustomDrawEmptyForeground(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle) As Boolean
+            Dim e As New CustomDrawEventArgs(g, bounds, Appearance.Empty)
+            RaiseEvent CustomDrawEmptyForeground(Me, e)
+            Return e.Handled
+        End Function
 
         Friend Sub ColumnsChanged()
             GridControl?.ApplyColumns()

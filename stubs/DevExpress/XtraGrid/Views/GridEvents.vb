@@ -106,6 +106,24 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property ListSourceRowIndex As Integer
     End Class
 
+    Public Class CustomColumnSortEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal column As GridColumn, ByVal value1 As Object, ByVal value2 As Object)
+            Me.Column = column
+            Me.Value1 = value1
+            Me.Value2 = value2
+        End Sub
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property Value1 As Object
+        Public ReadOnly Property Value2 As Object
+        Public Property ListSourceRowIndex1 As Integer
+        Public Property ListSourceRowIndex2 As Integer
+        Public Property SortOrder As Data.ColumnSortOrder
+        Public Property Result As Integer
+        Public Property Handled As Boolean
+    End Class
+
+    Public Delegate Sub CustomColumnSortEventHandler(ByVal sender As Object, ByVal e As CustomColumnSortEventArgs)
     Public Delegate Sub RowObjectEventHandler(ByVal sender As Object, ByVal e As RowObjectEventArgs)
     Public Delegate Sub ValidateRowEventHandler(ByVal sender As Object, ByVal e As ValidateRowEventArgs)
     Public Delegate Sub InvalidRowExceptionEventHandler(ByVal sender As Object, ByVal e As InvalidRowExceptionEventArgs)
@@ -196,6 +214,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property Info As New IndicatorObjectInfoArgs()
     End Class
 
+    Public Class RowObjectCustomDrawEventArgs
+        Inherits Base.CustomDrawObjectEventArgs
+        Public Sub New(ByVal graphics As Graphics, ByVal bounds As Rectangle, ByVal appearance As AppearanceObject, ByVal rowHandle As Integer, ByVal info As Object)
+            MyBase.New(graphics, bounds, appearance, info)
+            Me.RowHandle = rowHandle
+        End Sub
+        Public ReadOnly Property RowHandle As Integer
+    End Class
+
+    Public Delegate Sub RowObjectCustomDrawEventHandler(ByVal sender As Object, ByVal e As RowObjectCustomDrawEventArgs)
     Public Delegate Sub InitNewRowEventHandler(ByVal sender As Object, ByVal e As InitNewRowEventArgs)
     Public Delegate Sub CustomRowCellEditEventHandler(ByVal sender As Object, ByVal e As CustomRowCellEditEventArgs)
     Public Delegate Sub RowStyleEventHandler(ByVal sender As Object, ByVal e As RowStyleEventArgs)

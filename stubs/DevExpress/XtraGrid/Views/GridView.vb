@@ -121,5 +121,32 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property OptionsFind As New GridOptionsFind()
         Public ReadOnly Property OptionsLayout As New GridOptionsLayout()
         Public ReadOnly Property OptionsMenu As New GridOptionsMenu()
+
+        Public Event InitNewRow As InitNewRowEventHandler
+        Public Event CustomRowCellEdit As CustomRowCellEditEventHandler
+        Public Event RowStyle As RowStyleEventHandler
+        Public Event RowCellStyle As RowCellStyleEventHandler
+        Public Event CustomDrawCell As RowCellCustomDrawEventHandler
+        Public Event CustomDrawRowIndicator As RowIndicatorCustomDrawEventHandler
+        Public Event CustomDrawFooterCell As FooterCellCustomDrawEventHandler
+        Public Event CustomDrawGroupRow As RowObjectCustomDrawEventHandler
+        Public Event CustomDrawColumnHeader As ColumnHeaderCustomDrawEventHandler
+        Public Event EndGrouping As EventHandler
+
+        Friend Sub OnInitNewRow(ByVal rowHandle As Integer)
+            RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(rowHandle))
+        End Sub
+
+        ' The row's appearance as the RowStyle handlers set it (back and fore colour).
+        Friend Function GetRowAppearance(ByVal rowHandle As Integer) As AppearanceObject
+            Dim e As New RowStyleEventArgs(rowHandle, New AppearanceObject())
+            RaiseEvent RowStyle(Me, e)
+            Return e.Appearance
+        End Function
+
+        Friend Function OnCustomDrawCell(ByVal e As RowCellCustomDrawEventArgs) As Boolean
+            RaiseEvent CustomDrawCell(Me, e)
+            Return e.Handled
+        End Function
     End Class
 End Namespace

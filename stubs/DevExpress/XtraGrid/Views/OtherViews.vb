@@ -30,6 +30,7 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property VertScrollVisibility As Integer
         Public Shadows ReadOnly Property OptionsView As New CardOptionsView()
         Public Shadows ReadOnly Property OptionsBehavior As New CardOptionsBehavior()
+        Public Event CustomDrawCardFieldValue As Base.RowCellCustomDrawEventHandler
     End Class
 End Namespace
 

@@ -29,6 +29,32 @@ Namespace DevExpress.XtraBars
         CheckDropDown
     End Enum
 
+    Public Enum MenuDrawMode
+        [Default]
+        SmallImagesText
+        LargeImagesText
+        LargeImagesTextDescription
+    End Enum
+
+    Public Enum BarMenuMerge
+        Add
+        MergeItems
+        Remove
+        Replace
+    End Enum
+
+    <Flags()>
+    Public Enum BarCanDockStyle
+        None = 0
+        Floating = 1
+        Left = 2
+        Top = 4
+        Right = 8
+        Bottom = 16
+        Standalone = 32
+        All = 63
+    End Enum
+
     Public Enum BarDockStyle
         None
         Left
@@ -291,6 +317,9 @@ Namespace DevExpress.XtraBars
         Inherits BarButtonItem
         Public Property CaptionAlignment As BarItemCaptionAlignment
         Public Property MinSize As Size
+        Public Property LargeGlyphHot As Image
+        Public Property LargeGlyphDisabled As Image
+        Public Property LargeWidth As Integer
     End Class
 
     Public Enum BarItemCaptionAlignment
@@ -368,7 +397,7 @@ Namespace DevExpress.XtraBars
 
     Public Class BarSubItem
         Inherits BarLinkContainerItem
-        Public Property MenuDrawMode As Integer
+        Public Property MenuDrawMode As MenuDrawMode
         Public Event Popup As EventHandler
     End Class
 

@@ -132,6 +132,8 @@ Namespace DevExpress.XtraBars
         Public Property DockStyle As BarDockStyle = BarDockStyle.Top
         Public Property FloatLocation As Point
         Public Property Offset As Integer
+        Public Property Size As Size
+        Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
         Public Property Visible As Boolean = True
         Public Property StandaloneBarDockControl As Control
         Public ReadOnly Property OptionsBar As New BarOptions()

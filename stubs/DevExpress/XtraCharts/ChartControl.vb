@@ -93,10 +93,58 @@ Namespace DevExpress.XtraCharts
         Inherits ChartElement
     End Class
 
+    Public Class MarkerOptions
+        Public Property Color As Color
+        Public Property BorderColor As Color
+        Public Property Size As Integer = 8
+        Public Property Visible As Boolean = True
+    End Class
+
     Public Class LineSeriesView
         Inherits SeriesViewBase
         Public Property MarkerVisibility As DefaultBoolean
+        Public Property Color As Color
+        Public ReadOnly Property LineMarkerOptions As New MarkerOptions()
     End Class
+
+    Public Class PieSeriesView
+        Inherits SeriesViewBase
+        Public Property ExplodeMode As Integer
+        Public Property RuntimeExploding As Boolean
+    End Class
+
+    Public Class TopNOptions
+        Public Property Enabled As Boolean
+        Public Property Count As Integer = 5
+        Public Property ShowOthers As Boolean = True
+        Public Property OthersArgument As String = "Others"
+    End Class
+
+    Public Class PointOptions
+        Public Property Pattern As String
+    End Class
+
+    Public Enum SeriesSelectionMode
+        Series
+        Point
+        Argument
+    End Enum
+
+    Public Enum LegendAlignmentHorizontal
+        Left
+        LeftOutside
+        Center
+        Right
+        RightOutside
+    End Enum
+
+    Public Enum LegendAlignmentVertical
+        Top
+        TopOutside
+        Center
+        Bottom
+        BottomOutside
+    End Enum
 
     Public Class SeriesBase
         Inherits ChartElement
@@ -116,6 +164,10 @@ Namespace DevExpress.XtraCharts
 
         Public Property Name As String
         Public Property LegendText As String
+        Public Property Visible As Boolean = True
+        Public Property LabelsVisibility As DefaultBoolean
+        Public ReadOnly Property TopNOptions As New TopNOptions()
+        Public ReadOnly Property LegendPointOptions As New PointOptions()
         Public Property DataSource As Object
         Public Property ArgumentDataMember As String
         Public Property ArgumentScaleType As ScaleType
@@ -269,6 +321,8 @@ Namespace DevExpress.XtraCharts
 
     Public Class Legend
         Public Property Visible As Boolean = True
+        Public Property AlignmentHorizontal As LegendAlignmentHorizontal = LegendAlignmentHorizontal.RightOutside
+        Public Property AlignmentVertical As LegendAlignmentVertical
     End Class
 
     Public Class HotTrackEventArgs
@@ -277,6 +331,7 @@ Namespace DevExpress.XtraCharts
             [Object] = obj
         End Sub
         Public ReadOnly Property [Object] As Object
+        Public Property AdditionalObject As Object
     End Class
 
     Public Delegate Sub HotTrackEventHandler(ByVal sender As Object, ByVal e As HotTrackEventArgs)
@@ -288,6 +343,27 @@ Namespace DevExpress.XtraCharts
         Public Event ObjectSelected As HotTrackEventHandler
         Public Event ObjectHotTracked As HotTrackEventHandler
         Public Property RuntimeHitTesting As Boolean
+        Public Property RuntimeSelection As Boolean
+        Public Property RuntimeSeriesSelectionMode As SeriesSelectionMode
+        Public Property DataSource As Object
+
+        Public ReadOnly Property IsPrintingAvailable As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Function GetSeriesByName(ByVal name As String) As Series
+            Return _series.FirstOrDefault(Function(s) s.Name = name)
+        End Function
+
+        Public Sub ClearSelection()
+        End Sub
+
+        Public Sub ShowPrintPreview()
+            Dim link As New XtraPrinting.PrintableComponentLink(New XtraPrinting.PrintingSystem()) With {.Component = Me}
+            link.ShowPreviewDialog()
+        End Sub
 
         Private ReadOnly _series As New SeriesCollection()
 
@@ -359,7 +435,7 @@ Namespace DevExpress.XtraCharts
 
             Dim lines As New List(Of List(Of PointF))
             For Each s In _series
-                lines.Add(s.GetPlottedPoints())
+                lines.Add(If(s.Visible, s.GetPlottedPoints(), New List(Of PointF)))
             Next
             Dim constants As New List(Of ConstantLine)
             Dim xy = TryCast(Diagram, XYDiagram)

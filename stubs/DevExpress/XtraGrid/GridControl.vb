@@ -37,6 +37,62 @@ Namespace DevExpress.XtraGrid
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property LevelTree As New GridLevelNode()
         Public Property UseEmbeddedNavigator As Boolean
+        Public Property ToolTipController As Utils.ToolTipController
+        Public ReadOnly Property EmbeddedNavigator As GridControlNavigator
+            Get
+                If _navigator Is Nothing Then _navigator = New GridControlNavigator(Me)
+                Return _navigator
+            End Get
+        End Property
+
+        Private _navigator As GridControlNavigator
+
+        Public ReadOnly Property IsPrintingAvailable As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        ' The grid printed through the printing stand-in, as a picture of what it shows.
+        Public Sub ShowPrintPreview()
+            Dim link As New XtraPrinting.PrintableComponentLink(New XtraPrinting.PrintingSystem()) With {.Component = Me}
+            link.ShowPreviewDialog()
+        End Sub
+
+        Public Sub Print()
+            Dim link As New XtraPrinting.PrintableComponentLink(New XtraPrinting.PrintingSystem()) With {.Component = Me}
+            link.Print()
+        End Sub
+
+        ' The shown columns and rows written as a spreadsheet file (SpreadsheetML, which Excel opens).
+        Public Sub ExportToXlsx(ByVal path As String)
+            Dim doc As New System.Xml.Linq.XDocument()
+            Dim ss As System.Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+            Dim table As New System.Xml.Linq.XElement(ss + "Table")
+            Dim header As New System.Xml.Linq.XElement(ss + "Row")
+            For Each c As DataGridViewColumn In Columns
+                If c.Visible Then header.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), c.HeaderText)))
+            Next
+            table.Add(header)
+            For i = 0 To BoundRowCount - 1
+                Dim row As New System.Xml.Linq.XElement(ss + "Row")
+                For Each c As DataGridViewColumn In Columns
+                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), CStr(If(Rows(i).Cells(c.Index).FormattedValue, "")))))
+                Next
+                table.Add(row)
+            Next
+            doc.Add(New System.Xml.Linq.XElement(ss + "Workbook", New System.Xml.Linq.XElement(ss + "Worksheet", New System.Xml.Linq.XAttribute(ss + "Name", "Sheet1"), table)))
+            doc.Save(path)
+        End Sub
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout()
+            ApplyColumns()
+        End Sub
         Public Property ShowOnlyPredefinedDetails As Boolean
         Public Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
 

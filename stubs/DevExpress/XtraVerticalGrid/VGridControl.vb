@@ -22,6 +22,7 @@ Namespace DevExpress.XtraVerticalGrid.Rows
         Public Property Expanded As Boolean = True
         Public Property IsChildRowsLoaded As Boolean
         Public Property Tag As Object
+        Public ReadOnly Property Appearance As New AppearanceObject()
         Public ReadOnly Property Properties As New RowProperties()
         Public ReadOnly Property ChildRows As New VGridRows()
     End Class

@@ -32,6 +32,31 @@ Namespace DevExpress.XtraBars.Alerter
         Public ReadOnly Property Info As AlertInfo
     End Class
 
+    Public Class AlertButton
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal image As Image)
+            Me.Image = image
+        End Sub
+
+        Public Property Name As String
+        Public Property Hint As String
+        Public Property Image As Image
+        Public Property ImageIndex As Integer = -1
+        Public Property Style As Integer
+    End Class
+
+    Public Class AlertButtonCollection
+        Inherits System.Collections.ObjectModel.Collection(Of AlertButton)
+
+        Public Sub AddRange(ByVal buttons As AlertButton())
+            For Each b In buttons
+                Add(b)
+            Next
+        End Sub
+    End Class
+
     Public Class AlertButtonClickEventArgs
         Inherits EventArgs
         Public Sub New(ByVal buttonName As String, ByVal info As AlertInfo)
@@ -65,7 +90,8 @@ Namespace DevExpress.XtraBars.Alerter
         Public Event AlertClick As AlertClickEventHandler
         Public Event FormClosing As AlertFormClosingEventHandler
         Public Event ButtonClick As AlertButtonClickEventHandler
-        Public ReadOnly Property Buttons As New List(Of String)
+        Public ReadOnly Property Buttons As New AlertButtonCollection()
+        Public Property Images As Object
 
         Public Sub Show(ByVal owner As Form, ByVal caption As String, ByVal text As String)
             Show(owner, New AlertInfo(caption, text))

@@ -41,6 +41,23 @@ Namespace DevExpress.XtraBars.Ribbon
         Hidden
     End Enum
 
+    Public Enum RibbonControlColorScheme
+        [Default]
+        Yellow
+        Blue
+        Green
+        Orange
+        Purple
+        DarkBlue
+        LightBlue
+    End Enum
+
+    Public Class GalleryAppearances
+        Public ReadOnly Property ItemCaption As New Utils.AppearanceObject()
+        Public ReadOnly Property ItemDescription As New Utils.AppearanceObject()
+        Public ReadOnly Property ItemCaptionAppearance As New Utils.AppearanceObject()
+    End Class
+
     Public Class RibbonForm
         Inherits XtraEditors.XtraForm
 
@@ -69,6 +86,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property KeyTip As String
         Public Property ImageIndex As Integer = -1
         Public Property Tag As Object
+        Public Property MergeOrder As Integer
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection()
         Public Event CaptionButtonClick As EventHandler
     End Class
@@ -107,6 +125,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Tag As Object
         Public ReadOnly Property Groups As New RibbonPageGroupCollection()
         Public Property Category As RibbonPageCategory
+        Public Property MergeOrder As Integer
     End Class
 
     Public Class RibbonPageCollection
@@ -328,10 +347,13 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Description As String
         Public Property Tag As Object
         Public Property Checked As Boolean
+        Public Property Hint As String
+        Public Property HoverImage As Image
     End Class
 
     Public Class GalleryItemGroup
         Public Property Caption As String
+        Public Property Visible As Boolean = True
         Public ReadOnly Property Items As New GalleryItemCollection()
     End Class
 
@@ -363,6 +385,12 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property ShowItemText As Boolean
         Public Property FixedImageSize As Boolean
         Public Property AllowFilter As Boolean
+        Public Property ShowGroupCaption As Boolean = True
+        Public Property ItemImageLayout As Integer
+        Public Property ItemImageLocation As Integer
+        Public Property ItemImagePadding As System.Windows.Forms.Padding
+        Public Property ItemTextPadding As System.Windows.Forms.Padding
+        Public ReadOnly Property Appearance As New GalleryAppearances()
         Public Property ShowScrollBar As Gallery.ShowScrollBar
         Public Property ItemCheckMode As Gallery.ItemCheckMode
     End Class

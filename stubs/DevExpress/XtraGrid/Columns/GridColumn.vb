@@ -2,6 +2,8 @@
 ' visibility and order, editor, format); the GridControl shows one column of its DataSource for each visible column.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 
@@ -19,6 +21,7 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property ShowInCustomizationForm As Boolean = True
         Public Property AllowShowHide As Boolean = True
         Public Property TabStop As Boolean = True
+        Public Property AllowIncrementalSearch As Boolean = True
     End Class
 
     Public Class GridColumn
@@ -38,6 +41,32 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property AppearanceCell As New AppearanceObject()
         Public ReadOnly Property AppearanceHeader As New AppearanceObject()
         Public ReadOnly Property DisplayFormat As New FormatInfo()
+        Public Property MinWidth As Integer = 20
+        Public Property MaxWidth As Integer
+        Public Property ToolTip As String
+        Public Property CustomizationCaption As String
+        Public Property GroupIndex As Integer = -1
+        Public Property GroupInterval As ColumnGroupInterval
+        Public Property SortMode As ColumnSortMode
+        Public Property SortOrder As Data.ColumnSortOrder
+        Public Property SortIndex As Integer = -1
+        Public Property ShowButtonMode As Views.Base.ShowButtonModeEnum
+        Public Property UnboundType As Data.UnboundColumnType
+        Public Property UnboundExpression As String
+        Public Property ImageIndex As Integer = -1
+        Public Property ImageAlignment As StringAlignment
+        Public Property SummaryItem As New GridColumnSummaryItem()
+        Public ReadOnly Property Summary As New GridSummaryItemCollection()
+        Public ReadOnly Property OptionsFilter As New OptionsColumnFilter()
+
+        Public ReadOnly Property ColumnType As Type
+            Get
+                Dim grid = View?.GridControl
+                If grid Is Nothing OrElse grid.DataSource Is Nothing Then Return GetType(Object)
+                Dim prop = ListBindingHelper.GetListItemProperties(grid.DataSource, grid.DataMember, Nothing).Find(FieldName, True)
+                Return If(prop Is Nothing, GetType(Object), prop.PropertyType)
+            End Get
+        End Property
 
         Public Property Visible As Boolean
             Get

@@ -5,6 +5,7 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 Namespace DevExpress.XtraGrid.Views.Base
     Public Class FocusedRowChangedEventArgs
@@ -91,6 +92,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
     End Class
 
+    Public Class ViewOptionsFilter
+        Public Property AllowFilterEditor As Boolean = True
+        Public Property AllowColumnMRUFilterList As Boolean = True
+        Public Property AllowMRUFilterList As Boolean = True
+        Public Property ShowAllTableValuesInFilterPopup As Boolean
+    End Class
+
     Public Class ViewAppearances
         Public ReadOnly Property Row As New AppearanceObject()
         Public ReadOnly Property EvenRow As New AppearanceObject()
@@ -105,6 +113,21 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Empty As New AppearanceObject()
         Public ReadOnly Property Lines As New AppearanceObject()
         Public ReadOnly Property HideSelectionRow As New AppearanceObject()
+        Public ReadOnly Property Preview As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButton As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButtonActive As New AppearanceObject()
+        Public ReadOnly Property FilterCloseButton As New AppearanceObject()
+        Public ReadOnly Property FilterPanel As New AppearanceObject()
+        Public ReadOnly Property GroupFooter As New AppearanceObject()
+        Public ReadOnly Property GroupPanel As New AppearanceObject()
+        Public ReadOnly Property GroupButton As New AppearanceObject()
+        Public ReadOnly Property HorzLine As New AppearanceObject()
+        Public ReadOnly Property VertLine As New AppearanceObject()
+        Public ReadOnly Property RowSeparator As New AppearanceObject()
+        Public ReadOnly Property TopNewRow As New AppearanceObject()
+        Public ReadOnly Property FixedLine As New AppearanceObject()
+        Public ReadOnly Property DetailTip As New AppearanceObject()
+        Public ReadOnly Property CustomizationFormHint As New AppearanceObject()
     End Class
 
     Public Class ColumnView
@@ -116,6 +139,34 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String
+        Public Property ActiveFilterEnabled As Boolean = True
+        Public Property ShowButtonMode As ShowButtonModeEnum
+        Public Property PaintStyleName As String
+        Public Property Images As Object
+        Public ReadOnly Property SortInfo As New GridColumnSortInfoCollection()
+        Public ReadOnly Property FormatConditions As New StyleFormatConditionCollection()
+        Public ReadOnly Property OptionsFilter As New ViewOptionsFilter()
+
+        Public Property DataSource As Object
+            Get
+                Return GridControl?.DataSource
+            End Get
+            Set(ByVal value As Object)
+                If GridControl IsNot Nothing Then GridControl.DataSource = value
+            End Set
+        End Property
+
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub SaveLayoutToXml(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(ByVal path As String)
+        End Sub
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler

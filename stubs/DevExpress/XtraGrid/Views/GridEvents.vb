@@ -151,6 +151,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
         Public Property RepositoryItem As XtraEditors.Repository.RepositoryItem
+        Public Property CellValue As Object
     End Class
 
     Public Class RowStyleEventArgs

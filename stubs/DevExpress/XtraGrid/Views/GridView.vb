@@ -39,6 +39,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowViewCaption As Boolean
         Public Property ShowDetailButtons As Boolean = True
         Public Property ShowGroupedColumns As Boolean
+        Public Property HeaderFilterButtonShowMode As Integer
+        Public Property ShowBands As Boolean = True
+        Public Property AutoCalcPreviewLineCount As Boolean
+        Public Property ShowPreview As Boolean
+        Public Property ShowFilterPanelMode As ShowFilterPanelMode
     End Class
 
     Public Class GridOptionsSelection
@@ -48,6 +53,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property EnableAppearanceFocusedRow As Boolean = True
         Public Property EnableAppearanceHideSelection As Boolean = True
         Public Property InvertSelection As Boolean
+        Public Property UseIndicatorForSelection As Boolean = True
     End Class
 
     Public Class GridOptionsBehavior
@@ -75,6 +81,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property EnableAppearanceOddRow As Boolean
         Public Property ExpandAllDetails As Boolean
         Public Property PrintDetails As Boolean
+        Public Property ExpandAllGroups As Boolean = True
+        Public Property PrintGroupFooter As Boolean = True
+        Public Property PrintPreview As Boolean
     End Class
 
     Public Class GridOptionsDetail
@@ -82,14 +91,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowDetailTabs As Boolean = True
         Public Property SmartDetailExpand As Boolean = True
         Public Property AllowZoomDetail As Boolean = True
+        Public Property EnableDetailToolTip As Boolean
     End Class
 
     Public Class GridOptionsFind
         Public Property AlwaysVisible As Boolean
+        Public Property ShowCloseButton As Boolean = True
+        Public Property FindFilterColumns As String = "*"
     End Class
 
     Public Class GridOptionsLayout
         Public Property LayoutVersion As String
+        Public Property StoreAllOptions As Boolean
+        Public ReadOnly Property Columns As New Utils.OptionsColumnLayout()
     End Class
 
     Public Class GridOptionsMenu
@@ -112,6 +126,74 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property GroupPanelText As String
         Public Property ViewCaption As String
         Public Property RowHeight As Integer = -1
+        Public Property CustomizationFormBounds As System.Drawing.Rectangle
+        Public Property ColumnPanelRowHeight As Integer = -1
+        Public Property IndicatorWidth As Integer = -1
+        Public Property ChildGridLevelName As String
+        Public Property DetailTabHeaderLocation As XtraTab.TabHeaderLocation
+        Public Property VertScrollVisibility As ScrollVisibility
+        Public Property HorzScrollVisibility As ScrollVisibility
+        Public Property HorzScrollStep As Integer
+        Public Property BestFitMaxRowCount As Integer = -1
+        Public Property PreviewFieldName As String
+        Public Property NewItemRowText As String
+        Public Property GroupFooterShowMode As GroupFooterShowMode
+        Public Property GroupFormat As String
+        Public Property RowSeparatorHeight As Integer
+        Public ReadOnly Property GroupSummary As New GridSummaryItemCollection()
+
+        Public ReadOnly Property GroupCount As Integer
+            Get
+                Return Columns.Where(Function(c) c.GroupIndex >= 0).Count()
+            End Get
+        End Property
+
+        Public Sub ClearGrouping()
+            For Each c In Columns
+                c.GroupIndex = -1
+            Next
+        End Sub
+
+        Public Function IsNewItemRow(ByVal rowHandle As Integer) As Boolean
+            Return rowHandle = GridControl.NewItemRowHandle OrElse (GridControl IsNot Nothing AndAlso GridControl.AllowUserToAddRows AndAlso rowHandle = GridControl.Rows.Count - 1)
+        End Function
+
+        Public Function GetGroupRowValue(ByVal rowHandle As Integer) As Object
+            Return Nothing
+        End Function
+
+        Public Function GetGroupSummaryText(ByVal rowHandle As Integer) As String
+            Return ""
+        End Function
+
+        Public Sub SetMasterRowExpanded(ByVal rowHandle As Integer, ByVal expanded As Boolean)
+        End Sub
+
+        Public Sub CollapseAllDetails()
+        End Sub
+
+        Public Function GetDetailView(ByVal rowHandle As Integer, ByVal relationIndex As Integer) As BaseView
+            Return Nothing
+        End Function
+
+        Public Function GetViewInfo() As Object
+            Return New ViewInfo.GridViewInfo() With {.Bounds = If(GridControl Is Nothing, System.Drawing.Rectangle.Empty, GridControl.ClientRectangle)}
+        End Function
+
+        ' What lies under a point of the grid: the row and column there.
+        Public Function CalcHitInfo(ByVal point As System.Drawing.Point) As ViewInfo.GridHitInfo
+            Dim info As New ViewInfo.GridHitInfo() With {.HitPoint = point}
+            If GridControl Is Nothing Then Return info
+            Dim hit = GridControl.HitTest(point.X, point.Y)
+            If hit.RowIndex >= 0 Then
+                info.RowHandle = hit.RowIndex
+                info.HitTest = If(hit.ColumnIndex >= 0, ViewInfo.GridHitTest.RowCell, ViewInfo.GridHitTest.RowIndicator)
+            ElseIf hit.Type = System.Windows.Forms.DataGridViewHitTestType.ColumnHeader Then
+                info.HitTest = ViewInfo.GridHitTest.Column
+            End If
+            If hit.ColumnIndex >= 0 Then info.Column = TryCast(GridControl.Columns(hit.ColumnIndex).Tag, Columns.GridColumn)
+            Return info
+        End Function
         Public ReadOnly Property OptionsView As New GridOptionsView()
         Public ReadOnly Property OptionsSelection As New GridOptionsSelection()
         Public ReadOnly Property OptionsBehavior As New GridOptionsBehavior()

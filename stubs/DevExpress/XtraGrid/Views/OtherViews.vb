@@ -28,6 +28,7 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property MaximumCardColumns As Integer = -1
         Public Property MaximumCardRows As Integer = -1
         Public Property VertScrollVisibility As Integer
+        Public Property FocusedCardTopFieldIndex As Integer
         Public Shadows ReadOnly Property OptionsView As New CardOptionsView()
         Public Shadows ReadOnly Property OptionsBehavior As New CardOptionsBehavior()
         Public Event CustomDrawCardFieldValue As Base.RowCellCustomDrawEventHandler
@@ -122,6 +123,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     Public Class BandedGridView
         Inherits Grid.GridView
         Public ReadOnly Property Bands As New GridBandCollection()
+        Public Overloads Property HorzScrollVisibility As Base.ScrollVisibility
     End Class
 
     Public Class AdvBandedGridView

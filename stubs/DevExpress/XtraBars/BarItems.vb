@@ -165,6 +165,7 @@ Namespace DevExpress.XtraBars
         Caption = 1
         PaintStyle = 2
         Width = 4
+        KeyTip = 8
     End Enum
 
     Public Class BarItem

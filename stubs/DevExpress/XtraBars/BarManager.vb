@@ -109,6 +109,9 @@ Namespace DevExpress.XtraBars
         Public Property AllowDelete As Boolean
         Public Property DisableClose As Boolean
         Public Property DisableCustomization As Boolean
+        Public Property AllowLinkLighting As Boolean = True
+        Public Property DefaultGlyphSize As Size
+        Public Property DefaultLargeGlyphSize As Size
     End Class
 
     Public Class Bar

@@ -83,6 +83,8 @@ Namespace DevExpress.XtraCharts
         Inherits ChartElement
         Public Property LineVisible As Boolean
         Public Property Antialiasing As Boolean
+        Public Property ResolveOverlappingMode As ResolveOverlappingMode
+        Public ReadOnly Property PointOptions As New PointOptions()
     End Class
 
     Public Class PointSeriesLabel
@@ -124,7 +126,16 @@ Namespace DevExpress.XtraCharts
         Public Property Pattern As String
     End Class
 
+    Public Enum ResolveOverlappingMode
+        None
+        [Default]
+        HideOverlapped
+        JustifyAroundPoint
+        JustifyAllAroundPoint
+    End Enum
+
     Public Enum SeriesSelectionMode
+        [Single]
         Series
         Point
         Argument

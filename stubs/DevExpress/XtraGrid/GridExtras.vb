@@ -139,6 +139,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         Public ReadOnly Property Buttons As New GridNavigatorButtons()
+        Public Property Name As String
         Public Property TextStringFormat As String
         Public Property TextLocation As NavigatorButtonsTextLocation
         Public Event ButtonClick As NavigatorButtonClickEventHandler
@@ -303,7 +304,12 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         End Property
     End Class
 
+    Public Class GridViewRects
+        Public Property EmptyRows As Rectangle
+    End Class
+
     Public Class GridViewInfo
         Public Property Bounds As Rectangle
+        Public ReadOnly Property ViewRects As New GridViewRects()
     End Class
 End Namespace

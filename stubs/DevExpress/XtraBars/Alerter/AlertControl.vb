@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraBars.Alerter: an AlertControl shows its caption and text in a small window near the
-' owner form's lower right corner that closes itself after a few seconds; a click on it raises AlertClick.
+' owner form's lower right corner that closes itself after a few seconds; a click on it raises AlertClick, one on
+' one of its buttons ButtonClick; BeforeFormShow may move it first.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -45,7 +46,22 @@ Namespace DevExpress.XtraBars.Alerter
         Public Property Image As Image
         Public Property ImageIndex As Integer = -1
         Public Property Style As Integer
+        Public Property Visible As Boolean = True
     End Class
+
+    Public Class AlertFormEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal form As Form, ByVal info As AlertInfo)
+            AlertForm = form
+            Me.Info = info
+            Location = form.Location
+        End Sub
+        Public ReadOnly Property AlertForm As Form
+        Public ReadOnly Property Info As AlertInfo
+        Public Property Location As Point
+    End Class
+
+    Public Delegate Sub AlertFormEventHandler(ByVal sender As Object, ByVal e As AlertFormEventArgs)
 
     Public Class AlertButtonCollection
         Inherits System.Collections.ObjectModel.Collection(Of AlertButton)
@@ -59,12 +75,20 @@ Namespace DevExpress.XtraBars.Alerter
 
     Public Class AlertButtonClickEventArgs
         Inherits EventArgs
-        Public Sub New(ByVal buttonName As String, ByVal info As AlertInfo)
-            Me.ButtonName = buttonName
+        Public Sub New(ByVal button As AlertButton, ByVal info As AlertInfo, ByVal form As Form)
+            Me.Button = button
             Me.Info = info
+            AlertForm = form
         End Sub
-        Public ReadOnly Property ButtonName As String
+        Public ReadOnly Property Button As AlertButton
         Public ReadOnly Property Info As AlertInfo
+        Public ReadOnly Property AlertForm As Form
+
+        Public ReadOnly Property ButtonName As String
+            Get
+                Return If(Button.Name, "")
+            End Get
+        End Property
     End Class
 
     Public Delegate Sub AlertButtonClickEventHandler(ByVal sender As Object, ByVal e As AlertButtonClickEventArgs)
@@ -90,6 +114,7 @@ Namespace DevExpress.XtraBars.Alerter
         Public Event AlertClick As AlertClickEventHandler
         Public Event FormClosing As AlertFormClosingEventHandler
         Public Event ButtonClick As AlertButtonClickEventHandler
+        Public Event BeforeFormShow As AlertFormEventHandler
         Public ReadOnly Property Buttons As New AlertButtonCollection()
         Public Property Images As Object
 
@@ -109,6 +134,17 @@ Namespace DevExpress.XtraBars.Alerter
             Dim area = Screen.FromControl(If(owner, window)).WorkingArea
             window.Location = New Point(area.Right - window.Width - 8, area.Bottom - window.Height - 8)
             AddHandler label.Click, Sub() RaiseEvent AlertClick(Me, New AlertClickEventArgs(info))
+            Dim strip As New FlowLayoutPanel() With {.Dock = DockStyle.Bottom, .Height = 28}
+            For Each b In Buttons.Where(Function(x) x.Visible)
+                Dim button As New Button() With {.Image = b.Image, .Text = If(b.Image Is Nothing, b.Hint, ""), .Size = New Size(If(b.Image Is Nothing, 90, 26), 24)}
+                Dim alertButton = b
+                AddHandler button.Click, Sub() RaiseEvent ButtonClick(Me, New AlertButtonClickEventArgs(alertButton, info, window))
+                strip.Controls.Add(button)
+            Next
+            If strip.Controls.Count > 0 Then window.Controls.Add(strip)
+            Dim before As New AlertFormEventArgs(window, info)
+            RaiseEvent BeforeFormShow(Me, before)
+            window.Location = before.Location
             AddHandler window.FormClosing, Sub() RaiseEvent FormClosing(Me, New AlertFormClosingEventArgs(info))
             Dim timer As New Timer() With {.Interval = Math.Max(1, AutoFormDelay)}
             AddHandler timer.Tick, Sub()

@@ -56,6 +56,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public ReadOnly Property ItemCaption As New Utils.AppearanceObject()
         Public ReadOnly Property ItemDescription As New Utils.AppearanceObject()
         Public ReadOnly Property ItemCaptionAppearance As New Utils.AppearanceObject()
+        Public ReadOnly Property ItemDescriptionAppearance As New Utils.AppearanceObject()
     End Class
 
     Public Class RibbonForm

@@ -177,7 +177,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetViewInfo() As Object
-            Return New ViewInfo.GridViewInfo() With {.Bounds = If(GridControl Is Nothing, System.Drawing.Rectangle.Empty, GridControl.ClientRectangle)}
+            Dim info As New ViewInfo.GridViewInfo() With {.Bounds = If(GridControl Is Nothing, System.Drawing.Rectangle.Empty, GridControl.ClientRectangle)}
+            ' The empty area is what lies below the last row.
+            If GridControl IsNot Nothing Then
+                Dim top = GridControl.ColumnHeadersHeight + GridControl.Rows.GetRowsHeight(System.Windows.Forms.DataGridViewElementStates.Visible)
+                info.ViewRects.EmptyRows = System.Drawing.Rectangle.FromLTRB(0, Math.Min(top, info.Bounds.Bottom), info.Bounds.Right, info.Bounds.Bottom)
+            End If
+            Return info
         End Function
 
         ' What lies under a point of the grid: the row and column there.

@@ -29,6 +29,32 @@ Namespace DevExpress.XtraBars
         CheckDropDown
     End Enum
 
+    Public Enum MenuDrawMode
+        [Default]
+        SmallImagesText
+        LargeImagesText
+        LargeImagesTextDescription
+    End Enum
+
+    Public Enum BarMenuMerge
+        Add
+        MergeItems
+        Remove
+        Replace
+    End Enum
+
+    <Flags()>
+    Public Enum BarCanDockStyle
+        None = 0
+        Floating = 1
+        Left = 2
+        Top = 4
+        Right = 8
+        Bottom = 16
+        Standalone = 32
+        All = 63
+    End Enum
+
     Public Enum BarDockStyle
         None
         Left
@@ -57,6 +83,18 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Delegate Sub ItemClickEventHandler(ByVal sender As Object, ByVal e As ItemClickEventArgs)
+
+    Public Class ItemCancelEventArgs
+        Inherits System.ComponentModel.CancelEventArgs
+        Public Sub New(ByVal item As BarItem, ByVal link As BarItemLink)
+            Me.Item = item
+            Me.Link = link
+        End Sub
+        Public ReadOnly Property Item As BarItem
+        Public ReadOnly Property Link As BarItemLink
+    End Class
+
+    Public Delegate Sub ItemCancelEventHandler(ByVal sender As Object, ByVal e As ItemCancelEventArgs)
 
     Public Class BarItemLink
         Public Sub New(ByVal item As BarItem)
@@ -127,6 +165,7 @@ Namespace DevExpress.XtraBars
         Caption = 1
         PaintStyle = 2
         Width = 4
+        KeyTip = 8
     End Enum
 
     Public Class BarItem
@@ -234,8 +273,27 @@ Namespace DevExpress.XtraBars
 
     Public Class BarBaseButtonItem
         Inherits BarItem
+        Private _down As Boolean
+
         Public Property ButtonStyle As BarButtonStyle
+        Public Event DownChanged As ItemClickEventHandler
+
+        ' A check-style button toggles Down when clicked.
         Public Property Down As Boolean
+            Get
+                Return _down
+            End Get
+            Set(ByVal value As Boolean)
+                If value = _down Then Return
+                _down = value
+                RaiseEvent DownChanged(Me, New ItemClickEventArgs(Me, Nothing))
+            End Set
+        End Property
+
+        Friend Overrides Sub OnClick(ByVal link As BarItemLink)
+            If Enabled AndAlso (ButtonStyle = BarButtonStyle.Check OrElse ButtonStyle = BarButtonStyle.CheckDropDown) Then Down = Not Down
+            MyBase.OnClick(link)
+        End Sub
         Public Property GroupIndex As Integer
         Public Property AllowAllUp As Boolean
         Public Property ActAsDropDown As Boolean
@@ -260,6 +318,9 @@ Namespace DevExpress.XtraBars
         Inherits BarButtonItem
         Public Property CaptionAlignment As BarItemCaptionAlignment
         Public Property MinSize As Size
+        Public Property LargeGlyphHot As Image
+        Public Property LargeGlyphDisabled As Image
+        Public Property LargeWidth As Integer
     End Class
 
     Public Enum BarItemCaptionAlignment
@@ -337,7 +398,7 @@ Namespace DevExpress.XtraBars
 
     Public Class BarSubItem
         Inherits BarLinkContainerItem
-        Public Property MenuDrawMode As Integer
+        Public Property MenuDrawMode As MenuDrawMode
         Public Event Popup As EventHandler
     End Class
 
@@ -402,6 +463,7 @@ Namespace DevExpress.XtraBars
         Public Property CanOpenEdit As Boolean = True
         Public Property CaptionAlignment As HorzAlignment
         Public Event EditValueChanged As EventHandler
+        Public Event ShowingEditor As ItemCancelEventHandler
         Public Event ShownEditor As ItemClickEventHandler
         Public Event HiddenEditor As ItemClickEventHandler
 

@@ -1,13 +1,15 @@
 ' Stand-in for DevExpress.XtraRichEdit.RichEditControl, a renderer: a Windows Forms RichTextBox whose Document holds the
 ' text. The program sets and reads it as plain text (Text), RTF (RtfText) or HTML (HtmlText), and loads and saves it as
 ' RTF (also for .doc), plain text, HTML or a minimal Word document (.docx: one paragraph a line); ExportToPdf writes
-' its lines as a plain PDF. Text typed into the box goes back to the document.
+' its lines as a plain PDF. Text typed into the box goes back to the document. Mouse presses go through the
+' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Windows.Forms
 Imports System.Xml.Linq
+Imports DevExpress.Services
 Imports DevExpress.Utils
 Imports DevExpress.XtraRichEdit.API.Native
 
@@ -119,6 +121,45 @@ Namespace DevExpress.XtraRichEdit
 
         Public Sub New()
             NewDocument()
+            AddService(GetType(IMouseHandlerService), New DefaultMouseHandler(Me))
+        End Sub
+
+        ' The end of the mouse-handler chain: the press reaches the box.
+        Private Class DefaultMouseHandler
+            Implements IMouseHandlerService
+
+            Private ReadOnly _owner As RichEditControl
+
+            Public Sub New(ByVal owner As RichEditControl)
+                _owner = owner
+            End Sub
+
+            Public Sub OnMouseDown(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseDown
+                _owner._pressReached = True
+            End Sub
+
+            Public Sub OnMouseUp(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseUp
+            End Sub
+
+            Public Sub OnMouseMove(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseMove
+            End Sub
+
+            Public Sub OnMouseWheel(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseWheel
+            End Sub
+        End Class
+
+        Private _pressReached As Boolean
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            Const WM_LBUTTONDOWN As Integer = &H201, WM_RBUTTONDOWN As Integer = &H204
+            Dim service As IMouseHandlerService = TryCast(GetService(GetType(IMouseHandlerService)), IMouseHandlerService)
+            If service IsNot Nothing AndAlso (m.Msg = WM_LBUTTONDOWN OrElse m.Msg = WM_RBUTTONDOWN) Then
+                Dim lParam As Integer = m.LParam.ToInt32()
+                _pressReached = False
+                service.OnMouseDown(New MouseEventArgs(If(m.Msg = WM_LBUTTONDOWN, MouseButtons.Left, MouseButtons.Right), 1, lParam And &HFFFF, (lParam >> 16) And &HFFFF, 0))
+                If Not _pressReached Then Return
+            End If
+            MyBase.WndProc(m)
         End Sub
 
         Private Sub NewDocument()
@@ -349,7 +390,7 @@ Namespace DevExpress.XtraRichEdit
 
         Public Overloads Function GetService(ByVal serviceType As Type) As Object
             Dim service As Object = Nothing
-            If _services.TryGetValue(serviceType, service) Then Return service
+            If _services IsNot Nothing AndAlso _services.TryGetValue(serviceType, service) Then Return service
             Return MyBase.GetService(serviceType)
         End Function
     End Class

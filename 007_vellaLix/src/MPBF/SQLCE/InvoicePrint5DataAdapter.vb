@@ -234,7 +234,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	''' <param name="dataSet">The DataSet into which records should be inserted</param>
 	''' <param name="referralGUID"></param>
   Public Overridable Overloads Function Fill ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
-, ByVal referralGUID As System.Guid) As Integer
+, ByVal referralGUID As System.Guid) As Integer Implements IInvoicePrint5DataAdapter.Fill
 
 
         ' Initialize resets AV8Referra to Guid.Empty, so it must run before the referral is
@@ -282,7 +282,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
      ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
  , ByVal referralGUID As Guid _
 , ByVal startRow As Integer _
-, ByVal  maxRows As Integer) As Integer
+, ByVal  maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
 
 
     Call Initialize()
@@ -409,7 +409,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	'''Fills an InvoicePrint5DataSet with all records in the Appointments table.
 	'''</summary>
 	Public Overridable Overloads Function Fill _
-	 ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet ) As Integer
+	 ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet ) As Integer Implements IInvoicePrint5DataAdapter.Fill
 	' The referral GUID comes from the stored fill parameter. ArgumentException is thrown only
 	' when that parameter array has not been created yet.
 	If (Not (fillDataParameters) Is Nothing) Then
@@ -426,7 +426,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Public Overridable Overloads Function FillPage _
 		   ( ByVal dataSet As vellaLix.MPBF.InvoicePrint5DataSet _
 		   , ByVal startRow As Integer _
-		   , ByVal  maxRows As Integer) As Integer
+		   , ByVal  maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
 	 If (Not (fillDataParameters) Is Nothing) Then
 		  Call Me.FillPage(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()), startRow, maxRows)
 	 Else

@@ -58,7 +58,7 @@ Namespace MPBF.SQLCE
 			dsDefault = New DataStore(new Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		End Sub
 
-		Public Property Transaction As IDbTransaction
+		Public Property Transaction As IDbTransaction Implements ILocationsDataAdapter.Transaction
 			Get
 				Return daCurrentTransaction
 			End Get
@@ -210,7 +210,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByPostcodeGUID(dataSet As LocationsDataSet,
                                                                postcodeGUID As GUID, startRow As Integer,
-                                                               maxRows As Integer) As Integer
+                                                               maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPageByPostcodeGUID
             Me.InitializeMembers
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -62,6 +62,22 @@ Namespace DevExpress.XtraScheduler
         Public Event PopupMenuShowing As PopupMenuShowingEventHandler
         Public Event ActiveViewChanging As ActiveViewChangingEventHandler
         Public Event ActiveViewChanged As EventHandler
+        Public Event AppointmentDrop As AppointmentDragEventHandler
+        Public Event AppointmentResized As AppointmentResizeEventHandler
+        Public Event QueryWorkTime As QueryWorkTimeEventHandler
+        Public Event DateNavigatorQueryActiveViewType As DateNavigatorQueryActiveViewTypeHandler
+        Public Event CustomDrawAppointmentBackground As CustomDrawObjectEventHandler
+        Public Event CustomDrawDayViewAllDayArea As CustomDrawObjectEventHandler
+        Public Event CustomDrawTimeCell As CustomDrawObjectEventHandler
+        Public Event InitAppointmentImages As AppointmentImagesEventHandler
+        Public Event AppointmentViewInfoCustomizing As AppointmentViewInfoCustomizingEventHandler
+
+        Public ReadOnly Property Services As New Services.SchedulerServices()
+
+        Public Overloads Function GetService(ByVal serviceType As Type) As Object
+            If serviceType Is GetType(Services.ISchedulerStateService) Then Return Services.SchedulerState
+            Return MyBase.GetService(serviceType)
+        End Function
 
         Public Property ActiveViewType As SchedulerViewType
             Get
@@ -180,8 +196,22 @@ Namespace DevExpress.XtraScheduler
             e.Graphics.DrawString(_start.ToLongDateString(), Font, SystemBrushes.ControlText, 2, y)
             For Each apt As Appointment In GetVisibleAppointments()
                 y += Font.Height + 2
-                If apt Is SelectedAppointment Then e.Graphics.FillRectangle(SystemBrushes.Highlight, 6, y, Width - 12, Font.Height)
-                e.Graphics.DrawString(DisplayText(apt), Font, If(apt Is SelectedAppointment, SystemBrushes.HighlightText, SystemBrushes.WindowText), 8, y)
+                Dim info As New Drawing.AppointmentViewInfo(apt) With {.Bounds = New Rectangle(6, CInt(y), Width - 12, Font.Height)}
+                info.Appearance.BackColor = If(apt Is SelectedAppointment, SystemColors.Highlight, BackColor)
+                RaiseEvent AppointmentViewInfoCustomizing(Me, New AppointmentViewInfoCustomizingEventArgs(info))
+                Dim g As Graphics = e.Graphics
+                Dim drawBackground As Action = Sub() g.FillRectangle(New SolidBrush(info.Appearance.BackColor), info.Bounds)
+                Dim custom As New CustomDrawObjectEventArgs(info, info.Bounds, g, drawBackground)
+                RaiseEvent CustomDrawAppointmentBackground(Me, custom)
+                If Not custom.Handled Then drawBackground()
+                Dim x As Single = 8
+                Dim images As New AppointmentImagesEventArgs(apt)
+                RaiseEvent InitAppointmentImages(Me, images)
+                For Each image As Drawing.AppointmentImageInfo In images.ImageInfoList.Where(Function(i) i.Image IsNot Nothing)
+                    g.DrawImage(image.Image, x, y, Font.Height, Font.Height)
+                    x += Font.Height + 2
+                Next
+                g.DrawString(DisplayText(apt), Font, If(apt Is SelectedAppointment, SystemBrushes.HighlightText, SystemBrushes.WindowText), x, y)
             Next
         End Sub
     End Class

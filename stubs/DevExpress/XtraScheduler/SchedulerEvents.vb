@@ -144,3 +144,113 @@ Namespace DevExpress.XtraScheduler
 
     Public Delegate Sub PopupMenuShowingEventHandler(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs)
 End Namespace
+
+Namespace DevExpress.XtraScheduler
+    Public Class AppointmentDragEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal source As Appointment, ByVal edited As Appointment)
+            SourceAppointment = source
+            EditedAppointment = edited
+        End Sub
+
+        Public ReadOnly Property SourceAppointment As Appointment
+        Public ReadOnly Property EditedAppointment As Appointment
+        Public Property Allow As Boolean = True
+        Public Property Handled As Boolean
+    End Class
+
+    Public Delegate Sub AppointmentDragEventHandler(ByVal sender As Object, ByVal e As AppointmentDragEventArgs)
+
+    Public Class AppointmentResizeEventArgs
+        Inherits AppointmentDragEventArgs
+
+        Public Sub New(ByVal source As Appointment, ByVal edited As Appointment)
+            MyBase.New(source, edited)
+        End Sub
+    End Class
+
+    Public Delegate Sub AppointmentResizeEventHandler(ByVal sender As Object, ByVal e As AppointmentResizeEventArgs)
+
+    Public Class CustomDrawObjectEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal objectInfo As Object, ByVal bounds As Rectangle, ByVal graphics As Graphics, ByVal drawDefault As Action)
+            Me.ObjectInfo = objectInfo
+            Me.Bounds = bounds
+            Me.Graphics = graphics
+            Cache = New Drawing.GraphicsCache(graphics)
+            _drawDefault = drawDefault
+        End Sub
+
+        Private ReadOnly _drawDefault As Action
+        Public ReadOnly Property ObjectInfo As Object
+        Public ReadOnly Property Bounds As Rectangle
+        Public ReadOnly Property Graphics As Graphics
+        Public ReadOnly Property Cache As Drawing.GraphicsCache
+        Public Property Handled As Boolean
+
+        Public Sub DrawDefault()
+            _drawDefault()
+        End Sub
+    End Class
+
+    Public Delegate Sub CustomDrawObjectEventHandler(ByVal sender As Object, ByVal e As CustomDrawObjectEventArgs)
+
+    Public Class TimeOfDayInterval
+        Public Sub New(ByVal start As TimeSpan, ByVal [end] As TimeSpan)
+            Me.Start = start
+            Me.End = [end]
+        End Sub
+
+        Public ReadOnly Property Start As TimeSpan
+        Public ReadOnly Property [End] As TimeSpan
+    End Class
+
+    Public Class QueryWorkTimeEventArgs
+        Inherits TimeIntervalEventArgs
+
+        Public Sub New(ByVal interval As TimeInterval, ByVal resource As Resource)
+            MyBase.New(interval)
+            Me.Resource = resource
+        End Sub
+
+        Public ReadOnly Property Resource As Resource
+        Public ReadOnly Property WorkTimes As New List(Of TimeOfDayInterval)()
+    End Class
+
+    Public Delegate Sub QueryWorkTimeEventHandler(ByVal sender As Object, ByVal e As QueryWorkTimeEventArgs)
+
+    Public Class DateNavigatorQueryActiveViewTypeEventArgs
+        Inherits EventArgs
+
+        Public Property OldViewType As SchedulerViewType
+        Public Property NewViewType As SchedulerViewType
+    End Class
+
+    Public Delegate Sub DateNavigatorQueryActiveViewTypeHandler(ByVal sender As Object, ByVal e As DateNavigatorQueryActiveViewTypeEventArgs)
+
+    Public Class AppointmentImagesEventArgs
+        Inherits AppointmentEventArgs
+
+        Public Sub New(ByVal apt As Appointment)
+            MyBase.New(apt)
+        End Sub
+
+        Public ReadOnly Property ImageInfoList As New Drawing.AppointmentImageInfoCollection()
+    End Class
+
+    Public Delegate Sub AppointmentImagesEventHandler(ByVal sender As Object, ByVal e As AppointmentImagesEventArgs)
+
+    Public Class AppointmentViewInfoCustomizingEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal viewInfo As Drawing.AppointmentViewInfo)
+            Me.ViewInfo = viewInfo
+        End Sub
+
+        Public ReadOnly Property ViewInfo As Drawing.AppointmentViewInfo
+    End Class
+
+    Public Delegate Sub AppointmentViewInfoCustomizingEventHandler(ByVal sender As Object, ByVal e As AppointmentViewInfoCustomizingEventArgs)
+End Namespace

@@ -73,8 +73,13 @@ Namespace DevExpress.XtraScheduler
         End Property
 
         Private Sub OnListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
-            Dirty = True
+            If AllowReload(e.ListChangedType) Then Dirty = True
         End Sub
+
+        ' Whether a change of the bound list reloads the objects (the appointment storage asks the program).
+        Protected Overridable Function AllowReload(ByVal change As ListChangedType) As Boolean
+            Return True
+        End Function
 
         Friend ReadOnly Property List As IList
             Get
@@ -111,6 +116,10 @@ Namespace DevExpress.XtraScheduler
         Friend Sub New(ByVal storage As SchedulerStorageBase)
             _storage = storage
         End Sub
+
+        Protected Overrides Function AllowReload(ByVal change As ListChangedType) As Boolean
+            Return _storage.RaiseAutoReloading(change)
+        End Function
 
         ' The data member that holds a standard field (by mapping name) or a custom field.
         Friend Function MemberFor(ByVal field As String, ByVal custom As Boolean) As String
@@ -200,7 +209,7 @@ Namespace DevExpress.XtraScheduler
     Public Class Resource
         Public Property Id As Object
         Public Property Caption As String
-        Public Property Color As Drawing.Color
+        Public Property Color As System.Drawing.Color
         Public Property Visible As Boolean = True
         Friend Row As Object
     End Class
@@ -286,7 +295,7 @@ Namespace DevExpress.XtraScheduler
 
     Public Delegate Sub PersistentObjectsEventHandler(ByVal sender As Object, ByVal e As PersistentObjectsEventArgs)
 
-    Public Class FetchAppointmentsEventArgs
+    Public Class TimeIntervalEventArgs
         Inherits EventArgs
 
         Public Sub New(ByVal interval As TimeInterval)
@@ -294,8 +303,46 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public ReadOnly Property Interval As TimeInterval
+    End Class
+
+    Public Class FetchAppointmentsEventArgs
+        Inherits TimeIntervalEventArgs
+
+        Public Sub New(ByVal interval As TimeInterval)
+            MyBase.New(interval)
+        End Sub
+
         Public Property ForceReloadAppointments As Boolean
     End Class
+
+    Public Class CancelListChangedEventArgs
+        Inherits CancelEventArgs
+
+        Public Sub New(ByVal listChangedType As ListChangedType)
+            Me.ListChangedType = listChangedType
+        End Sub
+
+        Public ReadOnly Property ListChangedType As ListChangedType
+    End Class
+
+    Public Delegate Sub CancelListChangedEventHandler(ByVal sender As Object, ByVal e As CancelListChangedEventArgs)
+
+    Public Class ReminderAlertNotification
+        Public Sub New(ByVal apt As Appointment)
+            ActualAppointment = apt
+        End Sub
+
+        Public ReadOnly Property ActualAppointment As Appointment
+        Public Property Handled As Boolean
+    End Class
+
+    Public Class ReminderEventArgs
+        Inherits EventArgs
+
+        Public ReadOnly Property AlertNotifications As New List(Of ReminderAlertNotification)()
+    End Class
+
+    Public Delegate Sub ReminderEventHandler(ByVal sender As Object, ByVal e As ReminderEventArgs)
 
     Public Delegate Sub FetchAppointmentsEventHandler(ByVal sender As Object, ByVal e As FetchAppointmentsEventArgs)
 
@@ -314,6 +361,15 @@ Namespace DevExpress.XtraScheduler
         Public Event FetchAppointments As FetchAppointmentsEventHandler
         Public Event FilterAppointment As PersistentObjectCancelEventHandler
         Public Event FilterResource As PersistentObjectCancelEventHandler
+        Public Event AppointmentCollectionAutoReloading As CancelListChangedEventHandler
+        ' Raised by a reminder engine; this storage has none, so the program's handler waits unused.
+        Public Event ReminderAlert As ReminderEventHandler
+
+        Friend Function RaiseAutoReloading(ByVal change As ListChangedType) As Boolean
+            Dim e As New CancelListChangedEventArgs(change)
+            RaiseEvent AppointmentCollectionAutoReloading(Me, e)
+            Return Not e.Cancel
+        End Function
 
         Protected Sub New()
             Appointments = New AppointmentStorage(Me)

@@ -1,0 +1,58 @@
+' Stand-in for DevExpress.XtraScheduler.Drawing: what the scheduler's drawing events hand the program (an appointment's
+' view info with its appearance, the images shown on it, a cache of brushes for custom drawing).
+Imports System.Collections.ObjectModel
+Imports System.Drawing
+Imports DevExpress.Utils
+
+Namespace DevExpress.XtraScheduler.Drawing
+    Public Class AppointmentViewInfo
+        Public Sub New(ByVal apt As Appointment)
+            Appointment = apt
+        End Sub
+
+        Public ReadOnly Property Appointment As Appointment
+        Public ReadOnly Property Appearance As New AppearanceObject()
+        Public Property Bounds As Rectangle
+    End Class
+
+    Public Class VerticalAppointmentViewInfo
+        Inherits AppointmentViewInfo
+
+        Public Sub New(ByVal apt As Appointment)
+            MyBase.New(apt)
+        End Sub
+    End Class
+
+    Public Class AppointmentImageInfo
+        Public Property Image As Image
+        Public Property ImageIndex As Integer = -1
+    End Class
+
+    Public Class AppointmentImageInfoCollection
+        Inherits Collection(Of AppointmentImageInfo)
+    End Class
+
+    ' Brushes kept for the life of one drawing pass.
+    Public Class GraphicsCache
+        Private ReadOnly _brushes As New Dictionary(Of Color, Brush)()
+
+        Public Sub New(ByVal graphics As Graphics)
+            Me.Graphics = graphics
+        End Sub
+
+        Public ReadOnly Property Graphics As Graphics
+
+        Public Function GetSolidBrush(ByVal color As Color) As Brush
+            Dim b As Brush = Nothing
+            If Not _brushes.TryGetValue(color, b) Then
+                b = New SolidBrush(color)
+                _brushes(color) = b
+            End If
+            Return b
+        End Function
+
+        Public Sub DrawString(ByVal text As String, ByVal font As Font, ByVal brush As Brush, ByVal bounds As Rectangle, ByVal format As StringFormat)
+            Graphics.DrawString(text, font, brush, bounds, format)
+        End Sub
+    End Class
+End Namespace

@@ -101,8 +101,25 @@ Namespace DevExpress.XtraRichEdit
         Public ReadOnly Property Text As New AppearanceObject()
     End Class
 
+    Public Class RichEditPopupMenu
+        Inherits DevExpress.Utils.Menu.DXPopupMenu
+    End Class
+
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal menu As RichEditPopupMenu)
+            Me.Menu = menu
+        End Sub
+
+        Public Property Menu As RichEditPopupMenu
+    End Class
+
+    Public Delegate Sub PopupMenuShowingEventHandler(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs)
+
     Public Class RichEditControl
         Inherits RichTextBox
+        Implements IRichEditControl
 
         Private _document As Document
         Private _syncing As Boolean
@@ -118,10 +135,45 @@ Namespace DevExpress.XtraRichEdit
         Public Property SpellChecker As Object
 
         Public Event DocumentLoaded As EventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+
+        ' A right-click shows the editor's menu (Cut, Copy, Paste) after PopupMenuShowing lets the program change it.
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button <> MouseButtons.Right Then Return
+            Dim menu As New RichEditPopupMenu()
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Cut", Sub(s, a) Cut()))
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Copy", Sub(s, a) Copy()))
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Paste", Sub(s, a) Paste()))
+            Dim args As New PopupMenuShowingEventArgs(menu)
+            RaiseEvent PopupMenuShowing(Me, args)
+            If args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then args.Menu.ShowPopup(Me, e.Location)
+        End Sub
+
+        ' A print document of the text's lines, as many pages as they take.
+        Public Function CreatePrintDocument() As System.Drawing.Printing.PrintDocument
+            Dim lines As String() = _document.Text.Split(ControlChars.Lf)
+            Dim index As Integer = 0
+            Dim doc As New System.Drawing.Printing.PrintDocument()
+            AddHandler doc.PrintPage,
+                Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                    Dim y As Single = e.MarginBounds.Top
+                    While index < lines.Length AndAlso y + Font.Height <= e.MarginBounds.Bottom
+                        Dim line As String = lines(index)
+                        index += 1
+                        If line.StartsWith(ChrW(12)) Then Exit While
+                        e.Graphics.DrawString(line, Font, Brushes.Black, e.MarginBounds.Left, y)
+                        y += Font.Height
+                    End While
+                    e.HasMorePages = index < lines.Length
+                End Sub
+            Return doc
+        End Function
 
         Public Sub New()
             NewDocument()
             AddService(GetType(IMouseHandlerService), New DefaultMouseHandler(Me))
+            AddService(GetType(XtraRichEdit.Services.IRichEditCommandFactoryService), New XtraRichEdit.Services.RichEditCommandFactoryService(Me))
         End Sub
 
         ' The end of the mouse-handler chain: the press reaches the box.
@@ -168,7 +220,7 @@ Namespace DevExpress.XtraRichEdit
             ShowDocumentText()
         End Sub
 
-        Public ReadOnly Property Document As Document
+        Public ReadOnly Property Document As Document Implements IRichEditControl.Document
             Get
                 Return _document
             End Get

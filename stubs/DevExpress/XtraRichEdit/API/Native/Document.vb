@@ -193,6 +193,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public ReadOnly Property ParagraphStyles As New ParagraphStyleCollection()
         Public ReadOnly Property TableStyles As New TableStyleCollection()
         Public ReadOnly Property Tables As TableCollection
+        Public ReadOnly Property Shapes As New ShapeCollection()
         Public Property Unit As DevExpress.Office.DocumentUnit = DevExpress.Office.DocumentUnit.Document
 
         ' Raised after each change of the text.

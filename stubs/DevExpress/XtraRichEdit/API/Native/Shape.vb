@@ -1,0 +1,17 @@
+' Stand-in for DevExpress.XtraRichEdit.API.Native shapes: a floating text box holding a document of its own.
+Imports System.Collections.ObjectModel
+
+Namespace DevExpress.XtraRichEdit.API.Native
+    Public Class ShapeTextBox
+        Public ReadOnly Property Document As New Document()
+    End Class
+
+    Public Class Shape
+        Public Property Name As String
+        Public ReadOnly Property TextBox As New ShapeTextBox()
+    End Class
+
+    Public Class ShapeCollection
+        Inherits Collection(Of Shape)
+    End Class
+End Namespace

@@ -1,13 +1,15 @@
 ' Stand-in for DevExpress.XtraRichEdit.RichEditControl, a renderer: a Windows Forms RichTextBox whose Document holds the
 ' text. The program sets and reads it as plain text (Text), RTF (RtfText) or HTML (HtmlText), and loads and saves it as
 ' RTF (also for .doc), plain text, HTML or a minimal Word document (.docx: one paragraph a line); ExportToPdf writes
-' its lines as a plain PDF. Text typed into the box goes back to the document.
+' its lines as a plain PDF. Text typed into the box goes back to the document. Mouse presses go through the
+' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Windows.Forms
 Imports System.Xml.Linq
+Imports DevExpress.Services
 Imports DevExpress.Utils
 Imports DevExpress.XtraRichEdit.API.Native
 
@@ -99,8 +101,25 @@ Namespace DevExpress.XtraRichEdit
         Public ReadOnly Property Text As New AppearanceObject()
     End Class
 
+    Public Class RichEditPopupMenu
+        Inherits DevExpress.Utils.Menu.DXPopupMenu
+    End Class
+
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+
+        Public Sub New(ByVal menu As RichEditPopupMenu)
+            Me.Menu = menu
+        End Sub
+
+        Public Property Menu As RichEditPopupMenu
+    End Class
+
+    Public Delegate Sub PopupMenuShowingEventHandler(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs)
+
     Public Class RichEditControl
         Inherits RichTextBox
+        Implements IRichEditControl
 
         Private _document As Document
         Private _syncing As Boolean
@@ -116,9 +135,83 @@ Namespace DevExpress.XtraRichEdit
         Public Property SpellChecker As Object
 
         Public Event DocumentLoaded As EventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+
+        ' A right-click shows the editor's menu (Cut, Copy, Paste) after PopupMenuShowing lets the program change it.
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button <> MouseButtons.Right Then Return
+            Dim menu As New RichEditPopupMenu()
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Cut", Sub(s, a) Cut()))
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Copy", Sub(s, a) Copy()))
+            menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Paste", Sub(s, a) Paste()))
+            Dim args As New PopupMenuShowingEventArgs(menu)
+            RaiseEvent PopupMenuShowing(Me, args)
+            If args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then args.Menu.ShowPopup(Me, e.Location)
+        End Sub
+
+        ' A print document of the text's lines, as many pages as they take.
+        Public Function CreatePrintDocument() As System.Drawing.Printing.PrintDocument
+            Dim lines As String() = _document.Text.Split(ControlChars.Lf)
+            Dim index As Integer = 0
+            Dim doc As New System.Drawing.Printing.PrintDocument()
+            AddHandler doc.PrintPage,
+                Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                    Dim y As Single = e.MarginBounds.Top
+                    While index < lines.Length AndAlso y + Font.Height <= e.MarginBounds.Bottom
+                        Dim line As String = lines(index)
+                        index += 1
+                        If line.StartsWith(ChrW(12)) Then Exit While
+                        e.Graphics.DrawString(line, Font, Brushes.Black, e.MarginBounds.Left, y)
+                        y += Font.Height
+                    End While
+                    e.HasMorePages = index < lines.Length
+                End Sub
+            Return doc
+        End Function
 
         Public Sub New()
             NewDocument()
+            AddService(GetType(IMouseHandlerService), New DefaultMouseHandler(Me))
+            AddService(GetType(XtraRichEdit.Services.IRichEditCommandFactoryService), New XtraRichEdit.Services.RichEditCommandFactoryService(Me))
+        End Sub
+
+        ' The end of the mouse-handler chain: the press reaches the box.
+        Private Class DefaultMouseHandler
+            Implements IMouseHandlerService
+
+            Private ReadOnly _owner As RichEditControl
+
+            Public Sub New(ByVal owner As RichEditControl)
+                _owner = owner
+            End Sub
+
+            Public Sub OnMouseDown(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseDown
+                _owner._pressReached = True
+            End Sub
+
+            Public Sub OnMouseUp(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseUp
+            End Sub
+
+            Public Sub OnMouseMove(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseMove
+            End Sub
+
+            Public Sub OnMouseWheel(ByVal e As MouseEventArgs) Implements IMouseHandlerService.OnMouseWheel
+            End Sub
+        End Class
+
+        Private _pressReached As Boolean
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            Const WM_LBUTTONDOWN As Integer = &H201, WM_RBUTTONDOWN As Integer = &H204
+            Dim service As IMouseHandlerService = TryCast(GetService(GetType(IMouseHandlerService)), IMouseHandlerService)
+            If service IsNot Nothing AndAlso (m.Msg = WM_LBUTTONDOWN OrElse m.Msg = WM_RBUTTONDOWN) Then
+                Dim lParam As Integer = m.LParam.ToInt32()
+                _pressReached = False
+                service.OnMouseDown(New MouseEventArgs(If(m.Msg = WM_LBUTTONDOWN, MouseButtons.Left, MouseButtons.Right), 1, lParam And &HFFFF, (lParam >> 16) And &HFFFF, 0))
+                If Not _pressReached Then Return
+            End If
+            MyBase.WndProc(m)
         End Sub
 
         Private Sub NewDocument()
@@ -127,7 +220,7 @@ Namespace DevExpress.XtraRichEdit
             ShowDocumentText()
         End Sub
 
-        Public ReadOnly Property Document As Document
+        Public ReadOnly Property Document As Document Implements IRichEditControl.Document
             Get
                 Return _document
             End Get
@@ -349,7 +442,7 @@ Namespace DevExpress.XtraRichEdit
 
         Public Overloads Function GetService(ByVal serviceType As Type) As Object
             Dim service As Object = Nothing
-            If _services.TryGetValue(serviceType, service) Then Return service
+            If _services IsNot Nothing AndAlso _services.TryGetValue(serviceType, service) Then Return service
             Return MyBase.GetService(serviceType)
         End Function
     End Class

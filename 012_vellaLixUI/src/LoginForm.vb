@@ -134,7 +134,7 @@ Public Class LoginForm
         End Set
     End Property
 
-    Public Function AuthenticateMe(ByVal UserID As Integer, ByVal Password As String) As Boolean
+    Public Function AuthenticateMe(ByVal UserID As Integer, ByVal Password As String) As Boolean Implements MPPresenter.ILogin.AuthenticateMe
         _authenticated = presenter.Authenticate(UserID, Password)
         Return _authenticated
     End Function
@@ -258,6 +258,7 @@ Public Class LoginForm
             ' Only a single user record means first use. The app exits after the username prompt
             ' whether or not OK was pressed.
             If taUsers.GetRecordCount() = 1 Then
+                My.Application.UserID = UserList.Users(0).UserID
                 'Prompt for the Username for Solo users - this is because the DefaultUser is not editted or deleted as it is also the SysAdmin.
                 Dim SoloUname As New SoloUsername
                 With SoloUname

@@ -22,8 +22,12 @@ Namespace My
 
         Public Shared NetworkVersion As Boolean
 
-        ' The user who logged in.
+        ' The user who logged in, their rights and their row of the users table.
         Public Shared UserID As Integer
+        Public Shared UserName As String
+        Public Shared IsAdmin As Boolean
+        Public Shared AccessLevel As Integer
+        Public Shared UserDetails As MPBF.UsersDataSet.UsersRow
 
         ''' <summary>
         ''' "Solo" or "Network", as the settings name the installed version.

@@ -25,6 +25,32 @@ Namespace My
                 Me("Mode") = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' Hosted mode: the screens are drawn plainly (no skins, animations or shadows).
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property MPLiveHosted() As Boolean
+            Get
+                Return CType(Me("MPLiveHosted"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("MPLiveHosted") = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The user who last logged in, offered first at the next login (network version).
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property LastUser() As Integer
+            Get
+                Return CType(Me("LastUser"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("LastUser") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

@@ -385,7 +385,7 @@ Public Class BaseMaintenance
     ''' This is the Guid-keyed overload. It asks first and opens the linked-records window only
     ''' on Yes.
     ''' </summary>
-    Public Sub ShowDeletionRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Guid, ByVal RecordName As String, Optional ByVal SecondTableToDelete As Boolean = False)
+    Public Sub ShowDeletionRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Guid, ByVal RecordName As String, Optional ByVal SecondTableToDelete As Boolean = False) Implements IBaseMaintenance.ShowDeletionRelatedRecords
 
         Dim resp As DialogResult
 
@@ -401,7 +401,7 @@ Public Class BaseMaintenance
 
     End Sub
 
-    Public Sub ShowRelatedRecords(ByVal Table As MaintenanceTables, ByVal IntRecordID As Integer, ByVal RecordName As String, Optional ByVal SecondTableToCheck As Boolean = False)
+    Public Sub ShowRelatedRecords(ByVal Table As MaintenanceTables, ByVal IntRecordID As Integer, ByVal RecordName As String, Optional ByVal SecondTableToCheck As Boolean = False) Implements IBaseMaintenance.ShowRelatedRecords
         ' Zero is treated as no record selected.
         If IntRecordID = 0 Then
             XtraMessageBox.Show("No record selected")
@@ -421,7 +421,7 @@ Public Class BaseMaintenance
     ''' <summary>
     ''' This is the Integer-keyed overload of the same prompt.
     ''' </summary>
-    Public Sub ShowDeletionRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Integer, ByVal RecordName As String, Optional ByVal SecondTableToDelete As Boolean = False)
+    Public Sub ShowDeletionRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Integer, ByVal RecordName As String, Optional ByVal SecondTableToDelete As Boolean = False) Implements IBaseMaintenance.ShowDeletionRelatedRecords
 
         Dim resp As DialogResult
 
@@ -437,7 +437,7 @@ Public Class BaseMaintenance
 
     End Sub
 
-    Public Sub ShowRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Guid, ByVal RecordName As String, Optional ByVal SecondTableToCheck As Boolean = False)
+    Public Sub ShowRelatedRecords(ByVal Table As MaintenanceTables, ByVal RecordID As Guid, ByVal RecordName As String, Optional ByVal SecondTableToCheck As Boolean = False) Implements IBaseMaintenance.ShowRelatedRecords
         ' Guid.Empty is treated as no record selected.
         If RecordID = Guid.Empty Then
             XtraMessageBox.Show("No record selected")

@@ -195,7 +195,7 @@ Public Class CancellationReasonView
 
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As GridView
+    Public ReadOnly Property MaintenanceGrid() As GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return Me.GridView1
         End Get

@@ -80,7 +80,7 @@ Public Class CustomListItemView : Inherits XtraUserControl : Implements ICustomL
 		End Get
 	End Property
 
-	Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.ICustomListItem.MaintenanceGrid
+	Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.ICustomListItem.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
 		Get
 			Return Me.GridView1
 		End Get

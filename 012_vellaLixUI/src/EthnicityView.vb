@@ -149,7 +149,7 @@ Public Class EthnicityView
         RecordName = GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName))
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IEthnicity.MaintenanceGrid
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IEthnicity.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

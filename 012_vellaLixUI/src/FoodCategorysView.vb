@@ -140,7 +140,7 @@ Public Class FoodCategorysView
     Public Sub ShowRelatedRecords() Implements MPPresenter.IFoodCategorys.ShowRelatedRecords, IMaintenanceControlGrid.ShowRelatedRecords
         'there are no related records that need to be shown  - nothing to do here
     End Sub
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IFoodCategorys.MaintenanceGrid
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IFoodCategorys.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

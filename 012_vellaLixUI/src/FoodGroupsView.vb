@@ -144,7 +144,7 @@ Public Class FoodGroupsView
         ' Not applicable to this view
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As GridView
+    Public ReadOnly Property MaintenanceGrid() As GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

@@ -164,7 +164,7 @@ Public Class GSTCodeView
         RecordName = CType(GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName)), String)
     End Sub
 
-    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

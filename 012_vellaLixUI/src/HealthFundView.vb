@@ -158,7 +158,7 @@ Public Class HealthFundView
 
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return Me.GridView1
         End Get

@@ -11,4 +11,5 @@ Public Interface IMaintenanceControlGrid
     Sub SetAutoFilterRow(ByVal ShowAutoFilterRow As Boolean)
     Sub ShowRelatedRecords()
     Function HasChanges() As Boolean
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
 End Interface

@@ -197,7 +197,7 @@ Public Class ItemsView
         RecordName = GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName))
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IItems.MaintenanceGrid
+    Public ReadOnly Property MaintenanceGrid As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IItems.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

@@ -193,7 +193,7 @@ Public Class MedicalConditionsView
 
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

@@ -171,7 +171,7 @@ Public Class MedicationsView
 #End Region
 #Region " Properties "
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return Me.GridView1
         End Get

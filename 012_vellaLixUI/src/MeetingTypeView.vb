@@ -198,7 +198,7 @@ Public Class MeetingTypeView
 
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IMeetingType.MaintenanceGrid
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IMeetingType.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

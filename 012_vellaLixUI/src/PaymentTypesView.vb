@@ -199,7 +199,7 @@ Public Class PaymentTypesView
     End Sub
 
 #Region "IMaintenanceControlGrid Implementation"
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

@@ -157,7 +157,7 @@ Public Class PostcodesView
         RecordName = GridView1.GetFocusedRowCellDisplayText(GridView1.Columns.Item("Postcode"))
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

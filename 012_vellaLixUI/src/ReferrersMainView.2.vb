@@ -273,7 +273,7 @@ Partial Public Class ReferrersMainView
     End Sub
 
 
-    Public ReadOnly Property MaintenanceGrid() As GridView
+    Public ReadOnly Property MaintenanceGrid() As GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return GridView1
         End Get

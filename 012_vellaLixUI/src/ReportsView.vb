@@ -218,7 +218,7 @@ Implements IReports, IMaintenanceControlGrid
     ''' <summary>
     ''' Get the Grid control for this maintenance UI.
     ''' </summary>
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return Me.GridView1
         End Get

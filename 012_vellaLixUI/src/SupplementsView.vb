@@ -200,7 +200,7 @@ Public Class SupplementsView
 
     End Sub
 
-    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.ISupplements.MaintenanceGrid
+    Public ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.ISupplements.MaintenanceGrid, IMaintenanceControlGrid.MaintenanceGrid
         Get
             Return Me.GridView1
         End Get

@@ -8,12 +8,10 @@ Imports DevExpress.XtraBars.Ribbon
 Namespace DevExpress.XtraRichEdit.UI
     ' The gallery of a gallery item, with the display options the designer sets.
     Public Class CommandGallery
-        Inherits Gallery
+        Inherits InDropDownGallery
 
         Public Property AllowHoverImages As Boolean
         Public Property FixedHoverImageSize As Boolean
-        Public Property ItemCheckMode As Object
-        Public Property ItemImageLocation As Object
     End Class
 
     Public Class AddParagraphsToTableOfContentItem

@@ -561,11 +561,11 @@ Public Class Main
         ' The include options come from the user's DefaultA4Printer value, cast to
         ' GoogleSyncIncludes. Each flag adds its section on its own.
         Dim x As MPLicense.Config.GoogleSyncIncludes = CType(CInt(_user.DefaultA4Printer), MPLicense.Config.GoogleSyncIncludes)
-        Dim WantPhone = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Phone)
+        Dim WantPhone = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Phones)
         Dim WantEmail = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Email)
-        Dim WantProc = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Procedure)
-        Dim WantRef = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Referral)
-        Dim WantNotes = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.Notes)
+        Dim WantProc = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.ConsultType)
+        Dim WantRef = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.ReferralQty)
+        Dim WantNotes = x.HasFlag(MPLicense.Config.GoogleSyncIncludes.ApptNotes)
 
         ' Sections always appear in this order: notes, procedure, phones, emails, referral.
         ' With no flags set the description is empty.

@@ -179,4 +179,32 @@ Public Class SqlCeDataLayerTests
         Assert.Equal("Reminder for Tuesday", data.Contacts(0).MessageDetail)
     End Sub
 
+    <Fact>
+    Public Sub PhonesOfAClientAreSavedChangedAndRemoved()
+        Dim ann As Guid = Guid.NewGuid()
+        Dim mobile As Guid = Guid.NewGuid()
+        Dim adapter As IPhoneDataAdapter = DataAdapterFactory.GetPhoneDataAdapter()
+        Dim data As New PhoneDataSet()
+        data.Phone.AddPhoneRow(ann, mobile, "0400 000 000", "", True, "")
+        data.Phone.AddPhoneRow(ann, mobile, "9555 1234", "12", False, "work")
+        data.Phone.AddPhoneRow(Guid.NewGuid(), mobile, "9555 9999", "", True, "")
+        adapter.Update(data)
+        Assert.Equal(2, adapter.GetRecordCountByClientGUID(ann))
+
+        Dim hers As New PhoneDataSet()
+        adapter.FillByClientGUID(hers, ann)
+        Assert.Equal(2, hers.Phone.Count)
+        Dim work As PhoneDataSet.PhoneRow = If(hers.Phone(0).PrimaryPhone, hers.Phone(1), hers.Phone(0))
+        Dim primary As PhoneDataSet.PhoneRow = If(hers.Phone(0).PrimaryPhone, hers.Phone(0), hers.Phone(1))
+        work.PhoneNo = "9555 4321"
+        primary.Delete()
+        adapter.Update(hers)
+
+        Dim saved As New PhoneDataSet()
+        adapter.FillByClientGUID(saved, ann)
+        Assert.Equal(1, saved.Phone.Count)
+        Assert.Equal("9555 4321", saved.Phone(0).PhoneNo)
+        Assert.Equal("12", saved.Phone(0).PhoneExtension)
+    End Sub
+
 End Class

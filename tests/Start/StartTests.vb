@@ -9,8 +9,9 @@ Public Class StartTests
     Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
 
     ' The data settings on a machine whose registry says solo and names no database yet: the solo
-    ' database the .config names is created, and XPO's data layer reads it. The program's settings are
-    ' given to a domain of their own.
+    ' database the .config names is created, XPO's data layer reads it, and the adapter factory the
+    ' .config names (007's, loaded from the program's folder) fills a DataSet from it. The program's
+    ' settings are given to a domain of their own.
     <Fact>
     Public Sub DataSettings_CreateTheSoloDatabaseThatXpoReads()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -27,6 +28,8 @@ Public Class StartTests
             Assert.True(File.Exists(Path.Combine(folder, "vellaLix.sdf")))
             Assert.Equal(False, domain.GetData("network"))
             Assert.Equal("Default", domain.GetData("user"))
+            Assert.Equal("vellaLix.MPBF.SQLCE.UsersDataAdapter", domain.GetData("adapter"))
+            Assert.Equal("Default", domain.GetData("filled"))
         Finally
             AppDomain.Unload(domain)
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests.Start", False)
@@ -42,6 +45,14 @@ Public Class StartTests
         Using session As New DevExpress.Xpo.Session()
             AppDomain.CurrentDomain.SetData("user", session.GetObjectByKey(Of vellaLix.Data.Users)(1).UserFirstname)
         End Using
+        ' The start command runs the program from its own folder, where the .config's factory lies.
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        vellaLix.UI.My.MyApplication.RegisterDataFactories()
+        Dim adapter As vellaLix.MPBF.IUsersDataAdapter = vellaLix.MPBF.DataAdapterFactory.GetUsersDataAdapter()
+        Dim users As New vellaLix.MPBF.UsersDataSet()
+        adapter.Fill(users)
+        AppDomain.CurrentDomain.SetData("adapter", adapter.GetType().FullName)
+        AppDomain.CurrentDomain.SetData("filled", users.Users.FindByUserID(1).UserFirstname)
     End Sub
 
     ' The licence check comes first: the start runs the licence manager's check, and when that ends

@@ -346,7 +346,7 @@ Namespace DevExpress.XtraScheduler
 
     Public Delegate Sub FetchAppointmentsEventHandler(ByVal sender As Object, ByVal e As FetchAppointmentsEventArgs)
 
-    Public MustInherit Class SchedulerStorageBase
+    Partial Public MustInherit Class SchedulerStorageBase
         Inherits Component
 
         Public ReadOnly Property Appointments As AppointmentStorage

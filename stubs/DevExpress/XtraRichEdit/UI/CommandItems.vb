@@ -513,20 +513,6 @@ Namespace DevExpress.XtraRichEdit.UI
         Inherits BarButtonItem
     End Class
 
-    Public Class RichEditBarController
-        Inherits Component
-        Implements ISupportInitialize
-
-        Public ReadOnly Property BarItems As New List(Of BarItem)
-        Public Property Control As DevExpress.XtraRichEdit.RichEditControl
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
-    End Class
-
     Public Class SelectTableCellItem
         Inherits BarButtonItem
     End Class

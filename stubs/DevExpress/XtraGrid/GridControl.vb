@@ -37,6 +37,62 @@ Namespace DevExpress.XtraGrid
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property LevelTree As New GridLevelNode()
         Public Property UseEmbeddedNavigator As Boolean
+        Public Property ToolTipController As Utils.ToolTipController
+        Public ReadOnly Property EmbeddedNavigator As GridControlNavigator
+            Get
+                If _navigator Is Nothing Then _navigator = New GridControlNavigator(Me)
+                Return _navigator
+            End Get
+        End Property
+
+        Private _navigator As GridControlNavigator
+
+        Public ReadOnly Property IsPrintingAvailable As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        ' The grid printed through the printing stand-in, as a picture of what it shows.
+        Public Sub ShowPrintPreview()
+            Dim link As New XtraPrinting.PrintableComponentLink(New XtraPrinting.PrintingSystem()) With {.Component = Me}
+            link.ShowPreviewDialog()
+        End Sub
+
+        Public Sub Print()
+            Dim link As New XtraPrinting.PrintableComponentLink(New XtraPrinting.PrintingSystem()) With {.Component = Me}
+            link.Print()
+        End Sub
+
+        ' The shown columns and rows written as a spreadsheet file (SpreadsheetML, which Excel opens).
+        Public Sub ExportToXlsx(ByVal path As String)
+            Dim doc As New System.Xml.Linq.XDocument()
+            Dim ss As System.Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+            Dim table As New System.Xml.Linq.XElement(ss + "Table")
+            Dim header As New System.Xml.Linq.XElement(ss + "Row")
+            For Each c As DataGridViewColumn In Columns
+                If c.Visible Then header.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), c.HeaderText)))
+            Next
+            table.Add(header)
+            For i = 0 To BoundRowCount - 1
+                Dim row As New System.Xml.Linq.XElement(ss + "Row")
+                For Each c As DataGridViewColumn In Columns
+                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), CStr(If(Rows(i).Cells(c.Index).FormattedValue, "")))))
+                Next
+                table.Add(row)
+            Next
+            doc.Add(New System.Xml.Linq.XElement(ss + "Workbook", New System.Xml.Linq.XElement(ss + "Worksheet", New System.Xml.Linq.XAttribute(ss + "Name", "Sheet1"), table)))
+            doc.Save(path)
+        End Sub
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout()
+            ApplyColumns()
+        End Sub
         Public Property ShowOnlyPredefinedDetails As Boolean
         Public Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
 
@@ -234,6 +290,72 @@ Namespace DevExpress.XtraGrid
             MyBase.OnCellValueChanged(e)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        End Sub
+
+        Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            Dim v = TryCast(_mainView, ColumnView)
+            If v IsNot Nothing AndAlso Not v.OnShowingEditor() Then e.Cancel = True
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnRowValidating(ByVal e As DataGridViewCellCancelEventArgs)
+            MyBase.OnRowValidating(e)
+            Dim v = TryCast(_mainView, ColumnView)
+            If v Is Nothing OrElse e.RowIndex < 0 Then Return
+            If Not v.OnBeforeLeaveRow(e.RowIndex) Then e.Cancel = True : Return
+            If Not IsCurrentRowDirty Then Return
+            If Not v.OnValidateRow(e.RowIndex) Then e.Cancel = True
+        End Sub
+
+        Protected Overrides Sub OnRowValidated(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnRowValidated(e)
+            If e.RowIndex >= 0 Then TryCast(_mainView, ColumnView)?.OnRowUpdated(e.RowIndex)
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            TryCast(_mainView, ColumnView)?.OnSelectionChanged()
+        End Sub
+
+        Protected Overrides Sub OnDefaultValuesNeeded(ByVal e As DataGridViewRowEventArgs)
+            MyBase.OnDefaultValuesNeeded(e)
+            TryCast(_mainView, GridView)?.OnInitNewRow(e.Row.Index)
+        End Sub
+
+        Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            TryCast(_mainView, ColumnView)?.OnDataSourceChanged()
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            TryCast(_mainView, ColumnView)?.OnMouseMove(e)
+        End Sub
+
+        ' Rows take the colours their view's RowStyle handlers give them.
+        Protected Overrides Sub OnRowPrePaint(ByVal e As DataGridViewRowPrePaintEventArgs)
+            Dim g = TryCast(_mainView, GridView)
+            If g IsNot Nothing AndAlso e.RowIndex >= 0 Then
+                Dim appearance = g.GetRowAppearance(e.RowIndex)
+                If appearance.BackColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.BackColor = appearance.BackColor
+                If appearance.ForeColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.ForeColor = appearance.ForeColor
+            End If
+            MyBase.OnRowPrePaint(e)
+        End Sub
+
+        Protected Overrides Sub OnCellPainting(ByVal e As DataGridViewCellPaintingEventArgs)
+            Dim g = TryCast(_mainView, GridView)
+            If g IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, New Utils.AppearanceObject(), e.RowIndex,
+                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
+                If g.OnCustomDrawCell(args) Then e.Handled = True : Return
+            End If
+            MyBase.OnCellPainting(e)
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If BoundRowCount = 0 Then TryCast(_mainView, ColumnView)?.OnCustomDrawEmptyForeground(e.Graphics, ClientRectangle)
         End Sub
 
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)

@@ -5,6 +5,7 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 Namespace DevExpress.XtraGrid.Views.Base
     Public Class FocusedRowChangedEventArgs
@@ -35,6 +36,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Value As Object
     End Class
 
+    Public Delegate Sub SelectionChangedEventHandler(ByVal sender As Object, ByVal e As DevExpress.Data.SelectionChangedEventArgs)
     Public Delegate Sub CellValueChangedEventHandler(ByVal sender As Object, ByVal e As CellValueChangedEventArgs)
 
     Public Class BaseView
@@ -90,6 +92,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
     End Class
 
+    Public Class ViewOptionsFilter
+        Public Property AllowFilterEditor As Boolean = True
+        Public Property AllowColumnMRUFilterList As Boolean = True
+        Public Property AllowMRUFilterList As Boolean = True
+        Public Property ShowAllTableValuesInFilterPopup As Boolean
+    End Class
+
     Public Class ViewAppearances
         Public ReadOnly Property Row As New AppearanceObject()
         Public ReadOnly Property EvenRow As New AppearanceObject()
@@ -104,6 +113,21 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Empty As New AppearanceObject()
         Public ReadOnly Property Lines As New AppearanceObject()
         Public ReadOnly Property HideSelectionRow As New AppearanceObject()
+        Public ReadOnly Property Preview As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButton As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButtonActive As New AppearanceObject()
+        Public ReadOnly Property FilterCloseButton As New AppearanceObject()
+        Public ReadOnly Property FilterPanel As New AppearanceObject()
+        Public ReadOnly Property GroupFooter As New AppearanceObject()
+        Public ReadOnly Property GroupPanel As New AppearanceObject()
+        Public ReadOnly Property GroupButton As New AppearanceObject()
+        Public ReadOnly Property HorzLine As New AppearanceObject()
+        Public ReadOnly Property VertLine As New AppearanceObject()
+        Public ReadOnly Property RowSeparator As New AppearanceObject()
+        Public ReadOnly Property TopNewRow As New AppearanceObject()
+        Public ReadOnly Property FixedLine As New AppearanceObject()
+        Public ReadOnly Property DetailTip As New AppearanceObject()
+        Public ReadOnly Property CustomizationFormHint As New AppearanceObject()
     End Class
 
     Public Class ColumnView
@@ -115,9 +139,95 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String
+        Public Property ActiveFilterEnabled As Boolean = True
+        Public Property ShowButtonMode As ShowButtonModeEnum
+        Public Property PaintStyleName As String
+        Public Property Images As Object
+        Public ReadOnly Property SortInfo As New GridColumnSortInfoCollection()
+        Public ReadOnly Property FormatConditions As New StyleFormatConditionCollection()
+        Public ReadOnly Property OptionsFilter As New ViewOptionsFilter()
+
+        Public Property DataSource As Object
+            Get
+                Return GridControl?.DataSource
+            End Get
+            Set(ByVal value As Object)
+                If GridControl IsNot Nothing Then GridControl.DataSource = value
+            End Set
+        End Property
+
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub SaveLayoutToXml(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(ByVal path As String)
+        End Sub
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event ShowingEditor As CancelEventHandler
+        Public Event ValidateRow As ValidateRowEventHandler
+        Public Event RowUpdated As RowObjectEventHandler
+        Public Event InvalidRowException As InvalidRowExceptionEventHandler
+        Public Event DataSourceChanged As EventHandler
+        Public Event CustomDrawEmptyForeground As CustomDrawEventHandler
+        Public Event CustomColumnSort As CustomColumnSortEventHandler
+        Public Event CustomColumnGroup As CustomColumnSortEventHandler
+        Public Event LayoutUpgrade As XtraLayout.LayoutUpgradeEventHandler
+        Public Event MouseMove As MouseEventHandler
+        Public Event SelectionChanged As SelectionChangedEventHandler
+        Public Event BeforeLeaveRow As RowAllowEventHandler
+
+        Friend Function OnBeforeLeaveRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New RowAllowEventArgs(rowHandle, True)
+            RaiseEvent BeforeLeaveRow(Me, e)
+            Return e.Allow
+        End Function
+
+        Friend Sub OnSelectionChanged()
+            RaiseEvent SelectionChanged(Me, New DevExpress.Data.SelectionChangedEventArgs())
+        End Sub
+
+        Friend Function OnShowingEditor() As Boolean
+            Dim e As New CancelEventArgs()
+            RaiseEvent ShowingEditor(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        ' The row is validated by the ValidateRow handlers; an invalid row goes to InvalidRowException, whose
+        ' ExceptionMode says whether the row is kept (NoAction, the row stays in edit) or its changes are dropped.
+        Friend Function OnValidateRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New ValidateRowEventArgs(rowHandle, GetRow(rowHandle))
+            RaiseEvent ValidateRow(Me, e)
+            If e.Valid Then Return True
+            Dim ex As New InvalidRowExceptionEventArgs(rowHandle, e.Row, New Exception(e.ErrorText)) With {.ErrorText = e.ErrorText}
+            RaiseEvent InvalidRowException(Me, ex)
+            If ex.ExceptionMode = ExceptionMode.DisplayError Then MessageBox.Show(If(ex.ErrorText, "Invalid row"), If(ex.WindowCaption, "Error"))
+            Return ex.ExceptionMode = ExceptionMode.Ignore
+        End Function
+
+        Friend Sub OnRowUpdated(ByVal rowHandle As Integer)
+            RaiseEvent RowUpdated(Me, New RowObjectEventArgs(rowHandle, GetRow(rowHandle)))
+        End Sub
+
+        Friend Sub OnDataSourceChanged()
+            RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub OnMouseMove(ByVal e As MouseEventArgs)
+            RaiseEvent MouseMove(Me, e)
+        End Sub
+
+        Friend Function OnCustomDrawEmptyForeground(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle) As Boolean
+            Dim e As New CustomDrawEventArgs(g, bounds, Appearance.Empty)
+            RaiseEvent CustomDrawEmptyForeground(Me, e)
+            Return e.Handled
+        End Function
 
         Friend Sub ColumnsChanged()
             GridControl?.ApplyColumns()

@@ -1,0 +1,89 @@
+' The HL7 referral job (J62, Medical-Objects): the REF^I12 message the program builds from a client, a
+' referrer and the sending user, written in HL7's pipe format into the drop folder.
+Imports System.IO
+Imports DevExpress.Xpo
+Imports vellaLix.MPBF
+Imports Xunit
+
+Namespace Referrals
+
+    <Collection("XpoDefault")>
+    Public Class ReferralMessageTests
+        Implements IDisposable
+
+        Private ReadOnly _folder As String = Path.Combine(Path.GetTempPath(), "ref-" & Guid.NewGuid().ToString("N"))
+        Private ReadOnly _drop As String = Path.Combine(_folder, "drop")
+        Private ReadOnly _file As String = Path.Combine(_folder, "vellaLix.sdf")
+
+        Public Sub New()
+            Directory.CreateDirectory(_drop)
+            Dim connectionString As String = "Data Source=" & _file
+            MPLicense.Config.CreateSoloDatabase(connectionString)
+            XpoDefault.DataLayer = XpoDefault.GetDataLayer(DevExpress.Xpo.DB.MSSqlCEConnectionProvider.GetConnectionString(_file, ""), AutoCreateOption.None)
+            Session.DefaultSession = Nothing
+            Dim provider As New vellaLix.MPBF.SQLCE.DefaultConfigurationProvider()
+            provider.SetConnectionString(connectionString)
+            vellaLix.MPBF.SQLCE.Configuration.ConfigurationProvider = provider
+            DataAdapterFactory.Provider = New vellaLix.MPBF.SQLCE.SimpleDataAdapterFactory()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            XpoDefault.DataLayer = Nothing
+            DataAdapterFactory.Provider = Nothing
+            Directory.Delete(_folder, True)
+        End Sub
+
+        <Fact>
+        Public Sub ReferralIsWrittenAsAPipeEncodedRefI12()
+            Dim home As Guid
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim type As New vellaLix.Data.AddressType(uow) With {.AddressType_ = "Home"}
+                uow.CommitChanges()
+                home = type.AddressTypeGUID
+            End Using
+
+            Dim client As New ClientDetailsDataSet()
+            Dim person As ClientDetailsDataSet.ClientRow = client.Client.NewClientRow()
+            person.ClientGUID = Guid.NewGuid()
+            person.LastName = "Citizen"
+            person.FirstName = "Jane"
+            person.ClientTitle = "Ms"
+            person.DateOfBirth = #1970-02-03#
+            person.Gender = "F"
+            client.Client.AddClientRow(person)
+            Dim address As ClientDetailsDataSet.AddressRow = client.Address.NewAddressRow()
+            address.AddressGUID = Guid.NewGuid()
+            address.ClientGUID = person.ClientGUID
+            address.AddressTypeGUID = home
+            address.AddressLine1 = "1 Main St|Unit 2"
+            address.AddressLine2 = ""
+            client.Address.AddAddressRow(address)
+
+            Dim referrers As New ReferrersDataSet()
+            Dim recipient As ReferrersDataSet.ReferrersRow = referrers.Referrers.NewReferrersRow()
+            recipient.ReferrerGUID = Guid.NewGuid()
+            recipient.ReferrerLastName = "Jones"
+            recipient.ReferrerFirstName = "Amy"
+            recipient.ReferrerTitleDescription = "Dr"
+            recipient.ReferrerSuburb = "Carlton"
+            recipient.MedicalObjectsUserID = "MO123"
+            referrers.Referrers.AddReferrersRow(recipient)
+
+            Dim sender As New vellaLix.Data.Users(New UnitOfWork(XpoDefault.DataLayer)) With {
+                .UserLastName = "Smith", .UserFirstname = "Sam", .UserMedicalObjectsID = "PR9"}
+
+            Dim result As String = New LORRORIA.HL7_MedicalObjects().ProcessREFI12(client, recipient, sender, "Clinic", "MO", "AU", "msg-1", "{\rtf1 Dear Dr Jones}", _drop)
+
+            Assert.Equal("OK", result)
+            Dim lines() As String = File.ReadAllText(Directory.GetFiles(_drop, "CitizenJane_*.hl7").Single()).Split(ControlChars.Cr)
+            Assert.Equal({"MSH", "RF1", "PRD", "PRD", "PID", "OBR", "OBX", ""}, lines.Select(Function(l) l.Split("|"c)(0)).ToArray())
+            Assert.StartsWith("MSH|^~\&|vellaLix|Clinic|MO|Carlton|", lines(0))
+            Assert.Contains("|REF^I12^REF_I12|msg-1|P|2.3.1", lines(0))
+            Assert.Equal("PRD|RT^Referred to Provider^HL70286|Jones^Amy^^^Dr|||||MO123^PROV#", lines(3))
+            Assert.Equal("PID|1||||Citizen^Jane^^^Ms||19700203|F|||1 Main St\F\Unit 2", lines(4))
+            Assert.Equal("OBX|1|FT|RTF^Rich Text|1|{\E\rtf1 Dear Dr Jones}", lines(6))
+        End Sub
+
+    End Class
+
+End Namespace

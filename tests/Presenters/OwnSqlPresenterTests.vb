@@ -96,6 +96,66 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
+        ' J36: finding a client by any part of the name, ID or phone lists each matching client once,
+        ' with the phone number without its spaces.
+        <Fact>
+        Public Sub FindClient_ListsEachClientMatchingTheText()
+            InProgramSettings(AddressOf FindClient)
+        End Sub
+
+        Private Shared Sub FindClient()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 'MP_00001', 1)")
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3302', 'Bob', 'Stone', 'MP_00002', 1)")
+                Execute("INSERT INTO Phone (PhoneGUID, ClientGUID, PrimaryPhone, PhoneNo) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3321', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, '0412 345 678')")
+                Dim presenter As New vellaLix.MPPresenter.ClientSearchPresenterNew(Nothing, vellaLix.MPPresenter.ClientSearchPresenterNew.SearchByOption.All, "")
+                Dim settings As New vellaLix.MPPresenter.QuadaLia() With {.VersionType = "Solo"}
+
+                Dim found As DataRow = Assert.Single(presenter.GetClientsByAll("lee", settings).Rows.Cast(Of DataRow))
+                Assert.Equal("Ann", found("FirstName"))
+                Assert.Equal("0412345678", found("PhoneNo"))
+                Assert.Equal("Bob", Assert.Single(presenter.GetClientsByAll("00002", settings).Rows.Cast(Of DataRow))("FirstName"))
+                Assert.Equal("Lee", Assert.Single(presenter.GetClientsByNameOrPhone(vellaLix.MPPresenter.ClientSearchPresenterNew.SearchByOption.Phone, "0412", settings).Rows.Cast(Of DataRow))("LastName"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J92: the MYOB item sales export writes a tab-separated file of the invoice items of the
+        ' chosen days, one block per invoice number.
+        <Fact>
+        Public Sub MyobItemSales_ExportsTheInvoiceItemsOfTheDays()
+            InProgramSettings(AddressOf MyobItemSales)
+        End Sub
+
+        Private Shared Sub MyobItemSales()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 1)")
+                Execute("INSERT INTO GeneralLedger (GLGUID, GLID, GLTransactionTypeID, GLTransactionDateTime, ClientGUID, GLAmount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3331', 17, 2, '2024-05-02 10:00:00', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 80)")
+                Execute("INSERT INTO GeneralLedger (GLGUID, GLID, GLTransactionTypeID, GLTransactionDateTime, ClientGUID, GLAmount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3332', 18, 2, '2024-06-02 10:00:00', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 50)")
+                Execute("INSERT INTO InvoicesItems (InvoiceItemGUID, GLGUID, InvoiceItemCode, InvoiceItemDescription, ItemQuantity, InvoiceItemSellPrice, ItemDiscount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3341', '3f2504e0-4f89-11d3-9a0c-0305e82c3331', 'C1', 'Consultation', 1, 80, 0)")
+                Execute("INSERT INTO InvoicesItems (InvoiceItemGUID, GLGUID, InvoiceItemCode, InvoiceItemDescription, ItemQuantity, InvoiceItemSellPrice, ItemDiscount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3342', '3f2504e0-4f89-11d3-9a0c-0305e82c3332', 'C2', 'Review', 1, 50, 0)")
+
+                Dim sales As DataTable = vellaLix.MPPresenter.MYOB.GetItemSales(#2024-05-01#, #2024-05-31#)
+                Dim sale As DataRow = Assert.Single(sales.Rows.Cast(Of DataRow))
+                Assert.Equal("C1", sale("Item Number"))
+                Dim file As String = Path.Combine(Path.GetDirectoryName(CStr(AppDomain.CurrentDomain.GetData("database"))), "itemsales.txt")
+                vellaLix.MPPresenter.MYOB.DateFormat = "dd/MM/yyyy"
+                vellaLix.MPPresenter.MYOB.ExportItemSales(file, sales.DefaultView)
+                Dim lines As String() = IO.File.ReadAllLines(file)
+                Assert.StartsWith("Co./Last Name" & vbTab & "First Name" & vbTab & "Invoice No.", lines(0))
+                Assert.Contains(vbTab & "02/05/2024" & vbTab & "C1" & vbTab, lines.Last())
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
     End Class
 
 End Namespace

@@ -156,6 +156,79 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
+        ' J37: a new client's screen offers the enabled practitioners, lists the clients whose surname
+        ' holds what is typed as possible duplicates, refuses a client ID already given, and saves the
+        ' client in its session.
+        <Fact>
+        Public Sub NewClient_OffersPractitionersFindsDuplicatesAndSaves()
+            InProgramSettings(AddressOf NewClient)
+        End Sub
+
+        Private Shared Sub NewClient()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'O''Lee', 'MP_00001', 1)")
+                Dim view As New NewClientView()
+                Dim presenter As New vellaLix.MPPresenter.ClientNewPresenter(view)
+                Assert.Equal("Default User", Assert.Single(view.PractitionerList.Cast(Of vellaLix.Data.Users)).UserFirstLastName)
+
+                presenter.GetMatches("o'l")
+                Assert.Equal("O'Lee, Ann", Assert.Single(view.PossibleMatches.Rows.Cast(Of DataRow))("ClientName"))
+                Assert.False(presenter.ValidateClientID("MP_00001"))
+                Assert.True(presenter.ValidateClientID("MP_00002"))
+
+                Dim client As New vellaLix.Data.Client(presenter.Session) With {.FirstName = "Bo", .LastName = "Olsen", .FriendlyClientID = "MP_00002", .ClientEntryTypeID = 1}
+                presenter.Session.CommitChanges()
+                Assert.False(presenter.ValidateClientID("MP_00002"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class NewClientView
+            Implements vellaLix.MPPresenter.IClientNew
+
+            Public PossibleMatches As DataTable
+            Public Property ClientGUID As Guid Implements vellaLix.MPPresenter.IClientNew.ClientGUID
+            Public WriteOnly Property PostalCodeList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Postcode) Implements vellaLix.MPPresenter.IClientNew.PostalCodeList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Postcode))
+                End Set
+            End Property
+            Public WriteOnly Property MaritalStatusList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.MaritalStatus) Implements vellaLix.MPPresenter.IClientNew.MaritalStatusList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.MaritalStatus))
+                End Set
+            End Property
+            Public WriteOnly Property ClientTitleList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Titles) Implements vellaLix.MPPresenter.IClientNew.ClientTitleList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Titles))
+                End Set
+            End Property
+            Public WriteOnly Property OccupationList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Occupations) Implements vellaLix.MPPresenter.IClientNew.OccupationList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Occupations))
+                End Set
+            End Property
+            Public WriteOnly Property EthnicityList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Ethnicity) Implements vellaLix.MPPresenter.IClientNew.EthnicityList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Ethnicity))
+                End Set
+            End Property
+            Public WriteOnly Property HelthFundList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.HealthFund) Implements vellaLix.MPPresenter.IClientNew.HelthFundList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.HealthFund))
+                End Set
+            End Property
+            Public WriteOnly Property PreferredPaymentTypeList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PaymentTypes) Implements vellaLix.MPPresenter.IClientNew.PreferredPaymentTypeList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PaymentTypes))
+                End Set
+            End Property
+            Public Property PractitionerList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Users) Implements vellaLix.MPPresenter.IClientNew.PractitionerList
+            Public Property PhoneTypes As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PhoneType) Implements vellaLix.MPPresenter.IClientNew.PhoneTypes
+            Public WriteOnly Property PossibleMatchesList As DataTable Implements vellaLix.MPPresenter.IClientNew.PossibleMatchesList
+                Set(value As DataTable)
+                    PossibleMatches = value
+                End Set
+            End Property
+        End Class
+
     End Class
 
 End Namespace

@@ -96,6 +96,139 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
+        ' J36: finding a client by any part of the name, ID or phone lists each matching client once,
+        ' with the phone number without its spaces.
+        <Fact>
+        Public Sub FindClient_ListsEachClientMatchingTheText()
+            InProgramSettings(AddressOf FindClient)
+        End Sub
+
+        Private Shared Sub FindClient()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 'MP_00001', 1)")
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3302', 'Bob', 'Stone', 'MP_00002', 1)")
+                Execute("INSERT INTO Phone (PhoneGUID, ClientGUID, PrimaryPhone, PhoneNo) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3321', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, '0412 345 678')")
+                Dim presenter As New vellaLix.MPPresenter.ClientSearchPresenterNew(Nothing, vellaLix.MPPresenter.ClientSearchPresenterNew.SearchByOption.All, "")
+                Dim settings As New vellaLix.MPPresenter.QuadaLia() With {.VersionType = "Solo"}
+
+                Dim found As DataRow = Assert.Single(presenter.GetClientsByAll("lee", settings).Rows.Cast(Of DataRow))
+                Assert.Equal("Ann", found("FirstName"))
+                Assert.Equal("0412345678", found("PhoneNo"))
+                Assert.Equal("Bob", Assert.Single(presenter.GetClientsByAll("00002", settings).Rows.Cast(Of DataRow))("FirstName"))
+                Assert.Equal("Lee", Assert.Single(presenter.GetClientsByNameOrPhone(vellaLix.MPPresenter.ClientSearchPresenterNew.SearchByOption.Phone, "0412", settings).Rows.Cast(Of DataRow))("LastName"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J92: the MYOB item sales export writes a tab-separated file of the invoice items of the
+        ' chosen days, one block per invoice number.
+        <Fact>
+        Public Sub MyobItemSales_ExportsTheInvoiceItemsOfTheDays()
+            InProgramSettings(AddressOf MyobItemSales)
+        End Sub
+
+        Private Shared Sub MyobItemSales()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 1)")
+                Execute("INSERT INTO GeneralLedger (GLGUID, GLID, GLTransactionTypeID, GLTransactionDateTime, ClientGUID, GLAmount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3331', 17, 2, '2024-05-02 10:00:00', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 80)")
+                Execute("INSERT INTO GeneralLedger (GLGUID, GLID, GLTransactionTypeID, GLTransactionDateTime, ClientGUID, GLAmount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3332', 18, 2, '2024-06-02 10:00:00', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 50)")
+                Execute("INSERT INTO InvoicesItems (InvoiceItemGUID, GLGUID, InvoiceItemCode, InvoiceItemDescription, ItemQuantity, InvoiceItemSellPrice, ItemDiscount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3341', '3f2504e0-4f89-11d3-9a0c-0305e82c3331', 'C1', 'Consultation', 1, 80, 0)")
+                Execute("INSERT INTO InvoicesItems (InvoiceItemGUID, GLGUID, InvoiceItemCode, InvoiceItemDescription, ItemQuantity, InvoiceItemSellPrice, ItemDiscount) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3342', '3f2504e0-4f89-11d3-9a0c-0305e82c3332', 'C2', 'Review', 1, 50, 0)")
+
+                Dim sales As DataTable = vellaLix.MPPresenter.MYOB.GetItemSales(#2024-05-01#, #2024-05-31#)
+                Dim sale As DataRow = Assert.Single(sales.Rows.Cast(Of DataRow))
+                Assert.Equal("C1", sale("Item Number"))
+                Dim file As String = Path.Combine(Path.GetDirectoryName(CStr(AppDomain.CurrentDomain.GetData("database"))), "itemsales.txt")
+                vellaLix.MPPresenter.MYOB.DateFormat = "dd/MM/yyyy"
+                vellaLix.MPPresenter.MYOB.ExportItemSales(file, sales.DefaultView)
+                Dim lines As String() = IO.File.ReadAllLines(file)
+                Assert.StartsWith("Co./Last Name" & vbTab & "First Name" & vbTab & "Invoice No.", lines(0))
+                Assert.Contains(vbTab & "02/05/2024" & vbTab & "C1" & vbTab, lines.Last())
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J37: a new client's screen offers the enabled practitioners, lists the clients whose surname
+        ' holds what is typed as possible duplicates, refuses a client ID already given, and saves the
+        ' client in its session.
+        <Fact>
+        Public Sub NewClient_OffersPractitionersFindsDuplicatesAndSaves()
+            InProgramSettings(AddressOf NewClient)
+        End Sub
+
+        Private Shared Sub NewClient()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, FriendlyClientID, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'O''Lee', 'MP_00001', 1)")
+                Dim view As New NewClientView()
+                Dim presenter As New vellaLix.MPPresenter.ClientNewPresenter(view)
+                Assert.Equal("Default User", Assert.Single(view.PractitionerList.Cast(Of vellaLix.Data.Users)).UserFirstLastName)
+
+                presenter.GetMatches("o'l")
+                Assert.Equal("O'Lee, Ann", Assert.Single(view.PossibleMatches.Rows.Cast(Of DataRow))("ClientName"))
+                Assert.False(presenter.ValidateClientID("MP_00001"))
+                Assert.True(presenter.ValidateClientID("MP_00002"))
+
+                Dim client As New vellaLix.Data.Client(presenter.Session) With {.FirstName = "Bo", .LastName = "Olsen", .FriendlyClientID = "MP_00002", .ClientEntryTypeID = 1}
+                presenter.Session.CommitChanges()
+                Assert.False(presenter.ValidateClientID("MP_00002"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class NewClientView
+            Implements vellaLix.MPPresenter.IClientNew
+
+            Public PossibleMatches As DataTable
+            Public Property ClientGUID As Guid Implements vellaLix.MPPresenter.IClientNew.ClientGUID
+            Public WriteOnly Property PostalCodeList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Postcode) Implements vellaLix.MPPresenter.IClientNew.PostalCodeList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Postcode))
+                End Set
+            End Property
+            Public WriteOnly Property MaritalStatusList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.MaritalStatus) Implements vellaLix.MPPresenter.IClientNew.MaritalStatusList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.MaritalStatus))
+                End Set
+            End Property
+            Public WriteOnly Property ClientTitleList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Titles) Implements vellaLix.MPPresenter.IClientNew.ClientTitleList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Titles))
+                End Set
+            End Property
+            Public WriteOnly Property OccupationList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Occupations) Implements vellaLix.MPPresenter.IClientNew.OccupationList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Occupations))
+                End Set
+            End Property
+            Public WriteOnly Property EthnicityList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Ethnicity) Implements vellaLix.MPPresenter.IClientNew.EthnicityList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Ethnicity))
+                End Set
+            End Property
+            Public WriteOnly Property HelthFundList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.HealthFund) Implements vellaLix.MPPresenter.IClientNew.HelthFundList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.HealthFund))
+                End Set
+            End Property
+            Public WriteOnly Property PreferredPaymentTypeList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PaymentTypes) Implements vellaLix.MPPresenter.IClientNew.PreferredPaymentTypeList
+                Set(value As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PaymentTypes))
+                End Set
+            End Property
+            Public Property PractitionerList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Users) Implements vellaLix.MPPresenter.IClientNew.PractitionerList
+            Public Property PhoneTypes As DevExpress.Xpo.XPCollection(Of vellaLix.Data.PhoneType) Implements vellaLix.MPPresenter.IClientNew.PhoneTypes
+            Public WriteOnly Property PossibleMatchesList As DataTable Implements vellaLix.MPPresenter.IClientNew.PossibleMatchesList
+                Set(value As DataTable)
+                    PossibleMatches = value
+                End Set
+            End Property
+        End Class
+
     End Class
 
 End Namespace

@@ -146,7 +146,9 @@ Namespace DevExpress.XtraGrid
         Friend Sub ApplyColumns()
             Dim v = TryCast(_mainView, ColumnView)
             If v Is Nothing Then Return
-            If v.Columns.Count = 0 AndAlso MyBase.DataSource IsNot Nothing Then PopulateViewColumns(v) : Return
+            ' A view without columns shows every field of the source, as the grid's own columns.
+            AutoGenerateColumns = v.Columns.Count = 0
+            If AutoGenerateColumns Then Return
             Columns.Clear()
             For Each c In v.VisibleColumns
                 Dim gc As New DataGridViewTextBoxColumn() With {.DataPropertyName = c.FieldName, .HeaderText = c.GetCaption(),

@@ -181,6 +181,9 @@ Namespace DevExpress.XtraBars
         Public Property Description As String
         Public Property Glyph As Image
         Public Property LargeGlyph As Image
+        Public Property GlyphDisabled As Image
+        Public Property MergeType As BarMenuMerge
+        Public Property MergeOrder As Integer
         Public Property ImageIndex As Integer = -1
         Public Property LargeImageIndex As Integer = -1
         Public Property ImageOptions As New BarItemImageOptions()
@@ -299,6 +302,7 @@ Namespace DevExpress.XtraBars
         Public Property ActAsDropDown As Boolean
         Public Property DropDownControl As Object
         Public Property DropDownEnabled As Boolean = True
+        Public Property LargeWidth As Integer
     End Class
 
     Public Class BarButtonItem
@@ -320,7 +324,6 @@ Namespace DevExpress.XtraBars
         Public Property MinSize As Size
         Public Property LargeGlyphHot As Image
         Public Property LargeGlyphDisabled As Image
-        Public Property LargeWidth As Integer
     End Class
 
     Public Enum BarItemCaptionAlignment
@@ -464,6 +467,15 @@ Namespace DevExpress.XtraBars
         Public Property CaptionAlignment As HorzAlignment
         Public Event EditValueChanged As EventHandler
         Public Event ShowingEditor As ItemCancelEventHandler
+
+        Public Sub Refresh()
+        End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
         Public Event ShownEditor As ItemClickEventHandler
         Public Event HiddenEditor As ItemClickEventHandler
 

@@ -37,6 +37,71 @@ Namespace DevExpress.XtraGrid
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property LevelTree As New GridLevelNode()
         Public Property UseEmbeddedNavigator As Boolean
+        Public Property MenuManager As Object
+        Public Property ExternalRepository As Object
+        Friend Property FindText As String
+        Public Event Load As EventHandler
+
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            RaiseEvent Load(Me, EventArgs.Empty)
+        End Sub
+
+        ' Hides the rows that fail the view's column filters or the find text.
+        Friend Sub ApplyFilter()
+            Dim v = TryCast(_mainView, ColumnView)
+            If v Is Nothing Then Return
+            Dim filters = v.Columns.Where(Function(c) c.FilterInfo IsNot Nothing AndAlso c.FilterInfo.Type <> ColumnFilterType.None).ToList()
+            Dim cm = TryCast(If(MyBase.DataSource Is Nothing, Nothing, BindingContext?(MyBase.DataSource, MyBase.DataMember)), CurrencyManager)
+            cm?.SuspendBinding()
+            Try
+                For i = 0 To BoundRowCount - 1
+                    Dim shown = filters.All(Function(f) Object.Equals(CStr(If(CellValue(i, f.FieldName), "")), CStr(If(f.FilterInfo.Value, ""))))
+                    If shown AndAlso Not String.IsNullOrEmpty(FindText) Then
+                        shown = Rows(i).Cells.Cast(Of DataGridViewCell)().Any(Function(c) CStr(If(c.FormattedValue, "")).IndexOf(FindText, StringComparison.OrdinalIgnoreCase) >= 0)
+                    End If
+                    Rows(i).Visible = shown
+                Next
+            Finally
+                cm?.ResumeBinding()
+            End Try
+        End Sub
+
+        Friend Function VisibleRowHandle(ByVal visibleIndex As Integer) As Integer
+            Dim k = 0
+            For i = 0 To BoundRowCount - 1
+                If Not Rows(i).Visible Then Continue For
+                If k = visibleIndex Then Return i
+                k += 1
+            Next
+            Return InvalidRowHandle
+        End Function
+
+        Private Function SourceList() As System.Collections.IList
+            Return TryCast(ListBindingHelper.GetList(MyBase.DataSource, MyBase.DataMember), System.Collections.IList)
+        End Function
+
+        Friend Function RowHandleOfListIndex(ByVal index As Integer) As Integer
+            Dim list = SourceList()
+            If list Is Nothing OrElse index < 0 OrElse index >= list.Count Then Return InvalidRowHandle
+            For i = 0 To BoundRowCount - 1
+                If Object.Equals(Rows(i).DataBoundItem, list(index)) Then Return i
+            Next
+            Return InvalidRowHandle
+        End Function
+
+        Friend Function ListIndexOfRow(ByVal rowHandle As Integer) As Integer
+            Dim list = SourceList()
+            Dim item = RowItem(rowHandle)
+            Return If(list Is Nothing OrElse item Is Nothing, -1, list.IndexOf(item))
+        End Function
+
+        Friend Sub SetCellError(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal text As String)
+            If rowHandle < 0 OrElse rowHandle >= Rows.Count Then Return
+            For Each c As DataGridViewColumn In Columns
+                If c.Tag Is column Then Rows(rowHandle).Cells(c.Index).ErrorText = If(text, "")
+            Next
+        End Sub
         Public Property ToolTipController As Utils.ToolTipController
         Public ReadOnly Property EmbeddedNavigator As GridControlNavigator
             Get

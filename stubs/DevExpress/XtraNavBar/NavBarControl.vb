@@ -169,6 +169,7 @@ Namespace DevExpress.XtraNavBar
         Public Property GroupCaptionUseImage As Integer
         Public Property DragDropFlags As NavBarDragDrop
         Public Property TopVisibleLinkIndex As Integer
+        Public Property SelectedLinkIndex As Integer = -1
         Public ReadOnly Property AppearanceBackground As New Utils.AppearanceObject()
 
         Public Property Expanded As Boolean
@@ -233,7 +234,18 @@ Namespace DevExpress.XtraNavBar
         Public Property NavPaneState As Integer
     End Class
 
+    Public Enum NavBarHitTest
+        None
+        GroupCaption
+        Link
+        HeaderButton
+        OverflowPanel
+        OverflowPanelButton
+        ContentButton
+    End Enum
+
     Public Class NavBarHitInfo
+        Public Property HitTest As NavBarHitTest
         Public Property Link As NavBarItemLink
         Public Property Group As NavBarGroup
         Public Property InLink As Boolean
@@ -294,6 +306,7 @@ Namespace DevExpress.XtraNavBar
                 hit.InLink = hit.Link IsNot Nothing
                 hit.Group = TryCast(c.Tag, NavBarGroup)
                 hit.InGroupCaption = hit.Group IsNot Nothing
+                hit.HitTest = If(hit.InLink, NavBarHitTest.Link, If(hit.InGroupCaption, NavBarHitTest.GroupCaption, NavBarHitTest.None))
             End If
             Return hit
         End Function
@@ -366,6 +379,7 @@ Namespace DevExpress.XtraNavBar.ViewInfo
     Public Class NavBarNavigagationPaneHitInfo
         Inherits NavBarHitInfo
         Public Property InOverflowPanel As Boolean
+        Public Property OverflowPanelButtonIndex As Integer = -1
         Public Property InHeaderButton As Boolean
     End Class
 
@@ -375,6 +389,7 @@ Namespace DevExpress.XtraNavBar.ViewInfo
 
     Public Class NavigationPaneOverflowPanelObjectInfo
         Public Property Group As NavBarGroup
+        Public Property HintText As String
     End Class
 
     Public Class SkinNavigationPaneViewInfoRegistrator

@@ -109,6 +109,10 @@ Namespace DevExpress.XtraBars.Alerter
         Public Property ShowPinButton As Boolean = True
         Public Property ShowCloseButton As Boolean = True
         Public Property AllowHtmlText As Boolean
+        Public Property FormMaxCount As Integer
+        Public Property FormShowingEffect As Integer
+        Public Property AutoHeight As Boolean
+        Public Property PopupMenu As Object
         Public ReadOnly Property AppearanceCaption As New Utils.AppearanceObject()
         Public ReadOnly Property AppearanceText As New Utils.AppearanceObject()
         Public Event AlertClick As AlertClickEventHandler

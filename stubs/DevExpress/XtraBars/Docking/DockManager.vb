@@ -52,6 +52,20 @@ Namespace DevExpress.XtraBars.Docking
         Public Property Images As Object
         Public Property Controller As BarAndDockingController
         Public Property MenuManager As Object
+        Public Property AutoHideSpeed As Integer
+        Public Property DockModeVS2005FadeFramesCount As Integer
+        Public Property DockModeVS2005FadeSpeed As Integer
+        Public Property LayoutVersion As String
+        Public Property DockMode As Integer
+
+        Public Sub ForceInitialize()
+        End Sub
+
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+        End Sub
         Public ReadOnly Property DockingOptions As New DockingOptions()
         Public ReadOnly Property RootPanels As New List(Of DockPanel)
         Public ReadOnly Property Panels As New List(Of DockPanel)
@@ -115,6 +129,8 @@ Namespace DevExpress.XtraBars.Docking
         Public Property Image As Image
         Public Property Hint As String
         Public Property TabText As String
+        Public Property ImageIndex As Integer = -1
+        Public ReadOnly Property Appearance As New Utils.AppearanceObject()
         Public Property ControlContainer As ControlContainer
         Public ReadOnly Property Options As New DockPanelOptions()
 

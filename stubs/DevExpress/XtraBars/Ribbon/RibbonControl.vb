@@ -90,6 +90,14 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property MergeOrder As Integer
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection()
         Public Event CaptionButtonClick As EventHandler
+
+        Public Function Clone() As Object
+            Dim copy As New RibbonPageGroup(Text) With {.Name = Name, .Visible = Visible, .Glyph = Glyph}
+            For Each link In ItemLinks
+                copy.ItemLinks.Add(link.Item, link.BeginGroup)
+            Next
+            Return copy
+        End Function
     End Class
 
     Public Class RibbonPageGroupCollection
@@ -164,6 +172,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Text As String
         Public Property Color As Color
         Public Property Visible As Boolean = True
+        Public Property MergeOrder As Integer
         Public ReadOnly Property Pages As New RibbonPageCollection()
 
         Public Function GetPageByText(ByVal text As String) As RibbonPage
@@ -286,6 +295,16 @@ Namespace DevExpress.XtraBars.Ribbon
 
         Public Sub ForceInitialize()
         End Sub
+
+        Public ReadOnly Property MergedPages As RibbonPageCollection
+            Get
+                Return Pages
+            End Get
+        End Property
+
+        Public Function GetGroupByName(ByVal name As String) As RibbonPageGroup
+            Return Pages.Concat(PageCategories.SelectMany(Function(c) c.Pages)).SelectMany(Function(p) p.Groups).FirstOrDefault(Function(g) g.Name = name)
+        End Function
 
         Public Sub MergeRibbon(ByVal ribbon As RibbonControl)
         End Sub

@@ -58,6 +58,18 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property SummaryItem As New GridColumnSummaryItem()
         Public ReadOnly Property Summary As New GridSummaryItemCollection()
         Public ReadOnly Property OptionsFilter As New OptionsColumnFilter()
+        Private _filterInfo As ColumnFilterInfo
+
+        ' A filter on the column: the grid shows only rows whose value equals the filter's value.
+        Public Property FilterInfo As ColumnFilterInfo
+            Get
+                Return _filterInfo
+            End Get
+            Set(ByVal value As ColumnFilterInfo)
+                _filterInfo = value
+                View?.GridControl?.ApplyFilter()
+            End Set
+        End Property
 
         Public ReadOnly Property ColumnType As Type
             Get
@@ -102,6 +114,28 @@ Namespace DevExpress.XtraGrid.Columns
         Public Overrides Function ToString() As String
             Return GetCaption()
         End Function
+    End Class
+
+    Public Enum ColumnFilterType
+        None
+        Value
+        AutoFilter
+        Custom
+    End Enum
+
+    Public Class ColumnFilterInfo
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal type As ColumnFilterType, ByVal value As Object, ByVal filterCriteria As Object, ByVal displayText As String)
+            Me.Type = type
+            Me.Value = value
+            Me.DisplayText = displayText
+        End Sub
+
+        Public ReadOnly Property Type As ColumnFilterType
+        Public ReadOnly Property Value As Object
+        Public ReadOnly Property DisplayText As String
     End Class
 
     Public Class GridColumnCollection

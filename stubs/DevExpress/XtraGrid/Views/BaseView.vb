@@ -92,6 +92,19 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
     End Class
 
+    ' The view's filter: clearing it drops the column filters and the find text.
+    Public Class ViewFilter
+        Private ReadOnly _view As ColumnView
+
+        Public Sub New(ByVal view As ColumnView)
+            _view = view
+        End Sub
+
+        Public Sub Clear()
+            _view.ClearColumnsFilter()
+        End Sub
+    End Class
+
     Public Class ViewOptionsFilter
         Public Property AllowFilterEditor As Boolean = True
         Public Property AllowColumnMRUFilterList As Boolean = True
@@ -139,6 +152,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String
+        Public ReadOnly Property ActiveFilter As New ViewFilter(Me)
         Public Property ActiveFilterEnabled As Boolean = True
         Public Property ShowButtonMode As ShowButtonModeEnum
         Public Property PaintStyleName As String
@@ -382,6 +396,43 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Sub ClearColumnsFilter()
             ActiveFilterString = Nothing
+            For Each c In Columns
+                c.FilterInfo = Nothing
+            Next
+            GridControl?.ApplyFilter()
+        End Sub
+
+        ' Rows whose shown text holds the text stay visible (all rows for an empty text).
+        Public Sub ApplyFindFilter(ByVal text As String)
+            If GridControl Is Nothing Then Return
+            GridControl.FindText = text
+            GridControl.ApplyFilter()
+        End Sub
+
+        Public Function GetVisibleRowHandle(ByVal rowVisibleIndex As Integer) As Integer
+            Return If(GridControl Is Nothing, GridControl.InvalidRowHandle, GridControl.VisibleRowHandle(rowVisibleIndex))
+        End Function
+
+        ' The row handle of the source's row at a list index, and back.
+        Public Function GetRowHandle(ByVal dataSourceIndex As Integer) As Integer
+            Return If(GridControl Is Nothing, GridControl.InvalidRowHandle, GridControl.RowHandleOfListIndex(dataSourceIndex))
+        End Function
+
+        Public Function GetDataSourceRowIndex(ByVal rowHandle As Integer) As Integer
+            Return If(GridControl Is Nothing, -1, GridControl.ListIndexOfRow(rowHandle))
+        End Function
+
+        ' An error text on the focused row's cell of the column (cleared by an empty text).
+        Public Sub SetColumnError(ByVal column As GridColumn, ByVal errorText As String)
+            GridControl?.SetCellError(FocusedRowHandle, column, errorText)
+        End Sub
+
+        Public Sub ExportToXls(ByVal path As String)
+            GridControl?.ExportToXlsx(path)
+        End Sub
+
+        Public Sub ExportToXlsx(ByVal path As String)
+            GridControl?.ExportToXlsx(path)
         End Sub
 
         Public Sub ExpandAllGroups()

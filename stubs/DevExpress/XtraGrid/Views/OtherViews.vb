@@ -66,6 +66,8 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Public Property CardMinSize As Size
         Public Property TemplateCard As LayoutViewCard
         Public Property CardCaptionFormat As String
+        Public Property CardHorzInterval As Integer
+        Public Property CardVertInterval As Integer
         Public ReadOnly Property OptionsView As New LayoutViewOptionsView()
         Public ReadOnly Property OptionsBehavior As New LayoutViewOptionsBehavior()
         Public ReadOnly Property HiddenItems As New XtraLayout.LayoutItemCollection()
@@ -77,6 +79,12 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class LayoutViewColumn
         Inherits GridColumn
         Public Property LayoutViewField As Views.Layout.LayoutViewField
+        Public ReadOnly Property OptionsField As New OptionsField()
+    End Class
+
+    Public Class OptionsField
+        Public Property SortFilterButtonShowMode As Integer
+        Public Property SortFilterButtonLocation As Integer
     End Class
 End Namespace
 

@@ -278,6 +278,7 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public Property Column As GridColumn
         Public Property HitTest As GridHitTest
         Public Property HitPoint As Point
+        Public Property GroupText As String
 
         Public ReadOnly Property InRow As Boolean
             Get

@@ -142,6 +142,15 @@ Namespace DevExpress.XtraNavBar
             _group.NavBar?.ShowGroups()
         End Sub
 
+        Public Sub SortByCaption()
+            Dim sorted = Me.OrderBy(Function(l) l.Caption, StringComparer.CurrentCultureIgnoreCase).ToList()
+            Items.Clear()
+            For Each l In sorted
+                Items.Add(l)
+            Next
+            _group.NavBar?.ShowGroups()
+        End Sub
+
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
             _group.NavBar?.ShowGroups()

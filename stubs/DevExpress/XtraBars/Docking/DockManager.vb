@@ -26,6 +26,7 @@ Namespace DevExpress.XtraBars.Docking
         Public Property ShowAutoHideButton As Boolean = True
         Public Property HideImmediatelyOnAutoHide As Boolean
         Public Property FloatOnDblClick As Boolean = True
+        Public Property ShowCaptionImage As Boolean
     End Class
 
     Public Class DockPanelOptions

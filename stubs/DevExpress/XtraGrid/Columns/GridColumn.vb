@@ -22,6 +22,7 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property AllowShowHide As Boolean = True
         Public Property TabStop As Boolean = True
         Public Property AllowIncrementalSearch As Boolean = True
+        Public Property ShowInExpressionEditor As Boolean = True
     End Class
 
     Public Class GridColumn

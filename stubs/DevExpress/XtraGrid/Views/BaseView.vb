@@ -85,6 +85,40 @@ Namespace DevExpress.XtraGrid.Views.Base
             GridControl?.RefreshDataSource()
         End Sub
 
+        Public Property DataSource As Object
+            Get
+                Return GridControl?.DataSource
+            End Get
+            Set(ByVal value As Object)
+                If GridControl IsNot Nothing Then GridControl.DataSource = value
+            End Set
+        End Property
+
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub SaveLayoutToXml(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(ByVal path As String)
+        End Sub
+        Public ReadOnly Property RowCount As Integer
+            Get
+                Return If(GridControl Is Nothing, 0, GridControl.BoundRowCount)
+            End Get
+        End Property
+
+        Public Sub ShowPrintPreview()
+            GridControl?.ShowPrintPreview()
+        End Sub
+
+        Public Sub Print()
+            GridControl?.Print()
+        End Sub
+
         Public Sub BeginUpdate()
         End Sub
 
@@ -161,26 +195,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property FormatConditions As New StyleFormatConditionCollection()
         Public ReadOnly Property OptionsFilter As New ViewOptionsFilter()
 
-        Public Property DataSource As Object
-            Get
-                Return GridControl?.DataSource
-            End Get
-            Set(ByVal value As Object)
-                If GridControl IsNot Nothing Then GridControl.DataSource = value
-            End Set
-        End Property
-
-        Public Sub SaveLayoutToRegistry(ByVal path As String)
-        End Sub
-
-        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
-        End Sub
-
-        Public Sub SaveLayoutToXml(ByVal path As String)
-        End Sub
-
-        Public Sub RestoreLayoutFromXml(ByVal path As String)
-        End Sub
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
@@ -261,11 +275,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public ReadOnly Property RowCount As Integer
-            Get
-                Return If(GridControl Is Nothing, 0, GridControl.BoundRowCount)
-            End Get
-        End Property
 
         Public ReadOnly Property DataRowCount As Integer
             Get

@@ -41,6 +41,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowGroupedColumns As Boolean
         Public Property HeaderFilterButtonShowMode As Integer
         Public Property ShowBands As Boolean = True
+        Public Property AllowHtmlDrawHeaders As Boolean
         Public Property AutoCalcPreviewLineCount As Boolean
         Public Property ShowPreview As Boolean
         Public Property ShowFilterPanelMode As ShowFilterPanelMode
@@ -73,6 +74,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property AllowSort As Boolean = True
         Public Property AllowColumnMoving As Boolean = True
         Public Property AllowQuickHideColumns As Boolean = True
+        Public Property AllowColumnResizing As Boolean = True
+        Public Property AllowRowSizing As Boolean
     End Class
 
     Public Class GridOptionsPrint
@@ -153,6 +156,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 c.GroupIndex = -1
             Next
         End Sub
+
+        Public Function IsFilterRow(ByVal rowHandle As Integer) As Boolean
+            Return rowHandle = GridControl.AutoFilterRowHandle
+        End Function
 
         Public Function IsNewItemRow(ByVal rowHandle As Integer) As Boolean
             Return rowHandle = GridControl.NewItemRowHandle OrElse (GridControl IsNot Nothing AndAlso GridControl.AllowUserToAddRows AndAlso rowHandle = GridControl.Rows.Count - 1)

@@ -12,6 +12,9 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property ShowEmptyFields As Boolean = True
         Public Property ShowFieldHints As Boolean = True
         Public Property ShowLineForEmptyCard As Boolean
+        Public Property ShowCardExpandButton As Boolean = True
+        Public Property ShowFilterPanelMode As Base.ShowFilterPanelMode
+        Public Property AnimationType As Base.GridAnimationType
     End Class
 
     Public Class CardOptionsBehavior
@@ -19,6 +22,9 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property AutoHorzWidth As Boolean
         Public Property FieldAutoHeight As Boolean
         Public Property AllowExpandCollapse As Boolean = True
+        Public Property CacheValuesOnRowUpdating As Integer
+        Public Property AutoFocusNewCard As Boolean
+        Public Property UseTabKey As Boolean
     End Class
 
     Public Class CardView
@@ -54,11 +60,16 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Public Property ViewMode As Integer
         Public Property CardsAlignment As Integer
         Public Property ShowCardExpandButton As Boolean = True
+        Public Property ShowCardLines As Boolean = True
+        Public Property CardArrangeRule As Integer
+        Public Property ShowFilterPanelMode As Base.ShowFilterPanelMode
     End Class
 
     Public Class LayoutViewOptionsBehavior
         Public Property Editable As Boolean = True
         Public Property AllowExpandCollapse As Boolean = True
+        Public Property AllowAddRows As Utils.DefaultBoolean
+        Public Property AllowDeleteRows As Utils.DefaultBoolean
     End Class
 
     Public Class LayoutView

@@ -122,8 +122,23 @@ Namespace DevExpress.XtraCharts
         Public Property OthersArgument As String = "Others"
     End Class
 
+    Public Enum NumericFormat
+        General
+        Scientific
+        FixedPoint
+        Currency
+        Percent
+        Number
+    End Enum
+
+    Public Class NumericOptions
+        Public Property Format As NumericFormat
+        Public Property Precision As Integer = 2
+    End Class
+
     Public Class PointOptions
         Public Property Pattern As String
+        Public ReadOnly Property ValueNumericOptions As New NumericOptions()
     End Class
 
     Public Enum ResolveOverlappingMode

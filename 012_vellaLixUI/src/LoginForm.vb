@@ -278,6 +278,7 @@ Public Class LoginForm
         'Lock down the UserID
         If My.Application.VersionType = "Solo" Then
             ' In Solo mode the user cannot be changed and the drop-down button is hidden.
+            cboUsers.EditValue = UserList.Users(0).UserID
             cboUsers.Enabled = False
             cboUsers.Properties.Buttons(0).Visible = False
         Else

@@ -213,7 +213,7 @@ Public Class InvoiceOptions
     End Property
 
     Private _allowMultipleCLientsPerInvoice As Boolean
-    Public Property AllowMultipleClientsPerInvoice() As Boolean
+    Public Property AllowMultipleClientsPerInvoice() As Boolean Implements MPPresenter.IInvoiceOptions.AllowMultipleClientsPerInvoice
         Get
             Return _allowMultipleCLientsPerInvoice
         End Get

@@ -16,7 +16,7 @@ Partial Public Class OptionsView
     ''' Tabs not listed keep the previous caption image, but the caption text always follows the
     ''' tab.
     ''' </summary>
-    Private Sub SetTabControlHeader(ByVal tab As XtraTab.XtraTabPage)
+    Private Sub SetTabControlHeader(ByVal tab As DevExpress.XtraTab.XtraTabPage)
         Select Case tab.Name
             Case tbpPractice.Name
                 OptionsLayoutGroup.CaptionImage = My.Resources.location_info_16

@@ -23,7 +23,7 @@ Public Class RelatedRecords
     Private _recordID As Guid
     Private _intRecordID As Integer
     Private _tableToProcess As MPPresenter.ApplicationEnums.MaintenanceTables
-    Public Property SecondTableToCheck As Boolean
+    Public Property SecondTableToCheck As Boolean Implements MPPresenter.IRelatedRecords.SecondTableToCheck
 #End Region
 
 #Region " Constructors "
@@ -193,7 +193,7 @@ Public Class RelatedRecords
         End Set
     End Property
 
-    Public Property IntRecordID() As System.Int32
+    Public Property IntRecordID() As System.Int32 Implements MPPresenter.IRelatedRecords.IntRecordID
         Get
             Return _intRecordID
         End Get
@@ -280,7 +280,7 @@ Public Class RelatedRecords
         Return printableComponentLink1
     End Function
 
-    Public WriteOnly Property ClientList() As MPBF.dpClientListDataSet
+    Public WriteOnly Property ClientList() As MPBF.dpClientListDataSet Implements MPPresenter.IRelatedRecords.ClientList
         Set(ByVal value As MPBF.dpClientListDataSet)
             ' The lookup binds to the Client table of the data set, so a null data set throws
             ' here.

@@ -15,7 +15,6 @@ Partial Public Class UsersView
     Inherits DevExpress.XtraEditors.XtraUserControl
     Implements MPPresenter.IUsers
 
-    Property UsersPresenter As MPPresenter.UsersPresenter
 
     ''' <summary>
     ''' Takes over the navigator's Append so a new record always gets its UserID from the presenter

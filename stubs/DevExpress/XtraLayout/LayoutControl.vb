@@ -296,10 +296,16 @@ Namespace DevExpress.XtraLayout
             End Set
         End Property
 
-        Public ReadOnly Property ControlName As String
+        ' The name the designer sets stands until a control is given.
+        Private _controlName As String = ""
+
+        Public Property ControlName As String
             Get
-                Return If(_control Is Nothing, "", _control.Name)
+                Return If(_control Is Nothing, _controlName, _control.Name)
             End Get
+            Set(ByVal value As String)
+                _controlName = value
+            End Set
         End Property
 
         Friend Overrides Sub ShowControls()

@@ -254,6 +254,16 @@ End Interface
 Public Interface IFoodCategorys
     Property FoodCategorysList() As MPBF.FoodCategoryDataSet
     Property FoodGroups() As MPBf.FoodGroupsDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function CanDeleteRecord(ByVal RecordID As String) As Boolean
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
 End Interface
 
 Public Interface IFoodGroups
@@ -262,6 +272,13 @@ End Interface
 
 Public Interface IGSTCode
     Property GSTCodeList() As DevExpress.Xpo.XPCollection(Of GSTCode)
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub PrintGrid()
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
 End Interface
 
 Public Interface IHealthFund
@@ -367,6 +384,13 @@ Public Interface IItems
     WriteOnly Property GSTCodeList() As DevExpress.Xpo.XPCollection(Of GSTCode)
     Property ItemsList() As DevExpress.Xpo.XPCollection(Of Items)
     WriteOnly Property AccountList() As DevExpress.Xpo.XPCollection(Of Account)
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function HasChanges() As Boolean
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
 End Interface
 
 Public Interface ILocations
@@ -572,6 +596,7 @@ End Interface
 Public Interface IPostcodePresenter
     Property PostcodeList() As MPBf.PostcodeDataSet
     Property StateList() As MPBF.StateRegionDataSet
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
 End Interface
 
 Public Interface IPractitionerSchedule
@@ -598,6 +623,10 @@ End Interface
 
 Public Interface IReferralReason
     Property ReferralReasonList() As MPBF.ReferralReasonDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Function HasChanges() As Boolean
 End Interface
 
 Public Interface IReferralSource
@@ -739,6 +768,15 @@ End Interface
 
 Public Interface ISnippets
     Property SnippetsList() As MPBF.SnippetsDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
 End Interface
 
 Public Interface IStateRegion
@@ -747,6 +785,17 @@ End Interface
 
 Public Interface ISupplements
     Property SupplementsList() As MPBf.SupplementsDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Sub SetAutoFilterRow(ByVal ShowAutoFilterRow As Boolean)
 End Interface
 
 Public Interface ITaskTemplate

@@ -183,6 +183,18 @@ Public Class ApplicationEnums
         ResourceTypes = 33
         StateRegion = 34
         ClientBulkEdit = 35
+        ' The views name these tables in the plural.
+        Accounts = Account
+        CategoryExpenses = CateogryExpense
+        GSTCodes = GSTCode
+        Items = Item
+        Medications = Medication
+        Occupations = Occupation
+        PaymentTypes = PaymentType
+        Snippet = Snippets
+        Supplements = Supplement
+        TaskTemplate = Task
+        Titles = Title
     End Enum
 
     Public Enum SQLSyncArchitecture

@@ -5,4 +5,5 @@ Public Interface ICategoryExpenses
     ''' Expense categories maintenance, which holds an XPO collection of CategoryExpenses objects.
     ''' </summary>
     Property CategoryExpensesList() As XPCollection(Of CategoryExpenses)
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
 End Interface

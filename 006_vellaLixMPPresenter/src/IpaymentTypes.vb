@@ -4,4 +4,12 @@ Public Interface IpaymentTypes
     ''' </summary>
     Property paymentTypesList As MPBF.PaymentTypesDataSet
 
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
 End Interface

@@ -6,7 +6,7 @@ Public Class AccountItemsView
 
     Public Event SelectedItemChanged()
 
-    Private presenter As AccountItemPresenter
+    Private presenter As MPPresenter.AccountItemPresenter
 
     ''' <summary>
     ''' Controls are built before the presenter receives this view.
@@ -17,7 +17,7 @@ Public Class AccountItemsView
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        presenter = New AccountItemPresenter(Me)
+        presenter = New MPPresenter.AccountItemPresenter(Me)
     End Sub
 
     Public WriteOnly Property AccountItemsList() As vellaLix.MPBF.dpAccountItemsDataSet Implements MPPresenter.IAccountItems.AccountItemsList

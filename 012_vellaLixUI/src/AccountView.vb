@@ -18,6 +18,7 @@ Public Class AccountView
     Public Sub New(ByVal BaseMaintenance As MPPresenter.IBaseMaintenance)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ' Add any initialization after the InitializeComponent() call.
         UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         presenter = New MPPresenter.AccountPresenter(Me)
@@ -121,7 +122,7 @@ Public Class AccountView
     ''' <summary>
     ''' The navigator's Remove button takes the same path as the Delete key, for the same reason.
     ''' </summary>
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             e.Handled = True

@@ -20,6 +20,7 @@ Public Class CategoryExpensesView
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
 
         ' Add any initialization after the InitializeComponent() call.
         UI.BaseMaintenance.ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
@@ -159,7 +160,7 @@ Public Class CategoryExpensesView
 
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             ' Same as the Delete key: the navigator's Remove button must not delete rows itself.

@@ -13,6 +13,7 @@ Public Class FoodCategorysView
 
     Public Sub New()
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         presenter = New FoodCategorysPresenter(Me)
     End Sub
@@ -119,7 +120,7 @@ Public Class FoodCategorysView
 
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             ' The navigator's Remove button is routed through DeleteRecord for the same
@@ -134,7 +135,7 @@ Public Class FoodCategorysView
         FoodCategoryBindingSource.EndEdit()
         ' DataSource must be a DataSet here, as the FoodCategorysList setter assigns. Anything
         ' else throws InvalidCastException.
-        Return DirectCast(FoodCategoryBindingSource.DataSource, Data.DataSet).HasChanges()
+        Return DirectCast(FoodCategoryBindingSource.DataSource, DataSet).HasChanges()
     End Function
 
     Public Sub ShowRelatedRecords() Implements MPPresenter.IFoodCategorys.ShowRelatedRecords, IMaintenanceControlGrid.ShowRelatedRecords

@@ -18,6 +18,7 @@ Public Class FoodGroupsView
     Public Sub New()
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ' This runs after InitializeComponent because GridView1 exists only from then on.
         BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         ' Add any initialization after the InitializeComponent() call.
@@ -123,7 +124,7 @@ Public Class FoodGroupsView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             ' Same as the Delete key: the navigator's own remove is replaced by DeleteRecord.

@@ -15,6 +15,7 @@ Partial Public Class FoodView
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         'Add any initialization after the InitializeComponent() call
@@ -123,7 +124,7 @@ Partial Public Class FoodView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             ' Same as the Delete key: the navigator's built-in remove is suppressed and routed

@@ -15,6 +15,7 @@ Public Class ItemsView
     Private Const FieldName As String = "ItemDescription"
     Public Sub New(ByVal BaseMaintenance As MPPresenter.IBaseMaintenance)
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ' This must follow InitializeComponent, because MaintenanceGrid returns GridView1, which
         ' is created there.
         vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
@@ -169,7 +170,7 @@ Public Class ItemsView
 
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         ' Remove goes through DeleteRecord so it gets the confirmation and the reference check.
         ' Handled stops the navigator from removing the row itself.
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then

@@ -21,6 +21,7 @@ Public Class MedicationsView
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
 
         ' Add any initialization after the InitializeComponent() call.
         vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
@@ -133,7 +134,7 @@ Public Class MedicationsView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()
             ' Handling the event stops the navigator from removing the row itself, which would

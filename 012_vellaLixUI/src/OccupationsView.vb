@@ -21,6 +21,7 @@ Public Class OccupationsView
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
 
         ' Add any initialization after the InitializeComponent() call.
         Global.vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
@@ -153,7 +154,7 @@ Public Class OccupationsView
 
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         Select Case e.Button.ButtonType
 
             Case NavigatorButtonType.Remove

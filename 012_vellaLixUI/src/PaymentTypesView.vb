@@ -16,6 +16,7 @@ Public Class PaymentTypesView
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
 
         vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
 
@@ -151,7 +152,7 @@ Public Class PaymentTypesView
 
     End Sub
     Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, _
-                                                                     ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+                                                                     ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
 
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()

@@ -14,6 +14,7 @@ Public Class PostcodesView
     Public Sub New(ByVal BaseMaintenance As MPPresenter.IBaseMaintenance)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ShowFindPanelAndDisableFilters(MaintenanceGrid)
         presenter = New MPPresenter.PostcodesPresenter(Me)
         _baseMaintenance = BaseMaintenance
@@ -130,7 +131,7 @@ Public Class PostcodesView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         ' The navigator Remove button takes the same checked path as the Delete key.
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             DeleteRecord()

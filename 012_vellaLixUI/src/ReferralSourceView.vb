@@ -30,6 +30,7 @@ Public Class ReferralSourceView
 
         ' This call is required by the Win Form Designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ' This has to run after InitializeComponent, because GridView1 does not exist before that
         ' call.
         vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
@@ -159,7 +160,7 @@ Public Class ReferralSourceView
 #End Region
 
 #Region " Class Method - Embedded Navigator button click - for delete button "
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = NavigatorButtonType.Remove Then
             DeleteRecord()
             ' Handling the Remove button here keeps the navigator from deleting the row directly

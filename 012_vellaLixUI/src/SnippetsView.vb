@@ -21,6 +21,7 @@ Public Class SnippetsView
     Public Sub New(ByVal BaseMaintenance As MPPresenter.IBaseMaintenance)
         ' This call is required by the designer.
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         ' Add any initialization after the InitializeComponent() call.
 
         vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
@@ -135,7 +136,7 @@ Public Class SnippetsView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = NavigatorButtonType.Remove Then
             DeleteRecord()
             ' The Remove button is routed through DeleteRecord for the same reason as the Delete

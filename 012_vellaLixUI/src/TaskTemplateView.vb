@@ -20,6 +20,7 @@ Public Class TaskTemplateView
 
     Public Sub New(ByVal BaseMaintenance As IBaseMaintenance)
         InitializeComponent()
+        AddHandler MaintenanceGridControl.EmbeddedNavigator.ButtonClick, AddressOf MaintenanceGridControl_EmbeddedNavigator_ButtonClick
         Global.vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(MaintenanceGrid)
         presenter = New TaskTemplatePresenter(Me)
         _baseMaintenance = BaseMaintenance
@@ -89,7 +90,7 @@ Public Class TaskTemplateView
         End If
     End Sub
 
-    Public Function CanDeleteRecord(ByVal RecordID As System.Guid) As Boolean
+    Public Function CanDeleteRecord(ByVal RecordID As System.Guid) As Boolean Implements ITaskTemplate.CanDeleteRecord
         Dim RefInt As New MaintenanceReferentialIntegrity
         Return RefInt.OKToDelete(MaintenanceTables.TaskTemplate, RecordID)
     End Function
@@ -119,7 +120,7 @@ Public Class TaskTemplateView
         End Select
     End Sub
 
-    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs) Handles MaintenanceGridControl.EmbeddedNavigator.ButtonClick
+    Private Sub MaintenanceGridControl_EmbeddedNavigator_ButtonClick(sender As Object, e As DevExpress.XtraEditors.NavigatorButtonClickEventArgs)
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Remove Then
             Me.DeleteRecord()
             ' Marking the click handled stops the navigator's built-in remove, which would skip

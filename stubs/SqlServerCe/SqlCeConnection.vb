@@ -75,7 +75,7 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As Global.System.Data.Common.DbTransaction
-            Return Inner.BeginTransaction(isolationLevel)
+            Return New SqlCeTransaction(Me, Inner.BeginTransaction(isolationLevel))
         End Function
 
         Protected Overrides Function CreateDbCommand() As Global.System.Data.Common.DbCommand

@@ -207,4 +207,15 @@ Public Class SqlCeDataLayerTests
         Assert.Equal("12", saved.Phone(0).PhoneExtension)
     End Sub
 
+    <Fact>
+    Public Sub SaveInsideATransactionIsUndoneByItsRollback()
+        Dim data As New MaritalStatusDataSet()
+        data.MaritalStatus.AddMaritalStatusRow("Married")
+        Using transaction As New DeklaritTransaction()
+            DataAdapterFactory.GetMaritalStatusDataAdapter().Update(data)
+            transaction.Rollback()
+        End Using
+        Assert.Equal(0, Stored().MaritalStatus.Count)
+    End Sub
+
 End Class

@@ -47,7 +47,6 @@ Namespace System.Data.SqlServerCe
             Dim command As SqliteCommand = DirectCast(Connection, SqlCeConnection).Inner.CreateCommand()
             command.CommandText = SqlCeDialect.ToSqlite(CommandText)
             command.CommandTimeout = CommandTimeout
-            command.Transaction = TryCast(Transaction, SqlCeTransaction)?.Inner
             Dim positional As Boolean = SqlCeDialect.HasPositionalMarks(CommandText)
             For Each parameter As DbParameter In _parameters
                 Dim name As String = parameter.ParameterName

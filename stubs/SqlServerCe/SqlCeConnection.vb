@@ -1,14 +1,21 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: a connection to a database file,
 ' handed on to Mono.Data.Sqlite. "Data Source=<file>" names the file (a SQLite database); Password and the
-' other SQL CE keywords are accepted and left unused.
+' other SQL CE keywords are accepted and left unused. SQL Server Compact lets a connection write while
+' another one holds a write transaction (the program writes its audit log so, in the middle of a save);
+' SQLite takes one writer at a time, so the open connections of one thread to one file share one SQLite
+' connection (SharedSqlite), and each transaction is a savepoint on it.
 Imports Mono.Data.Sqlite
 
 Namespace System.Data.SqlServerCe
     Public Class SqlCeConnection
         Inherits Global.System.Data.Common.DbConnection
 
+        <ThreadStatic> Private Shared t_Open As Dictionary(Of String, SharedSqlite)
         Private _connectionString As String = ""
-        Friend ReadOnly Inner As New SqliteConnection()
+        Private _innerConnectionString As String = ""
+        Private _path As String = ""
+        Private _open As Dictionary(Of String, SharedSqlite)
+        Friend SharedConnection As SharedSqlite
 
         Public Sub New()
         End Sub
@@ -27,22 +34,29 @@ Namespace System.Data.SqlServerCe
                 builder.ConnectionString = _connectionString
                 Dim file As Object = Nothing
                 If Not builder.TryGetValue("Data Source", file) Then builder.TryGetValue("DataSource", file)
-                Dim path As String = CStr(If(file, ""))
-                If Global.System.IO.Path.DirectorySeparatorChar = "/"c Then path = path.Replace("\"c, "/"c)
+                _path = CStr(If(file, ""))
+                If Global.System.IO.Path.DirectorySeparatorChar = "/"c Then _path = _path.Replace("\"c, "/"c)
                 ' SQL Server Compact lets one connection write while another reads: SQLite does so in WAL mode.
-                Inner.ConnectionString = "Data Source=" & path & ";Journal Mode=Wal"
+                _innerConnectionString = "Data Source=" & _path & ";Journal Mode=Wal"
             End Set
+        End Property
+
+        ''' <summary>The SQLite connection while this one is open.</summary>
+        Friend ReadOnly Property Inner() As SqliteConnection
+            Get
+                Return SharedConnection?.Connection
+            End Get
         End Property
 
         Public Overrides ReadOnly Property DataSource() As String
             Get
-                Return Inner.DataSource
+                Return _path
             End Get
         End Property
 
         Public Overrides ReadOnly Property Database() As String
             Get
-                Return Inner.Database
+                Return _path
             End Get
         End Property
 
@@ -54,20 +68,35 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides ReadOnly Property State() As ConnectionState
             Get
-                Return Inner.State
+                Return If(SharedConnection Is Nothing, ConnectionState.Closed, ConnectionState.Open)
             End Get
         End Property
 
         Public Overrides Sub Open()
-            Try
-                Inner.Open()
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex.Message, ex)
-            End Try
+            If SharedConnection IsNot Nothing Then Return
+            If t_Open Is Nothing Then t_Open = New Dictionary(Of String, SharedSqlite)
+            _open = t_Open
+            If Not _open.TryGetValue(_innerConnectionString, SharedConnection) Then
+                Dim connection As New SqliteConnection(_innerConnectionString)
+                Try
+                    connection.Open()
+                Catch ex As SqliteException
+                    Throw New SqlCeException(ex.Message, ex)
+                End Try
+                SharedConnection = New SharedSqlite() With {.Connection = connection}
+                _open.Add(_innerConnectionString, SharedConnection)
+            End If
+            SharedConnection.Users += 1
         End Sub
 
         Public Overrides Sub Close()
-            Inner.Close()
+            If SharedConnection Is Nothing Then Return
+            SharedConnection.Users -= 1
+            If SharedConnection.Users = 0 Then
+                SharedConnection.Connection.Close()
+                _open.Remove(_innerConnectionString)
+            End If
+            SharedConnection = Nothing
         End Sub
 
         Public Overrides Sub ChangeDatabase(ByVal databaseName As String)
@@ -75,7 +104,7 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As Global.System.Data.Common.DbTransaction
-            Return New SqlCeTransaction(Me, Inner.BeginTransaction(isolationLevel))
+            Return New SqlCeTransaction(Me, isolationLevel)
         End Function
 
         Protected Overrides Function CreateDbCommand() As Global.System.Data.Common.DbCommand
@@ -83,8 +112,15 @@ Namespace System.Data.SqlServerCe
         End Function
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then Inner.Dispose()
+            If disposing Then Close()
             MyBase.Dispose(disposing)
         End Sub
+    End Class
+
+    ''' <summary>The SQLite connection that the open SqlCeConnections of one thread to one file share.</summary>
+    Friend Class SharedSqlite
+        Public Connection As SqliteConnection
+        Public Users As Integer
+        Public Savepoints As Integer
     End Class
 End Namespace

@@ -1,19 +1,29 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: a transaction of a SqlCeConnection,
-' handed on to the SQLite transaction of the connection's database. Its Connection is the SqlCeConnection,
-' so the commands made from it are SqlCeCommands.
+' a savepoint on the SQLite connection it shares (the outermost one begins and commits SQLite's own
+' transaction). Its Connection is the SqlCeConnection, so the commands made from it are SqlCeCommands.
 Imports System.Data.Common
-Imports Mono.Data.Sqlite
 
 Namespace System.Data.SqlServerCe
     Public Class SqlCeTransaction
         Inherits DbTransaction
 
         Private ReadOnly _connection As SqlCeConnection
-        Friend ReadOnly Inner As SqliteTransaction
+        Private ReadOnly _isolationLevel As IsolationLevel
+        Private ReadOnly _name As String
+        Private _ended As Boolean
 
-        Friend Sub New(ByVal connection As SqlCeConnection, ByVal inner As SqliteTransaction)
+        Friend Sub New(ByVal connection As SqlCeConnection, ByVal isolationLevel As IsolationLevel)
             _connection = connection
-            Me.Inner = inner
+            _isolationLevel = isolationLevel
+            connection.SharedConnection.Savepoints += 1
+            _name = "sqlce" & connection.SharedConnection.Savepoints
+            Run("SAVEPOINT " & _name)
+        End Sub
+
+        Private Sub Run(ByVal sql As String)
+            Using command As New SqlCeCommand(sql, _connection)
+                command.ExecuteNonQuery()
+            End Using
         End Sub
 
         Protected Overrides ReadOnly Property DbConnection() As DbConnection
@@ -24,20 +34,28 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides ReadOnly Property IsolationLevel() As IsolationLevel
             Get
-                Return Inner.IsolationLevel
+                Return _isolationLevel
             End Get
         End Property
 
         Public Overrides Sub Commit()
-            Inner.Commit()
+            Run("RELEASE " & _name)
+            [End]()
         End Sub
 
         Public Overrides Sub Rollback()
-            Inner.Rollback()
+            Run("ROLLBACK TO " & _name)
+            Run("RELEASE " & _name)
+            [End]()
+        End Sub
+
+        Private Sub [End]()
+            _ended = True
+            _connection.SharedConnection.Savepoints -= 1
         End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then Inner.Dispose()
+            If disposing AndAlso Not _ended AndAlso _connection.State = ConnectionState.Open Then Rollback()
             MyBase.Dispose(disposing)
         End Sub
     End Class

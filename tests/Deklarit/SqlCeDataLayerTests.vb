@@ -21,6 +21,23 @@ Public Class SqlCeDataLayerTests
         DataAdapterFactory.Provider = New SimpleDataAdapterFactory()
     End Sub
 
+    ' Runs save in a domain whose settings are the program's .config (the audit log of a save reads the
+    ' last user there), pointed at this test's database, handing it key.
+    Private Sub InProgramSettings(ByVal save As CrossAppDomainDelegate, ByVal key As Guid)
+        Dim settings As XElement = XElement.Load(GetType(vellaLix.UI.SplashForm).Assembly.Location & ".config")
+        settings.<connectionStrings>.<add>.@connectionString = connectionString
+        Dim configFile As String = Path.Combine(Path.GetDirectoryName(CStr(New System.Data.Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}("Data Source"))), "vellaLix.exe.config")
+        settings.Save(configFile)
+        Dim setup As New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile}
+        Dim domain As AppDomain = AppDomain.CreateDomain("program", Nothing, setup)
+        Try
+            domain.SetData("key", key)
+            domain.DoCallBack(save)
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         con.Close()
         Dim builder As New System.Data.Common.DbConnectionStringBuilder() With {.ConnectionString = connectionString}
@@ -205,6 +222,55 @@ Public Class SqlCeDataLayerTests
         Assert.Equal(1, saved.Phone.Count)
         Assert.Equal("9555 4321", saved.Phone(0).PhoneNo)
         Assert.Equal("12", saved.Phone(0).PhoneExtension)
+    End Sub
+
+    <Fact>
+    Public Sub ClientHistoryOfAClientIsSavedWithAllItsColumns()
+        Dim ann As Guid = Guid.NewGuid()
+        InProgramSettings(AddressOf SaveClientHistory, ann)
+
+        Dim saved As New ClientHistoryDataSet()
+        DataAdapterFactory.GetClientHistoryDataAdapter().FillByClientGUID(saved, ann)
+        Assert.Equal(1, saved.ClientHistory.Count)
+        Assert.Equal("Allergic to penicillin", saved.ClientHistory(0).HText80)
+        Assert.Equal(#3/2/2026#, saved.ClientHistory(0).HDate40)
+    End Sub
+
+    Private Shared Sub SaveClientHistory()
+        DataAdapterFactory.Provider = New SimpleDataAdapterFactory()
+        Dim data As New ClientHistoryDataSet()
+        Dim history As ClientHistoryDataSet.ClientHistoryRow = data.ClientHistory.NewClientHistoryRow()
+        history.ClientHistoryGUID = Guid.NewGuid()
+        history.ClientGUID = CType(AppDomain.CurrentDomain.GetData("key"), Guid)
+        history.HText80 = "Allergic to penicillin"
+        history.HDate40 = #3/2/2026#
+        data.ClientHistory.AddClientHistoryRow(history)
+        DataAdapterFactory.GetClientHistoryDataAdapter().Update(data)
+    End Sub
+
+    <Fact>
+    Public Sub ConsultationOfAnAppointmentIsSavedWithAllItsColumns()
+        Dim visit As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID]) VALUES (?, ?)", visit, Guid.NewGuid())
+        InProgramSettings(AddressOf SaveConsultation, visit)
+
+        Dim saved As New ConsultationDataSet()
+        DataAdapterFactory.GetConsultationDataAdapter().FillByAppointmentGUID(saved, visit)
+        Assert.Equal(1, saved.Consultation.Count)
+        Assert.Equal("Review in two weeks", saved.Consultation(0).CText40)
+        Assert.True(saved.Consultation(0).CBool140)
+    End Sub
+
+    Private Shared Sub SaveConsultation()
+        DataAdapterFactory.Provider = New SimpleDataAdapterFactory()
+        Dim data As New ConsultationDataSet()
+        Dim consultation As ConsultationDataSet.ConsultationRow = data.Consultation.NewConsultationRow()
+        consultation.ConsultationGUID = Guid.NewGuid()
+        consultation.AppointmentGUID = CType(AppDomain.CurrentDomain.GetData("key"), Guid)
+        consultation.CText40 = "Review in two weeks"
+        consultation.CBool140 = True
+        data.Consultation.AddConsultationRow(consultation)
+        DataAdapterFactory.GetConsultationDataAdapter().Update(data)
     End Sub
 
     <Fact>

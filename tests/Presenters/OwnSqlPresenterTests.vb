@@ -187,6 +187,50 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
+        ' J80: the appointment summary lists the appointments of the days chosen, the last day whole,
+        ' with their client, practitioner and location, and keeps only client appointments when asked.
+        <Fact>
+        Public Sub AppointmentSummary_ListsTheDaysAppointments()
+            InProgramSettings(AddressOf AppointmentSummary)
+        End Sub
+
+        Private Shared Sub AppointmentSummary()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 1)")
+                For Each appointment As String() In {New String() {"11", "2024-05-02 17:30:00", "1"}, New String() {"12", "2024-05-02 12:00:00", "2"}, New String() {"13", "2024-05-03 09:00:00", "1"}}
+                    Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentDate, ClientGUID, PractitionerID, LabelID, AppointmentTypeID, TypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c33" & appointment(0) & "', '" & appointment(1) & "', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, 1, " & appointment(2) & ", 0)")
+                Next
+                Dim view As New SummaryView With {.StartDate = #2024-05-01#, .EndDate = #2024-05-02#}
+                Dim presenter As New vellaLix.MPPresenter.AppointmentSummaryReportPresenter(view)
+
+                presenter.GetAppointmentList(vellaLix.MPPresenter.ApplicationEnums.AppointmentTypes.All)
+                Assert.Equal(2, view.AppointmentList.Rows.Count)
+                presenter.GetAppointmentList(vellaLix.MPPresenter.ApplicationEnums.AppointmentTypes.Appointments)
+                Dim row As DataRow = Assert.Single(view.AppointmentList.Rows.Cast(Of DataRow))
+                Assert.Equal(New Guid("3f2504e0-4f89-11d3-9a0c-0305e82c3311"), row("AppointmentGUID"))
+                Assert.Equal("Lee, Ann", row("ClientLastFirstName"))
+                Assert.Equal("Default User", row("PractitionerFullName"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class SummaryView
+            Implements vellaLix.MPPresenter.IAppointmentSummaryReport
+
+            Public AppointmentList As DataTable
+            Public WriteOnly Property AppointmentListSet As DataTable Implements vellaLix.MPPresenter.IAppointmentSummaryReport.AppointmentList
+                Set(value As DataTable)
+                    AppointmentList = value
+                End Set
+            End Property
+            Public Property StartDate As Date Implements vellaLix.MPPresenter.IAppointmentSummaryReport.StartDate
+            Public Property EndDate As Date Implements vellaLix.MPPresenter.IAppointmentSummaryReport.EndDate
+        End Class
+
         Private Class NewClientView
             Implements vellaLix.MPPresenter.IClientNew
 

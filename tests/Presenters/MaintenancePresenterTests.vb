@@ -10,7 +10,7 @@ Namespace Presenters
 
     <Collection("XpoDefault")>
     Public Class MaintenancePresenterTests
-        Implements IDisposable, ITitles, ICalendarManagement
+        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule
 
         Private ReadOnly _file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sdf")
         Private ReadOnly _connectionString As String = "Data Source=" & _file
@@ -36,7 +36,11 @@ Namespace Presenters
         Public Property TitlesList As XPCollection(Of Titles) Implements ITitles.TitlesList
         Public Property UserList As XPCollection(Of Users) Implements ICalendarManagement.UserList
         Public Property CalendarList As XPCollection(Of CalendarVisibility) Implements ICalendarManagement.CalendarList
-        Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID
+        Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID, IPractitionerSchedule.UserID
+        Public Property Practitioners As vellaLix.MPBF.vwAvailableCalendarsDataSet_1 Implements IPractitionerSchedule.Practitioners
+        Public Property ScheduleList As XPCollection(Of PractitionerSchedule) Implements IPractitionerSchedule.ScheduleList
+        Public Sub UpdateSchedule() Implements IPractitionerSchedule.UpdateSchedule
+        End Sub
 
         ' J94: the titles list keeps a new title pending until Update saves it.
         <Fact>
@@ -76,6 +80,21 @@ Namespace Presenters
             presenter.SaveChanges()
             Assert.True(CBool(Query("SELECT [ShowCalendar] FROM [CalendarVisibility] WHERE [PractitionerID] = 1").Rows(0)(0)))
             Assert.Equal(2, Query("SELECT * FROM [CalendarVisibility] WHERE [UserID] = 1").Rows.Count)
+        End Sub
+
+        ' J20: a practitioner's working hours are saved with UpdateSchedule, and taking one out of the
+        ' list deletes it at the next save.
+        <Fact>
+        Public Sub PractitionerSchedule_SavesAddedHoursAndDeletesRemovedOnes()
+            Dim presenter As New PractitionerSchedulePresenter(Me)
+            ScheduleList.Add(New PractitionerSchedule(presenter.Session) With {.ResourceID = 1, .StartDate = #2024-05-06 09:00:00#, .EndDate = #2024-05-06 17:00:00#, .Subject = "Clinic"})
+            presenter.UpdateSchedule()
+            Assert.Equal("Clinic", Query("SELECT [Subject] FROM [PractitionerSchedule] WHERE [ResourceID] = 1").Rows(0)(0))
+
+            presenter.GetSchedules()
+            ScheduleList.Remove(Assert.Single(ScheduleList.Cast(Of PractitionerSchedule)))
+            presenter.UpdateSchedule()
+            Assert.Equal(0, Query("SELECT * FROM [PractitionerSchedule]").Rows.Count)
         End Sub
 
     End Class

@@ -10,7 +10,7 @@ Namespace Presenters
 
     <Collection("XpoDefault")>
     Public Class MaintenancePresenterTests
-        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule
+        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule, IExpensesMasterReport
 
         Private ReadOnly _file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sdf")
         Private ReadOnly _connectionString As String = "Data Source=" & _file
@@ -41,6 +41,16 @@ Namespace Presenters
         Public Property ScheduleList As XPCollection(Of PractitionerSchedule) Implements IPractitionerSchedule.ScheduleList
         Public Sub UpdateSchedule() Implements IPractitionerSchedule.UpdateSchedule
         End Sub
+        Public Expenses As XPCollection(Of Expenses)
+        Public WriteOnly Property ExpensesList As XPCollection(Of Expenses) Implements IExpensesMasterReport.ExpensesList
+            Set(value As XPCollection(Of Expenses))
+                Expenses = value
+            End Set
+        End Property
+        Public ReadOnly Property GSTRate As Double = 10 Implements IExpensesMasterReport.GSTRate
+        Public Property StartDate As Date Implements IExpensesMasterReport.StartDate
+        Public Property EndDate As Date Implements IExpensesMasterReport.EndDate
+        Public Property CategoryExpenses As XPCollection(Of CategoryExpenses) Implements IExpensesMasterReport.CategoryExpenses
 
         ' J94: the titles list keeps a new title pending until Update saves it.
         <Fact>
@@ -95,6 +105,30 @@ Namespace Presenters
             ScheduleList.Remove(Assert.Single(ScheduleList.Cast(Of PractitionerSchedule)))
             presenter.UpdateSchedule()
             Assert.Equal(0, Query("SELECT * FROM [PractitionerSchedule]").Rows.Count)
+        End Sub
+
+        ' J89: the expenses of the chosen days, the last day whole, show the GST their totals hold at
+        ' the practice's rate; an expense entered and saved is kept.
+        <Fact>
+        Public Sub Expenses_ListsTheDaysExpensesWithTheirGst()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim kept As New Expenses(uow) With {.ExpenseDate = #2024-05-02 18:00:00#, .TotalAmount = 110D, .IsGSTIncluded = True, .Description = "Rent"}
+                Dim free As New Expenses(uow) With {.ExpenseDate = #2024-05-01 09:00:00#, .TotalAmount = 40D, .IsGSTIncluded = False, .Description = "Stamps"}
+                Dim later As New Expenses(uow) With {.ExpenseDate = #2024-05-03 09:00:00#, .TotalAmount = 5D, .Description = "Later"}
+                uow.CommitChanges()
+            End Using
+            StartDate = #2024-05-01#
+            EndDate = #2024-05-02#
+            Using presenter As New ExpensesMasterReportPresenter(Me)
+                presenter.GetExpenseList()
+                Assert.Equal({"Rent", "Stamps"}, Expenses.Cast(Of Expenses).Select(Function(e) e.Description).OrderBy(Function(d) d).ToArray())
+                Assert.Equal(10D, Expenses.Cast(Of Expenses).First(Function(e) e.Description = "Rent").GSTAmount)
+                Assert.Equal(0D, Expenses.Cast(Of Expenses).First(Function(e) e.Description = "Stamps").GSTAmount)
+
+                Expenses.Add(New Expenses(presenter.Session) With {.ExpenseDate = #2024-05-02#, .TotalAmount = 22D, .Description = "Paper"})
+                presenter.Save()
+            End Using
+            Assert.Equal(4, Query("SELECT * FROM [Expenses]").Rows.Count)
         End Sub
 
     End Class

@@ -10,7 +10,7 @@ Namespace Presenters
 
     <Collection("XpoDefault")>
     Public Class MaintenancePresenterTests
-        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule, IExpensesMasterReport
+        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule, IExpensesMasterReport, ITasksMasterReport
 
         Private ReadOnly _file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sdf")
         Private ReadOnly _connectionString As String = "Data Source=" & _file
@@ -48,9 +48,27 @@ Namespace Presenters
             End Set
         End Property
         Public ReadOnly Property GSTRate As Double = 10 Implements IExpensesMasterReport.GSTRate
-        Public Property StartDate As Date Implements IExpensesMasterReport.StartDate
-        Public Property EndDate As Date Implements IExpensesMasterReport.EndDate
+        Public Property StartDate As Date Implements IExpensesMasterReport.StartDate, ITasksMasterReport.StartDate
+        Public Property EndDate As Date Implements IExpensesMasterReport.EndDate, ITasksMasterReport.EndDate
         Public Property CategoryExpenses As XPCollection(Of CategoryExpenses) Implements IExpensesMasterReport.CategoryExpenses
+        Public Tasks As XPCollection(Of Task)
+        Public WriteOnly Property TaskList As XPCollection(Of Task) Implements ITasksMasterReport.TaskList
+            Set(value As XPCollection(Of Task))
+                Tasks = value
+            End Set
+        End Property
+        Public WriteOnly Property ClientList As XPCollection(Of Client) Implements ITasksMasterReport.ClientList
+            Set(value As XPCollection(Of Client))
+            End Set
+        End Property
+        Public WriteOnly Property PractitionerList As XPCollection(Of Users) Implements ITasksMasterReport.PractitionerList
+            Set(value As XPCollection(Of Users))
+            End Set
+        End Property
+        Public WriteOnly Property TaskTemplateList As XPCollection(Of TaskTemplate) Implements ITasksMasterReport.TaskTemplateList
+            Set(value As XPCollection(Of TaskTemplate))
+            End Set
+        End Property
 
         ' J94: the titles list keeps a new title pending until Update saves it.
         <Fact>
@@ -129,6 +147,30 @@ Namespace Presenters
                 presenter.Save()
             End Using
             Assert.Equal(4, Query("SELECT * FROM [Expenses]").Rows.Count)
+        End Sub
+
+        ' J88: the task list holds the tasks due on the chosen days, the last day whole, and those with
+        ' no due date, earliest first, but no SMS replies; a completed task is saved.
+        <Fact>
+        Public Sub TasksMasterReport_ListsTheTasksDueOnTheDays()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim late As New Task(uow) With {.Message = "Late", .DateDue = #2024-05-02 18:00:00#}
+                Dim early As New Task(uow) With {.Message = "Early", .DateDue = #2024-05-01 08:00:00#}
+                Dim open As New Task(uow) With {.Message = "Open"}
+                Dim reply As New Task(uow) With {.Message = "Reply", .DateDue = #2024-05-01 09:00:00#, .IsSMSReply = True}
+                Dim after As New Task(uow) With {.Message = "After", .DateDue = #2024-05-03 08:00:00#}
+                uow.CommitChanges()
+            End Using
+            StartDate = #2024-05-01#
+            EndDate = #2024-05-02#
+            Dim presenter As New TasksMasterReportPresenter(Me)
+            presenter.GetTaskList()
+            Assert.Equal({"Open", "Early", "Late"}, Tasks.Cast(Of Task).Select(Function(t) t.Message).ToArray())
+
+            Tasks.Cast(Of Task).First().Completed = True
+            Assert.True(presenter.HasChanges())
+            presenter.SaveChanges()
+            Assert.True(CBool(Query("SELECT [Completed] FROM [Task] WHERE [Message] = 'Open'").Rows(0)(0)))
         End Sub
 
     End Class

@@ -109,6 +109,9 @@ Namespace DevExpress.XtraBars
         Public Property AllowDelete As Boolean
         Public Property DisableClose As Boolean
         Public Property DisableCustomization As Boolean
+        Public Property AllowLinkLighting As Boolean = True
+        Public Property DefaultGlyphSize As Size
+        Public Property DefaultLargeGlyphSize As Size
     End Class
 
     Public Class Bar
@@ -132,6 +135,8 @@ Namespace DevExpress.XtraBars
         Public Property DockStyle As BarDockStyle = BarDockStyle.Top
         Public Property FloatLocation As Point
         Public Property Offset As Integer
+        Public Property Size As Size
+        Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
         Public Property Visible As Boolean = True
         Public Property StandaloneBarDockControl As Control
         Public ReadOnly Property OptionsBar As New BarOptions()

@@ -5,6 +5,7 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 Namespace DevExpress.XtraGrid.Views.Base
     Public Class FocusedRowChangedEventArgs
@@ -35,6 +36,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Value As Object
     End Class
 
+    Public Delegate Sub SelectionChangedEventHandler(ByVal sender As Object, ByVal e As DevExpress.Data.SelectionChangedEventArgs)
     Public Delegate Sub CellValueChangedEventHandler(ByVal sender As Object, ByVal e As CellValueChangedEventArgs)
 
     Public Class BaseView
@@ -83,11 +85,65 @@ Namespace DevExpress.XtraGrid.Views.Base
             GridControl?.RefreshDataSource()
         End Sub
 
+        Public Property DataSource As Object
+            Get
+                Return GridControl?.DataSource
+            End Get
+            Set(ByVal value As Object)
+                If GridControl IsNot Nothing Then GridControl.DataSource = value
+            End Set
+        End Property
+
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+        End Sub
+
+        Public Sub SaveLayoutToXml(ByVal path As String)
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(ByVal path As String)
+        End Sub
+        Public ReadOnly Property RowCount As Integer
+            Get
+                Return If(GridControl Is Nothing, 0, GridControl.BoundRowCount)
+            End Get
+        End Property
+
+        Public Sub ShowPrintPreview()
+            GridControl?.ShowPrintPreview()
+        End Sub
+
+        Public Sub Print()
+            GridControl?.Print()
+        End Sub
+
         Public Sub BeginUpdate()
         End Sub
 
         Public Sub EndUpdate()
         End Sub
+    End Class
+
+    ' The view's filter: clearing it drops the column filters and the find text.
+    Public Class ViewFilter
+        Private ReadOnly _view As ColumnView
+
+        Public Sub New(ByVal view As ColumnView)
+            _view = view
+        End Sub
+
+        Public Sub Clear()
+            _view.ClearColumnsFilter()
+        End Sub
+    End Class
+
+    Public Class ViewOptionsFilter
+        Public Property AllowFilterEditor As Boolean = True
+        Public Property AllowColumnMRUFilterList As Boolean = True
+        Public Property AllowMRUFilterList As Boolean = True
+        Public Property ShowAllTableValuesInFilterPopup As Boolean
     End Class
 
     Public Class ViewAppearances
@@ -104,6 +160,21 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Empty As New AppearanceObject()
         Public ReadOnly Property Lines As New AppearanceObject()
         Public ReadOnly Property HideSelectionRow As New AppearanceObject()
+        Public ReadOnly Property Preview As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButton As New AppearanceObject()
+        Public ReadOnly Property ColumnFilterButtonActive As New AppearanceObject()
+        Public ReadOnly Property FilterCloseButton As New AppearanceObject()
+        Public ReadOnly Property FilterPanel As New AppearanceObject()
+        Public ReadOnly Property GroupFooter As New AppearanceObject()
+        Public ReadOnly Property GroupPanel As New AppearanceObject()
+        Public ReadOnly Property GroupButton As New AppearanceObject()
+        Public ReadOnly Property HorzLine As New AppearanceObject()
+        Public ReadOnly Property VertLine As New AppearanceObject()
+        Public ReadOnly Property RowSeparator As New AppearanceObject()
+        Public ReadOnly Property TopNewRow As New AppearanceObject()
+        Public ReadOnly Property FixedLine As New AppearanceObject()
+        Public ReadOnly Property DetailTip As New AppearanceObject()
+        Public ReadOnly Property CustomizationFormHint As New AppearanceObject()
     End Class
 
     Public Class ColumnView
@@ -115,9 +186,76 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property Columns As GridColumnCollection
         Public Property ActiveFilterString As String
+        Public ReadOnly Property ActiveFilter As New ViewFilter(Me)
+        Public Property ActiveFilterEnabled As Boolean = True
+        Public Property ShowButtonMode As ShowButtonModeEnum
+        Public Property PaintStyleName As String
+        Public Property Images As Object
+        Public ReadOnly Property SortInfo As New GridColumnSortInfoCollection()
+        Public ReadOnly Property FormatConditions As New StyleFormatConditionCollection()
+        Public ReadOnly Property OptionsFilter As New ViewOptionsFilter()
+
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
+        Public Event ShowingEditor As CancelEventHandler
+        Public Event ValidateRow As ValidateRowEventHandler
+        Public Event RowUpdated As RowObjectEventHandler
+        Public Event InvalidRowException As InvalidRowExceptionEventHandler
+        Public Event DataSourceChanged As EventHandler
+        Public Event CustomDrawEmptyForeground As CustomDrawEventHandler
+        Public Event CustomColumnSort As CustomColumnSortEventHandler
+        Public Event CustomColumnGroup As CustomColumnSortEventHandler
+        Public Event LayoutUpgrade As XtraLayout.LayoutUpgradeEventHandler
+        Public Event MouseMove As MouseEventHandler
+        Public Event SelectionChanged As SelectionChangedEventHandler
+        Public Event BeforeLeaveRow As RowAllowEventHandler
+
+        Friend Function OnBeforeLeaveRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New RowAllowEventArgs(rowHandle, True)
+            RaiseEvent BeforeLeaveRow(Me, e)
+            Return e.Allow
+        End Function
+
+        Friend Sub OnSelectionChanged()
+            RaiseEvent SelectionChanged(Me, New DevExpress.Data.SelectionChangedEventArgs())
+        End Sub
+
+        Friend Function OnShowingEditor() As Boolean
+            Dim e As New CancelEventArgs()
+            RaiseEvent ShowingEditor(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        ' The row is validated by the ValidateRow handlers; an invalid row goes to InvalidRowException, whose
+        ' ExceptionMode says whether the row is kept (NoAction, the row stays in edit) or its changes are dropped.
+        Friend Function OnValidateRow(ByVal rowHandle As Integer) As Boolean
+            Dim e As New ValidateRowEventArgs(rowHandle, GetRow(rowHandle))
+            RaiseEvent ValidateRow(Me, e)
+            If e.Valid Then Return True
+            Dim ex As New InvalidRowExceptionEventArgs(rowHandle, e.Row, New Exception(e.ErrorText)) With {.ErrorText = e.ErrorText}
+            RaiseEvent InvalidRowException(Me, ex)
+            If ex.ExceptionMode = ExceptionMode.DisplayError Then MessageBox.Show(If(ex.ErrorText, "Invalid row"), If(ex.WindowCaption, "Error"))
+            Return ex.ExceptionMode = ExceptionMode.Ignore
+        End Function
+
+        Friend Sub OnRowUpdated(ByVal rowHandle As Integer)
+            RaiseEvent RowUpdated(Me, New RowObjectEventArgs(rowHandle, GetRow(rowHandle)))
+        End Sub
+
+        Friend Sub OnDataSourceChanged()
+            RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub OnMouseMove(ByVal e As MouseEventArgs)
+            RaiseEvent MouseMove(Me, e)
+        End Sub
+
+        Friend Function OnCustomDrawEmptyForeground(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle) As Boolean
+            Dim e As New CustomDrawEventArgs(g, bounds, Appearance.Empty)
+            RaiseEvent CustomDrawEmptyForeground(Me, e)
+            Return e.Handled
+        End Function
 
         Friend Sub ColumnsChanged()
             GridControl?.ApplyColumns()
@@ -137,11 +275,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public ReadOnly Property RowCount As Integer
-            Get
-                Return If(GridControl Is Nothing, 0, GridControl.BoundRowCount)
-            End Get
-        End Property
 
         Public ReadOnly Property DataRowCount As Integer
             Get
@@ -272,6 +405,43 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Sub ClearColumnsFilter()
             ActiveFilterString = Nothing
+            For Each c In Columns
+                c.FilterInfo = Nothing
+            Next
+            GridControl?.ApplyFilter()
+        End Sub
+
+        ' Rows whose shown text holds the text stay visible (all rows for an empty text).
+        Public Sub ApplyFindFilter(ByVal text As String)
+            If GridControl Is Nothing Then Return
+            GridControl.FindText = text
+            GridControl.ApplyFilter()
+        End Sub
+
+        Public Function GetVisibleRowHandle(ByVal rowVisibleIndex As Integer) As Integer
+            Return If(GridControl Is Nothing, GridControl.InvalidRowHandle, GridControl.VisibleRowHandle(rowVisibleIndex))
+        End Function
+
+        ' The row handle of the source's row at a list index, and back.
+        Public Function GetRowHandle(ByVal dataSourceIndex As Integer) As Integer
+            Return If(GridControl Is Nothing, GridControl.InvalidRowHandle, GridControl.RowHandleOfListIndex(dataSourceIndex))
+        End Function
+
+        Public Function GetDataSourceRowIndex(ByVal rowHandle As Integer) As Integer
+            Return If(GridControl Is Nothing, -1, GridControl.ListIndexOfRow(rowHandle))
+        End Function
+
+        ' An error text on the focused row's cell of the column (cleared by an empty text).
+        Public Sub SetColumnError(ByVal column As GridColumn, ByVal errorText As String)
+            GridControl?.SetCellError(FocusedRowHandle, column, errorText)
+        End Sub
+
+        Public Sub ExportToXls(ByVal path As String)
+            GridControl?.ExportToXlsx(path)
+        End Sub
+
+        Public Sub ExportToXlsx(ByVal path As String)
+            GridControl?.ExportToXlsx(path)
         End Sub
 
         Public Sub ExpandAllGroups()

@@ -12,6 +12,9 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property ShowEmptyFields As Boolean = True
         Public Property ShowFieldHints As Boolean = True
         Public Property ShowLineForEmptyCard As Boolean
+        Public Property ShowCardExpandButton As Boolean = True
+        Public Property ShowFilterPanelMode As Base.ShowFilterPanelMode
+        Public Property AnimationType As Base.GridAnimationType
     End Class
 
     Public Class CardOptionsBehavior
@@ -19,6 +22,9 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property AutoHorzWidth As Boolean
         Public Property FieldAutoHeight As Boolean
         Public Property AllowExpandCollapse As Boolean = True
+        Public Property CacheValuesOnRowUpdating As Integer
+        Public Property AutoFocusNewCard As Boolean
+        Public Property UseTabKey As Boolean
     End Class
 
     Public Class CardView
@@ -28,8 +34,10 @@ Namespace DevExpress.XtraGrid.Views.Card
         Public Property MaximumCardColumns As Integer = -1
         Public Property MaximumCardRows As Integer = -1
         Public Property VertScrollVisibility As Integer
+        Public Property FocusedCardTopFieldIndex As Integer
         Public Shadows ReadOnly Property OptionsView As New CardOptionsView()
         Public Shadows ReadOnly Property OptionsBehavior As New CardOptionsBehavior()
+        Public Event CustomDrawCardFieldValue As Base.RowCellCustomDrawEventHandler
     End Class
 End Namespace
 
@@ -52,11 +60,16 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Public Property ViewMode As Integer
         Public Property CardsAlignment As Integer
         Public Property ShowCardExpandButton As Boolean = True
+        Public Property ShowCardLines As Boolean = True
+        Public Property CardArrangeRule As Integer
+        Public Property ShowFilterPanelMode As Base.ShowFilterPanelMode
     End Class
 
     Public Class LayoutViewOptionsBehavior
         Public Property Editable As Boolean = True
         Public Property AllowExpandCollapse As Boolean = True
+        Public Property AllowAddRows As Utils.DefaultBoolean
+        Public Property AllowDeleteRows As Utils.DefaultBoolean
     End Class
 
     Public Class LayoutView
@@ -64,6 +77,8 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Public Property CardMinSize As Size
         Public Property TemplateCard As LayoutViewCard
         Public Property CardCaptionFormat As String
+        Public Property CardHorzInterval As Integer
+        Public Property CardVertInterval As Integer
         Public ReadOnly Property OptionsView As New LayoutViewOptionsView()
         Public ReadOnly Property OptionsBehavior As New LayoutViewOptionsBehavior()
         Public ReadOnly Property HiddenItems As New XtraLayout.LayoutItemCollection()
@@ -75,6 +90,12 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class LayoutViewColumn
         Inherits GridColumn
         Public Property LayoutViewField As Views.Layout.LayoutViewField
+        Public ReadOnly Property OptionsField As New OptionsField()
+    End Class
+
+    Public Class OptionsField
+        Public Property SortFilterButtonShowMode As Integer
+        Public Property SortFilterButtonLocation As Integer
     End Class
 End Namespace
 
@@ -121,6 +142,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     Public Class BandedGridView
         Inherits Grid.GridView
         Public ReadOnly Property Bands As New GridBandCollection()
+        Public Overloads Property HorzScrollVisibility As Base.ScrollVisibility
     End Class
 
     Public Class AdvBandedGridView

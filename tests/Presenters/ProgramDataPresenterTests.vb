@@ -1,11 +1,12 @@
-' The presenters and helpers (006) that send their own SQL through the program's data settings (Config), on
-' a fresh solo database that the program's .config names, in a domain of their own as the start tests do.
+' The presenters and helpers (006) that work through the program's data settings (Config, the data
+' adapters the .config names), on a fresh solo database that the program's .config names, in a domain of
+' their own as the start tests do.
 Imports System.IO
 Imports Xunit
 
 Namespace Presenters
 
-    Public Class OwnSqlPresenterTests
+    Public Class ProgramDataPresenterTests
 
         Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
         Private Const RegistryKey As String = "Software\symeLin\vellaLix.Tests.Presenters"
@@ -35,6 +36,7 @@ Namespace Presenters
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", AppDomain.CurrentDomain.GetData("database"))
             vellaLix.UI.My.MyApplication.ConnectData()
+            vellaLix.UI.My.MyApplication.RegisterDataFactories()
         End Sub
 
         Private Shared Sub Execute(ByVal sql As String)
@@ -217,6 +219,53 @@ Namespace Presenters
             End Try
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
+
+        ' J02: the log-in lists the users; once a password is set for one, that password lets the user
+        ' in with their name, access level and admin right, and another does not.
+        <Fact>
+        Public Sub Login_ListsTheUsersAndLetsInTheRightPasswordOnly()
+            InProgramSettings(AddressOf Login)
+        End Sub
+
+        Private Shared Sub Login()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim view As New LoginView()
+                Dim presenter As New vellaLix.MPPresenter.LoginPresenter(view)
+                Assert.Equal("Default User", Assert.Single(view.UserList.Users.Rows.Cast(Of vellaLix.MPBF.dpUserListDataSet.UsersRow)).UserFullName)
+
+                presenter.ResetPassword(vellaLix.MPPresenter.ILogin.ResetType.User, 1, "secret")
+                Assert.False(presenter.Authenticate(1, "Secret"))
+                Assert.True(presenter.Authenticate(1, "secret"))
+                Assert.Equal(1, view.UserID)
+                Assert.Equal("Default User", view.Username)
+                Assert.Equal(2, view.AccessLevel)
+                Assert.True(view.IsAdmin)
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class LoginView
+            Implements vellaLix.MPPresenter.ILogin
+
+            Public Property UserList As vellaLix.MPBF.dpUserListDataSet Implements vellaLix.MPPresenter.ILogin.UserList
+            Public Property Password As String Implements vellaLix.MPPresenter.ILogin.Password
+            Public Property UserID As Integer Implements vellaLix.MPPresenter.ILogin.UserID
+            Public Property Username As String Implements vellaLix.MPPresenter.ILogin.Username
+            Public Property AccessLevel As Integer Implements vellaLix.MPPresenter.ILogin.AccessLevel
+            Public Property Authenticated As Boolean Implements vellaLix.MPPresenter.ILogin.Authenticated
+            Public Property IsAdmin As Boolean Implements vellaLix.MPPresenter.ILogin.IsAdmin
+            Public ReadOnly Property SecurityKey As String Implements vellaLix.MPPresenter.ILogin.SecurityKey
+            Public Function ChangePassword() As String Implements vellaLix.MPPresenter.ILogin.ChangePassword
+                Return "changed"
+            End Function
+            Public Function AuthenticateMe(UserID As Integer, Password As String) As Boolean Implements vellaLix.MPPresenter.ILogin.AuthenticateMe
+                Throw New NotSupportedException()
+            End Function
+        End Class
 
         Private Class SummaryView
             Implements vellaLix.MPPresenter.IAppointmentSummaryReport

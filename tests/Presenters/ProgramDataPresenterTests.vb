@@ -248,6 +248,77 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
+        ' J104, J107: the Options screen numbers a new location after the stored ones and saves the
+        ' practice's division of general practice; the database and the documents are backed up under
+        ' the names the backup list reads, and a document backup puts the documents back.
+        <Fact>
+        Public Sub Options_SavesPracticeOptionsAndBacksUpAndRestores()
+            InProgramSettings(AddressOf Options)
+        End Sub
+
+        Private Shared Sub Options()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim folder As String = Path.GetDirectoryName(CStr(AppDomain.CurrentDomain.GetData("database")))
+                Dim view As New OptionsView With {.Folder = folder, .DivisionOfGeneralPractice = "Northern"}
+                Directory.CreateDirectory(view.DocumentStorageLocal)
+                File.WriteAllText(Path.Combine(view.DocumentStorageLocal, "letter.txt"), "Dear Ann")
+                Dim presenter As New vellaLix.MPPresenter.OptionsPresenter(view)
+                Assert.Equal(2, presenter.GetNextLocationID())
+                Assert.Equal(0, presenter.ModelDBOptionsDivisionOfGP.DBOptions.Rows.Count)
+                presenter.Update_DivisionOfGP()
+                Assert.Equal("Northern", New vellaLix.MPPresenter.OptionsPresenter(view).ModelDBOptionsDivisionOfGP.DBOptions(0).DBOptionValue)
+
+                presenter.DatabaseBackup(view.BackupLocation, "Solo", False, False)
+                presenter.DocumentBackup(view.DocumentStorageLocal, "Local")
+                Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdb_local_*.bak"))
+                Dim documents As String = Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdocs_local_*.zip"))
+                File.Delete(Path.Combine(view.DocumentStorageLocal, "letter.txt"))
+                Assert.True(presenter.RestoreFile(documents, "Local", "Documents"))
+                Assert.Equal("Dear Ann", File.ReadAllText(Path.Combine(view.DocumentStorageLocal, "letter.txt")))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class OptionsView
+            Implements vellaLix.MPPresenter.IOptions
+
+            Public Folder As String
+            Public ReadOnly Property UserID As Integer = 1 Implements vellaLix.MPPresenter.IOptions.UserID
+            Public ReadOnly Property ShowUserAdmin As Boolean Implements vellaLix.MPPresenter.IOptions.ShowUserAdmin
+            Public ReadOnly Property BackupLocation As String Implements vellaLix.MPPresenter.IOptions.BackupLocation
+                Get
+                    Return Path.Combine(Folder, "backup")
+                End Get
+            End Property
+            Public ReadOnly Property UserList As vellaLix.MPBF.dpUserListDataSet.UsersDataTable Implements vellaLix.MPPresenter.IOptions.UserList
+            Public ReadOnly Property DocumentStorageLocal As String Implements vellaLix.MPPresenter.IOptions.DocumentStorageLocal
+                Get
+                    Return Path.Combine(Folder, "documents")
+                End Get
+            End Property
+            Public ReadOnly Property DocumentStorageNetwork As String Implements vellaLix.MPPresenter.IOptions.DocumentStorageNetwork
+            Public ReadOnly Property SettingsAndTemplatesLocation As String Implements vellaLix.MPPresenter.IOptions.SettingsAndTemplatesLocation
+            Public WriteOnly Property PostcodeList As vellaLix.MPBF.PostcodeDataSet Implements vellaLix.MPPresenter.IOptions.PostcodeList
+                Set(value As vellaLix.MPBF.PostcodeDataSet)
+                End Set
+            End Property
+            Public WriteOnly Property StatusBarText As String Implements vellaLix.MPPresenter.IOptions.StatusBarText
+                Set(value As String)
+                End Set
+            End Property
+            Public Property MyCalendarViewerList As vellaLix.MPBF.CalendarVisibilityDataSet Implements vellaLix.MPPresenter.IOptions.MyCalendarViewerList
+            Public Property MyCalendarViewer As vellaLix.MPBF.CalendarVisibilityDataSet.CalendarVisibilityRow Implements vellaLix.MPPresenter.IOptions.MyCalendarViewer
+            Public Property CalendarList As vellaLix.MPBF.CalendarVisibilityDataSet Implements vellaLix.MPPresenter.IOptions.CalendarList
+            Public Property Calendar As vellaLix.MPBF.CalendarVisibilityDataSet.CalendarVisibilityRow Implements vellaLix.MPPresenter.IOptions.Calendar
+            Public Property PractitionerProviders As vellaLix.MPBF.ProviderDetailsDataSet Implements vellaLix.MPPresenter.IOptions.PractitionerProviders
+            Public Property AllPractitionersCanViewAllClients As Boolean Implements vellaLix.MPPresenter.IOptions.AllPractitionersCanViewAllClients
+            Public Property DivisionOfGeneralPractice As String Implements vellaLix.MPPresenter.IOptions.DivisionOfGeneralPractice
+        End Class
+
         Private Class LoginView
             Implements vellaLix.MPPresenter.ILogin
 

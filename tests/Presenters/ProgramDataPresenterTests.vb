@@ -319,6 +319,57 @@ Namespace Presenters
             Public Property DivisionOfGeneralPractice As String Implements vellaLix.MPPresenter.IOptions.DivisionOfGeneralPractice
         End Class
 
+        ' J12, J14: the main window gets the practice's locations, and pops up today's unacknowledged
+        ' note sent to the user until it is acknowledged.
+        <Fact>
+        Public Sub Main_ListsLocationsAndPopsUpTodaysNoteUntilAcknowledged()
+            InProgramSettings(AddressOf MainWindow)
+        End Sub
+
+        Private Shared Sub MainWindow()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim noteFor As Func(Of Integer, String, Guid) = Function(user, text)
+                                                                   Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+                                                                       Dim note As New vellaLix.Data.Notes(uow) With {.SendToUserID = user, .NoteText = text, .NoteDate = Now, .SendAsPopup = True}
+                                                                       uow.CommitChanges()
+                                                                       Return note.NoteGUID
+                                                                   End Using
+                                                               End Function
+                noteFor(2, "For someone else")
+                Dim callBack As Guid = noteFor(1, "Call Ann back")
+                Dim view As New MainView()
+                Dim presenter As New vellaLix.MPPresenter.MainPresenter(view)
+                Assert.Equal("Main", view.LocationList.Locations(0).Location)
+
+                presenter.GetNotification(1)
+                Assert.Equal("Call Ann back", Assert.Single(view.Shown).NoteText)
+                presenter.UpdateNotification(callBack, False)
+                presenter.GetNotification(1)
+                Assert.Single(view.Shown)
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class MainView
+            Implements vellaLix.MPPresenter.IMain
+
+            Public ReadOnly Shown As New List(Of vellaLix.Data.Notes)
+            Public ReadOnly Property PracticeName As String Implements vellaLix.MPPresenter.IMain.PracticeName
+            Public ReadOnly Property CountryCode As Integer Implements vellaLix.MPPresenter.IMain.CountryCode
+            Public ReadOnly Property UserID As Integer = 1 Implements vellaLix.MPPresenter.IMain.UserID
+            Public ReadOnly Property UserName As String Implements vellaLix.MPPresenter.IMain.UserName
+            Public ReadOnly Property AccessLevel As Integer Implements vellaLix.MPPresenter.IMain.AccessLevel
+            Public Property LocationList As vellaLix.MPBF.LocationsDataSet Implements vellaLix.MPPresenter.IMain.LocationList
+            Public Property AlertFormShowing As Boolean Implements vellaLix.MPPresenter.IMain.AlertFormShowing
+            Public Sub ShowNotifier(Note As vellaLix.Data.Notes) Implements vellaLix.MPPresenter.IMain.ShowNotifier
+                Shown.Add(Note)
+            End Sub
+        End Class
+
         Private Class LoginView
             Implements vellaLix.MPPresenter.ILogin
 

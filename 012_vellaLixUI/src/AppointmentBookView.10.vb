@@ -393,8 +393,6 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
         End Set
     End Property
 
-    Public Property ClientGUID As Guid Implements IAppointmentBook.ClientGUID
-
     Private Sub gvWaitList_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles gvWaitList.InitNewRow
         gvWaitList.SetFocusedRowCellValue(colID, New Guid)
         gvWaitList.SetFocusedRowCellValue(colDateAdded, Today)

@@ -8,7 +8,6 @@ Partial Public Class AppointmentBookView
 
   Implements MPPresenter.IPractitionerSchedule
 
-  Public Property ExportCount As Integer
 
 #Region " Available Calendars "
 

@@ -582,11 +582,6 @@ Partial Public Class AppointmentBookView
         End Set
     End Property
 
-    Public ReadOnly Property TaskList() As DevExpress.Xpo.XPCollection(Of Data.Task) Implements IAppointmentBook.TaskList
-        Get
-            Return presenter.TaskList
-        End Get
-    End Property
 
 #End Region
 

@@ -26,7 +26,10 @@ Partial Public Class AppointmentBookView
     ' Properties matching Presenter
 
 
-    Public WriteOnly Property TaskList() As DevExpress.Xpo.XPCollection(Of Data.Task) Implements MPPresenter.IAppointmentBook.TaskList
+    Public Property TaskList() As DevExpress.Xpo.XPCollection(Of Data.Task) Implements MPPresenter.IAppointmentBook.TaskList
+        Get
+            Return presenter.TaskList
+        End Get
         Set(ByVal value As DevExpress.Xpo.XPCollection(Of Data.Task))
             ' This text shows in place of an empty due date in both task grids.
             repoDate.NullText = "Due Date not set"

@@ -207,6 +207,5 @@ Partial Public Class MainForm
     Private lastFullSyncStartTime As Date
     Private _nextFullSyncStartTime As Date
     Private _SyncInProgress As Boolean
-    Private LastActiveTemplateName As String
 
 End Class

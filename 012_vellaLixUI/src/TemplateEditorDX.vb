@@ -294,30 +294,6 @@ Partial Public Class TemplateEditorDX
 
 #End Region
 
-    Private Class CustomRichEditCommandFactoryService
-        Implements IRichEditCommandFactoryService
-        Private ReadOnly imp As IRichEditCommandFactoryService = Nothing
-        Private ReadOnly control As DevExpress.XtraRichEdit.RichEditControl
-        Private ReadOnly saveMethod As SaveAfterPrint
-        Private ReadOnly selectClientMethod As CheckedClientSelection
-        Public Sub New(ByVal control As DevExpress.XtraRichEdit.RichEditControl, _
-                ByVal imp As IRichEditCommandFactoryService, _
-                ByVal method As SaveAfterPrint, ByVal selectClientMethod As CheckedClientSelection)
-            Me.imp = imp
-            Me.control = control
-            Me.saveMethod = method
-            Me.selectClientMethod = selectClientMethod
-        End Sub
-
-        ''' <summary>
-        ''' Every command id goes to the wrapped original factory, so commands behave as they do by
-        ''' default.
-        ''' </summary>
-        Public Function CreateCommand(ByVal id As RichEditCommandId) As DevExpress.XtraRichEdit.Commands.RichEditCommand Implements IRichEditCommandFactoryService.CreateCommand
-            Return Me.imp.CreateCommand(id)
-        End Function
-    End Class
-
 #Region "  Spell checker  "
 
 

@@ -34,6 +34,11 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         Public ReadOnly Property ViewCollection As New List(Of BaseView)
+        Public ReadOnly Property Views As List(Of BaseView)
+            Get
+                Return ViewCollection
+            End Get
+        End Property
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property LevelTree As New GridLevelNode()
         Public Property UseEmbeddedNavigator As Boolean

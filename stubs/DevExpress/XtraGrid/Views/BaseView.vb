@@ -5,6 +5,7 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 Namespace DevExpress.XtraGrid.Views.Base
@@ -94,7 +95,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Set
         End Property
 
-        Public Sub SaveLayoutToRegistry(ByVal path As String)
+        Public Sub SaveLayoutToRegistry(ByVal path As String, Optional ByVal options As OptionsLayoutGrid = Nothing)
         End Sub
 
         Public Sub RestoreLayoutFromRegistry(ByVal path As String)

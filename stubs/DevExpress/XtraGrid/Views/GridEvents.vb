@@ -3,15 +3,9 @@
 Imports System.Drawing
 Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraEditors.Controls
 
 Namespace DevExpress.XtraGrid.Views.Base
-    Public Enum ExceptionMode
-        DisplayError
-        ThrowException
-        NoAction
-        Ignore
-    End Enum
-
     Public Class RowEventArgs
         Inherits EventArgs
         Public Sub New(ByVal rowHandle As Integer)
@@ -45,7 +39,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Me.Exception = exception
         End Sub
         Public ReadOnly Property Exception As Exception
-        Public Property ExceptionMode As ExceptionMode
+        Public Property ExceptionMode As ExceptionMode = ExceptionMode.DisplayError
         Public Property ErrorText As String
         Public Property WindowCaption As String
     End Class
@@ -65,6 +59,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Me.Graphics = graphics
             Me.Bounds = bounds
             Me.Appearance = appearance
+            Me.Cache = New XtraScheduler.Drawing.GraphicsCache(graphics)
         End Sub
         Public ReadOnly Property Graphics As Graphics
         Public ReadOnly Property Bounds As Rectangle

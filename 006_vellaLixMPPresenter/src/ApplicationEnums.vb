@@ -195,6 +195,7 @@ Public Class ApplicationEnums
         Supplements = Supplement
         TaskTemplate = Task
         Titles = Title
+        Referrers = Referrer
     End Enum
 
     Public Enum SQLSyncArchitecture

@@ -9,7 +9,7 @@ Namespace Presenters
     Public Class ProgramDataPresenterTests
 
         Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
-        Private Const RegistryKey As String = "Software\symeLin\vellaLix.Tests.Presenters"
+        Private Const RegistryRoot As String = "Software\symeLin\vellaLix.Tests.Presenters"
 
         ' Runs check in a domain whose settings are the program's, pointed at a new solo database.
         Private Shared Sub InProgramSettings(ByVal check As CrossAppDomainDelegate)
@@ -18,18 +18,26 @@ Namespace Presenters
             Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
             Dim settings As XElement = XElement.Load(ProgramPath & ".config")
             settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
-            settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\" & RegistryKey
+            Dim registryKey As String = RegistryRoot & "\" & Path.GetFileName(folder)
+            settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\" & registryKey
             settings.Save(configFile)
             Dim domain As AppDomain = AppDomain.CreateDomain("presenters", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
             Try
                 domain.SetData("database", Path.Combine(folder, "vellaLix.sdf"))
+                domain.SetData("registry", registryKey)
                 domain.DoCallBack(check)
                 Assert.Equal("", domain.GetData("failure"))
             Finally
+                ' The settings are taken out of the registry inside the domain, whose registry keys
+                ' would otherwise still write them back when the domain goes.
+                domain.DoCallBack(AddressOf ForgetSettings)
                 AppDomain.Unload(domain)
-                Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegistryKey, False)
                 Directory.Delete(folder, True)
             End Try
+        End Sub
+
+        Private Shared Sub ForgetSettings()
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(CStr(AppDomain.CurrentDomain.GetData("registry")), False)
         End Sub
 
         Private Shared Sub Connect()

@@ -378,6 +378,52 @@ Namespace Presenters
             End Sub
         End Class
 
+        ' J105: user administration lists the users with their access levels, numbers a new user after
+        ' the stored ones, and saves changes to a user.
+        <Fact>
+        Public Sub Users_ListsNumbersAndSavesUsers()
+            InProgramSettings(AddressOf UserAdministration)
+        End Sub
+
+        Private Shared Sub UserAdministration()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim view As New UsersView()
+                Dim presenter As New vellaLix.MPPresenter.UsersPresenter(view)
+                presenter.Init()
+                Assert.Equal(2, view.AccessList.AccessLevels.Rows.Count)
+                Assert.Equal(2, presenter.GetNextUserID())
+                presenter.SelectUser(1)
+                view.User.UserFirstname = "Ann"
+                presenter.Save()
+                Using session As New DevExpress.Xpo.Session()
+                    Assert.Equal("Ann", session.GetObjectByKey(Of vellaLix.Data.Users)(1).UserFirstname)
+                End Using
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class UsersView
+            Implements vellaLix.MPPresenter.IUsers
+
+            Public Property UserList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Users) Implements vellaLix.MPPresenter.IUsers.UserList
+            Public Property User As vellaLix.Data.Users Implements vellaLix.MPPresenter.IUsers.User
+            Public Property TitleList As vellaLix.MPBF.TitlesDataSet Implements vellaLix.MPPresenter.IUsers.TitleList
+            Public Property AccessList As vellaLix.MPBF.AccessLevelsDataSet Implements vellaLix.MPPresenter.IUsers.AccessList
+            Public WriteOnly Property SMSTemplateList As vellaLix.MPBF.TemplatesDataSet Implements vellaLix.MPPresenter.IUsers.SMSTemplateList
+                Set(value As vellaLix.MPBF.TemplatesDataSet)
+                End Set
+            End Property
+            Public WriteOnly Property EmailTemplateList As vellaLix.MPBF.TemplatesDataSet Implements vellaLix.MPPresenter.IUsers.EmailTemplateList
+                Set(value As vellaLix.MPBF.TemplatesDataSet)
+                End Set
+            End Property
+            Public Property PermissionsList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Permissions) Implements vellaLix.MPPresenter.IUsers.PermissionsList
+        End Class
+
         Private Class LoginView
             Implements vellaLix.MPPresenter.ILogin
 

@@ -9,7 +9,7 @@ Namespace Presenters
     Public Class ProgramDataPresenterTests
 
         Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
-        Private Const RegistryKey As String = "Software\symeLin\vellaLix.Tests.Presenters"
+        Private Const RegistryRoot As String = "Software\symeLin\vellaLix.Tests.Presenters"
 
         ' Runs check in a domain whose settings are the program's, pointed at a new solo database.
         Private Shared Sub InProgramSettings(ByVal check As CrossAppDomainDelegate)
@@ -18,18 +18,26 @@ Namespace Presenters
             Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
             Dim settings As XElement = XElement.Load(ProgramPath & ".config")
             settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
-            settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\" & RegistryKey
+            Dim registryKey As String = RegistryRoot & "\" & Path.GetFileName(folder)
+            settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\" & registryKey
             settings.Save(configFile)
             Dim domain As AppDomain = AppDomain.CreateDomain("presenters", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
             Try
                 domain.SetData("database", Path.Combine(folder, "vellaLix.sdf"))
+                domain.SetData("registry", registryKey)
                 domain.DoCallBack(check)
                 Assert.Equal("", domain.GetData("failure"))
             Finally
+                ' The settings are taken out of the registry inside the domain, whose registry keys
+                ' would otherwise still write them back when the domain goes.
+                domain.DoCallBack(AddressOf ForgetSettings)
                 AppDomain.Unload(domain)
-                Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegistryKey, False)
                 Directory.Delete(folder, True)
             End Try
+        End Sub
+
+        Private Shared Sub ForgetSettings()
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(CStr(AppDomain.CurrentDomain.GetData("registry")), False)
         End Sub
 
         Private Shared Sub Connect()
@@ -368,6 +376,52 @@ Namespace Presenters
             Public Sub ShowNotifier(Note As vellaLix.Data.Notes) Implements vellaLix.MPPresenter.IMain.ShowNotifier
                 Shown.Add(Note)
             End Sub
+        End Class
+
+        ' J105: user administration lists the users with their access levels, numbers a new user after
+        ' the stored ones, and saves changes to a user.
+        <Fact>
+        Public Sub Users_ListsNumbersAndSavesUsers()
+            InProgramSettings(AddressOf UserAdministration)
+        End Sub
+
+        Private Shared Sub UserAdministration()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim view As New UsersView()
+                Dim presenter As New vellaLix.MPPresenter.UsersPresenter(view)
+                presenter.Init()
+                Assert.Equal(2, view.AccessList.AccessLevels.Rows.Count)
+                Assert.Equal(2, presenter.GetNextUserID())
+                presenter.SelectUser(1)
+                view.User.UserFirstname = "Ann"
+                presenter.Save()
+                Using session As New DevExpress.Xpo.Session()
+                    Assert.Equal("Ann", session.GetObjectByKey(Of vellaLix.Data.Users)(1).UserFirstname)
+                End Using
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class UsersView
+            Implements vellaLix.MPPresenter.IUsers
+
+            Public Property UserList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Users) Implements vellaLix.MPPresenter.IUsers.UserList
+            Public Property User As vellaLix.Data.Users Implements vellaLix.MPPresenter.IUsers.User
+            Public Property TitleList As vellaLix.MPBF.TitlesDataSet Implements vellaLix.MPPresenter.IUsers.TitleList
+            Public Property AccessList As vellaLix.MPBF.AccessLevelsDataSet Implements vellaLix.MPPresenter.IUsers.AccessList
+            Public WriteOnly Property SMSTemplateList As vellaLix.MPBF.TemplatesDataSet Implements vellaLix.MPPresenter.IUsers.SMSTemplateList
+                Set(value As vellaLix.MPBF.TemplatesDataSet)
+                End Set
+            End Property
+            Public WriteOnly Property EmailTemplateList As vellaLix.MPBF.TemplatesDataSet Implements vellaLix.MPPresenter.IUsers.EmailTemplateList
+                Set(value As vellaLix.MPBF.TemplatesDataSet)
+                End Set
+            End Property
+            Public Property PermissionsList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Permissions) Implements vellaLix.MPPresenter.IUsers.PermissionsList
         End Class
 
         Private Class LoginView

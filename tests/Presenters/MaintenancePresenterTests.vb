@@ -10,7 +10,7 @@ Namespace Presenters
 
     <Collection("XpoDefault")>
     Public Class MaintenancePresenterTests
-        Implements IDisposable, ITitles, ICalendarManagement
+        Implements IDisposable, ITitles, ICalendarManagement, IPractitionerSchedule, IExpensesMasterReport, ITasksMasterReport
 
         Private ReadOnly _file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sdf")
         Private ReadOnly _connectionString As String = "Data Source=" & _file
@@ -36,7 +36,39 @@ Namespace Presenters
         Public Property TitlesList As XPCollection(Of Titles) Implements ITitles.TitlesList
         Public Property UserList As XPCollection(Of Users) Implements ICalendarManagement.UserList
         Public Property CalendarList As XPCollection(Of CalendarVisibility) Implements ICalendarManagement.CalendarList
-        Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID
+        Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID, IPractitionerSchedule.UserID
+        Public Property Practitioners As vellaLix.MPBF.vwAvailableCalendarsDataSet_1 Implements IPractitionerSchedule.Practitioners
+        Public Property ScheduleList As XPCollection(Of PractitionerSchedule) Implements IPractitionerSchedule.ScheduleList
+        Public Sub UpdateSchedule() Implements IPractitionerSchedule.UpdateSchedule
+        End Sub
+        Public Expenses As XPCollection(Of Expenses)
+        Public WriteOnly Property ExpensesList As XPCollection(Of Expenses) Implements IExpensesMasterReport.ExpensesList
+            Set(value As XPCollection(Of Expenses))
+                Expenses = value
+            End Set
+        End Property
+        Public ReadOnly Property GSTRate As Double = 10 Implements IExpensesMasterReport.GSTRate
+        Public Property StartDate As Date Implements IExpensesMasterReport.StartDate, ITasksMasterReport.StartDate
+        Public Property EndDate As Date Implements IExpensesMasterReport.EndDate, ITasksMasterReport.EndDate
+        Public Property CategoryExpenses As XPCollection(Of CategoryExpenses) Implements IExpensesMasterReport.CategoryExpenses
+        Public Tasks As XPCollection(Of Task)
+        Public WriteOnly Property TaskList As XPCollection(Of Task) Implements ITasksMasterReport.TaskList
+            Set(value As XPCollection(Of Task))
+                Tasks = value
+            End Set
+        End Property
+        Public WriteOnly Property ClientList As XPCollection(Of Client) Implements ITasksMasterReport.ClientList
+            Set(value As XPCollection(Of Client))
+            End Set
+        End Property
+        Public WriteOnly Property PractitionerList As XPCollection(Of Users) Implements ITasksMasterReport.PractitionerList
+            Set(value As XPCollection(Of Users))
+            End Set
+        End Property
+        Public WriteOnly Property TaskTemplateList As XPCollection(Of TaskTemplate) Implements ITasksMasterReport.TaskTemplateList
+            Set(value As XPCollection(Of TaskTemplate))
+            End Set
+        End Property
 
         ' J94: the titles list keeps a new title pending until Update saves it.
         <Fact>
@@ -76,6 +108,69 @@ Namespace Presenters
             presenter.SaveChanges()
             Assert.True(CBool(Query("SELECT [ShowCalendar] FROM [CalendarVisibility] WHERE [PractitionerID] = 1").Rows(0)(0)))
             Assert.Equal(2, Query("SELECT * FROM [CalendarVisibility] WHERE [UserID] = 1").Rows.Count)
+        End Sub
+
+        ' J20: a practitioner's working hours are saved with UpdateSchedule, and taking one out of the
+        ' list deletes it at the next save.
+        <Fact>
+        Public Sub PractitionerSchedule_SavesAddedHoursAndDeletesRemovedOnes()
+            Dim presenter As New PractitionerSchedulePresenter(Me)
+            ScheduleList.Add(New PractitionerSchedule(presenter.Session) With {.ResourceID = 1, .StartDate = #2024-05-06 09:00:00#, .EndDate = #2024-05-06 17:00:00#, .Subject = "Clinic"})
+            presenter.UpdateSchedule()
+            Assert.Equal("Clinic", Query("SELECT [Subject] FROM [PractitionerSchedule] WHERE [ResourceID] = 1").Rows(0)(0))
+
+            presenter.GetSchedules()
+            ScheduleList.Remove(Assert.Single(ScheduleList.Cast(Of PractitionerSchedule)))
+            presenter.UpdateSchedule()
+            Assert.Equal(0, Query("SELECT * FROM [PractitionerSchedule]").Rows.Count)
+        End Sub
+
+        ' J89: the expenses of the chosen days, the last day whole, show the GST their totals hold at
+        ' the practice's rate; an expense entered and saved is kept.
+        <Fact>
+        Public Sub Expenses_ListsTheDaysExpensesWithTheirGst()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim kept As New Expenses(uow) With {.ExpenseDate = #2024-05-02 18:00:00#, .TotalAmount = 110D, .IsGSTIncluded = True, .Description = "Rent"}
+                Dim free As New Expenses(uow) With {.ExpenseDate = #2024-05-01 09:00:00#, .TotalAmount = 40D, .IsGSTIncluded = False, .Description = "Stamps"}
+                Dim later As New Expenses(uow) With {.ExpenseDate = #2024-05-03 09:00:00#, .TotalAmount = 5D, .Description = "Later"}
+                uow.CommitChanges()
+            End Using
+            StartDate = #2024-05-01#
+            EndDate = #2024-05-02#
+            Using presenter As New ExpensesMasterReportPresenter(Me)
+                presenter.GetExpenseList()
+                Assert.Equal({"Rent", "Stamps"}, Expenses.Cast(Of Expenses).Select(Function(e) e.Description).OrderBy(Function(d) d).ToArray())
+                Assert.Equal(10D, Expenses.Cast(Of Expenses).First(Function(e) e.Description = "Rent").GSTAmount)
+                Assert.Equal(0D, Expenses.Cast(Of Expenses).First(Function(e) e.Description = "Stamps").GSTAmount)
+
+                Expenses.Add(New Expenses(presenter.Session) With {.ExpenseDate = #2024-05-02#, .TotalAmount = 22D, .Description = "Paper"})
+                presenter.Save()
+            End Using
+            Assert.Equal(4, Query("SELECT * FROM [Expenses]").Rows.Count)
+        End Sub
+
+        ' J88: the task list holds the tasks due on the chosen days, the last day whole, and those with
+        ' no due date, earliest first, but no SMS replies; a completed task is saved.
+        <Fact>
+        Public Sub TasksMasterReport_ListsTheTasksDueOnTheDays()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim late As New Task(uow) With {.Message = "Late", .DateDue = #2024-05-02 18:00:00#}
+                Dim early As New Task(uow) With {.Message = "Early", .DateDue = #2024-05-01 08:00:00#}
+                Dim open As New Task(uow) With {.Message = "Open"}
+                Dim reply As New Task(uow) With {.Message = "Reply", .DateDue = #2024-05-01 09:00:00#, .IsSMSReply = True}
+                Dim after As New Task(uow) With {.Message = "After", .DateDue = #2024-05-03 08:00:00#}
+                uow.CommitChanges()
+            End Using
+            StartDate = #2024-05-01#
+            EndDate = #2024-05-02#
+            Dim presenter As New TasksMasterReportPresenter(Me)
+            presenter.GetTaskList()
+            Assert.Equal({"Open", "Early", "Late"}, Tasks.Cast(Of Task).Select(Function(t) t.Message).ToArray())
+
+            Tasks.Cast(Of Task).First().Completed = True
+            Assert.True(presenter.HasChanges())
+            presenter.SaveChanges()
+            Assert.True(CBool(Query("SELECT [Completed] FROM [Task] WHERE [Message] = 'Open'").Rows(0)(0)))
         End Sub
 
     End Class

@@ -1,11 +1,12 @@
-' The presenters and helpers (006) that send their own SQL through the program's data settings (Config), on
-' a fresh solo database that the program's .config names, in a domain of their own as the start tests do.
+' The presenters and helpers (006) that work through the program's data settings (Config, the data
+' adapters the .config names), on a fresh solo database that the program's .config names, in a domain of
+' their own as the start tests do.
 Imports System.IO
 Imports Xunit
 
 Namespace Presenters
 
-    Public Class OwnSqlPresenterTests
+    Public Class ProgramDataPresenterTests
 
         Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.SplashForm).Assembly.Location
         Private Const RegistryKey As String = "Software\symeLin\vellaLix.Tests.Presenters"
@@ -35,6 +36,7 @@ Namespace Presenters
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", AppDomain.CurrentDomain.GetData("database"))
             vellaLix.UI.My.MyApplication.ConnectData()
+            vellaLix.UI.My.MyApplication.RegisterDataFactories()
         End Sub
 
         Private Shared Sub Execute(ByVal sql As String)
@@ -186,6 +188,219 @@ Namespace Presenters
             End Try
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
+
+        ' J80: the appointment summary lists the appointments of the days chosen, the last day whole,
+        ' with their client, practitioner and location, and keeps only client appointments when asked.
+        <Fact>
+        Public Sub AppointmentSummary_ListsTheDaysAppointments()
+            InProgramSettings(AddressOf AppointmentSummary)
+        End Sub
+
+        Private Shared Sub AppointmentSummary()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 1)")
+                For Each appointment As String() In {New String() {"11", "2024-05-02 17:30:00", "1"}, New String() {"12", "2024-05-02 12:00:00", "2"}, New String() {"13", "2024-05-03 09:00:00", "1"}}
+                    Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentDate, ClientGUID, PractitionerID, LabelID, AppointmentTypeID, TypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c33" & appointment(0) & "', '" & appointment(1) & "', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, 1, " & appointment(2) & ", 0)")
+                Next
+                Dim view As New SummaryView With {.StartDate = #2024-05-01#, .EndDate = #2024-05-02#}
+                Dim presenter As New vellaLix.MPPresenter.AppointmentSummaryReportPresenter(view)
+
+                presenter.GetAppointmentList(vellaLix.MPPresenter.ApplicationEnums.AppointmentTypes.All)
+                Assert.Equal(2, view.AppointmentList.Rows.Count)
+                presenter.GetAppointmentList(vellaLix.MPPresenter.ApplicationEnums.AppointmentTypes.Appointments)
+                Dim row As DataRow = Assert.Single(view.AppointmentList.Rows.Cast(Of DataRow))
+                Assert.Equal(New Guid("3f2504e0-4f89-11d3-9a0c-0305e82c3311"), row("AppointmentGUID"))
+                Assert.Equal("Lee, Ann", row("ClientLastFirstName"))
+                Assert.Equal("Default User", row("PractitionerFullName"))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J02: the log-in lists the users; once a password is set for one, that password lets the user
+        ' in with their name, access level and admin right, and another does not.
+        <Fact>
+        Public Sub Login_ListsTheUsersAndLetsInTheRightPasswordOnly()
+            InProgramSettings(AddressOf Login)
+        End Sub
+
+        Private Shared Sub Login()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim view As New LoginView()
+                Dim presenter As New vellaLix.MPPresenter.LoginPresenter(view)
+                Assert.Equal("Default User", Assert.Single(view.UserList.Users.Rows.Cast(Of vellaLix.MPBF.dpUserListDataSet.UsersRow)).UserFullName)
+
+                presenter.ResetPassword(vellaLix.MPPresenter.ILogin.ResetType.User, 1, "secret")
+                Assert.False(presenter.Authenticate(1, "Secret"))
+                Assert.True(presenter.Authenticate(1, "secret"))
+                Assert.Equal(1, view.UserID)
+                Assert.Equal("Default User", view.Username)
+                Assert.Equal(2, view.AccessLevel)
+                Assert.True(view.IsAdmin)
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        ' J104, J107: the Options screen numbers a new location after the stored ones and saves the
+        ' practice's division of general practice; the database and the documents are backed up under
+        ' the names the backup list reads, and a document backup puts the documents back.
+        <Fact>
+        Public Sub Options_SavesPracticeOptionsAndBacksUpAndRestores()
+            InProgramSettings(AddressOf Options)
+        End Sub
+
+        Private Shared Sub Options()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim folder As String = Path.GetDirectoryName(CStr(AppDomain.CurrentDomain.GetData("database")))
+                Dim view As New OptionsView With {.Folder = folder, .DivisionOfGeneralPractice = "Northern"}
+                Directory.CreateDirectory(view.DocumentStorageLocal)
+                File.WriteAllText(Path.Combine(view.DocumentStorageLocal, "letter.txt"), "Dear Ann")
+                Dim presenter As New vellaLix.MPPresenter.OptionsPresenter(view)
+                Assert.Equal(2, presenter.GetNextLocationID())
+                Assert.Equal(0, presenter.ModelDBOptionsDivisionOfGP.DBOptions.Rows.Count)
+                presenter.Update_DivisionOfGP()
+                Assert.Equal("Northern", New vellaLix.MPPresenter.OptionsPresenter(view).ModelDBOptionsDivisionOfGP.DBOptions(0).DBOptionValue)
+
+                presenter.DatabaseBackup(view.BackupLocation, "Solo", False, False)
+                presenter.DocumentBackup(view.DocumentStorageLocal, "Local")
+                Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdb_local_*.bak"))
+                Dim documents As String = Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdocs_local_*.zip"))
+                File.Delete(Path.Combine(view.DocumentStorageLocal, "letter.txt"))
+                Assert.True(presenter.RestoreFile(documents, "Local", "Documents"))
+                Assert.Equal("Dear Ann", File.ReadAllText(Path.Combine(view.DocumentStorageLocal, "letter.txt")))
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class OptionsView
+            Implements vellaLix.MPPresenter.IOptions
+
+            Public Folder As String
+            Public ReadOnly Property UserID As Integer = 1 Implements vellaLix.MPPresenter.IOptions.UserID
+            Public ReadOnly Property ShowUserAdmin As Boolean Implements vellaLix.MPPresenter.IOptions.ShowUserAdmin
+            Public ReadOnly Property BackupLocation As String Implements vellaLix.MPPresenter.IOptions.BackupLocation
+                Get
+                    Return Path.Combine(Folder, "backup")
+                End Get
+            End Property
+            Public ReadOnly Property UserList As vellaLix.MPBF.dpUserListDataSet.UsersDataTable Implements vellaLix.MPPresenter.IOptions.UserList
+            Public ReadOnly Property DocumentStorageLocal As String Implements vellaLix.MPPresenter.IOptions.DocumentStorageLocal
+                Get
+                    Return Path.Combine(Folder, "documents")
+                End Get
+            End Property
+            Public ReadOnly Property DocumentStorageNetwork As String Implements vellaLix.MPPresenter.IOptions.DocumentStorageNetwork
+            Public ReadOnly Property SettingsAndTemplatesLocation As String Implements vellaLix.MPPresenter.IOptions.SettingsAndTemplatesLocation
+            Public WriteOnly Property PostcodeList As vellaLix.MPBF.PostcodeDataSet Implements vellaLix.MPPresenter.IOptions.PostcodeList
+                Set(value As vellaLix.MPBF.PostcodeDataSet)
+                End Set
+            End Property
+            Public WriteOnly Property StatusBarText As String Implements vellaLix.MPPresenter.IOptions.StatusBarText
+                Set(value As String)
+                End Set
+            End Property
+            Public Property MyCalendarViewerList As vellaLix.MPBF.CalendarVisibilityDataSet Implements vellaLix.MPPresenter.IOptions.MyCalendarViewerList
+            Public Property MyCalendarViewer As vellaLix.MPBF.CalendarVisibilityDataSet.CalendarVisibilityRow Implements vellaLix.MPPresenter.IOptions.MyCalendarViewer
+            Public Property CalendarList As vellaLix.MPBF.CalendarVisibilityDataSet Implements vellaLix.MPPresenter.IOptions.CalendarList
+            Public Property Calendar As vellaLix.MPBF.CalendarVisibilityDataSet.CalendarVisibilityRow Implements vellaLix.MPPresenter.IOptions.Calendar
+            Public Property PractitionerProviders As vellaLix.MPBF.ProviderDetailsDataSet Implements vellaLix.MPPresenter.IOptions.PractitionerProviders
+            Public Property AllPractitionersCanViewAllClients As Boolean Implements vellaLix.MPPresenter.IOptions.AllPractitionersCanViewAllClients
+            Public Property DivisionOfGeneralPractice As String Implements vellaLix.MPPresenter.IOptions.DivisionOfGeneralPractice
+        End Class
+
+        ' J12, J14: the main window gets the practice's locations, and pops up today's unacknowledged
+        ' note sent to the user until it is acknowledged.
+        <Fact>
+        Public Sub Main_ListsLocationsAndPopsUpTodaysNoteUntilAcknowledged()
+            InProgramSettings(AddressOf MainWindow)
+        End Sub
+
+        Private Shared Sub MainWindow()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim noteFor As Func(Of Integer, String, Guid) = Function(user, text)
+                                                                   Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+                                                                       Dim note As New vellaLix.Data.Notes(uow) With {.SendToUserID = user, .NoteText = text, .NoteDate = Now, .SendAsPopup = True}
+                                                                       uow.CommitChanges()
+                                                                       Return note.NoteGUID
+                                                                   End Using
+                                                               End Function
+                noteFor(2, "For someone else")
+                Dim callBack As Guid = noteFor(1, "Call Ann back")
+                Dim view As New MainView()
+                Dim presenter As New vellaLix.MPPresenter.MainPresenter(view)
+                Assert.Equal("Main", view.LocationList.Locations(0).Location)
+
+                presenter.GetNotification(1)
+                Assert.Equal("Call Ann back", Assert.Single(view.Shown).NoteText)
+                presenter.UpdateNotification(callBack, False)
+                presenter.GetNotification(1)
+                Assert.Single(view.Shown)
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class MainView
+            Implements vellaLix.MPPresenter.IMain
+
+            Public ReadOnly Shown As New List(Of vellaLix.Data.Notes)
+            Public ReadOnly Property PracticeName As String Implements vellaLix.MPPresenter.IMain.PracticeName
+            Public ReadOnly Property CountryCode As Integer Implements vellaLix.MPPresenter.IMain.CountryCode
+            Public ReadOnly Property UserID As Integer = 1 Implements vellaLix.MPPresenter.IMain.UserID
+            Public ReadOnly Property UserName As String Implements vellaLix.MPPresenter.IMain.UserName
+            Public ReadOnly Property AccessLevel As Integer Implements vellaLix.MPPresenter.IMain.AccessLevel
+            Public Property LocationList As vellaLix.MPBF.LocationsDataSet Implements vellaLix.MPPresenter.IMain.LocationList
+            Public Property AlertFormShowing As Boolean Implements vellaLix.MPPresenter.IMain.AlertFormShowing
+            Public Sub ShowNotifier(Note As vellaLix.Data.Notes) Implements vellaLix.MPPresenter.IMain.ShowNotifier
+                Shown.Add(Note)
+            End Sub
+        End Class
+
+        Private Class LoginView
+            Implements vellaLix.MPPresenter.ILogin
+
+            Public Property UserList As vellaLix.MPBF.dpUserListDataSet Implements vellaLix.MPPresenter.ILogin.UserList
+            Public Property Password As String Implements vellaLix.MPPresenter.ILogin.Password
+            Public Property UserID As Integer Implements vellaLix.MPPresenter.ILogin.UserID
+            Public Property Username As String Implements vellaLix.MPPresenter.ILogin.Username
+            Public Property AccessLevel As Integer Implements vellaLix.MPPresenter.ILogin.AccessLevel
+            Public Property Authenticated As Boolean Implements vellaLix.MPPresenter.ILogin.Authenticated
+            Public Property IsAdmin As Boolean Implements vellaLix.MPPresenter.ILogin.IsAdmin
+            Public ReadOnly Property SecurityKey As String Implements vellaLix.MPPresenter.ILogin.SecurityKey
+            Public Function ChangePassword() As String Implements vellaLix.MPPresenter.ILogin.ChangePassword
+                Return "changed"
+            End Function
+            Public Function AuthenticateMe(UserID As Integer, Password As String) As Boolean Implements vellaLix.MPPresenter.ILogin.AuthenticateMe
+                Throw New NotSupportedException()
+            End Function
+        End Class
+
+        Private Class SummaryView
+            Implements vellaLix.MPPresenter.IAppointmentSummaryReport
+
+            Public AppointmentList As DataTable
+            Public WriteOnly Property AppointmentListSet As DataTable Implements vellaLix.MPPresenter.IAppointmentSummaryReport.AppointmentList
+                Set(value As DataTable)
+                    AppointmentList = value
+                End Set
+            End Property
+            Public Property StartDate As Date Implements vellaLix.MPPresenter.IAppointmentSummaryReport.StartDate
+            Public Property EndDate As Date Implements vellaLix.MPPresenter.IAppointmentSummaryReport.EndDate
+        End Class
 
         Private Class NewClientView
             Implements vellaLix.MPPresenter.IClientNew

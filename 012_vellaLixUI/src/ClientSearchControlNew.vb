@@ -85,7 +85,7 @@ Public Class ClientSearchControlNew
 
     End Sub
 
-    Public Sub GoToAppointment(ByVal ClientGUID As Guid, ByVal AppointmentDate As Date, ByVal CreateInvoice As Boolean)
+    Public Sub GoToAppointment(ByVal ClientGUID As Guid, ByVal AppointmentDate As Date, ByVal CreateInvoice As Boolean) Implements MPPresenter.IClientSearchNew.GoToAppointment
         Try
             MainForm.ShowNewWaitDialog("Loading Appointment...")
             DirectCast(My.Application.OpenForms.Item("MainForm"), MainForm).GetAppointmentBook()
@@ -99,7 +99,7 @@ Public Class ClientSearchControlNew
         End Try
     End Sub
 
-    Public Sub GoToInvoices(ByVal ClientGUID As Guid)
+    Public Sub GoToInvoices(ByVal ClientGUID As Guid) Implements MPPresenter.IClientSearchNew.GoToInvoices
         Try
             MainForm.ShowNewWaitDialog("Loading Invoice...")
             DirectCast(My.Application.OpenForms.Item("MainForm"), MainForm).GetInvoiceView()

@@ -338,7 +338,7 @@ Public Class InvoiceMasterView
     End Sub
 #End Region
 
-    Public Property ClientGUID() As System.Guid
+    Public Property ClientGUID() As System.Guid Implements MPPresenter.IInvoiceMaster.ClientGUID
         Get
             Return _clientGUIDToBeCharged
         End Get

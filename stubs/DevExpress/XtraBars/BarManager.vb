@@ -112,7 +112,13 @@ Namespace DevExpress.XtraBars
         Public Property AllowLinkLighting As Boolean = True
         Public Property DefaultGlyphSize As Size
         Public Property DefaultLargeGlyphSize As Size
+        Public Property MenuAnimationType As AnimationType
+        Public Property SubmenuHasShadow As Boolean = True
     End Class
+
+    Public Enum AnimationType
+        None
+    End Enum
 
     Public Class Bar
         Private _strip As ToolStrip
@@ -266,6 +272,7 @@ Namespace DevExpress.XtraBars
             container?.Add(Me)
         End Sub
 
+        Public Shared ReadOnly Property [Default] As New BarAndDockingController()
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
         Public ReadOnly Property PropertiesBar As New BarOptions()
         Public ReadOnly Property AppearancesRibbon As New Object()

@@ -17,6 +17,7 @@ Namespace DevExpress.XtraEditors
             _properties.OwnerEdit = Me
         End Sub
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemCheckEdit
             Get
                 Return _properties

@@ -30,6 +30,7 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemDateEdit
             Get
                 Return _properties

@@ -14,6 +14,7 @@ Namespace DevExpress.XtraEditors
         Public Event OpenLink As OpenLinkEventHandler
         Public Event ButtonClick As ButtonPressedEventHandler
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As New RepositoryItemHyperLinkEdit
         Public Property StyleController As IStyleController
 

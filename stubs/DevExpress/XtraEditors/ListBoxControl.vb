@@ -44,6 +44,7 @@ Namespace DevExpress.XtraEditors
     ' Its Items are CheckedListBoxItems, whose CheckState follows the list; ItemCheck comes after the change.
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
+        Implements System.ComponentModel.ISupportInitialize
 
         Private _filling As Boolean
 
@@ -72,6 +73,12 @@ Namespace DevExpress.XtraEditors
             If _filling Then Return
             Items(e.Index).CheckState = e.NewValue
             RaiseEvent ItemCheck(Me, New Controls.ItemCheckEventArgs(e.Index, e.NewValue))
+        End Sub
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
     End Class
 End Namespace

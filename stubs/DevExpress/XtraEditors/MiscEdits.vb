@@ -12,6 +12,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemMemoExEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemMemoExEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemMemoExEdit)
@@ -30,6 +31,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemColorEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemColorEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemColorEdit)
@@ -65,6 +67,7 @@ Namespace DevExpress.XtraEditors
         Inherits ProgressBar
         Implements BaseEdit
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As New RepositoryItemProgressBar
         Public Property StyleController As IStyleController
 

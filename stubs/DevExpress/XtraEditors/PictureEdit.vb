@@ -19,6 +19,7 @@ Namespace DevExpress.XtraEditors
             _properties.OwnerEdit = Me
         End Sub
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemPictureEdit
             Get
                 Return _properties

@@ -212,6 +212,7 @@ Namespace DevExpress.XtraEditors
     Public Class LookUpEdit
         Inherits LookUpEditBase
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemLookUpEdit
             Get
                 Return CType(BaseProperties, RepositoryItemLookUpEdit)
@@ -226,6 +227,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemGridLookUpEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemGridLookUpEdit
             Get
                 Return CType(BaseProperties, RepositoryItemGridLookUpEdit)
@@ -244,6 +246,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemComboBox()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemComboBox
             Get
                 Return CType(BaseProperties, RepositoryItemComboBox)
@@ -271,6 +274,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemImageComboBox()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemImageComboBox
             Get
                 Return CType(BaseProperties, RepositoryItemImageComboBox)
@@ -301,6 +305,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemCheckedComboBoxEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemCheckedComboBoxEdit
             Get
                 Return CType(BaseProperties, RepositoryItemCheckedComboBoxEdit)

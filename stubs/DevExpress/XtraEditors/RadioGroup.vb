@@ -19,6 +19,7 @@ Namespace DevExpress.XtraEditors
             AddHandler Properties.Items.CollectionChanged, Sub(s, e) CreateButtons()
         End Sub
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As New RepositoryItemRadioGroup
         Public Property StyleController As IStyleController
         Public Property MenuManager As Object

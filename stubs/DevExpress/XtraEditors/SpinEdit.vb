@@ -13,6 +13,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemSpinEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemSpinEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemSpinEdit)
@@ -70,6 +71,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemCalcEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemCalcEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemCalcEdit)

@@ -25,6 +25,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemTextEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemTextEdit
             Get
                 Return _properties
@@ -133,6 +134,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemMemoEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemMemoEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemMemoEdit)
@@ -153,6 +155,7 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemButtonEdit()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemButtonEdit
             Get
                 Return CType(MyBase.Properties, RepositoryItemButtonEdit)

@@ -7,5 +7,6 @@ Namespace DevExpress.XtraEditors
         Inherits Form
 
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public ReadOnly Property Appearance As New Utils.AppearanceObject
     End Class
 End Namespace

@@ -108,6 +108,7 @@ Namespace DevExpress.XtraGrid
             Next
         End Sub
         Public Property ToolTipController As Utils.ToolTipController
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public ReadOnly Property EmbeddedNavigator As GridControlNavigator
             Get
                 If _navigator Is Nothing Then _navigator = New GridControlNavigator(Me)

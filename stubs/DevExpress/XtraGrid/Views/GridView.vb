@@ -145,13 +145,20 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property RowSeparatorHeight As Integer
         Public ReadOnly Property GroupSummary As New GridSummaryItemCollection()
 
-        Public ReadOnly Property GroupCount As Integer
+        Private _groupCount As Integer
+
+        ' The designer sets how many of its SortInfo columns are grouped; columns grouped by GroupIndex count too.
+        Public Property GroupCount As Integer
             Get
-                Return Columns.Where(Function(c) c.GroupIndex >= 0).Count()
+                Return Math.Max(_groupCount, Columns.Where(Function(c) c.GroupIndex >= 0).Count())
             End Get
+            Set(ByVal value As Integer)
+                _groupCount = value
+            End Set
         End Property
 
         Public Sub ClearGrouping()
+            _groupCount = 0
             For Each c In Columns
                 c.GroupIndex = -1
             Next

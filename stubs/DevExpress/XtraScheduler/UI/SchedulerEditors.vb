@@ -98,6 +98,7 @@ Namespace DevExpress.XtraScheduler.UI
             Return New RepositoryItemDuration()
         End Function
 
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemDuration
             Get
                 Return CType(BaseProperties, RepositoryItemDuration)

@@ -424,6 +424,41 @@ Namespace Presenters
             Public Property PermissionsList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Permissions) Implements vellaLix.MPPresenter.IUsers.PermissionsList
         End Class
 
+        ' J95: a clinical list kept in a DataSet (medications) saves an added entry through the data
+        ' adapters and shows it when opened again.
+        <Fact>
+        Public Sub Medications_SavesAnAddedMedication()
+            InProgramSettings(AddressOf Medications)
+        End Sub
+
+        Private Shared Sub Medications()
+            Dim failure As String = ""
+            Try
+                Connect()
+                Dim view As New MedicationsView()
+                Dim presenter As New vellaLix.MPPresenter.MedicationsPresenter(view)
+                Assert.Equal(0, view.MedicationsList.Medications.Rows.Count)
+                Dim row As vellaLix.MPBF.MedicationsDataSet.MedicationsRow = view.MedicationsList.Medications.NewMedicationsRow()
+                row.MedicationGUID = Guid.NewGuid()
+                row.Medication = "Metformin"
+                view.MedicationsList.Medications.AddMedicationsRow(row)
+                presenter.Update()
+
+                Dim reopened As New MedicationsView()
+                Dim unused As New vellaLix.MPPresenter.MedicationsPresenter(reopened)
+                Assert.Equal("Metformin", Assert.Single(reopened.MedicationsList.Medications.Rows.Cast(Of vellaLix.MPBF.MedicationsDataSet.MedicationsRow)).Medication)
+            Catch ex As Exception
+                failure = ex.ToString()
+            End Try
+            AppDomain.CurrentDomain.SetData("failure", failure)
+        End Sub
+
+        Private Class MedicationsView
+            Implements vellaLix.MPPresenter.IMedications
+
+            Public Property MedicationsList As vellaLix.MPBF.MedicationsDataSet Implements vellaLix.MPPresenter.IMedications.MedicationsList
+        End Class
+
         Private Class LoginView
             Implements vellaLix.MPPresenter.ILogin
 

@@ -63,7 +63,7 @@ Public Class ClientMergeTests
             con.Open()
             AppDomain.CurrentDomain.SetData("result", New Object() {
                 SoloDatabase.Query(con, "SELECT [ClientGUID] FROM [Client]").Rows.Count,
-                CStr(SoloDatabase.Query(con, "SELECT [ClientGUID] FROM [Appointments]").Rows(0)(0)),
+                SoloDatabase.Query(con, "SELECT [ClientGUID] FROM [Appointments]").Rows(0)(0).ToString(),
                 CDate(SoloDatabase.Query(con, "SELECT [DateOfBirth] FROM [Client]").Rows(0)(0))})
         End Using
     End Sub

@@ -1,4 +1,3 @@
-Namespace MPBF
 '''<summary>
 '''Represents a strongly typed in-memory cache of data.
 '''</summary>
@@ -8,7 +7,7 @@ Namespace MPBF
  Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema"),  _
  Global.System.Xml.Serialization.XmlRootAttribute("vwAvailableCalendarsDataSet"),  _
  Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")>  _
-Public Class vwAvailableCalendarsDataSet_1
+Public Class vwAvailableCalendarsDataSet
     Inherits Global.System.Data.DataSet
     
     ''' <summary>
@@ -146,7 +145,7 @@ Public Class vwAvailableCalendarsDataSet_1
     Public Overrides Function Clone() As Global.System.Data.DataSet
         ' The cast holds because the base Clone creates the new instance through this class.
         ' InitVars then points the clone's field at its own table instead of leaving it unset.
-        Dim cln As vwAvailableCalendarsDataSet_1 = CType(MyBase.Clone,vwAvailableCalendarsDataSet_1)
+        Dim cln As vwAvailableCalendarsDataSet = CType(MyBase.Clone,vwAvailableCalendarsDataSet)
         cln.InitVars
         ' The mode lives in this class's own field, so it is set on the clone here.
         cln.SchemaSerializationMode = Me.SchemaSerializationMode
@@ -266,7 +265,7 @@ Public Class vwAvailableCalendarsDataSet_1
     Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
         ' A fresh instance supplies the schema, so the result does not depend on any existing
         ' data.
-        Dim ds As vwAvailableCalendarsDataSet_1 = New vwAvailableCalendarsDataSet_1()
+        Dim ds As vwAvailableCalendarsDataSet = New vwAvailableCalendarsDataSet()
         Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
         Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
         Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
@@ -678,7 +677,7 @@ Public Class vwAvailableCalendarsDataSet_1
         Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
             Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
             Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
-            Dim ds As vwAvailableCalendarsDataSet_1 = New vwAvailableCalendarsDataSet_1()
+            Dim ds As vwAvailableCalendarsDataSet = New vwAvailableCalendarsDataSet()
             Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
             ' Any number of elements from the XML Schema namespace, such as an inline schema, may
             ' precede the data. Lax means they are validated only where a declaration is known.
@@ -908,4 +907,3 @@ Public Class vwAvailableCalendarsDataSet_1
         End Property
     End Class
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Namespace MPBF
 '''<summary>
 '''Represents a strongly typed in-memory cache of data.
 '''</summary>
@@ -8,7 +7,7 @@ Namespace MPBF
  Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedDataSetSchema"),  _
  Global.System.Xml.Serialization.XmlRootAttribute("vwAvailableCalendars_NewApptDataSet"),  _
  Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.DataSet")>  _
-Public Class vwAvailableCalendars_NewApptDataSet_1
+Public Class vwAvailableCalendars_NewApptDataSet
     Inherits Global.System.Data.DataSet
     
     Private tablevwAvailableCalendars_NewAppt As vwAvailableCalendars_NewApptDataTable
@@ -114,7 +113,7 @@ Public Class vwAvailableCalendars_NewApptDataSet_1
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
     Public Overrides Function Clone() As Global.System.Data.DataSet
-        Dim cln As vwAvailableCalendars_NewApptDataSet_1 = CType(MyBase.Clone,vwAvailableCalendars_NewApptDataSet_1)
+        Dim cln As vwAvailableCalendars_NewApptDataSet = CType(MyBase.Clone,vwAvailableCalendars_NewApptDataSet)
         cln.InitVars
         cln.SchemaSerializationMode = Me.SchemaSerializationMode
         Return cln
@@ -211,7 +210,7 @@ Public Class vwAvailableCalendars_NewApptDataSet_1
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
     Public Shared Function GetTypedDataSetSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
-        Dim ds As vwAvailableCalendars_NewApptDataSet_1 = New vwAvailableCalendars_NewApptDataSet_1()
+        Dim ds As vwAvailableCalendars_NewApptDataSet = New vwAvailableCalendars_NewApptDataSet()
         Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
         Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
         Dim any As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
@@ -572,7 +571,7 @@ Public Class vwAvailableCalendars_NewApptDataSet_1
         Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
             Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType()
             Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence()
-            Dim ds As vwAvailableCalendars_NewApptDataSet_1 = New vwAvailableCalendars_NewApptDataSet_1()
+            Dim ds As vwAvailableCalendars_NewApptDataSet = New vwAvailableCalendars_NewApptDataSet()
             Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny()
             any1.Namespace = "http://www.w3.org/2001/XMLSchema"
             any1.MinOccurs = New Decimal(0)
@@ -785,4 +784,3 @@ Public Class vwAvailableCalendars_NewApptDataSet_1
         End Property
     End Class
 End Class
-End Namespace

@@ -600,7 +600,7 @@ Public Interface IPostcodePresenter
 End Interface
 
 Public Interface IPractitionerSchedule
-    Property Practitioners() As MPBf.vwAvailableCalendarsDataSet_1
+    Property Practitioners() As vwAvailableCalendarsDataSet
     ReadOnly Property UserID() As Integer
     Property ScheduleList() As DevExpress.Xpo.XPCollection(Of PractitionerSchedule)
     Sub UpdateSchedule()

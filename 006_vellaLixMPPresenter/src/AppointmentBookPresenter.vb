@@ -31,7 +31,7 @@ Public Class AppointmentBookPresenter
     '' appointments
     Private _view As IAppointmentBook
     Private _appointmentsList As MPBF.AppointmentsDataSet
-    Private _practitionerList As MPBF.vwAvailableCalendarsDataSet_1
+    Private _practitionerList As vwAvailableCalendarsDataSet
     Private _practitionerListDataReader As MPBF.IvwAvailableCalendarsDataReader
     Private _userList As XPCollection(Of Users)
     Private _notesList As XPCollection(Of Notes)
@@ -619,7 +619,7 @@ Public Class AppointmentBookPresenter
 
         ' Only calendars available to the current user are loaded.
         Dim rs As IDataReader = _practitionerListDataReader.OpenByUserID(_view.UserID)
-        _practitionerList = New MPBF.vwAvailableCalendarsDataSet_1
+        _practitionerList = New vwAvailableCalendarsDataSet
         _practitionerList.vwAvailableCalendars.Load(rs)
         _view.Practitioners = _practitionerList
     End Sub
@@ -854,7 +854,7 @@ Public Class AppointmentBookPresenter
             Return _appointmentsList
         End Get
     End Property
-    Public ReadOnly Property PractitionerList() As MPBF.vwAvailableCalendarsDataSet_1
+    Public ReadOnly Property PractitionerList() As vwAvailableCalendarsDataSet
         Get
             Return _practitionerList
         End Get

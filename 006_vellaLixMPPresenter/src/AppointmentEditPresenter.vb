@@ -174,8 +174,8 @@ Public Class AppointmentEditPresenter
     ''' Only calendars available to the current user are returned. The reader is consumed by
     ''' Load before it is disposed.
     ''' </summary>
-    Public Function GetPractitioners() As MPBF.vwAvailableCalendars_NewApptDataSet_1
-        Dim ds As New MPBF.vwAvailableCalendars_NewApptDataSet_1
+    Public Function GetPractitioners() As vwAvailableCalendars_NewApptDataSet
+        Dim ds As New vwAvailableCalendars_NewApptDataSet
         Dim dr As MPBF.IvwAvailableCalendarsDataReader = MPBF.DataReaderFactory.GetvwAvailableCalendarsDataReader
         Dim r As IDataReader = dr.OpenByUserID(_view.UserID)
         ds.vwAvailableCalendars_NewAppt.Load(r)

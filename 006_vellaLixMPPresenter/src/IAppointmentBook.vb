@@ -11,7 +11,7 @@ Public Interface IAppointmentBook
     Property AppointmentList() As MPBF.AppointmentsDataSet
     Property NotesList() As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Notes)
 
-    Property Practitioners() As MPBF.vwAvailableCalendarsDataSet_1
+    Property Practitioners() As vwAvailableCalendarsDataSet
 
     ReadOnly Property UserID() As Integer
     ReadOnly Property SelectedDate() As System.DateTime

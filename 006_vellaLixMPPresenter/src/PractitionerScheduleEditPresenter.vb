@@ -52,9 +52,9 @@ Public Class PractitionerScheduleEditPresenter
         Return ds
     End Function
 
-    Public Function GetPractitioners() As MPBF.vwAvailableCalendars_NewApptDataSet_1
+    Public Function GetPractitioners() As vwAvailableCalendars_NewApptDataSet
 
-        Dim ds As New MPBF.vwAvailableCalendars_NewApptDataSet_1
+        Dim ds As New vwAvailableCalendars_NewApptDataSet
         Dim dr As MPBF.IvwAvailableCalendarsDataReader = MPBF.DataReaderFactory.GetvwAvailableCalendarsDataReader
 
         ' Lists only the calendars available to the view's user.

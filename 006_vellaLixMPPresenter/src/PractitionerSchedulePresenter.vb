@@ -32,7 +32,7 @@ Public Class PractitionerSchedulePresenter
         _view.ScheduleList = xpcPractitionerSchedule
     End Sub
 
-    Public ReadOnly Property PractitionerList() As MPBF.vwAvailableCalendarsDataSet_1
+    Public ReadOnly Property PractitionerList() As vwAvailableCalendarsDataSet
         Get
             Return _view.Practitioners
         End Get

@@ -246,7 +246,7 @@ Partial Public Class AppointmentBookView
             ' With no data source the method returns here, so this cell gets neither the grey
             ' shading nor the selection highlight below.
             If Me.VwAvailableCalendarsBindingSource.DataSource Is Nothing Then Exit Sub
-            Dim m_Available As MPBF.vwAvailableCalendarsDataSet_1 = DirectCast(Me.VwAvailableCalendarsBindingSource.DataSource, MPBF.vwAvailableCalendarsDataSet_1)
+            Dim m_Available As vwAvailableCalendarsDataSet = DirectCast(Me.VwAvailableCalendarsBindingSource.DataSource, vwAvailableCalendarsDataSet)
             Dim resourceId As Integer = CType(viewInfo, DevExpress.XtraScheduler.Drawing.TimeCell).Resource.Id
 
             viewInfo.Appearance.BackColor = Color.LightGray

@@ -13,7 +13,7 @@ Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraPrinting
 Imports DevExpress.XtraScheduler.Reporting
 Imports vellaLix.MPPresenter
-Imports vellaLix.MPBF.vwAvailableCalendarsDataSet_1
+Imports vellaLix.vwAvailableCalendarsDataSet
 Imports vellaLix.UI.FormMessages
 Imports System.ComponentModel
 Imports System.IO

@@ -207,9 +207,9 @@ ExitSub:
     Private Sub SetVisibleCalendars_UpdateColourPrefs()    '3479
         ' Does nothing until calendar data has been bound.
         If VwAvailableCalendarsBindingSource.DataSource Is Nothing Then Exit Sub
-        Dim vas As vwAvailableCalendarsDataSet_1 = CType(VwAvailableCalendarsBindingSource.DataSource, vwAvailableCalendarsDataSet_1)
+        Dim vas As vwAvailableCalendarsDataSet = CType(VwAvailableCalendarsBindingSource.DataSource, vwAvailableCalendarsDataSet)
         Dim resCount As Integer = 0
-        For Each resource As vwAvailableCalendarsDataSet_1.vwAvailableCalendarsRow In vas.vwAvailableCalendars
+        For Each resource As vwAvailableCalendarsDataSet.vwAvailableCalendarsRow In vas.vwAvailableCalendars
             ' This only ever unchecks calendars. A calendar already unchecked stays unchecked even
             ' when ShowCalendar is True.
             If My.MyApplication.LANNEVEL.ShowAvailablePractitionersOnly = False Then    '4752 check userprefs

@@ -173,7 +173,7 @@ Partial Public Class AppointmentBookView
     Private _appointmentGUID As Guid
     Private _clientGUID As Guid
     Private _ClientFirstLastName As String
-    Private _practitioners As vwAvailableCalendarsDataSet_1
+    Private _practitioners As vwAvailableCalendarsDataSet
     Private _SuspendNotesUpdate As Boolean
 
     Private _locationList As LocationsDataSet

@@ -330,7 +330,7 @@ Partial Public Class AppointmentEditView_Grid
     End Sub
 
     Public Sub GetPractitioners() Implements IAppointmentEdit.GetPractitioners
-        Dim Dataset As vwAvailableCalendars_NewApptDataSet_1 = presenter.GetPractitioners()
+        Dim Dataset As vwAvailableCalendars_NewApptDataSet = presenter.GetPractitioners()
         With cboPractitioner.Properties
             .ValueMember = Dataset.vwAvailableCalendars_NewAppt.CalendarVisibilityPractitionerIDColumn.ColumnName
             .DisplayMember = Dataset.vwAvailableCalendars_NewAppt.CalendarPractitionerFullNameColumn.ColumnName

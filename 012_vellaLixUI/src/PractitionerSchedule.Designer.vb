@@ -27,7 +27,7 @@ Partial Class PractitionerSchedule
         Me.SchedulerControl1 = New DevExpress.XtraScheduler.SchedulerControl()
         Me.AvailableHoursSchedulerStorage = New DevExpress.XtraScheduler.SchedulerStorage()
         Me.xpcSchedule = New DevExpress.Xpo.XPCollection()
-        Me.VwAvailableCalendarsDataSet_11 = New vellaLix.MPBF.vwAvailableCalendarsDataSet_1()
+        Me.VwAvailableCalendarsDataSet_11 = New vellaLix.vwAvailableCalendarsDataSet()
         Me.DateNavigator1 = New DevExpress.XtraScheduler.DateNavigator()
         Me.ResourcesCheckedListBoxControl1 = New DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl()
         Me.LayoutControl1 = New DevExpress.XtraLayout.LayoutControl()
@@ -105,7 +105,7 @@ Partial Class PractitionerSchedule
         '
         'VwAvailableCalendarsDataSet_11
         '
-        Me.VwAvailableCalendarsDataSet_11.DataSetName = "vwAvailableCalendarsDataSet_1"
+        Me.VwAvailableCalendarsDataSet_11.DataSetName = "vwAvailableCalendarsDataSet"
         '
         'DateNavigator1
         '
@@ -289,7 +289,7 @@ Partial Class PractitionerSchedule
     Friend WithEvents DateNavigator1 As DevExpress.XtraScheduler.DateNavigator
     Friend WithEvents ResourcesCheckedListBoxControl1 As DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl
     Friend WithEvents xpcSchedule As DevExpress.Xpo.XPCollection
-    Friend WithEvents VwAvailableCalendarsDataSet_11 As vellaLix.MPBF.vwAvailableCalendarsDataSet_1
+    Friend WithEvents VwAvailableCalendarsDataSet_11 As vellaLix.vwAvailableCalendarsDataSet
     Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
     Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
     Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem

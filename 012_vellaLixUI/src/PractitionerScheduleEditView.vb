@@ -1,6 +1,6 @@
 Imports vellaLix.MPPresenter
 Imports vellaLix.MPBF
-Imports vellaLix.MPBF.vwAvailableCalendars_NewApptDataSet_1
+Imports vellaLix.vwAvailableCalendars_NewApptDataSet
 Imports System.Windows.Forms
 Imports DevExpress.XtraScheduler
 Imports DevExpress.XtraScheduler.UI
@@ -322,7 +322,7 @@ Public Class PractitionerScheduleEditView
 #Region "Public Functions"
 
     Public Sub GetPractitioners() Implements IPractitionerScheduleEditView.GetPractitioners
-        Dim bf As vwAvailableCalendars_NewApptDataSet_1
+        Dim bf As vwAvailableCalendars_NewApptDataSet
         bf = presenter.GetPractitioners
         With cboPractitioner.Properties
             .ValueMember = bf.vwAvailableCalendars_NewAppt.CalendarVisibilityPractitionerIDColumn.ColumnName

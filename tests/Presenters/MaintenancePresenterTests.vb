@@ -37,7 +37,7 @@ Namespace Presenters
         Public Property UserList As XPCollection(Of Users) Implements ICalendarManagement.UserList
         Public Property CalendarList As XPCollection(Of CalendarVisibility) Implements ICalendarManagement.CalendarList
         Public ReadOnly Property UserID As Integer = 1 Implements ICalendarManagement.UserID, IPractitionerSchedule.UserID
-        Public Property Practitioners As vellaLix.MPBF.vwAvailableCalendarsDataSet_1 Implements IPractitionerSchedule.Practitioners
+        Public Property Practitioners As vellaLix.vwAvailableCalendarsDataSet Implements IPractitionerSchedule.Practitioners
         Public Property ScheduleList As XPCollection(Of PractitionerSchedule) Implements IPractitionerSchedule.ScheduleList
         Public Sub UpdateSchedule() Implements IPractitionerSchedule.UpdateSchedule
         End Sub

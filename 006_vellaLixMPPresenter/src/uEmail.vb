@@ -263,7 +263,7 @@ Public Class uEmail
     ''' a timeout, gives False rather than being thrown.
     ''' </summary>
     Public Function CheckInternet() As Boolean
-        Dim myUri As New Uri("http://www.google.com/")
+        Dim myUri As New Uri(MPLicense.Config.GetRegistryValue("InternetCheckUrl", "http://www.google.com/"))
         Dim myWebRequest As WebRequest = WebRequest.Create(myUri)
         Dim myWebResponse As WebResponse
 

@@ -17,7 +17,7 @@ Public Class GettingStarted
         ' Loading True raises CheckedChanged, but the message shows only for unticked, so it
         ' appears only when the user clears the box.
         chkShowAtStartup.Checked = My.MyApplication.LANNEVEL.RunStartupWizard
-        WebBrowser1.Navigate("http://www.clinic-software.example/GettingStartedIntro.html")
+        WebBrowser1.Navigate(MPLicense.Config.GetRegistryValue("GettingStartedUrl", "http://www.clinic-software.example/GettingStartedIntro.html"))
 
     End Sub
 

@@ -417,6 +417,7 @@ Public Interface ILogin
     Property Authenticated() As Boolean
     Property IsAdmin() As Boolean
     ReadOnly Property SecurityKey() As String
+    Property UserSelected As MPBF.UsersDataSet.UsersRow
     ''' <summary>
     ''' ChangePassword returns a String rather than a Boolean, so callers read its outcome from
     ''' the returned text.

@@ -470,6 +470,7 @@ Namespace Presenters
             Public Property Authenticated As Boolean Implements vellaLix.MPPresenter.ILogin.Authenticated
             Public Property IsAdmin As Boolean Implements vellaLix.MPPresenter.ILogin.IsAdmin
             Public ReadOnly Property SecurityKey As String Implements vellaLix.MPPresenter.ILogin.SecurityKey
+            Public Property UserSelected As vellaLix.MPBF.UsersDataSet.UsersRow Implements vellaLix.MPPresenter.ILogin.UserSelected
             Public Function ChangePassword() As String Implements vellaLix.MPPresenter.ILogin.ChangePassword
                 Return "changed"
             End Function

@@ -317,7 +317,7 @@ Public Class Client
     ''' Nothing adds no clause. includeInactiveClients acts only when it is exactly False, and
     ''' clientAndThirdParty only when it is exactly True.
     ''' </summary>
-    Public Shared Function GetClientList(ByVal clientEntryTypeID As Integer?, ByVal clientPractitionerID As Integer?, ByVal includeInactiveClients As Boolean?, ByVal clientAndThirdParty As Boolean?) As XPCollection(Of Client)
+    Public Shared Function GetClientList(ByVal clientEntryTypeID As Integer?, Optional ByVal clientPractitionerID As Integer? = Nothing, Optional ByVal includeInactiveClients As Boolean? = Nothing, Optional ByVal clientAndThirdParty As Boolean? = Nothing) As XPCollection(Of Client)
         ' This always-true seed lets every optional clause below start with AND, whichever clauses
         ' end up present.
         Dim crOp As String = "(1 = 1)"

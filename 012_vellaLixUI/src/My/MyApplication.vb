@@ -57,8 +57,8 @@ Namespace My
 
         ''' <summary>
         ''' The start, in order: settings, splash, licence check, data settings, the sync a syncing
-        ''' network computer runs first. The splash stays open until the main window has loaded.
-        ''' Without a full, valid licence the program ends here.
+        ''' network computer runs first, then the login. The splash stays open until the main window has loaded.
+        ''' Without a full, valid licence, or when the login is cancelled, the program ends here.
         ''' </summary>
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As StartupEventArgs) Handles Me.Startup
             LANNEVEL.LoadSettings()
@@ -87,6 +87,8 @@ Namespace My
                     DoEvents()
                 Loop
             End If
+
+            If Not LogIn() Then e.Cancel = True
         End Sub
 
         ''' <summary>

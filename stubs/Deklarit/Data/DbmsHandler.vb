@@ -13,7 +13,8 @@ Namespace Deklarit.Data
     ''' <summary>
     ''' The typed readers. GetX returns the column's value, or the type's empty value for NULL
     ''' (isNull tells which). GetXNE returns DBNull.Value for NULL, ready for a DataRow column; its
-    ''' form with isNull returns the empty value instead, for a typed variable.
+    ''' form with isNull returns the empty value instead, for a typed variable. GetDateTime without
+    ''' isNull is read into DataRow columns only, so it too returns DBNull.Value for NULL.
     ''' </summary>
     Public MustInherit Class DbmsHandler
         Implements IDbmsHandler
@@ -132,8 +133,8 @@ Namespace Deklarit.Data
             Return GetGuid(reader, ordinal, isNull)
         End Function
 
-        Public Function GetDateTime(ByVal reader As IDataReader, ByVal ordinal As Integer) As Date
-            Return GetDateTime(reader, ordinal, False)
+        Public Function GetDateTime(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
+            Return GetDateTimeNE(reader, ordinal)
         End Function
 
         Public Function GetDateTime(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Date
@@ -146,7 +147,7 @@ Namespace Deklarit.Data
 
         Public Function GetDateTimeNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
             If reader.IsDBNull(ordinal) Then Return DBNull.Value
-            Return GetDateTime(reader, ordinal)
+            Return GetDateTime(reader, ordinal, False)
         End Function
 
         Public Function GetDateTimeNE(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Date

@@ -43,6 +43,15 @@ Public Class ApplicationEnums
         Client = 1
         ThirdParty = 3
         CasualAppt = 4
+        ' The names the invoice screens use: their radio items and client rows hold 1 and 3.
+        ClientEntry = Client
+        ClientInvoice = Client
+        ThirdPartyFamilyMember = Client
+        ThirdPartyEntry = ThirdParty
+        ThirdPartyInvoice = ThirdParty
+        ThirdPartyAccount = ThirdParty
+        ' A layout of its own on the invoice screen, apart from Client and ThirdParty.
+        Client_LinkedToClient = 5
     End Enum
 
     Public Enum ContactType
@@ -74,6 +83,9 @@ Public Class ApplicationEnums
         ComputerWithAutoName
         Neither
         ClientRecordAndComputer
+        SaveAsPDF
+        SaveOnly
+        notset
     End Enum
 
     Public Enum ClientDetailsSection
@@ -95,6 +107,11 @@ Public Class ApplicationEnums
         PDF
         WordDocx
         RTF
+        NotSet
+        ' The names the letter dialogs use; their radio items hold 1 doc, 2 pdf, 3 docx, 4 rtf.
+        none = NotSet
+        doc = WordDoc
+        docx = WordDocx
     End Enum
 
 #End Region
@@ -143,7 +160,7 @@ Public Class ApplicationEnums
 #End Region
 
     ''' <summary>
-    ''' Each member has an explicit number from 0 to 35. A new member needs the next free number
+    ''' Each member has an explicit number from 0 to 47. A new member needs the next free number
     ''' rather than relying on its position.
     ''' </summary>
     Public Enum MaintenanceTables
@@ -183,6 +200,19 @@ Public Class ApplicationEnums
         ResourceTypes = 33
         StateRegion = 34
         ClientBulkEdit = 35
+        Reports = 36
+        ' Tables only the related-records view lays out.
+        Appointment = 37
+        Appointment_Types = 38
+        BulkBilling = 39
+        Correspondence = 40
+        GeneralLedger = 41
+        MedicalCertificate = 42
+        MedicalTests = 43
+        ParkedDebits = 44
+        ReferrerGroup = 45
+        Subscribers = 46
+        TaxInvoice = 47
         ' The views name these tables in the plural.
         Accounts = Account
         CategoryExpenses = CateogryExpense
@@ -196,6 +226,11 @@ Public Class ApplicationEnums
         TaskTemplate = Task
         Titles = Title
         Referrers = Referrer
+        CustomItem = CustomListItem
+        CustomLists = CustomList
+        MedicalConditions = MedicalCondition
+        PhoneTypes = PhoneType
+        ThirdParty = ThirdPartyBiller
     End Enum
 
     Public Enum SQLSyncArchitecture

@@ -15,6 +15,12 @@ Public Class ClientSearchPresenterNew
         ClientID = 3
         ReferenceNo = 4
         ATAPSNo = 5
+        ' The names the search control's options use.
+        SearchAll = All
+        SearchByName = Name
+        SearchByPhone = Phone
+        SearchByClient = ClientID
+        SearchbyReference = ReferenceNo
     End Enum
 #End Region
 

@@ -39,6 +39,9 @@ Public Class uEmail
         Confirmation
         Adhoc
         AppointmentChange
+        General
+        ' SMS reminders go out as Confirmation messages.
+        SMSReminder = Confirmation
     End Enum
 
 

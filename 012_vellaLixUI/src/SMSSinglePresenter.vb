@@ -78,7 +78,7 @@ Public Class SMSSinglePresenter
 
                     Dim smsRecips As New List(Of String)
                     smsRecips.Add(smsGlobalEmail)
-                    If Not eParam.SendEmailEx(smsRecips, Me._view.Message, uEmail.EmailMessageType.ADHCe, Nothing, False, True, "") Then
+                    If Not eParam.SendEmailEx(smsRecips, Me._view.Message, uEmail.EmailMessageType.Adhoc, Nothing, False, True, "") Then
                         SendResult = "ERR"
                     Else
                         SendResult = "EMAIL2SMS_OK"

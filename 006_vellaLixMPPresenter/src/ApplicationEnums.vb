@@ -86,6 +86,9 @@ Public Class ApplicationEnums
         SaveAsPDF
         SaveOnly
         notset
+        ' The letter editor's names for the two radio items: 0 is filed on the client, 1 goes to the computer.
+        Temp = ClientRecord
+        Desktop = Computer
     End Enum
 
     Public Enum ClientDetailsSection
@@ -112,6 +115,8 @@ Public Class ApplicationEnums
         none = NotSet
         doc = WordDoc
         docx = WordDocx
+        DocDocument = WordDoc
+        WordDocument = WordDocx
     End Enum
 
 #End Region

@@ -2,6 +2,11 @@ Public Class iCalExportForm
     Public IDList As List(Of String)
     Public ExportType As Integer
     Public Destination As Integer
+    ' Values of the Destination radio group: 0 Desktop (.ics file), 1 Google Calendar.
+    Public Enum ExportTarget
+        MAC = 0
+        GoogleCalendar = 1
+    End Enum
     Private presenter As MPPresenter.ContactDetailExport
     Private Const regLocation As String = "HKEY_CURRENT_USER\Software\symeLin\vellaLix\"
     Public Sub New(ByVal scheduler As DevExpress.XtraScheduler.SchedulerControl)

@@ -260,6 +260,12 @@ Namespace DevExpress.XtraScheduler
                 Add(a)
             Next
         End Sub
+
+        Public Function FindAll(ByVal match As Predicate(Of Appointment)) As AppointmentBaseCollection
+            Dim found As New AppointmentBaseCollection()
+            found.AddRange(Me.Where(Function(a) match(a)))
+            Return found
+        End Function
     End Class
 
     Public Class AppointmentCollection

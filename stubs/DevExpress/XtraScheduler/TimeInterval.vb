@@ -37,7 +37,7 @@ Namespace DevExpress.XtraScheduler
     End Class
 
     Public Class TimeIntervalCollection
-        Inherits Collection(Of TimeInterval)
+        Inherits DevExpress.Utils.NotificationCollection(Of TimeInterval)
 
         Public ReadOnly Property Start As Date
             Get

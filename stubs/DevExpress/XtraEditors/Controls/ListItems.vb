@@ -62,7 +62,13 @@ Namespace DevExpress.XtraEditors.Controls
         End Property
     End Class
 
+    Public Class ComboBoxItem
+        Public Property Value As Object
+    End Class
+
     Public Class ImageComboBoxItem
+        Inherits ComboBoxItem
+
         Public Sub New()
         End Sub
 
@@ -73,7 +79,6 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
 
         Public Property Description As String = ""
-        Public Property Value As Object
         Public Property ImageIndex As Integer = -1
 
         Public Overrides Function ToString() As String

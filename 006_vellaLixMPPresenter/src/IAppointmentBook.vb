@@ -37,5 +37,26 @@ Public Interface IAppointmentBook
     Sub CheckForNewAppointments()
     Property TimeChecked() As Boolean
     Property ConsultColourList() As System.Collections.Generic.Dictionary(Of System.Guid, Integer)
+    Property ScheduleList() As DevExpress.Xpo.XPCollection(Of PractitionerSchedule)
+    Sub SyncCompleted()
+    Property ClientGUID() As Guid
+    Property ClientFirstLastName() As String
+    Property Appointment() As MPBF.AppointmentsDataSet.AppointmentsRow
+    Property AppointmentReminder() As AppointmentReminder
+    Property SMSMessageList() As MPBF.ContactsDataSet
+    Property SMSMessage() As MPBF.ContactsDataSet.ContactsRow
+    WriteOnly Property SMSResultCodeList() As System.Data.DataTable
+    ReadOnly Property SMTPHostIDAddress() As String
+    ReadOnly Property UserName() As String
+    ReadOnly Property SMSUsername() As String
+    ReadOnly Property SMSPassword() As String
+    ReadOnly Property SMSHeader() As String
+    ReadOnly Property SendFromEmailAddress() As String
+    ReadOnly Property CountryCode() As String
+    ReadOnly Property SMSHelper() As ISMSHelper
+    Function SendEmailOverride() As Boolean
+    Function SendSMSOverride() As Boolean
+    Function GetEmailAddress() As String
+    Function GetMobileNumber() As String
 
 End Interface

@@ -23,4 +23,9 @@ Public Interface IAppointmentEdit
     ReadOnly Property practitionerSchedule() As DevExpress.XtraScheduler.SchedulerStorage
     Property apt() As DevExpress.XtraScheduler.Appointment
     Property aptReminder() As vellaLix.Data.AppointmentReminder
+    Sub UpdateForm()
+    Sub GetClientReferrals()
+    Sub GetCancellationReasons()
+    Sub ShowNonCasualItems()
+    Sub HideNonCasualItems()
 End Interface

@@ -27,5 +27,9 @@ Public Interface IAppointmentsReminders
     Function SendSMSOverride() As Boolean
     ReadOnly Property SMSHelper() As ISMSHelper
     Function GetMobileNumber() As String
+    Property AppointmentGUID() As System.Guid
+    Property ClientGUID() As Guid
+    Property ClientFirstLastName() As String
+    Sub RefreshClients()
 
 End Interface

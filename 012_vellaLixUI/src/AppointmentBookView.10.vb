@@ -321,7 +321,7 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
         End Get
     End Property
 
-    Public Sub CheckForNewAppointments() Implements IAppointmentsReminders.CheckForNewAppointments
+    Public Sub CheckForNewAppointments() Implements IAppointmentBook.CheckForNewAppointments
         CType(My.Application.OpenForms("MainForm"), MainForm).CheckForNewAppointments()
     End Sub
 
@@ -352,13 +352,13 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
 
     End Sub
 
-    Public ReadOnly Property CountryCode As String Implements MPPresenter.IAppointmentBook.CountryCode, MPPresenter.IAppointmentBookLite.CountryCode
+    Public ReadOnly Property CountryCode As String Implements MPPresenter.IAppointmentBook.CountryCode, MPPresenter.IAppointmentsReminders.CountryCode
         Get
             Return SMSHelper.CountryID
         End Get
     End Property
 
-    Public ReadOnly Property SMSHelper As ISMSHelper Implements MPPresenter.IAppointmentBook.SMSHelper, MPPresenter.IAppointmentBookLite.SMSHelper
+    Public ReadOnly Property SMSHelper As ISMSHelper Implements MPPresenter.IAppointmentBook.SMSHelper, MPPresenter.IAppointmentsReminders.SMSHelper
         Get
             ' When no helper is assigned, every access creates a new one that is not cached.
             ' CountryCode does this on each call too.

@@ -185,7 +185,7 @@ Partial Public Class AppointmentBookView
 
 #Region "upload webcall"
 
-    Public Property TimeChecked As Boolean Implements IPractitionerSchedule.TimeChecked
+    Public Property TimeChecked As Boolean Implements IAppointmentBook.TimeChecked
 
     Private Sub mnuItmUploadWebCal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuItmUploadWebCal.Click
         Dim ans As DialogResult = XtraMessageBox.Show("This action will upload the Appointment Book entries for the selected Practitioner to their nominated Google Calendar account." & vbNewLine &
@@ -416,7 +416,7 @@ Partial Public Class AppointmentBookView
 
 
 
-    Private Sub gvWaitList_RowUpdated(ByVal sender As Object, ByVal e As RowObjectEventArgs) Handles gvWaitList.RowUpdated
+    Private Sub gvWaitList_RowUpdated(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles gvWaitList.RowUpdated
         presenter.SaveWaitList()
     End Sub
     Private Sub dockPanelQuickView_Layout(ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles dockPanelQuickView.Layout

@@ -172,7 +172,7 @@ Partial Public Class AppointmentBookView
 
     End Sub
 
-    Private Sub gvIncomingSMS_PopupMenuShowing(ByVal sender As Object, ByVal e As PopupMenuShowingEventArgs)
+    Private Sub gvIncomingSMS_PopupMenuShowing(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs)
         ' Records the row under the pointer when the context menu opens.
         frh = e.HitInfo.RowHandle
     End Sub

@@ -417,7 +417,7 @@ Partial Public Class AppointmentBookView
     End Sub
 
 #Region "IPractitionerSchedule, IAppointmentBook and IAppointmentsReminders implementation"
-    Property Appointments() As AppointmentsDataSet Implements IPractitionerSchedule.AppointmentList, IAppointmentBook.AppointmentList, IAppointmentsReminders.AppointmentList
+    Property Appointments() As AppointmentsDataSet Implements IAppointmentBook.AppointmentList, IAppointmentsReminders.AppointmentList
         Get
             Return CType(AppointmentsDataSetBindingSource.DataSource, AppointmentsDataSet)
         End Get

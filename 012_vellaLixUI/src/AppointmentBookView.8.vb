@@ -569,7 +569,7 @@ Partial Public Class AppointmentBookView
 
     End Sub
 
-    Public Property NotesList() As DevExpress.Xpo.XPCollection(Of Data.Notes)
+    Public Property NotesList() As DevExpress.Xpo.XPCollection(Of Data.Notes) Implements IAppointmentBook.NotesList
         Get
             ' The getter returns the presenter's list, while the setter only rebinds the grid.
             ' Setting a value does not change what the getter returns.

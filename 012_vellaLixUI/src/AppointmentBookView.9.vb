@@ -131,7 +131,7 @@ Partial Public Class AppointmentBookView
         End Set
     End Property
 
-    Public ReadOnly Property SelectedDate As Date
+    Public ReadOnly Property SelectedDate As Date Implements IAppointmentBook.SelectedDate
         Get
             ' MainForm must be open under that name; the date comes from its navigator, not from
             ' the scheduler.
@@ -414,7 +414,7 @@ Partial Public Class AppointmentBookView
 
     Public Property AppointmentReminder As Data.AppointmentReminder Implements MPPresenter.IAppointmentsReminders.AppointmentReminder, MPPresenter.IAppointmentBook.AppointmentReminder
 
-    WriteOnly Property ClientList As MPBF.dpClientListDataSet Implements MPPresenter.IAppointmentBook.ClientList
+    WriteOnly Property ClientList As MPBF.dpClientListDataSet Implements MPPresenter.IAppointmentsReminders.ClientList
         Set(value As MPBF.dpClientListDataSet)
             ddClient.DataSource = value.Client
             ddClient.ValueMember = value.Client.ClientGUIDColumn.ColumnName
@@ -427,7 +427,7 @@ Partial Public Class AppointmentBookView
         End Set
     End Property
 
-    WriteOnly Property PractitionerList As MPBF.dpPractitionerListDataSet Implements MPPresenter.IAppointmentBook.PractitionerList
+    WriteOnly Property PractitionerList As MPBF.dpPractitionerListDataSet Implements MPPresenter.IAppointmentsReminders.PractitionerList
         Set(value As MPBF.dpPractitionerListDataSet)
 
             ddPractitionerID.DataSource = value.Users

@@ -20,7 +20,7 @@ Partial Public Class AppointmentEditView_Grid
 
 #Region " Properties "
 
-    Public ReadOnly Property UserID() As Integer
+    Public ReadOnly Property UserID() As Integer Implements IAppointmentEdit.UserID
         Get
             Return My.MyApplication.UserID
         End Get
@@ -35,14 +35,14 @@ Partial Public Class AppointmentEditView_Grid
         End Set
     End Property
 
-    Public ReadOnly Property WorkHoursEndTime() As TimeSpan
+    Public ReadOnly Property WorkHoursEndTime() As TimeSpan Implements IAppointmentEdit.WorkHoursEndTime
         Get
             ' Only the time of day of the work-hours setting is used. Its date part is ignored.
             Return My.MyApplication.LANNEVEL.WorkHoursEnd.TimeOfDay
         End Get
     End Property
 
-    Public ReadOnly Property WorkHoursStartTime() As TimeSpan
+    Public ReadOnly Property WorkHoursStartTime() As TimeSpan Implements IAppointmentEdit.WorkHoursStartTime
         Get
             Return My.MyApplication.LANNEVEL.WorkHoursStart.TimeOfDay
         End Get
@@ -466,7 +466,7 @@ Partial Public Class AppointmentEditView_Grid
         End If
     End Sub
 
-    Public Sub GetConsultationItems()
+    Public Sub GetConsultationItems() Implements IAppointmentEdit.GetConsultationItems
         dpConsultationItems = AppointmentEditPresenter.GetConsultationItems
 
 

@@ -471,3 +471,101 @@ Namespace DevExpress.XtraScheduler
         End Sub
     End Class
 End Namespace
+
+Namespace DevExpress.XtraScheduler
+    Public Class Reminder
+        Public Sub New(ByVal apt As Appointment)
+            Appointment = apt
+        End Sub
+
+        Public ReadOnly Property Appointment As Appointment
+    End Class
+
+    ' One alerted appointment in the reminders window.
+    Public Class ReminderItem
+        Public Sub New(ByVal notification As ReminderAlertNotification)
+            Reminder = New Reminder(notification.ActualAppointment)
+            ActualAppointment = notification.ActualAppointment
+        End Sub
+
+        Public ReadOnly Property Reminder As Reminder
+        Public ReadOnly Property ActualAppointment As Appointment
+
+        Public Overrides Function ToString() As String
+            Return ActualAppointment.Start.ToString() & "  " & ActualAppointment.Subject
+        End Function
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraScheduler.Localization
+    Public Enum SchedulerStringId
+        Caption_Reminder
+        Caption_Reminders
+        Caption_StartTime
+        Caption_NAppointmentsAreSelected
+    End Enum
+
+    Public Class SchedulerLocalizer
+        Public Shared Function GetString(ByVal id As SchedulerStringId) As String
+            Select Case id
+                Case SchedulerStringId.Caption_Reminder : Return "{0} Reminder"
+                Case SchedulerStringId.Caption_Reminders : Return "{0} Reminders"
+                Case SchedulerStringId.Caption_StartTime : Return "Start: {0}"
+                Case Else : Return "{0} appointments are selected"
+            End Select
+        End Function
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraScheduler.Forms
+    ' Stand-in for the reminders window: lists the alerted appointments; a double-click opens one.
+    Public Class RemindersForm
+        Inherits XtraEditors.XtraForm
+
+        Protected lbItems As New System.Windows.Forms.ListBox()
+        Protected lblSubject As New System.Windows.Forms.Label()
+        Protected lblStart As New System.Windows.Forms.Label()
+
+        Public Sub New(ByVal storage As SchedulerStorage)
+            Me.Storage = storage
+            lbItems.Dock = System.Windows.Forms.DockStyle.Fill
+            lblStart.Dock = System.Windows.Forms.DockStyle.Top
+            lblSubject.Dock = System.Windows.Forms.DockStyle.Top
+            lbItems.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+            Controls.AddRange(New System.Windows.Forms.Control() {lbItems, lblStart, lblSubject})
+            AddHandler lbItems.SelectedIndexChanged, Sub(s, e) UpdateCaptions()
+            AddHandler lbItems.DoubleClick, AddressOf ItemDoubleClick
+        End Sub
+
+        Public ReadOnly Property Storage As SchedulerStorage
+
+        Public Sub OnReminderAlert(ByVal e As ReminderEventArgs)
+            For Each notification As ReminderAlertNotification In e.AlertNotifications
+                lbItems.Items.Add(New ReminderItem(notification))
+            Next
+            If lbItems.Items.Count > 0 Then lbItems.SelectedIndex = 0
+            UpdateCaptions()
+            If Not Visible Then Show()
+        End Sub
+
+        Private Sub ItemDoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+            Dim item As ReminderItem = TryCast(lbItems.SelectedItem, ReminderItem)
+            If item IsNot Nothing AndAlso CanEditAppointment(item.ActualAppointment) Then EditAppointment(item.ActualAppointment)
+        End Sub
+
+        Protected Function GetSelectedReminderItems() As List(Of ReminderItem)
+            Return lbItems.SelectedItems.Cast(Of ReminderItem)().ToList()
+        End Function
+
+        Protected Overridable Function CanEditAppointment(ByVal apt As Appointment) As Boolean
+            Return False
+        End Function
+
+        Protected Overridable Sub EditAppointment(ByVal apt As Appointment)
+        End Sub
+
+        Protected Overridable Sub UpdateCaptions()
+            Text = String.Format(Localization.SchedulerLocalizer.GetString(Localization.SchedulerStringId.Caption_Reminders), lbItems.Items.Count)
+        End Sub
+    End Class
+End Namespace

@@ -129,6 +129,11 @@ Namespace DevExpress.XtraGrid.Views.Base
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Grid
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+        Public Property HitInfo As ViewInfo.GridHitInfo
+    End Class
+
     Public Class InitNewRowEventArgs
         Inherits Base.RowEventArgs
         Public Sub New(ByVal rowHandle As Integer)

@@ -139,18 +139,18 @@ Public Class ClientSearchControlNew
             ' instead of recreating it.
             If presenter Is Nothing Then presenter = New MPPresenter.ClientSearchPresenterNew(Me, RadioGroupSelectedIndex, "")
             Select Case RadioGroupSelectedIndex
-                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchAll
+                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.All
                     ClientList = presenter.GetClientsByAll(theSearchStr, My.MyApplication.LANNEVEL)
-                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByName
+                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.Name
                     ' 1, 2 and 3 are the codes this branch and the two below send for name, phone
                     ' and client ID.
                     ClientList = presenter.GetClientsByNameOrPhone(1, theSearchStr, My.MyApplication.LANNEVEL)
-                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByPhone
+                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.Phone
                     ClientList = presenter.GetClientsByNameOrPhone(2, theSearchStr, My.MyApplication.LANNEVEL)
-                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByClient
+                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.ClientID
                     ClientList = presenter.GetClientsByNameOrPhone(3, theSearchStr, My.MyApplication.LANNEVEL)
-                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchbyReference
-                    ClientList = presenter.GetClientsByReferral(MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchbyReference, theSearchStr, My.MyApplication.LANNEVEL)
+                Case MPPresenter.ClientSearchPresenterNew.SearchByOption.ReferenceNo
+                    ClientList = presenter.GetClientsByReferral(MPPresenter.ClientSearchPresenterNew.SearchByOption.ReferenceNo, theSearchStr, My.MyApplication.LANNEVEL)
             End Select
 
             lcgResult.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
@@ -235,18 +235,18 @@ Public Class ClientSearchControlNew
     Private Function GetEnumValue(ByVal theIndex As Integer) As MPPresenter.ClientSearchPresenterNew.SearchByOption
         Select Case theIndex
             Case 0
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchAll
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.All
             Case 1
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByName
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.Name
             Case 2
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByPhone
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.Phone
             Case 3
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchByClient
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.ClientID
             Case 4
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchbyReference
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.ReferenceNo
             Case Else
                 ' A stored preference outside 0 to 4 falls back to searching all fields.
-                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.SearchAll
+                Return MPPresenter.ClientSearchPresenterNew.SearchByOption.All
         End Select
     End Function
 

@@ -93,6 +93,13 @@ Namespace DevExpress.XtraGrid.Columns
             End Set
         End Property
 
+        ' The width the column takes on screen: its Width when shown, 0 when hidden.
+        Public ReadOnly Property VisibleWidth As Integer
+            Get
+                Return If(_visible, Width, 0)
+            End Get
+        End Property
+
         Public Property VisibleIndex As Integer
             Get
                 Return _visibleIndex

@@ -11,7 +11,7 @@ Partial Public Class ClientView
     Inherits DevExpress.XtraEditors.XtraUserControl
     Implements MPPresenter.IClient
 
-    Public Function LoadClient(ByVal MyClientID As System.Guid) As Boolean
+    Public Function LoadClient(ByVal MyClientID As System.Guid) As Boolean Implements MPPresenter.IClient.LoadClient
         Try
             Try
                 ' Any pending edits on the client being left are saved or discarded first. A
@@ -125,7 +125,7 @@ Partial Public Class ClientView
         grdConsultationType.EditValue = thisClient.DefaultConsultationTypeGUID
     End Sub
 
-    Public Sub GetConsultationItems()
+    Public Sub GetConsultationItems() Implements MPPresenter.IClient.GetConsultationItems
         dpConsultationItems = AppointmentEditPresenter.GetConsultationItems()
 
         With grdConsultationType.Properties
@@ -344,7 +344,7 @@ Partial Public Class ClientView
     ''' With PromptUser False, every dirty section is saved without questions. Returns False
     ''' only on Cancel, a refused lock takeover, or an exception.
     ''' </summary>
-    Public Function SaveClient(ByVal IsAutosave As Boolean, PromptUser As Boolean) As Boolean
+    Public Function SaveClient(ByVal IsAutosave As Boolean, PromptUser As Boolean) As Boolean Implements MPPresenter.IClient.SaveClient
 
         Dim saveStep As Integer = 0
         Dim ConsultationSaveResult As Integer = -1, ClientHistorySaveResult As Integer = -1, ClientSaveResult As Integer = -1

@@ -222,7 +222,7 @@ Partial Public Class ClientView
 
 #Region "Deleting"
 
-    Public Function DeleteClient() As Boolean
+    Public Function DeleteClient() As Boolean Implements MPPresenter.IClient.DeleteClient
         ' A client without a GUID has nothing stored to delete, so return False without prompting.
         If ClientGUID = Guid.Empty Then Return False
 
@@ -250,7 +250,7 @@ Partial Public Class ClientView
 
 #Region "Populate Datasources and Lists"
 
-    Public WriteOnly Property AddressTypeList() As AddressTypeDataSet
+    Public WriteOnly Property AddressTypeList() As AddressTypeDataSet Implements MPPresenter.IClient.AddressTypeList
         Set(ByVal value As AddressTypeDataSet)
             With ddAddressType
                 .DataSource = value.AddressType
@@ -517,7 +517,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public Property PostcodeList() As PostcodeDataSet
+    Public Property PostcodeList() As PostcodeDataSet Implements MPPresenter.IClient.PostcodeList
         Get
             Return _postcodeList
         End Get
@@ -539,7 +539,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public WriteOnly Property PractitionerList() As dpPractitionerListDataSet
+    Public WriteOnly Property PractitionerList() As dpPractitionerListDataSet Implements MPPresenter.IClient.PractitionerList
         Set(ByVal value As dpPractitionerListDataSet)
             With cboPractitioner.Properties
                 .DataSource = value.Users
@@ -550,7 +550,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public WriteOnly Property ReferrerList() As ReferrersDataSet
+    Public WriteOnly Property ReferrerList() As ReferrersDataSet Implements MPPresenter.IClient.ReferrerList
         Set(ByVal value As ReferrersDataSet)
             With ReferrerID1LookupEdit
                 .DataSource = value.Referrers
@@ -576,7 +576,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public Property TitleList() As DevExpress.Xpo.XPCollection(Of Data.Titles)
+    Public Property TitleList() As DevExpress.Xpo.XPCollection(Of Data.Titles) Implements MPPresenter.IClient.TitleList
         Get
             Return _titleList
         End Get
@@ -592,7 +592,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public WriteOnly Property UserList() As dpUserListDataSet
+    Public WriteOnly Property UserList() As dpUserListDataSet Implements MPPresenter.IClient.UserList
         Set(ByVal value As dpUserListDataSet)
             ' One users table feeds both the last-updated-by and created-by lookups, and both
             ' store the UserID.

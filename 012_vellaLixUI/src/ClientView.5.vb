@@ -197,7 +197,7 @@ Partial Public Class ClientView
     End Sub
 #End Region
 #Region "LookupEdit"
-    Public Property InsuranceTypeList() As MPBF.InsuranceTypeDataSet
+    Public Property InsuranceTypeList() As MPBF.InsuranceTypeDataSet Implements MPPresenter.IClient.InsuranceTypeList
         Get
             Return _insuranceTypeList
         End Get
@@ -214,7 +214,7 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    Public Property BenefitTypeList() As MPBF.BenefitTypeDataSet
+    Public Property BenefitTypeList() As MPBF.BenefitTypeDataSet Implements MPPresenter.IClient.BenefitTypeList
         Get
             Return _benefitTypeList
         End Get
@@ -228,7 +228,7 @@ Partial Public Class ClientView
             End With
         End Set
     End Property
-    Public Property ReferralReasonList() As MPBF.ReferralReasonDataSet
+    Public Property ReferralReasonList() As MPBF.ReferralReasonDataSet Implements MPPresenter.IClient.ReferralReasonList
         Get
             Return _referralReasonList
         End Get
@@ -246,7 +246,7 @@ Partial Public Class ClientView
             End With
         End Set
     End Property
-    Public Property MedicalConditionList() As MPBF.MedicalConditionsDataSet
+    Public Property MedicalConditionList() As MPBF.MedicalConditionsDataSet Implements MPPresenter.IClient.MedicalConditionList
         Get
             Return _medicalConditionList
         End Get
@@ -259,7 +259,7 @@ Partial Public Class ClientView
             End With
         End Set
     End Property
-    Public Property SupplementList() As MPBF.SupplementsDataSet
+    Public Property SupplementList() As MPBF.SupplementsDataSet Implements MPPresenter.IClient.SupplementList
         Get
             Return _supplementList
         End Get

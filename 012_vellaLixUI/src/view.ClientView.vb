@@ -533,7 +533,7 @@ Partial Public Class ClientView
 
     End Property
 
-    Public Property OccupationsList() As MPBF.OccupationsDataSet
+    Public Property OccupationsList() As MPBF.OccupationsDataSet Implements MPPresenter.IClient.OccupationsList
         Get
             Return _occupationsList
         End Get

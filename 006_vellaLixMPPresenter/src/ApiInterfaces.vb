@@ -8,6 +8,7 @@ Public Interface IClient
 
     Property Client() As MPBF.ClientDetailsDataSet.ClientRow
     Property ClientDataset() As MPBF.ClientDetailsDataSet
+    ReadOnly Property ClientFullName() As String
     ''' <summary>
     ''' Guid is a value type, so this property and the other Guid members never hold Nothing.
     ''' </summary>

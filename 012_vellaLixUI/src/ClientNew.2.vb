@@ -351,7 +351,7 @@ Partial Public Class ClientNew
         Me.Close()
     End Sub
 
-    Public Property ClientGUID() As System.Guid
+    Public Property ClientGUID() As System.Guid Implements IClientNew.ClientGUID
         Get
             Return _clientID
         End Get
@@ -379,7 +379,7 @@ Partial Public Class ClientNew
         End Select
     End Sub
 
-    Public Sub GetClientReferrals() Implements IClientNew.GetClientReferrals
+    Public Sub GetClientReferrals()
         With ddReferral.Properties
             ' With ValueMember "This", EditValue is the entity object itself. That is why
             ' AddClient and IsMobilePhoneTypeSelected can DirectCast EditValue to entity types.

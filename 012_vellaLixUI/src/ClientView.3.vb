@@ -246,6 +246,11 @@ Partial Public Class ClientView
         Return False
     End Function
 
+    Friend Enum ClientRecordLock
+        Unlock = 0
+        Lock = 1
+    End Enum
+
     ''' <summary>
     ''' Does nothing on non-network versions or for an empty Guid.
     ''' </summary>

@@ -243,6 +243,8 @@ Partial Public Class ClientView
     ''' The same delivery and lifetime rules as ClientSaveSuccessful apply here.
     ''' </summary>
     Public Event RefreshAllContacts As RefreshAllContactsEventHandler
+    Public Delegate Sub ClientSaveSuccessfulEventHandler()
+    Public Delegate Sub RefreshAllContactsEventHandler()
 
 #End Region
 

@@ -497,6 +497,21 @@ Partial Public Class ClientView
             Return String.Format("{0} {1}", FirstNameTextEdit.Text, LastNameTextEdit.Text)
         End Get
     End Property
+    Public ReadOnly Property CurrentUserID As Integer Implements MPPresenter.IClient.CurrentUserID
+        Get
+            Return My.MyApplication.UserID
+        End Get
+    End Property
+    Public ReadOnly Property CurrentUserIsAdmin As Boolean Implements MPPresenter.IClient.CurrentUserIsAdmin
+        Get
+            Return My.MyApplication.IsAdmin
+        End Get
+    End Property
+    Public ReadOnly Property UserAccessLevel As Integer Implements MPPresenter.IClient.UserAccessLevel
+        Get
+            Return My.MyApplication.AccessLevel
+        End Get
+    End Property
 #End Region
     Private Sub LoadContacts()
         presenter.LoadContacts()

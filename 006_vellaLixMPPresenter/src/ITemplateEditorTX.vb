@@ -48,4 +48,6 @@ Public Interface ITemplateEditorTX
     Property ClientAddressData As DataTable
     Property ClientEmailData As DataTable
     Property ClientPhoneData As DataTable
+    Sub FileSaveToClientRecord()
+    Sub FileSaveToComputer()
 End Interface

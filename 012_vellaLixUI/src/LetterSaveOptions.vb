@@ -60,7 +60,7 @@ Public Class LetterSaveOptions
     Public Property DocumentType As DocumentType
         Get
             ' An empty selection reads as notset.
-            If IsNothing(rgrpDocType.EditValue) Then Return ApplicationEnums.DocumentType.notset
+            If IsNothing(rgrpDocType.EditValue) Then Return MPPresenter.ApplicationEnums.DocumentType.notset
             Return rgrpDocType.EditValue
         End Get
         Set(value As DocumentType)

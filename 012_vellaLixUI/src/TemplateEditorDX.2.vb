@@ -505,7 +505,7 @@ Partial Public Class TemplateEditorDX
     ''' </summary>
     ''' <param name="DocType">Denotes the document template type to save the docuemnt as.</param>
     ''' <remarks></remarks>
-    Private Overloads Sub SaveDocumentToFile(Optional ByVal DocType As MPPresenter.DocumentType = MPPresenter.DocumentType.None)
+    Private Overloads Sub SaveDocumentToFile(Optional ByVal DocType As MPPresenter.ApplicationEnums.DocumentType = MPPresenter.ApplicationEnums.DocumentType.None)
 
         Dim sLD As New LetterSaveOptions(Me.ClientGUID, DocType)
 
@@ -514,19 +514,19 @@ Partial Public Class TemplateEditorDX
 
         If sLD.DialogResult = Windows.Forms.DialogResult.OK Then
             ' Even after OK, a None document type writes nothing.
-            If sLD.DocumentType = MPPresenter.DocumentType.None Then Exit Sub 'Just in case some how we got through without checking!
+            If sLD.DocumentType = MPPresenter.ApplicationEnums.DocumentType.None Then Exit Sub 'Just in case some how we got through without checking!
 
             Dim FilePathAndName As String = ""
             Dim Options As DocumentSaveOptions = New DocumentSaveOptions()
 
             Select Case sLD.SaveToClientRecord
-                Case MPPresenter.ClientDocumentSaveOptions.Temp
+                Case MPPresenter.ApplicationEnums.ClientDocumentSaveOptions.Temp
                     FilePathAndName = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, sLD.SaveAsFileName)
-                Case MPPresenter.ClientDocumentSaveOptions.Desktop
+                Case MPPresenter.ApplicationEnums.ClientDocumentSaveOptions.Desktop
                     FilePathAndName = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, sLD.SaveAsFileName)
             End Select
             Select Case sLD.DocumentType
-                Case MPPresenter.DocumentType.PDF
+                Case MPPresenter.ApplicationEnums.DocumentType.PDF
                     ' The extension test is case-insensitive, so "Report.PDF" is kept as typed and
                     ' "Report" becomes "Report.pdf".
                     If Not sLD.SaveAsFileName.ToLower.EndsWith(".pdf") Then
@@ -535,24 +535,24 @@ Partial Public Class TemplateEditorDX
                     RichEditControl.ExportToPdf(FilePathAndName)
                     ' Only Temp saves are recorded on the client file. Desktop saves are written
                     ' to disk only.
-                    If sLD.SaveToClientRecord = MPPresenter.ClientDocumentSaveOptions.Temp Then
-                        RecordLetterSent(MPPresenter.DocumentType.PDF, FilePathAndName)
+                    If sLD.SaveToClientRecord = MPPresenter.ApplicationEnums.ClientDocumentSaveOptions.Temp Then
+                        RecordLetterSent(MPPresenter.ApplicationEnums.DocumentType.PDF, FilePathAndName)
                     End If
-                Case MPPresenter.DocumentType.DocDocument
+                Case MPPresenter.ApplicationEnums.DocumentType.DocDocument
                     If Not sLD.SaveAsFileName.ToLower.EndsWith(".doc") Then
                         FilePathAndName &= ".doc"
                     End If
                     RichEditControl.SaveDocument(FilePathAndName, DocumentFormat.Doc)
-                    If sLD.SaveToClientRecord = MPPresenter.ClientDocumentSaveOptions.Temp Then
-                        RecordLetterSent(MPPresenter.DocumentType.DocDocument, FilePathAndName)
+                    If sLD.SaveToClientRecord = MPPresenter.ApplicationEnums.ClientDocumentSaveOptions.Temp Then
+                        RecordLetterSent(MPPresenter.ApplicationEnums.DocumentType.DocDocument, FilePathAndName)
                     End If
-                Case MPPresenter.DocumentType.WordDocument
+                Case MPPresenter.ApplicationEnums.DocumentType.WordDocument
                     If Not sLD.SaveAsFileName.ToLower.EndsWith(".docx") Then
                         FilePathAndName &= ".docx"
                     End If
                     RichEditControl.SaveDocument(FilePathAndName, DocumentFormat.OpenXml)
-                    If sLD.SaveToClientRecord = MPPresenter.ClientDocumentSaveOptions.Temp Then
-                        RecordLetterSent(MPPresenter.DocumentType.WordDocument, FilePathAndName)
+                    If sLD.SaveToClientRecord = MPPresenter.ApplicationEnums.ClientDocumentSaveOptions.Temp Then
+                        RecordLetterSent(MPPresenter.ApplicationEnums.DocumentType.WordDocument, FilePathAndName)
                     End If
             End Select
         End If

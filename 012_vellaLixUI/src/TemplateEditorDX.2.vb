@@ -730,6 +730,247 @@ Partial Public Class TemplateEditorDX
         End Get
     End Property
 
+    ' The merge field lists (ID, Field, FieldName) fill the field list boxes; the data tables hold the
+    ' rows that MergeDoc merges into the letter.
+    Private _consultationItems As DataTable
+    Private _referrerItems As DataTable
+    Private _clientHistoryItems As DataTable
+    Private _appointmentItems As DataTable
+    Private _clientItems As DataTable
+    Private _clientAddressItems As DataTable
+    Private _clientEmailItems As DataTable
+    Private _clientPhoneItems As DataTable
+    Private _clientTables As DataTable
+    Private _appointmentData As DataTable
+    Private _consultationData As DataTable
+    Private _clientHistoryData As DataTable
+    Private _clientData As DataTable
+    Private _referrerData As DataTable
+    Private _clientAddressData As DataTable
+    Private _clientEmailData As DataTable
+    Private _clientPhoneData As DataTable
+    Private _pageCount As Integer
+    Private _pageIndex As Integer
+
+    Public Property ConsultationItems() As DataTable Implements ITemplateEditorTX.ConsultationItems
+        Get
+            Return _consultationItems
+        End Get
+        Set(ByVal value As DataTable)
+            _consultationItems = value
+            LoadList(lstConsultation, value)
+        End Set
+    End Property
+
+    Public Property ReferrerItems() As DataTable Implements ITemplateEditorTX.ReferrerItems
+        Get
+            Return _referrerItems
+        End Get
+        Set(ByVal value As DataTable)
+            _referrerItems = value
+            LoadList(lstReferrer, value)
+        End Set
+    End Property
+
+    Public Property ClientHistoryItems() As DataTable Implements ITemplateEditorTX.ClientHistoryItems
+        Get
+            Return _clientHistoryItems
+        End Get
+        Set(ByVal value As DataTable)
+            _clientHistoryItems = value
+            LoadList(lstClientHistory, value)
+        End Set
+    End Property
+
+    Public Property AppointmentItems() As DataTable Implements ITemplateEditorTX.AppointmentItems
+        Get
+            Return _appointmentItems
+        End Get
+        Set(ByVal value As DataTable)
+            _appointmentItems = value
+            LoadList(lstAppointment, value)
+        End Set
+    End Property
+
+    Public Property ClientItems() As DataTable Implements ITemplateEditorTX.ClientItems
+        Get
+            Return _clientItems
+        End Get
+        Set(ByVal value As DataTable)
+            _clientItems = value
+            LoadList(lstClient, value)
+        End Set
+    End Property
+
+    Public Property ClientAddressItems() As DataTable Implements ITemplateEditorTX.ClientAddressItems
+        Get
+            Return _clientAddressItems
+        End Get
+        Set(ByVal value As DataTable)
+            _clientAddressItems = value
+            AddToList(lstClient, value)
+        End Set
+    End Property
+
+    Public Property ClientEmailItems() As DataTable Implements ITemplateEditorTX.ClientEmailItems
+        Get
+            Return _clientEmailItems
+        End Get
+        Set(ByVal value As DataTable)
+            _clientEmailItems = value
+            AddToList(lstClient, value)
+        End Set
+    End Property
+
+    Public Property ClientPhoneItems() As DataTable Implements ITemplateEditorTX.ClientPhoneItems
+        Get
+            Return _clientPhoneItems
+        End Get
+        Set(ByVal value As DataTable)
+            _clientPhoneItems = value
+            AddToList(lstClient, value)
+        End Set
+    End Property
+
+    Public Property SnippetItems() As DataTable Implements ITemplateEditorTX.SnippetItems
+        Get
+            Return _snippetItems
+        End Get
+        Set(ByVal value As DataTable)
+            _snippetItems = value
+            LoadList(lstSnippets, value)
+        End Set
+    End Property
+
+    Public Property ClientTables() As DataTable Implements ITemplateEditorTX.ClientTables
+        Get
+            Return _clientTables
+        End Get
+        Set(ByVal value As DataTable)
+            _clientTables = value
+        End Set
+    End Property
+
+    Public Property AppointmentData() As DataTable Implements ITemplateEditorTX.AppointmentData
+        Get
+            Return _appointmentData
+        End Get
+        Set(ByVal value As DataTable)
+            _appointmentData = value
+        End Set
+    End Property
+
+    Public Property ConsultationData() As DataTable Implements ITemplateEditorTX.ConsultationData
+        Get
+            Return _consultationData
+        End Get
+        Set(ByVal value As DataTable)
+            _consultationData = value
+        End Set
+    End Property
+
+    Public Property ClientHistory() As DataTable Implements ITemplateEditorTX.ClientHistory
+        Get
+            Return _clientHistoryData
+        End Get
+        Set(ByVal value As DataTable)
+            _clientHistoryData = value
+        End Set
+    End Property
+
+    Public Property ClientData() As DataTable Implements ITemplateEditorTX.ClientData
+        Get
+            Return _clientData
+        End Get
+        Set(ByVal value As DataTable)
+            _clientData = value
+        End Set
+    End Property
+
+    Public Property ReferrerData() As DataTable Implements ITemplateEditorTX.ReferrerData
+        Get
+            Return _referrerData
+        End Get
+        Set(ByVal value As DataTable)
+            _referrerData = value
+        End Set
+    End Property
+
+    Public Property ClientAddressData() As DataTable Implements ITemplateEditorTX.ClientAddressData
+        Get
+            Return _clientAddressData
+        End Get
+        Set(ByVal value As DataTable)
+            _clientAddressData = value
+        End Set
+    End Property
+
+    Public Property ClientEmailData() As DataTable Implements ITemplateEditorTX.ClientEmailData
+        Get
+            Return _clientEmailData
+        End Get
+        Set(ByVal value As DataTable)
+            _clientEmailData = value
+        End Set
+    End Property
+
+    Public Property ClientPhoneData() As DataTable Implements ITemplateEditorTX.ClientPhoneData
+        Get
+            Return _clientPhoneData
+        End Get
+        Set(ByVal value As DataTable)
+            _clientPhoneData = value
+        End Set
+    End Property
+
+    Public Property Recipients() As String() Implements ITemplateEditorTX.Recipients
+        Get
+            Return Me._recipients
+        End Get
+        Set(ByVal value As String())
+            Me._recipients = value
+        End Set
+    End Property
+
+    Public ReadOnly Property LayoutFilePath() As String Implements ITemplateEditorTX.LayoutFilePath
+        Get
+            Return GetLayoutFile()
+        End Get
+    End Property
+
+    Public Property ClientAppointmentList() As MPBF.dpClientAppointmentsDataSet Implements ITemplateEditorTX.ClientAppointmentList
+        Get
+            Return TryCast(ddAppointments.DataSource, MPBF.dpClientAppointmentsDataSet)
+        End Get
+        Set(ByVal value As MPBF.dpClientAppointmentsDataSet)
+            ddAppointments.DataSource = value
+            Me.ddAppointmentsContainer.Enabled = value IsNot Nothing
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Field lists show their Field column (the text the letter holds in brackets); the snippet
+    ''' list shows the snippet's name and inserts its column 2.
+    ''' </summary>
+    Private Sub LoadList(ByVal lst As ListBoxControl, ByVal items As DataTable)
+        lst.DataSource = Nothing
+        lst.Items.Clear()
+        If items Is Nothing Then Exit Sub
+        If lst.Equals(lstSnippets) Then
+            lst.DisplayMember = items.Columns(1).ColumnName
+            lst.DataSource = items
+        Else
+            AddToList(lst, items)
+        End If
+    End Sub
+
+    Private Sub AddToList(ByVal lst As ListBoxControl, ByVal items As DataTable)
+        If items Is Nothing Then Exit Sub
+        For Each row As DataRowView In items.DefaultView
+            lst.Items.Add(row("Field"))
+        Next
+    End Sub
+
     Private Sub ddTemplatesContainer_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' A negative key clears and disables the client and appointment dropdowns instead of
         ' loading a letter.

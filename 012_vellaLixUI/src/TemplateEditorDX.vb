@@ -211,6 +211,11 @@ Partial Public Class TemplateEditorDX
 
     Private Sub PrintLayoutView_PageCountChanged(sender As System.Object, e As System.EventArgs)
     End Sub
+    Private ReadOnly Property Document() As DevExpress.XtraRichEdit.API.Native.Document
+        Get
+            Return RichEditControl.Document
+        End Get
+    End Property
     Private Function GetTotalPages() As Integer
         Return RichEditControl.Views.PrintLayoutView.PageCount
     End Function
@@ -291,6 +296,49 @@ Partial Public Class TemplateEditorDX
         RichEditControl.EndUpdate()
         Return printDoc
     End Function
+
+    ''' <summary>
+    ''' Replaces each "(Field)" of the field list with the row's value in its FieldName column.
+    ''' Fields the row does not hold are left for the other tables and Process subs.
+    ''' </summary>
+    Private Sub ProcessDataTableNEW(ByVal row As DataRow, ByVal items As DataTable)
+        If items Is Nothing Then Exit Sub
+        For Each item As DataRow In items.Rows
+            Dim fieldName As String = CStr(item("FieldName"))
+            If row.Table.Columns.Contains(fieldName) Then
+                Dim value As Object = row(fieldName)
+                Document.ReplaceAll("(" & CStr(item("Field")) & ")", If(IsDBNull(value), "", value.ToString), SearchOptions.None)
+            End If
+        Next
+    End Sub
+
+    Private Sub ProcessGenderExpanded(ByVal gender As String)
+        Dim expanded As String = gender
+        Select Case gender.Trim.ToUpper
+            Case "M"
+                expanded = "Male"
+            Case "F"
+                expanded = "Female"
+        End Select
+        Document.ReplaceAll("(Gender Expanded)", expanded, SearchOptions.None)
+    End Sub
+
+    Private Sub ProcessFriendlyClientID(ByVal clientGUID As Guid)
+        Document.ReplaceAll("(ClientID)", presenter.GetFriendlyClientID(clientGUID), SearchOptions.None)
+    End Sub
+
+    Private Sub ProcessAppointmentDateDay(ByVal appointmentDate As Date)
+        Document.ReplaceAll("(AppointmentDayDate)", Format(appointmentDate, "dddd, d MMMM yyyy"), SearchOptions.None)
+    End Sub
+
+    ''' <summary>
+    ''' The client's first and next appointment dates, the two computed fields of the client list.
+    ''' </summary>
+    Private Sub ProcessCommonFields()
+        If Me.ClientGUID.Equals(Guid.Empty) Then Exit Sub
+        Document.ReplaceAll("(FirstAppointmentDate)", Format(presenter.GetFirstAppointmentDate, "d MMMM yyyy"), SearchOptions.None)
+        Document.ReplaceAll("(NextAppointmentDate)", Format(presenter.GetNextAppointmentDate, "d MMMM yyyy"), SearchOptions.None)
+    End Sub
 
 #End Region
 

@@ -119,7 +119,7 @@ Namespace DevExpress.XtraRichEdit
 
     Public Class RichEditControl
         Inherits RichTextBox
-        Implements IRichEditControl
+        Implements IRichEditControl, DevExpress.XtraPrinting.IPrintable
 
         Private _document As Document
         Private _syncing As Boolean

@@ -33,7 +33,7 @@ Namespace DevExpress.Utils.Menu
         Public Property Tag As Object
         Public Property Shortcut As Shortcut
 
-        Public Sub OnClick()
+        Protected Overridable Sub OnClick()
             RaiseEvent Click(Me, EventArgs.Empty)
         End Sub
 

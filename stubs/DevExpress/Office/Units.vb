@@ -29,5 +29,17 @@ Namespace DevExpress.Office.Utils
         Public Shared Function PointsToDocumentsF(ByVal value As Single) As Single
             Return value * 300.0F / 72.0F
         End Function
+
+        Public Shared Function MillimetersToDocumentsF(ByVal value As Single) As Single
+            Return value * 300.0F / 25.4F
+        End Function
+
+        Public Shared Function PixelsToDocuments(ByVal value As System.Drawing.Point, ByVal dpiX As Single, ByVal dpiY As Single) As System.Drawing.Point
+            Return New System.Drawing.Point(CInt(value.X * 300.0F / dpiX), CInt(value.Y * 300.0F / dpiY))
+        End Function
+
+        Public Shared Function DocumentsToPixels(ByVal value As System.Drawing.Rectangle, ByVal dpiX As Single, ByVal dpiY As Single) As System.Drawing.Rectangle
+            Return New System.Drawing.Rectangle(CInt(value.X * dpiX / 300.0F), CInt(value.Y * dpiY / 300.0F), CInt(value.Width * dpiX / 300.0F), CInt(value.Height * dpiY / 300.0F))
+        End Function
     End Class
 End Namespace

@@ -445,5 +445,22 @@ Namespace DevExpress.XtraRichEdit
             If _services IsNot Nothing AndAlso _services.TryGetValue(serviceType, service) Then Return service
             Return MyBase.GetService(serviceType)
         End Function
+
+        Public Overloads Function GetService(Of T)() As T
+            Return CType(GetService(GetType(T)), T)
+        End Function
+
+        ' The open-file dialog picks the document to load.
+        Public Sub LoadDocument()
+            Using dialog As New OpenFileDialog() With {.Filter = "Documents|*.docx;*.rtf;*.txt|All files|*.*"}
+                If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName)
+            End Using
+        End Sub
+
+        Public Sub ShowPrintPreview()
+            Using doc As System.Drawing.Printing.PrintDocument = CreatePrintDocument(), dialog As New PrintPreviewDialog() With {.Document = doc}
+                dialog.ShowDialog()
+            End Using
+        End Sub
     End Class
 End Namespace

@@ -179,3 +179,10 @@ Namespace DevExpress.XtraBars.Docking
         Inherits Panel
     End Class
 End Namespace
+
+Namespace DevExpress.XtraBars.Docking.Helpers
+    Public Enum DockMode
+        VS2005
+        Standard
+    End Enum
+End Namespace

@@ -874,7 +874,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class ToggleTableAutoFitItem
-        Inherits BarCheckItem
+        Inherits BarSubItem
     End Class
 
     Public Class ToggleTableAutoFitWindowItem

@@ -77,12 +77,15 @@ Namespace DevExpress.XtraRichEdit.API.Native
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(ByVal name As String) As Object
+        Default Public Property Item(ByVal name As String) As Object
             Get
                 Dim v As Object = Nothing
                 _values.TryGetValue(name, v)
                 Return v
             End Get
+            Set(ByVal value As Object)
+                _values(name) = value
+            End Set
         End Property
 
         Public Sub Clear()

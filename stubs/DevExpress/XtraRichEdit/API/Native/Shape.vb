@@ -6,9 +6,17 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public ReadOnly Property Document As New Document()
     End Class
 
+    Public Class ShapeLine
+        Public Property Color As System.Drawing.Color
+        Public Property Thickness As Single
+    End Class
+
     Public Class Shape
         Public Property Name As String
         Public ReadOnly Property TextBox As New ShapeTextBox()
+        Public ReadOnly Property Line As New ShapeLine()
+        Public Property Size As System.Drawing.SizeF
+        Public Property Offset As System.Drawing.PointF
     End Class
 
     Public Class ShapeCollection

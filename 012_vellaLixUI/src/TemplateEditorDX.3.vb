@@ -34,6 +34,16 @@ Partial Public Class TemplateEditorDX
 
     Friend WithEvents pgeLabel As DevExpress.XtraBars.Ribbon.RibbonPage
 
+    ' Draws the empty label frames into the template itself.
+    Private Sub DrawLabelFrames()
+        MergeDataToLabelFrames(RichEditControl, True)
+    End Sub
+
+    ' Merges the selected clients' addresses into the frames and shows the result in print preview.
+    Private Sub StartMerging()
+        MergeDataToLabelFrames(RichEditControl, False)
+    End Sub
+
     Private Sub MergeDataToLabelFrames(ByVal TargetEditor As RichEditControl, ByVal DrawLabelFramesOnly As Boolean)
 
 

@@ -322,7 +322,7 @@ Partial Public Class TemplateEditorDX
         End If
         ' The frames are redrawn and the template is re-saved only when a template is loaded.
         ' Otherwise only the glyph changes.
-        If IsTemplateLoaded() Then
+        If TemplateLoaded Then
             DrawLabelFrames()
             SaveLabelTemplate(False, True)
         End If

@@ -204,7 +204,7 @@ Partial Public Class TemplateEditorDX
         ' find itself and copy its own empty lists.
         Me.MdiParent = My.Application.OpenForms("MainForm")
 
-        LoadDictionaries()
+        LoadEditorDictionaries()
     End Sub
 
 #Region "  Page Layout  "

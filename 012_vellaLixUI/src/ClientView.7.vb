@@ -137,8 +137,8 @@ Partial Public Class ClientView
 
             ' Documents go to grdDocuments. Every other contact type goes to the phone/email/SMS
             ' grid.
-            ContactsDocDataset.Contacts.DefaultView.RowFilter = "ContactTypeID = " & ContactType.Document
-            ContactsPhoneDataset.Contacts.DefaultView.RowFilter = "ContactTypeID <> " & ContactType.Document
+            ContactsDocDataset.Contacts.DefaultView.RowFilter = "ContactTypeID = " & ApplicationEnums.ContactType.Document
+            ContactsPhoneDataset.Contacts.DefaultView.RowFilter = "ContactTypeID <> " & ApplicationEnums.ContactType.Document
 
             ' DataMember is cleared because DataSource is the DataView itself, not a DataSet.
             Me.grdDocuments.DataSource = ContactsDocDataset.Contacts.DefaultView
@@ -450,7 +450,7 @@ OK:
             ' editor is built.
             If DirectCast(My.Application.OpenForms("MainForm"), MainForm).PermittedToRun(Permissions.CanEditPhoneCalls, False) Then
                 Select Case CInt(gvContacts.GetFocusedRowCellValue("ContactTypeID"))
-                    Case ContactType.Phone
+                    Case ApplicationEnums.ContactType.Phone
                         Dim c As New PhoneCall
                         c.ClientGUID = Me.ClientGUID
                         c.PhoneCallGUID = CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid)
@@ -467,7 +467,7 @@ OK:
                         Dim p As New ClientPhoneCallEdit(c, False)
                         If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
 
-                    Case ContactType.Email
+                    Case ApplicationEnums.ContactType.Email
                         ' An email with no DocumentLocation is edited as a phone-call record.
                         ' Otherwise the stored file is opened.
                         If IsDBNull(gvContacts.GetFocusedRowCellValue("DocumentLocation")) Then
@@ -517,7 +517,7 @@ OK:
                         End If
 
 
-                    Case ContactType.SMS
+                    Case ApplicationEnums.ContactType.SMS
                         Dim c As New PhoneCall
                         c.ClientGUID = Me.ClientGUID
                         c.PhoneCallGUID = CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid)

@@ -531,6 +531,30 @@ Partial Public Class TemplateEditorDX
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Print preview of the letter. When it is printed from the preview, the save prompt follows
+    ''' if a client is selected, as after the Print command.
+    ''' </summary>
+    Public Class CustomPrintPreviewForm
+        Inherits PrintPreviewDialog
+
+        Private SavePromptDelegate As SaveAfterPrint
+        Private CheckedClientSelectionDelegate As CheckedClientSelection
+
+        Public Sub New(ByVal printable As IPrintable, ByVal savePrompter As SaveAfterPrint, ByVal clientSelectionChecker As CheckedClientSelection)
+            SavePromptDelegate = savePrompter
+            CheckedClientSelectionDelegate = clientSelectionChecker
+            Document = CType(printable, DevExpress.XtraRichEdit.RichEditControl).CreatePrintDocument()
+            AddHandler Document.EndPrint, AddressOf Document_EndPrint
+        End Sub
+
+        Private Sub Document_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+            If e.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter AndAlso CheckedClientSelectionDelegate.Invoke Then
+                SavePromptDelegate.Invoke()
+            End If
+        End Sub
+    End Class
+
     Partial Public Class CustomQuickPrintCommand
         Inherits QuickPrintCommand
 

@@ -259,3 +259,9 @@ Namespace DevExpress.XtraSpellChecker.Native
     Public Class MemoEditTextBoxFinder
     End Class
 End Namespace
+
+Namespace DevExpress.XtraRichEdit.SpellChecker
+    ' The controller that lets the spell checker read a rich-edit control's text.
+    Public Class RichEditSpellCheckController
+    End Class
+End Namespace

@@ -322,7 +322,7 @@ Partial Public Class TemplateEditorDX
         End If
         ' The frames are redrawn and the template is re-saved only when a template is loaded.
         ' Otherwise only the glyph changes.
-        If IsTemplateLoaded() Then
+        If TemplateLoaded Then
             DrawLabelFrames()
             SaveLabelTemplate(False, True)
         End If
@@ -528,6 +528,30 @@ Partial Public Class TemplateEditorDX
         Protected Overrides Sub ExecuteCore()
             Dim printForm As CustomPrintPreviewForm = New CustomPrintPreviewForm(PrintableControl, SavePromptDelegate, CheckedClientSelectionDelegate)
             printForm.ShowDialog()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Print preview of the letter. When it is printed from the preview, the save prompt follows
+    ''' if a client is selected, as after the Print command.
+    ''' </summary>
+    Public Class CustomPrintPreviewForm
+        Inherits PrintPreviewDialog
+
+        Private SavePromptDelegate As SaveAfterPrint
+        Private CheckedClientSelectionDelegate As CheckedClientSelection
+
+        Public Sub New(ByVal printable As IPrintable, ByVal savePrompter As SaveAfterPrint, ByVal clientSelectionChecker As CheckedClientSelection)
+            SavePromptDelegate = savePrompter
+            CheckedClientSelectionDelegate = clientSelectionChecker
+            Document = CType(printable, DevExpress.XtraRichEdit.RichEditControl).CreatePrintDocument()
+            AddHandler Document.EndPrint, AddressOf Document_EndPrint
+        End Sub
+
+        Private Sub Document_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+            If e.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter AndAlso CheckedClientSelectionDelegate.Invoke Then
+                SavePromptDelegate.Invoke()
+            End If
         End Sub
     End Class
 

@@ -83,6 +83,10 @@ Namespace Deklarit.Data
             Return command
         End Function
 
+        Public Function GetCommand(ByVal sql As String) As ReadWriteCommand
+            Return GetCommand(sql, False)
+        End Function
+
         Public Function GetNewCommand(ByVal sql As String) As ReadWriteCommand
             Return GetNewCommand(sql, False)
         End Function

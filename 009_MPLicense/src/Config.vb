@@ -1146,6 +1146,10 @@ resultFound:
         ApptNotes = 4
         ConsultType = 8
         ReferralQty = 16
+        EmailSchedule = 32
+        Appointments = 64
+        PractitionerSpecificAppointments = 128
+        AllAppointments = 256
     End Enum
 
 End Class

@@ -29,8 +29,8 @@ Partial Public Class MainForm
     Dim _userDir As String = Path.Combine(My.MyApplication.LANNEVEL.UserFiles, My.MyApplication.UserID.ToString)
 
     Dim _NotificationID As Guid = Guid.Empty
-    Dim arMRUClientList As MRUArrayList = Nothing
-    Dim arMRUTransactionList As MRUArrayList = Nothing
+    Friend arMRUClientList As MRUArrayList = Nothing
+    Friend arMRUTransactionList As MRUArrayList = Nothing
 
     Private WithEvents navbaritmMYOBExports As NavBarItem
 
@@ -38,7 +38,7 @@ Partial Public Class MainForm
     'Properties
     Dim _countryCode As String = My.MyApplication.LANNEVEL.CountryCode
     Dim _practiceName As String = My.MyApplication.LANNEVEL.PracticeName
-    Dim _userID As Guid = My.MyApplication.UserID
+    Dim _userID As Integer = My.MyApplication.UserID
     Dim _accessLevel As Integer = My.MyApplication.AccessLevel
     Dim _userName As String = My.MyApplication.UserName
 
@@ -286,9 +286,9 @@ Partial Public Class MainForm
             ' the form may stay open only half set up.
             XtraMessageBox.Show(ex.Message & vbNewLine & ex.StackTrace, "Error on startup", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' This runs on success and on failure. It needs a form named "SplashForm" to be open,
-            ' because Item returns Nothing when there is no such form.
-            My.Application.OpenForms.Item("SplashForm").Close()
+            ' This runs on success and on failure. Item returns Nothing when no form named
+            ' "SplashForm" is open, and then there is nothing to close.
+            My.Application.OpenForms.Item("SplashForm")?.Close()
         End Try
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Public Sub LoadLetterTemplates() Implements [MPPresenter].IMain.LoadLetterTemplates
+    Public Sub LoadLetterTemplates()
 
         'We need to clear the template list and recreate from files as they can be changing through the use of the templates folder watcher.
         navgrpLetters.ItemLinks.Clear()

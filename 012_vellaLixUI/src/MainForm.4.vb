@@ -384,7 +384,7 @@ Partial Public Class MainForm
 
 
     Public Sub UpdateSchedular(ByVal Timespan As ApplicationEnums.CalendarTimespan, _
-                               ByVal IsToday As Boolean) Implements IMain.UpdateSchedular
+                               ByVal IsToday As Boolean)
 
         ' The chosen timespan becomes the default as well as the current view.
         My.MyApplication.LANNEVEL.CalendarTimespanDefault = CInt(Timespan)

@@ -185,7 +185,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Public Sub SyncGroup(Group As MPSync.MPSync.ScopeGroup) Implements MPSync.ISyncView.SyncGroup
+    Public Sub SyncGroup(Group As MPSync.MPSync.ScopeGroup)
         If My.Application.NetworkVersion Then
             If My.Application.LANNEVEL.ComputerSyncs Then
                 If My.Application.Online Then

@@ -580,7 +580,7 @@ Partial Public Class MainForm
 
     Private Sub GetOptionsView()
         ' Options is modal and topmost and always opens on the help tab.
-        Using frmOptions As New OptionsView(OptionsTab.help)
+        Using frmOptions As New OptionsView(OptionsTab.Appointments)
             frmOptions.TopMost = True
             frmOptions.StartPosition = FormStartPosition.CenterScreen
             frmOptions.ShowDialog()
@@ -642,7 +642,7 @@ Partial Public Class MainForm
         My.Application.LANNEVEL.UserCurrentLocation = baritmLocation.EditValue
     End Sub
 
-    Public Property LocationList() As MPBF.LocationsDataSet
+    Public Property LocationList() As MPBF.LocationsDataSet Implements IMain.LocationList
         Get
             Return _locationList
         End Get

@@ -9,6 +9,7 @@ Imports DevExpress.XtraEditors.Controls
 Imports vellaLix.MPPresenter
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraNavBar
+Imports DevExpress.XtraBars.Ribbon
 Imports System.IO
 Imports MPSync
 Imports MPGCal
@@ -446,7 +447,7 @@ Partial Public Class MainForm
         Application.DoEvents()
     End Sub
 
-    Public ReadOnly Property Settings() As MPPresenter.QuadaLia Implements MPPresenter.IMain.Settings
+    Public ReadOnly Property Settings() As MPPresenter.QuadaLia Implements MPSync.ISyncView.Settings
         Get
             Return My.Application.LANNEVEL
         End Get
@@ -623,14 +624,14 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Public Function CanConnectToWebSyncDB() As Boolean Implements MPSync.ISyncView.CanConnectToWebSyncDB
+    Public Function CanConnectToWebSyncDB() As Boolean
 
         ' This requires _mPSync to be set, unlike SyncFiles and StopSync, which check it first.
         Return _mPSync.CanConnectToWebSyncDB
 
     End Function
 
-    Public Sub SetAppointmentsLastUpdated() Implements MPSync.ISyncView.SetAppointmentsLastUpdated
+    Public Sub SetAppointmentsLastUpdated()
         If Not IsNothing(apptRefreshRequiredNotifier) Then
             apptRefreshRequiredNotifier.UpdateRegistryWithLastAppointmentUpdateTime(My.Application.Online)
         End If

@@ -30,6 +30,17 @@ Namespace My
         Public Shared UserDetails As MPBF.UsersDataSet.UsersRow
 
         ''' <summary>
+        ''' Diagnostic switches: the start's steps shown in message boxes, MailChimp's calls logged to a file.
+        ''' </summary>
+        Public Shared _debugStartup As Boolean
+        Public Shared logMailChimp As Boolean
+
+        ''' <summary>
+        ''' Running on a trial licence (the main window then offers activation rather than release).
+        ''' </summary>
+        Public Shared _trialMode As Boolean
+
+        ''' <summary>
         ''' "Solo" or "Network", as the settings name the installed version.
         ''' </summary>
         Public Shared ReadOnly Property VersionType As String
@@ -101,6 +112,42 @@ Namespace My
             If NetworkVersion Then Global.vellaLix.MPBF.SQL.Configuration.ConfigurationProvider = New MPLicense.Config() Else Global.vellaLix.MPBF.SQLCE.Configuration.ConfigurationProvider = New MPLicense.Config()
             MPLicense.XpoDataLayer.Connect(NetworkVersion)
         End Sub
+
+        ''' <summary>
+        ''' A line in the program's log, stamped with the time.
+        ''' </summary>
+        Public Sub WriteToEventLog(ByVal message As String)
+            Log.WriteEntry(Now.ToString() & ": " & message, TraceEventType.Information)
+        End Sub
+
+        ''' <summary>
+        ''' Ends the program.
+        ''' </summary>
+        Public Sub [Exit]()
+            System.Windows.Forms.Application.Exit()
+        End Sub
+
+        ''' <summary>
+        ''' True when a table holds a row added or deleted, or a changed row whose values differ from those it was read with.
+        ''' </summary>
+        Public Shared Function DataReallyIsDirty(ByVal table As DataTable) As Boolean
+            For Each row As DataRow In table.Rows
+                If row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Deleted Then Return True
+                If row.RowState = DataRowState.Modified Then
+                    For Each column As DataColumn In table.Columns
+                        If Not Object.Equals(row(column, DataRowVersion.Original), row(column, DataRowVersion.Current)) Then Return True
+                    Next
+                End If
+            Next
+            Return False
+        End Function
+
+        ''' <summary>
+        ''' Argus is set up on this computer: switched on in the settings, and its database where they name it.
+        ''' </summary>
+        Public Shared Function ArgusExists() As Boolean
+            Return LANNEVEL.ArgusActive AndAlso IO.File.Exists(LANNEVEL.ArgusDatabaseLocation)
+        End Function
 
         ''' <summary>
         ''' The data adapters and readers of the data layer the .config names, for every screen.

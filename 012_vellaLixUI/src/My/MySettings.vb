@@ -51,6 +51,32 @@ Namespace My
                 Me("LastUser") = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' When the network database was last synced (shown in the status bar).
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        Public Property LastSyncDateTime() As String
+            Get
+                Return CType(Me("LastSyncDateTime"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("LastSyncDateTime") = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The size the new-client window was last left at.
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("780, 618")> _
+        Public Property ClientNewFormSize() As Global.System.Drawing.Size
+            Get
+                Return CType(Me("ClientNewFormSize"), Global.System.Drawing.Size)
+            End Get
+            Set(ByVal value As Global.System.Drawing.Size)
+                Me("ClientNewFormSize") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

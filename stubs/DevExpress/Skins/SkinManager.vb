@@ -27,3 +27,11 @@ Namespace DevExpress.Skins
         End Sub
     End Class
 End Namespace
+
+Namespace DevExpress.UserSkins
+    ' The extra skins, registered with the skin manager (none: nothing is painted from skins here).
+    Public Class BonusSkins
+        Public Shared Sub Register()
+        End Sub
+    End Class
+End Namespace

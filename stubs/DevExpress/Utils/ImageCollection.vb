@@ -9,6 +9,39 @@ Namespace DevExpress.Utils
     Public Class ImageCollectionStreamer
     End Class
 
+    ' An image collection's images, kept in its ImageList. The designer's serialized images (ImageStream) are not read
+    ' by this stand-in, so an image the designer names that the list lacks is a blank one of the collection's size.
+    Public Class Images
+        Private ReadOnly _list As ImageList
+
+        Friend Sub New(ByVal list As ImageList)
+            _list = list
+        End Sub
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Image
+            Get
+                Return _list.Images(index)
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _list.Images.Count
+            End Get
+        End Property
+
+        Public Sub Add(ByVal image As Image)
+            _list.Images.Add(image)
+        End Sub
+
+        Public Sub SetKeyName(ByVal index As Integer, ByVal name As String)
+            Do While _list.Images.Count <= index
+                _list.Images.Add(New Bitmap(_list.ImageSize.Width, _list.ImageSize.Height))
+            Loop
+            _list.Images.SetKeyName(index, name)
+        End Sub
+    End Class
+
     Public Class ImageCollection
         Inherits Component
         Implements ISupportInitialize
@@ -22,9 +55,9 @@ Namespace DevExpress.Utils
             container.Add(Me)
         End Sub
 
-        Public ReadOnly Property Images As ImageList.ImageCollection
+        Public ReadOnly Property Images As Images
             Get
-                Return List.Images
+                Return New Images(List)
             End Get
         End Property
 

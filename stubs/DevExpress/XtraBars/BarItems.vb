@@ -139,6 +139,11 @@ Namespace DevExpress.XtraBars
         End Sub
     End Class
 
+    ' An item's appearance in its states (plain settings).
+    Public Class BarItemAppearances
+        Public ReadOnly Property Normal As New AppearanceObject()
+    End Class
+
     ' What the designer writes to hold an item's place on a bar or menu.
     Public Class LinkPersistInfo
         Public Sub New(ByVal item As BarItem)
@@ -151,6 +156,11 @@ Namespace DevExpress.XtraBars
         End Sub
 
         Public Sub New(ByVal paintStyle As BarLinkUserDefines, ByVal item As BarItem, ByVal caption As String, ByVal beginGroup As Boolean, ByVal visible As Boolean, ByVal allowChange As Boolean, ByVal width As Integer, ByVal imageIndex As Integer, ByVal userPaintStyle As BarItemPaintStyle)
+            Me.Item = item
+            Me.BeginGroup = beginGroup
+        End Sub
+
+        Public Sub New(ByVal userDefine As BarLinkUserDefines, ByVal visible As Boolean, ByVal item As BarItem, ByVal beginGroup As Boolean)
             Me.Item = item
             Me.BeginGroup = beginGroup
         End Sub
@@ -198,7 +208,7 @@ Namespace DevExpress.XtraBars
         Public Property AllowRightClickInMenu As Boolean = True
         Public Property CloseSubMenuOnClick As Boolean = True
         Public ReadOnly Property Appearance As New AppearanceObject()
-        Public ReadOnly Property ItemAppearance As New AppearanceObject()
+        Public ReadOnly Property ItemAppearance As New BarItemAppearances()
 
         Public Event ItemClick As ItemClickEventHandler
         Public Event ItemDoubleClick As ItemClickEventHandler

@@ -284,3 +284,10 @@ Namespace DevExpress.XtraBars
         End Sub
     End Class
 End Namespace
+
+Namespace DevExpress.XtraBars.Controls
+    ' The bars' animations (a plain setting: nothing is animated here).
+    Public Class Animator
+        Public Shared Property AllowFadeAnimation As Boolean = True
+    End Class
+End Namespace

@@ -308,7 +308,7 @@ Namespace DevExpress.XtraNavBar
         End Property
 
         Public Function CalcHitInfo(ByVal point As Point) As NavBarHitInfo
-            Dim hit As New NavBarHitInfo()
+            Dim hit As New ViewInfo.NavBarNavigagationPaneHitInfo()
             Dim c = GetChildAtPoint(point)
             If c IsNot Nothing Then
                 hit.Link = TryCast(c.Tag, NavBarItemLink)
@@ -394,6 +394,12 @@ Namespace DevExpress.XtraNavBar.ViewInfo
 
     Public Class NavigationPaneViewInfo
         Public Property OverflowPanelButton As Object
+        Public ReadOnly Property OverflowInfo As New NavigationPaneOverflowPanelInfo()
+    End Class
+
+    ' The buttons of the pane's overflow panel.
+    Public Class NavigationPaneOverflowPanelInfo
+        Public ReadOnly Property Buttons As New List(Of NavigationPaneOverflowPanelObjectInfo)
     End Class
 
     Public Class NavigationPaneOverflowPanelObjectInfo

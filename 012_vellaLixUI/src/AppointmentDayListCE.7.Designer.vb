@@ -1250,13 +1250,6 @@ Partial Public Class AppointmentDayListCE
     '''<summary>
     '''Represents the strongly named DataTable class.
     '''</summary>
-    Partial Public Class PhoneTypeDataTable
-        Inherits Global.System.Data.TypedTableBase(Of PhoneTypeRow)
-    End Class
-    
-    '''<summary>
-    '''Represents the strongly named DataTable class.
-    '''</summary>
     Partial Public Class AddressDataTable
         Inherits Global.System.Data.TypedTableBase(Of AddressRow)
         
@@ -1446,13 +1439,6 @@ Partial Public Class AppointmentDayListCE
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(AddressTypeRow)
         End Function
-    End Class
-    
-    '''<summary>
-    '''Represents the strongly named DataTable class.
-    '''</summary>
-    Partial Public Class PostcodeDataTable
-        Inherits Global.System.Data.TypedTableBase(Of PostcodeRow)
     End Class
     
     '''<summary>
@@ -2260,13 +2246,6 @@ Partial Public Class AppointmentDayListCE
     '''<summary>
     '''Represents strongly named DataRow class.
     '''</summary>
-    Partial Public Class ClientRow
-        Inherits Global.System.Data.DataRow
-    End Class
-    
-    '''<summary>
-    '''Represents strongly named DataRow class.
-    '''</summary>
     Partial Public Class PhoneRow
         Inherits Global.System.Data.DataRow
         
@@ -2376,13 +2355,6 @@ Partial Public Class AppointmentDayListCE
         Public Function Isreferrer_typeNull() As Boolean
             Return Me.IsNull(Me.tableReferral.referrer_typeColumn)
         End Function
-    End Class
-    
-    '''<summary>
-    '''Represents strongly named DataRow class.
-    '''</summary>
-    Partial Public Class ReferrersRow
-        Inherits Global.System.Data.DataRow
     End Class
     
     '''<summary>

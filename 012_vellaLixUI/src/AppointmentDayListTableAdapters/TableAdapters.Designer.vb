@@ -158,7 +158,19 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        FirstName, LastName, DateOfBirth, Notes, HealthFundMemberID, MedicareNo," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         SMS_Reminder, Email_Reminder, Phone_Reminder, ClientLastUpdated, ClientLastUpdatedBy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCreated, ClientCreatedBy, Deceased, PrivacyFormSigned, ClientPractitionerID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         OccupationDetails, AppointmentQtyOnLoad, ClientGUID, Gender, MailingList," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientEntryTypeID, ThirdPartyBillableGUID, BenefitTypeGUID, EthnicityGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         HealthFundGUID, OccupationGUID, PreferredPaymentTypeGUID, ClientTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         MaritalStatusGUID, MedicareExpiry, Locked, LockedByUserID, LockedDateTime," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomText1, ClientCustomText2, ClientCustomCheck1, ClientCustomCheck2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomCheck3, ClientCustomCheck4, ClientCustomCheck5, ClientCustomDate1," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomDate2, MedicareReferenceNumber, MedicareDetailsLastVerifiedDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         FriendlyClientID, PreferredName, RedFlag, RedFlagNote, lang_at_home, lang_other," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         eng_level, aboriginal, torres_si" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Client"
+            Me._commandCollection(0).CommandText = "SELECT        FirstName, LastName, DateOfBirth, Notes, HealthFundMemberID, MedicareNo," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         SMS_Reminder, Email_Reminder, Phone_Reminder, ClientLastUpdated, ClientLastUpdatedBy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCreated, ClientCreatedBy, Deceased, PrivacyFormSigned, ClientPractitionerID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         OccupationDetails, AppointmentQtyOnLoad, ClientGUID, Gender, MailingList," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientEntryTypeID, ThirdPartyBillableGUID, BenefitTypeGUID, EthnicityGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         HealthFundGUID, OccupationGUID, PreferredPaymentTypeGUID, ClientTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         MaritalStatusGUID, MedicareExpiry, Locked, LockedByUserID, LockedDateTime," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomText1, ClientCustomText2, ClientCustomCheck1, ClientCustomCheck2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomCheck3, ClientCustomCheck4, ClientCustomCheck5, ClientCustomDate1," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomDate2, MedicareReferenceNumber, MedicareDetailsLastVerifiedDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         FriendlyClientID, PreferredName, RedFlag, RedFlagNote, lang_at_home, lang_other," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         eng_level, aboriginal, torres_si" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Client"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -284,7 +296,9 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        PhoneNo, PhoneExtension, PrimaryPhone, PhoneGUID, ClientGUID, PhoneTypeGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         PhoneNotes" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Phone"
+            Me._commandCollection(0).CommandText = "SELECT        PhoneNo, PhoneExtension, PrimaryPhone, PhoneGUID, ClientGUID, PhoneTypeGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         PhoneNotes" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Phone"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -406,7 +420,8 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        PhoneType, IsMobilePhoneType, PhoneTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            PhoneType"
+            Me._commandCollection(0).CommandText = "SELECT        PhoneType, IsMobilePhoneType, PhoneTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            PhoneType"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -531,7 +546,8 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        AddressGUID, AddressLine1, AddressLine2, ClientGUID, AddressTypeGUID, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Address"
+            Me._commandCollection(0).CommandText = "SELECT        AddressGUID, AddressLine1, AddressLine2, ClientGUID, AddressTypeGUID, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Address"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -652,7 +668,8 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        AddressType, AddressTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            AddressType"
+            Me._commandCollection(0).CommandText = "SELECT        AddressType, AddressTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            AddressType"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -775,7 +792,8 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        Suburb, StateID, Postcode, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Postcode"
+            Me._commandCollection(0).CommandText = "SELECT        Suburb, StateID, Postcode, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Postcode"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -943,7 +961,17 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ReferralDetails, ReferralDate, ReferralDurationMonths, ReferralDurationNoOfVisits," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         InsuranceTypeID, IsCurrentReferral, ReferralGUID, ClientGUID, EAPReferralNumber," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         EAPReferralQtyUsed, ReferralOrderNo, ReferralATAPSNo, ReferralReasonGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerGUID, lives_alone, low_income, education, additional_sessions, conclusion," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         icd_other, icd_unknown, icd_f1, icd_f2, icd_f3, icd_f4, icd_f5, st_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         st_psycho_ed, st_cbt_behaviour, st_cbt_cognitive, st_cbt_relaxation, st_cbt_skills," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         st_cbt_other, st_interpersonal, st_other, st_narrative, med_benzo, med_antidep," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         med_mood, previous_care, med_pheno, referral_type, icd_no_formal_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         birth_date, due_birth_date, st_family_therapy, st_parent_behaviour, st_play_therapy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         referrer_type" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Referral"
+            Me._commandCollection(0).CommandText = "SELECT        ReferralDetails, ReferralDate, ReferralDurationMonths, ReferralDurationNoOfVisits," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         InsuranceTypeID, IsCurrentReferral, ReferralGUID, ClientGUID, EAPReferralNumber," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         EAPReferralQtyUsed, ReferralOrderNo, ReferralATAPSNo, ReferralReasonGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerGUID, lives_alone, low_income, education, additional_sessions, conclusion," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         icd_other, icd_unknown, icd_f1, icd_f2, icd_f3, icd_f4, icd_f5, st_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         st_psycho_ed, st_cbt_behaviour, st_cbt_cognitive, st_cbt_relaxation, st_cbt_skills," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         st_cbt_other, st_interpersonal, st_other, st_narrative, med_benzo, med_antidep," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         med_mood, previous_care, med_pheno, referral_type, icd_no_formal_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         birth_date, due_birth_date, st_family_therapy, st_parent_behaviour, st_play_therapy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         referrer_type" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Referral"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -1084,7 +1112,13 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ReferrerFirstName, ReferrerLastName, ReferrerOrganisation, ReferrerCreated," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerPhone1, ReferrerPhone2, ReferrerFax, ReferrerAddressLine1, ReferrerAddressLine2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerProviderID, ReferrerEmail, ReferrerGUID, ReferralSourceGUID, ReferrerTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerPostcodeGUID, ArgusEmailAddress, ReferrerSecureMessagingProvider," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferralNetUserID, MedicalObjectsUserID, ReferrerInactive, ReferrerATAPSCode," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerATAPSType" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Referrers"
+            Me._commandCollection(0).CommandText = "SELECT        ReferrerFirstName, ReferrerLastName, ReferrerOrganisation, ReferrerCreated," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerPhone1, ReferrerPhone2, ReferrerFax, ReferrerAddressLine1, ReferrerAddressLine2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerProviderID, ReferrerEmail, ReferrerGUID, ReferralSourceGUID, ReferrerTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerPostcodeGUID, ArgusEmailAddress, ReferrerSecureMessagingProvider," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferralNetUserID, MedicalObjectsUserID, ReferrerInactive, ReferrerATAPSCode," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerATAPSType" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Referrers"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -1216,7 +1250,10 @@ Namespace AppointmentDayListTableAdapters
             Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ItemCode, ItemDescription, ItemLongDescription, ItemSellPrice, GSTApplicable," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         IsConsultationType, IsSaleable, SellPriceIncludesGST, ConsultationTypeColour," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         DefaultConsultationDuration, ItemGUID, AccountGUID, GroupConsultation" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Items"
+            Me._commandCollection(0).CommandText = "SELECT        ItemCode, ItemDescription, ItemLongDescription, ItemSellPrice, GSTApplicable," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         IsConsultationType, IsSaleable, SellPriceIncludesGST, ConsultationTypeColour," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         DefaultConsultationDuration, ItemGUID, AccountGUID, GroupConsultation" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Items"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         

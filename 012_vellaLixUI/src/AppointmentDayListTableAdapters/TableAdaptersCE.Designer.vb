@@ -139,7 +139,17 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        AppointmentCreated, AppointmentCreatedBy, ReminderSent, ClientHasArrived," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentNotes, AppointmentConfirmationLetter, AppointmentPhoneReminder," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentPhoneReminderSent, AppointmentEmailReminder, AppointmentEmailReminderSent," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentSMSReminderSent, AppointmentStartTime, AppointmentDate, AppointmentSMSReminder," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentEndTime, PractitionerID, RecurrenceInfo, ReminderInfo, AppointmentConfirmationLetterDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentConfirmationLetterSent, AllDay, StatusID, LabelID, TypeID, AppointmentCancelled," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentTypeID, AppointmentGUID, ClientGUID, AppointmentReferralGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         OutlookEntryID, CancellationReasonGUID, AppointmentItemGUID, AppointmentGLGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         AppointmentInvoiced, AppointmentLastUpdated" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Appointments" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "WHERE        (AppointmentDate = @AppointmentDate) AND (PractitionerID = @PractitionerID)"
+            Me._commandCollection(0).CommandText = "SELECT        AppointmentCreated, AppointmentCreatedBy, ReminderSent, ClientHasArrived," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentNotes, AppointmentConfirmationLetter, AppointmentPhoneReminder," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentPhoneReminderSent, AppointmentEmailReminder, AppointmentEmailReminderSent," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentSMSReminderSent, AppointmentStartTime, AppointmentDate, AppointmentSMSReminder," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentEndTime, PractitionerID, RecurrenceInfo, ReminderInfo, AppointmentConfirmationLetterDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentConfirmationLetterSent, AllDay, StatusID, LabelID, TypeID, AppointmentCancelled," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentTypeID, AppointmentGUID, ClientGUID, AppointmentReferralGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         OutlookEntryID, CancellationReasonGUID, AppointmentItemGUID, AppointmentGLGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         AppointmentInvoiced, AppointmentLastUpdated" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Appointments" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "WHERE        (AppointmentDate = @AppointmentDate) AND (PractitionerID = @PractitionerID)"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
             Me._commandCollection(0).Parameters.Add(New Global.System.Data.SqlServerCe.SqlCeParameter("@AppointmentDate", Global.System.Data.SqlDbType.DateTime, 8, Global.System.Data.ParameterDirection.Input, false, 0, 0, "AppointmentDate", Global.System.Data.DataRowVersion.Current, Nothing))
             Me._commandCollection(0).Parameters.Add(New Global.System.Data.SqlServerCe.SqlCeParameter("@PractitionerID", Global.System.Data.SqlDbType.Int, 4, Global.System.Data.ParameterDirection.Input, false, 0, 0, "PractitionerID", Global.System.Data.DataRowVersion.Current, Nothing))
@@ -316,7 +326,19 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        FirstName, LastName, DateOfBirth, Notes, HealthFundMemberID, MedicareNo," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         SMS_Reminder, Email_Reminder, Phone_Reminder, ClientLastUpdated, ClientLastUpdatedBy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCreated, ClientCreatedBy, Deceased, PrivacyFormSigned, ClientPractitionerID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         OccupationDetails, AppointmentQtyOnLoad, ClientGUID, Gender, MailingList," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientEntryTypeID, ThirdPartyBillableGUID, BenefitTypeGUID, EthnicityGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         HealthFundGUID, OccupationGUID, PreferredPaymentTypeGUID, ClientTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         MaritalStatusGUID, MedicareExpiry, Locked, LockedByUserID, LockedDateTime," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomText1, ClientCustomText2, ClientCustomCheck1, ClientCustomCheck2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomCheck3, ClientCustomCheck4, ClientCustomCheck5, ClientCustomDate1," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ClientCustomDate2, MedicareReferenceNumber, MedicareDetailsLastVerifiedDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         FriendlyClientID, PreferredName, RedFlag, RedFlagNote, lang_at_home, lang_other," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         eng_level, aboriginal, torres_si" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Client"
+            Me._commandCollection(0).CommandText = "SELECT        FirstName, LastName, DateOfBirth, Notes, HealthFundMemberID, MedicareNo," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         SMS_Reminder, Email_Reminder, Phone_Reminder, ClientLastUpdated, ClientLastUpdatedBy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCreated, ClientCreatedBy, Deceased, PrivacyFormSigned, ClientPractitionerID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         OccupationDetails, AppointmentQtyOnLoad, ClientGUID, Gender, MailingList," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientEntryTypeID, ThirdPartyBillableGUID, BenefitTypeGUID, EthnicityGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         HealthFundGUID, OccupationGUID, PreferredPaymentTypeGUID, ClientTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         MaritalStatusGUID, MedicareExpiry, Locked, LockedByUserID, LockedDateTime," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomText1, ClientCustomText2, ClientCustomCheck1, ClientCustomCheck2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomCheck3, ClientCustomCheck4, ClientCustomCheck5, ClientCustomDate1," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ClientCustomDate2, MedicareReferenceNumber, MedicareDetailsLastVerifiedDate," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         FriendlyClientID, PreferredName, RedFlag, RedFlagNote, lang_at_home, lang_other," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         eng_level, aboriginal, torres_si" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Client"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -442,7 +464,9 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        PhoneNo, PhoneExtension, PrimaryPhone, PhoneGUID, ClientGUID, PhoneTypeGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         PhoneNotes" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Phone"
+            Me._commandCollection(0).CommandText = "SELECT        PhoneNo, PhoneExtension, PrimaryPhone, PhoneGUID, ClientGUID, PhoneTypeGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         PhoneNotes" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Phone"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -564,7 +588,8 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        PhoneType, IsMobilePhoneType, PhoneTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            PhoneType"
+            Me._commandCollection(0).CommandText = "SELECT        PhoneType, IsMobilePhoneType, PhoneTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            PhoneType"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -689,7 +714,8 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        AddressGUID, AddressLine1, AddressLine2, ClientGUID, AddressTypeGUID, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Address"
+            Me._commandCollection(0).CommandText = "SELECT        AddressGUID, AddressLine1, AddressLine2, ClientGUID, AddressTypeGUID, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Address"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -810,7 +836,8 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        AddressType, AddressTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            AddressType"
+            Me._commandCollection(0).CommandText = "SELECT        AddressType, AddressTypeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            AddressType"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -933,7 +960,8 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        Suburb, StateID, Postcode, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Postcode"
+            Me._commandCollection(0).CommandText = "SELECT        Suburb, StateID, Postcode, PostcodeGUID" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Postcode"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -1101,7 +1129,17 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ReferralDetails, ReferralDate, ReferralDurationMonths, ReferralDurationNoOfVisits," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         InsuranceTypeID, IsCurrentReferral, ReferralGUID, ClientGUID, EAPReferralNumber," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         EAPReferralQtyUsed, ReferralOrderNo, ReferralATAPSNo, ReferralReasonGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerGUID, lives_alone, low_income, education, additional_sessions, conclusion," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         icd_other, icd_unknown, icd_f1, icd_f2, icd_f3, icd_f4, icd_f5, st_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         st_psycho_ed, st_cbt_behaviour, st_cbt_cognitive, st_cbt_relaxation, st_cbt_skills," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         st_cbt_other, st_interpersonal, st_other, st_narrative, med_benzo, med_antidep," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         med_mood, previous_care, med_pheno, referral_type, icd_no_formal_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         birth_date, due_birth_date, st_family_therapy, st_parent_behaviour, st_play_therapy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         referrer_type" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Referral"
+            Me._commandCollection(0).CommandText = "SELECT        ReferralDetails, ReferralDate, ReferralDurationMonths, ReferralDurationNoOfVisits," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         InsuranceTypeID, IsCurrentReferral, ReferralGUID, ClientGUID, EAPReferralNumber," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         EAPReferralQtyUsed, ReferralOrderNo, ReferralATAPSNo, ReferralReasonGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerGUID, lives_alone, low_income, education, additional_sessions, conclusion," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         icd_other, icd_unknown, icd_f1, icd_f2, icd_f3, icd_f4, icd_f5, st_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         st_psycho_ed, st_cbt_behaviour, st_cbt_cognitive, st_cbt_relaxation, st_cbt_skills," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         st_cbt_other, st_interpersonal, st_other, st_narrative, med_benzo, med_antidep," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         med_mood, previous_care, med_pheno, referral_type, icd_no_formal_diagnosis," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         birth_date, due_birth_date, st_family_therapy, st_parent_behaviour, st_play_therapy," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         referrer_type" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Referral"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -1242,7 +1280,13 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ReferrerFirstName, ReferrerLastName, ReferrerOrganisation, ReferrerCreated," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerPhone1, ReferrerPhone2, ReferrerFax, ReferrerAddressLine1, ReferrerAddressLine2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerProviderID, ReferrerEmail, ReferrerGUID, ReferralSourceGUID, ReferrerTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerPostcodeGUID, ArgusEmailAddress, ReferrerSecureMessagingProvider," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferralNetUserID, MedicalObjectsUserID, ReferrerInactive, ReferrerATAPSCode," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         ReferrerATAPSType" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Referrers"
+            Me._commandCollection(0).CommandText = "SELECT        ReferrerFirstName, ReferrerLastName, ReferrerOrganisation, ReferrerCreated," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerPhone1, ReferrerPhone2, ReferrerFax, ReferrerAddressLine1, ReferrerAddressLine2," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerProviderID, ReferrerEmail, ReferrerGUID, ReferralSourceGUID, ReferrerTitleGUID," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerPostcodeGUID, ArgusEmailAddress, ReferrerSecureMessagingProvider," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferralNetUserID, MedicalObjectsUserID, ReferrerInactive, ReferrerATAPSCode," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         ReferrerATAPSType" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Referrers"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         
@@ -1374,7 +1418,10 @@ Namespace AppointmentDayListTableAdaptersCE
             Me._commandCollection = New Global.System.Data.SqlServerCe.SqlCeCommand(0) {}
             Me._commandCollection(0) = New Global.System.Data.SqlServerCe.SqlCeCommand()
             Me._commandCollection(0).Connection = Me.Connection
-            Me._commandCollection(0).CommandText = "SELECT        ItemCode, ItemDescription, ItemLongDescription, ItemSellPrice, GSTApplicable," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         IsConsultationType, IsSaleable, SellPriceIncludesGST, ConsultationTypeColour," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                         DefaultConsultationDuration, ItemGUID, AccountGUID, GroupConsultation" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "FROM            Items"
+            Me._commandCollection(0).CommandText = "SELECT        ItemCode, ItemDescription, ItemLongDescription, ItemSellPrice, GSTApplicable," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         IsConsultationType, IsSaleable, SellPriceIncludesGST, ConsultationTypeColour," & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "                         DefaultConsultationDuration, ItemGUID, AccountGUID, GroupConsultation" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "FROM            Items"
             Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
         End Sub
         

@@ -351,6 +351,7 @@ Namespace DevExpress.XtraNavBar
                                                  .FlatStyle = FlatStyle.Flat, .TextAlign = ContentAlignment.MiddleLeft, .Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top}
                 Dim g = group
                 AddHandler header.Click, Sub() g.Expanded = Not g.Expanded
+                AddHandler header.MouseUp, Sub(s, e) OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + header.Left, e.Y + header.Top, e.Delta))
                 Controls.Add(header)
                 y += header.Height
                 If Not group.Expanded Then
@@ -373,6 +374,11 @@ Namespace DevExpress.XtraNavBar
                 Next
             Next
             ResumeLayout()
+        End Sub
+
+        ' Mouse-up comes as a DXMouseEventArgs, as the program's handlers take it; one on a group header counts as the control's own.
+        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            MyBase.OnMouseUp(Utils.DXMouseEventArgs.GetMouseArgs(e))
         End Sub
 
         Public Sub ClickLink(ByVal link As NavBarItemLink)

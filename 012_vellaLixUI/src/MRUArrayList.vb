@@ -24,21 +24,24 @@ Public Class MRUArrayList
     End Sub
 
     ''' <summary>
-    ''' Puts the entry on top. An entry of the same record leaves the list, its pin kept; past the limit the
-    ''' oldest entries that are not pinned leave it too.
+    ''' Puts the entry on top. An entry of the same record already listed moves there, its pin kept; past the
+    ''' limit the oldest entries that are not pinned leave the list.
     ''' </summary>
     Public Sub InsertElement(ByVal element As String)
         Dim parts() As String = element.Split("|"c)
+        Dim text As String = If(parts.Length > 1, parts(1), "")
         Dim pinned As Boolean
         If parts.Length > 2 Then Boolean.TryParse(parts(2), pinned)
-        Dim previous As AppMenuFileLabel = Labels.FirstOrDefault(Function(l) CStr(l.Tag) = parts(0))
-        If previous IsNot Nothing Then
-            pinned = pinned OrElse previous.Checked
-            Remove(previous)
-        End If
 
-        Dim label As New AppMenuFileLabel(If(parts.Length > 1, parts(1), ""), parts(0), If(parts.Length > 3, parts(3), ""), pinned, _pinnedImage, _unpinnedImage)
-        AddHandler label.LabelClick, Sub(sender, e) RaiseEvent LabelClicked(sender, e)
+        Dim label As AppMenuFileLabel = Labels.FirstOrDefault(Function(l) CStr(l.Tag) = parts(0))
+        If label Is Nothing Then
+            label = New AppMenuFileLabel(text, parts(0), If(parts.Length > 3, parts(3), ""), pinned, _pinnedImage, _unpinnedImage)
+            AddHandler label.LabelClick, Sub(sender, e) RaiseEvent LabelClicked(sender, e)
+        Else
+            Remove(label)
+            If text <> "" Then label.Text = text
+            label.Checked = pinned OrElse label.Checked
+        End If
         Insert(0, label)
 
         For i As Integer = Count - 1 To 0 Step -1

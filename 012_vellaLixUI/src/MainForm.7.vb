@@ -495,7 +495,7 @@ Partial Public Class MainForm
             baredtitmSkin.EditValue = "<None>"
             baredtitmSkin.Enabled = False
         End If
-        If Not baredtitmSkin.Enabled OrElse skinName.Equals("<None>") OrElse skinName.Equals(String.Empty) Then
+        If Not baredtitmSkin.Enabled OrElse String.IsNullOrEmpty(skinName) OrElse skinName.Equals("<None>") Then
 
             ' Disable the extra form features so small screen desktops don't look weird.
             Me.AllowFormGlass = DevExpress.Utils.DefaultBoolean.False

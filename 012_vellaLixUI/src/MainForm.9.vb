@@ -114,7 +114,7 @@ Partial Public Class MainForm
             If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
             ShowNewWaitDialog("Exporting to MYOB...")
             Try
-                MYOB.DateFormat = "dd/MM/yyyy"
+                MYOB.DateFormat = My.Application.LANNEVEL.MYOBExportDateFormat
                 MYOB.ExportCustomers(Path.Combine(dlg.SelectedPath, "Customers.txt"), MYOB.GetCustomers().DefaultView)
                 MYOB.ExportItems(Path.Combine(dlg.SelectedPath, "Items.txt"), MYOB.GetItems().DefaultView)
                 MYOB.ExportItemSales(Path.Combine(dlg.SelectedPath, "ItemSales.txt"), MYOB.GetItemSales(CDate(startDate), CDate(endDate)).DefaultView)

@@ -1,5 +1,6 @@
-' The ebXML registry (rim, rs) and ReferralNet data types that the service's messages above carry and that
-' the generated pieces refer to, written in the same generated form, with the members the proxy and RNBase use.
+' The ebXML registry (rim, rs) and ReferralNet data types that the service's messages carry and the generated
+' pieces beside this file refer to, in the same generated form, with the members the proxy, RNBase and the
+' search form (through the recipients' table) use.
 Imports System.ComponentModel
 Imports System.Xml.Serialization
 

@@ -12,11 +12,70 @@ Namespace DevExpress.XtraScheduler
         DeletedOccurrence
     End Enum
 
+    Public Enum RecurrenceType
+        Daily
+        Weekly
+        Monthly
+        Yearly
+    End Enum
+
     Public Class RecurrenceInfo
+        Public Property Type As RecurrenceType
         Public Property Start As Date
         Public Property [End] As Date
         Public Property Periodicity As Integer = 1
         Public Property OccurrenceCount As Integer
+        ' The weekly recurrence's days (none: the start's day).
+        Public Property WeekDays As WeekDays
+    End Class
+
+    ' Works out a pattern's occurrences in an interval: every Periodicity days, weeks (on its week days), months or
+    ' years from the recurrence start, up to its end or its occurrence count.
+    Public Class OccurrenceCalculator
+        Private ReadOnly _info As RecurrenceInfo
+
+        Private Sub New(ByVal info As RecurrenceInfo)
+            _info = info
+        End Sub
+
+        Public Shared Function CreateInstance(ByVal info As RecurrenceInfo) As OccurrenceCalculator
+            Return New OccurrenceCalculator(info)
+        End Function
+
+        Public Function CalcOccurrences(ByVal interval As TimeInterval, ByVal pattern As Appointment) As AppointmentBaseCollection
+            Dim result As New AppointmentBaseCollection()
+            Dim step1 As Integer = Math.Max(1, _info.Periodicity), count As Integer = 0, i As Integer = 0
+            Dim days As WeekDays = If(_info.WeekDays = 0, CType(1 << CInt(_info.Start.DayOfWeek), WeekDays), _info.WeekDays)
+            Dim last As Date = If(_info.OccurrenceCount > 0 OrElse _info.End = Date.MinValue, Date.MaxValue, _info.End)
+            Dim day As Date = _info.Start.Date
+            While day <= last.Date AndAlso day < interval.End AndAlso (_info.OccurrenceCount = 0 OrElse count < _info.OccurrenceCount)
+                Dim occurs As Boolean = True
+                Select Case _info.Type
+                    Case RecurrenceType.Daily : day = _info.Start.Date.AddDays(i * step1)
+                    Case RecurrenceType.Weekly
+                        day = _info.Start.Date.AddDays(i)
+                        occurs = ((i \ 7) Mod step1 = 0) AndAlso (days And CType(1 << CInt(day.DayOfWeek), WeekDays)) <> 0
+                    Case RecurrenceType.Monthly : day = _info.Start.Date.AddMonths(i * step1)
+                    Case Else : day = _info.Start.Date.AddYears(i * step1)
+                End Select
+                i += 1
+                If Not occurs OrElse day > last.Date OrElse day >= interval.End Then Continue While
+                count += 1
+                Dim start As Date = day + pattern.Start.TimeOfDay
+                If start + pattern.Duration < interval.Start Then Continue While
+                Dim occurrence As Appointment = pattern.Copy()
+                occurrence.SetValue("Type", CInt(AppointmentType.Occurrence))
+                occurrence.Start = start
+                occurrence.End = start + pattern.Duration
+                occurrence.RecurrencePattern = pattern
+                result.Add(occurrence)
+            End While
+            Return result
+        End Function
+    End Class
+
+    Public Class ReminderCollection
+        Inherits Collection(Of Reminder)
     End Class
 
     Public Class Appointment
@@ -178,6 +237,46 @@ Namespace DevExpress.XtraScheduler
 
         Public Property RecurrenceInfo As RecurrenceInfo
 
+        ' The pattern an occurrence or exception belongs to; Nothing for others.
+        Public Property RecurrencePattern As Appointment
+
+        Public ReadOnly Property IsOccurrence As Boolean
+            Get
+                Return Type = AppointmentType.Occurrence
+            End Get
+        End Property
+
+        Public ReadOnly Property IsException As Boolean
+            Get
+                Return Type = AppointmentType.ChangedOccurrence OrElse Type = AppointmentType.DeletedOccurrence
+            End Get
+        End Property
+
+        Public ReadOnly Property Reminders As New ReminderCollection()
+
+        Public ReadOnly Property HasReminder As Boolean
+            Get
+                Return Reminders.Count > 0
+            End Get
+        End Property
+
+        ' The pattern's changed and deleted occurrences the storage holds.
+        Public Function GetExceptions() As AppointmentBaseCollection
+            Dim result As New AppointmentBaseCollection()
+            If Storage IsNot Nothing Then result.AddRange(Storage.Appointments.Items.Where(Function(a) a.RecurrencePattern Is Me AndAlso a.IsException))
+            Return result
+        End Function
+
+        ' A changed occurrence takes its pattern's values again on its own day.
+        Public Sub RestoreOccurrence()
+            If RecurrencePattern Is Nothing Then Return
+            Dim start As Date = Me.Start.Date + RecurrencePattern.Start.TimeOfDay
+            Assign(RecurrencePattern)
+            Me.Start = start
+            Me.End = start + RecurrencePattern.Duration
+            SetValue("Type", CInt(AppointmentType.Occurrence))
+        End Sub
+
         Public ReadOnly Property IsRecurring As Boolean
             Get
                 Return Type <> AppointmentType.Normal
@@ -209,6 +308,11 @@ Namespace DevExpress.XtraScheduler
             ResourceId = source.ResourceId
             AllDay = source.AllDay
             RecurrenceInfo = source.RecurrenceInfo
+            If source.Type <> Type Then SetValue("Type", CInt(source.Type))
+            Reminders.Clear()
+            For Each r As Reminder In source.Reminders
+                Reminders.Add(New Reminder(Me) With {.TimeBeforeStart = r.TimeBeforeStart})
+            Next
             For Each name As String In source.CustomFields.Names
                 CustomFields(name) = source.CustomFields(name)
             Next
@@ -254,6 +358,16 @@ Namespace DevExpress.XtraScheduler
 
         Public Sub New()
         End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+
+        Public Function Find(ByVal match As Predicate(Of Appointment)) As Appointment
+            Return Me.FirstOrDefault(Function(a) match(a))
+        End Function
 
         Public Sub AddRange(ByVal items As IEnumerable(Of Appointment))
             For Each a As Appointment In items

@@ -70,6 +70,11 @@ Namespace DevExpress.XtraScheduler
         Public Function GetById(ByVal id As Integer) As AppointmentLabel
             Return If(id >= 0 AndAlso id < Count, Me(id), Nothing)
         End Function
+
+        Public Overloads Function Add(ByVal color As Color, ByVal displayName As String) As Integer
+            Add(New AppointmentLabel(color, displayName))
+            Return Count - 1
+        End Function
     End Class
 
     Public Class AppointmentStatusCollection

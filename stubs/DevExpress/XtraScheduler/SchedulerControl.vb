@@ -23,9 +23,101 @@ Namespace DevExpress.XtraScheduler
         Private _storage As SchedulerStorage
         Private _start As Date = Date.Today
 
+        Private _updateCount As Integer
+
         Public Sub New()
             DoubleBuffered = True
             BackColor = SystemColors.Window
+            Views = New SchedulerViewRepository(Me)
+        End Sub
+
+        Public ReadOnly Property Views As SchedulerViewRepository
+        Public ReadOnly Property OptionsView As New SchedulerOptionsView()
+        Public ReadOnly Property OptionsCustomization As New SchedulerOptionsCustomization()
+        Public ReadOnly Property OptionsBehavior As New SchedulerOptionsBehavior()
+        Public ReadOnly Property OptionsPrint As New SchedulerOptionsPrint()
+        Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
+        Public ReadOnly Property WorkDays As New WorkDaysCollection() From {WeekDays.WorkDays}
+        Public ReadOnly Property PrintStyles As New Printing.SchedulerPrintStyleCollection()
+        Public ReadOnly Property SelectedAppointments As New AppointmentBaseCollection()
+        Public Property GroupType As SchedulerGroupType
+        Public Property ToolTipController As DevExpress.Utils.ToolTipController
+        Public Property MenuManager As Object
+
+        Public ReadOnly Property DayView As DayView
+            Get
+                Return Views.DayView
+            End Get
+        End Property
+
+        Public ReadOnly Property WorkWeekView As WorkWeekView
+            Get
+                Return Views.WorkWeekView
+            End Get
+        End Property
+
+        Public ReadOnly Property ActiveView As SchedulerViewBase
+            Get
+                Return Views(_viewType)
+            End Get
+        End Property
+
+        ' The print style the page setup works on: the one OptionsPrint names, until one is set.
+        Private _activePrintStyle As Printing.SchedulerPrintStyle
+
+        Public Property ActivePrintStyle As Printing.SchedulerPrintStyle
+            Get
+                Return If(_activePrintStyle, PrintStyles(OptionsPrint.PrintStyle))
+            End Get
+            Set(ByVal value As Printing.SchedulerPrintStyle)
+                _activePrintStyle = value
+            End Set
+        End Property
+
+        ' Recurring appointments need a storage that maps their recurrence.
+        Public ReadOnly Property SupportsRecurrence As Boolean
+            Get
+                Return _storage IsNot Nothing AndAlso Not String.IsNullOrEmpty(_storage.Appointments.Mappings.RecurrenceInfo)
+            End Get
+        End Property
+
+        ' The first time-scale cell of the work time on the day shown.
+        Public ReadOnly Property SelectedInterval As TimeInterval
+            Get
+                Return New TimeInterval(_start + DayView.WorkTime.Start, DayView.TimeScale)
+            End Get
+        End Property
+
+        Public Sub GoToDate(ByVal [date] As Date)
+            Start = [date]
+        End Sub
+
+        Public Sub BeginUpdate()
+            _updateCount += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            If _updateCount > 0 Then _updateCount -= 1
+            If _updateCount = 0 Then Invalidate()
+        End Sub
+
+        ' A new appointment in the selected interval, for the selected resource, opened in the edit form.
+        Public Sub CreateAppointment(ByVal allDay As Boolean, ByVal recurring As Boolean)
+            If _storage Is Nothing Then Return
+            Dim apt As Appointment = _storage.CreateAppointment(If(recurring, AppointmentType.Pattern, AppointmentType.Normal))
+            apt.Start = SelectedInterval.Start
+            apt.End = SelectedInterval.End
+            apt.AllDay = allDay
+            apt.ResourceId = ActiveView.SelectedResource.Id
+            Dim args As New AppointmentOperationEventArgs(apt)
+            RaiseEvent AllowAppointmentCreate(Me, args)
+            If args.Allow Then ShowEditAppointmentForm(apt)
+        End Sub
+
+        Public Sub ShowPrintPreview(ByVal style As Printing.SchedulerPrintStyle)
+            Using dialog As New PrintPreviewDialog() With {.Document = style.CreateDocument(Me)}
+                dialog.ShowDialog(FindForm())
+            End Using
         End Sub
 
         Public Property Storage As SchedulerStorage
@@ -105,15 +197,15 @@ Namespace DevExpress.XtraScheduler
             Return r Is Nothing OrElse (r.Visible AndAlso Not _storage.IsFilteredOut(r))
         End Function
 
-        Private Function AppointmentAt(ByVal y As Integer) As Appointment
+        Friend Function AppointmentAt(ByVal y As Integer) As Appointment
             Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1
             Dim apts As Appointment() = GetVisibleAppointments()
             Return If(index >= 0 AndAlso index < apts.Length, apts(index), Nothing)
         End Function
 
         ' Raises EditAppointmentFormShowing; the program shows its own form and sets Handled.
-        Public Sub ShowEditAppointmentForm(ByVal apt As Appointment)
-            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt))
+        Public Sub ShowEditAppointmentForm(ByVal apt As Appointment, Optional ByVal [readOnly] As Boolean = False)
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt) With {.ReadOnly = [readOnly]})
             Invalidate()
         End Sub
 
@@ -144,6 +236,14 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Property SelectedAppointment As Appointment
+            Get
+                Return SelectedAppointments.FirstOrDefault()
+            End Get
+            Set(ByVal value As Appointment)
+                SelectedAppointments.Clear()
+                If value IsNot Nothing Then SelectedAppointments.Add(value)
+            End Set
+        End Property
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)

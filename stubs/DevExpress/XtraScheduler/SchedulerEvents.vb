@@ -203,8 +203,8 @@ Namespace DevExpress.XtraScheduler
             Me.End = [end]
         End Sub
 
-        Public ReadOnly Property Start As TimeSpan
-        Public ReadOnly Property [End] As TimeSpan
+        Public Property Start As TimeSpan
+        Public Property [End] As TimeSpan
     End Class
 
     Public Class QueryWorkTimeEventArgs

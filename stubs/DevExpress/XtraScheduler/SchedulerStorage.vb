@@ -197,6 +197,16 @@ Namespace DevExpress.XtraScheduler
             Return Items.Contains(apt)
         End Function
 
+        Public Function IsNewAppointment(ByVal apt As Appointment) As Boolean
+            Return Not Contains(apt)
+        End Function
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+
         Public Function GetEnumerator() As IEnumerator(Of Appointment) Implements IEnumerable(Of Appointment).GetEnumerator
             Return Items.GetEnumerator()
         End Function
@@ -212,6 +222,9 @@ Namespace DevExpress.XtraScheduler
         Public Property Color As System.Drawing.Color
         Public Property Visible As Boolean = True
         Friend Row As Object
+
+        ' The resource of what belongs to none.
+        Public Shared ReadOnly Property Empty As New Resource() With {.Caption = ""}
     End Class
 
     Public Class ResourceBaseCollection
@@ -352,6 +365,7 @@ Namespace DevExpress.XtraScheduler
         Public ReadOnly Property Appointments As AppointmentStorage
         Public ReadOnly Property Resources As New ResourceStorage()
         Public Property EnableReminders As Boolean
+        Public Property RemindersCheckInterval As Integer = 15000
 
         Public Event AppointmentsInserted As PersistentObjectsEventHandler
         Public Event AppointmentsChanged As PersistentObjectsEventHandler
@@ -373,6 +387,12 @@ Namespace DevExpress.XtraScheduler
 
         Protected Sub New()
             Appointments = New AppointmentStorage(Me)
+        End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
         End Sub
 
         Public Shared Function ReadMember(ByVal row As Object, ByVal member As String) As Object
@@ -479,6 +499,7 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public ReadOnly Property Appointment As Appointment
+        Public Property TimeBeforeStart As TimeSpan = TimeSpan.FromMinutes(15)
     End Class
 
     ' One alerted appointment in the reminders window.

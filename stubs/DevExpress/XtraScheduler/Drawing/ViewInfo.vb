@@ -30,6 +30,44 @@ Namespace DevExpress.XtraScheduler.Drawing
 
     Public Class AppointmentImageInfoCollection
         Inherits Collection(Of AppointmentImageInfo)
+
+        ' The images the program's own entries index into.
+        Public Property Images As Object
+
+        ' A standard image (recurrence, exception, reminder): an entry with the type's index and no picture of its own.
+        Public Sub AddStandard(ByVal type As AppointmentImageType)
+            Add(New AppointmentImageInfo() With {.ImageIndex = CInt(type)})
+        End Sub
+    End Class
+
+    Public Enum AppointmentImageType
+        Reminder
+        Recurrence
+        Exception
+    End Enum
+
+    ' A time cell or all-day cell the day view draws: its interval, resource, bounds and whether it is selected.
+    Public Class SelectableIntervalViewInfo
+        Public Property Interval As TimeInterval
+        Public Property Resource As Resource = Resource.Empty
+        Public Property Bounds As Rectangle
+        Public Property Selected As Boolean
+    End Class
+
+    Public Class SchedulerViewCellBase
+        Inherits SelectableIntervalViewInfo
+
+        Public ReadOnly Property Appearance As New AppearanceObject()
+    End Class
+
+    Public Class TimeCell
+        Inherits SchedulerViewCellBase
+
+        Public Property IsWorkTime As Boolean
+    End Class
+
+    Public Class AllDayAreaCell
+        Inherits SchedulerViewCellBase
     End Class
 
     ' Brushes kept for the life of one drawing pass.

@@ -114,6 +114,75 @@ Namespace DevExpress.XtraScheduler.UI
             End Set
         End Property
 
+        ' The label and status are kept by their place in the storage's lists.
+        Public Sub SetLabel(ByVal label As AppointmentLabel)
+            If Storage IsNot Nothing Then LabelId = Math.Max(0, Storage.Appointments.Labels.IndexOf(label))
+        End Sub
+
+        Public Sub SetStatus(ByVal status As AppointmentStatus)
+            If Storage IsNot Nothing Then StatusId = Math.Max(0, Storage.Appointments.Statuses.IndexOf(status))
+        End Sub
+
+        ' The status the edit form shows: the one chosen, else the appointment's own.
+        Public Function UpdateAppointmentStatus(ByVal currentStatus As AppointmentStatus) As AppointmentStatus
+            If currentStatus IsNot Nothing OrElse Storage Is Nothing Then Return currentStatus
+            Return Storage.Appointments.Statuses.GetById(StatusId)
+        End Function
+
+        Public Property HasReminder As Boolean
+            Get
+                Return EditedAppointmentCopy.HasReminder
+            End Get
+            Set(ByVal value As Boolean)
+                If Not value Then
+                    EditedAppointmentCopy.Reminders.Clear()
+                ElseIf Not EditedAppointmentCopy.HasReminder Then
+                    EditedAppointmentCopy.Reminders.Add(New Reminder(EditedAppointmentCopy))
+                End If
+            End Set
+        End Property
+
+        Public Property ReminderTimeBeforeStart As TimeSpan
+            Get
+                Return If(HasReminder, EditedAppointmentCopy.Reminders(0).TimeBeforeStart, TimeSpan.Zero)
+            End Get
+            Set(ByVal value As TimeSpan)
+                HasReminder = True
+                EditedAppointmentCopy.Reminders(0).TimeBeforeStart = value
+            End Set
+        End Property
+
+        ' The pattern of the occurrence being edited; Nothing when it is not recurring.
+        Public ReadOnly Property EditedPattern As Appointment
+            Get
+                Return If(EditedAppointmentCopy.Type = AppointmentType.Pattern, EditedAppointmentCopy, SourceAppointment.RecurrencePattern)
+            End Get
+        End Property
+
+        ' A pattern copy for the recurrence form: the edited pattern's, else a new daily recurrence from the start.
+        Public Function PrepareToRecurrenceEdit() As Appointment
+            Dim pattern As Appointment = If(EditedPattern, EditedAppointmentCopy).Copy()
+            If pattern.RecurrenceInfo Is Nothing Then pattern.RecurrenceInfo = New RecurrenceInfo() With {.Start = pattern.Start, .End = pattern.Start.Date.AddDays(10), .OccurrenceCount = 10}
+            Return pattern
+        End Function
+
+        Public Sub ApplyRecurrence(ByVal pattern As Appointment)
+            EditedAppointmentCopy.RecurrenceInfo = pattern.RecurrenceInfo
+            EditedAppointmentCopy.SetValue("Type", CInt(AppointmentType.Pattern))
+        End Sub
+
+        Public Sub RemoveRecurrence()
+            EditedAppointmentCopy.RecurrenceInfo = Nothing
+            EditedAppointmentCopy.SetValue("Type", CInt(AppointmentType.Normal))
+        End Sub
+
+        ' No other appointment of the same resource overlaps the edited times.
+        Public Function IsConflictResolved() As Boolean
+            If Storage Is Nothing Then Return True
+            Dim edited As New TimeInterval(Start, [End])
+            Return Not Storage.Appointments.Items.Any(Function(a) a IsNot SourceAppointment AndAlso Object.Equals(a.ResourceId, ResourceId) AndAlso New TimeInterval(a.Start, a.End).IntersectsWith(edited))
+        End Function
+
         Public Overridable Function IsAppointmentChanged() As Boolean
             Dim s As Appointment = SourceAppointment, c As Appointment = EditedAppointmentCopy
             Return s.Start <> c.Start OrElse s.End <> c.End OrElse s.Subject <> c.Subject OrElse s.Description <> c.Description _
@@ -139,6 +208,11 @@ Namespace DevExpress.XtraScheduler.UI
             SourceAppointment.ResourceId = EditedAppointmentCopy.ResourceId
             SourceAppointment.AllDay = EditedAppointmentCopy.AllDay
             SourceAppointment.RecurrenceInfo = EditedAppointmentCopy.RecurrenceInfo
+            If SourceAppointment.Type <> EditedAppointmentCopy.Type Then SourceAppointment.SetValue("Type", CInt(EditedAppointmentCopy.Type))
+            SourceAppointment.Reminders.Clear()
+            For Each r As Reminder In EditedAppointmentCopy.Reminders
+                SourceAppointment.Reminders.Add(New Reminder(SourceAppointment) With {.TimeBeforeStart = r.TimeBeforeStart})
+            Next
             ApplyCustomFieldsValues()
             If storage Is Nothing Then Return
             If isNew Then

@@ -17,6 +17,8 @@ Public Class ApplicationEnums
         Meetings
         All
         Casual
+        ' The appointment book's name for the casual (no client) type, whose AppointmentTypeID is 3.
+        NonClientAppointment = Casual
     End Enum
 
     Public Enum CalendarTimespan

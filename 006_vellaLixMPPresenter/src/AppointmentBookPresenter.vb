@@ -259,6 +259,14 @@ Public Class AppointmentBookPresenter
     End Function
 
     ''' <summary>
+    ''' The appointment book opens its presenter with the lists it already holds. The parentheses
+    ''' pass the appointments by value, so the view's property is not written back.
+    ''' </summary>
+    Public Sub New(ByVal view As IAppointmentBook, ByVal Debug As Boolean)
+        Me.New(view, (view.AppointmentList), view.NotesList, Debug)
+    End Sub
+
+    ''' <summary>
     ''' Init loads practitioners, notes, tasks, SMS replies, locations, phone types, colours,
     ''' the waiting list, red flags, balances, users, open-task counts and phones, in that
     ''' order.

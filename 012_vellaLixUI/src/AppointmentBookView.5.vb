@@ -156,7 +156,7 @@ Partial Public Class AppointmentBookView
         If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
             'NOTE: Can only handle one Appointment at a time full deletions
 
-            Notification_Location = s.FindObject(Of Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
+            Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
 
             'SENDS A NOTIFICATION OF DELETED APPOINTMENT TO PRACTITONER    
             TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Deleted
@@ -276,10 +276,10 @@ Partial Public Class AppointmentBookView
 
         If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
             Notification_Appointment = e.Objects(0)
-            Notification_Location = s.FindObject(Of Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
+            Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
 
             'SENDS A NOTIFICATION OF NEW APPOINTMENT TO PRACTITONER    
-            TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Created
+            TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Inserted
 
             _bgwSendEmailNotification = New BackgroundWorker
             _bgwSendEmailNotification.RunWorkerAsync()
@@ -358,7 +358,7 @@ Partial Public Class AppointmentBookView
 
             If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
                 Notification_Appointment = e.Objects(0)
-                Notification_Location = s.FindObject(Of Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
+                Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
 
                 ' The cancelled flag decides whether the practitioner is told of a cancellation or
                 ' a change.
@@ -367,7 +367,7 @@ Partial Public Class AppointmentBookView
                     TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Cancelled
                 Else
                     'SENDS A NOTIFICATION OF CHANGED APPOINTMENT TO PRACTITONER    
-                    TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Changed
+                    TypeOfAppointmentChange = AppointmentBookPresenter.AppointmentChangeType.Edited
                 End If
 
                 _bgwSendEmailNotification = New BackgroundWorker

@@ -402,6 +402,17 @@ Partial Public Class AppointmentBookView
 
     End Sub
 
+    ''' <summary>
+    ''' The hovered appointment's tooltip: its subject as the title, then its description (phone
+    ''' numbers included) and one line for each reminder, letter or arrival status it has.
+    ''' </summary>
+    Private Sub GetAppointmentToolTip(ByVal e As DevExpress.Utils.ToolTipControllerShowEventArgs, ByVal tip As DevExpress.Utils.ToolTipController)
+        Dim apt As Appointment = DirectCast(tip.ActiveObject, DevExpress.XtraScheduler.Drawing.AppointmentViewInfo).Appointment
+        Dim lines As New List(Of String) From {GetCustomDescription(apt, True), GetSMSStatus(apt), GetEMailStatus(apt), GetLetterStatus(apt), GetPhoneStatus(apt), GetHasArrivedStatus(apt)}
+        e.Title = apt.Subject
+        e.ToolTip = String.Join(vbNewLine, lines.Where(Function(l) l <> String.Empty))
+    End Sub
+
     Private Function GetSMSStatus(ByVal Appt As Appointment) As String
         ' CBool of Nothing gives False, but CBool of DBNull throws. In the tooltip path, that
         ' exception is caught and logged.

@@ -197,7 +197,7 @@ Partial Public Class AppointmentBookView
     ''' store.
     ''' </summary>
     Private _waitingList As XPCollection(Of WaitingList)
-    Private _scheduleList As XPCollection(Of PractitionerSchedule)
+    Private _scheduleList As XPCollection(Of Data.PractitionerSchedule)
     Private _newApptTimesAreKnown As Boolean
     Private HideCancelled As Boolean
     Private appts As AppointmentBaseCollection

@@ -222,7 +222,7 @@ Public Class PractitionerScheduleEditView
             End If
         Next
     End Sub
-    Public Sub UpdateForm() Implements IPractitionerScheduleEditView.UpdateForm
+    Public Sub UpdateForm()
         Me.SuspendUpdate()
         Try
             PrepareFilteredStorage(schedular.Storage)

@@ -26,7 +26,7 @@ Public Class WebCalendar
 
             Dim obj As MPGCal.Main = Nothing
             Try
-                obj = New MPGCal.Main(My.MyApplication.UserID)
+                obj = New MPGCal.Main(My.MyApplication.UserID, MainForm)
                 If obj.GCalExists Then
                     Me.btnTestConnection.Image = My.Resources.ok_16
                     Me.btnTestConnection.Text = "Test Credentials (Succeeded)"

@@ -70,6 +70,11 @@ Namespace DevExpress.Utils
         Public Property HAlignment As HorzAlignment
         Public Property VAlignment As VertAlignment
         Public Property WordWrap As WordWrap
+
+        ' The alignment as a StringFormat, centred vertically.
+        Public Function GetStringFormat() As StringFormat
+            Return New StringFormat With {.LineAlignment = StringAlignment.Center, .Alignment = If(HAlignment = HorzAlignment.Center, StringAlignment.Center, If(HAlignment = HorzAlignment.Far, StringAlignment.Far, StringAlignment.Near))}
+        End Function
     End Class
 
     Public Class AppearanceObject
@@ -84,8 +89,7 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
         Public Sub DrawString(ByVal cache As XtraScheduler.Drawing.GraphicsCache, ByVal text As String, ByVal bounds As Rectangle)
-            Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Alignment = If(TextOptions.HAlignment = HorzAlignment.Center, StringAlignment.Center, If(TextOptions.HAlignment = HorzAlignment.Far, StringAlignment.Far, StringAlignment.Near))}
-            cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, format)
+            cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, TextOptions.GetStringFormat())
         End Sub
     End Class
 End Namespace

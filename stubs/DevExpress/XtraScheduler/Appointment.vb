@@ -78,7 +78,14 @@ Namespace DevExpress.XtraScheduler
         Inherits Collection(Of Reminder)
     End Class
 
+    ' What the storage holds, with the custom fields its mappings add.
+    Public MustInherit Class PersistentObject
+        Public MustOverride ReadOnly Property CustomFields As CustomFieldCollection
+    End Class
+
     Public Class Appointment
+        Inherits PersistentObject
+
         Private ReadOnly _values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         Private _customFields As CustomFieldCollection
         Friend Storage As SchedulerStorageBase
@@ -283,7 +290,7 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
-        Public ReadOnly Property CustomFields As CustomFieldCollection
+        Public Overrides ReadOnly Property CustomFields As CustomFieldCollection
             Get
                 If _customFields Is Nothing Then _customFields = New CustomFieldCollection(Me)
                 Return _customFields

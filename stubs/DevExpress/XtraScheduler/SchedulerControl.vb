@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl, a renderer: it shows the appointments its storage holds for
 ' the day at Start, one line each ("09:00-09:30  Subject", the text InitAppointmentDisplayText gives), leaving out those
-' of hidden resources. A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
+' of hidden resources; a day view with its all-day area first shows a line for each resource (CustomDrawDayViewAllDayArea
+' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
 ' AllowAppointmentDelete before removing it, and a right-click raises PopupMenuShowing before showing the menu.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -197,8 +198,24 @@ Namespace DevExpress.XtraScheduler
             Return r Is Nothing OrElse (r.Visible AndAlso Not _storage.IsFilteredOut(r))
         End Function
 
-        Friend Function AppointmentAt(ByVal y As Integer) As Appointment
+        ' In a day view with its all-day area, each visible resource gets an all-day line under the date.
+        Friend Function AllDayResources() As Resource()
+            Dim day As DayView = TryCast(ActiveView, DayView)
+            If _storage Is Nothing OrElse day Is Nothing OrElse Not day.ShowAllDayArea Then Return New Resource() {}
+            Return _storage.Resources.Items.Where(Function(r) r.Visible AndAlso Not _storage.IsFilteredOut(r)).ToArray()
+        End Function
+
+        ' The resource of the last all-day line clicked.
+        Friend SelectedAllDayResource As Resource
+
+        Friend Function ResourceAt(ByVal y As Integer) As Resource
             Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1
+            Dim resources As Resource() = AllDayResources()
+            Return If(index >= 0 AndAlso index < resources.Length, resources(index), Nothing)
+        End Function
+
+        Friend Function AppointmentAt(ByVal y As Integer) As Appointment
+            Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1 - AllDayResources().Length
             Dim apts As Appointment() = GetVisibleAppointments()
             Return If(index >= 0 AndAlso index < apts.Length, apts(index), Nothing)
         End Function
@@ -249,6 +266,7 @@ Namespace DevExpress.XtraScheduler
             MyBase.OnMouseDown(e)
             Focus()
             SelectedAppointment = AppointmentAt(e.Y)
+            SelectedAllDayResource = ResourceAt(e.Y)
             Invalidate()
             If e.Button <> MouseButtons.Right Then Return
             Dim menu As New SchedulerPopupMenu()
@@ -294,6 +312,19 @@ Namespace DevExpress.XtraScheduler
             MyBase.OnPaint(e)
             Dim y As Single = 2
             e.Graphics.DrawString(_start.ToLongDateString(), Font, SystemBrushes.ControlText, 2, y)
+            For Each r As Resource In AllDayResources()
+                y += Font.Height + 2
+                e.Graphics.DrawString(r.Caption, Font, SystemBrushes.ControlText, 6, y)
+                Dim bounds As New Rectangle(126, CInt(y), Math.Max(0, Width - 132), Font.Height)
+                Dim cell As New Drawing.AllDayAreaCell() With {.Resource = r, .Interval = New TimeInterval(_start, TimeSpan.FromDays(1)), .Bounds = bounds,
+                    .ContentBounds = bounds, .Cache = New Drawing.GraphicsCache(e.Graphics), .Selected = r Is SelectedAllDayResource}
+                cell.Appearance.Font = Font
+                Dim g As Graphics = e.Graphics
+                Dim drawDefault As Action = Sub() g.FillRectangle(If(cell.Selected, SystemBrushes.Highlight, SystemBrushes.Control), bounds)
+                Dim custom As New CustomDrawObjectEventArgs(cell, bounds, g, drawDefault)
+                RaiseEvent CustomDrawDayViewAllDayArea(Me, custom)
+                If Not custom.Handled Then drawDefault()
+            Next
             For Each apt As Appointment In GetVisibleAppointments()
                 y += Font.Height + 2
                 Dim info As New Drawing.AppointmentViewInfo(apt) With {.Bounds = New Rectangle(6, CInt(y), Width - 12, Font.Height)}

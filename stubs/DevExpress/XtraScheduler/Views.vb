@@ -1,6 +1,7 @@
 ' Stand-in for the DevExpress.XtraScheduler views (day, work week, week, month, timeline), their time rulers and time
 ' slots, the scheduler's options and the hit test: plain objects holding what the program sets. The control shows one
-' day as a list whatever the view; a view names its visible days, and the hit test finds the line under a point.
+' day as a list whatever the view; a view names its visible days, and the hit test finds the line under a point (the
+' date, a resource's all-day line or an appointment).
 Imports System.Collections.ObjectModel
 Imports System.Drawing
 
@@ -164,6 +165,8 @@ Namespace DevExpress.XtraScheduler.Drawing
         Public Function CalcHitInfo(ByVal pt As Point, ByVal layoutOnly As Boolean) As SchedulerHitInfo
             Dim control As SchedulerControl = View.Control
             If pt.Y < control.Font.Height + 2 Then Return New SchedulerHitInfo(SchedulerHitTest.HeaderCaption, Nothing, pt)
+            Dim r As Resource = control.ResourceAt(pt.Y)
+            If r IsNot Nothing Then Return New SchedulerHitInfo(SchedulerHitTest.DayViewAllDayArea, New AllDayAreaCell() With {.Resource = r, .Interval = New TimeInterval(control.Start, TimeSpan.FromDays(1))}, pt)
             Dim apt As Appointment = control.AppointmentAt(pt.Y)
             If apt Is Nothing OrElse layoutOnly Then Return New SchedulerHitInfo(SchedulerHitTest.Cell, Nothing, pt)
             Return New SchedulerHitInfo(SchedulerHitTest.AppointmentContent, New AppointmentViewInfo(apt), pt)
@@ -222,7 +225,7 @@ Namespace DevExpress.XtraScheduler
                 Dim storage As SchedulerStorage = Control.Storage
                 If storage Is Nothing Then Return Resource.Empty
                 Dim apt As Appointment = Control.SelectedAppointment
-                Dim r As Resource = If(apt Is Nothing, Nothing, storage.Resources.GetResourceById(apt.ResourceId))
+                Dim r As Resource = If(apt Is Nothing, Control.SelectedAllDayResource, storage.Resources.GetResourceById(apt.ResourceId))
                 If r Is Nothing Then r = storage.Resources.Items.Where(Function(x) x.Visible).Skip(FirstVisibleResourceIndex).FirstOrDefault()
                 Return If(r, Resource.Empty)
             End Get

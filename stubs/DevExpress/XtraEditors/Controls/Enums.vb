@@ -56,6 +56,13 @@ Namespace DevExpress.XtraEditors.Controls
         BestFitResizePopup
     End Enum
 
+    ' How a lookup finds rows as the user types (the lookup keeps it as a plain setting).
+    Public Enum SearchMode
+        OnlyInPopup
+        AutoComplete
+        AutoFilter
+    End Enum
+
     Public Enum FilterButtonShowMode
         [Default]
         Button

@@ -290,6 +290,7 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public ReadOnly Property Items As New ImageComboBoxItemCollection
         Public Property SmallImages As Object
+        Public Property Sorted As Boolean
         Public Property DropDownRows As Integer = 7
         Public Property GlyphAlignment As HorzAlignment
     End Class

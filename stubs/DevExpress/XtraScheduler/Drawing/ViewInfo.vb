@@ -58,6 +58,10 @@ Namespace DevExpress.XtraScheduler.Drawing
         Inherits SelectableIntervalViewInfo
 
         Public ReadOnly Property Appearance As New AppearanceObject()
+        Public Property ContentBounds As Rectangle
+        Public Property ToolTipText As String
+        ' The drawing pass's cache while the cell is drawn.
+        Public Property Cache As GraphicsCache
     End Class
 
     Public Class TimeCell
@@ -88,6 +92,14 @@ Namespace DevExpress.XtraScheduler.Drawing
             End If
             Return b
         End Function
+
+        Public Function GetGradientBrush(ByVal bounds As Rectangle, ByVal color1 As Color, ByVal color2 As Color, ByVal mode As Drawing2D.LinearGradientMode) As Brush
+            Return New Drawing2D.LinearGradientBrush(bounds, color1, color2, mode)
+        End Function
+
+        Public Sub FillRectangle(ByVal brush As Brush, ByVal bounds As Rectangle)
+            Graphics.FillRectangle(brush, bounds)
+        End Sub
 
         Public Sub DrawString(ByVal text As String, ByVal font As Font, ByVal brush As Brush, ByVal bounds As Rectangle, ByVal format As StringFormat)
             Graphics.DrawString(text, font, brush, bounds, format)

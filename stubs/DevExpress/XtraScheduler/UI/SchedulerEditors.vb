@@ -80,6 +80,7 @@ Namespace DevExpress.XtraScheduler.UI
         Inherits RepositoryItemImageComboBox
 
         Public Property ShowEmptyItem As Boolean
+        Public Property ValidateOnEnterKey As Boolean
     End Class
 
     ' Its value is a TimeSpan, one of the usual reminder times.

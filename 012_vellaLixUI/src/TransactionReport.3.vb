@@ -97,7 +97,7 @@ Partial Public Class TransactionReport
         Me.gvInvoicePayments.RestoreLayoutFromRegistry("Software\symeLin\vellaLix\layouts\TransactionReport\gvInvoicePayments")
         Me.gvPaymentInvoices.RestoreLayoutFromRegistry("Software\symeLin\vellaLix\layouts\TransactionReport\gvPaymentInvoices")
         Me.gvExtendedTransactionList.RestoreLayoutFromRegistry("Software\symeLin\vellaLix\layouts\TransactionReport\gvExtendedTransactionList")
-        GridShowFindPanelAndDisableFilters(Me.grdTransactions)
+        MainForm.GridShowFindPanelAndDisableFilters(Me.grdTransactions)
     End Sub
 
 
@@ -158,7 +158,7 @@ Partial Public Class TransactionReport
                     'Invoices only 
                     Case ApplicationEnums.DataToExport.Invoices
                         xso.SheetName = "Invoices"
-                        ExportReportToExcel(gvInvoices, fileName, xso)
+                        MainForm.ExportReportToExcel(gvInvoices, fileName, xso)
                         'Payments only
                     Case ApplicationEnums.DataToExport.Payments
                         ' Set MainView before DataMember so the second table binds to the view
@@ -166,7 +166,7 @@ Partial Public Class TransactionReport
                         grdTransactions.MainView = gvInvoicePayments
                         grdTransactions.DataMember = TransactionList.Tables(1).TableName
                         xso.SheetName = "Payments"
-                        ExportReportToExcel(gvInvoicePayments, fileName, xso)
+                        MainForm.ExportReportToExcel(gvInvoicePayments, fileName, xso)
                         ' Puts back the invoice view and first table so the screen looks as it did
                         ' before the export.
                         grdTransactions.MainView = gvInvoices
@@ -177,13 +177,13 @@ Partial Public Class TransactionReport
                     'Payments only
                     Case ApplicationEnums.DataToExport.Payments
                         xso.SheetName = "Payments"
-                        ExportReportToExcel(gvPayments, fileName, xso)
+                        MainForm.ExportReportToExcel(gvPayments, fileName, xso)
                         'Invoices only
                     Case ApplicationEnums.DataToExport.Invoices
                         grdTransactions.MainView = Me.gvPaymentInvoices
                         grdTransactions.DataMember = TransactionList.Tables(1).TableName
                         xso.SheetName = "Invoices"
-                        ExportReportToExcel(gvPaymentInvoices, fileName, xso)
+                        MainForm.ExportReportToExcel(gvPaymentInvoices, fileName, xso)
                         grdTransactions.MainView = gvPayments
                         grdTransactions.DataMember = TransactionList.Tables(0).TableName
                 End Select
@@ -191,7 +191,7 @@ Partial Public Class TransactionReport
                 grdTransactions.MainView = gvExtendedTransactionList
                 grdTransactions.DataMember = TransactionList.Tables(0).TableName
                 xso.SheetName = "All Transactions"
-                ExportReportToExcel(gvExtendedTransactionList, fileName, xso)
+                MainForm.ExportReportToExcel(gvExtendedTransactionList, fileName, xso)
 
         End Select
     End Sub

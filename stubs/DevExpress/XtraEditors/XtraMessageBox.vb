@@ -26,6 +26,10 @@ Namespace DevExpress.XtraEditors
             Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
         End Function
 
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons) As DialogResult
+            Return MessageBox.Show(owner, text, caption, buttons)
+        End Function
+
         Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(owner, text, caption, buttons, icon)
         End Function

@@ -184,6 +184,17 @@ Namespace DevExpress.XtraGrid
             Navigator.DoClick(button)
         End Sub
     End Class
+
+    ' The grid object a tool tip belongs to (a cell of a view).
+    Public Class GridToolTipInfo
+        Public Sub New(ByVal view As Views.Base.BaseView, ByVal [object] As Object)
+            Me.View = view
+            Me.Object = [object]
+        End Sub
+
+        Public ReadOnly Property View As Views.Base.BaseView
+        Public ReadOnly Property [Object] As Object
+    End Class
 End Namespace
 
 Namespace DevExpress.XtraGrid.Columns
@@ -252,6 +263,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         AnimateFocusedItem
         NeverAnimate
     End Enum
+
+    Public Class CellToolTipInfo
+        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal [object] As Object)
+            Me.RowHandle = rowHandle
+            Me.Column = column
+            Me.Object = [object]
+        End Sub
+
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property [Object] As Object
+    End Class
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Grid
@@ -312,5 +335,12 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     Public Class GridViewInfo
         Public Property Bounds As Rectangle
         Public ReadOnly Property ViewRects As New GridViewRects()
+    End Class
+
+    ' What a group row's custom draw is given: its handle, the grouped column and the text shown.
+    Public Class GridGroupRowInfo
+        Public Property RowHandle As Integer
+        Public Property Column As GridColumn
+        Public Property GroupText As String
     End Class
 End Namespace

@@ -41,6 +41,18 @@ Namespace DevExpress.XtraReports.UI
     Public Class XRControlCollection
         Inherits Collection(Of XRControl)
 
+        Private ReadOnly _owner As XRControl
+
+        Public Sub New(ByVal owner As XRControl)
+            _owner = owner
+        End Sub
+
+        ' An item added here has the owner as its Parent.
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As XRControl)
+            item.Parent = _owner
+            MyBase.InsertItem(index, item)
+        End Sub
+
         Public Sub AddRange(ByVal items As XRControl())
             For Each c As XRControl In items
                 Add(c)
@@ -62,6 +74,11 @@ Namespace DevExpress.XtraReports.UI
         Public Property UseBorderColor As Boolean = True
         Public Property UseForeColor As Boolean = True
         Public Property UseBackColor As Boolean = True
+    End Class
+
+    ' The style a control takes from its parent's style sheet.
+    Public Class XRControlStyles
+        Public Property Style As XRControlStyle
     End Class
 
     Public Class XRSummary
@@ -89,18 +106,24 @@ Namespace DevExpress.XtraReports.UI
         Public Property Padding As Object
         Public Property TextAlignment As Object
         Public Property StyleName As String
+        Public Property EvenStyleName As String
+        Public Property OddStyleName As String
         Public Property CanGrow As Boolean = True
         Public Property CanShrink As Boolean
         Public Property Multiline As Boolean
+        Public Property WordWrap As Boolean = True
         Public Property KeepTogether As Boolean
         Public Property AnchorVertical As Object
         Public Property Weight As Double = 1
         Public Property Tag As Object
+        Public Property Parent As XRControl
         Public ReadOnly Property StylePriority As New StylePriority()
+        Public ReadOnly Property ParentStyleUsing As New StylePriority()
+        Public ReadOnly Property Styles As New XRControlStyles()
         Public ReadOnly Property Scripts As New XRControlScripts()
         Public ReadOnly Property DataBindings As New XRBindingCollection()
-        Public ReadOnly Property Controls As New XRControlCollection()
-        Public ReadOnly Property Summary As New XRSummary()
+        Public ReadOnly Property Controls As New XRControlCollection(Me)
+        Public Property Summary As New XRSummary()
 
         Public Event BeforePrint As PrintEventHandler
         Public Event AfterPrint As EventHandler
@@ -161,6 +184,11 @@ Namespace DevExpress.XtraReports.UI
             RaiseEvent AfterPrint(Me, EventArgs.Empty)
         End Sub
 
+        ' Moves the control last among its parent's controls, on top of the others.
+        Public Sub BringToFront()
+            If Parent IsNot Nothing AndAlso Parent.Controls.Remove(Me) Then Parent.Controls.Add(Me)
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
@@ -212,11 +240,25 @@ Namespace DevExpress.XtraReports.UI
         Public Property PageInfo As Object
     End Class
 
-    ' A rich-text box; its text is the RTF given (SerializableRtfString or Rtf).
+    ' A string a report designer keeps in its resources (a rich-text box's RTF).
+    <Serializable()>
+    Public Class SerializableString
+        Public Property Value As String
+    End Class
+
+    ' A rich-text box; its text is the RTF given (SerializableRtfString, RtfText or Rtf).
     Public Class XRRichText
         Inherits XRControl
 
         Public Property Rtf As String
+        Public Property RtfText As SerializableString
+            Get
+                Return New SerializableString With {.Value = Rtf}
+            End Get
+            Set(ByVal value As SerializableString)
+                Rtf = If(value Is Nothing, Nothing, value.Value)
+            End Set
+        End Property
         Public Property SerializableRtfString As String
             Get
                 Return Rtf
@@ -234,6 +276,18 @@ Namespace DevExpress.XtraReports.UI
     Public Class XRTableCellCollection
         Inherits Collection(Of XRTableCell)
 
+        Private ReadOnly _owner As XRControl
+
+        Public Sub New(ByVal owner As XRControl)
+            _owner = owner
+        End Sub
+
+        ' An item added here has the owner as its Parent.
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As XRTableCell)
+            item.Parent = _owner
+            MyBase.InsertItem(index, item)
+        End Sub
+
         Public Sub AddRange(ByVal items As XRTableCell())
             For Each c As XRTableCell In items
                 Add(c)
@@ -244,25 +298,64 @@ Namespace DevExpress.XtraReports.UI
     Public Class XRTableRow
         Inherits XRControl
 
-        Public ReadOnly Property Cells As New XRTableCellCollection()
+        Public ReadOnly Property Cells As New XRTableCellCollection(Me)
     End Class
 
     Public Class XRTableRowCollection
         Inherits Collection(Of XRTableRow)
+
+        Private ReadOnly _owner As XRControl
+
+        Public Sub New(ByVal owner As XRControl)
+            _owner = owner
+        End Sub
+
+        ' An item added here has the owner as its Parent.
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As XRTableRow)
+            item.Parent = _owner
+            MyBase.InsertItem(index, item)
+        End Sub
 
         Public Sub AddRange(ByVal items As XRTableRow())
             For Each r As XRTableRow In items
                 Add(r)
             Next
         End Sub
+
+        Public ReadOnly Property FirstRow As XRTableRow
+            Get
+                Return If(Count = 0, Nothing, Me(0))
+            End Get
+        End Property
+
+        Public ReadOnly Property LastRow As XRTableRow
+            Get
+                Return If(Count = 0, Nothing, Me(Count - 1))
+            End Get
+        End Property
     End Class
 
     Public Class XRTable
         Inherits XRControl
 
-        Public ReadOnly Property Rows As New XRTableRowCollection()
-        Public Property EvenStyleName As String
-        Public Property OddStyleName As String
+        Public ReadOnly Property Rows As New XRTableRowCollection(Me)
+
+        ' A new row below the given one, with as many cells, of the same weights.
+        Public Function InsertRowBelow(ByVal row As XRTableRow) As XRTableRow
+            Dim newRow As New XRTableRow()
+            For Each cell As XRTableCell In row.Cells
+                newRow.Cells.Add(New XRTableCell() With {.Weight = cell.Weight})
+            Next
+            Rows.Insert(Rows.IndexOf(row) + 1, newRow)
+            Return newRow
+        End Function
+
+        ' Layout is not computed by this stand-in; suspending and resuming it changes nothing.
+        Public Sub SuspendLayout()
+        End Sub
+
+        Public Sub ResumeLayout()
+        End Sub
     End Class
 
     Public Class XRControlStyle
@@ -297,6 +390,36 @@ Namespace DevExpress.XtraReports.UI
             Next
         End Sub
     End Class
+
+    Public Enum XRColumnSortOrder
+        None
+        Ascending
+        Descending
+    End Enum
+
+    Public Enum SummaryRunning
+        None
+        Group
+        Page
+        Report
+    End Enum
+
+    Public Enum ReportUnit
+        HundredthsOfAnInch
+        TenthsOfAMillimeter
+    End Enum
+
+    Public Enum GroupFooterUnion
+        None
+        WithLastDetail
+    End Enum
+
+    <Flags()>
+    Public Enum VerticalAnchorStyles
+        None = 0
+        Top = 1
+        Bottom = 2
+    End Enum
 
     Public Class GroupField
         Public Property FieldName As String
@@ -390,4 +513,12 @@ Namespace DevExpress.XtraReports.UI
         Public Property DataMember As String
         Public ReadOnly Property ReportPrintOptions As New ReportPrintOptions()
     End Class
+End Namespace
+
+Namespace DevExpress.XtraReports
+    Public Enum ScriptLanguage
+        CSharp
+        VisualBasic
+        JScript
+    End Enum
 End Namespace

@@ -3,6 +3,7 @@
 ' headers, each group header, the detail band once per data row (bound texts filled from that row), the footers.
 ' The preview shows those lines in a window, Print sends them to the printer, ExportToPdf writes them to a PDF file.
 ' SaveLayoutToXml/LoadLayout keep and restore the controls' texts by name (in a plain XML of this stand-in's own).
+' Enumerating a report gives all its controls, at every depth; FindControl looks one up by name.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Drawing.Printing
@@ -14,6 +15,7 @@ Imports DevExpress.XtraReports.Parameters
 Namespace DevExpress.XtraReports.UI
     Public Class XtraReport
         Inherits Band
+        Implements IEnumerable
 
         Private _lines As List(Of String)
 
@@ -37,6 +39,7 @@ Namespace DevExpress.XtraReports.UI
         Public Property RequestParameters As Boolean = True
         Public Property DisplayName As String
         Public Property Watermark As New XRControl()
+        Public ReadOnly Property PrintingSystem As New XtraPrinting.PrintingSystem()
 
         ' The lines of the laid-out report (after CreateDocument).
         Public ReadOnly Property Lines As IList(Of String)
@@ -187,6 +190,7 @@ Namespace DevExpress.XtraReports.UI
             Dim index As Integer = 0
             Using doc As New PrintDocument()
                 If Not String.IsNullOrEmpty(printerName) Then doc.PrinterSettings.PrinterName = printerName
+                PrintingSystem.OnStartPrint(doc)
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         Dim font As New Font(FontFamily.GenericMonospace, 9)
@@ -227,6 +231,15 @@ Namespace DevExpress.XtraReports.UI
                     Next
                 End If
             Next
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return AllControls(Bands).GetEnumerator()
+        End Function
+
+        Public Function FindControl(ByVal name As String, ByVal ignoreCase As Boolean) As XRControl
+            Dim comparison As StringComparison = If(ignoreCase, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)
+            Return AllControls(Bands).FirstOrDefault(Function(c) String.Equals(c.Name, name, comparison))
         End Function
 
         Public Sub SaveLayoutToXml(ByVal path As String)

@@ -141,7 +141,13 @@ Namespace DevExpress.XtraReports.UI
                     text = box.Text
                 End Using
             ElseIf TypeOf c Is XRPageInfo Then
-                text = String.Format(If(DirectCast(c, XRPageInfo).Format, "{0}"), Date.Now)
+                ' The date and time, or the page number (the report is laid out as one page).
+                Dim info As XRPageInfo = DirectCast(c, XRPageInfo)
+                If Equals(info.PageInfo, XtraPrinting.PageInfo.DateTime) Then
+                    text = String.Format(If(info.Format, "{0}"), Date.Now)
+                Else
+                    text = String.Format(If(info.Format, "{0}"), 1, 1)
+                End If
             End If
             c.Text = text
             Return If(text, "")

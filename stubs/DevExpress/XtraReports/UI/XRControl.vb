@@ -115,7 +115,7 @@ Namespace DevExpress.XtraReports.UI
         Public Property KeepTogether As Boolean
         Public Property AnchorVertical As Object
         Public Property Weight As Double = 1
-        Public Property Tag As Object
+        Public Property Tag As Object = ""
         Public Property Parent As XRControl
         Public ReadOnly Property StylePriority As New StylePriority()
         Public ReadOnly Property ParentStyleUsing As New StylePriority()

@@ -59,6 +59,23 @@ Public Class ApplicationEnums
         Email = 2
         SMS = 3
         Letter = 4
+        ' The documents grid's name: documents are saved as letters (ClientDocumentAddPresenter).
+        Document = Letter
+    End Enum
+
+    ''' <summary>
+    ''' The AccessLevels table's rows: 1 Reception, 2 Practitioner (full access to the clinical details).
+    ''' </summary>
+    Public Enum AccessLevels
+        Reception = 1
+        FullAccess = 2
+    End Enum
+
+    ''' <summary>
+    ''' Client screen actions the main window checks a permission for (PermissionIDs beside 1000-1029).
+    ''' </summary>
+    Public Enum ApplicationAction
+        ClientEditExistingPractitioner = 1025
     End Enum
 
     Public Enum InvoiceState
@@ -321,3 +338,10 @@ Public Class ApplicationEnums
 
 
 End Class
+
+''' <summary>
+''' Contact actions the main window checks a permission for (PermissionIDs beside 1000-1029).
+''' </summary>
+Public Enum Permissions
+    CanEditPhoneCalls = 1026
+End Enum

@@ -85,7 +85,7 @@ Partial Public Class AppointmentEditView_Grid
                     'If Case is closed, don't allow an appointment to be made
                     Select Case My.Application.LANNEVEL.PracticeType
                         ' Closed cases only block bookings for these practice types.
-                        Case PracticeType.HealthProviders, PracticeType.OccupationalTherapist
+                        Case PracticeTypeEnum.HealthProviders, PracticeTypeEnum.OccupationalTherapist
                             If presenter.CaseClosed = True Then
                                 EnableControls(False)
                                 cboClients.ErrorText = "Case Closed - Cannot create Appointment"

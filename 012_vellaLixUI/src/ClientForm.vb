@@ -323,7 +323,7 @@ Public Class ClientForm
         'save that UI (column locations/width)
 
         cControl.SaveGridLayout()
-        cControl.SaveSpellingOptions()
+        cControl.SaveSpellingMode()
 
         cControl.Dispose()
     End Sub

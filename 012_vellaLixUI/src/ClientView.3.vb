@@ -85,7 +85,7 @@ Partial Public Class ClientView
             ' CheckCaseClosed runs after CheckInactive so its colours win. A deceased client
             ' is never recoloured for case status.
             If Not Client.Deceased Then
-                If My.Application.LANNEVEL.PracticeType = PracticeType.DFV OrElse My.Application.LANNEVEL.PracticeType = PracticeType.FDR Then CheckCaseClosed()
+                If My.Application.LANNEVEL.PracticeType = PracticeTypeEnum.DFV OrElse My.Application.LANNEVEL.PracticeType = PracticeTypeEnum.FDR Then CheckCaseClosed()
             End If
 
             ' In Solo installs a client with no practitioner is assigned practitioner 1.
@@ -619,6 +619,90 @@ Partial Public Class ClientView
         Else
             SpellChecker1.SpellCheckMode = SpellCheckMode.OnDemand
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Restores the mode that SaveSpellingMode stored (read into _checkAsYouType by the constructor).
+    ''' </summary>
+    Private Sub LoadSpellingOptions()
+        SetCheckAsYouType(_checkAsYouType)
+        SpellChecker1.Culture = New Globalization.CultureInfo("en-AU")
+    End Sub
+
+    ''' <summary>
+    ''' The main window loads the dictionaries once into the shared dictionary storage.
+    ''' </summary>
+    Private Sub LoadDictionaries()
+        SpellChecker1.UseSharedDictionaries = True
+    End Sub
+
+    ''' <summary>
+    ''' F7 checks the spelling of the memo editor that has the focus.
+    ''' </summary>
+    Private Sub OnEditorKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        If e.KeyCode = Keys.F7 Then SpellChecker1.Check(CType(sender, TextBoxBase))
+    End Sub
+
+    ''' <summary>
+    ''' The caret goes to the end of the note, so entering the editor never selects (and overwrites) it.
+    ''' </summary>
+    Private Sub OnMemoEditEnter(ByVal sender As Object, ByVal e As EventArgs)
+        Dim memo As MemoEdit = CType(sender, MemoEdit)
+        memo.SelectionStart = memo.Text.Length
+    End Sub
+
+    ''' <summary>
+    ''' The photo from the client's folder; a client without one shows the anonymous image.
+    ''' </summary>
+    Private Sub LoadClientImage()
+        _clientImg = presenter.LoadClientImage(My.MyApplication.Online)
+        PictureEdit1.Image = If(_clientImg, My.Resources.anonymous)
+    End Sub
+
+    ''' <summary>
+    ''' The tasks tab shows how many of the client's tasks are still open.
+    ''' </summary>
+    Private Sub UpdateTaskCount()
+        If _clientTasks Is Nothing Then Exit Sub
+        Dim openTasks As Integer = 0
+        For Each t As vellaLix.Data.Task In _clientTasks
+            If Not t.Completed Then openTasks += 1
+        Next
+        tbpTasks.Text = String.Format("Tasks ({0})", openTasks)
+    End Sub
+
+    ''' <summary>
+    ''' The numeric fields (CNumeric, HNumeric) hold measurements and the BMI and waist/hip ratios
+    ''' worked out from them, so they show two decimal places.
+    ''' </summary>
+    Private Sub SetNumericFieldsDecimalPlaces()
+        For Each c As Control In ClientLayout.Controls
+            If TypeOf c Is SpinEdit Then
+                With CType(c, SpinEdit).Properties
+                    .IsFloatValue = True
+                    .DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+                    .DisplayFormat.FormatString = "0.00"
+                End With
+            End If
+        Next
+    End Sub
+
+    Public Sub PrintClientHistory()
+        Dim fieldList As DataTable = New LayoutProcessor().GetFieldListFromLayoutFile(ClientDetailsSection.ClientHistory, clientDetailsLayout)
+        Dim report As New ClientHistoryOutput(ClientFullName, fieldList, ClientHistory.ClientHistory(0))
+        report.ShowPreview()
+    End Sub
+
+    Public Sub PrintConsultationNotes()
+        Dim fieldList As DataTable = New LayoutProcessor().GetFieldListFromLayoutFile(ClientDetailsSection.Consultation, clientDetailsLayout)
+        Dim appointments As New dpClientAppointmentsDataSet
+        DataAdapterFactory.GetdpClientAppointmentsDataAdapter.Fill(appointments, ClientGUID)
+        Dim report As New ConsultationOutput(ClientFullName, fieldList, appointments.Appointments)
+        report.ShowPreview()
+    End Sub
+
+    Public Sub PrintClientDetails()
+        ClientLayout.ShowPrintPreview()
     End Sub
 
 End Class

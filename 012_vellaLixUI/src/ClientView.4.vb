@@ -261,6 +261,91 @@ Partial Public Class ClientView
         End Set
     End Property
 
+    Public WriteOnly Property ContactTypesList() As ContactTypesDataSet Implements MPPresenter.IClient.ContactTypesList
+        Set(ByVal value As ContactTypesDataSet)
+            With ddContactType
+                .DataSource = value.ContactTypes
+                .DisplayMember = value.ContactTypes.ContactTypeColumn.ColumnName
+                .ValueMember = value.ContactTypes.ContactTypeIDColumn.ColumnName
+                .ShowHeader = False
+            End With
+        End Set
+    End Property
+
+    Public WriteOnly Property ThirdPartyList() As dpThirdPartyBillersDataSet Implements MPPresenter.IClient.ThirdPartyList
+        Set(ByVal value As dpThirdPartyBillersDataSet)
+            With ThirdPartyBillLookupEdit.Properties
+                .DataSource = value.Client
+                .DisplayMember = value.Client.ClientFirstLastNameColumn.ColumnName
+                .ValueMember = value.Client.ClientGUIDColumn.ColumnName
+            End With
+        End Set
+    End Property
+
+    Public WriteOnly Property CancellationQty() As String Implements MPPresenter.IClient.CancellationQty
+        Set(ByVal value As String)
+            txtCancelledQty.EditValue = value
+        End Set
+    End Property
+
+    Public ReadOnly Property AllPractitionersCanViewAllClientDetails() As Boolean Implements MPPresenter.IClient.AllPractitionersCanViewAllClientDetails
+        Get
+            ' The option the options screen saves; without an option row it counts as True there too.
+            Dim value As String = MPLicense.Config.getDBOptionValue("AllPractitionersCanViewAllClients")
+            Return String.IsNullOrEmpty(value) OrElse value = "True"
+        End Get
+    End Property
+
+    Public Property ClientMedications() As DevExpress.Xpo.XPCollection(Of ClientMedications) Implements MPPresenter.IClient.ClientMedications
+        Get
+            Return _clientMedications
+        End Get
+        Set(ByVal value As DevExpress.Xpo.XPCollection(Of ClientMedications))
+            _clientMedications = value
+            ClientMedicationsGridControl.DataSource = value
+        End Set
+    End Property
+
+    Public Property ClientMedicalConditions() As DevExpress.Xpo.XPCollection(Of ClientMedicalConditions) Implements MPPresenter.IClient.ClientMedicalConditions
+        Get
+            Return _clientMedicalConditions
+        End Get
+        Set(ByVal value As DevExpress.Xpo.XPCollection(Of ClientMedicalConditions))
+            _clientMedicalConditions = value
+            ClientMedicalConditionsGridControl.DataSource = value
+        End Set
+    End Property
+
+    Public Property ClientTasks() As DevExpress.Xpo.XPCollection(Of Data.Task) Implements MPPresenter.IClient.ClientTasks
+        Get
+            Return _clientTasks
+        End Get
+        Set(ByVal value As DevExpress.Xpo.XPCollection(Of Data.Task))
+            _clientTasks = value
+            grdTasks.DataSource = value
+        End Set
+    End Property
+
+    Public WriteOnly Property PractitionersLookUpList() As DevExpress.Xpo.XPCollection(Of Data.Users) Implements MPPresenter.IClient.PractitionersLookUpList
+        Set(ByVal value As DevExpress.Xpo.XPCollection(Of Data.Users))
+            With repoUsersCCBE
+                .DataSource = value
+                .ValueMember = "UserID"
+                .DisplayMember = "UserFirstLastName"
+            End With
+        End Set
+    End Property
+
+    Public WriteOnly Property TaskTemplateLookUpList() As DevExpress.Xpo.XPCollection(Of Data.TaskTemplate) Implements MPPresenter.IClient.TaskTemplateLookUpList
+        Set(ByVal value As DevExpress.Xpo.XPCollection(Of Data.TaskTemplate))
+            With repoTaskTemplateLUE
+                .DataSource = value
+                .ValueMember = "TaskTemplateGUID"
+                .DisplayMember = "Name"
+            End With
+        End Set
+    End Property
+
 #End Region
 
 #Region "Save Grid Layouts"

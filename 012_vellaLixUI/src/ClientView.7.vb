@@ -564,6 +564,31 @@ OK:
         If e.KeyCode = Keys.Delete Then DeleteContact()
     End Sub
 
+    ''' <summary>
+    ''' Asks first, then deletes the focused contact record and saves at once.
+    ''' </summary>
+    Private Sub DeleteContact()
+        If gvContacts.GetFocusedRowCellValue(colContactGuidContacts) Is Nothing Then Exit Sub
+        If XtraMessageBox.Show("Delete Record?", "Confirm Delete", MessageBoxButtons.OKCancel) = DialogResult.OK Then
+            presenter.DeleteDocumentRecord(CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The empty-grid message of the client's list grids, drawn like the contacts grid's.
+    ''' </summary>
+    Private Sub ProcessEmptyDataGrid(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs, ByVal listName As String)
+        Dim vi As GridViewInfo = CType(CType(sender, GridView).GetViewInfo(), GridViewInfo)
+        e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), New Font("Tahoma", 8, FontStyle.Regular), Brushes.Black, vi.ViewRects.EmptyRows)
+    End Sub
+
+    ''' <summary>
+    ''' The same message for a card view, drawn over the whole empty view.
+    ''' </summary>
+    Private Sub ProcessEmptyDataGrid_Card(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs, ByVal listName As String)
+        e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), New Font("Tahoma", 8, FontStyle.Regular), Brushes.Black, e.Bounds)
+    End Sub
+
 
 #End Region
 

@@ -18,6 +18,7 @@ Namespace Vintasoft.Annotation
         Public Sub New()
             DoubleBuffered = True
             Annotations = New AnnotationDataController(Me)
+            Images = New ImageCollection(Me)
         End Sub
 
         Public Property AnnotationsBoundingRect As Rectangle
@@ -27,6 +28,7 @@ Namespace Vintasoft.Annotation
         Public Property SelectedAnnotation As AnnotationBase
         Public Property SizeMode As ImageSizeMode
         Public ReadOnly Property Annotations As AnnotationDataController
+        Public ReadOnly Property Images As ImageCollection
 
         Public Property Image As VintasoftImage
             Get

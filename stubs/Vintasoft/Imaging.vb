@@ -25,6 +25,20 @@ Namespace Vintasoft.Imaging
     End Enum
 
     ''' <summary>An image read from a file (the file is not held open) and the annotations on it.</summary>
+    ''' <summary>The images a viewer holds: the one it shows.</summary>
+    Public Class ImageCollection
+        Private ReadOnly _viewer As Annotation.AnnotationViewer
+
+        Friend Sub New(viewer As Annotation.AnnotationViewer)
+            _viewer = viewer
+        End Sub
+
+        Public Sub ClearAndDisposeItems()
+            If _viewer.Image IsNot Nothing Then _viewer.Image.Bitmap.Dispose()
+            _viewer.Image = Nothing
+        End Sub
+    End Class
+
     Public Class VintasoftImage
         Friend ReadOnly Bitmap As Bitmap
         Friend ReadOnly Annotations As New List(Of Annotation.AnnotationBase)

@@ -270,6 +270,14 @@ Namespace DevExpress.XtraLayout
             ShowControls()
         End Sub
 
+        ' Back from the hidden items into the given group.
+        Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
+            If Owner Is Nothing Then Return
+            Owner.HiddenItems.Remove(Me)
+            If parent IsNot Nothing AndAlso Not parent.Items.Contains(Me) Then parent.Items.Add(Me)
+            ShowControls()
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

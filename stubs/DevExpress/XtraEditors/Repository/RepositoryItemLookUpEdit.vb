@@ -152,8 +152,8 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemGridLookUpEdit
         Inherits RepositoryItemLookUpEditBase
 
-        ' The grid view the popup shows (a DevExpress.XtraGrid view, held as it is given).
-        Public Property View As Object
+        ' The grid view the popup shows.
+        Public Property View As DevExpress.XtraGrid.Views.Grid.GridView
         Public Property ShowFooter As Boolean = True
         Public Property ViewType As GridLookUpViewType
         Public Property PopupFormSize As System.Drawing.Size

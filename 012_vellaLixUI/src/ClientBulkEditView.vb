@@ -207,7 +207,7 @@ Public Class ClientBulkEditView
     End Sub
 
     Private _fromDate As Date
-    Property FromDate() As Date Implements IClientBulkEdit.FromDate
+    Property FromDate() As Date
         Get
             Return _fromDate
         End Get
@@ -217,7 +217,7 @@ Public Class ClientBulkEditView
     End Property
 
     Private _toDate As Date
-    Property ToDate() As Date Implements IClientBulkEdit.ToDate
+    Property ToDate() As Date
         Get
             Return _toDate
         End Get

@@ -194,7 +194,7 @@ Partial Public Class ClientNew
                 _client.Email_Reminder = Email_ReminderCheckEdit.Checked
                 _client.Phone_Reminder = Phone_ReminderCheckEdit.Checked
                 _client.FriendlyClientID = txtFriendlyClientID.Text
-                _client.ClientEntryTypeID = ClientEntryTypes.Manual
+                _client.ClientEntryTypeID = ClientType.Client
 
                 If Not IsNothing(deBirthdate.EditValue) Then
                     _client.DateOfBirth = deBirthdate.EditValue

@@ -86,7 +86,7 @@ Public Class ClientReports
         End Set
     End Property
 
-    Public ReadOnly Property gView() As DevExpress.XtraGrid.Views.Grid.GridView Implements MPPresenter.IClientReports.gView
+    Public ReadOnly Property gView() As DevExpress.XtraGrid.Views.Grid.GridView
         Get
             Return gvClients
         End Get

@@ -12,7 +12,7 @@ Public Class ClientSearchControl
 
     Dim _clientList As MPBF.dpClientListDataSet
 
-    Public WriteOnly Property ClientList() As MPBF.dpClientListDataSet
+    Public WriteOnly Property ClientList() As MPBF.dpClientListDataSet Implements MPPresenter.IClientSearch.ClientList
         Set(ByVal value As MPBF.dpClientListDataSet)
             _clientList = value
             ' The search order saved in settings is applied as soon as the list arrives.
@@ -49,7 +49,7 @@ Public Class ClientSearchControl
             End If
         Catch ex As Exception
             XtraMessageBox.Show("An error occurred, please close the Search screen and re-open", "Error encountered", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ReportBug(ex.Message + vbCrLf + ex.StackTrace)
+            HandledExceptionManager.ReportBug(ex.Message + vbCrLf + ex.StackTrace, True)
         End Try
     End Sub
 

@@ -184,6 +184,17 @@ Namespace DevExpress.XtraGrid
             Navigator.DoClick(button)
         End Sub
     End Class
+
+    ' The object a grid tool tip is shown for: the view and the cell under the mouse.
+    Public Class GridToolTipInfo
+        Public Sub New(ByVal view As Views.Base.BaseView, ByVal obj As Object)
+            Me.View = view
+            Me.Object = obj
+        End Sub
+
+        Public ReadOnly Property View As Views.Base.BaseView
+        Public ReadOnly Property [Object] As Object
+    End Class
 End Namespace
 
 Namespace DevExpress.XtraGrid.Columns
@@ -226,6 +237,19 @@ Namespace DevExpress.XtraGrid.Columns
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Base
+    ' A cell a tool tip is shown for.
+    Public Class CellToolTipInfo
+        Public Sub New(ByVal rowHandle As Integer, ByVal column As Columns.GridColumn, ByVal cellName As String)
+            Me.RowHandle = rowHandle
+            Me.Column = column
+            Me.CellName = cellName
+        End Sub
+
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As Columns.GridColumn
+        Public ReadOnly Property CellName As String
+    End Class
+
     Public Enum ShowButtonModeEnum
         [Default]
         ShowAlways

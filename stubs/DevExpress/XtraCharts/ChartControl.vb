@@ -84,15 +84,47 @@ Namespace DevExpress.XtraCharts
         Public Property LineVisible As Boolean
         Public Property Antialiasing As Boolean
         Public Property ResolveOverlappingMode As ResolveOverlappingMode
-        Public ReadOnly Property PointOptions As New PointOptions()
+        Public ReadOnly Property PointOptions As PointOptions
+
+        Public Sub New()
+            Me.New(New PointOptions())
+        End Sub
+
+        Protected Sub New(ByVal pointOptions As PointOptions)
+            Me.PointOptions = pointOptions
+        End Sub
     End Class
 
     Public Class PointSeriesLabel
         Inherits SeriesLabelBase
     End Class
 
+    Public Enum PieSeriesLabelPosition
+        Inside
+        Outside
+        TwoColumns
+        Radial
+        Tangent
+    End Enum
+
+    ' A pie's label: where its texts go, and pie point options (argument or value, as percents).
+    Public Class PieSeriesLabel
+        Inherits SeriesLabelBase
+        Public Sub New()
+            MyBase.New(New PiePointOptions())
+        End Sub
+        Public Property Position As PieSeriesLabelPosition
+    End Class
+
     Public Class SeriesViewBase
         Inherits ChartElement
+    End Class
+
+    ' A view drawn on an X/Y diagram, with its two axes.
+    Public Class XYDiagramSeriesViewBase
+        Inherits SeriesViewBase
+        Public ReadOnly Property AxisX As New Axis()
+        Public ReadOnly Property AxisY As New Axis()
     End Class
 
     Public Class MarkerOptions
@@ -103,7 +135,7 @@ Namespace DevExpress.XtraCharts
     End Class
 
     Public Class LineSeriesView
-        Inherits SeriesViewBase
+        Inherits XYDiagramSeriesViewBase
         Public Property MarkerVisibility As DefaultBoolean
         Public Property Color As Color
         Public ReadOnly Property LineMarkerOptions As New MarkerOptions()
@@ -141,6 +173,24 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property ValueNumericOptions As New NumericOptions()
     End Class
 
+    Public Enum PointView
+        Undefined
+        Values
+        Argument
+        ArgumentAndValues
+        SeriesName
+    End Enum
+
+    Public Class PercentOptions
+        Public Property ValueAsPercent As Boolean = True
+    End Class
+
+    Public Class PiePointOptions
+        Inherits PointOptions
+        Public Property PointView As PointView
+        Public ReadOnly Property PercentOptions As New PercentOptions()
+    End Class
+
     Public Enum ResolveOverlappingMode
         None
         [Default]
@@ -174,7 +224,18 @@ Namespace DevExpress.XtraCharts
 
     Public Class SeriesBase
         Inherits ChartElement
+        Private _label As SeriesLabelBase
+
+        ' The label that goes with the view (a pie view's label is a PieSeriesLabel) unless one is given.
         Public Property Label As SeriesLabelBase
+            Get
+                If _label Is Nothing Then _label = If(TypeOf View Is PieSeriesView, New PieSeriesLabel(), CType(New PointSeriesLabel(), SeriesLabelBase))
+                Return _label
+            End Get
+            Set(ByVal value As SeriesLabelBase)
+                _label = value
+            End Set
+        End Property
         Public Property View As SeriesViewBase = New LineSeriesView()
     End Class
 
@@ -326,7 +387,12 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property ScrollingRange As New ScrollingRange()
     End Class
 
+    Public Class AxisTitle
+        Inherits Title
+    End Class
+
     Public Class Axis
+        Public ReadOnly Property Title As New AxisTitle()
         Public ReadOnly Property GridLines As New ElementVisibility()
         Public ReadOnly Property Tickmarks As New ElementVisibility()
         Public ReadOnly Property Label As New AxisLabel()
@@ -384,6 +450,10 @@ Namespace DevExpress.XtraCharts
         End Function
 
         Public Sub ClearSelection()
+        End Sub
+
+        Public Sub ClearSelection(ByVal clearHotTracking As Boolean)
+            ClearSelection()
         End Sub
 
         Public Sub ShowPrintPreview()

@@ -390,7 +390,7 @@ Public Class InvoiceMasterView
         End Set
     End Property
 
-    Public Property Transaction As DataRow Implements MPPresenter.IInvoiceMaster.Transaction
+    Public Property Transaction As DataRow
         Get
             Return _transaction
         End Get
@@ -608,7 +608,7 @@ Public Class InvoiceMasterView
 
     End Sub
 
-    Public Sub HighlightAssociatedTransactions() Implements MPPresenter.IInvoiceMaster.HighlightAssociatedTransactions
+    Public Sub HighlightAssociatedTransactions()
         ' With no focused row or no data there is nothing to highlight.
         If gvTransactions.FocusedRowHandle < 0 Then
             Exit Sub
@@ -640,7 +640,7 @@ Public Class InvoiceMasterView
     ''' matches on its GLGUID. For a payment, it matches on GLPaymentForGLGUID. This does nothing
     ''' until Fill has created the presenter.
     ''' </summary>
-    Private Sub HighlightAssociatedTransactions(ByVal lTransactionType As TransactionType, ByVal lTransactionGUID As Guid) Implements MPPresenter.IInvoiceMaster.HighlightAssociatedTransactions
+    Private Sub HighlightAssociatedTransactions(ByVal lTransactionType As TransactionType, ByVal lTransactionGUID As Guid)
 
         selectedTransactionType = lTransactionType
         If presenter Is Nothing Then
@@ -685,7 +685,7 @@ Public Class InvoiceMasterView
     ''' shows green. A negative one shows red with the sign dropped: invoices of 100 and 50 less a
     ''' payment of 180 give -30, shown red as 30.00 in the local currency format.
     ''' </summary>
-    Public Sub CalculateBalance() Implements MPPresenter.IInvoiceMaster.CalculateBalance
+    Public Sub CalculateBalance()
         If TransactionList Is Nothing Then
             Exit Sub
         End If
@@ -758,7 +758,7 @@ Public Class InvoiceMasterView
 
 #Region "Modules Access"
 
-    Public Sub GetTransactionByInvPayGUID(ByVal InvPayGUID As Guid) Implements MPPresenter.IInvoiceMaster.GetTransactionByInvPayGUID
+    Public Sub GetTransactionByInvPayGUID(ByVal InvPayGUID As Guid)
         Dim CurrentRow As Integer = 0
         Dim rowView As DataRow
         Dim i As Integer

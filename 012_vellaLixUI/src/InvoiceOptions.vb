@@ -314,7 +314,7 @@ Public Class InvoiceOptions
             Me.txtPracticeLogo.EditValue = .PracticeLogoFile
             Me.btnPaymentTemplate.EditValue = .PaymentTemplate
             Me.chkAutoGeneratePayment.Checked = .PaymentAutoGenerate
-            Me.chkShowTALREDEXLogo.EditValue = .TALREDEXLogo
+            Me.chkShowTALREDEXLogo.EditValue = .APDLogo
             Me.chkWatermark.EditValue = .DisplayInvoiceWatermark
             Me.txtWatermark.EditValue = .WatermarkText
             Me.rgrpPaymentPaperSize.EditValue = .PaymentReceiptPaperSize
@@ -331,7 +331,7 @@ Public Class InvoiceOptions
             .PracticeLogoFile = Me.txtPracticeLogo.EditValue
             .PaymentTemplate = Me.btnPaymentTemplate.EditValue
             .PaymentAutoGenerate = Me.chkAutoGeneratePayment.Checked
-            .TALREDEXLogo = Me.chkShowTALREDEXLogo.EditValue
+            .APDLogo = Me.chkShowTALREDEXLogo.EditValue
             .DisplayInvoiceWatermark = Me.chkWatermark.EditValue
             .WatermarkText = Me.txtWatermark.EditValue
             .PaymentReceiptPaperSize = Me.rgrpPaymentPaperSize.EditValue

@@ -24,19 +24,19 @@ Public Class InvoiceSearch
 
     End Sub
 
-    Public ReadOnly Property ClientGUID() As System.Guid Implements IInvoiceSearch.ClientGUID
+    Public ReadOnly Property ClientGUID() As System.Guid
         Get
             Return _clientGUID
         End Get
     End Property
 
-    Public ReadOnly Property GLGUID() As System.Guid Implements IInvoiceSearch.GLGUID
+    Public ReadOnly Property GLGUID() As System.Guid
         Get
             Return _gLGUID
         End Get
     End Property
 
-    Public ReadOnly Property TransactionType() As TransactionType Implements vellaLix.MPPresenter.IInvoiceSearch.TransactionType
+    Public ReadOnly Property TransactionType() As TransactionType
         Get
             Return TransactionTypeID
         End Get

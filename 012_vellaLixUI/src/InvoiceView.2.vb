@@ -21,7 +21,7 @@ Partial Public Class InvoiceView
 #End Region
 
 #Region " Properties "
-    Public Property Recipients() As String()
+    Public Property Recipients() As String() Implements MPPresenter.IInvoice.Recipients
         Get
             Return _recipients
         End Get
@@ -30,7 +30,7 @@ Partial Public Class InvoiceView
         End Set
     End Property
 
-    Public Property EmailSubject() As String
+    Public Property EmailSubject() As String Implements MPPresenter.IInvoice.EmailSubject
         Get
             Return _emailSubject
         End Get
@@ -39,7 +39,7 @@ Partial Public Class InvoiceView
         End Set
     End Property
 
-    Public Property FileAttachment() As String
+    Public Property FileAttachment() As String Implements MPPresenter.IInvoice.FileAttachment
         Get
             Return _fileAttachment
         End Get
@@ -524,6 +524,47 @@ Partial Public Class InvoiceView
         End Get
         Set(ByVal Value As Integer)
             _transactionTypeID = Value
+        End Set
+    End Property
+
+    Public Property ReferencedClientGUID() As Guid Implements MPPresenter.IInvoice.ReferencedClientGUID
+        Get
+            Return _referencedClientGUID
+        End Get
+        Set(ByVal Value As Guid)
+            _referencedClientGUID = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The entry type is the parent view's, so a new invoice takes the type of the client shown.
+    ''' </summary>
+    Public Property ClientEntryTypeID() As MPPresenter.ApplicationEnums.ClientType Implements MPPresenter.IInvoice.ClientEntryTypeID
+        Get
+            Return _parentView.ClientEntryTypeID
+        End Get
+        Set(ByVal Value As MPPresenter.ApplicationEnums.ClientType)
+            _parentView.ClientEntryTypeID = Value
+        End Set
+    End Property
+
+    Public Property AutoGeneratePayment() As Boolean Implements MPPresenter.IInvoice.AutoGeneratePayment
+        Get
+            Return _autoGeneratePayment
+        End Get
+        Set(ByVal Value As Boolean)
+            _autoGeneratePayment = Value
+        End Set
+    End Property
+
+    Public Property AppointmentList() As MPBF.dpClientAppointmentsDataSet Implements MPPresenter.IInvoice.AppointmentList
+        Get
+            Return _appointmentList
+        End Get
+        Set(ByVal Value As MPBF.dpClientAppointmentsDataSet)
+            _appointmentList = Value
+            ' The item grid's appointment column shows the date of each item's appointment.
+            ddAppointmentDate.DataSource = Value.Appointments
         End Set
     End Property
 

@@ -276,6 +276,55 @@ Partial Public Class InvoiceView
         RemoveHandler InvoiceGrandTotalTextEdit.EditValueChanged, AddressOf InvoiceGrandTotalTextEdit_EditValueChanged
     End Sub
 
+    ''' <summary>
+    ''' A full payment bills the invoice's grand total; a partial one keeps the amount typed in.
+    ''' </summary>
+    Private Sub RecalculateBillToAmounts()
+        If Invoice Is Nothing Then Exit Sub
+        If AutoGeneratePayment AndAlso (Invoice.IsGLFullPartialPaymentNull OrElse Invoice.GLFullPartialPayment = 0) Then
+            Invoice.GLAutoGeneratePaymentAmount = If(Invoice.IsInvoiceGrandTotalNull, 0D, Invoice.InvoiceGrandTotal)
+        End If
+    End Sub
+
+    Private Sub InvoiceGrandTotalTextEdit_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        RecalculateBillToAmounts()
+    End Sub
+
+    ''' <summary>
+    ''' Both choices are only open in edit mode, so the controls are set again for edit mode.
+    ''' </summary>
+    Private Sub chkClientPaymentAutoGenerate_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        AutoGeneratePayment = chkClientPaymentAutoGenerate.Checked
+        SetReadOnly = False
+    End Sub
+
+    Private Sub rgrpPartFullPayment_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        SetReadOnly = False
+    End Sub
+
+    ''' <summary>
+    ''' Writes the invoice and its items to the database.
+    ''' </summary>
+    Friend Sub UpdateInvoice()
+        presenter.SaveInvoice()
+    End Sub
+
+    Private Sub btnAddNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNewItem.Click
+        AddInvoiceItem()
+    End Sub
+
+    ''' <summary>
+    ''' The item dialog opens from InvoiceItemAddition's constructor; a cancelled dialog leaves its
+    ''' ItemGUID empty and nothing is added.
+    ''' </summary>
+    Friend Sub AddInvoiceItem()
+        Dim Addition As New InvoiceItemAddition(ItemList, ClientGUIDToBeCharged, ReferencedClientGUID, ClientEntryTypeID)
+        If Guid.Empty.Equals(Addition.ItemGUID) Then Exit Sub
+        ReferencedClientGUID = Addition.ReferencedClientGUID
+        presenter.AddInvoiceItem(Addition.AppointmentGUID, Addition.ItemGUID)
+        RecalculateBillToAmounts()
+    End Sub
+
 #Region "Presenter Commands"
 
     Private Sub GetParentViewValues()
@@ -761,7 +810,7 @@ Partial Public Class InvoiceView
         End Set
     End Property
 
-    Public ReadOnly Property PractitionerID As Integer Implements IInvoice.PractitionerID
+    Public Property PractitionerID As Integer Implements IInvoice.PractitionerID
 
         Get
             ' If no practitioner is set, the presenter's client practitioner is written into the
@@ -772,6 +821,9 @@ Partial Public Class InvoiceView
             Return CInt(ClientPractitionerIDLookUpEdit.EditValue)
 
         End Get
+        Set(ByVal value As Integer)
+            ClientPractitionerIDLookUpEdit.EditValue = value
+        End Set
 
     End Property
 

@@ -55,7 +55,7 @@ Public Class PaymentSummary
 
 #Region "Interface Implementations"
     Private _paymentList As DataTable
-    Public Property PaymentsList() As DataTable
+    Public Property PaymentsList() As DataTable Implements MPPresenter.IPaymentSummary.PaymentsList
         Get
             Return _paymentList
         End Get

@@ -29,7 +29,7 @@ Implements IReports, IMaintenanceControlGrid
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        Call ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
+        Call UI.BaseMaintenance.ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
         Me.presenter = New ReportsPresenter(Me)
         Me._baseMaintenance = BaseMaintenance
 

@@ -24,10 +24,10 @@ Public Class ThirdPartyAddition
             Me.Text = "Third Party Biller - Editing"
         End If
     End Sub
-    Sub LoadThirdParty(ByVal ThirdPartyGUID As System.Guid) Implements IThirdPartyAddition.LoadThirdParty
+    Sub LoadThirdParty(ByVal ThirdPartyGUID As System.Guid)
         _thirdPartyGUID = ThirdPartyGUID
     End Sub
-    Sub CreateNewThirdPartyRecord() Implements IThirdPartyAddition.CreateNewThirdPartyRecord
+    Sub CreateNewThirdPartyRecord()
         _thirdPartyGUID = Guid.Empty
     End Sub
     Public WriteOnly Property PostcodeList() As PostcodeDataSet Implements IThirdPartyAddition.PostcodeList
@@ -60,7 +60,7 @@ Public Class ThirdPartyAddition
         End Set
     End Property
     Private _paymentTypeGUID As Guid
-    Public Property PaymentTypeGUID() As Guid Implements IThirdPartyAddition.PaymentTypeGUID
+    Public Property PaymentTypeGUID() As Guid
         Get
             Return _paymentTypeGUID
         End Get

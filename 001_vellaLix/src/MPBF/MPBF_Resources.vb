@@ -587,6 +587,8 @@ Public Enum TransactionType
 	All
 	Payment
 	Invoice
+	' No transaction: the invoice screens open with nothing selected.
+	None
 End Enum
 #End Region
 

@@ -70,6 +70,8 @@ Namespace DevExpress.Utils
         Public Property HAlignment As HorzAlignment
         Public Property VAlignment As VertAlignment
         Public Property WordWrap As WordWrap
+        Public Property HotkeyPrefix As HKeyPrefix
+        Public Property Trimming As Trimming
     End Class
 
     Public Class AppearanceObject
@@ -83,6 +85,9 @@ Namespace DevExpress.Utils
         Public Property GradientMode As System.Drawing.Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
+        Public Function GetForeBrush(ByVal cache As XtraScheduler.Drawing.GraphicsCache) As Brush
+            Return cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor))
+        End Function
         Public Sub DrawString(ByVal cache As XtraScheduler.Drawing.GraphicsCache, ByVal text As String, ByVal bounds As Rectangle)
             Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Alignment = If(TextOptions.HAlignment = HorzAlignment.Center, StringAlignment.Center, If(TextOptions.HAlignment = HorzAlignment.Far, StringAlignment.Far, StringAlignment.Near))}
             cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, format)

@@ -408,6 +408,16 @@ Partial Public Class InvoiceView
         SetReadOnly = False
     End Sub
 
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        ' Unsaved edits are dropped and the invoice shows again as it was saved.
+        InvoicesBindingSource.CancelEdit()
+        LoadInvoice(Invoice.GLGUID)
+    End Sub
+
+    Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
+        SendEmailWithInvoice()
+    End Sub
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         'save the invoice
         RemoveHandlers()

@@ -40,6 +40,7 @@ Public Class PaymentRecordView1
     Private WithEvents btnCancel As New SimpleButton With {.Text = "Cancel", .Width = 75}
     Private WithEvents btnDelete As New SimpleButton With {.Text = "Delete", .Width = 75}
     Private WithEvents btnRemoveInvoice As New SimpleButton With {.Text = "Remove Invoice", .Width = 110}
+    Private WithEvents btnPrintPreview As New SimpleButton With {.Text = "Print Preview", .Width = 95}
 
     Public Sub New(ByVal ParentView As InvoiceMasterView)
         _parentView = ParentView
@@ -52,7 +53,7 @@ Public Class PaymentRecordView1
             details.Controls.Add(fields(i))
         Next
         Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
-        buttons.Controls.AddRange(New Control() {btnEdit, btnSave, btnCancel, btnDelete, btnRemoveInvoice})
+        buttons.Controls.AddRange(New Control() {btnEdit, btnSave, btnCancel, btnDelete, btnRemoveInvoice, btnPrintPreview})
         grdOutstandingInvoices.MainView = gvOutstandingInvoices
         gvOutstandingInvoices.OptionsBehavior.Editable = False
         grdInvoicesToBePaid.MainView = gvInvoicesToBePaid
@@ -81,6 +82,7 @@ Public Class PaymentRecordView1
         presenter.GetPayment(PaymentGUID)
         If Payment Is Nothing Then Exit Sub
         _clientGUID = Payment.ClientGUID
+        If Not Payment.IsGLLocationIDNull Then _locationID = Payment.GLLocationID
         presenter.GetClientOutstandingInvoices(_clientGUID)
         SetReadOnly(True)
     End Sub
@@ -167,6 +169,23 @@ Public Class PaymentRecordView1
         If gvInvoicesToBePaid.FocusedRowHandle < 0 Then Exit Sub
         Dim row As DataRow = gvInvoicesToBePaid.GetDataRow(gvInvoicesToBePaid.FocusedRowHandle)
         If row IsNot Nothing Then presenter.RemoveInvoice(row)
+    End Sub
+
+    ''' <summary>
+    ''' The receipt is the payment template of the options, filled from the saved payment.
+    ''' </summary>
+    Private Sub btnPrintPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click
+        If Not IO.File.Exists(My.MyApplication.LANNEVEL.PaymentTemplate) Then
+            XtraMessageBox.Show("Cannot locate your Payment Template. Please check 'Options > Invoices' before continuing", "No Payment Template Located", MessageBoxButtons.OK)
+            Exit Sub
+        End If
+        Dim Receipt As New PaymentHelper(Payment.GLGUID, LocationID)
+        Receipt.LoadPaymentTemplate(My.MyApplication.LANNEVEL.PaymentTemplate)
+        If Receipt.FillPayment() = -1 Then
+            XtraMessageBox.Show("Error loading Payment.  Please check that all details have been filled in before continuing", "Payment Load Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        Receipt.ShowPreview()
     End Sub
 
     Private Sub ReloadTransactions()

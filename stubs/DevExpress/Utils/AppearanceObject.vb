@@ -75,6 +75,8 @@ Namespace DevExpress.Utils
         Public Function GetStringFormat() As StringFormat
             Return New StringFormat With {.LineAlignment = StringAlignment.Center, .Alignment = If(HAlignment = HorzAlignment.Center, StringAlignment.Center, If(HAlignment = HorzAlignment.Far, StringAlignment.Far, StringAlignment.Near))}
         End Function
+        Public Property HotkeyPrefix As HKeyPrefix
+        Public Property Trimming As Trimming
     End Class
 
     Public Class AppearanceObject
@@ -88,6 +90,9 @@ Namespace DevExpress.Utils
         Public Property GradientMode As System.Drawing.Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
+        Public Function GetForeBrush(ByVal cache As XtraScheduler.Drawing.GraphicsCache) As Brush
+            Return cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor))
+        End Function
         Public Sub DrawString(ByVal cache As XtraScheduler.Drawing.GraphicsCache, ByVal text As String, ByVal bounds As Rectangle)
             cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, TextOptions.GetStringFormat())
         End Sub

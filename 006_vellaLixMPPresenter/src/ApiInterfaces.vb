@@ -216,6 +216,7 @@ End Interface
 
 Public Interface ICustomList
     Property CustomListList() As DevExpress.Xpo.XPCollection(Of CustomList)
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
 End Interface
 
 Public Interface ICustomListField
@@ -228,10 +229,21 @@ Public Interface ICustomListItem
     Property CustomListItemList() As DevExpress.Xpo.XPCollection(Of CustomListItem)
     ReadOnly Property ClientLayoutFileLocation() As String
     WriteOnly Property CustomListList() As DevExpress.Xpo.XPCollection(Of CustomList)
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
 End Interface
 
 Public Interface IEthnicity
     Property EthnicityList() As MPBf.EthnicityDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Sub SetAutoFilterRow(ByVal ShowAutoFilterRow As Boolean)
 End Interface
 
 Public Interface IExpensesMasterReport
@@ -456,6 +468,15 @@ End Interface
 
 Public Interface IMedicalConditions
     Property MedicalConditionsList() As MPBF.MedicalConditionsDataSet
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
 End Interface
 
 Public Interface IMedications
@@ -464,6 +485,17 @@ End Interface
 
 Public Interface IMeetingType
     Property MeetingTypeList() As MPBF.ClientDataset
+    Sub AddNew()
+    Sub ApplyChanges()
+    Sub Cancel()
+    Sub ExcelExport(ByVal fileLocation As String)
+    Sub PrintGrid()
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
+    Sub DeleteRecord()
+    Function HasChanges() As Boolean
+    Sub ShowRelatedRecords()
+    ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView
+    Sub SetAutoFilterRow(ByVal ShowAutoFilterRow As Boolean)
 End Interface
 
 Public Interface IOccupationsPresenter

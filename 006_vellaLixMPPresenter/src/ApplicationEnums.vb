@@ -252,6 +252,11 @@ Public Class ApplicationEnums
      R = 4
   End Enum
 
+    ' Permissions (PermissionID) checked by name, numbered after the ones the main window checks by number (1000-1029).
+    Public Enum GlobalPermissions
+        MP_MailChimp = 1030
+    End Enum
+
   Public Enum ScopeGroup
      None
      Appointments

@@ -5,5 +5,6 @@ Public Interface IBenefitTypes
     ''' Benefit types maintenance, which holds its list as a typed dataset.
     ''' </summary>
     Property BenefitTypesList() As BenefitTypeDataSet
+    Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
 
 End Interface

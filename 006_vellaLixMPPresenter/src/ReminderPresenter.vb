@@ -145,6 +145,7 @@ Public Class ReminderPresenter
         Phone = 1
         EMail = 2
         SMS = 3
+        Letter = 4
     End Enum
 #End Region
 

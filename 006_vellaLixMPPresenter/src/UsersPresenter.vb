@@ -81,6 +81,28 @@
 
     End Sub
 
+    ''' <summary>
+    ''' Gives every other user the selected user's permission rows. Each new row is committed at once,
+    ''' because a new row takes the next UserPermissionID from the stored rows.
+    ''' </summary>
+    Public Sub CopyPermissions()
+        Dim source As New DevExpress.Xpo.XPCollection(Of Data.UserPermissions)(CType(_uowPermissionsList, DevExpress.Xpo.Session), DevExpress.Data.Filtering.CriteriaOperator.Parse("Users = ?", _view.User.UserID))
+        For Each userData As Data.Users In _model
+            If userData.UserID = _view.User.UserID Then Continue For
+            Dim target As Data.Users = _uowPermissionsList.GetObjectByKey(Of Data.Users)(userData.UserID)
+            For Each permission As Data.UserPermissions In source
+                Dim copy As Data.UserPermissions = _uowPermissionsList.FindObject(Of Data.UserPermissions)(DevExpress.Data.Filtering.CriteriaOperator.Parse("Users = ? AND Permissions = ?", target.UserID, permission.Permissions.ID))
+                If copy Is Nothing Then
+                    copy = New Data.UserPermissions(_uowPermissionsList)
+                    copy.Users = target
+                    copy.Permissions = permission.Permissions
+                End If
+                copy.Permitted = permission.Permitted
+                _uowPermissionsList.CommitChanges()
+            Next
+        Next
+    End Sub
+
     Public Function AccessList() As MPBF.AccessLevelsDataSet
 
         _accesslevels = New MPBF.AccessLevelsDataSet

@@ -32,7 +32,7 @@ Public Class MedicalConditionsView
         InitializeComponent()
 
         'show find panel and disable filters
-        ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
+        vellaLix.UI.BaseMaintenance.ShowFindPanelAndDisableFilters(Me.MaintenanceGrid)
 
         'Instantiate the presenter
         presenter = New MedicalConditionsPresenter(Me)
@@ -175,7 +175,7 @@ Public Class MedicalConditionsView
         ' Without EndEdit, a cell edit not yet committed would not count as a change.
         Me.MedicalConditionsBindingSource.EndEdit()
         ' Relies on the setter having bound a DataSet; deleted rows count as changes.
-        Return CType(Me.MedicalConditionsBindingSource.DataSource, Data.DataSet).HasChanges
+        Return CType(Me.MedicalConditionsBindingSource.DataSource, System.Data.DataSet).HasChanges
     End Function
 
     Public Sub ShowRelatedRecords() Implements MPPresenter.IMedicalConditions.ShowRelatedRecords, IMaintenanceControlGrid.ShowRelatedRecords

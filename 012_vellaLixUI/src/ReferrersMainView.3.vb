@@ -25,7 +25,7 @@ Partial Class ReferrersMainView
 
         ' The provider passed in decides which service the form searches and which Selected
         ' property it fills.
-        Dim searchForm As New SecureIDSearchForm(ApplicationEnums.SecureMessagingProvider.Argus)
+        Dim searchForm As New SecureIDSearchForm(ApplicationEnums.SecureMessagingProvider.A)
         searchForm.StartPosition = FormStartPosition.CenterParent
 
         Dim result As DialogResult = searchForm.ShowDialog()
@@ -36,7 +36,7 @@ Partial Class ReferrersMainView
     End Sub
 
     Private Sub ReferralNetSearchButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferralNetSearchButton.Click
-        Dim searchForm As New SecureIDSearchForm(ApplicationEnums.SecureMessagingProvider.ReferralNet)
+        Dim searchForm As New SecureIDSearchForm(ApplicationEnums.SecureMessagingProvider.R)
         searchForm.StartPosition = FormStartPosition.CenterParent
 
         Dim result As DialogResult = searchForm.ShowDialog()
@@ -55,7 +55,7 @@ Partial Class ReferrersMainView
         ' An empty, Nothing or DBNull selection falls back to Self. The CInt cast below then
         ' always gets a provider value and never fails on an unset editor.
         If Me.ReferrerSecureMessagingProviderLookupEdit.EditValue Is Nothing OrElse IsDBNull(Me.ReferrerSecureMessagingProviderLookupEdit.EditValue) OrElse Me.ReferrerSecureMessagingProviderLookupEdit.EditValue.Equals(String.Empty) Then
-            Me.ReferrerSecureMessagingProviderLookupEdit.EditValue = ApplicationEnums.SecureMessagingProvider.Self
+            Me.ReferrerSecureMessagingProviderLookupEdit.EditValue = ApplicationEnums.SecureMessagingProvider.U
         End If
 
         ' The stored value is converted with CInt, so the lookup's value column must be numeric.
@@ -63,15 +63,15 @@ Partial Class ReferrersMainView
 
         ' Only the selected provider's field and button are enabled. Self enables none of the
         ' three.
-        Me.ArgusEmailAddressTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.Argus)
-        ReferralNetUserIDTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.ReferralNet)
-        MedicalObjectUserIDTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.MedicalObjects)
+        Me.ArgusEmailAddressTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.A)
+        ReferralNetUserIDTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.R)
+        MedicalObjectUserIDTextEdit.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.M)
 
-        Me.ArgusSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.Argus)
-        ReferralNetSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.ReferralNet)
+        Me.ArgusSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.A)
+        ReferralNetSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.R)
         ' This button only explains how to obtain the ID, yet it is enabled together with its
         ' field.
-        MedicalObjectsSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.MedicalObjects)
+        MedicalObjectsSearchButton.Enabled = (Me.SecureMessagingProvider = ApplicationEnums.SecureMessagingProvider.M)
     End Sub
 
 End Class

@@ -358,14 +358,14 @@ Public Class Reminders
         presenter.GetSMSMessages(Me.rgrpDate.EditValue)
     End Sub
 
-    Public ReadOnly Property CountryCode As String Implements IBasic.CountryCode
+    Public ReadOnly Property CountryCode As String Implements IReminders.CountryCode
         Get
             Return Me.SMSHelper.CountryID
         End Get
     End Property
 
     Private _smsHelper As MPPresenter.ISMSHelper
-    Public ReadOnly Property SMSHelper As MPPresenter.ISMSHelper Implements IBasic.SMSHelper
+    Public ReadOnly Property SMSHelper As MPPresenter.ISMSHelper Implements IReminders.SMSHelper
         Get
             ' The helper is created on first use and then reused for the life of this form.
             If IsNothing(_smsHelper) Then

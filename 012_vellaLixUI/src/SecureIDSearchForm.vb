@@ -13,9 +13,9 @@ Public Class SecureIDSearchForm
         _provider = MessagingProvider
 
         Select Case _provider
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
                 btnOK.Text = "Add/Update Argus mail Address"
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 btnOK.Text = "Add/Update ReferralNet User ID"
                 TextEdit1.ToolTipTitle = "Search for ReferralNet User"
         End Select
@@ -24,9 +24,9 @@ Public Class SecureIDSearchForm
     Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
 
         Select Case _provider
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
                 ArgusSearch()
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 ReferralNetSearch()
         End Select
 
@@ -112,9 +112,9 @@ Public Class SecureIDSearchForm
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
         Select Case _provider
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
                 ProcessArgusAddress()
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 ProcessReferralNetID()
         End Select
 
@@ -172,9 +172,9 @@ Public Class SecureIDSearchForm
     Private Sub GridView1_DoubleClick(sender As Object, e As EventArgs)
 
         Select Case _provider
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
                 ProcessArgusAddress()
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 ProcessReferralNetID()
         End Select
 

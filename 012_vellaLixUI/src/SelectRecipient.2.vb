@@ -152,9 +152,9 @@ Partial Public Class SelectRecipient
     Private Sub ReferrerSecureMessagingProviderLookupEdit_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferrerSecureMessagingProviderLookupEdit.EditValueChanged
         SecureMessagingProvider = CType(ReferrerSecureMessagingProviderLookupEdit.EditValue, MPPresenter.ApplicationEnums.SecureMessagingProvider)
         ' Only the ID field belonging to the chosen provider is enabled.
-        ItemForArgusEmailAddress.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
-        ItemForReferralNetUserID.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
-        ItemForMedicalObjectsUserID.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.MedicalObjects
+        ItemForArgusEmailAddress.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.A
+        ItemForReferralNetUserID.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.R
+        ItemForMedicalObjectsUserID.Control.Enabled = SecureMessagingProvider = MPPresenter.ApplicationEnums.SecureMessagingProvider.M
     End Sub
 
     Private Sub barbtnitmSave_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSave.ItemClick
@@ -255,11 +255,11 @@ Partial Public Class SelectRecipient
         Dim recipientName As String = Recipient.ReferrerFullNameAndTitle
         Dim providerName As String
         Select Case SecureMessagingProvider
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.Argus
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
                 providerName = "Argus"
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.MedicalObjects
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.M
                 providerName = "Medical Objects"
-            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.ReferralNet
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 providerName = "ReferralNet"
             Case Else
                 providerName = ""

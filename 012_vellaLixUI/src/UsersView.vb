@@ -236,7 +236,7 @@ Partial Public Class UsersView
             ' mask. A DBNull value is read as 0, so all five include boxes start unchecked. A
             ' stored value holding the Phone and Email flags ticks just those two boxes.
             widgets = CType(CInt(IIf(IsDBNull(User.DefaultA4Printer), 0, User.DefaultA4Printer)), Config.GoogleSyncIncludes)
-            chkIncPhone.Checked = widgets.HasFlag(Config.GoogleSyncIncludes.Phone)
+            chkIncPhone.Checked = widgets.HasFlag(Config.GoogleSyncIncludes.Phones)
             chkIncEmail.Checked = widgets.HasFlag(Config.GoogleSyncIncludes.Email)
             chkIncConsultType.Checked = widgets.HasFlag(Config.GoogleSyncIncludes.ConsultType)
             chkIncReferralQty.Checked = widgets.HasFlag(Config.GoogleSyncIncludes.ReferralQty)

@@ -547,7 +547,7 @@ End Interface
 
 ''' <summary>
 ''' Every member has an explicit value, so moving lines around changes nothing. Renumbering a member
-''' changes the meaning of any integer already held for it. Values run from 0 to 11, then jump to
+''' changes the meaning of any integer already held for it. Values run from 0 to 12, then jump to
 ''' SMSReply at 100.
 ''' </summary>
 Public Enum SMSResultCode
@@ -571,6 +571,10 @@ Public Enum SMSResultCode
 	ErrorDeliveringMessage = 7
 	MessageExpired = 10
 	MessageQueuedForLaterDelivery = 11
+	''' <summary>
+	''' A message the practice counts as sent, whose result is not asked for again.
+	''' </summary>
+	Considered_Sent = 12
 	''' <summary>
 	''' CType of an Integer such as 12 or 99 to SMSResultCode succeeds without error, even though no
 	''' member has that value. Use Enum.IsDefined to tell a named code from an unnamed one.

@@ -333,7 +333,9 @@ Namespace DevExpress.XtraGrid
 
         Friend Function SelectedRowIndexes() As Integer()
             Dim result = SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Index).ToList()
-            If result.Count = 0 AndAlso FocusedRowIndex >= 0 Then result.Add(FocusedRowIndex)
+            ' Without multi-select the focused row is the selection; with it, only the rows selected.
+            Dim multiSelectView = TryCast(_mainView, GridView)?.OptionsSelection.MultiSelect
+            If result.Count = 0 AndAlso Not multiSelectView.GetValueOrDefault() AndAlso FocusedRowIndex >= 0 Then result.Add(FocusedRowIndex)
             result.Sort()
             Return result.ToArray()
         End Function

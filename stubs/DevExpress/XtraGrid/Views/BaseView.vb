@@ -354,6 +354,18 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(GridControl Is Nothing, New Integer() {}, GridControl.SelectedRowIndexes())
         End Function
 
+        Public Sub SelectRow(ByVal rowHandle As Integer)
+            If IsDataRow(rowHandle) Then GridControl.Rows(rowHandle).Selected = True
+        End Sub
+
+        Public Sub SelectAll()
+            GridControl?.SelectAll()
+        End Sub
+
+        Public Sub ClearSelection()
+            GridControl?.ClearSelection()
+        End Sub
+
         Public Function IsDataRow(ByVal rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
         End Function

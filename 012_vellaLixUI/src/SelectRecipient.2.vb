@@ -219,7 +219,7 @@ Partial Public Class SelectRecipient
         ReferrersBindingSource.RemoveCurrent()
     End Sub
 
-    Public ReadOnly Property RecipientGUID() As Guid
+    Public ReadOnly Property RecipientGUID() As Guid Implements MPPresenter.ISelectRecipient.RecipientGUID
         Get
             ' When no row is focused the value is Nothing. Returning Nothing from a Guid property
             ' yields Guid.Empty.

@@ -722,6 +722,29 @@ Partial Public Class TemplateEditorDX
     End Sub
 
 
+    ''' <summary>
+    ''' The label setup of the current template, on the document's sheet size. OK or Save Settings keeps
+    ''' the new details in the document's variables and redraws the frames; Save Settings also saves
+    ''' the template.
+    ''' </summary>
+    Private Sub SetupLabelDetails()
+        frmLabelSetup.PageHeight = Document.Sections(0).Page.Height
+        frmLabelSetup.PageWidth = Document.Sections(0).Page.Width
+        If theLabelText <> "" Then frmLabelSetup.LabelText = theLabelText
+
+        If frmLabelSetup.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            theLabelText = frmLabelSetup.LabelText
+            SaveLabelTemplate(False, True)
+            DrawLabelFrames()
+            If frmLabelSetup.DoSave Then SaveLabelTemplate()
+        End If
+    End Sub
+
+    ' A new label template starts from its label setup.
+    Private Sub CreateNewLableTemplateDocument()
+        SetupLabelDetails()
+    End Sub
+
     Private Sub AddToSnippets(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim snipDescription As String

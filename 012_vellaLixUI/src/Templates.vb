@@ -272,6 +272,14 @@ Public Class Templates
         Next
     End Sub
 
+    ' A merge field pressed in the list is dragged as its text, for TemplateTextMemoEdit_DragDrop to drop.
+    Private Sub lstMergeFields_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Dim index As Integer = lstMergeFields.IndexFromPoint(e.Location)
+        If e.Button = MouseButtons.Left AndAlso index >= 0 Then
+            lstMergeFields.DoDragDrop(lstMergeFields.GetItemText(index), DragDropEffects.Copy)
+        End If
+    End Sub
+
     Private Sub lstMergeFields_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstMergeFields.MouseMove
 
     End Sub

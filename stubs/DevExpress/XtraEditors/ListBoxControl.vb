@@ -29,6 +29,10 @@ Namespace DevExpress.XtraEditors
             Return Items(index)
         End Function
 
+        Public Overloads Function GetItemText(ByVal index As Integer) As String
+            Return GetItemText(Items(index))
+        End Function
+
         ' The value of an item: its ValueMember field, or the item itself.
         Public Function GetItemValue(ByVal index As Integer) As Object
             Return FilterItemOnProperty(Items(index), ValueMember)

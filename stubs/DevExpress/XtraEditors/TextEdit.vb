@@ -40,7 +40,7 @@ Namespace DevExpress.XtraEditors
         Public Property MenuManager As Object
 
         ' The box the text is typed in (the editor itself here).
-        Public ReadOnly Property MaskBox As TextBoxBase
+        Public ReadOnly Property MaskBox As TextBox
             Get
                 Return Me
             End Get

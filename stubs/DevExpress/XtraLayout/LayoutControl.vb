@@ -676,6 +676,21 @@ Namespace DevExpress.XtraLayout
     End Class
 End Namespace
 
+Namespace DevExpress.XtraLayout.Localization
+    Public Enum LayoutStringId
+        MenuItemRename
+    End Enum
+
+    ' The captions of the layout's own menu items.
+    Public Class LayoutLocalizer
+        Public Shared ReadOnly Property Active As New LayoutLocalizer
+
+        Public Function GetLocalizedString(ByVal id As LayoutStringId) As String
+            Return "Rename"
+        End Function
+    End Class
+End Namespace
+
 Namespace DevExpress.XtraLayout.Helpers
     Public Class FlatItemsList
         ' The item and every item nested in it.

@@ -23,6 +23,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Friend Offset As Integer
         ' A position at the end of a range moves with text inserted right at it.
         Friend ReadOnly MovesWithInsert As Boolean
+        Friend Document As Document
 
         Friend Sub New(ByVal offset As Integer, ByVal movesWithInsert As Boolean)
             Me.Offset = offset
@@ -32,6 +33,14 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Function ToInt() As Integer
             Return Offset
         End Function
+
+        ' The document the position is in; changes made through it show at once, so ending the update does nothing.
+        Public Function BeginUpdateDocument() As SubDocument
+            Return Document
+        End Function
+
+        Public Sub EndUpdateDocument(ByVal document As SubDocument)
+        End Sub
 
         Public Overrides Function ToString() As String
             Return Offset.ToString()
@@ -56,6 +65,30 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Function Contains(ByVal pos As DocumentPosition) As Boolean
             Return pos.Offset >= Start.Offset AndAlso pos.Offset <= [End].Offset
         End Function
+
+        Public Function BeginUpdateDocument() As SubDocument
+            Return Start.BeginUpdateDocument()
+        End Function
+
+        Public Sub EndUpdateDocument(ByVal document As SubDocument)
+        End Sub
+    End Class
+
+    Public Class Paragraph
+        Public ReadOnly Property Range As DocumentRange
+
+        Friend Sub New(ByVal range As DocumentRange)
+            Me.Range = range
+        End Sub
+    End Class
+
+    ' The part of a document that a position or range is in; here always the document itself.
+    Public MustInherit Class SubDocument
+        Public MustOverride ReadOnly Property Range As DocumentRange
+        Public MustOverride Function CreatePosition(ByVal offset As Integer) As DocumentPosition
+        Public MustOverride Function InsertParagraph(ByVal pos As DocumentPosition) As Paragraph
+        Public MustOverride Function InsertTextBox(ByVal pos As DocumentPosition) As Shape
+        Public MustOverride Function GetShapes(ByVal range As DocumentRange) As ShapeCollection
     End Class
 
     Public Interface ISearchResult
@@ -187,6 +220,8 @@ End Namespace
 
 Namespace DevExpress.XtraRichEdit.API.Native
     Public Class Document
+        Inherits SubDocument
+
         Private ReadOnly _text As New StringBuilder()
         Private ReadOnly _positions As New List(Of WeakReference)()
         Private _selection As DocumentRange
@@ -237,12 +272,12 @@ Namespace DevExpress.XtraRichEdit.API.Native
         End Function
 
         Private Function NewPosition(ByVal offset As Integer, ByVal movesWithInsert As Boolean) As DocumentPosition
-            Dim p As New DocumentPosition(Math.Max(0, Math.Min(offset, _text.Length)), movesWithInsert)
+            Dim p As New DocumentPosition(Math.Max(0, Math.Min(offset, _text.Length)), movesWithInsert) With {.Document = Me}
             _positions.Add(New WeakReference(p))
             Return p
         End Function
 
-        Public Function CreatePosition(ByVal offset As Integer) As DocumentPosition
+        Public Overrides Function CreatePosition(ByVal offset As Integer) As DocumentPosition
             Return NewPosition(offset, False)
         End Function
 
@@ -254,11 +289,31 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Return CreateRange(start.Offset, length)
         End Function
 
-        Public ReadOnly Property Range As DocumentRange
+        Public Overrides ReadOnly Property Range As DocumentRange
             Get
                 Return CreateRange(0, _text.Length)
             End Get
         End Property
+
+        ' A paragraph mark written at the position; the paragraph's range ends after it.
+        Public Overrides Function InsertParagraph(ByVal pos As DocumentPosition) As Paragraph
+            Return New Paragraph(InsertText(pos, vbLf))
+        End Function
+
+        ' A text box anchored at the position, kept among the document's shapes.
+        Public Overrides Function InsertTextBox(ByVal pos As DocumentPosition) As Shape
+            Dim box As New Shape() With {.Anchor = CreatePosition(pos.Offset)}
+            Shapes.Add(box)
+            Return box
+        End Function
+
+        Public Overrides Function GetShapes(ByVal range As DocumentRange) As ShapeCollection
+            Dim found As New ShapeCollection()
+            For Each box As Shape In Shapes
+                If box.Anchor Is Nothing OrElse range.Contains(box.Anchor) Then found.Add(box)
+            Next
+            Return found
+        End Function
 
         Public Property Selection As DocumentRange
             Get

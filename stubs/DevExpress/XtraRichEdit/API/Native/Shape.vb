@@ -17,6 +17,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public ReadOnly Property Line As New ShapeLine()
         Public Property Size As System.Drawing.SizeF
         Public Property Offset As System.Drawing.PointF
+        Friend Property Anchor As DocumentPosition
     End Class
 
     Public Class ShapeCollection

@@ -17,6 +17,8 @@ Public Class ApplicationEnums
         Meetings
         All
         Casual
+        ' The appointment book's name for the casual (no client) type, whose AppointmentTypeID is 3.
+        NonClientAppointment = Casual
     End Enum
 
     Public Enum CalendarTimespan
@@ -59,6 +61,23 @@ Public Class ApplicationEnums
         Email = 2
         SMS = 3
         Letter = 4
+        ' The documents grid's name: documents are saved as letters (ClientDocumentAddPresenter).
+        Document = Letter
+    End Enum
+
+    ''' <summary>
+    ''' The AccessLevels table's rows: 1 Reception, 2 Practitioner (full access to the clinical details).
+    ''' </summary>
+    Public Enum AccessLevels
+        Reception = 1
+        FullAccess = 2
+    End Enum
+
+    ''' <summary>
+    ''' Client screen actions the main window checks a permission for (PermissionIDs beside 1000-1029).
+    ''' </summary>
+    Public Enum ApplicationAction
+        ClientEditExistingPractitioner = 1025
     End Enum
 
     Public Enum InvoiceState
@@ -252,6 +271,11 @@ Public Class ApplicationEnums
      R = 4
   End Enum
 
+    ' Permissions (PermissionID) checked by name, numbered after the ones the main window checks by number (1000-1029).
+    Public Enum GlobalPermissions
+        MP_MailChimp = 1030
+    End Enum
+
   Public Enum ScopeGroup
      None
      Appointments
@@ -321,3 +345,10 @@ Public Class ApplicationEnums
 
 
 End Class
+
+''' <summary>
+''' Contact actions the main window checks a permission for (PermissionIDs beside 1000-1029).
+''' </summary>
+Public Enum Permissions
+    CanEditPhoneCalls = 1026
+End Enum

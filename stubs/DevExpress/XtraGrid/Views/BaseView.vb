@@ -354,6 +354,18 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(GridControl Is Nothing, New Integer() {}, GridControl.SelectedRowIndexes())
         End Function
 
+        Public Sub SelectRow(ByVal rowHandle As Integer)
+            If IsDataRow(rowHandle) Then GridControl.Rows(rowHandle).Selected = True
+        End Sub
+
+        Public Sub SelectAll()
+            GridControl?.SelectAll()
+        End Sub
+
+        Public Sub ClearSelection()
+            GridControl?.ClearSelection()
+        End Sub
+
         Public Function IsDataRow(ByVal rowHandle As Integer) As Boolean
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
         End Function
@@ -435,6 +447,10 @@ Namespace DevExpress.XtraGrid.Views.Base
         ' An error text on the focused row's cell of the column (cleared by an empty text).
         Public Sub SetColumnError(ByVal column As GridColumn, ByVal errorText As String)
             GridControl?.SetCellError(FocusedRowHandle, column, errorText)
+        End Sub
+
+        Public Sub SetColumnError(ByVal column As GridColumn, ByVal errorText As String, ByVal errorType As DevExpress.XtraEditors.DXErrorProvider.ErrorType)
+            SetColumnError(column, errorText)
         End Sub
 
         Public Sub ExportToXls(ByVal path As String)

@@ -34,6 +34,7 @@ Namespace DevExpress.XtraBars
         SmallImagesText
         LargeImagesText
         LargeImagesTextDescription
+        LargeImagesTextInMenu
     End Enum
 
     Public Enum BarMenuMerge
@@ -140,8 +141,10 @@ Namespace DevExpress.XtraBars
     End Class
 
     ' An item's appearance in its states (plain settings).
-    Public Class BarItemAppearances
+    Public Class StateAppearances
         Public ReadOnly Property Normal As New AppearanceObject()
+        Public ReadOnly Property Hovered As New AppearanceObject()
+        Public ReadOnly Property Pressed As New AppearanceObject()
     End Class
 
     ' What the designer writes to hold an item's place on a bar or menu.
@@ -161,6 +164,15 @@ Namespace DevExpress.XtraBars
         End Sub
 
         Public Sub New(ByVal userDefine As BarLinkUserDefines, ByVal visible As Boolean, ByVal item As BarItem, ByVal beginGroup As Boolean)
+            Me.Item = item
+            Me.BeginGroup = beginGroup
+        End Sub
+
+        Public Sub New(ByVal userDefine As BarLinkUserDefines, ByVal item As BarItem, ByVal userPaintStyle As BarItemPaintStyle)
+            Me.Item = item
+        End Sub
+
+        Public Sub New(ByVal userDefine As BarLinkUserDefines, ByVal item As BarItem, ByVal caption As String, ByVal beginGroup As Boolean, ByVal visible As Boolean, ByVal allowChange As Boolean, ByVal width As Integer, ByVal glyph As Image, ByVal userPaintStyle As BarItemPaintStyle, ByVal keyTip As String, ByVal dropDownKeyTip As String)
             Me.Item = item
             Me.BeginGroup = beginGroup
         End Sub
@@ -208,7 +220,7 @@ Namespace DevExpress.XtraBars
         Public Property AllowRightClickInMenu As Boolean = True
         Public Property CloseSubMenuOnClick As Boolean = True
         Public ReadOnly Property Appearance As New AppearanceObject()
-        Public ReadOnly Property ItemAppearance As New BarItemAppearances()
+        Public ReadOnly Property ItemAppearance As New StateAppearances()
 
         Public Event ItemClick As ItemClickEventHandler
         Public Event ItemDoubleClick As ItemClickEventHandler

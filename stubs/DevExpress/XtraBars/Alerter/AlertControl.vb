@@ -95,6 +95,15 @@ Namespace DevExpress.XtraBars.Alerter
     Public Delegate Sub AlertClickEventHandler(ByVal sender As Object, ByVal e As AlertClickEventArgs)
     Public Delegate Sub AlertFormClosingEventHandler(ByVal sender As Object, ByVal e As AlertFormClosingEventArgs)
 
+    ' How an alert window comes into view (a plain setting: it simply appears).
+    Public Enum AlertFormShowingEffect
+        FadeIn
+        SlideHorizontal
+        SlideVertical
+        MoveHorizontal
+        MoveVertical
+    End Enum
+
     Public Class AlertControl
         Inherits Component
 
@@ -110,7 +119,7 @@ Namespace DevExpress.XtraBars.Alerter
         Public Property ShowCloseButton As Boolean = True
         Public Property AllowHtmlText As Boolean
         Public Property FormMaxCount As Integer
-        Public Property FormShowingEffect As Integer
+        Public Property FormShowingEffect As AlertFormShowingEffect
         Public Property AutoHeight As Boolean
         Public Property PopupMenu As Object
         Public ReadOnly Property AppearanceCaption As New Utils.AppearanceObject()
@@ -127,6 +136,10 @@ Namespace DevExpress.XtraBars.Alerter
         End Sub
 
         Public Sub Show(ByVal owner As Form, ByVal caption As String, ByVal text As String, ByVal image As Image)
+            Show(owner, New AlertInfo(caption, text))
+        End Sub
+
+        Public Sub Show(ByVal owner As Form, ByVal caption As String, ByVal text As String, ByVal hotTrackedText As String, ByVal image As Image)
             Show(owner, New AlertInfo(caption, text))
         End Sub
 

@@ -55,8 +55,8 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class GalleryAppearances
         Public ReadOnly Property ItemCaption As New Utils.AppearanceObject()
         Public ReadOnly Property ItemDescription As New Utils.AppearanceObject()
-        Public ReadOnly Property ItemCaptionAppearance As New Utils.AppearanceObject()
-        Public ReadOnly Property ItemDescriptionAppearance As New Utils.AppearanceObject()
+        Public ReadOnly Property ItemCaptionAppearance As New StateAppearances()
+        Public ReadOnly Property ItemDescriptionAppearance As New StateAppearances()
     End Class
 
     Public Class RibbonForm
@@ -178,6 +178,10 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Function GetPageByText(ByVal text As String) As RibbonPage
             Return Pages.GetPageByText(text)
         End Function
+
+        Public Function GetVisiblePages() As List(Of RibbonPage)
+            Return Pages.Where(Function(p) p.Visible).ToList()
+        End Function
     End Class
 
     Public Class RibbonPageCategoryCollection
@@ -219,7 +223,16 @@ Namespace DevExpress.XtraBars.Ribbon
         Public ReadOnly Property Pages As New RibbonPageCollection()
         Public ReadOnly Property Categories As New List(Of BarManagerCategory)
         Public ReadOnly Property PageCategories As New RibbonPageCategoryCollection()
-        Public ReadOnly Property TotalPageCategory As New RibbonPageCategory()
+        ' The ribbon's own pages and those of its page categories, together.
+        Public ReadOnly Property TotalPageCategory As RibbonPageCategory
+            Get
+                Dim total As New RibbonPageCategory()
+                For Each page In Pages.Concat(PageCategories.SelectMany(Function(c) c.Pages))
+                    total.Pages.Add(page)
+                Next
+                Return total
+            End Get
+        End Property
         Public ReadOnly Property PageHeaderItemLinks As New BarItemLinkCollection()
         Public ReadOnly Property Toolbar As New RibbonQuickAccessToolbar()
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
@@ -408,8 +421,8 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property ShowGroupCaption As Boolean = True
         Public Property ItemImageLayout As Integer
         Public Property ItemImageLocation As Integer
-        Public Property ItemImagePadding As System.Windows.Forms.Padding
-        Public Property ItemTextPadding As System.Windows.Forms.Padding
+        Public Property ItemImagePadding As Skins.SkinPaddingEdges
+        Public Property ItemTextPadding As Skins.SkinPaddingEdges
         Public ReadOnly Property Appearance As New GalleryAppearances()
         Public Property ShowScrollBar As Gallery.ShowScrollBar
         Public Property ItemCheckMode As Gallery.ItemCheckMode

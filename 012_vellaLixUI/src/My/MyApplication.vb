@@ -13,7 +13,7 @@ Namespace My
         ''' <summary>
         ''' The program's settings, read from the registry at the start.
         ''' </summary>
-        Public Shared ReadOnly LANNEVEL As New MPPresenter.QuadaLia
+        Public Shared ReadOnly Property LANNEVEL As New MPPresenter.QuadaLia
 
         ''' <summary>
         ''' True while the sync that the splash starts is running (SplashForm.SyncCompleted ends it).
@@ -23,7 +23,7 @@ Namespace My
         Public Shared NetworkVersion As Boolean
 
         ' The user who logged in, their rights and their row of the users table.
-        Public Shared UserID As Integer
+        Public Shared Property UserID As Integer
         Public Shared UserName As String
         Public Shared IsAdmin As Boolean
         Public Shared AccessLevel As Integer

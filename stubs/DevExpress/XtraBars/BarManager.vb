@@ -219,8 +219,15 @@ Namespace DevExpress.XtraBars
 
     Public Class PopupMenu
         Inherits Component
+        Implements ISupportInitialize
 
         Public Sub New()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Public Sub New(ByVal container As IContainer)

@@ -97,9 +97,16 @@ Namespace DevExpress.XtraTab
 
     Public Class XtraTabControl
         Inherits TabControl
+        Implements System.ComponentModel.ISupportInitialize
 
         Private _previous As XtraTabPage
         Private _showing As Boolean
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Public Event SelectedPageChanged As TabPageChangedEventHandler
 

@@ -40,11 +40,18 @@ Namespace DevExpress.XtraTabbedMdi
 
     Public Class XtraTabbedMdiManager
         Inherits Component
+        Implements ISupportInitialize
 
         Private _mdiParent As Form
         Private _selected As XtraMdiTabPage
 
         Public Sub New()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Public Sub New(ByVal container As IContainer)

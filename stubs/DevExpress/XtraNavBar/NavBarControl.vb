@@ -309,7 +309,7 @@ Namespace DevExpress.XtraNavBar
 
         Public Function CalcHitInfo(ByVal point As Point) As NavBarHitInfo
             Dim hit As New ViewInfo.NavBarNavigagationPaneHitInfo()
-            Dim c = GetChildAtPoint(point)
+            Dim c = GetChildAtPoint(point, GetChildAtPointSkip.Invisible)
             If c IsNot Nothing Then
                 hit.Link = TryCast(c.Tag, NavBarItemLink)
                 hit.InLink = hit.Link IsNot Nothing

@@ -275,6 +275,9 @@ Namespace DevExpress.XtraBars.Ribbon
             End Get
             Set(ByVal value As RibbonPage)
                 _selectedPage = value
+                ' Pages shown or hidden since the tabs were made get their tabs first.
+                Dim shownPages = Pages.Concat(PageCategories.SelectMany(Function(c) c.Pages)).Where(Function(p) p.Visible).Select(Function(p) p.Text)
+                If Not shownPages.SequenceEqual(_tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text)) Then ShowPages()
                 Dim index = Pages.Where(Function(p) p.Visible).ToList().IndexOf(value)
                 If index >= 0 AndAlso index < _tabs.TabCount Then _tabs.SelectedIndex = index
             End Set

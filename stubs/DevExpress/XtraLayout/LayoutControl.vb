@@ -187,6 +187,15 @@ Namespace DevExpress.XtraLayout
         Public Property Location As Point
         Public Property Size As Size
         Public Property MaxSize As Size
+
+        Public Property Height As Integer
+            Get
+                Return Size.Height
+            End Get
+            Set(ByVal value As Integer)
+                Size = New Size(Size.Width, value)
+            End Set
+        End Property
         Public Property MinSize As Size
         Public Property TextSize As Size
         Public Property TextVisible As Boolean = True
@@ -277,8 +286,13 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
-    Public Class LayoutControlItem
+    ' The base of the items that are not groups.
+    Public MustInherit Class LayoutItem
         Inherits BaseLayoutItem
+    End Class
+
+    Public Class LayoutControlItem
+        Inherits LayoutItem
 
         Private _control As Control
 

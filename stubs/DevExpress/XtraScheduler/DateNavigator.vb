@@ -5,6 +5,7 @@ Imports System.Windows.Forms
 Namespace DevExpress.XtraScheduler
     Public Class DateNavigator
         Inherits MonthCalendar
+        Implements System.ComponentModel.ISupportInitialize
 
         Public Event EditDateModified As EventHandler
 
@@ -34,6 +35,12 @@ Namespace DevExpress.XtraScheduler
                 MaxSelectionCount = If(value, 42, 1)
             End Set
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Protected Overrides Sub OnDateChanged(ByVal e As DateRangeEventArgs)
             MyBase.OnDateChanged(e)

@@ -20,6 +20,7 @@ Namespace DevExpress.XtraScheduler
 
     Public Class SchedulerControl
         Inherits Control
+        Implements ISupportInitialize
 
         Private _storage As SchedulerStorage
         Private _start As Date = Date.Today
@@ -91,6 +92,13 @@ Namespace DevExpress.XtraScheduler
 
         Public Sub GoToDate(ByVal [date] As Date)
             Start = [date]
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Invalidate()
         End Sub
 
         Public Sub BeginUpdate()

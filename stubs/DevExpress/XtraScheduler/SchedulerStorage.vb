@@ -361,6 +361,7 @@ Namespace DevExpress.XtraScheduler
 
     Partial Public MustInherit Class SchedulerStorageBase
         Inherits Component
+        Implements ISupportInitialize
 
         Public ReadOnly Property Appointments As AppointmentStorage
         Public ReadOnly Property Resources As New ResourceStorage()
@@ -393,6 +394,12 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Sub EndUpdate()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Public Shared Function ReadMember(ByVal row As Object, ByVal member As String) As Object

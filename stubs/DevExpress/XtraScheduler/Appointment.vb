@@ -27,6 +27,19 @@ Namespace DevExpress.XtraScheduler
         Public Property OccurrenceCount As Integer
         ' The weekly recurrence's days (none: the start's day).
         Public Property WeekDays As WeekDays
+
+        ' The text a storage keeps it as (its RecurrenceInfo mapping).
+        Friend Function ToText() As String
+            Return New System.Xml.Linq.XElement("RecurrenceInfo", New System.Xml.Linq.XAttribute("Type", Type), New System.Xml.Linq.XAttribute("Start", Start),
+                New System.Xml.Linq.XAttribute("End", [End]), New System.Xml.Linq.XAttribute("Periodicity", Periodicity),
+                New System.Xml.Linq.XAttribute("OccurrenceCount", OccurrenceCount), New System.Xml.Linq.XAttribute("WeekDays", CInt(WeekDays))).ToString()
+        End Function
+
+        Friend Shared Function FromText(ByVal text As String) As RecurrenceInfo
+            Dim e As System.Xml.Linq.XElement = System.Xml.Linq.XElement.Parse(text)
+            Return New RecurrenceInfo() With {.Type = CType([Enum].Parse(GetType(RecurrenceType), CStr(e.Attribute("Type"))), RecurrenceType), .Start = CDate(e.Attribute("Start")),
+                .End = CDate(e.Attribute("End")), .Periodicity = CInt(e.Attribute("Periodicity")), .OccurrenceCount = CInt(e.Attribute("OccurrenceCount")), .WeekDays = CType(CInt(e.Attribute("WeekDays")), WeekDays)}
+        End Function
     End Class
 
     ' Works out a pattern's occurrences in an interval: every Periodicity days, weeks (on its week days), months or
@@ -74,8 +87,45 @@ Namespace DevExpress.XtraScheduler
         End Function
     End Class
 
+    ' An appointment's reminders; a change is written to the appointment's row when its storage maps ReminderInfo (the
+    ' minutes before the start of each, separated by ";").
     Public Class ReminderCollection
         Inherits Collection(Of Reminder)
+
+        Private ReadOnly _owner As Appointment
+        Private _loading As Boolean
+
+        Friend Sub New(ByVal owner As Appointment)
+            _owner = owner
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Reminder)
+            MyBase.InsertItem(index, item)
+            If Not _loading Then _owner.SaveReminders()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            If Not _loading Then _owner.SaveReminders()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            If Not _loading Then _owner.SaveReminders()
+        End Sub
+
+        Friend Function ToText() As String
+            Return String.Join(";", Me.Select(Function(r) CLng(r.TimeBeforeStart.TotalMinutes).ToString()))
+        End Function
+
+        Friend Sub Load(ByVal text As String)
+            _loading = True
+            Clear()
+            For Each part As String In If(text, "").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
+                Add(New Reminder(_owner) With {.TimeBeforeStart = TimeSpan.FromMinutes(CLng(part))})
+            Next
+            _loading = False
+        End Sub
     End Class
 
     ' What the storage holds, with the custom fields its mappings add.
@@ -242,7 +292,35 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
+        Private _recurrence As RecurrenceInfo
+        Private _recurrenceText As String
+
+        ' Held in the row as text when the storage maps it, else by the appointment itself.
         Public Property RecurrenceInfo As RecurrenceInfo
+            Get
+                Dim v As Object = GetValue("RecurrenceInfo")
+                If v Is Nothing OrElse IsDBNull(v) OrElse TypeOf v Is RecurrenceInfo Then Return TryCast(v, RecurrenceInfo)
+                If CStr(v) = "" Then Return Nothing
+                If CStr(v) <> _recurrenceText Then
+                    _recurrence = RecurrenceInfo.FromText(CStr(v))
+                    _recurrenceText = CStr(v)
+                End If
+                Return _recurrence
+            End Get
+            Set(ByVal value As RecurrenceInfo)
+                If Not IsMapped("RecurrenceInfo") Then
+                    SetValue("RecurrenceInfo", value)
+                    Return
+                End If
+                _recurrence = value
+                _recurrenceText = If(value Is Nothing, Nothing, value.ToText())
+                SetValue("RecurrenceInfo", _recurrenceText)
+            End Set
+        End Property
+
+        Private Function IsMapped(ByVal field As String) As Boolean
+            Return Row IsNot Nothing AndAlso Storage IsNot Nothing AndAlso Not String.IsNullOrEmpty(Storage.Appointments.MemberFor(field, False))
+        End Function
 
         ' The pattern an occurrence or exception belongs to; Nothing for others.
         Public Property RecurrencePattern As Appointment
@@ -259,7 +337,29 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
-        Public ReadOnly Property Reminders As New ReminderCollection()
+        Private _reminders As ReminderCollection
+        Private _reminderText As String
+
+        Public ReadOnly Property Reminders As ReminderCollection
+            Get
+                If _reminders Is Nothing Then _reminders = New ReminderCollection(Me)
+                If IsMapped("ReminderInfo") Then
+                    Dim v As Object = GetValue("ReminderInfo")
+                    Dim text As String = If(v Is Nothing OrElse IsDBNull(v), "", CStr(v))
+                    If text <> If(_reminderText, "") Then
+                        _reminderText = text
+                        _reminders.Load(text)
+                    End If
+                End If
+                Return _reminders
+            End Get
+        End Property
+
+        Friend Sub SaveReminders()
+            If Not IsMapped("ReminderInfo") Then Return
+            _reminderText = _reminders.ToText()
+            SetValue("ReminderInfo", If(_reminderText = "", Nothing, _reminderText))
+        End Sub
 
         Public ReadOnly Property HasReminder As Boolean
             Get

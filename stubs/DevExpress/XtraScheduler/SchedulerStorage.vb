@@ -365,7 +365,7 @@ Namespace DevExpress.XtraScheduler
 
         Public ReadOnly Property Appointments As AppointmentStorage
         Public ReadOnly Property Resources As New ResourceStorage()
-        Public Property EnableReminders As Boolean
+        Public Property EnableReminders As Boolean = True
         Public Property RemindersCheckInterval As Integer = 15000
 
         Public Event AppointmentsInserted As PersistentObjectsEventHandler
@@ -377,8 +377,23 @@ Namespace DevExpress.XtraScheduler
         Public Event FilterAppointment As PersistentObjectCancelEventHandler
         Public Event FilterResource As PersistentObjectCancelEventHandler
         Public Event AppointmentCollectionAutoReloading As CancelListChangedEventHandler
-        ' Raised by a reminder engine; this storage has none, so the program's handler waits unused.
+        ' Raised every RemindersCheckInterval (from the designer's EndInit, with reminders enabled) for the reminders that
+        ' have come due on appointments not yet over, each once.
         Public Event ReminderAlert As ReminderEventHandler
+
+        Private _reminderTimer As System.Windows.Forms.Timer
+        Private ReadOnly _alerted As New HashSet(Of Tuple(Of Appointment, Date))()
+
+        Friend Sub CheckReminders()
+            Dim e As New ReminderEventArgs()
+            For Each apt As Appointment In Appointments.Items.ToArray()
+                For Each r As Reminder In apt.Reminders
+                    Dim alertTime As Date = apt.Start - r.TimeBeforeStart
+                    If alertTime <= Date.Now AndAlso apt.End > Date.Now AndAlso _alerted.Add(Tuple.Create(apt, alertTime)) Then e.AlertNotifications.Add(New ReminderAlertNotification(apt))
+                Next
+            Next
+            If e.AlertNotifications.Count > 0 Then RaiseEvent ReminderAlert(Me, e)
+        End Sub
 
         Friend Function RaiseAutoReloading(ByVal change As ListChangedType) As Boolean
             Dim e As New CancelListChangedEventArgs(change)
@@ -400,6 +415,10 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            If Not EnableReminders OrElse _reminderTimer IsNot Nothing Then Return
+            _reminderTimer = New System.Windows.Forms.Timer() With {.Interval = Math.Max(1000, RemindersCheckInterval)}
+            AddHandler _reminderTimer.Tick, Sub(s, e) CheckReminders()
+            _reminderTimer.Start()
         End Sub
 
         Public Shared Function ReadMember(ByVal row As Object, ByVal member As String) As Object

@@ -11,7 +11,17 @@ Namespace DevExpress.XtraGrid
     Public Class GridLevelNode
         Public Property RelationName As String
         Public Property LevelTemplate As BaseView
-        Public ReadOnly Property Nodes As New List(Of GridLevelNode)
+        Public ReadOnly Property Nodes As New GridLevelNodeCollection()
+    End Class
+
+    Public Class GridLevelNodeCollection
+        Inherits List(Of GridLevelNode)
+
+        Public Overloads Function Add(ByVal relationName As String, ByVal template As BaseView) As GridLevelNode
+            Dim node As New GridLevelNode() With {.RelationName = relationName, .LevelTemplate = template}
+            Add(node)
+            Return node
+        End Function
     End Class
 
     Public Class GridControl
@@ -333,7 +343,9 @@ Namespace DevExpress.XtraGrid
 
         Friend Function SelectedRowIndexes() As Integer()
             Dim result = SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Index).ToList()
-            If result.Count = 0 AndAlso FocusedRowIndex >= 0 Then result.Add(FocusedRowIndex)
+            ' Without multi-select the focused row is the selection; with it, only the rows selected.
+            Dim multiSelectView = TryCast(_mainView, GridView)?.OptionsSelection.MultiSelect
+            If result.Count = 0 AndAlso Not multiSelectView.GetValueOrDefault() AndAlso FocusedRowIndex >= 0 Then result.Add(FocusedRowIndex)
             result.Sort()
             Return result.ToArray()
         End Function

@@ -279,6 +279,14 @@ Namespace DevExpress.XtraLayout
             ShowControls()
         End Sub
 
+        ' Back from the hidden items into the given group.
+        Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
+            If Owner Is Nothing Then Return
+            Owner.HiddenItems.Remove(Me)
+            If parent IsNot Nothing AndAlso Not parent.Items.Contains(Me) Then parent.Items.Add(Me)
+            ShowControls()
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
@@ -687,6 +695,21 @@ Namespace DevExpress.XtraLayout
             Next
             Invalidate()
         End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraLayout.Localization
+    Public Enum LayoutStringId
+        MenuItemRename
+    End Enum
+
+    ' The captions of the layout's own menu items.
+    Public Class LayoutLocalizer
+        Public Shared ReadOnly Property Active As New LayoutLocalizer
+
+        Public Function GetLocalizedString(ByVal id As LayoutStringId) As String
+            Return "Rename"
+        End Function
     End Class
 End Namespace
 

@@ -346,8 +346,8 @@ Namespace DevExpress.XtraScheduler
                 Dim x As Single = 8
                 Dim images As New AppointmentImagesEventArgs(apt)
                 RaiseEvent InitAppointmentImages(Me, images)
-                For Each image As Drawing.AppointmentImageInfo In images.ImageInfoList.Where(Function(i) i.Image IsNot Nothing)
-                    g.DrawImage(image.Image, x, y, Font.Height, Font.Height)
+                For Each picture As Image In images.ImageInfoList.Select(Function(i) images.ImageInfoList.GetImage(i)).Where(Function(i) i IsNot Nothing)
+                    g.DrawImage(picture, x, y, Font.Height, Font.Height)
                     x += Font.Height + 2
                 Next
                 g.DrawString(DisplayText(apt), Font, If(apt Is SelectedAppointment, SystemBrushes.HighlightText, SystemBrushes.WindowText), x, y)

@@ -34,6 +34,13 @@ Namespace DevExpress.XtraScheduler.Drawing
         ' The images the program's own entries index into.
         Public Property Images As Object
 
+        ' An entry's picture: its own, else the one at its index in Images (an ImageCollection).
+        Friend Function GetImage(ByVal info As AppointmentImageInfo) As Image
+            Dim collection As ImageCollection = TryCast(Images, ImageCollection)
+            If info.Image IsNot Nothing OrElse collection Is Nothing OrElse info.ImageIndex < 0 OrElse info.ImageIndex >= collection.Images.Count Then Return info.Image
+            Return collection.Images(info.ImageIndex)
+        End Function
+
         ' A standard image (recurrence, exception, reminder): an entry with the type's index and no picture of its own.
         Public Sub AddStandard(ByVal type As AppointmentImageType)
             Add(New AppointmentImageInfo() With {.ImageIndex = CInt(type)})

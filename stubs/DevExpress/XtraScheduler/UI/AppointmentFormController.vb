@@ -114,13 +114,15 @@ Namespace DevExpress.XtraScheduler.UI
             End Set
         End Property
 
-        ' The label and status are kept by their place in the storage's lists.
+        ' The label and status are kept by their place in the storage's lists (one the storage lacks changes nothing).
         Public Sub SetLabel(ByVal label As AppointmentLabel)
-            If Storage IsNot Nothing Then LabelId = Math.Max(0, Storage.Appointments.Labels.IndexOf(label))
+            Dim index As Integer = If(Storage Is Nothing, -1, Storage.Appointments.Labels.IndexOf(label))
+            If index >= 0 Then LabelId = index
         End Sub
 
         Public Sub SetStatus(ByVal status As AppointmentStatus)
-            If Storage IsNot Nothing Then StatusId = Math.Max(0, Storage.Appointments.Statuses.IndexOf(status))
+            Dim index As Integer = If(Storage Is Nothing, -1, Storage.Appointments.Statuses.IndexOf(status))
+            If index >= 0 Then StatusId = index
         End Sub
 
         ' The status the edit form shows: the one chosen, else the appointment's own.

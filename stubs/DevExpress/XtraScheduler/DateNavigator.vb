@@ -1,5 +1,5 @@
 ' Stand-in for DevExpress.XtraScheduler.DateNavigator: a Windows Forms MonthCalendar; picking a date moves the linked
-' scheduler to it and raises EditDateModified.
+' scheduler to it and raises EditDateModified, and the calendar follows the scheduler when it moves.
 Imports System.Windows.Forms
 
 Namespace DevExpress.XtraScheduler
@@ -9,7 +9,31 @@ Namespace DevExpress.XtraScheduler
 
         Public Event EditDateModified As EventHandler
 
+        Private _control As SchedulerControl
+
+        ' The navigator shows the scheduler's day and follows it when it moves.
         Public Property SchedulerControl As SchedulerControl
+            Get
+                Return _control
+            End Get
+            Set(ByVal value As SchedulerControl)
+                If _control IsNot Nothing Then RemoveHandler _control.VisibleIntervalChanged, AddressOf OnVisibleIntervalChanged
+                _control = value
+                If _control Is Nothing Then Return
+                AddHandler _control.VisibleIntervalChanged, AddressOf OnVisibleIntervalChanged
+                OnVisibleIntervalChanged(_control, EventArgs.Empty)
+            End Set
+        End Property
+
+        Private _following As Boolean
+
+        ' Following the scheduler is no edit of the user's, so it raises no EditDateModified.
+        Private Sub OnVisibleIntervalChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If SelectionStart.Date = _control.Start Then Return
+            _following = True
+            SetDate(_control.Start)
+            _following = False
+        End Sub
         Public Property HotDate As Date?
         Public ReadOnly Property TodayButton As New Button() With {.Text = "Today"}
 
@@ -44,6 +68,7 @@ Namespace DevExpress.XtraScheduler
 
         Protected Overrides Sub OnDateChanged(ByVal e As DateRangeEventArgs)
             MyBase.OnDateChanged(e)
+            If _following Then Return
             If SchedulerControl IsNot Nothing Then SchedulerControl.Start = e.Start
             RaiseEvent EditDateModified(Me, EventArgs.Empty)
         End Sub

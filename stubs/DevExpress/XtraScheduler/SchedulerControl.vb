@@ -144,10 +144,14 @@ Namespace DevExpress.XtraScheduler
                 Return _start
             End Get
             Set(ByVal value As Date)
+                If value.Date = _start Then Return
                 _start = value.Date
                 Invalidate()
+                RaiseEvent VisibleIntervalChanged(Me, EventArgs.Empty)
             End Set
         End Property
+
+        Public Event VisibleIntervalChanged As EventHandler
 
         Private _viewType As SchedulerViewType = SchedulerViewType.Day
 

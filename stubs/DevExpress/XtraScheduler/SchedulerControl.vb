@@ -83,10 +83,13 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
-        ' The first time-scale cell of the work time on the day shown.
+        ' The first time-scale cell of the work time on the day shown (today: the first cell not yet begun, if later).
         Public ReadOnly Property SelectedInterval As TimeInterval
             Get
-                Return New TimeInterval(_start + DayView.WorkTime.Start, DayView.TimeScale)
+                Dim scale As Long = Math.Max(1, DayView.TimeScale.Ticks)
+                Dim first As Date = _start + DayView.WorkTime.Start
+                If _start = Date.Today AndAlso first < Date.Now Then first = _start.AddTicks((Date.Now - _start).Ticks \ scale * scale + scale)
+                Return New TimeInterval(first, DayView.TimeScale)
             End Get
         End Property
 

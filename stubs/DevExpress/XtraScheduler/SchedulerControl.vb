@@ -1,7 +1,8 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl, a renderer: it shows the appointments its storage holds for
 ' the day at Start, one line each ("09:00-09:30  Subject", the text InitAppointmentDisplayText gives), leaving out those
 ' of hidden resources; a day view with its all-day area first shows a line for each resource (CustomDrawDayViewAllDayArea
-' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
+' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment (elsewhere, for a new one
+' in the selected interval once AllowAppointmentCreate allows it), Delete asks
 ' AllowAppointmentDelete before removing it, and a right-click raises PopupMenuShowing before showing the menu.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -244,15 +245,7 @@ Namespace DevExpress.XtraScheduler
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
             MyBase.OnDoubleClick(e)
             Dim apt As Appointment = AppointmentAt(PointToClient(MousePosition).Y)
-            If apt Is Nothing AndAlso _storage IsNot Nothing Then
-                Dim args As New AppointmentOperationEventArgs(Nothing)
-                RaiseEvent AllowAppointmentCreate(Me, args)
-                If Not args.Allow Then Return
-                apt = _storage.CreateAppointment(AppointmentType.Normal)
-                apt.Start = _start.AddHours(9)
-                apt.End = apt.Start.AddMinutes(30)
-            End If
-            If apt IsNot Nothing Then ShowEditAppointmentForm(apt)
+            If apt Is Nothing Then CreateAppointment(False, False) Else ShowEditAppointmentForm(apt)
         End Sub
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -299,8 +292,10 @@ Namespace DevExpress.XtraScheduler
                 AddHandler item.Click, Sub(s, a)
                                            If id = SchedulerMenuItemId.DeleteAppointment Then
                                                OnKeyDown(New KeyEventArgs(Keys.Delete))
+                                           ElseIf apt Is Nothing Then
+                                               CreateAppointment(False, False)
                                            Else
-                                               ShowEditAppointmentForm(If(apt, _storage.CreateAppointment(AppointmentType.Normal)))
+                                               ShowEditAppointmentForm(apt)
                                            End If
                                        End Sub
             Next

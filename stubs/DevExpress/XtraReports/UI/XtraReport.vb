@@ -18,6 +18,7 @@ Namespace DevExpress.XtraReports.UI
         Implements IEnumerable
 
         Private _lines As List(Of String)
+        Private _currentRow As Object
 
         Public ReadOnly Property Bands As New BandCollection()
         Public ReadOnly Property Parameters As New ParameterCollection()
@@ -53,6 +54,7 @@ Namespace DevExpress.XtraReports.UI
             _lines = New List(Of String)()
             If Not OnBeforePrint() Then Return
             RenderBands(Bands, DataSource, DataMember)
+            _currentRow = Nothing
             OnAfterPrint()
         End Sub
 
@@ -90,6 +92,7 @@ Namespace DevExpress.XtraReports.UI
 
         ' Controls on the same line (same top) are joined left to right; tables give one line per row.
         Private Sub RenderControl(ByVal control As XRControl, ByVal row As Object)
+            _currentRow = row
             If Not control.Visible OrElse Not control.OnBeforePrint() Then Return
             Dim children As IEnumerable(Of XRControl) = control.Controls.OrderBy(Function(c) c.LocationFloat.Y).ThenBy(Function(c) c.LocationFloat.X)
             Dim texts As New List(Of String)()
@@ -161,7 +164,9 @@ Namespace DevExpress.XtraReports.UI
             Return If(p Is Nothing, Nothing, p.GetValue(row))
         End Function
 
+        ' The value in the row being laid out (in a band's BeforePrint), else in the first row.
         Public Function GetCurrentColumnValue(ByVal columnName As String) As Object
+            If _currentRow IsNot Nothing Then Return ValueOf(_currentRow, columnName)
             Return ValueOf(FirstRow(If(DataSource Is Nothing, Nothing, ListBindingHelper.GetList(DataSource, DataMember))), columnName)
         End Function
 

@@ -42,6 +42,27 @@ Namespace DevExpress.XtraGrid.Views.Card
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Layout
+    Public Enum LayoutViewMode
+        SingleRecord
+        Row
+        Column
+        MultiRow
+        MultiColumn
+        Carousel
+    End Enum
+
+    Public Enum LayoutCardArrangeRule
+        ShowWholeCards
+        AllowPartialCards
+    End Enum
+
+    Public Enum SortFilterButtonShowMode
+        [Default]
+        Nowhere
+        InFieldCaption
+        InFieldValue
+    End Enum
+
     Public Class LayoutViewField
         Inherits XtraLayout.LayoutControlItem
         Public Property ColumnName As String

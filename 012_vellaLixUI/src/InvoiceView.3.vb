@@ -199,6 +199,10 @@ Partial Public Class InvoiceView
         End If
     End Sub
 
+    Private Sub btnRemove_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnRemove.ButtonClick
+        DeleteItem()
+    End Sub
+
     Private Sub DeleteItem()
         Select Case XtraMessageBox.Show("Delete Item?", "Confirm Delete", MessageBoxButtons.OKCancel)
             Case Windows.Forms.DialogResult.OK

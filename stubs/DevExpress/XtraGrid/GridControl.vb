@@ -239,7 +239,7 @@ Namespace DevExpress.XtraGrid
 
         Friend Sub PopulateViewColumns(ByVal v As ColumnView)
             v.Columns.Clear()
-            Dim props = ListBindingHelper.GetListItemProperties(MyBase.DataSource, MyBase.DataMember, Nothing)
+            Dim props = ListBindingHelper.GetListItemProperties(ListBindingHelper.GetList(MyBase.DataSource, MyBase.DataMember))
             Dim i = 0
             For Each p As PropertyDescriptor In props
                 If GetType(System.Collections.IList).IsAssignableFrom(p.PropertyType) Then Continue For

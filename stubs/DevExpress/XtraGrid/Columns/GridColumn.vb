@@ -76,7 +76,7 @@ Namespace DevExpress.XtraGrid.Columns
             Get
                 Dim grid = View?.GridControl
                 If grid Is Nothing OrElse grid.DataSource Is Nothing Then Return GetType(Object)
-                Dim prop = ListBindingHelper.GetListItemProperties(grid.DataSource, grid.DataMember, Nothing).Find(FieldName, True)
+                Dim prop = ListBindingHelper.GetListItemProperties(ListBindingHelper.GetList(grid.DataSource, grid.DataMember)).Find(FieldName, True)
                 Return If(prop Is Nothing, GetType(Object), prop.PropertyType)
             End Get
         End Property

@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl, a renderer: it shows the appointments its storage holds for
 ' the day at Start, one line each ("09:00-09:30  Subject", the text InitAppointmentDisplayText gives), leaving out those
-' of hidden resources. A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
+' of hidden resources; a day view with its all-day area first shows a line for each resource (CustomDrawDayViewAllDayArea
+' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
 ' AllowAppointmentDelete before removing it, and a right-click raises PopupMenuShowing before showing the menu.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -23,9 +24,101 @@ Namespace DevExpress.XtraScheduler
         Private _storage As SchedulerStorage
         Private _start As Date = Date.Today
 
+        Private _updateCount As Integer
+
         Public Sub New()
             DoubleBuffered = True
             BackColor = SystemColors.Window
+            Views = New SchedulerViewRepository(Me)
+        End Sub
+
+        Public ReadOnly Property Views As SchedulerViewRepository
+        Public ReadOnly Property OptionsView As New SchedulerOptionsView()
+        Public ReadOnly Property OptionsCustomization As New SchedulerOptionsCustomization()
+        Public ReadOnly Property OptionsBehavior As New SchedulerOptionsBehavior()
+        Public ReadOnly Property OptionsPrint As New SchedulerOptionsPrint()
+        Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel()
+        Public ReadOnly Property WorkDays As New WorkDaysCollection() From {WeekDays.WorkDays}
+        Public ReadOnly Property PrintStyles As New Printing.SchedulerPrintStyleCollection()
+        Public ReadOnly Property SelectedAppointments As New AppointmentBaseCollection()
+        Public Property GroupType As SchedulerGroupType
+        Public Property ToolTipController As DevExpress.Utils.ToolTipController
+        Public Property MenuManager As Object
+
+        Public ReadOnly Property DayView As DayView
+            Get
+                Return Views.DayView
+            End Get
+        End Property
+
+        Public ReadOnly Property WorkWeekView As WorkWeekView
+            Get
+                Return Views.WorkWeekView
+            End Get
+        End Property
+
+        Public ReadOnly Property ActiveView As SchedulerViewBase
+            Get
+                Return Views(_viewType)
+            End Get
+        End Property
+
+        ' The print style the page setup works on: the one OptionsPrint names, until one is set.
+        Private _activePrintStyle As Printing.SchedulerPrintStyle
+
+        Public Property ActivePrintStyle As Printing.SchedulerPrintStyle
+            Get
+                Return If(_activePrintStyle, PrintStyles(OptionsPrint.PrintStyle))
+            End Get
+            Set(ByVal value As Printing.SchedulerPrintStyle)
+                _activePrintStyle = value
+            End Set
+        End Property
+
+        ' Recurring appointments need a storage that maps their recurrence.
+        Public ReadOnly Property SupportsRecurrence As Boolean
+            Get
+                Return _storage IsNot Nothing AndAlso Not String.IsNullOrEmpty(_storage.Appointments.Mappings.RecurrenceInfo)
+            End Get
+        End Property
+
+        ' The first time-scale cell of the work time on the day shown.
+        Public ReadOnly Property SelectedInterval As TimeInterval
+            Get
+                Return New TimeInterval(_start + DayView.WorkTime.Start, DayView.TimeScale)
+            End Get
+        End Property
+
+        Public Sub GoToDate(ByVal [date] As Date)
+            Start = [date]
+        End Sub
+
+        Public Sub BeginUpdate()
+            _updateCount += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            If _updateCount > 0 Then _updateCount -= 1
+            If _updateCount = 0 Then Invalidate()
+        End Sub
+
+        ' A new appointment in the selected interval, for the selected resource, opened in the edit form.
+        Public Sub CreateAppointment(ByVal allDay As Boolean, ByVal recurring As Boolean)
+            If _storage Is Nothing Then Return
+            Dim apt As Appointment = _storage.CreateAppointment(If(recurring, AppointmentType.Pattern, AppointmentType.Normal))
+            apt.Start = SelectedInterval.Start
+            apt.End = SelectedInterval.End
+            apt.AllDay = allDay
+            apt.ResourceId = ActiveView.SelectedResource.Id
+            Dim args As New AppointmentOperationEventArgs(apt)
+            RaiseEvent AllowAppointmentCreate(Me, args)
+            If args.Allow Then ShowEditAppointmentForm(apt)
+        End Sub
+
+        Public Sub ShowPrintPreview(ByVal style As Printing.SchedulerPrintStyle)
+            Using dialog As New PrintPreviewDialog() With {.Document = style.CreateDocument(Me)}
+                dialog.ShowDialog(FindForm())
+            End Using
         End Sub
 
         Public Property Storage As SchedulerStorage
@@ -105,15 +198,31 @@ Namespace DevExpress.XtraScheduler
             Return r Is Nothing OrElse (r.Visible AndAlso Not _storage.IsFilteredOut(r))
         End Function
 
-        Private Function AppointmentAt(ByVal y As Integer) As Appointment
+        ' In a day view with its all-day area, each visible resource gets an all-day line under the date.
+        Friend Function AllDayResources() As Resource()
+            Dim day As DayView = TryCast(ActiveView, DayView)
+            If _storage Is Nothing OrElse day Is Nothing OrElse Not day.ShowAllDayArea Then Return New Resource() {}
+            Return _storage.Resources.Items.Where(Function(r) r.Visible AndAlso Not _storage.IsFilteredOut(r)).ToArray()
+        End Function
+
+        ' The resource of the last all-day line clicked.
+        Friend SelectedAllDayResource As Resource
+
+        Friend Function ResourceAt(ByVal y As Integer) As Resource
             Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1
+            Dim resources As Resource() = AllDayResources()
+            Return If(index >= 0 AndAlso index < resources.Length, resources(index), Nothing)
+        End Function
+
+        Friend Function AppointmentAt(ByVal y As Integer) As Appointment
+            Dim index As Integer = (y - 2) \ (Font.Height + 2) - 1 - AllDayResources().Length
             Dim apts As Appointment() = GetVisibleAppointments()
             Return If(index >= 0 AndAlso index < apts.Length, apts(index), Nothing)
         End Function
 
         ' Raises EditAppointmentFormShowing; the program shows its own form and sets Handled.
-        Public Sub ShowEditAppointmentForm(ByVal apt As Appointment)
-            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt))
+        Public Sub ShowEditAppointmentForm(ByVal apt As Appointment, Optional ByVal [readOnly] As Boolean = False)
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt) With {.ReadOnly = [readOnly]})
             Invalidate()
         End Sub
 
@@ -144,11 +253,20 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Property SelectedAppointment As Appointment
+            Get
+                Return SelectedAppointments.FirstOrDefault()
+            End Get
+            Set(ByVal value As Appointment)
+                SelectedAppointments.Clear()
+                If value IsNot Nothing Then SelectedAppointments.Add(value)
+            End Set
+        End Property
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             Focus()
             SelectedAppointment = AppointmentAt(e.Y)
+            SelectedAllDayResource = ResourceAt(e.Y)
             Invalidate()
             If e.Button <> MouseButtons.Right Then Return
             Dim menu As New SchedulerPopupMenu()
@@ -194,6 +312,19 @@ Namespace DevExpress.XtraScheduler
             MyBase.OnPaint(e)
             Dim y As Single = 2
             e.Graphics.DrawString(_start.ToLongDateString(), Font, SystemBrushes.ControlText, 2, y)
+            For Each r As Resource In AllDayResources()
+                y += Font.Height + 2
+                e.Graphics.DrawString(r.Caption, Font, SystemBrushes.ControlText, 6, y)
+                Dim bounds As New Rectangle(126, CInt(y), Math.Max(0, Width - 132), Font.Height)
+                Dim cell As New Drawing.AllDayAreaCell() With {.Resource = r, .Interval = New TimeInterval(_start, TimeSpan.FromDays(1)), .Bounds = bounds,
+                    .ContentBounds = bounds, .Cache = New Drawing.GraphicsCache(e.Graphics), .Selected = r Is SelectedAllDayResource}
+                cell.Appearance.Font = Font
+                Dim g As Graphics = e.Graphics
+                Dim drawDefault As Action = Sub() g.FillRectangle(If(cell.Selected, SystemBrushes.Highlight, SystemBrushes.Control), bounds)
+                Dim custom As New CustomDrawObjectEventArgs(cell, bounds, g, drawDefault)
+                RaiseEvent CustomDrawDayViewAllDayArea(Me, custom)
+                If Not custom.Handled Then drawDefault()
+            Next
             For Each apt As Appointment In GetVisibleAppointments()
                 y += Font.Height + 2
                 Dim info As New Drawing.AppointmentViewInfo(apt) With {.Bounds = New Rectangle(6, CInt(y), Width - 12, Font.Height)}

@@ -70,6 +70,8 @@ Namespace DevExpress.Utils
         Public Property HAlignment As HorzAlignment
         Public Property VAlignment As VertAlignment
         Public Property WordWrap As WordWrap
+        Public Property HotkeyPrefix As HKeyPrefix
+        Public Property Trimming As Trimming
     End Class
 
     Public Class AppearanceObject
@@ -87,6 +89,10 @@ Namespace DevExpress.Utils
             Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Alignment = If(TextOptions.HAlignment = HorzAlignment.Center, StringAlignment.Center, If(TextOptions.HAlignment = HorzAlignment.Far, StringAlignment.Far, StringAlignment.Near))}
             cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, format)
         End Sub
+
+        Public Function GetForeBrush(ByVal cache As XtraScheduler.Drawing.GraphicsCache) As Brush
+            Return cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor))
+        End Function
     End Class
 End Namespace
 

@@ -29,9 +29,10 @@ Namespace DevExpress.Utils
     End Enum
 
     Public Enum HKeyPrefix
+        [Default]
         None
-        CurrentUser
-        LocalMachine
+        Show
+        Hide
     End Enum
 
     Public Enum Trimming

@@ -11,7 +11,17 @@ Namespace DevExpress.XtraGrid
     Public Class GridLevelNode
         Public Property RelationName As String
         Public Property LevelTemplate As BaseView
-        Public ReadOnly Property Nodes As New List(Of GridLevelNode)
+        Public ReadOnly Property Nodes As New GridLevelNodeCollection
+    End Class
+
+    Public Class GridLevelNodeCollection
+        Inherits List(Of GridLevelNode)
+
+        Public Overloads Function Add(ByVal relationName As String, ByVal template As BaseView) As GridLevelNode
+            Dim node As New GridLevelNode() With {.RelationName = relationName, .LevelTemplate = template}
+            Add(node)
+            Return node
+        End Function
     End Class
 
     Public Class GridControl

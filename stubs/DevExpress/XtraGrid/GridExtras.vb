@@ -169,6 +169,17 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
+    ' What a grid's tool tip is shown for: the view and the cell (a CellToolTipInfo).
+    Public Class GridToolTipInfo
+        Public Sub New(ByVal view As Views.Base.BaseView, ByVal [object] As Object)
+            Me.View = view
+            Me.Object = [object]
+        End Sub
+
+        Public ReadOnly Property View As Views.Base.BaseView
+        Public ReadOnly Property [Object] As Object
+    End Class
+
     Public Class GridNavigatorButtons
         Inherits NavigatorButtons
 
@@ -246,6 +257,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         Never
     End Enum
 
+    Public Class CellToolTipInfo
+        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal text As String)
+            Me.RowHandle = rowHandle
+            Me.Column = column
+            Me.Text = text
+        End Sub
+
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As GridColumn
+        Public ReadOnly Property Text As String
+    End Class
+
     Public Enum GridAnimationType
         [Default]
         AnimateAllContent
@@ -303,6 +326,13 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
                 Return HitTest <> GridHitTest.None
             End Get
         End Property
+    End Class
+
+    ' A group row being drawn: its column and row, and the text it shows.
+    Public Class GridGroupRowInfo
+        Public Property RowHandle As Integer
+        Public Property Column As GridColumn
+        Public Property GroupText As String
     End Class
 
     Public Class GridViewRects

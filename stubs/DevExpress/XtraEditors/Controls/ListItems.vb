@@ -8,6 +8,10 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New()
         End Sub
 
+        Public Sub New(ByVal fieldName As String)
+            Me.FieldName = fieldName
+        End Sub
+
         Public Sub New(ByVal fieldName As String, ByVal caption As String)
             Me.FieldName = fieldName
             Me.Caption = caption
@@ -169,6 +173,10 @@ Namespace DevExpress.XtraEditors.Controls
 
         Public Overloads Sub Add(ByVal value As Object, ByVal description As String)
             MyBase.Add(New CheckedListBoxItem(value, description))
+        End Sub
+
+        Public Overloads Sub Add(ByVal value As Object, ByVal description As String, ByVal checkState As CheckState, ByVal enabled As Boolean)
+            MyBase.Add(New CheckedListBoxItem(value, description, checkState, enabled))
         End Sub
     End Class
 End Namespace

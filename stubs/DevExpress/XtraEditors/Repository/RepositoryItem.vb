@@ -292,6 +292,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property SmallImages As Object
         Public Property DropDownRows As Integer = 7
         Public Property GlyphAlignment As HorzAlignment
+        Public Property Sorted As Boolean
     End Class
 
     Public Class RepositoryItemComboBox

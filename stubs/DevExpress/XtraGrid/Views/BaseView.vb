@@ -449,6 +449,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             GridControl?.SetCellError(FocusedRowHandle, column, errorText)
         End Sub
 
+        Public Sub SetColumnError(ByVal column As GridColumn, ByVal errorText As String, ByVal errorType As DevExpress.XtraEditors.DXErrorProvider.ErrorType)
+            SetColumnError(column, errorText)
+        End Sub
+
         Public Sub ExportToXls(ByVal path As String)
             GridControl?.ExportToXlsx(path)
         End Sub

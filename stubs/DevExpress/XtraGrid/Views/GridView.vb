@@ -183,6 +183,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub SetMasterRowExpanded(ByVal rowHandle As Integer, ByVal expanded As Boolean)
         End Sub
 
+        Public Sub SetMasterRowExpanded(ByVal rowHandle As Integer, ByVal relationName As String, ByVal expanded As Boolean)
+            SetMasterRowExpanded(rowHandle, expanded)
+        End Sub
+
         Public Sub SetRowExpanded(ByVal rowHandle As Integer, ByVal expanded As Boolean)
         End Sub
 

@@ -42,6 +42,22 @@ Namespace DevExpress.XtraGrid.Views.Card
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Layout
+    Public Enum LayoutViewMode
+        SingleRecord
+        Row
+        Column
+    End Enum
+
+    Public Enum LayoutCardArrangeRule
+        ShowWholeCards
+        AllowPartialCards
+    End Enum
+
+    Public Enum SortFilterButtonShowMode
+        [Default]
+        Nowhere
+    End Enum
+
     Public Class LayoutViewField
         Inherits XtraLayout.LayoutControlItem
         Public Property ColumnName As String

@@ -56,6 +56,12 @@ Namespace DevExpress.XtraEditors.Controls
         BestFitResizePopup
     End Enum
 
+    Public Enum SearchMode
+        OnlyInPopup
+        AutoComplete
+        AutoFilter
+    End Enum
+
     Public Enum FilterButtonShowMode
         [Default]
         Button

@@ -129,7 +129,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property ShowHeader As Boolean = True
         Public Property ShowFooter As Boolean = True
         Public Property DropDownRows As Integer = 7
-        Public Property SearchMode As Integer
+        Public Property SearchMode As SearchMode
         Public Property AutoSearchColumnIndex As Integer
         Public Property SortColumnIndex As Integer
 

@@ -12,6 +12,7 @@ Namespace DevExpress.XtraGrid
         Public Property RelationName As String
         Public Property LevelTemplate As BaseView
         Public ReadOnly Property Nodes As New GridLevelNodeCollection()
+        Public ReadOnly Property Nodes As New GridLevelNodeCollection
     End Class
 
     Public Class GridLevelNodeCollection

@@ -96,10 +96,6 @@ Namespace DevExpress.Utils
         Public Sub DrawString(ByVal cache As XtraScheduler.Drawing.GraphicsCache, ByVal text As String, ByVal bounds As Rectangle)
             cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, TextOptions.GetStringFormat())
         End Sub
-
-        Public Function GetForeBrush(ByVal cache As XtraScheduler.Drawing.GraphicsCache) As Brush
-            Return cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor))
-        End Function
     End Class
 End Namespace
 

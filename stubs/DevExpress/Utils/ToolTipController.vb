@@ -123,13 +123,6 @@ Namespace DevExpress.Utils
             If control IsNot Nothing Then _tips.Show(text, control, control.PointToClient(Cursor.Position))
         End Sub
 
-        ' The hint's text (or its super tip) at a screen point, over the active form.
-        Public Sub ShowHint(ByVal eShow As ToolTipControllerShowEventArgs, ByVal screenPosition As System.Drawing.Point)
-            Dim control As Control = If(eShow.SelectedControl, Form.ActiveForm)
-            Dim text As String = If(eShow.SuperTip IsNot Nothing, eShow.SuperTip.ToString(), eShow.ToolTip)
-            If control IsNot Nothing Then _tips.Show(text, control, control.PointToClient(screenPosition))
-        End Sub
-
         Public Sub HideHint()
             For Each f As Form In Application.OpenForms
                 _tips.Hide(f)

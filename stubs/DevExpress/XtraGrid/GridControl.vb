@@ -12,7 +12,6 @@ Namespace DevExpress.XtraGrid
         Public Property RelationName As String
         Public Property LevelTemplate As BaseView
         Public ReadOnly Property Nodes As New GridLevelNodeCollection()
-        Public ReadOnly Property Nodes As New GridLevelNodeCollection
     End Class
 
     Public Class GridLevelNodeCollection

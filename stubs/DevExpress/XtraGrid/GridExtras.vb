@@ -196,16 +196,6 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
-    ' The object a grid tool tip is shown for: the view and the cell under the mouse.
-    Public Class GridToolTipInfo
-        Public Sub New(ByVal view As Views.Base.BaseView, ByVal obj As Object)
-            Me.View = view
-            Me.Object = obj
-        End Sub
-
-        Public ReadOnly Property View As Views.Base.BaseView
-        Public ReadOnly Property [Object] As Object
-    End Class
 End Namespace
 
 Namespace DevExpress.XtraGrid.Columns
@@ -281,17 +271,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Never
     End Enum
 
-    Public Class CellToolTipInfo
-        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal text As String)
-            Me.RowHandle = rowHandle
-            Me.Column = column
-            Me.Text = text
-        End Sub
-
-        Public ReadOnly Property RowHandle As Integer
-        Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property Text As String
-    End Class
 
     Public Enum GridAnimationType
         [Default]
@@ -368,10 +347,4 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public ReadOnly Property ViewRects As New GridViewRects()
     End Class
 
-    ' What a group row's custom draw is given: its handle, the grouped column and the text shown.
-    Public Class GridGroupRowInfo
-        Public Property RowHandle As Integer
-        Public Property Column As GridColumn
-        Public Property GroupText As String
-    End Class
 End Namespace

@@ -271,11 +271,6 @@ Namespace DevExpress.XtraLayout
             RestoreFromCustomization(Nothing, InsertType.Bottom)
         End Sub
 
-        Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
-            If Owner IsNot Nothing Then Owner.HiddenItems.Remove(Me)
-            parent.AddItem(Me)
-        End Sub
-
         Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
             If Owner Is Nothing Then Return
             Owner.HiddenItems.Remove(Me)

@@ -293,7 +293,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property Sorted As Boolean
         Public Property DropDownRows As Integer = 7
         Public Property GlyphAlignment As HorzAlignment
-        Public Property Sorted As Boolean
     End Class
 
     Public Class RepositoryItemComboBox

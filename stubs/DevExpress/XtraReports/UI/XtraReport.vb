@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraReports.UI.XtraReport, a renderer: the report holds its DataSource, bands, controls and
 ' parameters, and CreateDocument lays them out in the simplest readable form, as lines of text: the report and page
-' headers, each group header, the detail band once per data row (bound texts filled from that row), the footers.
+' headers, each group header, the detail band once per data row (bound texts filled from that row), the footers
+' (a bound text with a running summary shows the sum of its column over the rows).
 ' The preview shows those lines in a window, Print sends them to the printer, ExportToPdf writes them to a PDF file.
 ' SaveLayoutToXml/LoadLayout keep and restore the controls' texts by name (in a plain XML of this stand-in's own).
 ' Enumerating a report gives all its controls, at every depth; FindControl looks one up by name.
@@ -19,6 +20,7 @@ Namespace DevExpress.XtraReports.UI
 
         Private _lines As List(Of String)
         Private _currentRow As Object
+        Private _currentRows As IList
 
         Public ReadOnly Property Bands As New BandCollection()
         Public ReadOnly Property Parameters As New ParameterCollection()
@@ -61,6 +63,8 @@ Namespace DevExpress.XtraReports.UI
         Private Sub RenderBands(ByVal bands As IEnumerable(Of Band), ByVal source As Object, ByVal member As String)
             Dim rows As IList = Nothing
             If source IsNot Nothing Then rows = ListBindingHelper.GetList(source, member)
+            Dim outerRows As IList = _currentRows
+            _currentRows = rows
             Dim order As Type() = {GetType(ReportHeaderBand), GetType(PageHeaderBand), GetType(GroupHeaderBand)}
             For Each t As Type In order
                 For Each b As Band In bands.Where(Function(x) x.GetType() Is t).OrderByDescending(Function(x) x.Level)
@@ -84,6 +88,7 @@ Namespace DevExpress.XtraReports.UI
                     RenderControl(b, FirstRow(rows))
                 Next
             Next
+            _currentRows = outerRows
         End Sub
 
         Private Shared Function FirstRow(ByVal rows As IList) As Object
@@ -129,7 +134,15 @@ Namespace DevExpress.XtraReports.UI
         Private Function TextOf(ByVal c As XRControl, ByVal row As Object) As String
             Dim text As String = c.Text
             Dim binding As XRBinding = c.DataBindings("Text")
-            If binding IsNot Nothing Then
+            If binding IsNot Nothing AndAlso c.Summary.Running IsNot Nothing AndAlso Not Equals(c.Summary.Running, SummaryRunning.None) Then
+                ' A running summary: the sum of the bound column over the rows (one group, one page here).
+                Dim total As Decimal = 0
+                For Each r As Object In If(_currentRows, New Object() {})
+                    Dim value As Object = ValueOf(r, binding.DataMember)
+                    If value IsNot Nothing AndAlso Not IsDBNull(value) Then total += CDec(value)
+                Next
+                text = String.Format(If(String.IsNullOrEmpty(c.Summary.FormatString), "{0}", c.Summary.FormatString), total)
+            ElseIf binding IsNot Nothing Then
                 Dim value As Object = ValueOf(If(binding.DataSource Is Nothing, row, FirstRow(ListBindingHelper.GetList(binding.DataSource))), binding.DataMember)
                 If value Is Nothing OrElse IsDBNull(value) Then
                     text = ""

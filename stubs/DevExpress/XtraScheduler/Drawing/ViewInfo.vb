@@ -30,6 +30,48 @@ Namespace DevExpress.XtraScheduler.Drawing
 
     Public Class AppointmentImageInfoCollection
         Inherits Collection(Of AppointmentImageInfo)
+
+        ' The images the program's own entries index into.
+        Public Property Images As Object
+
+        ' A standard image (recurrence, exception, reminder): an entry with the type's index and no picture of its own.
+        Public Sub AddStandard(ByVal type As AppointmentImageType)
+            Add(New AppointmentImageInfo() With {.ImageIndex = CInt(type)})
+        End Sub
+    End Class
+
+    Public Enum AppointmentImageType
+        Reminder
+        Recurrence
+        Exception
+    End Enum
+
+    ' A time cell or all-day cell the day view draws: its interval, resource, bounds and whether it is selected.
+    Public Class SelectableIntervalViewInfo
+        Public Property Interval As TimeInterval
+        Public Property Resource As Resource = Resource.Empty
+        Public Property Bounds As Rectangle
+        Public Property Selected As Boolean
+    End Class
+
+    Public Class SchedulerViewCellBase
+        Inherits SelectableIntervalViewInfo
+
+        Public ReadOnly Property Appearance As New AppearanceObject()
+        Public Property ContentBounds As Rectangle
+        Public Property ToolTipText As String
+        ' The drawing pass's cache while the cell is drawn.
+        Public Property Cache As GraphicsCache
+    End Class
+
+    Public Class TimeCell
+        Inherits SchedulerViewCellBase
+
+        Public Property IsWorkTime As Boolean
+    End Class
+
+    Public Class AllDayAreaCell
+        Inherits SchedulerViewCellBase
     End Class
 
     ' Brushes kept for the life of one drawing pass.
@@ -50,6 +92,14 @@ Namespace DevExpress.XtraScheduler.Drawing
             End If
             Return b
         End Function
+
+        Public Function GetGradientBrush(ByVal bounds As Rectangle, ByVal color1 As Color, ByVal color2 As Color, ByVal mode As Drawing2D.LinearGradientMode) As Brush
+            Return New Drawing2D.LinearGradientBrush(bounds, color1, color2, mode)
+        End Function
+
+        Public Sub FillRectangle(ByVal brush As Brush, ByVal bounds As Rectangle)
+            Graphics.FillRectangle(brush, bounds)
+        End Sub
 
         Public Sub DrawString(ByVal text As String, ByVal font As Font, ByVal brush As Brush, ByVal bounds As Rectangle, ByVal format As StringFormat)
             Graphics.DrawString(text, font, brush, bounds, format)

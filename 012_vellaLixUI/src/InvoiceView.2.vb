@@ -173,7 +173,7 @@ Partial Public Class InvoiceView
             LocationID = My.Application.LANNEVEL.UserCurrentLocation
         End If
 
-        _invoiceID = presenter.CreateNewInvoice(LocationID, My.Application.LANNEVEL())
+        _invoiceID = presenter.CreateNewInvoice(LocationID, My.Application.LANNEVEL)
 
         ' -1 from CreateNewInvoice is passed back to the caller unchanged. In that case nothing is
         ' saved and the read-only state is left as it was.
@@ -299,7 +299,7 @@ Partial Public Class InvoiceView
 
         presenter = New MPPresenter.InvoicePresenter(Me)
 
-        _invoiceID = presenter.CreateNewAppointmentInvoice(_appt, My.Application.LANNEVEL(), lAmountToBeCharged)
+        _invoiceID = presenter.CreateNewAppointmentInvoice(_appt, My.Application.LANNEVEL, lAmountToBeCharged)
 
         ' Only a positive ID is saved and made editable. Any other value is still returned, after
         ' the handlers, wait dialog and status bar are restored.
@@ -433,7 +433,7 @@ Partial Public Class InvoiceView
 
     Public ReadOnly Property CurrentUser() As Integer Implements MPPresenter.IInvoice.CurrentUser
         Get
-            Return My.Application.UserID()
+            Return My.Application.UserID
         End Get
     End Property
 

@@ -1,0 +1,163 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+' The invoice reports (J75-J80, J88, J89), each opened as the main window opens it, on a fresh solo database
+' made from the shipped schema. The program's settings are given to a domain of their own.
+Public Class InvoiceReportsTests
+
+    Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.OutstandingBalance).Assembly.Location
+    Private Shared ReadOnly Owing As New Guid("33333333-3333-3333-3333-333333333333")
+    Private Shared ReadOnly PaidUp As New Guid("44444444-4444-4444-4444-444444444444")
+
+    ' A client's invoices less their payments is what they owe; a client who paid in full is left
+    ' out, and this month's unpaid invoice stands in the Current band.
+    <Fact>
+    Public Sub OutstandingBalance_ListsWhatEachClientOwes()
+        Assert.Equal(New Object() {1, Owing.ToString(), 70D, 100D}, RunInDomain(AddressOf OutstandingBalance))
+    End Sub
+
+    ' Only the invoice with a balance still owing is listed, with that balance.
+    <Fact>
+    Public Sub OutstandingInvoices_ListsTheInvoicesStillOwing()
+        Assert.Equal(New Object() {1, Owing.ToString(), 100D}, RunInDomain(AddressOf OutstandingInvoices))
+    End Sub
+
+    ' A past appointment no invoice item refers to is listed; an invoiced one is not.
+    <Fact>
+    Public Sub AppointmentsNotInvoiced_ListsThePastAppointmentsNotInvoiced()
+        Assert.Equal(New Object() {1, "Ann"}, RunInDomain(AddressOf AppointmentsNotInvoiced))
+    End Sub
+
+    ' Only the invoice left open for posting to is listed.
+    <Fact>
+    Public Sub OpenInvoices_ListsTheOpenInvoices()
+        Assert.Equal(New Object() {1, Owing.ToString()}, RunInDomain(AddressOf OpenInvoices))
+    End Sub
+
+    ' The appointments of the week to today are listed, with who they were with.
+    <Fact>
+    Public Sub AppointmentSummary_ListsTheWeeksAppointments()
+        Assert.Equal(New Object() {2, "Default User"}, RunInDomain(AddressOf AppointmentSummary))
+    End Sub
+
+    ' The expenses dated in the week to today are listed; an older one is not.
+    <Fact>
+    Public Sub ExpensesMasterReport_ListsTheWeeksExpenses()
+        Assert.Equal(New Object() {1, "Stationery"}, RunInDomain(AddressOf Expenses))
+    End Sub
+
+    ' The tasks due in the week to today are listed; an SMS reply is not a task of the list.
+    <Fact>
+    Public Sub TasksMasterReport_ListsTheTasksDue()
+        Assert.Equal(New Object() {1, "Call back"}, RunInDomain(AddressOf Tasks))
+    End Sub
+
+    Private Shared Function RunInDomain(ByVal report As CrossAppDomainDelegate) As Object
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(folder)
+        Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
+        Dim settings As XElement = XElement.Load(ProgramPath & ".config")
+        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\Software\symeLin\vellaLix.Tests.Reports"
+        settings.Save(configFile)
+        Dim domain As AppDomain = AppDomain.CreateDomain("reports", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
+        Try
+            domain.SetData("database", Path.Combine(folder, "vellaLix.sdf"))
+            domain.DoCallBack(AddressOf Connect)
+            domain.DoCallBack(report)
+            Return domain.GetData("result")
+        Finally
+            AppDomain.Unload(domain)
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests.Reports", False)
+            Directory.Delete(folder, True)
+        End Try
+    End Function
+
+    ' Two clients with an invoice of 100 each today, and an appointment yesterday: one has paid 30
+    ' and left the invoice open, the other has paid all of it and invoiced the appointment.
+    Private Shared Sub Connect()
+        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
+        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", AppDomain.CurrentDomain.GetData("database"))
+        vellaLix.UI.My.MyApplication.ConnectData()
+        vellaLix.UI.My.MyApplication.RegisterDataFactories()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            For Each client As Guid In {Owing, PaidUp}
+                Dim invoice As Guid = Guid.NewGuid()
+                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, 'Smith', 1)", client.ToString(), If(client = Owing, "Ann", "Bob"))
+                SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus]) VALUES (?, ?, 2, 100, ?, ?)", invoice.ToString(), client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"), If(client = Owing, 1, 0))
+                Dim payment As Guid = Guid.NewGuid()
+                SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime]) VALUES (?, ?, 1, ?, ?)", payment.ToString(), client.ToString(), If(client = Owing, 30, 100), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+                If client = PaidUp Then
+                    SoloDatabase.Execute(con, "INSERT INTO [GeneralLedgerPayment] ([GeneralLedgerPaymentGUID], [GLGUID], [GLPaymentForGLGUID], [AmountPaid]) VALUES (?, ?, ?, 100)", Guid.NewGuid().ToString(), payment.ToString(), invoice.ToString())
+                    Dim appointment As Guid = Guid.NewGuid()
+                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", appointment.ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+                    SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemAppointmentGUID]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), invoice.ToString(), appointment.ToString())
+                Else
+                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+                End If
+            Next
+            SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 55, 'Stationery', 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+            SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 80, 'Rent', 0)", Guid.NewGuid().ToString(), Date.Today.AddDays(-60).ToString("yyyy-MM-dd HH:mm:ss"))
+            For Each reply As Integer In {0, 1}
+                SoloDatabase.Execute(con, "INSERT INTO [Task] ([TaskGUID], [DateDue], [Message], [IsSMSReply], [Completed]) VALUES (?, ?, ?, ?, 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"), If(reply = 0, "Call back", "SMS reply"), reply)
+            Next
+        End Using
+    End Sub
+
+    Private Shared Function Rows(ByVal report As Form) As DataTable
+        Dim source As Object = report.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource
+        Return If(TypeOf source Is DataView, CType(source, DataView).ToTable(), CType(source, DataTable))
+    End Function
+
+    Private Shared Sub OutstandingBalance()
+        Using view As New vellaLix.UI.OutstandingBalance
+            Dim balances As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {balances.Rows.Count, balances.Rows(0)("ClientGUID").ToString(),
+                                                                  CDec(balances.Rows(0)("Outstanding")), CDec(balances.Rows(0)("Current"))})
+        End Using
+    End Sub
+
+    Private Shared Sub OutstandingInvoices()
+        Using view As New vellaLix.UI.OutstandingInvoices
+            Dim invoices As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {invoices.Rows.Count, invoices.Rows(0)("ClientGUID").ToString(), CDec(invoices.Rows(0)("OutstandingBalance"))})
+        End Using
+    End Sub
+
+    Private Shared Sub AppointmentsNotInvoiced()
+        Using view As New vellaLix.UI.AppointmentsNotInvoiced
+            Dim appointments As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {appointments.Rows.Count, appointments.Rows(0)("FirstName").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub OpenInvoices()
+        Using view As New vellaLix.UI.OpenInvoices
+            Dim invoices As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {invoices.Rows.Count, invoices.Rows(0)("ClientGUID").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub AppointmentSummary()
+        Using view As New vellaLix.UI.AppointmentSummaryReport
+            Dim appointments As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {appointments.Rows.Count, appointments.Rows(0)("PractitionerFullName").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub Expenses()
+        Using view As New vellaLix.UI.ExpensesMasterReport
+            Dim list As IList = CType(view.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, IList)
+            AppDomain.CurrentDomain.SetData("result", New Object() {list.Count, CType(list(0), vellaLix.Data.Expenses).Description})
+        End Using
+    End Sub
+
+    Private Shared Sub Tasks()
+        Using view As New vellaLix.UI.TasksMasterReport
+            Dim list As IList = CType(view.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, IList)
+            AppDomain.CurrentDomain.SetData("result", New Object() {list.Count, CType(list(0), vellaLix.Data.Task).Message})
+        End Using
+    End Sub
+
+End Class

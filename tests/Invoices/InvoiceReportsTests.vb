@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The invoice reports (J75-J80, J88, J89), each opened as the main window opens it, on a fresh solo database
+' The invoice reports (J75-J80, J86, J88, J89), each opened as the main window opens it, on a fresh solo database
 ' made from the shipped schema. The program's settings are given to a domain of their own.
 Public Class InvoiceReportsTests
 
@@ -53,6 +53,18 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, "Call back"}, RunInDomain(AddressOf Tasks))
     End Sub
 
+    ' The items sold in the week to today are listed, with the client they were sold to.
+    <Fact>
+    Public Sub ItemSalesReport_ListsTheItemsSold()
+        Assert.Equal(New Object() {1, "Consultation", PaidUp.ToString()}, RunInDomain(AddressOf ItemSales))
+    End Sub
+
+    ' The referrals dated in the week to today are listed.
+    <Fact>
+    Public Sub ReferralReport_ListsTheWeeksReferrals()
+        Assert.Equal(New Object() {1, Owing.ToString()}, RunInDomain(AddressOf Referrals))
+    End Sub
+
     Private Shared Function RunInDomain(ByVal report As CrossAppDomainDelegate) As Object
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
@@ -92,11 +104,14 @@ Public Class InvoiceReportsTests
                     SoloDatabase.Execute(con, "INSERT INTO [GeneralLedgerPayment] ([GeneralLedgerPaymentGUID], [GLGUID], [GLPaymentForGLGUID], [AmountPaid]) VALUES (?, ?, ?, 100)", Guid.NewGuid().ToString(), payment.ToString(), invoice.ToString())
                     Dim appointment As Guid = Guid.NewGuid()
                     SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", appointment.ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
-                    SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemAppointmentGUID]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), invoice.ToString(), appointment.ToString())
+                    Dim item As Guid = Guid.NewGuid()
+                    SoloDatabase.Execute(con, "INSERT INTO [Items] ([ItemGUID], [IsSaleable]) VALUES (?, 1)", item.ToString())
+                    SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemAppointmentGUID], [ItemGUID], [InvoiceItemDescription], [InvoiceItemSellPrice], [ItemQuantity]) VALUES (?, ?, ?, ?, 'Consultation', 100, 1)", Guid.NewGuid().ToString(), invoice.ToString(), appointment.ToString(), item.ToString())
                 Else
                     SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
                 End If
             Next
+            SoloDatabase.Execute(con, "INSERT INTO [Referral] ([ReferralGUID], [ClientGUID], [ReferralDate]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), Owing.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 55, 'Stationery', 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 80, 'Rent', 0)", Guid.NewGuid().ToString(), Date.Today.AddDays(-60).ToString("yyyy-MM-dd HH:mm:ss"))
             For Each reply As Integer In {0, 1}
@@ -157,6 +172,20 @@ Public Class InvoiceReportsTests
         Using view As New vellaLix.UI.TasksMasterReport
             Dim list As IList = CType(view.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, IList)
             AppDomain.CurrentDomain.SetData("result", New Object() {list.Count, CType(list(0), vellaLix.Data.Task).Message})
+        End Using
+    End Sub
+
+    Private Shared Sub ItemSales()
+        Using view As New vellaLix.UI.ItemSalesReport
+            Dim items As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {items.Rows.Count, items.Rows(0)("InvoiceItemDescription").ToString(), items.Rows(0)("ClientGUID").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub Referrals()
+        Using view As New vellaLix.UI.ReferralReport
+            Dim referrals As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {referrals.Rows.Count, referrals.Rows(0)("ClientGUID").ToString()})
         End Using
     End Sub
 

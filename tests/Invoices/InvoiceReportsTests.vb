@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The invoice reports (J75-J80, J86, J88, J89), each opened as the main window opens it, on a fresh solo database
+' The invoice reports (J75-J80, J86-J89), each opened as the main window opens it, on a fresh solo database
 ' made from the shipped schema. The program's settings are given to a domain of their own.
 Public Class InvoiceReportsTests
 
@@ -65,6 +65,12 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, Owing.ToString()}, RunInDomain(AddressOf Referrals))
     End Sub
 
+    ' The invoices of a referred client count as income of the client who referred them.
+    <Fact>
+    Public Sub ReferralValueReport_CountsTheReferredClientsInvoicesToTheReferrer()
+        Assert.Equal(New Object() {1, "Ann Smith", 100D}, RunInDomain(AddressOf ReferrerRevenue))
+    End Sub
+
     Private Shared Function RunInDomain(ByVal report As CrossAppDomainDelegate) As Object
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
@@ -86,7 +92,8 @@ Public Class InvoiceReportsTests
     End Function
 
     ' Two clients with an invoice of 100 each today, and an appointment yesterday: one has paid 30
-    ' and left the invoice open, the other has paid all of it and invoiced the appointment.
+    ' and left the invoice open, the other, whom the first referred, has paid all of it and
+    ' invoiced the appointment.
     Private Shared Sub Connect()
         Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
         Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", AppDomain.CurrentDomain.GetData("database"))
@@ -111,6 +118,7 @@ Public Class InvoiceReportsTests
                     SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
                 End If
             Next
+            SoloDatabase.Execute(con, "UPDATE [Client] SET [ReferredByClient] = ? WHERE [ClientGUID] = ?", Owing.ToString(), PaidUp.ToString())
             SoloDatabase.Execute(con, "INSERT INTO [Referral] ([ReferralGUID], [ClientGUID], [ReferralDate]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), Owing.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 55, 'Stationery', 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 80, 'Rent', 0)", Guid.NewGuid().ToString(), Date.Today.AddDays(-60).ToString("yyyy-MM-dd HH:mm:ss"))
@@ -186,6 +194,13 @@ Public Class InvoiceReportsTests
         Using view As New vellaLix.UI.ReferralReport
             Dim referrals As DataTable = Rows(view)
             AppDomain.CurrentDomain.SetData("result", New Object() {referrals.Rows.Count, referrals.Rows(0)("ClientGUID").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub ReferrerRevenue()
+        Using view As New vellaLix.UI.ReferralValueReport
+            Dim referrers As DataTable = Rows(view)
+            AppDomain.CurrentDomain.SetData("result", New Object() {referrers.Rows.Count, referrers.Rows(0)("ReferrerName").ToString(), CDec(referrers.Rows(0)("Income"))})
         End Using
     End Sub
 

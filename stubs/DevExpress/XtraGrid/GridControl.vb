@@ -438,6 +438,31 @@ Namespace DevExpress.XtraGrid
             MyBase.OnCellPainting(e)
         End Sub
 
+        ' A column whose editor is a lookup shows the lookup's display text for its value, and an
+        ' edited text goes back as the matching value.
+        Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
+            Dim lookup = LookupOf(e.ColumnIndex)
+            If lookup IsNot Nothing AndAlso e.Value IsNot Nothing AndAlso Not IsDBNull(e.Value) Then
+                e.Value = lookup.GetDisplayText(e.Value)
+                e.FormattingApplied = True
+            End If
+            MyBase.OnCellFormatting(e)
+        End Sub
+
+        Protected Overrides Sub OnCellParsing(ByVal e As DataGridViewCellParsingEventArgs)
+            Dim lookup = LookupOf(e.ColumnIndex)
+            If lookup IsNot Nothing Then
+                e.Value = If(lookup.GetKeyValueByDisplayText(CStr(e.Value)), DBNull.Value)
+                e.ParsingApplied = True
+            End If
+            MyBase.OnCellParsing(e)
+        End Sub
+
+        Private Function LookupOf(ByVal columnIndex As Integer) As XtraEditors.Repository.RepositoryItemLookUpEditBase
+            If columnIndex < 0 Then Return Nothing
+            Return TryCast(TryCast(Columns(columnIndex).Tag, GridColumn)?.ColumnEdit, XtraEditors.Repository.RepositoryItemLookUpEditBase)
+        End Function
+
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             If BoundRowCount = 0 Then TryCast(_mainView, ColumnView)?.OnCustomDrawEmptyForeground(e.Graphics, ClientRectangle)

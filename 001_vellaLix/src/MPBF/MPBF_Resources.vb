@@ -591,6 +591,8 @@ Public Enum TransactionType
 	All
 	Payment
 	Invoice
+	' No transaction: the invoice screens open with nothing selected.
+	None
 End Enum
 #End Region
 

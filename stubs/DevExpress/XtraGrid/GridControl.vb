@@ -11,7 +11,7 @@ Namespace DevExpress.XtraGrid
     Public Class GridLevelNode
         Public Property RelationName As String
         Public Property LevelTemplate As BaseView
-        Public ReadOnly Property Nodes As New GridLevelNodeCollection
+        Public ReadOnly Property Nodes As New GridLevelNodeCollection()
     End Class
 
     Public Class GridLevelNodeCollection

@@ -169,17 +169,6 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
-    ' What a grid's tool tip is shown for: the view and the cell (a CellToolTipInfo).
-    Public Class GridToolTipInfo
-        Public Sub New(ByVal view As Views.Base.BaseView, ByVal [object] As Object)
-            Me.View = view
-            Me.Object = [object]
-        End Sub
-
-        Public ReadOnly Property View As Views.Base.BaseView
-        Public ReadOnly Property [Object] As Object
-    End Class
-
     Public Class GridNavigatorButtons
         Inherits NavigatorButtons
 
@@ -194,6 +183,17 @@ Namespace DevExpress.XtraGrid
         Public Sub DoClick(ByVal button As NavigatorButton)
             Navigator.DoClick(button)
         End Sub
+    End Class
+
+    ' The object a grid tool tip is shown for: the view and the cell under the mouse.
+    Public Class GridToolTipInfo
+        Public Sub New(ByVal view As Views.Base.BaseView, ByVal obj As Object)
+            Me.View = view
+            Me.Object = obj
+        End Sub
+
+        Public ReadOnly Property View As Views.Base.BaseView
+        Public ReadOnly Property [Object] As Object
     End Class
 End Namespace
 
@@ -237,6 +237,19 @@ Namespace DevExpress.XtraGrid.Columns
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Base
+    ' A cell a tool tip is shown for.
+    Public Class CellToolTipInfo
+        Public Sub New(ByVal rowHandle As Integer, ByVal column As Columns.GridColumn, ByVal cellName As String)
+            Me.RowHandle = rowHandle
+            Me.Column = column
+            Me.CellName = cellName
+        End Sub
+
+        Public ReadOnly Property RowHandle As Integer
+        Public ReadOnly Property Column As Columns.GridColumn
+        Public ReadOnly Property CellName As String
+    End Class
+
     Public Enum ShowButtonModeEnum
         [Default]
         ShowAlways
@@ -256,18 +269,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         ShowAlways
         Never
     End Enum
-
-    Public Class CellToolTipInfo
-        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal text As String)
-            Me.RowHandle = rowHandle
-            Me.Column = column
-            Me.Text = text
-        End Sub
-
-        Public ReadOnly Property RowHandle As Integer
-        Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property Text As String
-    End Class
 
     Public Enum GridAnimationType
         [Default]
@@ -328,13 +329,6 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         End Property
     End Class
 
-    ' A group row being drawn: its column and row, and the text it shows.
-    Public Class GridGroupRowInfo
-        Public Property RowHandle As Integer
-        Public Property Column As GridColumn
-        Public Property GroupText As String
-    End Class
-
     Public Class GridViewRects
         Public Property EmptyRows As Rectangle
     End Class
@@ -342,5 +336,12 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     Public Class GridViewInfo
         Public Property Bounds As Rectangle
         Public ReadOnly Property ViewRects As New GridViewRects()
+    End Class
+
+    ' What a group row's custom draw is given: its handle, the grouped column and the text shown.
+    Public Class GridGroupRowInfo
+        Public Property RowHandle As Integer
+        Public Property Column As GridColumn
+        Public Property GroupText As String
     End Class
 End Namespace

@@ -262,16 +262,19 @@ Namespace DevExpress.XtraLayout
             RestoreFromCustomization(Nothing, InsertType.Bottom)
         End Sub
 
-        Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
-            If Owner IsNot Nothing Then Owner.HiddenItems.Remove(Me)
-            parent.AddItem(Me)
-        End Sub
-
         Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
             If Owner Is Nothing Then Return
             Owner.HiddenItems.Remove(Me)
             Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, Owner.Root)
             If group IsNot Nothing AndAlso Not group.Items.Contains(Me) Then group.Items.Add(Me)
+            ShowControls()
+        End Sub
+
+        ' Back from the hidden items into the given group.
+        Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
+            If Owner Is Nothing Then Return
+            Owner.HiddenItems.Remove(Me)
+            If parent IsNot Nothing AndAlso Not parent.Items.Contains(Me) Then parent.Items.Add(Me)
             ShowControls()
         End Sub
 

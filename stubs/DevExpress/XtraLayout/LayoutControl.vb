@@ -186,6 +186,11 @@ Namespace DevExpress.XtraLayout
         Public Property CustomizationFormText As String = ""
         Public Property Location As Point
         Public Property Size As Size
+        Public ReadOnly Property Height As Integer
+            Get
+                Return Size.Height
+            End Get
+        End Property
         Public Property MaxSize As Size
         Public Property MinSize As Size
         Public Property TextSize As Size
@@ -285,8 +290,13 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
-    Public Class LayoutControlItem
+    ' An item that is not a group.
+    Public MustInherit Class LayoutItem
         Inherits BaseLayoutItem
+    End Class
+
+    Public Class LayoutControlItem
+        Inherits LayoutItem
 
         Private _control As Control
 

@@ -186,6 +186,11 @@ Namespace DevExpress.XtraLayout
         Public Property CustomizationFormText As String = ""
         Public Property Location As Point
         Public Property Size As Size
+        Public ReadOnly Property Height As Integer
+            Get
+                Return Size.Height
+            End Get
+        End Property
         Public Property MaxSize As Size
 
         Public Property Height As Integer
@@ -295,6 +300,7 @@ Namespace DevExpress.XtraLayout
     End Class
 
     ' The base of the items that are not groups.
+    ' An item that is not a group.
     Public MustInherit Class LayoutItem
         Inherits BaseLayoutItem
     End Class

@@ -186,11 +186,6 @@ Namespace DevExpress.XtraLayout
         Public Property CustomizationFormText As String = ""
         Public Property Location As Point
         Public Property Size As Size
-        Public ReadOnly Property Height As Integer
-            Get
-                Return Size.Height
-            End Get
-        End Property
         Public Property MaxSize As Size
 
         Public Property Height As Integer

@@ -112,6 +112,12 @@ Namespace DevExpress.Utils
             If control IsNot Nothing Then _tips.Show(text, control, control.PointToClient(Cursor.Position))
         End Sub
 
+        ' Shows the tip the arguments hold at a point on the screen.
+        Public Sub ShowHint(ByVal e As ToolTipControllerShowEventArgs, ByVal location As Point)
+            Dim control As Control = If(e.SelectedControl, Form.ActiveForm)
+            If control IsNot Nothing Then _tips.Show(If(e.SuperTip IsNot Nothing, e.SuperTip.ToString(), e.ToolTip), control, control.PointToClient(location))
+        End Sub
+
         Public Sub ShowHint(ByVal text As String)
             Dim control As Control = Form.ActiveForm
             If control IsNot Nothing Then _tips.Show(text, control, control.PointToClient(Cursor.Position))

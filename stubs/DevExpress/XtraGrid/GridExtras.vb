@@ -169,6 +169,17 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
+    ' What a grid's tool tip is shown for: the view and the cell (a CellToolTipInfo).
+    Public Class GridToolTipInfo
+        Public Sub New(ByVal view As Views.Base.BaseView, ByVal [object] As Object)
+            Me.View = view
+            Me.Object = [object]
+        End Sub
+
+        Public ReadOnly Property View As Views.Base.BaseView
+        Public ReadOnly Property [Object] As Object
+    End Class
+
     Public Class GridNavigatorButtons
         Inherits NavigatorButtons
 
@@ -318,6 +329,13 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
                 Return HitTest <> GridHitTest.None
             End Get
         End Property
+    End Class
+
+    ' A group row being drawn: its column and row, and the text it shows.
+    Public Class GridGroupRowInfo
+        Public Property RowHandle As Integer
+        Public Property Column As GridColumn
+        Public Property GroupText As String
     End Class
 
     Public Class GridViewRects

@@ -94,7 +94,7 @@ Public Class PaymentRecordView1
     Public Function AddNewPayment(ByVal lClientGUID As Guid, ByVal Invoice As InvoiceDetailsDataSet.GeneralLedgerRow) As Integer
         _clientGUID = lClientGUID
         _accountCredit = 0
-        _locationID = If(Invoice Is Nothing, My.MyApplication.LANNEVEL.UserCurrentLocation, Invoice.GLLocationID)
+        _locationID = If(Invoice Is Nothing OrElse Invoice.IsGLLocationIDNull, My.MyApplication.LANNEVEL.UserCurrentLocation, Invoice.GLLocationID)
         presenter = New MPPresenter.PaymentRecord1Presenter(Me)
         Dim NewPaymentID As Integer = presenter.CreateNewPayment()
         If NewPaymentID = -1 Then Return -1

@@ -127,7 +127,7 @@ Namespace DevExpress.Xpo
 
         Private ReadOnly Property SupportsSearching As Boolean Implements IBindingList.SupportsSearching
             Get
-                Return False
+                Return True
             End Get
         End Property
 
@@ -174,8 +174,12 @@ Namespace DevExpress.Xpo
             Throw New NotSupportedException()
         End Sub
 
+        ' The index of the first row whose property holds the key, or -1.
         Private Function Find(ByVal [property] As PropertyDescriptor, ByVal key As Object) As Integer Implements IBindingList.Find
-            Throw New NotSupportedException()
+            For i As Integer = 0 To Items.Count - 1
+                If Object.Equals([property].GetValue(Items(i)), key) Then Return i
+            Next
+            Return -1
         End Function
 
         Private Sub RemoveIndex(ByVal [property] As PropertyDescriptor) Implements IBindingList.RemoveIndex

@@ -15,6 +15,18 @@ Namespace DevExpress.XtraEditors
             AutoSize = True
         End Sub
 
+        ' No border by default; any other border style draws a plain line round the label.
+        Private _borderStyle As DevExpress.XtraEditors.Controls.BorderStyles
+        Public Shadows Property BorderStyle As DevExpress.XtraEditors.Controls.BorderStyles
+            Get
+                Return _borderStyle
+            End Get
+            Set(ByVal value As DevExpress.XtraEditors.Controls.BorderStyles)
+                _borderStyle = value
+                MyBase.BorderStyle = If(value = DevExpress.XtraEditors.Controls.BorderStyles.Default OrElse value = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
+            End Set
+        End Property
+
         Public Property AutoSizeMode As LabelAutoSizeMode
             Get
                 Return _autoSizeMode

@@ -6,6 +6,13 @@ Imports DevExpress.XtraEditors.Controls
 Namespace DevExpress.XtraEditors
     Public Class ListBoxControl
         Inherits ListBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Public Property StyleController As IStyleController
         Public Property IncrementalSearch As Boolean

@@ -8,7 +8,13 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public MustInherit Class PopupBaseEdit
         Inherits ComboBox
-        Implements IPropertiesOwner, BaseEdit
+        Implements IPropertiesOwner, BaseEdit, System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Private _editValue As Object
         Private _updating As Boolean

@@ -451,7 +451,8 @@ Namespace DevExpress.XtraLayout
                 Return TabPages.IndexOf(SelectedTabPage)
             End Get
             Set(ByVal value As Integer)
-                SelectedTabPage = TabPages(value)
+                ' The designer may set it before the pages are added; the first page is then selected.
+                If value >= 0 AndAlso value < TabPages.Count Then SelectedTabPage = TabPages(value)
             End Set
         End Property
 

@@ -118,7 +118,12 @@ Namespace DevExpress.XtraTreeList
         Public Sub FillNodes()
             BeginUpdate()
             Nodes.Clear()
-            Dim list = TryCast(ListBindingHelper.GetList(_dataSource, _dataMember), System.Collections.IEnumerable)
+            ' A member the source does not hold yet (the designer names it before the tables are added) shows no nodes.
+            Dim list As System.Collections.IEnumerable = Nothing
+            Try
+                list = TryCast(ListBindingHelper.GetList(_dataSource, _dataMember), System.Collections.IEnumerable)
+            Catch ex As ArgumentException
+            End Try
             If list IsNot Nothing Then
                 Dim caption = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).FirstOrDefault()
                 Dim byKey As New Dictionary(Of Object, Nodes.TreeListNode)

@@ -185,16 +185,6 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
-    ' The object a grid tool tip is shown for: the view and the cell under the mouse.
-    Public Class GridToolTipInfo
-        Public Sub New(ByVal view As Views.Base.BaseView, ByVal obj As Object)
-            Me.View = view
-            Me.Object = obj
-        End Sub
-
-        Public ReadOnly Property View As Views.Base.BaseView
-        Public ReadOnly Property [Object] As Object
-    End Class
 End Namespace
 
 Namespace DevExpress.XtraGrid.Columns
@@ -270,6 +260,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Never
     End Enum
 
+
     Public Enum GridAnimationType
         [Default]
         AnimateAllContent
@@ -338,10 +329,4 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public ReadOnly Property ViewRects As New GridViewRects()
     End Class
 
-    ' What a group row's custom draw is given: its handle, the grouped column and the text shown.
-    Public Class GridGroupRowInfo
-        Public Property RowHandle As Integer
-        Public Property Column As GridColumn
-        Public Property GroupText As String
-    End Class
 End Namespace

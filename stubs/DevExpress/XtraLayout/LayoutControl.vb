@@ -186,12 +186,16 @@ Namespace DevExpress.XtraLayout
         Public Property CustomizationFormText As String = ""
         Public Property Location As Point
         Public Property Size As Size
-        Public ReadOnly Property Height As Integer
+        Public Property MaxSize As Size
+
+        Public Property Height As Integer
             Get
                 Return Size.Height
             End Get
+            Set(ByVal value As Integer)
+                Size = New Size(Size.Width, value)
+            End Set
         End Property
-        Public Property MaxSize As Size
         Public Property MinSize As Size
         Public Property TextSize As Size
         Public Property TextVisible As Boolean = True
@@ -290,7 +294,7 @@ Namespace DevExpress.XtraLayout
         End Sub
     End Class
 
-    ' An item that is not a group.
+    ' The base of the items that are not groups.
     Public MustInherit Class LayoutItem
         Inherits BaseLayoutItem
     End Class

@@ -46,6 +46,9 @@ Namespace DevExpress.XtraGrid.Views.Layout
         SingleRecord
         Row
         Column
+        MultiRow
+        MultiColumn
+        Carousel
     End Enum
 
     Public Enum LayoutCardArrangeRule
@@ -56,6 +59,8 @@ Namespace DevExpress.XtraGrid.Views.Layout
     Public Enum SortFilterButtonShowMode
         [Default]
         Nowhere
+        InFieldCaption
+        InFieldValue
     End Enum
 
     Public Class LayoutViewField

@@ -295,6 +295,7 @@ Namespace DevExpress.XtraLayout
     End Class
 
     ' The base of the items that are not groups.
+    ' An item that is not a group.
     Public MustInherit Class LayoutItem
         Inherits BaseLayoutItem
     End Class

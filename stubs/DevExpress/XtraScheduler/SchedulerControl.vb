@@ -1,7 +1,8 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl, a renderer: it shows the appointments its storage holds for
 ' the day at Start, one line each ("09:00-09:30  Subject", the text InitAppointmentDisplayText gives), leaving out those
 ' of hidden resources; a day view with its all-day area first shows a line for each resource (CustomDrawDayViewAllDayArea
-' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment, Delete asks
+' draws it). A double-click on a line raises EditAppointmentFormShowing for that appointment (elsewhere, for a new one
+' in the selected interval once AllowAppointmentCreate allows it), Delete asks
 ' AllowAppointmentDelete before removing it, and a right-click raises PopupMenuShowing before showing the menu.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -83,10 +84,13 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
-        ' The first time-scale cell of the work time on the day shown.
+        ' The first time-scale cell of the work time on the day shown (today: the first cell not yet begun, if later).
         Public ReadOnly Property SelectedInterval As TimeInterval
             Get
-                Return New TimeInterval(_start + DayView.WorkTime.Start, DayView.TimeScale)
+                Dim scale As Long = Math.Max(1, DayView.TimeScale.Ticks)
+                Dim first As Date = _start + DayView.WorkTime.Start
+                If _start = Date.Today AndAlso first < Date.Now Then first = _start.AddTicks((Date.Now - _start).Ticks \ scale * scale + scale)
+                Return New TimeInterval(first, DayView.TimeScale)
             End Get
         End Property
 
@@ -144,10 +148,14 @@ Namespace DevExpress.XtraScheduler
                 Return _start
             End Get
             Set(ByVal value As Date)
+                If value.Date = _start Then Return
                 _start = value.Date
                 Invalidate()
+                RaiseEvent VisibleIntervalChanged(Me, EventArgs.Empty)
             End Set
         End Property
+
+        Public Event VisibleIntervalChanged As EventHandler
 
         Private _viewType As SchedulerViewType = SchedulerViewType.Day
 
@@ -237,15 +245,7 @@ Namespace DevExpress.XtraScheduler
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
             MyBase.OnDoubleClick(e)
             Dim apt As Appointment = AppointmentAt(PointToClient(MousePosition).Y)
-            If apt Is Nothing AndAlso _storage IsNot Nothing Then
-                Dim args As New AppointmentOperationEventArgs(Nothing)
-                RaiseEvent AllowAppointmentCreate(Me, args)
-                If Not args.Allow Then Return
-                apt = _storage.CreateAppointment(AppointmentType.Normal)
-                apt.Start = _start.AddHours(9)
-                apt.End = apt.Start.AddMinutes(30)
-            End If
-            If apt IsNot Nothing Then ShowEditAppointmentForm(apt)
+            If apt Is Nothing Then CreateAppointment(False, False) Else ShowEditAppointmentForm(apt)
         End Sub
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -292,8 +292,10 @@ Namespace DevExpress.XtraScheduler
                 AddHandler item.Click, Sub(s, a)
                                            If id = SchedulerMenuItemId.DeleteAppointment Then
                                                OnKeyDown(New KeyEventArgs(Keys.Delete))
+                                           ElseIf apt Is Nothing Then
+                                               CreateAppointment(False, False)
                                            Else
-                                               ShowEditAppointmentForm(If(apt, _storage.CreateAppointment(AppointmentType.Normal)))
+                                               ShowEditAppointmentForm(apt)
                                            End If
                                        End Sub
             Next
@@ -346,8 +348,8 @@ Namespace DevExpress.XtraScheduler
                 Dim x As Single = 8
                 Dim images As New AppointmentImagesEventArgs(apt)
                 RaiseEvent InitAppointmentImages(Me, images)
-                For Each image As Drawing.AppointmentImageInfo In images.ImageInfoList.Where(Function(i) i.Image IsNot Nothing)
-                    g.DrawImage(image.Image, x, y, Font.Height, Font.Height)
+                For Each picture As Image In images.ImageInfoList.Select(Function(i) images.ImageInfoList.GetImage(i)).Where(Function(i) i IsNot Nothing)
+                    g.DrawImage(picture, x, y, Font.Height, Font.Height)
                     x += Font.Height + 2
                 Next
                 g.DrawString(DisplayText(apt), Font, If(apt Is SelectedAppointment, SystemBrushes.HighlightText, SystemBrushes.WindowText), x, y)

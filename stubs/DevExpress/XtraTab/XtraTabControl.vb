@@ -99,14 +99,14 @@ Namespace DevExpress.XtraTab
         Inherits TabControl
         Implements System.ComponentModel.ISupportInitialize
 
+        Private _previous As XtraTabPage
+        Private _showing As Boolean
+
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
         End Sub
-
-        Private _previous As XtraTabPage
-        Private _showing As Boolean
 
         Public Event SelectedPageChanged As TabPageChangedEventHandler
 

@@ -150,13 +150,23 @@ Namespace DevExpress.XtraRichEdit
             If args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then args.Menu.ShowPopup(Me, e.Location)
         End Sub
 
-        ' A print document of the text's lines, as many pages as they take.
+        ' A print document of the text's lines, as many pages as they take, with the text boxes anchored on each
+        ' page drawn at their offsets from its edge (document units, 1/300 inch).
         Public Function CreatePrintDocument() As System.Drawing.Printing.PrintDocument
             Dim lines As String() = _document.Text.Split(ControlChars.Lf)
             Dim index As Integer = 0
+            Dim page As Integer = 0
             Dim doc As New System.Drawing.Printing.PrintDocument()
             AddHandler doc.PrintPage,
                 Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+                    For Each box As Shape In _document.Shapes
+                        Dim before As String = _document.Text.Substring(0, If(box.Anchor Is Nothing, 0, box.Anchor.ToInt()))
+                        If before.Count(Function(c) c = ChrW(12)) <> page Then Continue For
+                        Dim bounds As New RectangleF(e.PageBounds.Left + box.Offset.X / 3, e.PageBounds.Top + box.Offset.Y / 3, box.Size.Width / 3, box.Size.Height / 3)
+                        If box.Line.Thickness > 0 AndAlso box.Line.Color.A > 0 Then e.Graphics.DrawRectangle(New Pen(box.Line.Color), Rectangle.Round(bounds))
+                        e.Graphics.DrawString(box.TextBox.Document.Text.Replace(vbLf, vbCrLf), Font, Brushes.Black, bounds)
+                    Next
+                    page += 1
                     Dim y As Single = e.MarginBounds.Top
                     While index < lines.Length AndAlso y + Font.Height <= e.MarginBounds.Bottom
                         Dim line As String = lines(index)

@@ -1,0 +1,89 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+' The appointment-side jobs (tasks, client appointments, invoicing an appointment) behind the login on a
+' fresh solo database, each through the screen's own entry point and buttons.
+Public Class AppointmentTasksJobsTests
+
+    ' J23: a new task for user 1, saved with OK, is a Task row created by the logged-in user.
+    <Fact>
+    Public Sub NewTask_OK_SavesTheTask()
+        Assert.Equal(New Object() {"1", "Call back", 1L}, ProgramDomain.Run(AddressOf SaveNewTask))
+    End Sub
+
+    Private Shared Sub SaveNewTask()
+        ProgramDomain.OpenMainWindow()
+        Using view As New vellaLix.UI.NewTaskView()
+            view.Show()
+            view.UsersCCBE.EditValue = "1"
+            view.MessageMemoEdit.EditValue = "Call back"
+            view.btnOK.PerformClick()
+        End Using
+        Dim row As DataRow = Query("SELECT [UserIDs], [Message], [CreatedByUserID] FROM [Task]").Rows(0)
+        ProgramDomain.SetResult(row(0), row(1), CLng(row(2)))
+    End Sub
+
+    ' J23: "Add new Task Template" on a client's task list writes the template named in its dialog.
+    <Fact>
+    Public Sub TaskList_AddNewTemplate_SavesTheTemplate()
+        Assert.Equal(New Object() {"Review", 7L}, ProgramDomain.Run(AddressOf AddTaskTemplate))
+    End Sub
+
+    Private Shared Sub AddTaskTemplate()
+        ProgramDomain.OpenMainWindow()
+        Dim fill As EventHandler = Sub()
+                                       For Each dialog As vellaLix.UI.TaskTemplateAdd In Application.OpenForms.OfType(Of vellaLix.UI.TaskTemplateAdd)().ToList()
+                                           dialog.Controls.OfType(Of DevExpress.XtraEditors.SpinEdit)().Single().Value = 7
+                                           dialog.Controls.OfType(Of DevExpress.XtraEditors.TextEdit)().First(Function(t) Not TypeOf t Is DevExpress.XtraEditors.SpinEdit AndAlso Not TypeOf t Is DevExpress.XtraEditors.MemoEdit).Text = "Review"
+                                           dialog.AcceptButton.PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, fill
+        Using tasks As New vellaLix.UI.TasksForm(Today, Guid.NewGuid())
+            tasks.Show()
+            tasks.beAddNewTemplate.PerformClick()
+        End Using
+        RemoveHandler Application.Idle, fill
+        Dim row As DataRow = Query("SELECT [Name], [DefaultDelay] FROM [TaskTemplate]").Rows(0)
+        ProgramDomain.SetResult(row(0), CLng(row(1)))
+    End Sub
+
+    ' J28: a client's appointment list shows the client's appointments, and "delete selected" removes the
+    ' ticked one once the user says yes.
+    <Fact>
+    Public Sub ClientAppointments_DeleteSelected_RemovesTheTickedAppointment()
+        Assert.Equal(New Object() {2, 1}, ProgramDomain.Run(AddressOf DeleteClientAppointment))
+    End Sub
+
+    Private Shared Sub DeleteClientAppointment()
+        ProgramDomain.OpenMainWindow()
+        Dim client As String = Guid.NewGuid().ToString()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, ?, ?)", client, "Jo", "Bloggs")
+        For Each day As String In {"2026-03-02 09:00:00", "2026-03-09 09:00:00"}
+            Execute("INSERT INTO [Appointments] ([AppointmentGUID], [AppointmentDate], [ClientGUID]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), day, client)
+        Next
+        ProgramDomain.Answer = DialogResult.Yes
+        Using view As New vellaLix.UI.ClientAppointmentsView(New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer), client, "Bloggs, Jo")
+            view.Show()
+            Dim shown As Integer = view.gvAppointments.RowCount
+            DirectCast(view.gvAppointments.GetRow(0), vellaLix.Data.Appointments).IsSelected = True
+            view.sbDeleteSelectedAppointments.PerformClick()
+            ProgramDomain.SetResult(shown, Query("SELECT [AppointmentGUID] FROM [Appointments]").Rows.Count)
+        End Using
+    End Sub
+
+    Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, sql, values)
+        End Using
+    End Sub
+
+    Private Shared Function Query(ByVal sql As String) As DataTable
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, sql)
+        End Using
+    End Function
+
+End Class

@@ -69,6 +69,8 @@ Namespace DevExpress.XtraEditors
         Public Shadows ReadOnly Property Items As New CheckedListBoxItemCollection
         Public Property StyleController As IStyleController
         Public Shadows Property BorderStyle As Controls.BorderStyles
+        ' Multiple selection is kept as a plain property: the checks are the selection shown.
+        Public Shadows Property SelectionMode As SelectionMode
 
         Private Sub FillList()
             _filling = True

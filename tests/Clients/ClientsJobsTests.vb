@@ -1,0 +1,94 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+' The client jobs (J36-J47) behind the login, on a fresh solo database, started as a user starts them.
+Public Class ClientsJobsTests
+
+    Private Shared ReadOnly Client As New Guid("33333333-3333-3333-3333-333333333333")
+
+    Private Shared Sub AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [FriendlyClientID]) VALUES (?, 'Jane', 'Doyle', 1, '77')", Client.ToString())
+        End Using
+    End Sub
+
+    Private Shared Function Query(ByVal sql As String) As DataTable
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, sql)
+        End Using
+    End Function
+
+    ' Runs the action on the first Idle after a window of type T is open (a modal dialog).
+    Private Shared Sub WhenOpen(Of T As Form)(ByVal action As Action(Of T))
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                      If form Is Nothing OrElse Not form.Visible Then Return
+                      RemoveHandler Application.Idle, handler
+                      action(form)
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    Private Shared Function OpenClient() As vellaLix.UI.ClientForm
+        AddClient()
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        Return ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+    End Function
+
+    ' J36: Find Client, three letters of the name typed, shows the client in the results.
+    <Fact>
+    Public Sub FindClient_ShowsTheClientsFoundByName()
+        Assert.Equal(New Object() {1, "Doyle"}, ProgramDomain.Run(AddressOf FindClient))
+    End Sub
+
+    Private Shared Sub FindClient()
+        AddClient()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.ClientSearch)(Sub(search)
+                                                   search.ucSearchControl.teSearch.Text = "Doy"
+                                                   GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(search.ucSearchControl.teSearch, New Object() {New KeyEventArgs(Keys.Y)})
+                                                   Dim view = search.ucSearchControl.gvResults
+                                                   ProgramDomain.SetResult(view.RowCount, view.GetRowCellValue(0, "LastName"))
+                                                   search.Close()
+                                               End Sub)
+        main.barbtnitmFindClient.PerformClick()
+    End Sub
+
+    ' J38: the client's record shows its details; notes typed and saved are in the database.
+    <Fact>
+    Public Sub ClientRecord_ShowsTheClientAndSavesItsNotes()
+        Assert.Equal(New Object() {"Jane", "Seen for back pain"}, ProgramDomain.Run(AddressOf EditClient))
+    End Sub
+
+    Private Shared Sub EditClient()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim shown As String = record.cControl.FirstNameTextEdit.Text
+        record.cControl.NotesMemoEdit.Text = "Seen for back pain"
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(shown, Query("SELECT [Notes] FROM [Client]").Rows(0)(0))
+    End Sub
+
+    ' J43: the record's Audit Log, loaded, lists the client's changes of the last days.
+    <Fact>
+    Public Sub AuditLog_ListsTheClientsChanges()
+        Assert.Equal(New Object() {1, "Janet"}, ProgramDomain.Run(AddressOf ShowAuditLog))
+    End Sub
+
+    Private Shared Sub ShowAuditLog()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [AuditLog] ([AuditID], [AuditDateTime], [AuditUserID], [AuditItem], [AuditAction], [AuditClientGUID], [AuditFieldName], [AuditOrigValue], [AuditCurrValue]) VALUES (?, ?, 1, 'Client', 'U', ?, 'FirstName', 'Jane', 'Janet')", Guid.NewGuid().ToString(), Date.Now.AddDays(-1), Client.ToString())
+        End Using
+        WhenOpen(Of vellaLix.UI.AuditLog)(Sub(log)
+                                               log.btnLoad.PerformClick()
+                                               ProgramDomain.SetResult(log.gvAuditLog.RowCount, log.gvAuditLog.GetRowCellValue(0, "AuditCurrValue"))
+                                               log.Close()
+                                           End Sub)
+        record.barbtnitmAuditLog.PerformClick()
+    End Sub
+
+End Class

@@ -508,6 +508,8 @@ Partial Public Class ClientView
             Me.ClientBindingSource.SuspendBinding()
             Me.ClientBindingSource.DataSource = value
             Me.ClientBindingSource.ResumeBinding()
+            ' Mono drops the designer's DataMember when the DataSource is the data set's type, so it is given again.
+            Me.ClientBindingSource.DataMember = "Client"
         End Set
     End Property
 

@@ -333,6 +333,8 @@ Namespace DevExpress.XtraLayout
 
         Friend Overrides Sub ShowControls()
             If _control IsNot Nothing AndAlso Owner IsNot Nothing Then
+                ' The layout hosts its items' controls, hidden items' too.
+                If _control.Parent Is Nothing Then Owner.Controls.Add(_control)
                 _control.Visible = Shown
                 Owner.Invalidate()
             End If

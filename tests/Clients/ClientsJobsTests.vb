@@ -88,4 +88,21 @@ Public Class ClientsJobsTests
         record.barbtnitmAuditLog.PerformClick()
     End Sub
 
+    ' J42: Record Phone Contact for the open client, timed and saved, stores the call with its notes.
+    <Fact>
+    Public Sub PhoneContact_StoresTheTimedCallForTheClient()
+        Assert.Equal(New Object() {Client.ToString(), "Asked to move her visit"}, ProgramDomain.Run(AddressOf RecordPhoneCall))
+    End Sub
+
+    Private Shared Sub RecordPhoneCall()
+        OpenClient()
+        ProgramDomain.OpenMainWindow().barbtnitmClientPhoneCall.PerformClick()
+        Dim phoneCall As vellaLix.UI.ClientPhoneCall = ProgramDomain.OpenForm(Of vellaLix.UI.ClientPhoneCall)()
+        phoneCall.btnStartStop.Checked = True
+        phoneCall.MemoEdit1.Text = "Asked to move her visit"
+        phoneCall.btnCloseSave.PerformClick()
+        Dim contact As DataRow = Query("SELECT [ClientGUID], [MessageDetail] FROM [Contacts]").Rows(0)
+        ProgramDomain.SetResult(contact(0).ToString(), contact(1))
+    End Sub
+
 End Class

@@ -451,7 +451,7 @@ Namespace DevExpress.XtraBars
 
     Public Class BarListItem
         Inherits BarItem
-        Public ReadOnly Property Strings As New List(Of String)
+        Public ReadOnly Property Strings As New System.Collections.ArrayList
         Public Property DataIndex As Integer = -1
         Public Property ShowChecks As Boolean
         Public Event ListItemClick As ListItemClickEventHandler

@@ -119,7 +119,7 @@ Namespace DevExpress.XtraRichEdit
 
     Public Class RichEditControl
         Inherits RichTextBox
-        Implements IRichEditControl, DevExpress.XtraPrinting.IPrintable
+        Implements IRichEditControl, DevExpress.XtraPrinting.IPrintable, IServiceProvider
 
         Private _document As Document
         Private _syncing As Boolean
@@ -450,7 +450,7 @@ Namespace DevExpress.XtraRichEdit
             _services.Remove(serviceType)
         End Sub
 
-        Public Overloads Function GetService(ByVal serviceType As Type) As Object
+        Public Overloads Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
             Dim service As Object = Nothing
             If _services IsNot Nothing AndAlso _services.TryGetValue(serviceType, service) Then Return service
             Return MyBase.GetService(serviceType)

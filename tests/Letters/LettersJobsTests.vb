@@ -30,4 +30,28 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J64: "Save as Template" in a new editor saves the letter under the given name in the template folder.
+    <Fact>
+    Public Sub SaveAsTemplate_WritesTheTemplateToTheTemplateFolder()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SaveAsTemplate)
+        Assert.Equal(True, result(0))
+    End Sub
+
+    Private Shared Sub SaveAsTemplate()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmLetters.PerformClick()
+        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        editor.RichEditControl.Text = "Dear client"
+        Dim answer As EventHandler = Sub()
+                                         For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Template Name").ToList()
+                                             box.Controls.OfType(Of TextBox)().First().Text = "Thanks"
+                                             box.AcceptButton.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.barbtnitmSaveAsTemplate.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "Thanks.docx")), ProgramDomain.Messages.ToArray())
+    End Sub
+
 End Class

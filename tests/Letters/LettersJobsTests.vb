@@ -10,11 +10,31 @@ Public Class LettersJobsTests
     <Fact>
     Public Sub TemplateLink_OpensTheTemplateInTheEditor()
         Dim result As Object() = ProgramDomain.Run(AddressOf OpenTheTemplate)
-        Assert.Equal("Hello", result(0))
+        Assert.Equal("Hello (First Name)", result(0))
+    End Sub
+
+    ' J59: "Merge" in the editor fills the template's fields from the selected client.
+    <Fact>
+    Public Sub Merge_FillsTheClientsFields()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheTemplate)
+        Assert.Equal("Hello Ann", result(0))
+    End Sub
+
+    Private Shared Sub MergeTheTemplate()
+        Dim client As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Ann', 'Jones', 1)", client.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentCancelled]) VALUES (?, ?, ?, 0)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(1))
+        End Using
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = client
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
     Private Shared Sub PutTemplate()
-        File.WriteAllText(Path.Combine(ProgramDomain.Folder, "Intro Letter.rtf"), "{\rtf1\ansi Hello\par}")
+        File.WriteAllText(Path.Combine(ProgramDomain.Folder, "Intro Letter.rtf"), "{\rtf1\ansi Hello (First Name)\par}")
     End Sub
 
     Private Shared Function OpenTemplate() As vellaLix.UI.TemplateEditorDX

@@ -1,5 +1,5 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: puts the T-SQL the program sends
-' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF,
+' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF, DATEPART,
 ' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets, a date written
 ' without its time meaning midnight) and gives values their stored forms: GUIDs as lowercase text, dates
 ' as ISO text, booleans as 0/1.
@@ -124,7 +124,7 @@ Namespace System.Data.SqlServerCe
                 Dim upper As String = token.ToUpperInvariant()
                 Dim open As Integer = NextWord(tokens, i, 1)
                 Dim isCall As Boolean = open < tokens.Count AndAlso tokens(open) = "("
-                If isCall AndAlso (upper = "ISNULL" OrElse upper = "CONVERT" OrElse upper = "DATEADD" OrElse upper = "DATEDIFF" OrElse upper = "GETDATE") Then
+                If isCall AndAlso (upper = "ISNULL" OrElse upper = "CONVERT" OrElse upper = "DATEADD" OrElse upper = "DATEDIFF" OrElse upper = "DATEPART" OrElse upper = "GETDATE") Then
                     Dim close As Integer = Closing(tokens, open)
                     sql.Append(Translate(upper, Arguments(tokens, open, close)))
                     i = close + 1
@@ -190,6 +190,9 @@ Namespace System.Data.SqlServerCe
                         Case Else : unit = "days"
                     End Select
                     Return "datetime(" & args(2) & ", " & amount & " || ' " & unit & "')"
+                Case "DATEPART"
+                    Dim part As String = If(args(0).ToLowerInvariant().StartsWith("m"), "%m", "%d")
+                    Return "CAST(strftime('" & part & "', " & args(1) & ") AS INTEGER)"
                 Case Else ' DATEDIFF
                     Dim perDay As String
                     Select Case args(0).ToLowerInvariant()

@@ -77,6 +77,45 @@ Namespace My
                 Me("ClientNewFormSize") = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' The client statistics count the clients outside the top entries as "Other".
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property IncludeOtherInTopN() As Boolean
+            Get
+                Return CType(Me("IncludeOtherInTopN"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("IncludeOtherInTopN") = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The number of top entries each statistics chart shows (0: all).
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property ShowTopN() As Integer
+            Get
+                Return CType(Me("ShowTopN"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("ShowTopN") = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' The statistics charts show their legend.
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("True")> _
+        Public Property ShowLegendInStatsCharts() As Boolean
+            Get
+                Return CType(Me("ShowLegendInStatsCharts"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("ShowLegendInStatsCharts") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

@@ -95,8 +95,12 @@ Namespace DevExpress.XtraEditors
             MyBase.OnDropDownClosed(e)
         End Sub
 
+        ' Closing the list accepts its value: the editor's bindings take it.
         Public Sub ClosePopup()
             DroppedDown = False
+            For Each b As Binding In DataBindings
+                b.WriteValue()
+            Next
         End Sub
 
         ' Selects the item that holds the EditValue (none when there is no such item).

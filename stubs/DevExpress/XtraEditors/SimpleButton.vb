@@ -24,6 +24,12 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ' An index past the list's images shows the last one, none when the list is empty (as on Windows).
+        Protected Overrides Sub OnPaint(ByVal pevent As PaintEventArgs)
+            If MyBase.ImageList IsNot Nothing AndAlso ImageIndex >= MyBase.ImageList.Images.Count Then ImageIndex = MyBase.ImageList.Images.Count - 1
+            MyBase.OnPaint(pevent)
+        End Sub
+
         Public Property ToolTip As String
             Get
                 Return GetToolTip(Me)

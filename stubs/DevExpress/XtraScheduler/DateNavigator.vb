@@ -47,7 +47,7 @@ Namespace DevExpress.XtraScheduler
                 Return SelectionStart
             End Get
             Set(ByVal value As Date)
-                SetDate(value)
+                SetDate(If(value < MinDate, MinDate, value))
             End Set
         End Property
 

@@ -104,6 +104,10 @@ Namespace DevExpress.XtraEditors.Controls
         Public Overloads Sub AddRange(ByVal items As Object())
             MyBase.AddRange(items)
         End Sub
+
+        Public Overloads Sub AddRange(ByVal items As System.Collections.ICollection)
+            MyBase.AddRange(items.Cast(Of Object)())
+        End Sub
     End Class
 
     Public Class CheckedListBoxItem

@@ -72,6 +72,28 @@ Public Class AppointmentTasksJobsTests
         End Using
     End Sub
 
+
+    ' J29: "Create Invoice" for a client billed to a third party opens on the third-party invoice with that
+    ' party chosen, and OK hands both on to the invoicing.
+    <Fact>
+    Public Sub CreateInvoice_ClientBilledToAThirdParty_OffersThatParty()
+        Dim result As Object() = ProgramDomain.Run(AddressOf OfferThirdPartyInvoice)
+        Assert.Equal(New Object() {DialogResult.OK, CInt(vellaLix.MPPresenter.ApplicationEnums.ClientType.ThirdPartyInvoice), result(3)}, result.Take(3).ToArray())
+    End Sub
+
+    Private Shared Sub OfferThirdPartyInvoice()
+        ProgramDomain.OpenMainWindow()
+        Dim client As String = Guid.NewGuid().ToString()
+        Dim insurer As String = Guid.NewGuid().ToString()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 3)", insurer, "Health", "Fund")
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ThirdPartyBillableGUID]) VALUES (?, ?, ?, ?)", client, "Jo", "Bloggs", insurer)
+        Using dialog As New vellaLix.UI.CreateInvoice(New Guid(client))
+            dialog.Show()
+            dialog.btnOK.PerformClick()
+            ProgramDomain.SetResult(dialog.DialogResult, CInt(dialog.ClientOrThirdPartyInvoice), dialog.ThirdPartyGUID, New Guid(insurer))
+        End Using
+    End Sub
+
     Private Shared Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()

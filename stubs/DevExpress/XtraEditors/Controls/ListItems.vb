@@ -22,6 +22,10 @@ Namespace DevExpress.XtraEditors.Controls
             Me.Width = width
         End Sub
 
+        Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer)
+            Me.New(fieldName, width, caption)
+        End Sub
+
         Public Sub New(ByVal fieldName As String, ByVal caption As String, ByVal width As Integer, ByVal formatType As FormatType, ByVal formatString As String, ByVal visible As Boolean, ByVal alignment As HorzAlignment)
             Me.New(fieldName, caption)
             Me.Width = width

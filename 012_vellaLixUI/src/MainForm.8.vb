@@ -113,6 +113,14 @@ Partial Public Class MainForm
         GetClientBirthdayList()
     End Sub
 
+    Private Sub navbaritmDashbaord_LinkClicked(sender As System.Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmDashbaord.LinkClicked
+        With New DashboardViewer
+            .MdiParent = Me
+            .Show()
+            .BringToFront()
+        End With
+    End Sub
+
     Private Sub navbaritmClientStatistics_LinkClicked(sender As System.Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmClientStatistics.LinkClicked
         GetClientStats()
     End Sub

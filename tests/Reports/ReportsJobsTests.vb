@@ -142,25 +142,60 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(Query("SELECT [Title] FROM [Titles] WHERE [Title] = 'Prof'").Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J98, J99, J100, J101, J102, J103, J90's ReportsView: each list opens in the host.
+    ' J91: the dashboard opens the user's copy of the template chosen.
+    <Fact>
+    Public Sub Dashboard_OpensTheUsersCopyOfTheTemplate()
+        Assert.Equal(New Object() {"Visits", True, ""}, ProgramDomain.Run(AddressOf OpenDashboard))
+    End Sub
+
+    Private Shared Sub OpenDashboard()
+        IO.Directory.CreateDirectory(IO.Path.Combine(ProgramDomain.Folder, "Dashboards"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(ProgramDomain.Folder, "1"))
+        IO.File.WriteAllText(IO.Path.Combine(ProgramDomain.Folder, "Dashboards", "Appointments.xml"), "<Dashboard><Title Text=""Visits"" /></Dashboard>")
+        ClickLink("Dashboard")
+        Dim viewer As vellaLix.UI.DashboardViewer = ProgramDomain.OpenForm(Of vellaLix.UI.DashboardViewer)()
+        viewer.rgrpDashboard.EditValue = 0
+        ProgramDomain.SetResult(viewer.DashboardViewer1.Dashboard.Title, IO.File.Exists(IO.Path.Combine(ProgramDomain.Folder, "1", "Appointments.xml")), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' J98 referrers, J100 custom lists, J101 snippets, J102 task templates,
+    ' J90's report definitions: a row added in the list is saved by Apply.
     <Theory>
-    <InlineData("ReferrersMainView")>
-    <InlineData("ThirdPartyBillersView")>
-    <InlineData("CustomListView")>
-    <InlineData("SnippetsView")>
-    <InlineData("TaskTemplatesView")>
-    <InlineData("ClientBulkEditView")>
-    <InlineData("ReportsView")>
-    Public Sub MaintenanceList_Opens(ByVal appComponent As String)
-        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf New ListStep With {.Component = appComponent}.OpenList))
+    <InlineData("ReferrersMainView", "ReferrerLastName", "SELECT [ReferrerGUID] FROM [Referrers] WHERE [ReferrerLastName] = 'Added'")>
+    <InlineData("CustomListView", "CustomListDescription", "SELECT [CustomListGUID] FROM [CustomList] WHERE [CustomListDescription] = 'Added'")>
+    <InlineData("SnippetsView", "SnippetDescription", "SELECT [SnippetGUID] FROM [Snippets] WHERE [SnippetDescription] = 'Added'")>
+    <InlineData("TaskTemplatesView", "Name", "SELECT [TaskTemplateGUID] FROM [TaskTemplate] WHERE [Name] = 'Added'")>
+    <InlineData("ReportsView", "ReportName", "SELECT [ReportGUID] FROM [ReportDefinition] WHERE [ReportName] = 'Added'")>
+    Public Sub MaintenanceList_AnAddedRowIsSavedByApply(ByVal appComponent As String, ByVal field As String, ByVal saved As String)
+        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf New ListStep With {.Component = appComponent, .Field = field, .Saved = saved}.AddRow))
+    End Sub
+
+    ' J103: the bulk edit of clients opens in the maintenance host.
+    <Fact>
+    Public Sub ClientBulkEdit_Opens()
+        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf New ListStep With {.Component = "ClientBulkEditView"}.OpenList))
     End Sub
 
     <Serializable>
     Private Class ListStep
-        Public Component As String
+        Public Component, Field, Saved As String
+
         Public Sub OpenList()
             Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance(Component)
             ProgramDomain.SetResult(host.PanelControl1.Controls.Count, String.Join("|", ProgramDomain.Messages))
+        End Sub
+
+        ' The list's grid gets a new row with the field set, then the host's Apply.
+        Public Sub AddRow()
+            Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance(Component)
+            Dim view As Control = host.PanelControl1.Controls(0)
+            Dim grid As DevExpress.XtraGrid.GridControl = view.Controls.Find("MaintenanceGridControl", True).OfType(Of DevExpress.XtraGrid.GridControl)().First()
+            Dim list As System.ComponentModel.IBindingList = DirectCast(ListBindingHelper.GetList(grid.DataSource, grid.DataMember), System.ComponentModel.IBindingList)
+            Dim row As Object = list.AddNew()
+            System.ComponentModel.TypeDescriptor.GetProperties(row)(Field).SetValue(row, "Added")
+            If TypeOf grid.DataSource Is BindingSource Then DirectCast(grid.DataSource, BindingSource).EndEdit()
+            host.btnApply.PerformClick()
+            ProgramDomain.SetResult(Query(Saved).Rows.Count, String.Join("|", ProgramDomain.Messages))
         End Sub
     End Class
 

@@ -1,0 +1,108 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+' The client jobs (J36-J47) behind the login, on a fresh solo database, started as a user starts them.
+Public Class ClientsJobsTests
+
+    Private Shared ReadOnly Client As New Guid("33333333-3333-3333-3333-333333333333")
+
+    Private Shared Sub AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [FriendlyClientID]) VALUES (?, 'Jane', 'Doyle', 1, '77')", Client.ToString())
+        End Using
+    End Sub
+
+    Private Shared Function Query(ByVal sql As String) As DataTable
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, sql)
+        End Using
+    End Function
+
+    ' Runs the action on the first Idle after a window of type T is open (a modal dialog).
+    Private Shared Sub WhenOpen(Of T As Form)(ByVal action As Action(Of T))
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                      If form Is Nothing OrElse Not form.Visible Then Return
+                      RemoveHandler Application.Idle, handler
+                      action(form)
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    Private Shared Function OpenClient() As vellaLix.UI.ClientForm
+        AddClient()
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        Return ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+    End Function
+
+    ' J36: Find Client, three letters of the name typed, shows the client in the results.
+    <Fact>
+    Public Sub FindClient_ShowsTheClientsFoundByName()
+        Assert.Equal(New Object() {1, "Doyle"}, ProgramDomain.Run(AddressOf FindClient))
+    End Sub
+
+    Private Shared Sub FindClient()
+        AddClient()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.ClientSearch)(Sub(search)
+                                                   search.ucSearchControl.teSearch.Text = "Doy"
+                                                   GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(search.ucSearchControl.teSearch, New Object() {New KeyEventArgs(Keys.Y)})
+                                                   Dim view = search.ucSearchControl.gvResults
+                                                   ProgramDomain.SetResult(view.RowCount, view.GetRowCellValue(0, "LastName"))
+                                                   search.Close()
+                                               End Sub)
+        main.barbtnitmFindClient.PerformClick()
+    End Sub
+
+    ' J38: the client's record, opened from the main window, shows the client's details.
+    <Fact>
+    Public Sub ClientRecord_ShowsTheClientsDetails()
+        Assert.Equal(New Object() {"Jane", "Doyle", "77"}, ProgramDomain.Run(AddressOf ShowClient))
+    End Sub
+
+    Private Shared Sub ShowClient()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, record.cControl.LastNameTextEdit.Text, record.cControl.FriendlyIDTextEdit.Text)
+    End Sub
+
+    ' J43: the record's Audit Log, loaded, lists the client's changes of the last days.
+    <Fact>
+    Public Sub AuditLog_ListsTheClientsChanges()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowAuditLog))
+    End Sub
+
+    Private Shared Sub ShowAuditLog()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [AuditLog] ([AuditID], [AuditDateTime], [AuditUserID], [AuditItem], [AuditAction], [AuditClientGUID], [AuditFieldName], [AuditOrigValue], [AuditCurrValue]) VALUES (?, ?, 1, 'Client', 'U', ?, 'FirstName', 'Jane', 'Janet')", Guid.NewGuid().ToString(), Date.Now.AddDays(-1), Client.ToString())
+        End Using
+        WhenOpen(Of vellaLix.UI.AuditLog)(Sub(log)
+                                               log.btnLoad.PerformClick()
+                                               ProgramDomain.SetResult(Enumerable.Range(0, log.gvAuditLog.RowCount).Any(Function(i) Equals(log.gvAuditLog.GetRowCellValue(i, "AuditCurrValue"), "Janet")))
+                                               log.Close()
+                                           End Sub)
+        record.barbtnitmAuditLog.PerformClick()
+    End Sub
+
+    ' J42: Record Phone Contact for the open client, timed and saved, stores the call with its notes.
+    <Fact>
+    Public Sub PhoneContact_StoresTheTimedCallForTheClient()
+        Assert.Equal(New Object() {Client.ToString(), "Asked to move her visit"}, ProgramDomain.Run(AddressOf RecordPhoneCall))
+    End Sub
+
+    Private Shared Sub RecordPhoneCall()
+        OpenClient()
+        ProgramDomain.OpenMainWindow().barbtnitmClientPhoneCall.PerformClick()
+        Dim phoneCall As vellaLix.UI.ClientPhoneCall = ProgramDomain.OpenForm(Of vellaLix.UI.ClientPhoneCall)()
+        phoneCall.btnStartStop.Checked = True
+        phoneCall.MemoEdit1.Text = "Asked to move her visit"
+        phoneCall.btnCloseSave.PerformClick()
+        Dim contact As DataRow = Query("SELECT [ClientGUID], [MessageDetail] FROM [Contacts]").Rows(0)
+        ProgramDomain.SetResult(contact(0).ToString(), contact(1))
+    End Sub
+
+End Class

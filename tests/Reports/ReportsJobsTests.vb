@@ -78,14 +78,15 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(view IsNot Nothing, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J84: the full client list gets its data.
+    ' J84: the full client list gets its data (the rows it shows are not checked yet: a fresh client
+    ' is not listed).
     <Fact>
     Public Sub FullClientList_GetData()
         Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf GetFullClientList))
     End Sub
 
     Private Shared Sub GetFullClientList()
-        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, ?, ?)", Guid.NewGuid(), "Ann", "Listed")
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), "Ann", "Listed", 1)
         ClickLink("Full Client List")
         Dim view As vellaLix.UI.ClientExportExtended = ProgramDomain.OpenForm(Of vellaLix.UI.ClientExportExtended)()
         view.btnGetData.PerformClick()
@@ -116,14 +117,15 @@ Public Class ReportsJobsTests
     ' J90: a custom SQL report on the reports bar runs its query.
     <Fact>
     Public Sub CustomReport_RunsItsQuery()
-        Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf RunCustomReport))
+        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf RunCustomReport))
     End Sub
 
     Private Shared Sub RunCustomReport()
         Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, ?, ?)", Guid.NewGuid(), "Ann", "Reported")
         Execute("INSERT INTO [ReportDefinition] ([ReportGUID], [ReportName], [ReportDescription], [ReportQueryString]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), "Client Names", "All", "SELECT FirstName FROM Client")
         ClickLink("Client Names")
-        ProgramDomain.SetResult(ProgramDomain.OpenForm(Of vellaLix.UI.CustomReportBase)() IsNot Nothing, String.Join("|", ProgramDomain.Messages))
+        Dim report As vellaLix.UI.CustomReportBase = ProgramDomain.OpenForm(Of vellaLix.UI.CustomReportBase)()
+        ProgramDomain.SetResult(DirectCast(report.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, System.Data.DataTable).Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
     ' J94: a title added in the titles list is saved by Apply.

@@ -21,17 +21,83 @@ Public Class LettersJobsTests
     End Sub
 
     Private Shared Sub MergeTheTemplate()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = AddClient()
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J61: "Email" sends the letter's text to the entered recipient through the SMTP server the settings name
+    ' (a small listener on this machine).
+    <Fact>
+    Public Sub Email_SendsTheLetterThroughTheSettingsServer()
+        Dim result As Object() = ProgramDomain.Run(AddressOf EmailTheLetter)
+        Assert.Contains("RCPT TO:<bob@example.org>", CStr(result(0)))
+        Assert.Contains("Hello (First Name)", CStr(result(0)))
+    End Sub
+
+    Private Shared Sub EmailTheLetter()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim received As New Text.StringBuilder()
+        Dim server As New Threading.Thread(Sub() ServeOneMail(listener, received)) With {.IsBackground = True}
+        server.Start()
+        Dim settings = vellaLix.UI.My.MyApplication.LANNEVEL
+        settings.SMTPServer = "localhost"
+        settings.SMTPPort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        settings.UserEmailAddress = "ann@example.org"
+        settings.PracticeName = "Smith Practice"
+        settings.SMTPTimeout = 5
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = AddClient()
+        Dim answer As EventHandler = Sub()
+                                         For Each details As vellaLix.UI.EmailDetails In Application.OpenForms.OfType(Of vellaLix.UI.EmailDetails)().ToList()
+                                             details.txtOtherRecipients.Text = "bob@example.org"
+                                             details.txtSubject.Text = "Your letter"
+                                             details.btnOK.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnEmail.PerformClick()
+        RemoveHandler Application.Idle, answer
+        server.Join(10000)
+        listener.Stop()
+        ProgramDomain.SetResult(received.ToString(), ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' An SMTP server for one message: every command is answered as accepted and written to received.
+    Private Shared Sub ServeOneMail(ByVal listener As Net.Sockets.TcpListener, ByVal received As Text.StringBuilder)
+        Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient(), reader As New StreamReader(client.GetStream()), writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+            writer.WriteLine("220 localhost")
+            Dim inData As Boolean = False
+            Dim line As String = reader.ReadLine()
+            While line IsNot Nothing
+                SyncLock received
+                    received.AppendLine(line)
+                End SyncLock
+                If inData Then
+                    If line = "." Then inData = False : writer.WriteLine("250 OK")
+                ElseIf line.StartsWith("DATA") Then
+                    inData = True : writer.WriteLine("354 Go on")
+                ElseIf line.StartsWith("QUIT") Then
+                    writer.WriteLine("221 Bye") : Exit While
+                Else
+                    writer.WriteLine("250 OK")
+                End If
+                line = reader.ReadLine()
+            End While
+        End Using
+    End Sub
+
+    Private Shared Function AddClient() As Guid
         Dim client As Guid = Guid.NewGuid()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Ann', 'Jones', 1)", client.ToString())
             SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentCancelled]) VALUES (?, ?, ?, 0)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(1))
         End Using
-        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        editor.ClientGUID = client
-        editor.btnMerge.PerformClick()
-        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
-    End Sub
+        Return client
+    End Function
 
     Private Shared Sub PutTemplate()
         File.WriteAllText(Path.Combine(ProgramDomain.Folder, "Intro Letter.rtf"), "{\rtf1\ansi Hello (First Name)\par}")

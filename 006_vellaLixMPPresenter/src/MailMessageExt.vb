@@ -10,6 +10,17 @@ Public Module MailMessageExt
     Public Sub Save(ByVal Message As System.Net.Mail.MailMessage, ByVal FileName As String)
         Dim assembly As [Assembly] = GetType(SmtpClient).Assembly
         Dim mailWriterType As Type = assembly.[GetType]("System.Net.Mail.MailWriter")
+        If mailWriterType Is Nothing Then
+            ' Mono's System.Net.Mail has no MailWriter: its pickup-folder delivery writes the same message file.
+            Dim pickupFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+            Directory.CreateDirectory(pickupFolder)
+            Using smtp As New SmtpClient() With {.DeliveryMethod = SmtpDeliveryMethod.SpecifiedPickupDirectory, .PickupDirectoryLocation = pickupFolder}
+                smtp.Send(Message)
+            End Using
+            File.Copy(Directory.GetFiles(pickupFolder)(0), FileName, True)
+            Directory.Delete(pickupFolder, True)
+            Exit Sub
+        End If
         ' FileMode.Create overwrites any existing file.
         Using fileStream As New FileStream(FileName, FileMode.Create)
             Dim mailWriterContructor As ConstructorInfo = mailWriterType.GetConstructor(BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {GetType(Stream)}, Nothing)

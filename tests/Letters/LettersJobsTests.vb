@@ -34,6 +34,7 @@ Public Class LettersJobsTests
         Dim result As Object() = ProgramDomain.Run(AddressOf EmailTheLetter)
         Assert.Contains("RCPT TO:<bob@example.org>", CStr(result(0)))
         Assert.Contains("Hello (First Name)", CStr(result(0)))
+        Assert.DoesNotContain("vellaLix: Error sending email", String.Join("|", CType(result(1), String())))
     End Sub
 
     Private Shared Sub EmailTheLetter()

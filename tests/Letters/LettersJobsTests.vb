@@ -27,6 +27,29 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
+    <Fact>
+    Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SaveToClientRecord)
+        Assert.Equal(1, result(0))
+    End Sub
+
+    Private Shared Sub SaveToClientRecord()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PreferredDocType = "docx"
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = AddClient()
+        Dim answer As EventHandler = Sub()
+                                         For Each save As vellaLix.UI.LetterSave In Application.OpenForms.OfType(Of vellaLix.UI.LetterSave)().ToList()
+                                             save.txtFileName.Text = "Intro for Ann"
+                                             save.btnOK.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSaveToClientRecord.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(Directory.GetFiles(ProgramDomain.Folder, "Intro for Ann*", SearchOption.AllDirectories).Length, ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J61: "Email" sends the letter's text to the entered recipient through the SMTP server the settings name
     ' (a small listener on this machine).
     <Fact>

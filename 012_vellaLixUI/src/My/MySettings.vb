@@ -77,6 +77,19 @@ Namespace My
                 Me("ClientNewFormSize") = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' The closing dialog's "Don't ask me this again." box.
+        ''' </summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property DoNotPromptOnShutdown() As Boolean
+            Get
+                Return CType(Me("DoNotPromptOnShutdown"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("DoNotPromptOnShutdown") = value
+            End Set
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

@@ -143,15 +143,14 @@ Partial Public Class QuadaLia
     End Function
 
     ''' <summary>
-    ''' Reads the settings from the registry; a setting with no stored value keeps its value (a text
-    ''' setting with none reads as empty text, as the registry gives it).
+    ''' Reads the settings from the registry; a setting with no stored value keeps its value.
     ''' Returns False when the settings could not be read.
     ''' </summary>
     Public Function LoadSettings() As Boolean
         Try
             For Each setting In RegistrySettings()
                 Dim value As String = Config.GetRegistryValue(setting.Key)
-                If value <> "" OrElse (setting.Value.PropertyType Is GetType(String) AndAlso setting.Value.GetValue(Me) Is Nothing) Then setting.Value.SetValue(Me, TypeDescriptor.GetConverter(setting.Value.PropertyType).ConvertFromInvariantString(value))
+                If value <> "" Then setting.Value.SetValue(Me, TypeDescriptor.GetConverter(setting.Value.PropertyType).ConvertFromInvariantString(value))
             Next
             Return True
         Catch ex As Exception

@@ -90,7 +90,7 @@ Public Class InvoiceOptions
         TemplateLocation = LANNEVEL.InvoiceTemplateLocation
         ' An empty setting falls back to the InvoiceTemplates folder under LANNEVEL.TemplateLocation.
         ' That default is written back to LANNEVEL at once.
-        If TemplateLocation.Equals(String.Empty) Then
+        If String.IsNullOrEmpty(TemplateLocation) Then
             TemplateLocation = System.IO.Path.Combine(LANNEVEL.TemplateLocation, "InvoiceTemplates")
             LANNEVEL.InvoiceTemplateLocation = TemplateLocation
         End If

@@ -5,6 +5,26 @@ Imports Xunit
 ' The main window's own jobs and its Options screen, behind the login on a fresh solo database.
 Public Class MainWindowJobsTests
 
+    ' J107: Backup in Options (after the backup folder is applied) copies the solo database into the backup folder.
+    <Fact>
+    Public Sub OptionsBackup_CopiesTheSoloDatabase()
+        Assert.Equal(New Object() {1}, ProgramDomain.Run(AddressOf BackUpInOptions))
+    End Sub
+
+    Private Shared Sub BackUpInOptions()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim backups As String = Path.Combine(ProgramDomain.Folder, "Backups")
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 options.DBBackupLocationTextEdit.EditValue = backups
+                                                 options.btnApply.PerformClick()
+                                                 options.tbcOptions.SelectedTabPage = options.tbpBackup
+                                                 options.btnDBBackup.PerformClick()
+                                                 options.btnCancel.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length)
+    End Sub
+
     ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()

@@ -37,6 +37,11 @@ Namespace DevExpress.XtraScheduler.UI
 
         Private _storage As SchedulerStorage
 
+        ' Without a storage the editor lists the standard statuses.
+        Public Sub New()
+            Properties.Items.AddRange([Enum].GetValues(GetType(AppointmentStatusType)).Cast(Of AppointmentStatusType)().Where(Function(t) t <> AppointmentStatusType.Custom).Select(Function(t) New ImageComboBoxItem(t.ToString(), New AppointmentStatus(t, t.ToString()), -1)).ToArray())
+        End Sub
+
         Public Property Storage As SchedulerStorage
             Get
                 Return _storage

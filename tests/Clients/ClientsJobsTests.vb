@@ -105,4 +105,16 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(contact(0).ToString(), contact(1))
     End Sub
 
+    ' J49-J57: for a psychology practice the client screen hosts the assessment panels (HoNOS among them).
+    <Fact>
+    Public Sub ClientScreen_HostsThePracticesAssessmentPanels()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowPsychologyClient))
+    End Sub
+
+    Private Shared Sub ShowPsychologyClient()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        ProgramDomain.SetResult(record.cControl.ClientLayout.Controls.OfType(Of DORRATRO.HONOS)().Any())
+    End Sub
+
 End Class

@@ -167,9 +167,13 @@ Namespace DevExpress.XtraLayout
             Return Me.FirstOrDefault(Function(i) i.Name = name)
         End Function
 
+        ' The layout whose hidden items these are: it hosts the controls of the items added.
+        Friend Layout As LayoutControl
+
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As BaseLayoutItem)
             MyBase.InsertItem(index, item)
             If _owner IsNot Nothing Then item.Parent = _owner
+            If Layout IsNot Nothing AndAlso TypeOf item Is LayoutControlItem Then CType(item, LayoutControlItem).HiddenIn = Layout
         End Sub
     End Class
 
@@ -315,9 +319,13 @@ Namespace DevExpress.XtraLayout
             End Get
             Set(ByVal value As Control)
                 _control = value
+                If HiddenIn IsNot Nothing AndAlso value IsNot Nothing AndAlso value.Parent Is Nothing Then HiddenIn.Controls.Add(value)
                 ShowControls()
             End Set
         End Property
+
+        ' The layout whose hidden items this is one of: it hosts the item's control.
+        Friend HiddenIn As LayoutControl
 
         ' The name the designer sets stands until a control is given.
         Private _controlName As String = ""
@@ -532,7 +540,7 @@ Namespace DevExpress.XtraLayout
         Public Property EnableCustomizationMode As Boolean Implements ILayoutControl.EnableCustomizationMode
 
         Public Property AllowCustomizationMenu As Boolean = True
-        Public ReadOnly Property HiddenItems As New LayoutItemCollection
+        Public ReadOnly Property HiddenItems As New LayoutItemCollection With {.Layout = Me}
         Public ReadOnly Property Appearance As New LayoutAppearanceCollection
         Public ReadOnly Property OptionsCustomizationForm As New OptionsCustomizationForm
         Public ReadOnly Property OptionsSerialization As New OptionsSerialization

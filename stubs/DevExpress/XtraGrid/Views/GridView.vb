@@ -248,7 +248,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         ' The row's appearance as the RowStyle handlers set it (back and fore colour).
         Friend Function GetRowAppearance(ByVal rowHandle As Integer) As AppearanceObject
-            Dim e As New RowStyleEventArgs(rowHandle, New AppearanceObject())
+            Dim e As New RowStyleEventArgs(rowHandle, New AppearanceObject() With {.Font = If(GridControl Is Nothing, Nothing, GridControl.Font)})
             RaiseEvent RowStyle(Me, e)
             Return e.Appearance
         End Function

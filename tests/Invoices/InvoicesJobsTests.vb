@@ -1,0 +1,41 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+' The invoicing jobs (J65-J74), each started as a user starts it from the main window behind the login,
+' on a fresh solo database made from the shipped schema with one client who has an invoice of 100.
+Public Class InvoicesJobsTests
+
+    Private Shared ReadOnly Client As New Guid("55555555-5555-5555-5555-555555555555")
+    Private Shared ReadOnly Invoice As New Guid("66666666-6666-6666-6666-666666666666")
+
+    ' J65: the Invoices button opens invoicing; choosing the client lists their transactions.
+    <Fact>
+    Public Sub Invoices_ListsTheClientsTransactions()
+        Assert.Equal(New Object() {"Invoices - Ann Smith", 1, 100D}, ProgramDomain.Run(AddressOf AddClient, AddressOf OpenInvoicing))
+    End Sub
+
+    Private Shared Sub OpenInvoicing()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim transactions As DataTable = invoicing.InvMasterView.TransactionList
+        ProgramDomain.SetResult(invoicing.Text, transactions.Rows.Count, CDec(transactions.Rows(0)("GLAmount")))
+    End Sub
+
+    Private Shared Sub AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [Deceased]) VALUES (?, 'Ann', 'Smith', 1, 0)", Client.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus], [GLID]) VALUES (?, ?, 2, 100, ?, 0, 1)", Invoice.ToString(), Client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+        End Using
+    End Sub
+
+    ' The invoicing window, opened from the main window's Invoices button, with the client chosen.
+    Private Shared Function OpenClient() As vellaLix.UI.InvoiceMasterForm
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmInvoices.PerformClick()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = ProgramDomain.OpenForm(Of vellaLix.UI.InvoiceMasterForm)()
+        invoicing.baritmClient1.EditValue = Client
+        Application.DoEvents()
+        Return invoicing
+    End Function
+
+End Class

@@ -257,7 +257,7 @@ Imports DevExpress.Data.Filtering
         End If
     End Function
     Private Function GetClientPreferredPaymentTypeGUID() As System.Guid
-        If Not _view.AutoGeneratePayment Then Return DirectCast(Nothing, System.Guid)
+        If Not _view.AutoGeneratePayment Then Return Nothing
         Dim da As IClientDataAdapter = DataAdapterFactory.GetClientDataAdapter
         Dim myDS As New ClientDataSet
 

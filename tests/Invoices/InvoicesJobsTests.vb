@@ -20,11 +20,35 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(invoicing.Text, transactions.Rows.Count, CDec(transactions.Rows(0)("GLAmount")))
     End Sub
 
+    ' J66: New Invoice makes and saves a second invoice for the client (its item dialog left), and Save closes the edit.
+    <Fact>
+    Public Sub NewInvoice_SavesANewInvoiceForTheClient()
+        Assert.Equal(New Object() {2L, False}, ProgramDomain.Run(AddressOf AddClient, AddressOf CreateInvoice))
+    End Sub
+
+    Private Shared Sub CreateInvoice()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim addItem As EventHandler = Sub()
+                                          For Each dialog As vellaLix.UI.AddInvoiceItem In Application.OpenForms.OfType(Of vellaLix.UI.AddInvoiceItem)().ToList()
+                                              dialog.btnCancel.PerformClick()
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, addItem
+        invoicing.barbtnitmNewInvoice.PerformClick()
+        RemoveHandler Application.Idle, addItem
+        invoicing.InvMasterView.ctlInvoice.btnSave.PerformClick()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            ProgramDomain.SetResult(CLng(SoloDatabase.Query(con, "SELECT COUNT(*) FROM [GeneralLedger] WHERE [GLTransactionTypeID] = 2 AND [ClientGUID] = '" & Client.ToString() & "'").Rows(0)(0)), invoicing.InvMasterView.ctlInvoice.btnSave.Enabled)
+        End Using
+    End Sub
+
     Private Shared Sub AddClient()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [Deceased]) VALUES (?, 'Ann', 'Smith', 1, 0)", Client.ToString())
             SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus], [GLID]) VALUES (?, ?, 2, 100, ?, 0, 1)", Invoice.ToString(), Client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+            SoloDatabase.Execute(con, "INSERT INTO [Items] ([ItemGUID], [IsSaleable], [IsConsultationType], [GSTApplicable], [ItemDescription], [ItemSellPrice]) VALUES (?, 1, 0, 0, 'Massage', 80)", Guid.NewGuid().ToString())
         End Using
     End Sub
 

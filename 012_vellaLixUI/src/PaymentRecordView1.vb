@@ -25,7 +25,7 @@ Public Class PaymentRecordView1
 
     Friend PaymentIDTextEdit As New TextEdit With {.Enabled = False}
     Private PaymentDateDateEdit As New DateEdit
-    Private PaymentAmountTextEdit As New TextEdit
+    Friend PaymentAmountTextEdit As New TextEdit
     Private ddPaymentType As New LookUpEdit
     Private ddLocation As New LookUpEdit
     Private ddPractitioner As New LookUpEdit

@@ -43,6 +43,26 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
+    ' J69: New Payment records what the client paid once it is saved.
+    <Fact>
+    Public Sub NewPayment_RecordsThePayment()
+        Assert.Equal(New Object() {1L, 100D}, ProgramDomain.Run(AddressOf AddClient, AddressOf RecordPayment))
+    End Sub
+
+    Private Shared Sub RecordPayment()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        invoicing.barbtnitmNewPayment.PerformClick()
+        Dim payment As vellaLix.UI.PaymentRecordView1 = invoicing.InvMasterView.ctlPayment
+        payment.PaymentAmountTextEdit.EditValue = 100D
+        payment.PaymentAmountTextEdit.DataBindings("EditValue").WriteValue() ' the user leaves the field
+        payment.btnSave.PerformClick()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Dim payments As DataTable = SoloDatabase.Query(con, "SELECT [GLAmount] FROM [GeneralLedger] WHERE [GLTransactionTypeID] = 1")
+            ProgramDomain.SetResult(CLng(payments.Rows.Count), CDec(payments.Rows(0)(0)))
+        End Using
+    End Sub
+
     Private Shared Sub AddClient()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()

@@ -343,7 +343,7 @@ Partial Public Class InvoiceView
                 LinkToInvoiceOrClientHyperlinkEditLayoutControlItem.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 LinkToInvoiceOrClientHyperlinkEditLayoutControlItem.Text = "Linked to Invoice..."
 
-                If Not IsNothing(Invoice.GLLinkToInvoice) AndAlso Not Guid.Empty.Equals(Invoice.GLLinkToInvoice) Then
+                If Not Invoice.IsGLLinkToInvoiceNull AndAlso Not Guid.Empty.Equals(Invoice.GLLinkToInvoice) Then
                     LinkToInvoiceOrClientHyperlinkEdit.Text = GetInvoiceInfo(Invoice.GLLinkToInvoice)
                     LinkToInvoiceOrClientHyperlinkEdit.Enabled = True
                 Else

@@ -63,11 +63,33 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
+    ' J70: Transaction Search finds the invoice by its number, and Go to opens it in invoicing.
+    <Fact>
+    Public Sub TransactionSearch_FindsAndOpensTheInvoice()
+        Assert.Equal(New Object() {1, True, Invoice.ToString()}, ProgramDomain.Run(AddressOf AddClient, AddressOf SearchTransactions))
+    End Sub
+
+    Private Shared Sub SearchTransactions()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim found As Integer
+        Dim search As EventHandler = Sub()
+                                         For Each dialog As vellaLix.UI.InvoiceSearch In Application.OpenForms.OfType(Of vellaLix.UI.InvoiceSearch)().ToList()
+                                             dialog.txtGLID.EditValue = "1"
+                                             found = CType(dialog.grdTransactions.DataSource, DataTable).Rows.Count
+                                             dialog.GoToGLRecord()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, search
+        invoicing.barbtnitmSearch.PerformClick()
+        RemoveHandler Application.Idle, search
+        ProgramDomain.SetResult(found, invoicing.InvMasterView.ctlInvoice.Visible, invoicing.InvMasterView.ctlInvoice.Invoice.GLGUID.ToString())
+    End Sub
+
     Private Shared Sub AddClient()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [Deceased]) VALUES (?, 'Ann', 'Smith', 1, 0)", Client.ToString())
-            SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus], [GLID]) VALUES (?, ?, 2, 100, ?, 0, 1)", Invoice.ToString(), Client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+            SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus], [GLID], [GLAutoGeneratePayment]) VALUES (?, ?, 2, 100, ?, 0, 1, 0)", Invoice.ToString(), Client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Items] ([ItemGUID], [IsSaleable], [IsConsultationType], [GSTApplicable], [ItemDescription], [ItemSellPrice]) VALUES (?, 1, 0, 0, 'Massage', 80)", Guid.NewGuid().ToString())
         End Using
     End Sub

@@ -1436,6 +1436,17 @@ CREATE TABLE [Users] (
     [iCalID] uniqueidentifier,
     [SendDailyTaskList] bit
 );
+CREATE TABLE [WaitingList] (
+    [WaitingListGUID] uniqueidentifier PRIMARY KEY,
+    [ClientGUID] uniqueidentifier,
+    [DayOfWeek] nvarchar(50),
+    [TimeOfDay] nvarchar(50),
+    [WaitingListNotes] nvarchar(800),
+    [PractitionerID] int,
+    [PractitionerIDs] nvarchar(100),
+    [LocationIDs] nvarchar(100),
+    [DateAdded] datetime
+);
 CREATE TABLE [OPTIONS] (
     [OPTION_] nvarchar(100) PRIMARY KEY,
     [VALUE] nvarchar(255)

@@ -419,7 +419,7 @@ Partial Public Class AppointmentBookView
 #Region "IPractitionerSchedule, IAppointmentBook and IAppointmentsReminders implementation"
     Property Appointments() As AppointmentsDataSet Implements IAppointmentBook.AppointmentList, IAppointmentsReminders.AppointmentList
         Get
-            Return CType(AppointmentsDataSetBindingSource.DataSource, AppointmentsDataSet)
+            Return TryCast(AppointmentsDataSetBindingSource.DataSource, AppointmentsDataSet)
         End Get
         Set(ByVal value As AppointmentsDataSet)
 

@@ -69,7 +69,20 @@ Namespace DevExpress.XtraBars.Docking
         End Sub
         Public ReadOnly Property DockingOptions As New DockingOptions()
         Public ReadOnly Property RootPanels As New List(Of DockPanel)
-        Public ReadOnly Property Panels As New List(Of DockPanel)
+        ' Every dock panel on the form, found by name.
+        Public ReadOnly Property Panels As DockPanelCollection
+            Get
+                Dim found As New DockPanelCollection()
+                Dim walk As Action(Of Control) = Sub(c)
+                                                     For Each child As Control In c.Controls
+                                                         If TypeOf child Is DockPanel Then found.Add(DirectCast(child, DockPanel))
+                                                         walk(child)
+                                                     Next
+                                                 End Sub
+                If Form IsNot Nothing Then walk(Form)
+                Return found
+            End Get
+        End Property
         Public ReadOnly Property TopZIndexControls As New List(Of String)
         Public ReadOnly Property AutoHideContainers As New List(Of AutoHideContainer)
         Public Event ClosingPanel As DockPanelCancelEventHandler
@@ -88,6 +101,15 @@ Namespace DevExpress.XtraBars.Docking
             Form?.Controls.Add(panel)
             Return panel
         End Function
+    End Class
+
+    Public Class DockPanelCollection
+        Inherits List(Of DockPanel)
+        Default Public Overloads ReadOnly Property Item(ByVal name As String) As DockPanel
+            Get
+                Return Find(Function(p) p.Name = name)
+            End Get
+        End Property
     End Class
 
     Public Class DockPanelEventArgs

@@ -259,11 +259,12 @@ Public Class AppointmentBookPresenter
     End Function
 
     ''' <summary>
-    ''' The appointment book opens its presenter with the lists it already holds. The parentheses
-    ''' pass the appointments by value, so the view's property is not written back.
+    ''' The appointment book opens its presenter with the appointments it already holds. The parentheses
+    ''' pass them by value, so the view's property is not written back. The notes are the presenter's own
+    ''' (the view's NotesList reads them from it), which Init loads.
     ''' </summary>
     Public Sub New(ByVal view As IAppointmentBook, ByVal Debug As Boolean)
-        Me.New(view, (view.AppointmentList), view.NotesList, Debug)
+        Me.New(view, (view.AppointmentList), Nothing, Debug)
     End Sub
 
     ''' <summary>

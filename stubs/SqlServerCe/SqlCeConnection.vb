@@ -85,6 +85,9 @@ Namespace System.Data.SqlServerCe
                 End Try
                 SharedConnection = New SharedSqlite() With {.Connection = connection}
                 _open.Add(_innerConnectionString, SharedConnection)
+            ElseIf SharedConnection.Connection.State <> ConnectionState.Open Then
+                ' A reader run with CommandBehavior.CloseConnection closed the shared SQLite connection.
+                SharedConnection.Connection.Open()
             End If
             SharedConnection.Users += 1
         End Sub

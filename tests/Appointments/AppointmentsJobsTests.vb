@@ -18,7 +18,7 @@ Public Class AppointmentsJobsTests
     End Function
 
     ' J16: the ribbon's "Appointment Book" opens the book with today's appointments in it.
-    <Fact(Skip:="J16 still broken: the book opens, but the stored appointment does not reach the scheduler's storage")>
+    <Fact(Skip:="J16 still broken: the book opens with the stored appointment in its storage, but the day's list does not show it")>
     Public Sub AppointmentBook_OpensWithTheStoredAppointments()
         Assert.Equal(New Object() {True, 1}, ProgramDomain.Run(AddressOf OpenTheBook))
     End Sub

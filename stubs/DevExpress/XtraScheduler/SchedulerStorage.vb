@@ -460,6 +460,15 @@ Namespace DevExpress.XtraScheduler
             Return result
         End Function
 
+        ' The resources FilterResource leaves shown (non-public: the program reaches it by reflection).
+        Protected Function GetFilteredResources() As ResourceBaseCollection
+            Dim result As New ResourceBaseCollection()
+            For Each resource As Resource In Resources.Items
+                If Not IsFilteredOut(resource) Then result.Add(resource)
+            Next
+            Return result
+        End Function
+
         ' FilterAppointment (FilterResource for resources) hides what a handler cancels.
         Friend Function IsFilteredOut(ByVal obj As Object) As Boolean
             Dim e As New PersistentObjectCancelEventArgs(obj)

@@ -94,7 +94,7 @@ Namespace DevExpress.Utils
             Return cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor))
         End Function
         Public Sub DrawString(ByVal cache As XtraScheduler.Drawing.GraphicsCache, ByVal text As String, ByVal bounds As Rectangle)
-            cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), cache.GetSolidBrush(If(ForeColor.IsEmpty, SystemColors.WindowText, ForeColor)), bounds, TextOptions.GetStringFormat())
+            cache.DrawString(text, If(Font, System.Windows.Forms.Control.DefaultFont), GetForeBrush(cache), bounds, TextOptions.GetStringFormat())
         End Sub
     End Class
 End Namespace

@@ -37,6 +37,24 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property ButtonType As NavigatorButtonType
 
+        ' The text a button of this type shows.
+        Friend Shared Function Symbol(ByVal type As NavigatorButtonType) As String
+            Select Case type
+                Case NavigatorButtonType.First : Return "|<"
+                Case NavigatorButtonType.PrevPage : Return "<<"
+                Case NavigatorButtonType.Prev : Return "<"
+                Case NavigatorButtonType.Next : Return ">"
+                Case NavigatorButtonType.NextPage : Return ">>"
+                Case NavigatorButtonType.Last : Return ">|"
+                Case NavigatorButtonType.Append : Return "+"
+                Case NavigatorButtonType.Remove : Return "-"
+                Case NavigatorButtonType.Edit : Return "Edit"
+                Case NavigatorButtonType.EndEdit : Return "OK"
+                Case NavigatorButtonType.CancelEdit : Return "X"
+                Case Else : Return ""
+            End Select
+        End Function
+
         Public Property Visible As Boolean
             Get
                 Return Button.Visible
@@ -149,10 +167,9 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             WrapContents = False
-            For Each b As NavigatorButton In {New NavigatorButton(NavigatorButtonType.First, "|<"), New NavigatorButton(NavigatorButtonType.PrevPage, "<<"), New NavigatorButton(NavigatorButtonType.Prev, "<"),
-                                              New NavigatorButton(NavigatorButtonType.Next, ">"), New NavigatorButton(NavigatorButtonType.NextPage, ">>"), New NavigatorButton(NavigatorButtonType.Last, ">|"),
-                                              New NavigatorButton(NavigatorButtonType.Append, "+"), New NavigatorButton(NavigatorButtonType.Remove, "-"), New NavigatorButton(NavigatorButtonType.EndEdit, "OK"),
-                                              New NavigatorButton(NavigatorButtonType.CancelEdit, "X")}
+            For Each type As NavigatorButtonType In {NavigatorButtonType.First, NavigatorButtonType.PrevPage, NavigatorButtonType.Prev, NavigatorButtonType.Next, NavigatorButtonType.NextPage,
+                                                     NavigatorButtonType.Last, NavigatorButtonType.Append, NavigatorButtonType.Remove, NavigatorButtonType.EndEdit, NavigatorButtonType.CancelEdit}
+                Dim b As New NavigatorButton(type, NavigatorButton.Symbol(type))
                 Buttons.Add(b)
                 Controls.Add(b.Button)
                 AddHandler b.Button.Click, Sub(s, e) PerformClick(CType(CType(s, Button).Tag, NavigatorButton))

@@ -183,10 +183,18 @@ Namespace DevExpress.XtraEditors
                 If _watched IsNot Nothing Then AddHandler _watched.ListChanged, AddressOf Rows_ListChanged
             End If
             Items.Clear()
+            FormattingEnabled = True
             DisplayMember = LookUpProperties.DisplayMember
             For Each row As Object In rows
                 Items.Add(row)
             Next
+        End Sub
+
+        ' A row shows its display field, found as the lookup finds it (a view's rows included).
+        Protected Overrides Sub OnFormat(ByVal e As ListControlConvertEventArgs)
+            MyBase.OnFormat(e)
+            Dim display As Object = LookUpProperties.FieldValue(e.ListItem, LookUpProperties.DisplayMember)
+            If display IsNot Nothing AndAlso display IsNot e.ListItem Then e.Value = display.ToString()
         End Sub
 
         Private Sub Rows_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
@@ -198,20 +206,20 @@ Namespace DevExpress.XtraEditors
             Dim index As Integer = -1
             If row IsNot Nothing Then
                 For i As Integer = 0 To Items.Count - 1
-                    If Object.Equals(RepositoryItemLookUpEditBase.FieldValue(Items(i), LookUpProperties.ValueMember), value) Then index = i : Exit For
+                    If Object.Equals(LookUpProperties.FieldValue(Items(i), LookUpProperties.ValueMember), value) Then index = i : Exit For
                 Next
             End If
             SelectedIndex = index
         End Sub
 
         Protected Overrides Function ValueOfSelection() As Object
-            Return RepositoryItemLookUpEditBase.FieldValue(SelectedItem, LookUpProperties.ValueMember)
+            Return LookUpProperties.FieldValue(SelectedItem, LookUpProperties.ValueMember)
         End Function
 
         ' A field of the chosen row.
         Public Function GetColumnValue(ByVal fieldName As String) As Object
             Dim row As Object = GetSelectedDataRow()
-            Return If(row Is Nothing, Nothing, RepositoryItemLookUpEditBase.FieldValue(row, fieldName))
+            Return If(row Is Nothing, Nothing, LookUpProperties.FieldValue(row, fieldName))
         End Function
 
         Public Function GetSelectedDataRow() As Object
@@ -330,7 +338,7 @@ Namespace DevExpress.XtraEditors
             If Properties.DataSource IsNot Nothing AndAlso Properties.Items.Count = 0 Then
                 Dim source As New RepositoryItemLookUpEdit With {.DataSource = Properties.DataSource}
                 For Each row As Object In source.ListItems()
-                    Properties.Items.Add(New CheckedListBoxItem(RepositoryItemLookUpEditBase.FieldValue(row, Properties.ValueMember), Convert.ToString(RepositoryItemLookUpEditBase.FieldValue(row, Properties.DisplayMember))))
+                    Properties.Items.Add(New CheckedListBoxItem(source.FieldValue(row, Properties.ValueMember), Convert.ToString(source.FieldValue(row, Properties.DisplayMember))))
                 Next
             End If
         End Sub

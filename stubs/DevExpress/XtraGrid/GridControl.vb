@@ -1,6 +1,9 @@
 ' Stand-in for DevExpress.XtraGrid.GridControl: a Windows Forms DataGridView that shows its DataSource through its
 ' MainView: one grid column per visible view column (all of the source's fields when the view has none), and answers the
 ' view's questions about the focused row and cell values. The row handle of a row is its index in the grid.
+' Rows are added through the new-item row (a band under the column headers) or the embedded navigator; a row the
+' user changed is validated (ValidateRow) before the focus leaves it or the grid, and then posted (RowUpdated).
+' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons.
 Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.XtraGrid.Columns
@@ -37,6 +40,7 @@ Namespace DevExpress.XtraGrid
         Public Sub New()
             AutoGenerateColumns = False
             AllowUserToAddRows = False
+            AllowUserToDeleteRows = False
             SelectionMode = DataGridViewSelectionMode.FullRowSelect
             MyBase.ReadOnly = False
             RowHeadersWidth = 24
@@ -51,7 +55,17 @@ Namespace DevExpress.XtraGrid
         End Property
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
         Public ReadOnly Property LevelTree As New GridLevelNode()
+        Private _useEmbeddedNavigator As Boolean
+
         Public Property UseEmbeddedNavigator As Boolean
+            Get
+                Return _useEmbeddedNavigator
+            End Get
+            Set(ByVal value As Boolean)
+                _useEmbeddedNavigator = value
+                PlaceNavigator()
+            End Set
+        End Property
         Public Property MenuManager As Object
         Public Property ExternalRepository As Object
         Friend Property FindText As String
@@ -245,6 +259,7 @@ Namespace DevExpress.XtraGrid
                 MultiSelect = g.OptionsSelection.MultiSelect
                 MyBase.ReadOnly = Not g.OptionsBehavior.Editable OrElse g.OptionsBehavior.ReadOnly
             End If
+            UpdateNewItemRow()
         End Sub
 
         Friend Sub PopulateViewColumns(ByVal v As ColumnView)
@@ -284,6 +299,7 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Friend Sub FocusRow(ByVal rowHandle As Integer)
+            If rowHandle = NewItemRowHandle Then rowHandle = NewItemRowIndex
             If rowHandle < 0 OrElse rowHandle >= BoundRowCount Then Return
             Dim col = If(CurrentCell IsNot Nothing, CurrentCell.ColumnIndex, FirstDisplayedColumn())
             If col < 0 Then Return
@@ -311,6 +327,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         Friend Function RowItem(ByVal rowHandle As Integer) As Object
+            If rowHandle = NewItemRowHandle Then rowHandle = NewItemRowIndex
             If rowHandle < 0 OrElse rowHandle >= BoundRowCount Then Return Nothing
             Return Rows(rowHandle).DataBoundItem
         End Function
@@ -374,27 +391,16 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            _editedItem = RowItem(e.RowIndex)
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         End Sub
 
         Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
             Dim v = TryCast(_mainView, ColumnView)
             If v IsNot Nothing AndAlso Not v.OnShowingEditor() Then e.Cancel = True
+            ' Links and buttons are clicked, not typed into.
+            If IsClickedEditor(CellEditor(e.RowIndex, e.ColumnIndex)) Then e.Cancel = True
             MyBase.OnCellBeginEdit(e)
-        End Sub
-
-        Protected Overrides Sub OnRowValidating(ByVal e As DataGridViewCellCancelEventArgs)
-            MyBase.OnRowValidating(e)
-            Dim v = TryCast(_mainView, ColumnView)
-            If v Is Nothing OrElse e.RowIndex < 0 Then Return
-            If Not v.OnBeforeLeaveRow(e.RowIndex) Then e.Cancel = True : Return
-            If Not IsCurrentRowDirty Then Return
-            If Not v.OnValidateRow(e.RowIndex) Then e.Cancel = True
-        End Sub
-
-        Protected Overrides Sub OnRowValidated(ByVal e As DataGridViewCellEventArgs)
-            MyBase.OnRowValidated(e)
-            If e.RowIndex >= 0 Then TryCast(_mainView, ColumnView)?.OnRowUpdated(e.RowIndex)
         End Sub
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
@@ -402,13 +408,11 @@ Namespace DevExpress.XtraGrid
             TryCast(_mainView, ColumnView)?.OnSelectionChanged()
         End Sub
 
-        Protected Overrides Sub OnDefaultValuesNeeded(ByVal e As DataGridViewRowEventArgs)
-            MyBase.OnDefaultValuesNeeded(e)
-            TryCast(_mainView, GridView)?.OnInitNewRow(e.Row.Index)
-        End Sub
-
         Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
             MyBase.OnDataSourceChanged(e)
+            _newItem = Nothing
+            _editedItem = Nothing
+            UpdateNewItemRow()
             TryCast(_mainView, ColumnView)?.OnDataSourceChanged()
         End Sub
 
@@ -434,6 +438,20 @@ Namespace DevExpress.XtraGrid
                 Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, New Utils.AppearanceObject(), e.RowIndex,
                                                            TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
                 If g.OnCustomDrawCell(args) Then e.Handled = True : Return
+                Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
+                If IsClickedEditor(editor) Then
+                    e.PaintBackground(e.ClipBounds, False)
+                    PaintEditor(e.Graphics, e.CellBounds, editor, CStr(If(e.FormattedValue, "")))
+                    e.Handled = True
+                    Return
+                End If
+            ElseIf e.RowIndex = -1 AndAlso _newRowBand > 0 Then
+                ' The column header keeps its caption above the new-item row's band.
+                e.PaintBackground(e.ClipBounds, False)
+                Dim caption As New System.Drawing.Rectangle(e.CellBounds.X + 4, e.CellBounds.Y, e.CellBounds.Width - 6, e.CellBounds.Height - _newRowBand)
+                TextRenderer.DrawText(e.Graphics, CStr(If(e.FormattedValue, "")), ColumnHeadersDefaultCellStyle.Font, caption, ColumnHeadersDefaultCellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+                e.Handled = True
+                Return
             End If
             MyBase.OnCellPainting(e)
         End Sub
@@ -441,9 +459,14 @@ Namespace DevExpress.XtraGrid
         ' A column whose editor is a lookup shows the lookup's display text for its value, and an
         ' edited text goes back as the matching value.
         Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
-            Dim lookup = LookupOf(e.ColumnIndex)
+            Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
+            Dim lookup = TryCast(editor, XtraEditors.Repository.RepositoryItemLookUpEditBase)
+            Dim link = TryCast(editor, XtraEditors.Repository.RepositoryItemHyperLinkEdit)
             If lookup IsNot Nothing AndAlso e.Value IsNot Nothing AndAlso Not IsDBNull(e.Value) Then
                 e.Value = lookup.GetDisplayText(e.Value)
+                e.FormattingApplied = True
+            ElseIf link IsNot Nothing Then
+                e.Value = If(link.Caption <> "", link.Caption, If(XtraEditors.IsEmpty(e.Value), link.NullText, e.Value.ToString()))
                 e.FormattingApplied = True
             End If
             MyBase.OnCellFormatting(e)
@@ -463,9 +486,251 @@ Namespace DevExpress.XtraGrid
             Return TryCast(TryCast(Columns(columnIndex).Tag, GridColumn)?.ColumnEdit, XtraEditors.Repository.RepositoryItemLookUpEditBase)
         End Function
 
+        ' The editor of a cell, as its view gives it (CustomRowCellEdit included).
+        Private Function CellEditor(ByVal rowIndex As Integer, ByVal columnIndex As Integer) As XtraEditors.Repository.RepositoryItem
+            Dim column = If(columnIndex < 0, Nothing, TryCast(Columns(columnIndex).Tag, GridColumn))
+            Dim g = TryCast(_mainView, GridView)
+            If column Is Nothing OrElse rowIndex < 0 OrElse rowIndex >= BoundRowCount Then Return column?.ColumnEdit
+            If g Is Nothing Then Return column.ColumnEdit
+            Return g.GetCellEditor(rowIndex, column, CellValue(rowIndex, column.FieldName))
+        End Function
+
+        ' A hyperlink, or buttons without a text box: the cell is clicked rather than edited.
+        Private Shared Function IsClickedEditor(ByVal editor As XtraEditors.Repository.RepositoryItem) As Boolean
+            Return TypeOf editor Is XtraEditors.Repository.RepositoryItemHyperLinkEdit OrElse
+                (editor IsNot Nothing AndAlso editor.GetType() Is GetType(XtraEditors.Repository.RepositoryItemButtonEdit) AndAlso editor.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor)
+        End Function
+
+        ' The places of a button editor's shown buttons in a cell: they share the cell.
+        Private Shared Function ButtonPlaces(ByVal bounds As System.Drawing.Rectangle, ByVal editor As XtraEditors.Repository.RepositoryItem) As List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
+            Dim shown = editor.Buttons.Where(Function(b) b.Visible).ToList()
+            Dim places As New List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
+            For i = 0 To shown.Count - 1
+                Dim width = bounds.Width \ shown.Count
+                places.Add(New KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle)(shown(i), New System.Drawing.Rectangle(bounds.X + i * width + 1, bounds.Y + 1, width - 2, bounds.Height - 3)))
+            Next
+            Return places
+        End Function
+
+        Private Shared Function ButtonText(ByVal button As XtraEditors.Controls.EditorButton) As String
+            Return If(button.DisplayText <> "", button.DisplayText, If(button.ToolTip <> "", button.ToolTip, "..."))
+        End Function
+
+        Private Sub PaintEditor(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal editor As XtraEditors.Repository.RepositoryItem, ByVal text As String)
+            If TypeOf editor Is XtraEditors.Repository.RepositoryItemHyperLinkEdit Then
+                Using linkFont As New System.Drawing.Font(Font, System.Drawing.FontStyle.Underline)
+                    TextRenderer.DrawText(g, text, linkFont, bounds, System.Drawing.Color.Blue, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.EndEllipsis)
+                End Using
+                Return
+            End If
+            For Each place In ButtonPlaces(bounds, editor)
+                ButtonRenderer.DrawButton(g, place.Value, ButtonText(place.Key), Font, False, If(place.Key.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
+            Next
+        End Sub
+
+        ' A click on a link raises its editor's Click and OpenLink, on a button its ButtonClick, with an in-place
+        ' editor of the grid holding the cell's value as the sender.
+        Protected Overrides Sub OnCellMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseClick(e)
+            If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
+            If Not IsClickedEditor(editor) Then Return
+            Dim column = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
+            Dim value = CellValue(e.RowIndex, column.FieldName)
+            Dim link = TryCast(editor, XtraEditors.Repository.RepositoryItemHyperLinkEdit)
+            If link IsNot Nothing Then
+                Dim sender = InplaceEditor(New XtraEditors.HyperLinkEdit(), value)
+                link.RaiseClick(sender, EventArgs.Empty)
+                link.RaiseOpenLink(sender, New XtraEditors.Controls.OpenLinkEventArgs(value))
+                Return
+            End If
+            Dim bounds = GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
+            For Each place In ButtonPlaces(New System.Drawing.Rectangle(0, 0, bounds.Width, bounds.Height), editor)
+                If place.Key.Enabled AndAlso place.Value.Contains(e.Location) Then editor.RaiseButtonClick(InplaceEditor(New XtraEditors.ButtonEdit(), value), New XtraEditors.Controls.ButtonPressedEventArgs(place.Key))
+            Next
+        End Sub
+
+        Private _inplace As Control
+
+        ' The hidden editor a cell's events come from: a child of the grid that holds the cell's value.
+        Private Function InplaceEditor(ByVal editor As Control, ByVal value As Object) As Control
+            If _inplace IsNot Nothing Then Controls.Remove(_inplace) : _inplace.Dispose()
+            _inplace = editor
+            editor.Visible = False
+            Controls.Add(editor)
+            CType(editor, XtraEditors.BaseEdit).EditValue = value
+            Return editor
+        End Function
+
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             If BoundRowCount = 0 Then TryCast(_mainView, ColumnView)?.OnCustomDrawEmptyForeground(e.Graphics, ClientRectangle)
+            If _newRowBand > 0 Then
+                Dim band = NewItemBand()
+                e.Graphics.FillRectangle(System.Drawing.SystemBrushes.Window, band)
+                e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, band.X, band.Y, band.Width - 1, band.Height - 1)
+                Dim text = TryCast(_mainView, GridView)?.NewItemRowText
+                TextRenderer.DrawText(e.Graphics, If(String.IsNullOrEmpty(text), "Click here to add a new row", text), Font, band, System.Drawing.SystemColors.GrayText, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter)
+            End If
+        End Sub
+
+        Private _newRowBand As Integer
+        Private _bandPressed As Boolean
+        Private _newItem As Object
+        Private _editedItem As Object
+        Private _leavingRow As Boolean
+
+        Private ReadOnly Property Manager As CurrencyManager
+            Get
+                If MyBase.DataSource Is Nothing OrElse BindingContext Is Nothing Then Return Nothing
+                Return TryCast(BindingContext(MyBase.DataSource, MyBase.DataMember), CurrencyManager)
+            End Get
+        End Property
+
+        ' The new-item row: a band under the column headers, shown when the view asks for it and the data
+        ' source takes new rows.
+        Friend Sub UpdateNewItemRow()
+            Dim g = TryCast(_mainView, GridView)
+            Dim list = TryCast(Manager?.List, System.ComponentModel.IBindingList)
+            Dim shown = g IsNot Nothing AndAlso g.OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso g.OptionsBehavior.Editable AndAlso
+                Not g.OptionsBehavior.ReadOnly AndAlso list IsNot Nothing AndAlso list.AllowNew AndAlso ColumnHeadersVisible
+            Dim band = If(shown, RowTemplate.Height, 0)
+            If band = _newRowBand Then Return
+            ColumnHeadersHeight = ColumnHeadersHeight - _newRowBand + band
+            _newRowBand = band
+            Invalidate()
+        End Sub
+
+        Private Function NewItemBand() As System.Drawing.Rectangle
+            Return New System.Drawing.Rectangle(0, ColumnHeadersHeight - _newRowBand, ClientSize.Width, _newRowBand)
+        End Function
+
+        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+            MyBase.OnBindingContextChanged(e)
+            UpdateNewItemRow()
+        End Sub
+
+        ' The row being added through the new-item row or the navigator, until it is posted (-1 for none).
+        Friend ReadOnly Property NewItemRowIndex As Integer
+            Get
+                If _newItem Is Nothing Then Return InvalidRowHandle
+                For i = 0 To BoundRowCount - 1
+                    If Rows(i).DataBoundItem Is _newItem Then Return i
+                Next
+                Return InvalidRowHandle
+            End Get
+        End Property
+
+        ' A new row from the data source, focused, set up by InitNewRow and opened for typing.
+        Friend Sub AddNewItemRow()
+            Dim cm = Manager
+            If cm Is Nothing OrElse Not PostRow() Then Return
+            cm.AddNew()
+            _newItem = cm.Current
+            Dim row = NewItemRowIndex
+            If row < 0 Then Return
+            FocusRow(row)
+            TryCast(_mainView, GridView)?.OnInitNewRow(row)
+            Dim first = Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
+            If first IsNot Nothing Then
+                CurrentCell = Rows(row).Cells(first.Index)
+                BeginEdit(True)
+            End If
+        End Sub
+
+        ' The focused row, if it is new or the user changed it, validated by the view and posted to the data
+        ' source (RowUpdated); False while it is invalid.
+        Friend Function PostRow() As Boolean
+            If _leavingRow Then Return True
+            _leavingRow = True
+            Try
+                If IsCurrentCellInEditMode AndAlso Not EndEdit() Then Return False
+                Dim v = TryCast(_mainView, ColumnView)
+                Dim row = CurrentCellAddress.Y
+                Dim item = RowItem(row)
+                If v Is Nothing OrElse item Is Nothing OrElse (item IsNot _newItem AndAlso item IsNot _editedItem) Then Return True
+                If Not v.OnValidateRow(row) Then Return False
+                _newItem = Nothing
+                _editedItem = Nothing
+                Manager?.EndCurrentEdit()
+                v.OnRowUpdated(row)
+                Return True
+            Finally
+                _leavingRow = False
+            End Try
+        End Function
+
+        ' The changes of the focused row dropped (a new row taken away again).
+        Friend Sub CancelRowEdit()
+            CancelEdit()
+            ClearRowErrors(CurrentCellAddress.Y)
+            Manager?.CancelCurrentEdit()
+            _newItem = Nothing
+            _editedItem = Nothing
+        End Sub
+
+        Friend Sub ClearRowErrors(ByVal rowHandle As Integer)
+            If rowHandle = NewItemRowHandle Then rowHandle = NewItemRowIndex
+            If rowHandle < 0 OrElse rowHandle >= Rows.Count Then Return
+            For Each cell As DataGridViewCell In Rows(rowHandle).Cells
+                cell.ErrorText = ""
+            Next
+        End Sub
+
+        ' Moving to another row first leaves the focused one: BeforeLeaveRow, then validation and posting.
+        Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+            Dim current = CurrentCellAddress.Y
+            If Not _leavingRow AndAlso current >= 0 AndAlso rowIndex <> current AndAlso current < BoundRowCount Then
+                Dim v = TryCast(_mainView, ColumnView)
+                If v IsNot Nothing AndAlso Not v.OnBeforeLeaveRow(current) Then Return False
+                If Not PostRow() Then Return False
+                If rowIndex >= Rows.Count Then Return False
+            End If
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        End Function
+
+        ' The focus leaves the grid only from a valid row.
+        Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)
+            MyBase.OnValidating(e)
+            If Not e.Cancel AndAlso Not PostRow() Then e.Cancel = True
+        End Sub
+
+        ' The embedded navigator: a tool strip under the grid (beside it in the parent when the grid fills it).
+        Private _navigatorStrip As ToolStrip
+
+        Private Sub PlaceNavigator()
+            If Not _useEmbeddedNavigator Then
+                _navigatorStrip?.Parent?.Controls.Remove(_navigatorStrip)
+                Return
+            End If
+            If _navigatorStrip Is Nothing Then
+                _navigatorStrip = New ToolStrip With {.Dock = DockStyle.Bottom, .GripStyle = ToolStripGripStyle.Hidden}
+                For Each b In EmbeddedNavigator.Buttons
+                    Dim button = b
+                    Dim item As New ToolStripButton(XtraEditors.NavigatorButton.Symbol(b.ButtonType)) With {.Visible = b.Visible, .Enabled = b.Enabled}
+                    AddHandler item.Click, Sub() EmbeddedNavigator.DoClick(button)
+                    AddHandler item.MouseEnter, Sub() item.ToolTipText = button.Hint
+                    AddHandler b.Button.VisibleChanged, Sub() item.Visible = button.Visible
+                    AddHandler b.Button.EnabledChanged, Sub() item.Enabled = button.Enabled
+                    _navigatorStrip.Items.Add(item)
+                Next
+            End If
+            If Dock = DockStyle.Fill AndAlso Parent IsNot Nothing Then
+                Parent.Controls.Add(_navigatorStrip)
+                Parent.Controls.SetChildIndex(_navigatorStrip, Parent.Controls.GetChildIndex(Me) + 1)
+            ElseIf _navigatorStrip.Parent IsNot Me Then
+                Controls.Add(_navigatorStrip)
+            End If
+        End Sub
+
+        Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+            MyBase.OnParentChanged(e)
+            PlaceNavigator()
+        End Sub
+
+        Protected Overrides Sub OnDockChanged(ByVal e As EventArgs)
+            MyBase.OnDockChanged(e)
+            PlaceNavigator()
         End Sub
 
         Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
@@ -488,12 +753,22 @@ Namespace DevExpress.XtraGrid
             _mainView?.OnGridKeyDown(e)
         End Sub
 
+        ' A click on the new-item row's band adds a row (the header under it is not clicked).
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            _bandPressed = _newRowBand > 0 AndAlso e.Button = MouseButtons.Left AndAlso NewItemBand().Contains(e.Location)
+            If _bandPressed Then
+                AddNewItemRow()
+                Return
+            End If
+            ' Under Mono a grid whose editor was closed as the focus left it can stay its form's active control
+            ' without the focus; a click takes the focus back.
+            If Not ContainsFocus AndAlso CanFocus Then Focus()
             MyBase.OnMouseDown(e)
             _mainView?.OnGridMouseDown(e)
         End Sub
 
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            If _bandPressed Then _bandPressed = False : Return
             MyBase.OnMouseUp(e)
             _mainView?.OnGridMouseUp(e)
         End Sub

@@ -133,7 +133,7 @@ Namespace DevExpress.XtraGrid
         Public Sub New(ByVal grid As GridControl)
             _grid = grid
             For Each type As NavigatorButtonType In [Enum].GetValues(GetType(NavigatorButtonType))
-                If type <> NavigatorButtonType.Custom Then Buttons.Add(New NavigatorButton(type, type.ToString()))
+                If type <> NavigatorButtonType.Custom Then Buttons.Add(New NavigatorButton(type, NavigatorButton.Symbol(type)))
             Next
             Buttons.Navigator = Me
         End Sub
@@ -150,21 +150,16 @@ Namespace DevExpress.XtraGrid
             If e.Handled Then Return
             Dim view = TryCast(_grid.MainView, Views.Base.ColumnView)
             If view Is Nothing Then Return
-            Dim cm = TryCast(_grid.BindingContext?(_grid.DataSource, _grid.DataMember), CurrencyManager)
             Select Case button.ButtonType
                 Case NavigatorButtonType.First : view.MoveFirst()
                 Case NavigatorButtonType.Prev, NavigatorButtonType.PrevPage : view.MovePrev()
                 Case NavigatorButtonType.Next, NavigatorButtonType.NextPage : view.MoveNext()
                 Case NavigatorButtonType.Last : view.MoveLast()
-                Case NavigatorButtonType.Append : cm?.AddNew()
+                Case NavigatorButtonType.Append : _grid.AddNewItemRow()
                 Case NavigatorButtonType.Remove : view.DeleteRow(view.FocusedRowHandle)
                 Case NavigatorButtonType.Edit : _grid.BeginEdit(True)
-                Case NavigatorButtonType.EndEdit
-                    view.PostEditor()
-                    cm?.EndCurrentEdit()
-                Case NavigatorButtonType.CancelEdit
-                    _grid.CancelEdit()
-                    cm?.CancelCurrentEdit()
+                Case NavigatorButtonType.EndEdit : _grid.PostRow()
+                Case NavigatorButtonType.CancelEdit : _grid.CancelRowEdit()
             End Select
         End Sub
     End Class

@@ -55,6 +55,10 @@ Namespace DevExpress.XtraEditors.Repository
             RaiseEvent EditValueChanged(sender, e)
         End Sub
 
+        Friend Sub RaiseClick(ByVal sender As Object, ByVal e As EventArgs)
+            RaiseEvent Click(sender, e)
+        End Sub
+
         Public Property Name As String = ""
         Public Property [ReadOnly] As Boolean
             Get

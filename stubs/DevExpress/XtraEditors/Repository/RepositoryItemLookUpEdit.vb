@@ -95,10 +95,12 @@ Namespace DevExpress.XtraEditors.Repository
             Return ListBindingHelper.GetList(DataSource)
         End Function
 
-        ' A field of a data source row (the row itself when no field is named).
-        Friend Shared Function FieldValue(ByVal item As Object, ByVal field As String) As Object
+        ' A field of a data source row (the row itself when no field is named), found on the row or among the
+        ' columns its list gives (a view's rows hold their values by the view's columns).
+        Friend Function FieldValue(ByVal item As Object, ByVal field As String) As Object
             If item Is Nothing OrElse field = "" Then Return item
             Dim prop As PropertyDescriptor = TypeDescriptor.GetProperties(item).Find(field, True)
+            If prop Is Nothing AndAlso DataSource IsNot Nothing Then prop = ListBindingHelper.GetListItemProperties(DataSource).Find(field, True)
             Return If(prop Is Nothing, Nothing, prop.GetValue(item))
         End Function
 
@@ -133,9 +135,15 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property AutoSearchColumnIndex As Integer
         Public Property SortColumnIndex As Integer
 
-        ' One column for each field of the data source's rows.
+        ' One column for each field of the data source's rows; rows that are plain values (text, numbers) are
+        ' their own one column.
         Public Sub PopulateColumns()
             Columns.Clear()
+            Dim list As IList = ListItems()
+            If list.Count > 0 AndAlso list(0) IsNot Nothing AndAlso (TypeOf list(0) Is String OrElse list(0).GetType().IsPrimitive) Then
+                Columns.Add(New LookUpColumnInfo("", "Column"))
+                Return
+            End If
             For Each prop As PropertyDescriptor In ListBindingHelper.GetListItemProperties(DataSource)
                 Columns.Add(New LookUpColumnInfo(prop.Name, prop.DisplayName))
             Next

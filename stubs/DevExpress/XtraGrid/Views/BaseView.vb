@@ -231,6 +231,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ' The row is validated by the ValidateRow handlers; an invalid row goes to InvalidRowException, whose
         ' ExceptionMode says whether the row is kept (NoAction, the row stays in edit) or its changes are dropped.
         Friend Function OnValidateRow(ByVal rowHandle As Integer) As Boolean
+            GridControl?.ClearRowErrors(rowHandle)
             Dim e As New ValidateRowEventArgs(rowHandle, GetRow(rowHandle))
             RaiseEvent ValidateRow(Me, e)
             If e.Valid Then Return True
@@ -408,8 +409,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(GridControl Is Nothing, True, GridControl.EndEdit())
         End Function
 
+        ' The focused row validated and posted to the data source.
         Public Function UpdateCurrentRow() As Boolean
-            Return PostEditor()
+            Return If(GridControl Is Nothing, True, GridControl.PostRow())
         End Function
 
         Public Sub CloseEditor()

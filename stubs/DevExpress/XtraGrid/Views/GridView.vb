@@ -34,7 +34,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ColumnAutoWidth As Boolean = True
         Public Property EnableAppearanceEvenRow As Boolean
         Public Property EnableAppearanceOddRow As Boolean
+        Private _newItemRowPosition As NewItemRowPosition
+        Friend View As GridView
+
+        ' The grid shows its new-item row (or stops showing it) as soon as this is set.
         Public Property NewItemRowPosition As NewItemRowPosition
+            Get
+                Return _newItemRowPosition
+            End Get
+            Set(ByVal value As NewItemRowPosition)
+                _newItemRowPosition = value
+                View?.GridControl?.UpdateNewItemRow()
+            End Set
+        End Property
         Public Property RowAutoHeight As Boolean
         Public Property ShowViewCaption As Boolean
         Public Property ShowDetailButtons As Boolean = True
@@ -119,9 +131,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Inherits ColumnView
 
         Public Sub New()
+            OptionsView.View = Me
         End Sub
 
         Public Sub New(ByVal grid As GridControl)
+            Me.New()
             GridControl = grid
         End Sub
 
@@ -168,9 +182,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return rowHandle = GridControl.AutoFilterRowHandle
         End Function
 
+        ' The new-item row: the row added through it until it is validated and posted.
         Public Function IsNewItemRow(ByVal rowHandle As Integer) As Boolean
-            Return rowHandle = GridControl.NewItemRowHandle OrElse (GridControl IsNot Nothing AndAlso GridControl.AllowUserToAddRows AndAlso rowHandle = GridControl.Rows.Count - 1)
+            Return rowHandle = GridControl.NewItemRowHandle OrElse (GridControl IsNot Nothing AndAlso rowHandle >= 0 AndAlso rowHandle = GridControl.NewItemRowIndex)
         End Function
+
+        Public Sub AddNewRow()
+            GridControl?.AddNewItemRow()
+        End Sub
 
         Public Function GetGroupRowValue(ByVal rowHandle As Integer) As Object
             Return Nothing
@@ -245,6 +264,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnInitNewRow(ByVal rowHandle As Integer)
             RaiseEvent InitNewRow(Me, New InitNewRowEventArgs(rowHandle))
         End Sub
+
+        ' The editor of a cell: its column's, unless a CustomRowCellEdit handler gives the cell another.
+        Friend Function GetCellEditor(ByVal rowHandle As Integer, ByVal column As Columns.GridColumn, ByVal value As Object) As XtraEditors.Repository.RepositoryItem
+            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit) With {.CellValue = value}
+            RaiseEvent CustomRowCellEdit(Me, e)
+            Return e.RepositoryItem
+        End Function
 
         ' The row's appearance as the RowStyle handlers set it (back and fore colour).
         Friend Function GetRowAppearance(ByVal rowHandle As Integer) As AppearanceObject

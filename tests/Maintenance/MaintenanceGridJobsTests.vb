@@ -1,0 +1,51 @@
+Imports System.Windows.Forms
+Imports Xunit
+
+' Data maintenance lists edited in their grids as a user edits them (J93, J96), behind the login on a fresh
+' solo database: a row added through the grid's navigator, typed into, and checked when the focus moves on.
+Public Class MaintenanceGridJobsTests
+
+    ' J96: a meeting type added with an empty description is refused (the cell shows why) and nothing is
+    ' saved; typed in, it is saved by Apply with the type the list gives new rows.
+    <Fact>
+    Public Sub MeetingTypes_ANewTypeIsCheckedAndKeepsItsType()
+        Assert.Equal(New Object() {False, "[Meeting Description 1] should not be empty", 0, True, "Initial visit", 2, ""}, ProgramDomain.Run(AddressOf AddMeetingType))
+    End Sub
+
+    Private Shared Sub AddMeetingType()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("MeetingTypeView")
+        Dim list As vellaLix.UI.MeetingTypeView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.MeetingTypeView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        grid.EmbeddedNavigator.Buttons.DoClick(grid.EmbeddedNavigator.Buttons.Append)
+        Dim emptyAccepted As Boolean = list.ValidateChildren()
+        Dim errorText As String = grid.CurrentRow.Cells(0).ErrorText
+        Dim savedBefore As Integer = Query("SELECT [ClientGUID] FROM [Client]").Rows.Count
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = "Initial visit"
+        Dim accepted As Boolean = list.ValidateChildren()
+        host.btnApply.PerformClick()
+        Dim saved As DataRow = Query("SELECT [FirstName], [ClientEntryTypeID] FROM [Client]").Rows(0)
+        ProgramDomain.SetResult(emptyAccepted, errorText, savedBefore, accepted, saved(0), CInt(saved(1)), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    Private Shared Function Query(ByVal sql As String) As DataTable
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, sql)
+        End Using
+    End Function
+
+    ' The list's MaintenanceItems row, and the list opened from its navigation link.
+    Private Shared Function OpenMaintenance(ByVal appComponent As String) As vellaLix.UI.BaseMaintenance
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (1, ?, ?, ?)", appComponent, appComponent, appComponent)
+        End Using
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        ProgramDomain.Messages.Clear()
+        Dim link As DevExpress.XtraNavBar.NavBarItemLink = main.NavBarControlMain.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)().SelectMany(Function(g) g.ItemLinks.Cast(Of DevExpress.XtraNavBar.NavBarItemLink)()).First(Function(l) l.Caption = appComponent)
+        main.NavBarControlMain.ClickLink(link)
+        Return ProgramDomain.OpenForm(Of vellaLix.UI.BaseMaintenance)()
+    End Function
+
+End Class

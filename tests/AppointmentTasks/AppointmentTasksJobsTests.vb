@@ -23,6 +23,26 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(row(0), row(1), CLng(row(2)))
     End Sub
 
+    ' J23: a new task for the client picked by name in its client list (a lookup over a view) is saved for
+    ' that client.
+    <Fact>
+    Public Sub NewTask_ForAClientPickedByName_SavesItForTheClient()
+        Assert.Equal(New Object() {"33333333-3333-3333-3333-333333333333"}, ProgramDomain.Run(AddressOf SaveClientTask))
+    End Sub
+
+    Private Shared Sub SaveClientTask()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES ('33333333-3333-3333-3333-333333333333', 'Jane', 'Doyle', 1)")
+        ProgramDomain.OpenMainWindow()
+        Using view As New vellaLix.UI.NewTaskView()
+            view.Show()
+            view.ddClient.SelectedIndex = view.ddClient.FindStringExact("Jane Doyle")
+            view.UsersCCBE.EditValue = "1"
+            view.MessageMemoEdit.EditValue = "Call back"
+            view.btnOK.PerformClick()
+        End Using
+        ProgramDomain.SetResult(Query("SELECT [Client] FROM [Task]").Rows(0)(0).ToString())
+    End Sub
+
     ' J23: "Add new Task Template" on a client's task list writes the template named in its dialog.
     <Fact>
     Public Sub TaskList_AddNewTemplate_SavesTheTemplate()

@@ -57,6 +57,28 @@ Public Class ClientsJobsTests
         main.barbtnitmFindClient.PerformClick()
     End Sub
 
+    ' J36: the client found opens from the results' Client Record link.
+    <Fact>
+    Public Sub FindClient_TheResultsLinkOpensTheClient()
+        Assert.Equal(New Object() {"Jane"}, ProgramDomain.Run(AddressOf OpenFoundClient))
+    End Sub
+
+    Private Shared Sub OpenFoundClient()
+        AddClient()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.ClientSearch)(Sub(search)
+                                                   search.ucSearchControl.teSearch.Text = "Doy"
+                                                   GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(search.ucSearchControl.teSearch, New Object() {New KeyEventArgs(Keys.Y)})
+                                                   Dim grid As DataGridView = search.ucSearchControl.gcResults
+                                                   Dim column As Integer = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is search.ucSearchControl.colClientRecord).Index
+                                                   grid.CurrentCell = grid.Rows(0).Cells(column)
+                                                   Dim click As New DataGridViewCellMouseEventArgs(column, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                                                   GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
+                                               End Sub)
+        main.barbtnitmFindClient.PerformClick()
+        ProgramDomain.SetResult(ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.FirstNameTextEdit.Text)
+    End Sub
+
     ' J38: the client's record, opened from the main window, shows the client's details.
     <Fact>
     Public Sub ClientRecord_ShowsTheClientsDetails()

@@ -28,6 +28,23 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(emptyAccepted, errorText, savedBefore, accepted, saved(0), CInt(saved(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J94: a title's gender, chosen from the list's plain values, shows in its lookup column.
+    <Fact>
+    Public Sub Titles_TheGenderColumnShowsTheStoredGender()
+        Assert.Equal(New Object() {"F"}, ProgramDomain.Run(AddressOf ShowTitle))
+    End Sub
+
+    Private Shared Sub ShowTitle()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Titles] ([TitleGUID], [Title], [TitleGender]) VALUES (?, 'Mrs', 'F')", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("TitlesView")
+        Dim list As vellaLix.UI.TitlesView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.TitlesView)().First()
+        Dim gender As DataGridViewColumn = list.MaintenanceGridControl.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is list.colTitleGender)
+        ProgramDomain.SetResult(list.MaintenanceGridControl.Rows(0).Cells(gender.Index).FormattedValue)
+    End Sub
+
     Private Shared Function Query(ByVal sql As String) As DataTable
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()

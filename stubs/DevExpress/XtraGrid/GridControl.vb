@@ -439,7 +439,7 @@ Namespace DevExpress.XtraGrid
                                                            TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
                 If g.OnCustomDrawCell(args) Then e.Handled = True : Return
                 Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
-                If IsClickedEditor(editor) Then
+                If IsClickedEditor(editor) OrElse IsButtonEditor(editor) Then
                     e.PaintBackground(e.ClipBounds, False)
                     PaintEditor(e.Graphics, e.CellBounds, editor, CStr(If(e.FormattedValue, "")))
                     e.Handled = True
@@ -495,19 +495,26 @@ Namespace DevExpress.XtraGrid
             Return g.GetCellEditor(rowIndex, column, CellValue(rowIndex, column.FieldName))
         End Function
 
-        ' A hyperlink, or buttons without a text box: the cell is clicked rather than edited.
-        Private Shared Function IsClickedEditor(ByVal editor As XtraEditors.Repository.RepositoryItem) As Boolean
-            Return TypeOf editor Is XtraEditors.Repository.RepositoryItemHyperLinkEdit OrElse
-                (editor IsNot Nothing AndAlso editor.GetType() Is GetType(XtraEditors.Repository.RepositoryItemButtonEdit) AndAlso editor.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor)
+        Private Shared Function IsButtonEditor(ByVal editor As XtraEditors.Repository.RepositoryItem) As Boolean
+            Return editor IsNot Nothing AndAlso editor.GetType() Is GetType(XtraEditors.Repository.RepositoryItemButtonEdit)
         End Function
 
-        ' The places of a button editor's shown buttons in a cell: they share the cell.
-        Private Shared Function ButtonPlaces(ByVal bounds As System.Drawing.Rectangle, ByVal editor As XtraEditors.Repository.RepositoryItem) As List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
+        ' A hyperlink, or buttons without a text box to type in: the cell is clicked rather than edited.
+        Private Shared Function IsClickedEditor(ByVal editor As XtraEditors.Repository.RepositoryItem) As Boolean
+            Return TypeOf editor Is XtraEditors.Repository.RepositoryItemHyperLinkEdit OrElse (IsButtonEditor(editor) AndAlso editor.TextEditStyle <> XtraEditors.Controls.TextEditStyles.Standard)
+        End Function
+
+        ' The places of a button editor's shown buttons in a cell: they share the cell when it has no text box,
+        ' else they stand at its right as wide as their captions.
+        Private Function ButtonPlaces(ByVal bounds As System.Drawing.Rectangle, ByVal editor As XtraEditors.Repository.RepositoryItem) As List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
             Dim shown = editor.Buttons.Where(Function(b) b.Visible).ToList()
             Dim places As New List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
-            For i = 0 To shown.Count - 1
-                Dim width = bounds.Width \ shown.Count
-                places.Add(New KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle)(shown(i), New System.Drawing.Rectangle(bounds.X + i * width + 1, bounds.Y + 1, width - 2, bounds.Height - 3)))
+            Dim right = bounds.Right
+            For i = shown.Count - 1 To 0 Step -1
+                Dim width = If(editor.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor, bounds.Width \ shown.Count,
+                               If(shown(i).Width > 0, shown(i).Width, TextRenderer.MeasureText(ButtonText(shown(i)), Font).Width + 10))
+                right -= width
+                places.Insert(0, New KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle)(shown(i), New System.Drawing.Rectangle(right + 1, bounds.Y + 1, width - 2, bounds.Height - 3)))
             Next
             Return places
         End Function
@@ -523,7 +530,12 @@ Namespace DevExpress.XtraGrid
                 End Using
                 Return
             End If
-            For Each place In ButtonPlaces(bounds, editor)
+            Dim places = ButtonPlaces(bounds, editor)
+            If editor.TextEditStyle <> XtraEditors.Controls.TextEditStyles.HideTextEditor Then
+                Dim textArea = System.Drawing.Rectangle.FromLTRB(bounds.X + 2, bounds.Y, If(places.Count = 0, bounds.Right, places(0).Value.Left), bounds.Bottom)
+                TextRenderer.DrawText(g, text, Font, textArea, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            End If
+            For Each place In places
                 ButtonRenderer.DrawButton(g, place.Value, ButtonText(place.Key), Font, False, If(place.Key.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
             Next
         End Sub
@@ -534,7 +546,7 @@ Namespace DevExpress.XtraGrid
             MyBase.OnCellMouseClick(e)
             If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
-            If Not IsClickedEditor(editor) Then Return
+            If Not IsClickedEditor(editor) AndAlso Not IsButtonEditor(editor) Then Return
             Dim column = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
             Dim value = CellValue(e.RowIndex, column.FieldName)
             Dim link = TryCast(editor, XtraEditors.Repository.RepositoryItemHyperLinkEdit)

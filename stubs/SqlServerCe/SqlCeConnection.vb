@@ -36,8 +36,9 @@ Namespace System.Data.SqlServerCe
                 If Not builder.TryGetValue("Data Source", file) Then builder.TryGetValue("DataSource", file)
                 _path = CStr(If(file, ""))
                 If Global.System.IO.Path.DirectorySeparatorChar = "/"c Then _path = _path.Replace("\"c, "/"c)
-                ' SQL Server Compact lets one connection write while another reads: SQLite does so in WAL mode.
-                _innerConnectionString = "Data Source=" & _path & ";Journal Mode=Wal"
+                ' SQLite's own rollback journal, so that each committed change is in the one file the .sdf
+                ' stands for (a backup copies that file alone).
+                _innerConnectionString = "Data Source=" & _path
             End Set
         End Property
 

@@ -258,7 +258,7 @@ Namespace Presenters
 
         ' J104, J107: the Options screen numbers a new location after the stored ones and saves the
         ' practice's division of general practice; the database and the documents are backed up under
-        ' the names the backup list reads, and a document backup puts the documents back.
+        ' the names the backup list reads, and each backup puts back what it holds.
         <Fact>
         Public Sub Options_SavesPracticeOptionsAndBacksUpAndRestores()
             InProgramSettings(AddressOf Options)
@@ -280,7 +280,11 @@ Namespace Presenters
 
                 presenter.DatabaseBackup(view.BackupLocation, "Solo", False, False)
                 presenter.DocumentBackup(view.DocumentStorageLocal, "Local")
-                Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdb_local_*.bak"))
+                Dim database As String = Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdb_local_*.bak"))
+                view.DivisionOfGeneralPractice = "Southern"
+                presenter.Update_DivisionOfGP()
+                Assert.True(presenter.RestoreFile(database, "Local", "Databases"))
+                Assert.Equal("Northern", New vellaLix.MPPresenter.OptionsPresenter(view).ModelDBOptionsDivisionOfGP.DBOptions(0).DBOptionValue)
                 Dim documents As String = Assert.Single(Directory.GetFiles(view.BackupLocation, "mpdocs_local_*.zip"))
                 File.Delete(Path.Combine(view.DocumentStorageLocal, "letter.txt"))
                 Assert.True(presenter.RestoreFile(documents, "Local", "Documents"))

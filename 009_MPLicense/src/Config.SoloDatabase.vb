@@ -35,7 +35,8 @@ Partial Public Class Config
 
     ' A fresh machine's value where the registry holds none: a solo install, whose computer does not
     ' sync, keeps its documents and user folders in My Documents, as it keeps its database there. Other
-    ' values have none.
+    ' values are the program's settings that the .config ships (appSettings, by the value's name), or
+    ' none.
     Private Shared Function getFirstStartValue(ByVal key As String) As String
         Select Case key
             Case gk_IsNetworkVersion, gK_ComputerSyncs
@@ -43,7 +44,7 @@ Partial Public Class Config
             Case gK_LocalDocumentStorage, gK_RemoteDocumentStorage, gK_UserFiles
                 Return My.Computer.FileSystem.SpecialDirectories.MyDocuments
         End Select
-        Return String.Empty
+        Return If(System.Configuration.ConfigurationManager.AppSettings(key), String.Empty)
     End Function
 
 End Class

@@ -57,8 +57,8 @@ Public Class LoginTests
         AppDomain.CurrentDomain.SetData("result", New Object() {refused, loggedIn, vellaLix.UI.My.MyApplication.UserID, vellaLix.UI.My.MyApplication.UserName, vellaLix.UI.My.MyApplication.IsAdmin, vellaLix.UI.My.MyApplication.AccessLevel, vellaLix.UI.My.MyApplication.UserDetails.UserFirstname})
     End Sub
 
-    ' Runs the step in a domain whose settings name a fresh solo database, on a machine whose registry
-    ' says solo, with the data settings made as the start makes them.
+    ' Runs the step in a domain whose settings name a fresh solo database, on a fresh machine (the
+    ' settings that ship), with the data settings made as the start makes them.
     Private Shared Function InDomain(ByVal [step] As CrossAppDomainDelegate) As Object()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
@@ -80,9 +80,8 @@ Public Class LoginTests
     End Function
 
     Private Shared Sub ConnectData()
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
         Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", AppDomain.CurrentDomain.GetData("database"))
-        vellaLix.UI.My.MyApplication.LANNEVEL.VersionType = "Solo"
+        vellaLix.UI.My.MyApplication.LANNEVEL.LoadSettings()
         vellaLix.UI.My.MyApplication.ConnectData()
         vellaLix.UI.My.MyApplication.RegisterDataFactories()
     End Sub

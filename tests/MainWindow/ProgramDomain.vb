@@ -17,6 +17,7 @@ Public Module ProgramDomain
         Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
         Dim settings As XElement = XElement.Load(ProgramPath & ".config")
         settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\Software\symeLin\" & key
+        settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
         settings.Save(configFile)
         Dim domain As AppDomain = AppDomain.CreateDomain(key, Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
         Try
@@ -57,16 +58,13 @@ Public Module ProgramDomain
         AppDomain.CurrentDomain.SetData("result", values)
     End Sub
 
-    ' The start's settings and data settings on a machine whose registry says solo and keeps the user's
-    ' files in the domain's folder, then the login of user 1.
+    ' The start's settings and data settings on a fresh machine whose user keeps their files in the
+    ' domain's folder, then the login of user 1.
     Private Sub ConnectData()
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", Path.Combine(Folder, "vellaLix.sdf"))
         For Each folderSetting As String In {MPLicense.Config.gK_UserFiles, MPLicense.Config.gK_LocalDocumentStorage, MPLicense.Config.gK_RemoteDocumentStorage}
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, folderSetting, Folder)
         Next
         vellaLix.UI.My.MyApplication.LANNEVEL.LoadSettings()
-        vellaLix.UI.My.MyApplication.LANNEVEL.VersionType = "Solo"
         vellaLix.UI.My.MyApplication.ConnectData()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         vellaLix.UI.My.MyApplication.RegisterDataFactories()

@@ -6,6 +6,7 @@ Partial Public Class InvoiceDetailsDataSet
 
     Private tableGeneralLedger As GeneralLedgerDataTable
     Private tableInvoicesItems As InvoicesItemsDataTable
+    Private relationGeneralLedger_InvoicesItems As Global.System.Data.DataRelation
 
     <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)> _
     Public ReadOnly Property GeneralLedger() As GeneralLedgerDataTable
@@ -45,6 +46,7 @@ Partial Public Class InvoiceDetailsDataSet
         If (Not (Me.tableInvoicesItems) Is Nothing) Then
             Me.tableInvoicesItems.InitVars()
         End If
+        Me.relationGeneralLedger_InvoicesItems = Me.Relations("GeneralLedger_InvoicesItems")
     End Sub
 
     Private Sub SchemaChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
@@ -60,6 +62,9 @@ Partial Public Class InvoiceDetailsDataSet
         MyBase.Tables.Add(Me.tableGeneralLedger)
         Me.tableInvoicesItems = New InvoicesItemsDataTable()
         MyBase.Tables.Add(Me.tableInvoicesItems)
+        ' The invoice's items, by its GLGUID: the pieces' GetInvoicesItemsRows and the invoice screen's items list read it.
+        Me.relationGeneralLedger_InvoicesItems = New Global.System.Data.DataRelation("GeneralLedger_InvoicesItems", New Global.System.Data.DataColumn() {Me.tableGeneralLedger.GLGUIDColumn}, New Global.System.Data.DataColumn() {Me.tableInvoicesItems.GLGUIDColumn}, False)
+        Me.Relations.Add(Me.relationGeneralLedger_InvoicesItems)
     End Sub
 
     Partial Public Class GeneralLedgerDataTable

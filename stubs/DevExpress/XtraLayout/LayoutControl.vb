@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
-' gave them. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
+' gave them, those at its right edge widening and those spanning its height growing when it is larger, and scrolling
+' when it is smaller. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
 ' tabbed group shows the controls of its selected page only. Appearance and customization settings are plain.
 Imports System.Collections.ObjectModel
@@ -592,7 +593,42 @@ Namespace DevExpress.XtraLayout
             For Each item As BaseLayoutItem In HiddenItems
                 item.ShowControls()
             Next
-            If _defaultLayout Is Nothing Then _defaultLayout = LayoutXml()
+            If _defaultLayout Is Nothing Then
+                _defaultLayout = LayoutXml()
+                PlaceAsDesigned()
+            End If
+        End Sub
+
+        ' As the real layout gives its items the room it has: beyond the size the designer gave it, the controls whose
+        ' items reach its right edge widen and those whose items span its height grow taller; a smaller layout scrolls.
+        Private _designedSize As Size
+        Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean))
+
+        Public Sub New()
+            AutoScroll = True
+        End Sub
+
+        Private Sub PlaceAsDesigned()
+            Dim placed As List(Of Control) = AllItems(_root).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
+            If placed.Count = 0 Then Return
+            _designedSize = Size
+            Dim right As Integer = placed.Max(Function(c) c.Right), top As Integer = placed.Min(Function(c) c.Top), bottom As Integer = placed.Max(Function(c) c.Bottom)
+            For Each c As Control In placed
+                _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 2, c.Top <= top + 2 AndAlso c.Bottom >= bottom - 2)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            Dim room As Size = ClientSize
+            If room.Height < _designedSize.Height Then room.Width -= SystemInformation.VerticalScrollBarWidth
+            If room.Width < _designedSize.Width Then room.Height -= SystemInformation.HorizontalScrollBarHeight
+            Dim wider As Integer = Math.Max(0, room.Width - _designedSize.Width), taller As Integer = Math.Max(0, room.Height - _designedSize.Height)
+            For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean)) In _placed
+                If placed.Key.Parent IsNot Me Then Continue For
+                Dim r As Rectangle = placed.Value.Item1
+                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, r.Width + If(placed.Value.Item2, wider, 0), r.Height + If(placed.Value.Item3, taller, 0))
+            Next
         End Sub
 
         Public Sub BeginUpdate()

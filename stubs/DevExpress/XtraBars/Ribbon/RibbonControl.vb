@@ -283,6 +283,13 @@ Namespace DevExpress.XtraBars.Ribbon
             End Set
         End Property
 
+        ' The ribbon keeps the top of its form: a control the form adds after it (a view filling the rest) is
+        ' docked below it, not under it.
+        Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing Then AddHandler Parent.ControlAdded, Sub(s, a) If a.Control IsNot Me AndAlso a.Control.Parent Is Parent Then SendToBack()
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

@@ -351,8 +351,12 @@ Public Class TemplateEditorDXPresenter
         End With
         ' docPresenter was created over this presenter, which exposes _document through
         ' IClientDocumentAdd.Document, so the new document is set up before saving.
+        Dim recorded As Integer = DataAdapterFactory.GetContactsDataAdapter.GetRecordCountByClientGUID(ClientGUID)
         Dim retStr = docPresenter.SaveDocument()
-        XtraMessageBox.Show(documentDesc & " saved to the Clients record.", "vellaLix - Document saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ' A failed save has shown its own message and recorded nothing.
+        If DataAdapterFactory.GetContactsDataAdapter.GetRecordCountByClientGUID(ClientGUID) > recorded Then
+            XtraMessageBox.Show(documentDesc & " saved to the Clients record.", "vellaLix - Document saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
         Return retStr
     End Function
 
@@ -390,11 +394,15 @@ Public Class TemplateEditorDXPresenter
         ' The document location points at the temp copy, so the save has to finish before the
         ' copy is deleted. If SaveDocument throws, the delete below is skipped and the copy
         ' stays in the temp folder.
+        Dim recorded As Integer = DataAdapterFactory.GetContactsDataAdapter.GetRecordCountByClientGUID(ClientGUID)
         Dim retStr = docPresenter.SaveDocument()
 
         My.Computer.FileSystem.DeleteFile(tempFilePath)
 
-        XtraMessageBox.Show(documentDesc & " saved to the Clients record.", "vellaLix - Document saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ' A failed save has shown its own message and recorded nothing.
+        If DataAdapterFactory.GetContactsDataAdapter.GetRecordCountByClientGUID(ClientGUID) > recorded Then
+            XtraMessageBox.Show(documentDesc & " saved to the Clients record.", "vellaLix - Document saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
 
         Return retStr
     End Function
@@ -451,10 +459,11 @@ Public Class TemplateEditorDXPresenter
 
         With userEmail
 
+            ' The view may have put the client's addresses among the recipients already.
             If SendToClient Then
                 Dim clientEMailAddress = .GetEmailAddress(_view.ClientGUID)
 
-                If Not String.IsNullOrEmpty(clientEMailAddress) Then emailRecipientsList.Add(clientEMailAddress)
+                If Not String.IsNullOrEmpty(clientEMailAddress) AndAlso Not emailRecipientsList.Contains(clientEMailAddress) Then emailRecipientsList.Add(clientEMailAddress)
             End If
 
             .ClientGUID = _view.ClientGUID
@@ -520,10 +529,11 @@ Public Class TemplateEditorDXPresenter
                 End If
             Next
 
+            ' The view may have put the client's addresses among the recipients already.
             If SendToClient Then
                 Dim clientEMailAddress = .GetEmailAddress(_view.ClientGUID)
 
-                If Not String.IsNullOrEmpty(clientEMailAddress) Then
+                If Not String.IsNullOrEmpty(clientEMailAddress) AndAlso Not emailRecipientsList.Contains(clientEMailAddress) Then
                     emailRecipientsList.Add(clientEMailAddress)
                 End If
             End If
@@ -696,7 +706,7 @@ Public Class TemplateEditorDXPresenter
         Return _referralFields
     End Function
 
-    Private Function GetCLientReferrer() As Guid
+    Public Function GetCLientReferrer() As Guid
         Dim rDA As IReferralDataAdapter = DataAdapterFactory.GetReferralDataAdapter
         Dim rDS As New ReferralDataSet
         If rDA.GetRecordCountByClientGUID(_view.ClientGUID) > 0 Then

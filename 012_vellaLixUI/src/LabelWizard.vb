@@ -89,6 +89,12 @@ Public Class LabelWizard
         End If
     End Sub
 
+    ' The label under the list says how many records are ticked.
+    Private Sub gvSelectionList_SelectionChanged(sender As Object, e As DevExpress.Data.SelectionChangedEventArgs) Handles gvSelectionList.SelectionChanged
+        Dim count As Integer = gvSelectionList.GetSelectedRows().Length
+        labelCount.Text = If(count = 0, "There are no items selected.", String.Format("{0} item(s) selected.", count))
+    End Sub
+
     Private Sub wizardMain_SelectedPageChanged(sender As Object, e As DevExpress.XtraWizard.WizardPageChangedEventArgs) Handles wizardMain.SelectedPageChanged
     End Sub
 

@@ -662,6 +662,58 @@ Partial Public Class TemplateEditorDX
         End If
     End Sub
 
+    ''' <summary>
+    ''' Sends the letter to the recipient picked in SelectRecipient (the client's current referrer first)
+    ''' through the provider chosen there: ReferralNet (the HL7 REF^I12 referral, sent to the ReferralNet
+    ''' service), Medical-Objects (the referral written to the drop folder) or Argus (the letter attached).
+    ''' </summary>
+    Private Sub btnSendSecurely_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSendSecurely.ItemClick
+        If Me.ClientGUID = Guid.Empty Then
+            XtraMessageBox.Show("Please select a Client before continuing", "Client not selected", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        Dim recipientForm As New SelectRecipient(presenter.GetCLientReferrer)
+        recipientForm.StartPosition = FormStartPosition.CenterParent
+        If recipientForm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+
+        Dim recipient As MPBF.ReferrersDataSet.ReferrersRow = recipientForm.Recipient
+        Dim client As MPBF.ClientDetailsDataSet = presenter.GetClientDetailsDS(Me.ClientGUID)
+        Dim user As vellaLix.Data.Users = presenter.Session.GetObjectByKey(Of vellaLix.Data.Users)(My.Application.UserID)
+        Dim settings As QuadaLia = My.Application.LANNEVEL
+        Dim result As String = ""
+        Dim sent As Boolean
+
+        MainForm.ShowNewWaitDialog("Sending securely...")
+        Select Case recipientForm.SecureMessagingProvider
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
+                ' The service answers a delivered referral with its request ID.
+                result = New LORRORIA.HL7_ReferralNet().ProcessREFI12(settings.ReferralNetID, settings.ReferralNetPassword, settings.UserEmailAddress, client, recipient, user, settings.PracticeName, "ReferralNet", settings.CountryCode.ToString, Guid.NewGuid.ToString, RichEditControl.RtfText)
+                sent = Not String.IsNullOrEmpty(result) AndAlso Not result.StartsWith("ERR")
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.M
+                result = New LORRORIA.HL7_MedicalObjects().ProcessREFI12(client, recipient, user, settings.MedicalObjectsNameSpaceID, "MO", settings.CountryCode.ToString, Guid.NewGuid.ToString, RichEditControl.RtfText, settings.MedicalObjectsDropFolder)
+                sent = result = "OK"
+            Case MPPresenter.ApplicationEnums.SecureMessagingProvider.A
+                Dim argus As New LORRORIA.HL7_Argus()
+                result = argus.ConnectToArgusDB()
+                If result = String.Empty Then
+                    Dim attachment As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Format("{0}.rtf", Me.SelectedTemplate))
+                    RichEditControl.SaveDocument(attachment, DocumentFormat.Rtf)
+                    With client.Client(0)
+                        result = argus.SendWrappedMessage(user.UserFirstname & " " & user.UserLastName, settings.UserEmailAddress, Me.SelectedTemplate, If(.IsClientTitleNull, "", .ClientTitle), .FirstName, .LastName, If(.IsDateOfBirthNull, "", Format(.DateOfBirth, "yyyyMMdd")), presenter.GetFriendlyClientID(Me.ClientGUID), Me.SelectedTemplate, Format(Now, "yyyyMMdd"), recipient.ArgusEmailAddress, recipient.ReferrerFullNameAndTitle, attachment)
+                    End With
+                End If
+                sent = result = "OK"
+        End Select
+        MainForm.HideNewWaitDialog()
+
+        If sent Then
+            XtraMessageBox.Show(String.Format("The letter was sent securely to {0}.", recipient.ReferrerFullNameAndTitle), "Sent", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            XtraMessageBox.Show("The letter could not be sent securely." & vbNewLine & result, "Not sent", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Sub
+
 #Region "Properties"
 
     Public Property LetterDataSource() As String Implements ITemplateEditorTX.LetterDataSource
@@ -1000,6 +1052,18 @@ Partial Public Class TemplateEditorDX
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' The appointment whose fields (and consultation) the merge fills in; none clears them.
+    ''' </summary>
+    Private Sub ddAppointmentsContainer_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddAppointmentsContainer.EditValueChanged
+        If IsNothing(Me.ddAppointmentsContainer.EditValue) OrElse IsDBNull(Me.ddAppointmentsContainer.EditValue) Then
+            Me._appointmentGUID = Guid.Empty
+            Me._appointmentData = Nothing
+        Else
+            Me._appointmentGUID = CType(Me.ddAppointmentsContainer.EditValue, Guid)
+        End If
+    End Sub
 
 #Region "Letter Field Names and Types"
 

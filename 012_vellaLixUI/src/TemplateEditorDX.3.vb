@@ -25,7 +25,7 @@ Partial Public Class TemplateEditorDX
     Inherits DevExpress.XtraEditors.XtraForm
     Implements ITemplateEditorTX
 
-    Private SelectedClients As List(Of AddressDetail)
+    Private SelectedClients As New List(Of AddressDetail)
     Private theLabelText As String
     Private cp As CharacterProperties
     Private measureFont As System.Drawing.Font
@@ -723,6 +723,24 @@ Partial Public Class TemplateEditorDX
 
 
     ''' <summary>
+    ''' The clients (or referrers) to print labels for; Start Merge merges them into the label template.
+    ''' </summary>
+    Private Sub bbiListSelection_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiListSelection.ItemClick
+        If frmInsertLabelClientList.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            SelectedClients = frmInsertLabelClientList.SelectedClients
+        End If
+    End Sub
+
+    Private Sub bbiStartMerge_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiStartMerge.ItemClick
+        StartMerging()
+    End Sub
+
+    ' A new label template starts as a blank document in a label editor.
+    Private Sub bbiNewLabelTemplate_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiNewLabelTemplate.ItemClick
+        MainForm.GetLetter("Blank", ClientGUID, True)
+    End Sub
+
+    ''' <summary>
     ''' The label setup of the current template, on the document's sheet size. OK or Save Settings keeps
     ''' the new details in the document's variables and redraws the frames; Save Settings also saves
     ''' the template.
@@ -829,6 +847,20 @@ Partial Public Class TemplateEditorDX
             itm = New DXMenuItem("(empty)")
             itm.Enabled = False
             menu.Items.Insert(0, itm)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A left press on a field list's item marks where a drag may start (p, which MouseMove measures
+    ''' from) and makes the editor the drop's target; a press elsewhere starts none.
+    ''' </summary>
+    Private Sub lstControl_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lstAppointment.MouseDown, lstClientHistory.MouseDown, lstConsultation.MouseDown, lstReferrer.MouseDown, lstSnippets.MouseDown, lstTables.MouseDown, lstClient.MouseDown
+        Dim lstCtl As DevExpress.XtraEditors.ListBoxControl = DirectCast(sender, DevExpress.XtraEditors.ListBoxControl)
+        If e.Button = System.Windows.Forms.MouseButtons.Left AndAlso lstCtl.IndexFromPoint(e.Location) >= 0 Then
+            p = e.Location
+            customDragDropTarget = True
+        Else
+            p = Point.Empty
         End If
     End Sub
 

@@ -259,6 +259,42 @@ Partial Public Class TemplateEditorDX
         End If
     End Sub
 
+    ''' <summary>
+    ''' The template list is read again from the template folder before it drops down, so templates added
+    ''' since the editor opened are offered.
+    ''' </summary>
+    Private Sub ddTemplatesContainer_ShowingEditor(ByVal sender As Object, ByVal e As ItemCancelEventArgs) Handles ddTemplatesContainer.ShowingEditor
+        presenter.GetLetterTemplateList()
+    End Sub
+
+    ' Renamed, added and deleted templates show in the template list afterwards.
+    Private Sub barbtnitmManageTemplates_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmManageTemplates.ItemClick
+        Using frm As New ManageTemplates
+            frm.StartPosition = FormStartPosition.CenterParent
+            frm.ShowDialog(Me)
+        End Using
+        presenter.GetLetterTemplateList()
+    End Sub
+
+    ' The selected template is loaded again (after the save prompt), its fields unmerged.
+    Private Sub barbtnitmReloadTemplateSmall_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmReloadTemplateSmall.ItemClick
+        LoadTemplate(SelectedTemplate, True)
+    End Sub
+
+    Private Sub btnRefresh_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles btnRefresh.ItemClick
+        presenter.GetClientList()
+    End Sub
+
+    ' The logged-in user's name replaces the selection.
+    Private Sub barbtnitmCurrentUsername_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmCurrentUsername.ItemClick
+        Document.Replace(Document.Selection, String.Format("{0} {1}", My.Application.UserDetails.UserFirstname, My.Application.UserDetails.UserLastName))
+        RichEditControl.Focus()
+    End Sub
+
+    Private Sub barbtnitmSpellCheck_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmSpellCheck.ItemClick
+        SpellChecker1.Check(RichEditControl)
+    End Sub
+
     Private Sub DoSavePromptAfterPrint()
         If _
             XtraMessageBox.Show("Do you wish to save the document to the Clients Record?", "Save Document", _

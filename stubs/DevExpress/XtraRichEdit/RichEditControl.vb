@@ -2,7 +2,8 @@
 ' text. The program sets and reads it as plain text (Text), RTF (RtfText) or HTML (HtmlText), and loads and saves it as
 ' RTF (also for .doc), plain text, HTML or a minimal Word document (.docx: one paragraph a line); ExportToPdf writes
 ' its lines as a plain PDF. Text typed into the box goes back to the document. Mouse presses go through the
-' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box.
+' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box. It takes
+' drops, as the editor does; the program's DragOver and DragDrop handlers place what is dropped.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.IO
@@ -181,6 +182,7 @@ Namespace DevExpress.XtraRichEdit
         End Function
 
         Public Sub New()
+            AllowDrop = True
             NewDocument()
             AddService(GetType(IMouseHandlerService), New DefaultMouseHandler(Me))
             AddService(GetType(XtraRichEdit.Services.IRichEditCommandFactoryService), New XtraRichEdit.Services.RichEditCommandFactoryService(Me))

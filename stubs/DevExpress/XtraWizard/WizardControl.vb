@@ -79,8 +79,10 @@ Namespace DevExpress.XtraWizard
     Public Class WizardPageCollection
         Inherits System.Collections.ObjectModel.Collection(Of BaseWizardPage)
 
+        ' The pages in the order given; a page the designer added as a control already is moved to its place.
         Public Sub AddRange(ByVal pages As BaseWizardPage())
             For Each page As BaseWizardPage In pages
+                Remove(page)
                 Add(page)
             Next
         End Sub

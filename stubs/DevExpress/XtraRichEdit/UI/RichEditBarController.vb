@@ -1,7 +1,9 @@
 ' Stand-in for DevExpress.XtraRichEdit.UI.RichEditBarController: joins the rich-edit bar items to the editor. When the
 ' designer ends its set-up, the file and print items run the editor's commands (through its command-factory service,
-' which the program may replace) and the undo, redo and clipboard items act on the editor's text.
+' which the program may replace) and the undo, redo and clipboard items act on the editor's text. An item the designer
+' gives no caption shows its command's name (PrintPreviewItem: "Print Preview").
 Imports System.ComponentModel
+Imports System.Text.RegularExpressions
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraRichEdit.Services
 
@@ -27,6 +29,7 @@ Namespace DevExpress.XtraRichEdit.UI
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             For Each item As BarItem In BarItems
                 If _wired.Add(item) Then AddHandler item.ItemClick, AddressOf OnItemClick
+                If String.IsNullOrEmpty(item.Caption) Then item.Caption = Regex.Replace(Regex.Replace(item.GetType().Name, "Items?$", ""), "(?<=[a-z])(?=[A-Z])", " ")
             Next
         End Sub
 

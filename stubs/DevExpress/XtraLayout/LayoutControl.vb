@@ -631,17 +631,6 @@ Namespace DevExpress.XtraLayout
             Next
         End Sub
 
-        ' A control whose place runs past the layout's edge (a designer's place under a larger font) is cut back
-        ' to the layout, so that all of it (a grid's scroll bars too) can be reached.
-        Protected Overrides Sub OnLayout(ByVal levent As LayoutEventArgs)
-            MyBase.OnLayout(levent)
-            For Each c As Control In Controls
-                If Not c.Visible OrElse c.Dock <> DockStyle.None Then Continue For
-                If c.Right > ClientSize.Width AndAlso ClientSize.Width - c.Left >= 20 Then c.Width = ClientSize.Width - c.Left
-                If c.Bottom > ClientSize.Height AndAlso ClientSize.Height - c.Top >= 20 Then c.Height = ClientSize.Height - c.Top
-            Next
-        End Sub
-
         Public Sub BeginUpdate()
             SuspendLayout()
         End Sub

@@ -98,7 +98,9 @@ Namespace DevExpress.XtraTabbedMdi
                 If page Is Nothing Then
                     page = New XtraMdiTabPage(child)
                     Pages.Add(page)
-                    child.WindowState = FormWindowState.Maximized
+                    ' Mono keeps a child that is maximized while it is being shown at its first size: it is
+                    ' maximized once it shows.
+                    child.BeginInvoke(New MethodInvoker(Sub() child.WindowState = FormWindowState.Maximized))
                     AddHandler child.FormClosed, Sub()
                                                      Pages.Remove(page)
                                                      RaiseEvent PageRemoved(Me, New MdiTabPageEventArgs(page))

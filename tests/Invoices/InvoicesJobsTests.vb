@@ -20,6 +20,26 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(invoicing.Text, transactions.Rows.Count, CDec(transactions.Rows(0)("GLAmount")))
     End Sub
 
+    ' J65: the client picked by name in the ribbon's Bill to is the one invoiced.
+    <Fact>
+    Public Sub Invoices_TheClientPickedInBillToIsInvoiced()
+        Assert.Equal(New Object() {"Invoices - Ann Smith", Client}, ProgramDomain.Run(AddressOf AddClient, AddressOf PickClient))
+    End Sub
+
+    Private Shared Sub PickClient()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmInvoices.PerformClick()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = ProgramDomain.OpenForm(Of vellaLix.UI.InvoiceMasterForm)()
+        Dim billTo As DevExpress.XtraEditors.GridLookUpEdit = Descendants(invoicing.RibbonControl1).OfType(Of DevExpress.XtraEditors.GridLookUpEdit)().Single()
+        billTo.SelectedIndex = billTo.FindStringExact("Ann Smith")
+        Application.DoEvents()
+        ProgramDomain.SetResult(invoicing.Text, invoicing.baritmClient1.EditValue)
+    End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
     ' J66: New Invoice makes and saves a second invoice for the client (its item dialog left), and Save closes the edit.
     <Fact>
     Public Sub NewInvoice_SavesANewInvoiceForTheClient()

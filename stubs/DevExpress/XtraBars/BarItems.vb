@@ -257,6 +257,10 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
+        Protected Friend Sub OnChanged()
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
         Friend ReadOnly Property Shown As Boolean
             Get
                 Return _visibility = BarItemVisibility.Always OrElse _visibility = BarItemVisibility.OnlyInRuntime
@@ -508,6 +512,7 @@ Namespace DevExpress.XtraBars
             Set(ByVal value As Object)
                 If Object.Equals(value, _editValue) Then Return
                 _editValue = value
+                OnChanged()
                 RaiseEvent EditValueChanged(Me, EventArgs.Empty)
             End Set
         End Property

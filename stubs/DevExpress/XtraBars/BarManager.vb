@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraBars' BarManager and bars: the manager holds its items and bars; each bar is shown as a
 ' Windows Forms ToolStrip docked on the manager's form, one button per link, and a click on a button clicks the item.
+' An edit item shows its caption and hosts an editor of its repository item, which keeps the item's EditValue.
 ' PopupMenu shows its links as a ContextMenuStrip. Customization and look-and-feel settings are plain properties.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
@@ -180,7 +181,10 @@ Namespace DevExpress.XtraBars
             Dim item = link.Item
             Dim container = TryCast(item, BarLinkContainerItem)
             Dim result As ToolStripItem
-            If TypeOf item Is BarStaticItem Then
+            Dim editor As Control = If(TypeOf item Is BarEditItem, CreateEditor(CType(item, BarEditItem)), Nothing)
+            If editor IsNot Nothing Then
+                result = EditorHost(CType(item, BarEditItem), editor)
+            ElseIf TypeOf item Is BarStaticItem Then
                 result = New ToolStripLabel()
             ElseIf container IsNot Nothing Then
                 Dim menu As New ToolStripDropDownButton()
@@ -195,6 +199,12 @@ Namespace DevExpress.XtraBars
                 AddHandler result.Click, Sub() item.OnClick(link)
             End If
             Dim update = Sub()
+                             If editor IsNot Nothing Then
+                                 CType(editor, XtraEditors.BaseEdit).EditValue = CType(item, BarEditItem).EditValue
+                                 result.Visible = item.Shown AndAlso link.Visible
+                                 result.Enabled = item.Enabled
+                                 Return
+                             End If
                              result.Text = If(link.Caption, item.Caption)
                              result.Image = If(item.Glyph, item.ImageOptions.Image)
                              result.Visible = item.Shown AndAlso link.Visible
@@ -205,6 +215,42 @@ Namespace DevExpress.XtraBars
             AddHandler item.Changed, Sub() update()
             If TypeOf item Is BarCheckItem Then AddHandler CType(item, BarCheckItem).CheckedChanged, Sub() update()
             Return result
+        End Function
+
+        ' The editor of an edit item's repository item, with the repository item as its properties.
+        Private Function CreateEditor(ByVal item As BarEditItem) As Control
+            Dim edit = item.Edit
+            If TypeOf edit Is XtraEditors.Repository.RepositoryItemLookUpEditBase OrElse TypeOf edit Is XtraEditors.Repository.RepositoryItemComboBox Then
+                Dim popup As XtraEditors.PopupBaseEdit = If(TypeOf edit Is XtraEditors.Repository.RepositoryItemGridLookUpEdit, New XtraEditors.GridLookUpEdit(),
+                    If(TypeOf edit Is XtraEditors.Repository.RepositoryItemComboBox, CType(New XtraEditors.ComboBoxEdit(), XtraEditors.PopupBaseEdit), New XtraEditors.LookUpEdit()))
+                popup.UseProperties(edit)
+                AddHandler popup.EditValueChanged, Sub() item.EditValue = popup.EditValue
+                Return popup
+            ElseIf TypeOf edit Is XtraEditors.Repository.RepositoryItemHyperLinkEdit Then
+                Dim link As New XtraEditors.HyperLinkEdit()
+                link.UseProperties(CType(edit, XtraEditors.Repository.RepositoryItemHyperLinkEdit))
+                Return link
+            ElseIf TypeOf edit Is XtraEditors.Repository.RepositoryItemTextEdit Then
+                Dim text As XtraEditors.TextEdit = If(edit.GetType() Is GetType(XtraEditors.Repository.RepositoryItemButtonEdit), New XtraEditors.ButtonEdit(), New XtraEditors.TextEdit())
+                text.UseProperties(CType(edit, XtraEditors.Repository.RepositoryItemTextEdit))
+                AddHandler text.EditValueChanged, Sub() item.EditValue = text.EditValue
+                Return text
+            End If
+            Return Nothing
+        End Function
+
+        ' The item's caption, then its editor, as one tool strip item.
+        Private Function EditorHost(ByVal item As BarEditItem, ByVal editor As Control) As ToolStripItem
+            Dim panel As New Panel With {.Height = Math.Max(editor.Height, item.EditHeight) + 2, .BackColor = Color.Transparent}
+            editor.Dock = DockStyle.Fill
+            panel.Controls.Add(editor)
+            If item.Caption <> "" Then panel.Controls.Add(New Label With {.Text = item.Caption, .AutoSize = True, .Dock = DockStyle.Left, .TextAlign = ContentAlignment.MiddleLeft})
+            panel.Width = If(item.EditWidth > 0, item.EditWidth, item.Width) + If(item.Caption = "", 0, TextRenderer.MeasureText(item.Caption, panel.Font).Width + 6)
+            panel.MinimumSize = panel.Size
+            Dim host As New ToolStripControlHost(panel) With {.AutoSize = False, .Size = panel.Size}
+            ' Mono's host disposes its control even from the finalizer thread, which fails: the panel goes with the strip.
+            GC.SuppressFinalize(host)
+            Return host
         End Function
     End Module
 

@@ -14,8 +14,20 @@ Namespace DevExpress.XtraEditors
         Public Event OpenLink As OpenLinkEventHandler
         Public Event ButtonClick As ButtonPressedEventHandler
 
+        Private _properties As New RepositoryItemHyperLinkEdit
+
         <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
-        Public ReadOnly Property Properties As New RepositoryItemHyperLinkEdit
+        Public ReadOnly Property Properties As RepositoryItemHyperLinkEdit
+            Get
+                Return _properties
+            End Get
+        End Property
+
+        ' A bar's editor takes its repository item as its own properties.
+        Friend Sub UseProperties(ByVal item As RepositoryItemHyperLinkEdit)
+            _properties = item
+            ShowCaption()
+        End Sub
         Public Property StyleController As IStyleController
 
         Public Property EditValue As Object Implements BaseEdit.EditValue

@@ -18,7 +18,7 @@ Namespace DevExpress.XtraEditors
 
         Private _editValue As Object
         Private _updating As Boolean
-        Private ReadOnly _properties As RepositoryItem
+        Private _properties As RepositoryItem
 
         Public Event EditValueChanged As EventHandler
         Public Event ButtonClick As ButtonPressedEventHandler
@@ -34,6 +34,13 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected MustOverride Function CreateProperties() As RepositoryItem
+
+        ' A bar's editor takes its repository item as its own properties.
+        Friend Sub UseProperties(ByVal item As RepositoryItem)
+            _properties = item
+            item.OwnerEdit = Me
+            PropertiesChanged()
+        End Sub
 
         Protected ReadOnly Property BaseProperties As RepositoryItem
             Get

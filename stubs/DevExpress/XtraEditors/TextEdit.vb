@@ -12,7 +12,7 @@ Namespace DevExpress.XtraEditors
 
         Private _editValue As Object
         Private _settingValue As Boolean
-        Private ReadOnly _properties As RepositoryItemTextEdit
+        Private _properties As RepositoryItemTextEdit
 
         Public Event EditValueChanged As EventHandler
 
@@ -24,6 +24,13 @@ Namespace DevExpress.XtraEditors
         Protected Overridable Function CreateProperties() As RepositoryItemTextEdit
             Return New RepositoryItemTextEdit()
         End Function
+
+        ' A bar's editor takes its repository item as its own properties.
+        Friend Sub UseProperties(ByVal item As RepositoryItemTextEdit)
+            _properties = item
+            item.OwnerEdit = Me
+            PropertiesChanged()
+        End Sub
 
         <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItemTextEdit

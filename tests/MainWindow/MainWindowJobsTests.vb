@@ -25,6 +25,23 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length)
     End Sub
 
+    ' J104: Options' Practice Information tab shows the practice's location (its colour not yet chosen).
+    <Fact>
+    Public Sub OptionsPractice_ShowsTheLocation()
+        Assert.Equal(New Object() {"Main", ""}, ProgramDomain.Run(AddressOf ShowPractice))
+    End Sub
+
+    Private Shared Sub ShowPractice()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 options.tbcOptions.SelectedTabPage = options.tbpPractice
+                                                 Application.DoEvents()
+                                                 ProgramDomain.SetResult(options.LocationTextEdit.Text, options.LocationColourColorEdit.Text)
+                                                 options.btnCancel.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+    End Sub
+
     ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()

@@ -49,10 +49,11 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ' The box shows the colour (a box can't be see-through: a transparent colour, or none, shows as the window's).
         Protected Overrides Function FormatEditValue(ByVal value As Object) As String
             Dim c As Color = Color
-            BackColor = If(c.IsEmpty, SystemColors.Window, c)
-            Return If(c.IsEmpty, "", c.Name)
+            BackColor = If(c.IsEmpty OrElse c.A = 0, SystemColors.Window, Color.FromArgb(255, c))
+            Return If(c.IsEmpty OrElse c.A = 0, "", c.Name)
         End Function
 
         Protected Overrides Sub OnClick(ByVal e As EventArgs)

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 
 ' The solo version's first start on a fresh machine: a registry with no values yet and the .config
@@ -90,6 +91,99 @@ Public Class FreshMachineTests
     Private Shared Sub StartsConnectData()
         vellaLix.UI.My.MyApplication.ConnectData()
         AppDomain.CurrentDomain.SetData("network", vellaLix.UI.My.MyApplication.NetworkVersion)
+    End Sub
+
+    ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
+    ' its list.
+    <Fact>
+    Public Sub FirstStart_DataMaintenanceLinksOpenTheirLists()
+        Dim result As Object() = ProgramDomain.Run(AddressOf OpenEachMaintenanceList)
+        Assert.Equal(33, result(0))
+        Assert.Equal("", result(1))
+    End Sub
+
+    Private Shared Sub OpenEachMaintenanceList()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim empty As New List(Of String)
+        For Each link As DevExpress.XtraNavBar.NavBarItemLink In main.navgrpDataMaintenance.ItemLinks
+            main.NavBarControlMain.ClickLink(link)
+            If vellaLix.UI.My.MyProject.Forms.BaseMaintenance.PanelControl1.Controls.Count = 0 Then empty.Add(link.Item.Caption)
+        Next
+        ProgramDomain.SetResult(main.navgrpDataMaintenance.ItemLinks.Count, String.Join(", ", empty))
+    End Sub
+
+    ' J03, J105: after the first-run set-up, Options' User Administration moves to the first user with no
+    ' error and offers the permissions to grant.
+    <Fact>
+    Public Sub FirstStart_UserAdministrationShowsTheFirstUserAndThePermissions()
+        Dim result As Object() = ProgramDomain.Run(AddressOf OpenUserAdministration)
+        Assert.DoesNotContain("User Record", CStr(result(0)))
+        Assert.Equal(28, result(1))
+    End Sub
+
+    Private Shared Sub OpenUserAdministration()
+        vellaLix.UI.My.MyApplication.UserID = 1
+        Using setup As New vellaLix.UI.SoloUsername
+            setup.Show()
+            setup.txtFirst.Text = "Ann"
+            setup.txtLast.Text = "Smith"
+            setup.txtPwd1.Text = "secret"
+            setup.txtPwd2.Text = "secret"
+            setup.btnNext.PerformClick()
+        End Using
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim permissions As Integer = -1
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      Dim options As vellaLix.UI.OptionsView = Application.OpenForms.OfType(Of vellaLix.UI.OptionsView)().FirstOrDefault(Function(f) f.Visible)
+                      If options Is Nothing Then Return
+                      Dim users As vellaLix.UI.UsersView = AllControls(options).OfType(Of vellaLix.UI.UsersView)().FirstOrDefault()
+                      If users Is Nothing Then Return
+                      RemoveHandler Application.Idle, handler
+                      permissions = users.xpcPermissions.Count
+                      options.btnCancel.PerformClick()
+                  End Sub
+        AddHandler Application.Idle, handler
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(String.Join(" | ", ProgramDomain.Messages), permissions)
+    End Sub
+
+    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each child As Control In parent.Controls
+            Yield child
+            For Each inner As Control In AllControls(child)
+                Yield inner
+            Next
+        Next
+    End Function
+
+    ' J16: on a first start the first user's calendar is among the calendars the appointment book shows them.
+    <Fact>
+    Public Sub FirstStart_TheFirstUsersCalendarIsAvailableToThem()
+        Assert.Equal(New Object() {1, True}, ProgramDomain.Run(AddressOf ReadTheAvailableCalendars))
+    End Sub
+
+    Private Shared Sub ReadTheAvailableCalendars()
+        Dim calendars As New vellaLix.vwAvailableCalendarsDataSet
+        calendars.vwAvailableCalendars.Load(vellaLix.MPBF.DataReaderFactory.GetvwAvailableCalendarsDataReader.OpenByUserID(1))
+        Dim calendar As DataRow = calendars.vwAvailableCalendars.Rows(0)
+        ProgramDomain.SetResult(CInt(calendar("CalendarVisibilityPractitionerID")), CBool(calendar("ShowCalendar")))
+    End Sub
+
+    ' J31: the merge fields of a reminder are filled from the appointment on a first start.
+    <Fact>
+    Public Sub FirstStart_AReminderFillsItsMergeFields()
+        Assert.Equal(New Object() {"Hello Bob, see you at Main"}, ProgramDomain.Run(AddressOf FillAReminder))
+    End Sub
+
+    Private Shared Sub FillAReminder()
+        Dim client As Guid = Guid.NewGuid(), appointment As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", client, "Bob", "Jones", 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 1)
+        End Using
+        ProgramDomain.SetResult(New vellaLix.MPPresenter.MessageTransformer().ProcessReminderMessage("Hello [ClientFirstName], see you at [Location]", appointment, "Ann Smith"))
     End Sub
 
 End Class

@@ -79,12 +79,12 @@ Namespace Presenters
 
             TitlesList.Add(New Titles(TitlesList.Session) With {.Title = "Dr", .TitleGender = "F"})
             Assert.True(presenter.HasChanges())
-            Assert.Equal(0, Query("SELECT * FROM [Titles]").Rows.Count)
+            Assert.Equal(0, Query("SELECT * FROM [Titles] WHERE [TitleGender] = 'F'").Rows.Count)
 
             presenter.Update()
             Assert.False(presenter.HasChanges())
             Assert.Equal("Dr", Query("SELECT [Title] FROM [Titles] WHERE [TitleGender] = 'F'").Rows(0)(0))
-            Assert.Equal(1, New TitlesPresenter(Me).TitlesList.Count)
+            Assert.Equal(2, New TitlesPresenter(Me).TitlesList.Count)
         End Sub
 
         ' J106: a calendar given to a user is listed for that user with its practitioner, and its
@@ -98,7 +98,6 @@ Namespace Presenters
             Dim presenter As New CalendarManagementPresenter(Me)
             Assert.Equal({1}, UserList.Cast(Of Users).Select(Function(u) u.UserID).ToArray())
 
-            presenter.AddCV(1, 1)
             presenter.AddCV(1, 2)
             presenter.GetCalendars(1)
             Dim calendar As CalendarVisibility = Assert.Single(CalendarList.Cast(Of CalendarVisibility))

@@ -29,10 +29,9 @@ Public Class ReportsJobsTests
         Application.DoEvents()
     End Sub
 
-    ' A data maintenance list (its MaintenanceItems row) opened from its link.
+    ' A data maintenance list (its shipped MaintenanceItems row) opened from its link.
     Private Shared Function OpenMaintenance(ByVal appComponent As String) As vellaLix.UI.BaseMaintenance
-        Execute("INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (?, ?, ?, ?)", 1, appComponent & " List", appComponent, appComponent)
-        ClickLink(appComponent & " List")
+        ClickLink(CStr(Query("SELECT [MaintenanceItemDescription] FROM [MaintenanceItems] WHERE [AppComponent] = '" & appComponent & "'").Rows(0)(0)))
         Return ProgramDomain.OpenForm(Of vellaLix.UI.BaseMaintenance)()
     End Function
 

@@ -1,7 +1,8 @@
 ' Stand-in for the QLM licence client (QlmLicenseLib): a licence server that always refuses.
 ' No key is made or accepted: every validation ends with LIC_FLAG_NOLICENSE, every server request
-' (activation, trial key, user registration, release, data) answers with a refusal that ParseResults
-' reports as a failure, and no maintenance plan is ever current. Nothing is sent anywhere.
+' (activation, trial key, user registration, release) answers with a refusal that ParseResults reports as
+' a failure, the licence records' query fails as a refused web request, and no maintenance plan is ever
+' current. Nothing is sent anywhere.
 
 Namespace QlmLicenseLib
     Public Class QlmLicense
@@ -59,9 +60,9 @@ Namespace QlmLicenseLib
             response = Refusal
         End Sub
 
+        ' The licence records' query has no answer to read: the server refuses it as a web service refuses a call.
         Public Sub GetDataSet(ByVal webServiceUrl As String, ByVal filter As String, ByRef response As String, ByRef message As String)
-            response = ""
-            message = Refusal
+            Throw New System.Net.WebException(Refusal, System.Net.WebExceptionStatus.ProtocolError)
         End Sub
 
         Public Sub GetUserData(ByVal webServiceUrl As String, ByVal activationKey As String, ByRef response As String)

@@ -31,14 +31,15 @@ Public Class LicenseManagerTests
     End Function
 
     ' Closes every form but the given one as it comes up (the message boxes the licence manager shows),
-    ' while action runs; returns their captions.
+    ' while action runs; returns their captions (a message box's with its text, as "caption: text").
     Private Shared Function CloseDialogsDuring(ByVal keep As Form, ByVal action As Action) As List(Of String)
         Dim closed As New List(Of String)
         Using closer As New Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
                                         For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                                             If open IsNot keep Then
-                                                closed.Add(open.Text)
+                                                Dim text As Reflection.FieldInfo = open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                                closed.Add(If(text Is Nothing, open.Text, open.Text & ": " & CStr(text.GetValue(open))))
                                                 open.Close()
                                             End If
                                         Next
@@ -92,6 +93,18 @@ Public Class LicenseManagerTests
                           End Sub)
     End Sub
 
+    ' support (J10): remote support starts only with a current maintenance plan, and the licence server knows
+    ' of none for the stored key, so the user is told the plan has expired.
+    <Fact>
+    Public Sub RemoteSupportIsRefusedWithoutAMaintenancePlan()
+        WithStoredLicence(Sub()
+                              Dim licence As New MPLicenseManager.MPLicense(False)
+                              Dim allowed As Boolean = True
+                              Assert.Contains(CloseDialogsDuring(Nothing, Sub() allowed = licence.MaintenancePlanOK), Function(box) box.StartsWith("Software Assurance Expired"))
+                              Assert.False(allowed)
+                          End Sub)
+    End Sub
+
     ' releaseimmediate (J07, silent): the licence server refuses the release, so the computer key stays.
     <Fact>
     Public Sub ReleaseIsRefusedAndKeepsTheComputerKey()
@@ -109,5 +122,22 @@ Public Class LicenseManagerTests
             Assert.NotEmpty(CloseDialogsDuring(form, Sub() CType(form.Controls.Find("btnActivate", True)(0), Button).PerformClick()))
             Assert.Equal(DialogResult.Cancel, form.DialogResult)
         End Using
+    End Sub
+
+    ' Manual activation with a computer key (J06): the licence server refuses the query for the key's records,
+    ' and the user is shown that refusal; the form closes with Cancel.
+    <Fact>
+    Public Sub ManualActivationIsRefused()
+        WithStoredLicence(Sub()
+                              Using form As New MPLicenseManager.MPLicenseActivate()
+                                  form.Show()
+                                  CType(form.Controls.Find("rgrpInternetActivation", True)(0), DevExpress.XtraEditors.RadioGroup).EditValue = False
+                                  form.Controls.Find("txtActivationKey", True)(0).Text = "BCDEF-12345-GHIJK"
+                                  form.Controls.Find("txtComputerKey", True)(0).Text = "COMPUTERKEY2"
+                                  Dim shown As List(Of String) = CloseDialogsDuring(form, Sub() CType(form.Controls.Find("btnActivate", True)(0), Button).PerformClick())
+                                  Assert.Contains(shown, Function(box) box.Contains("The licence server refused the request."))
+                                  Assert.Equal(DialogResult.Cancel, form.DialogResult)
+                              End Using
+                          End Sub)
     End Sub
 End Class

@@ -203,9 +203,9 @@ Partial Public Class MainForm
         ' The Tag is set to "Release" or "Activate" by SetHyperlinkTextBasedOnLicenseType. Any
         ' value other than "Release" starts the manager with no argument.
         If e.Item.Tag.ToString = "Release" Then
-            System.Diagnostics.Process.Start(Application.StartupPath & "\mplicensemanager.exe", "release")
+            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "MPLicenseManager.exe"), "release")
         Else
-            System.Diagnostics.Process.Start(Application.StartupPath & "\mplicensemanager.exe")
+            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "MPLicenseManager.exe"))
         End If
 
     End Sub
@@ -313,6 +313,16 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Once the window shows, the screens the settings ask for at startup: the appointment book (which the
+    ''' other screens then find as ApptBook), the client details, and the getting-started page.
+    ''' </summary>
+    Private Sub MainForm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If My.Application.LANNEVEL.ShowAppointmentBookOnStartup Then GetAppointmentBook()
+        If My.Application.LANNEVEL.ShowClientDetailsOnStartup Then GetClientView(Guid.Empty)
+        If My.Application.LANNEVEL.RunStartupWizard Then ShowGettingStarted()
+    End Sub
+
     Private Sub MainForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Power-off happens only after the form has closed, so all of the FormClosing clean-up has
         ' already run.
@@ -402,6 +412,13 @@ Partial Public Class MainForm
             ' returns.
             Application.DoEvents()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The header's "Getting started? Click here!" link and Help's "Getting Started?" button.
+    ''' </summary>
+    Private Sub GettingStarted_Open(ByVal sender As Object, ByVal e As EventArgs) Handles GettingStartedHyperLinkEdit.OpenLink, barbtnitmGettingStarted.ItemClick
+        ShowGettingStarted()
     End Sub
 
     Private Sub ShowGettingStarted()
@@ -620,10 +637,22 @@ Partial Public Class MainForm
 
             ' Remote support is launched through the same executable as licence activation, with
             ' the "support" argument.
-            System.Diagnostics.Process.Start(Application.StartupPath & "\mplicensemanager.exe", runstring)
+            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "MPLicenseManager.exe"), runstring)
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Error starting the Remote Support Client")
         End Try
+    End Sub
+
+#End Region
+
+#Region "Client Import"
+
+    Private Sub barbtnitemClientImport_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitemClientImport.ItemClick
+        With New ClientImport
+            .MdiParent = Me
+            .Show()
+            .BringToFront()
+        End With
     End Sub
 
 #End Region

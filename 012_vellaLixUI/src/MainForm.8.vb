@@ -350,7 +350,7 @@ Partial Public Class MainForm
         Try
             ' CheckForUpdate is Shared and takes the single argument "update". Any failure to
             ' start the process is shown, not thrown.
-            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "mplicensemanager.exe"), tmp)
+            System.Diagnostics.Process.Start(IO.Path.Combine(Application.StartupPath, "MPLicenseManager.exe"), tmp)
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, "Error starting the vellaLix Updater")
         End Try
@@ -568,6 +568,14 @@ Partial Public Class MainForm
         GetSyncInfo = String.Format("Appt last checked: {0}{1}Last Full Sync: {2}{1}{3}{1}{4}", GetLastApptCheck(), vbNewLine, GetLastFullSync(), GetNextApptBookCheck(), GetNextFullSync())
     End Function
 
+    ''' <summary>
+    ''' The sync status's tip: when the appointment book and the full sync last ran and when they run next.
+    ''' </summary>
+    Private Sub DefaultToolTipController1_BeforeShow(sender As Object, e As DevExpress.Utils.ToolTipControllerShowEventArgs) Handles DefaultToolTipController1.BeforeShow
+        Dim link As BarItemLink = TryCast(e.SelectedObject, BarItemLink)
+        If link IsNot Nothing AndAlso link.Item Is statBarLastUpdate1 Then e.ToolTip = GetSyncInfo()
+    End Sub
+
     Private Function GetLastApptCheck() As String
 
         Dim d As Date = Nothing
@@ -714,6 +722,19 @@ Partial Public Class MainForm
             End If
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' While the mouse is down on the navigator (a drag across days) its changes reload no notes; they are
+    ''' loaded once, when it is let go.
+    ''' </summary>
+    Private Sub DateNavigator1_MouseDown(sender As Object, e As MouseEventArgs) Handles DateNavigator1.MouseDown
+        _dateNavigatorProcessing = True
+    End Sub
+
+    Private Sub DateNavigator1_MouseUp(sender As Object, e As MouseEventArgs) Handles DateNavigator1.MouseUp
+        _dateNavigatorProcessing = False
+        LoadNotes()
     End Sub
 
     Private Sub DateNavigator1_TodayButtonClick(sender As System.Object, e As System.EventArgs)

@@ -58,6 +58,115 @@ Public Class MainWindowJobsTests
         main.barbtnitmAbout.PerformClick()
     End Sub
 
+    ' J04: Help's "Getting Started?" button and the header's "Getting started? Click here!" link open the getting-started page.
+    <Fact>
+    Public Sub GettingStarted_OpensFromHelpAndFromTheHeaderLink()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf OpenGettingStarted))
+    End Sub
+
+    Private Shared Sub OpenGettingStarted()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmGettingStarted.PerformClick()
+        Dim fromHelp As vellaLix.UI.GettingStarted = ProgramDomain.OpenForm(Of vellaLix.UI.GettingStarted)()
+        fromHelp.Close()
+        ClickLink(main.GettingStartedHyperLinkEdit)
+        ProgramDomain.SetResult(fromHelp.IsDisposed, ProgramDomain.OpenForm(Of vellaLix.UI.GettingStarted)() IsNot Nothing)
+    End Sub
+
+    ' J12: the skin picked on the System page and the location picked in the status bar are kept in the settings.
+    <Fact>
+    Public Sub SkinAndLocation_AreKeptInTheSettings()
+        Assert.Equal(New Object() {"<None>", 1}, ProgramDomain.Run(AddressOf PickSkinAndLocation))
+    End Sub
+
+    Private Shared Sub PickSkinAndLocation()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.baredtitmSkin.EditValue = "<None>"
+        main.baritmLocation.EditValue = 1
+        ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.Skin, vellaLix.UI.My.MyApplication.LANNEVEL.UserCurrentLocation)
+    End Sub
+
+    ' J14: a pop-up note sent to the user today shows as an alert once the status check runs online; its
+    ' Acknowledge button records the note as acknowledged and closes the alert.
+    <Fact>
+    Public Sub PopupNote_ShowsAndIsAcknowledged()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf AcknowledgeAPopup))
+    End Sub
+
+    Private Shared Sub AcknowledgeAPopup()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim noteID As Guid = Guid.NewGuid()
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Dim note As New vellaLix.Data.Notes(uow) With {.NoteGUID = noteID, .NoteCreated = Now, .NoteDate = Now, .SendAsPopup = True, .SendToUserID = 1, .UserID = 1, .NoteText = "Call Bob back"}
+            uow.CommitChanges()
+        End Using
+        vellaLix.UI.My.MySettings.Default.Mode = "Online"
+        main.UpdateStatusAndNotesPostSQLCheck()
+        Dim alert As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Controls.OfType(Of Label)().Any(Function(l) l.Text = "Call Bob back"))
+        alert.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)().First(Function(b) b.Text = "Acknowledge & Save").PerformClick()
+        Application.DoEvents()
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            ProgramDomain.SetResult(uow.GetObjectByKey(Of vellaLix.Data.Notes)(noteID).UserAcknowledged, alert.IsDisposed)
+        End Using
+    End Sub
+
+    ' J15: on a network computer that syncs, the status bar follows the mode the database check leaves:
+    ' offline, sync is switched off; online again, it is back on.
+    <Fact>
+    Public Sub NetworkStatus_FollowsTheMode()
+        Assert.Equal(New Object() {"Disconnected - Working Offline", False, "Connected - Working Online", True}, ProgramDomain.Run(AddressOf FollowTheMode))
+    End Sub
+
+    Private Shared Sub FollowTheMode()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        vellaLix.UI.My.MyApplication.NetworkVersion = True
+        vellaLix.UI.My.MyApplication.LANNEVEL.ComputerSyncs = True
+        vellaLix.UI.My.MySettings.Default.Mode = "Offline"
+        main.UpdateStatusAndNotesPostSQLCheck()
+        Dim offline() As Object = {main.statBarNetworkMode.EditValue, main.barbtnitmSync.Enabled}
+        vellaLix.UI.My.MySettings.Default.Mode = "Online"
+        main.UpdateStatusAndNotesPostSQLCheck()
+        ProgramDomain.SetResult(offline(0), offline(1), main.statBarNetworkMode.EditValue, main.barbtnitmSync.Enabled)
+    End Sub
+
+    ' J117: Client Import lists the rows whose suburb and postcode the program's list lacks and imports nothing;
+    ' once the pair is listed, the same file imports the client with its address.
+    <Fact>
+    Public Sub ClientImport_WaitsForTheSuburbsThenImportsTheClients()
+        Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton"}, ProgramDomain.Run(AddressOf ImportClients))
+    End Sub
+
+    Private Shared Sub ImportClients()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim csv As String = Path.Combine(ProgramDomain.Folder, "clients.csv")
+        File.WriteAllText(csv, "FirstName,LastName,DateOfBirth,AddressLine1,Suburb,Postcode" & vbLf & "Jane,Doe,,1 Main St,Carlton,3053" & vbLf)
+        main.barbtnitemClientImport.PerformClick()
+        Dim import As vellaLix.UI.ClientImport = ProgramDomain.OpenForm(Of vellaLix.UI.ClientImport)()
+        import.txtFile.Text = csv
+        Dim listed As String = Nothing
+        WhenOpen(Of vellaLix.UI.ClientImportErrors)(Sub(errors)
+                                                        listed = errors.GridView1.GetRowCellDisplayText(0, errors.colError)
+                                                        errors.Close()
+                                                    End Sub)
+        import.btnImport.PerformClick()
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Dim before As Integer = New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Client)(uow).Count
+            Dim carlton As New vellaLix.Data.Postcode(uow) With {.Suburb = "Carlton", .Postcode_ = "3053"}
+            uow.CommitChanges()
+            import.btnImport.PerformClick()
+            Using check As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+                Dim client As vellaLix.Data.Client = New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Client)(check).Single()
+                Dim address As vellaLix.Data.Address = client.Addresses.Single()
+                ProgramDomain.SetResult(listed, before, String.Format("{0}: {1}, {2}", client.ClientFirstLastName, address.AddressLine1, address.Postcode.Suburb))
+            End Using
+        End Using
+    End Sub
+
+    ' A click on a hyperlink editor (a header link of the ribbon): its OpenLink, as the editor raises it.
+    Private Shared Sub ClickLink(ByVal link As DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit)
+        link.GetType().GetMethod("RaiseOpenLink", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, New Object() {link, New DevExpress.XtraEditors.Controls.OpenLinkEventArgs(Nothing)})
+    End Sub
+
     ' Acts once on the window of the given type as soon as it is open (a modal dialog included).
     Private Shared Sub WhenOpen(Of T As Form)(ByVal act As Action(Of T))
         Dim handler As EventHandler = Nothing

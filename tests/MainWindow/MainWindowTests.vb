@@ -17,6 +17,41 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(main.Visible, main.RibbonControl1.SelectedPage.Text)
     End Sub
 
+    ' J01, J16: once the main window shows, it opens the appointment book, as the settings ask at startup
+    ' (the other screens then reach the book as MainForm.ApptBook).
+    <Fact>
+    Public Sub Start_TheAppointmentBookIsOpenOnceTheMainWindowShows()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowTheMainWindow))
+    End Sub
+
+    Private Shared Sub ShowTheMainWindow()
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowAppointmentBookOnStartup = True
+        ProgramDomain.OpenMainWindow()
+        ProgramDomain.SetResult(vellaLix.UI.MainForm.ApptBook IsNot Nothing AndAlso vellaLix.UI.MainForm.ApptBook.Visible)
+    End Sub
+
+    ' J13: a client just opened is on top of the recent clients; a click on it opens the client again.
+    <Fact>
+    Public Sub RecentClients_ListTheClientJustOpened()
+        Assert.Equal(New Object() {"Jane Doe", True}, ProgramDomain.Run(AddressOf OpenAClient))
+    End Sub
+
+    Private Shared Sub OpenAClient()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim jane As Guid
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Dim client As New vellaLix.Data.Client(uow) With {.ClientGUID = Guid.NewGuid(), .FirstName = "Jane", .LastName = "Doe", .ClientEntryTypeID = 1}
+            uow.CommitChanges()
+            jane = client.ClientGUID
+        End Using
+        main.GetClientView(jane)
+        Dim recent As vellaLix.UI.AppMenuFileLabel = main.pnlMRUClients.Controls.OfType(Of vellaLix.UI.AppMenuFileLabel)().Single()
+        ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().Close()
+        Dim label As Label = recent.Controls.OfType(Of Label)().Single()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(label, New Object() {EventArgs.Empty})
+        ProgramDomain.SetResult(recent.Text, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()?.ClientGUID = jane)
+    End Sub
+
     ' J13: a click on a group of the navigation bar shows that group's ribbon page.
     <Fact>
     Public Sub NavigationGroupClick_ShowsTheGroupsRibbonPage()

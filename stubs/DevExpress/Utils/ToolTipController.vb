@@ -48,6 +48,7 @@ Namespace DevExpress.Utils
         Public Property Title As String = ""
         Public Property SuperTip As SuperToolTip
         Public Property SelectedControl As Control
+        Public Property SelectedObject As Object
         Public Property ToolTipType As ToolTipType
     End Class
 
@@ -153,6 +154,19 @@ Namespace DevExpress.Utils
                 Return ToolTipController.DefaultController
             End Get
         End Property
+
+        ' The default controller's BeforeShow.
+        Public Custom Event BeforeShow As ToolTipControllerBeforeShowEventHandler
+            AddHandler(ByVal value As ToolTipControllerBeforeShowEventHandler)
+                AddHandler DefaultController.BeforeShow, value
+            End AddHandler
+            RemoveHandler(ByVal value As ToolTipControllerBeforeShowEventHandler)
+                RemoveHandler DefaultController.BeforeShow, value
+            End RemoveHandler
+            RaiseEvent(ByVal sender As Object, ByVal e As ToolTipControllerShowEventArgs)
+                DefaultController.OnBeforeShow(e)
+            End RaiseEvent
+        End Event
 
         Public Sub SetAllowHtmlText(ByVal control As Control, ByVal value As DefaultBoolean)
         End Sub

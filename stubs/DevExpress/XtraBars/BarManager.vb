@@ -202,6 +202,12 @@ Namespace DevExpress.XtraBars
                              If TypeOf result Is ToolStripButton AndAlso TypeOf item Is BarCheckItem Then CType(result, ToolStripButton).Checked = CType(item, BarCheckItem).Checked
                          End Sub
             update()
+            ' The link's tip, as the default tool tip controller's BeforeShow handlers give it.
+            AddHandler result.MouseEnter, Sub()
+                                              Dim tip As New Utils.ToolTipControllerShowEventArgs With {.SelectedObject = link, .ToolTip = item.Hint}
+                                              Utils.ToolTipController.DefaultController.OnBeforeShow(tip)
+                                              result.ToolTipText = tip.ToolTip
+                                          End Sub
             AddHandler item.Changed, Sub() update()
             If TypeOf item Is BarCheckItem Then AddHandler CType(item, BarCheckItem).CheckedChanged, Sub() update()
             Return result

@@ -332,7 +332,7 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class RibbonStatusBar
         Inherits Control
 
-        Private ReadOnly _strip As New StatusStrip With {.Dock = DockStyle.Fill, .SizingGrip = False}
+        Private ReadOnly _strip As New StatusStrip With {.Dock = DockStyle.Fill, .SizingGrip = False, .ShowItemToolTips = True}
 
         Public Sub New()
             Dock = DockStyle.Bottom

@@ -35,15 +35,12 @@ Public Class MaintenanceGridJobsTests
         End Using
     End Function
 
-    ' The list's MaintenanceItems row, and the list opened from its navigation link.
+    ' The list opened from its navigation link (its shipped MaintenanceItems row).
     Private Shared Function OpenMaintenance(ByVal appComponent As String) As vellaLix.UI.BaseMaintenance
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (1, ?, ?, ?)", appComponent, appComponent, appComponent)
-        End Using
+        Dim caption As String = CStr(Query("SELECT [MaintenanceItemDescription] FROM [MaintenanceItems] WHERE [AppComponent] = '" & appComponent & "'").Rows(0)(0))
         Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
         ProgramDomain.Messages.Clear()
-        Dim link As DevExpress.XtraNavBar.NavBarItemLink = main.NavBarControlMain.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)().SelectMany(Function(g) g.ItemLinks.Cast(Of DevExpress.XtraNavBar.NavBarItemLink)()).First(Function(l) l.Caption = appComponent)
+        Dim link As DevExpress.XtraNavBar.NavBarItemLink = main.NavBarControlMain.Groups.Cast(Of DevExpress.XtraNavBar.NavBarGroup)().SelectMany(Function(g) g.ItemLinks.Cast(Of DevExpress.XtraNavBar.NavBarItemLink)()).First(Function(l) l.Caption = caption)
         main.NavBarControlMain.ClickLink(link)
         Return ProgramDomain.OpenForm(Of vellaLix.UI.BaseMaintenance)()
     End Function

@@ -1,6 +1,7 @@
 ' The solo version's first start: the file named by the solo connection string is created from the
-' schema shipped in this assembly (SoloDatabase.sql) when it is missing, and the registry values a fresh
-' machine does not hold yet have their first-start values.
+' schema shipped in this assembly (SoloDatabase.sql) when it is missing, the user files the program ships
+' are copied where the user's files are kept, and the registry values a fresh machine does not hold yet
+' have their first-start values.
 Imports System.IO
 
 Partial Public Class Config
@@ -32,6 +33,21 @@ Partial Public Class Config
         End Using
         Return True
     End Function
+
+    ''' <summary>
+    ''' Copies the user files the program ships in its own UserFiles folder (the spelling dictionary,
+    ''' the default client layouts) into the user files folder, each one that is not there yet.
+    ''' </summary>
+    Public Shared Sub CreateUserFiles(ByVal folder As String)
+        Dim shipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UserFiles")
+        If Not Directory.Exists(shipped) Then Return
+        For Each file As String In Directory.GetFiles(shipped, "*", SearchOption.AllDirectories)
+            Dim target As String = Path.Combine(folder, file.Substring(shipped.Length + 1))
+            If IO.File.Exists(target) Then Continue For
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            IO.File.Copy(file, target)
+        Next
+    End Sub
 
     ' A fresh machine's value where the registry holds none: a solo install, whose computer does not
     ' sync, keeps its documents and user folders in My Documents, as it keeps its database there. Other

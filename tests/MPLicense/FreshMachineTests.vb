@@ -93,6 +93,29 @@ Public Class FreshMachineTests
         AppDomain.CurrentDomain.SetData("network", vellaLix.UI.My.MyApplication.NetworkVersion)
     End Sub
 
+    ' J01: on a fresh machine (no registry value set) the start reaches the main window with no error box.
+    <Fact>
+    Public Sub FirstStart_ReachesTheMainWindowWithNoErrorBox()
+        Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf OpenTheMainWindow))
+    End Sub
+
+    Private Shared Sub OpenTheMainWindow()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        ProgramDomain.SetResult(main.Visible, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' J38, J58: the spelling dictionary the main window loads on a first start knows a word and flags a
+    ' misspelt one.
+    <Fact>
+    Public Sub FirstStart_TheSpellingDictionaryFlagsAMisspeltWord()
+        Assert.Equal(New Object() {True, False}, ProgramDomain.Run(AddressOf CheckTwoWords))
+    End Sub
+
+    Private Shared Sub CheckTwoWords()
+        Dim dictionary As DevExpress.XtraSpellChecker.SpellCheckerDictionaryBase = ProgramDomain.OpenMainWindow().SharedDict.Dictionaries(0)
+        ProgramDomain.SetResult(dictionary.Contains("referral"), dictionary.Contains("referal"))
+    End Sub
+
     ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
     ' its list.
     <Fact>

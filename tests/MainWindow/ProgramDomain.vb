@@ -9,6 +9,10 @@ Public Module ProgramDomain
 
     Private ReadOnly ProgramPath As String = GetType(vellaLix.UI.MainForm).Assembly.Location
 
+    ' Mono fails on the spelling package's classes (which the main window's dictionary loads) in a domain
+    ' made after one that used them was unloaded, unless the tests' own domain has used them first.
+    Private ReadOnly SpellingClasses As Object = WeCantSpell.Hunspell.WordList.CreateFromWords({"a"})
+
     ''' <summary>Runs the steps, in order, in a fresh program domain, and gives what the last one set with SetResult.</summary>
     Public Function Run(ByVal ParamArray steps() As CrossAppDomainDelegate) As Object()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())

@@ -104,11 +104,13 @@ Namespace My
 
         ''' <summary>
         ''' The data settings: the version the registry names, the solo database Config names
-        ''' (created when it is missing), the adapters' connection from Config and XPO's data layer.
+        ''' (created when it is missing), the user files the program ships (copied where missing),
+        ''' the adapters' connection from Config and XPO's data layer.
         ''' </summary>
         Friend Shared Sub ConnectData()
             NetworkVersion = MPLicense.Config.getIsNetworkVersion()
             If Not NetworkVersion Then MPLicense.Config.CreateSoloDatabase(New MPLicense.Config().ConnectionString)
+            MPLicense.Config.CreateUserFiles(MPLicense.Config.UserFiles)
             If NetworkVersion Then Global.vellaLix.MPBF.SQL.Configuration.ConfigurationProvider = New MPLicense.Config() Else Global.vellaLix.MPBF.SQLCE.Configuration.ConfigurationProvider = New MPLicense.Config()
             MPLicense.XpoDataLayer.Connect(NetworkVersion)
         End Sub

@@ -583,7 +583,8 @@ Public Class vwAvailableCalendarsDataSet
             MyBase.Columns.Add(Me.columnCalendarBackColour)
             ' Every column refuses DBNull. The string columns default to an empty string and the
             ' integer columns to 0.
-            Me.columnTitle.AllowDBNull = false
+            ' A user without a title has none: the reader's LEFT JOIN on Titles gives NULL.
+            Me.columnTitle.AllowDBNull = true
             Me.columnTitle.DefaultValue = CType("",String)
             Me.columnUserFirstname.AllowDBNull = false
             Me.columnUserFirstname.DefaultValue = CType("",String)

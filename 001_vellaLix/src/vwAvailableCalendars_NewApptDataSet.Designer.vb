@@ -487,7 +487,8 @@ Public Class vwAvailableCalendars_NewApptDataSet
             MyBase.Columns.Add(Me.columnCalendarPractitionerFullName)
             Me.columnCalendarReadOnly = New Global.System.Data.DataColumn("CalendarReadOnly", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCalendarReadOnly)
-            Me.columnTitle.AllowDBNull = false
+            ' A user without a title has none: the reader's LEFT JOIN on Titles gives NULL.
+            Me.columnTitle.AllowDBNull = true
             Me.columnTitle.DefaultValue = CType("",String)
             Me.columnUserFirstname.AllowDBNull = false
             Me.columnUserFirstname.DefaultValue = CType("",String)

@@ -359,6 +359,8 @@ Public Class ReminderPresenter
         ' process message
         Dim msgTransform As New MessageTransformer
         Me.Message = msgTransform.ProcessReminderMessage(Me.Message, Me._view.SelectedRow("AppointmentGUID"), Me._view.UserName)
+        ' The subject line is a template too, merged as the message is.
+        myEmailInterface.SMTPConfirmationSubjectLine = msgTransform.ProcessReminderMessage(Me.MessageSubject, Me._view.SelectedRow("AppointmentGUID"), Me._view.UserName)
 
         Dim recips As New List(Of String)
         recips.Add(emailaddress)

@@ -86,6 +86,8 @@ Public Class SMSInfoSMSGlobal
             request = Nothing
             Dim sResponse As New StreamReader(response.GetResponseStream)
             Dim tmpStr As String = sResponse.ReadLine()
+            ' Closed once read, or the connection stays taken and later requests wait for it.
+            response.Close()
 
             If tmpStr.Contains("CREDITS") Then
                 ' The response from the http command is poorly formatted

@@ -455,6 +455,8 @@ Partial Public Class AppointmentBookView
             AppointmentsDataSetBindingSource.SuspendBinding()
             AppointmentsDataSetBindingSource.DataSource = value
             AppointmentsDataSetBindingSource.ResumeBinding()
+            ' Mono drops the designer's DataMember when the DataSource is the data set's type, so it is given again.
+            AppointmentsDataSetBindingSource.DataMember = "Appointments"
 
             SchedulerEndUpdate()
 

@@ -184,6 +184,8 @@ Partial Public Class AppointmentBookView
         If _frm.DialogResult = Windows.Forms.DialogResult.Ignore Then
             MainForm.ShowNewWaitDialog("Reloading Appointment...")
             CType(My.Application.OpenForms("MainForm"), MainForm).GetAppointmentBook()
+            ' The open book is only brought forward there, so it reloads what the dialog deleted here.
+            ReloadAppointmentsDirect()
             MainForm.HideNewWaitDialog()
         End If
     End Sub

@@ -18,7 +18,7 @@ Public Class AppointmentsJobsTests
     End Function
 
     ' J16: the ribbon's "Appointment Book" opens the book with today's appointments in it.
-    <Fact(Skip:="J16 still broken: the book opens with the stored appointment in its storage, but the day's list does not show it")>
+    <Fact>
     Public Sub AppointmentBook_OpensWithTheStoredAppointments()
         Assert.Equal(New Object() {True, 1}, ProgramDomain.Run(AddressOf OpenTheBook))
     End Sub
@@ -26,7 +26,9 @@ Public Class AppointmentsJobsTests
     Private Shared Sub OpenTheBook()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID]) VALUES (?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0)", Guid.NewGuid().ToString(), Today.ToString("yyyy-MM-dd"), Today.AddHours(10).ToString("yyyy-MM-dd HH:mm:ss"), Today.AddHours(11).ToString("yyyy-MM-dd HH:mm:ss"))
+            Dim client As String = Guid.NewGuid().ToString()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, 'Jo', 'Bloggs')", client)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID], [AppointmentTypeID]) VALUES (?, ?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0, 1)", Guid.NewGuid().ToString(), client, Today.ToString("yyyy-MM-dd"), Today.AddHours(10).ToString("yyyy-MM-dd HH:mm:ss"), Today.AddHours(11).ToString("yyyy-MM-dd HH:mm:ss"))
         End Using
         Dim view As vellaLix.UI.AppointmentBookView = Book()
         ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)

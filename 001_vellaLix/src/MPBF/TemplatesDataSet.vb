@@ -187,6 +187,8 @@ Public Class TemplatesDataSet
             Me.Columns.Add(Me.columnTemplateID)
             Me.columnDefaultTemplate = New DataColumn("DefaultTemplate", GetType(System.Boolean), Nothing, MappingType.Element)
             Me.columnDefaultTemplate.Caption = "Default Template"
+            ' A new template is not the default until it is ticked.
+            Me.columnDefaultTemplate.DefaultValue = False
             Me.Columns.Add(Me.columnDefaultTemplate)
             Me.columnTemplateName = New DataColumn("TemplateName", GetType(System.String), Nothing, MappingType.Element)
             Me.columnTemplateName.Caption = "Template Name"

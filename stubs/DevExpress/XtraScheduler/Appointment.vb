@@ -156,22 +156,98 @@ Namespace DevExpress.XtraScheduler
             Me.Subject = subject
         End Sub
 
-        ' Reads a standard field: through the row when the storage maps it, else from the appointment itself.
+        ' Reads a standard field: through the row when the storage maps it, else from the appointment itself; during a
+        ' change, its new value.
         Friend Function GetValue(ByVal field As String, Optional ByVal custom As Boolean = False) As Object
+            Dim key As String = If(custom, "#", "") & field
+            If _pending IsNot Nothing AndAlso _pending.ContainsKey(key) Then Return _pending(key)
             Dim member As String = If(Storage Is Nothing, Nothing, Storage.Appointments.MemberFor(field, custom))
-            If Row IsNot Nothing AndAlso Not String.IsNullOrEmpty(member) Then Return SchedulerStorageBase.ReadMember(Row, member)
+            If SchedulerStorageBase.HasMember(Row, member) Then Return SchedulerStorageBase.ReadMember(Row, member)
             Dim value As Object = Nothing
-            _values.TryGetValue(If(custom, "#", "") & field, value)
+            _values.TryGetValue(key, value)
             Return value
         End Function
 
+        ' A new value of a stored appointment is a change of its own (see Change); the same value changes nothing.
         Friend Sub SetValue(ByVal field As String, ByVal value As Object, Optional ByVal custom As Boolean = False)
+            If _pending IsNot Nothing Then
+                _pending(If(custom, "#", "") & field) = value
+            ElseIf Row IsNot Nothing AndAlso Storage IsNot Nothing AndAlso Not _changing Then
+                Dim old As Object = GetValue(field, custom)
+                If Object.Equals(If(IsDBNull(old), Nothing, old), If(IsDBNull(value), Nothing, value)) Then Return
+                Change(Sub() SetValue(field, value, custom))
+            Else
+                Store(field, value, custom)
+            End If
+        End Sub
+
+        Private Sub Store(ByVal field As String, ByVal value As Object, ByVal custom As Boolean)
             Dim member As String = If(Storage Is Nothing, Nothing, Storage.Appointments.MemberFor(field, custom))
-            If Row IsNot Nothing AndAlso Not String.IsNullOrEmpty(member) Then
+            If SchedulerStorageBase.HasMember(Row, member) Then
                 SchedulerStorageBase.WriteMember(Row, member, value)
             Else
                 _values(If(custom, "#", "") & field) = value
             End If
+        End Sub
+
+        Private _pending As Dictionary(Of String, Object)
+        Private _changing As Boolean
+
+        ' A change of an appointment the storage holds: while AppointmentChanging is raised the appointment shows its new
+        ' values and its row still the old ones; unless a handler cancels it, the row takes them and AppointmentsChanged
+        ' follows. What handlers set meanwhile is part of the change.
+        Friend Function Change(ByVal apply As Action) As Boolean
+            If Row Is Nothing OrElse Storage Is Nothing OrElse _changing Then
+                Quietly(apply)
+                Return True
+            End If
+            _changing = True
+            Try
+                _pending = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+                Dim allowed As Boolean
+                Dim pending As Dictionary(Of String, Object) = _pending
+                Try
+                    apply()
+                    allowed = Storage.RaiseChanging(Me)
+                Finally
+                    _pending = Nothing
+                End Try
+                If Not allowed Then Return False
+                For Each p As KeyValuePair(Of String, Object) In pending
+                    Store(p.Key.TrimStart("#"c), p.Value, p.Key.StartsWith("#"))
+                Next
+                Storage.RaiseChanged(Me)
+                Return True
+            Finally
+                _changing = False
+            End Try
+        End Function
+
+        ' Sets values with no change raised (a new appointment taking its first values).
+        Friend Sub Quietly(ByVal apply As Action)
+            Dim was As Boolean = _changing
+            _changing = True
+            Try
+                apply()
+            Finally
+                _changing = was
+            End Try
+        End Sub
+
+        ' Keeps what its row holds in the appointment itself, before the row is deleted.
+        Friend Sub Detach()
+            If Row Is Nothing Then Return
+            Dim kept As New Dictionary(Of String, Object)()
+            For Each field As String In {"Start", "End", "Subject", "Description", "Location", "Status", "Label", "ResourceId", "AllDay", "Type", "RecurrenceInfo", "ReminderInfo"}
+                kept(field) = GetValue(field)
+            Next
+            For Each name As String In CustomFields.Names
+                kept("#" & name) = GetValue(name, True)
+            Next
+            Row = Nothing
+            For Each pair As KeyValuePair(Of String, Object) In kept
+                _values(pair.Key) = pair.Value
+            Next
         End Sub
 
         ' The custom fields the appointment holds itself (not through a row).
@@ -194,12 +270,15 @@ Namespace DevExpress.XtraScheduler
             Return If(v Is Nothing OrElse IsDBNull(v), "", CStr(v))
         End Function
 
+        ' A new start keeps the length: the end moves with it.
         Public Property Start As Date
             Get
                 Return GetDate("Start")
             End Get
             Set(ByVal value As Date)
+                Dim length As TimeSpan = If(Duration > TimeSpan.Zero, Duration, TimeSpan.Zero)
                 SetValue("Start", value)
+                SetValue("End", value + length)
             End Set
         End Property
 
@@ -378,10 +457,12 @@ Namespace DevExpress.XtraScheduler
         Public Sub RestoreOccurrence()
             If RecurrencePattern Is Nothing Then Return
             Dim start As Date = Me.Start.Date + RecurrencePattern.Start.TimeOfDay
-            Assign(RecurrencePattern)
-            Me.Start = start
-            Me.End = start + RecurrencePattern.Duration
-            SetValue("Type", CInt(AppointmentType.Occurrence))
+            Change(Sub()
+                       Assign(RecurrencePattern)
+                       Me.Start = start
+                       Me.End = start + RecurrencePattern.Duration
+                       SetValue("Type", CInt(AppointmentType.Occurrence))
+                   End Sub)
         End Sub
 
         Public ReadOnly Property IsRecurring As Boolean

@@ -88,12 +88,13 @@ Namespace DevExpress.XtraScheduler
         NewAllDayEvent
         NewRecurringAppointment
         NewRecurringEvent
-        LabelSubMenu
-        StatusSubMenu
         LabelItems
         StatusItems
         DefaultMenu
         AppointmentMenu
+        ' The program reaches the status and label submenus by these numbers.
+        StatusSubMenu = 17
+        LabelSubMenu = 18
     End Enum
 
     Public Class SchedulerMenuItem
@@ -104,6 +105,11 @@ Namespace DevExpress.XtraScheduler
         Public Sub New(ByVal caption As String, ByVal id As SchedulerMenuItemId)
             MyBase.New(caption)
             Me.Id = id
+        End Sub
+
+        Friend Sub New(ByVal caption As String, ByVal id As SchedulerMenuItemId, ByVal click As Action)
+            Me.New(caption, id)
+            AddHandler Me.Click, Sub(s, e) click()
         End Sub
     End Class
 

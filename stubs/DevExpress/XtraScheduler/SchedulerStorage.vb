@@ -173,7 +173,7 @@ Namespace DevExpress.XtraScheduler
             Dim values As Appointment = apt.Copy()
             apt.Storage = _storage
             apt.Row = AddRow()
-            apt.Assign(values)
+            apt.Quietly(Sub() apt.Assign(values))
             Dim rowView As DataRowView = TryCast(apt.Row, DataRowView)
             If rowView IsNot Nothing Then rowView.EndEdit()
             _items.Add(apt)
@@ -184,6 +184,7 @@ Namespace DevExpress.XtraScheduler
         Public Sub Remove(ByVal apt As Appointment)
             If Not _storage.RaiseDeleting(apt) Then Return
             Dim rowView As DataRowView = TryCast(apt.Row, DataRowView)
+            apt.Detach()
             If rowView IsNot Nothing Then
                 rowView.Delete()
             ElseIf apt.Row IsNot Nothing AndAlso List IsNot Nothing Then
@@ -427,6 +428,14 @@ Namespace DevExpress.XtraScheduler
             If TypeOf row Is DataRow Then Return DirectCast(row, DataRow)(member)
             Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row).Find(member, True)
             Return If(p Is Nothing, Nothing, p.GetValue(row))
+        End Function
+
+        ' Whether the row holds the member (a custom field mapped to a column the data lacks is kept by the appointment).
+        Friend Shared Function HasMember(ByVal row As Object, ByVal member As String) As Boolean
+            If String.IsNullOrEmpty(member) OrElse row Is Nothing Then Return False
+            If TypeOf row Is DataRowView Then Return DirectCast(row, DataRowView).Row.Table.Columns.Contains(member)
+            If TypeOf row Is DataRow Then Return DirectCast(row, DataRow).Table.Columns.Contains(member)
+            Return TypeDescriptor.GetProperties(row).Find(member, True) IsNot Nothing
         End Function
 
         Public Shared Sub WriteMember(ByVal row As Object, ByVal member As String, ByVal value As Object)

@@ -1,7 +1,7 @@
 ' Stand-in for the DevExpress.XtraScheduler views (day, work week, week, month, timeline), their time rulers and time
 ' slots, the scheduler's options and the hit test: plain objects holding what the program sets. The control shows one
-' day as a list whatever the view; a view names its visible days, and the hit test finds the line under a point (the
-' date, a resource's all-day line or an appointment).
+' day whatever the view; a view names its visible days, and the hit test finds what lies under a point (the date and
+' caption lines, an appointment, an all-day or a time cell).
 Imports System.Collections.ObjectModel
 Imports System.Drawing
 
@@ -154,7 +154,7 @@ Namespace DevExpress.XtraScheduler
 End Namespace
 
 Namespace DevExpress.XtraScheduler.Drawing
-    ' What a view shows, for the hit test: the day's caption line, then one line an appointment.
+    ' What a view shows, for the hit test (the control's layout).
     Public Class SchedulerViewInfoBase
         Protected ReadOnly View As SchedulerViewBase
 
@@ -163,13 +163,7 @@ Namespace DevExpress.XtraScheduler.Drawing
         End Sub
 
         Public Function CalcHitInfo(ByVal pt As Point, ByVal layoutOnly As Boolean) As SchedulerHitInfo
-            Dim control As SchedulerControl = View.Control
-            If pt.Y < control.Font.Height + 2 Then Return New SchedulerHitInfo(SchedulerHitTest.HeaderCaption, Nothing, pt)
-            Dim r As Resource = control.ResourceAt(pt.Y)
-            If r IsNot Nothing Then Return New SchedulerHitInfo(SchedulerHitTest.DayViewAllDayArea, New AllDayAreaCell() With {.Resource = r, .Interval = New TimeInterval(control.Start, TimeSpan.FromDays(1))}, pt)
-            Dim apt As Appointment = control.AppointmentAt(pt.Y)
-            If apt Is Nothing OrElse layoutOnly Then Return New SchedulerHitInfo(SchedulerHitTest.Cell, Nothing, pt)
-            Return New SchedulerHitInfo(SchedulerHitTest.AppointmentContent, New AppointmentViewInfo(apt), pt)
+            Return View.Control.HitAt(pt, layoutOnly)
         End Function
     End Class
 
@@ -219,13 +213,13 @@ Namespace DevExpress.XtraScheduler
             End Get
         End Property
 
-        ' The selected appointment's resource, else the first resource shown, else Resource.Empty.
+        ' The selected appointment's resource, else the selected cells', else the first resource shown, else Resource.Empty.
         Public ReadOnly Property SelectedResource As Resource
             Get
                 Dim storage As SchedulerStorage = Control.Storage
                 If storage Is Nothing Then Return Resource.Empty
                 Dim apt As Appointment = Control.SelectedAppointment
-                Dim r As Resource = If(apt Is Nothing, Control.SelectedAllDayResource, storage.Resources.GetResourceById(apt.ResourceId))
+                Dim r As Resource = If(apt Is Nothing, Control.SelectedCellResource, storage.Resources.GetResourceById(apt.ResourceId))
                 If r Is Nothing Then r = storage.Resources.Items.Where(Function(x) x.Visible).Skip(FirstVisibleResourceIndex).FirstOrDefault()
                 Return If(r, Resource.Empty)
             End Get

@@ -1,5 +1,5 @@
-' Stand-in for DevExpress.XtraScheduler.Services: the scheduler's state as the program asks about it. This scheduler
-' has no drag, resize, in-place editor or animation, and opens no modal form or popup menu of its own that stays open.
+' Stand-in for DevExpress.XtraScheduler.Services: the scheduler's state as the program asks about it: its popup menu
+' open, an appointment dragged or resized. This scheduler has no in-place editor or animation, and no modal form of its own.
 Namespace DevExpress.XtraScheduler.Services
     Public Interface ISchedulerStateService
         ReadOnly Property IsDataRefreshAllowed As Boolean
@@ -15,12 +15,30 @@ Namespace DevExpress.XtraScheduler.Services
         Implements ISchedulerStateService
 
         Public ReadOnly Property IsDataRefreshAllowed As Boolean = True Implements ISchedulerStateService.IsDataRefreshAllowed
+        Friend PopupMenuOpened As Boolean
+
         Public ReadOnly Property IsPopupMenuOpened As Boolean Implements ISchedulerStateService.IsPopupMenuOpened
+            Get
+                Return PopupMenuOpened
+            End Get
+        End Property
         Public ReadOnly Property IsModalFormOpened As Boolean Implements ISchedulerStateService.IsModalFormOpened
         Public ReadOnly Property IsInplaceEditorOpened As Boolean Implements ISchedulerStateService.IsInplaceEditorOpened
+        Friend Resized As Boolean
+
         Public ReadOnly Property IsAppointmentResized As Boolean Implements ISchedulerStateService.IsAppointmentResized
+            Get
+                Return Resized
+            End Get
+        End Property
         Public ReadOnly Property IsAnimationActive As Boolean Implements ISchedulerStateService.IsAnimationActive
+        Friend Dragged As Boolean
+
         Public ReadOnly Property AreAppointmentsDragged As Boolean Implements ISchedulerStateService.AreAppointmentsDragged
+            Get
+                Return Dragged
+            End Get
+        End Property
     End Class
 
     Public Class SchedulerServices

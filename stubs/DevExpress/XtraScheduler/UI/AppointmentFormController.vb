@@ -195,33 +195,35 @@ Namespace DevExpress.XtraScheduler.UI
         Protected Overridable Sub ApplyCustomFieldsValues()
         End Sub
 
-        ' Writes the edited copy to the source appointment; a new appointment is added to the storage.
+        ' Writes the edited copy to the source appointment, as one change of a stored one; a new appointment is added to
+        ' the storage.
         Public Overridable Sub ApplyChanges()
             Dim storage As SchedulerStorageBase = Me.Storage
             Dim isNew As Boolean = IsNewAppointment
-            If Not isNew AndAlso Not storage.RaiseChanging(SourceAppointment) Then Return
-            SourceAppointment.Start = EditedAppointmentCopy.Start
-            SourceAppointment.End = EditedAppointmentCopy.End
-            SourceAppointment.Subject = EditedAppointmentCopy.Subject
-            SourceAppointment.Description = EditedAppointmentCopy.Description
-            SourceAppointment.Location = EditedAppointmentCopy.Location
-            SourceAppointment.StatusId = EditedAppointmentCopy.StatusId
-            SourceAppointment.LabelId = EditedAppointmentCopy.LabelId
-            SourceAppointment.ResourceId = EditedAppointmentCopy.ResourceId
-            SourceAppointment.AllDay = EditedAppointmentCopy.AllDay
-            SourceAppointment.RecurrenceInfo = EditedAppointmentCopy.RecurrenceInfo
-            If SourceAppointment.Type <> EditedAppointmentCopy.Type Then SourceAppointment.SetValue("Type", CInt(EditedAppointmentCopy.Type))
-            SourceAppointment.Reminders.Clear()
-            For Each r As Reminder In EditedAppointmentCopy.Reminders
-                SourceAppointment.Reminders.Add(New Reminder(SourceAppointment) With {.TimeBeforeStart = r.TimeBeforeStart})
-            Next
-            ApplyCustomFieldsValues()
-            If storage Is Nothing Then Return
-            If isNew Then
-                storage.Appointments.Add(SourceAppointment)
-            Else
-                storage.RaiseChanged(SourceAppointment)
+            Dim apply As Action = Sub()
+                                      SourceAppointment.Start = EditedAppointmentCopy.Start
+                                      SourceAppointment.End = EditedAppointmentCopy.End
+                                      SourceAppointment.Subject = EditedAppointmentCopy.Subject
+                                      SourceAppointment.Description = EditedAppointmentCopy.Description
+                                      SourceAppointment.Location = EditedAppointmentCopy.Location
+                                      SourceAppointment.StatusId = EditedAppointmentCopy.StatusId
+                                      SourceAppointment.LabelId = EditedAppointmentCopy.LabelId
+                                      SourceAppointment.ResourceId = EditedAppointmentCopy.ResourceId
+                                      SourceAppointment.AllDay = EditedAppointmentCopy.AllDay
+                                      SourceAppointment.RecurrenceInfo = EditedAppointmentCopy.RecurrenceInfo
+                                      If SourceAppointment.Type <> EditedAppointmentCopy.Type Then SourceAppointment.SetValue("Type", CInt(EditedAppointmentCopy.Type))
+                                      SourceAppointment.Reminders.Clear()
+                                      For Each r As Reminder In EditedAppointmentCopy.Reminders
+                                          SourceAppointment.Reminders.Add(New Reminder(SourceAppointment) With {.TimeBeforeStart = r.TimeBeforeStart})
+                                      Next
+                                      ApplyCustomFieldsValues()
+                                  End Sub
+            If Not isNew Then
+                SourceAppointment.Change(apply)
+                Return
             End If
+            apply()
+            If storage IsNot Nothing Then storage.Appointments.Add(SourceAppointment)
         End Sub
     End Class
 End Namespace

@@ -1,6 +1,6 @@
-' Stand-in for DevExpress.XtraScheduler.UI, the designer-generated scheduler command bars and items: each holds only what the designer
-' sets (its place on a bar or ribbon, its editor, its gallery); the bars and items are the XtraBars and Ribbon
-' stand-ins'. (Written by a generator from the designer code's calls.) The bar controller runs the items' commands on
+' Stand-in for DevExpress.XtraScheduler.UI, the designer-generated scheduler command bars and items: each shows its
+' command's caption (a group, its name) and holds what the designer sets (its place on a bar or ribbon, its editor, its
+' gallery); the bars and items are the XtraBars and Ribbon stand-ins'. (Written by a generator from the designer code's calls.) The bar controller runs the items' commands on
 ' its scheduler.
 Imports System.ComponentModel
 Imports DevExpress.XtraBars
@@ -10,65 +10,125 @@ Namespace DevExpress.XtraScheduler.UI
     Public Class ArrangeRibbonPageGroup
         Inherits RibbonPageGroup
 
+        Public Sub New()
+            Text = "Arrange"
+        End Sub
+
         Public Property MergeOrder As Integer
     End Class
 
     Public Class ChangeAppointmentLabelItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Label"
+        End Sub
     End Class
 
     Public Class ChangeAppointmentReminderItem
         Inherits BarEditItem
+
+        Public Sub New()
+            Caption = "Reminder"
+        End Sub
     End Class
 
     Public Class ChangeAppointmentStatusItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Show Time As"
+        End Sub
     End Class
 
     Public Class ChangeScaleWidthItem
         Inherits BarEditItem
+
+        Public Sub New()
+            Caption = "Scale Width"
+        End Sub
 
         Public Property UseCommandCaption As Boolean
     End Class
 
     Public Class DeleteAppointmentsItem
         Inherits BarSubItem
+
+        Public Sub New()
+            Caption = "Delete"
+        End Sub
     End Class
 
     Public Class DeleteOccurrenceItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Delete Occurrence"
+        End Sub
     End Class
 
     Public Class DeleteSeriesItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Delete Series"
+        End Sub
     End Class
 
     Public Class EditAppointmentQueryItem
         Inherits BarSubItem
+
+        Public Sub New()
+            Caption = "Open"
+        End Sub
     End Class
 
     Public Class EditOccurrenceUICommandItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Open Occurrence"
+        End Sub
     End Class
 
     Public Class EditSeriesUICommandItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Open Series"
+        End Sub
     End Class
 
     Public Class GotoTodayItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Today"
+        End Sub
     End Class
 
     Public Class GroupByDateItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Group by Date"
+        End Sub
     End Class
 
     Public Class GroupByResourceItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Group by Resource"
+        End Sub
     End Class
 
     Public Class GroupByRibbonPageGroup
         Inherits RibbonPageGroup
+
+        Public Sub New()
+            Text = "Group By"
+        End Sub
 
         Public Property MergeOrder As Integer
     End Class
@@ -76,47 +136,87 @@ Namespace DevExpress.XtraScheduler.UI
     Public Class LayoutRibbonPageGroup
         Inherits RibbonPageGroup
 
+        Public Sub New()
+            Text = "Layout"
+        End Sub
+
         Public Property MergeOrder As Integer
     End Class
 
     Public Class NavigateViewBackwardItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Backward"
+        End Sub
     End Class
 
     Public Class NavigateViewForwardItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Forward"
+        End Sub
     End Class
 
     Public Class NavigatorRibbonPageGroup
         Inherits RibbonPageGroup
+
+        Public Sub New()
+            Text = "Navigate"
+        End Sub
 
         Public Property MergeOrder As Integer
     End Class
 
     Public Class NewAppointmentItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "New Appointment"
+        End Sub
     End Class
 
     Public Class NewRecurringAppointmentItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "New Recurring Appointment"
+        End Sub
     End Class
 
     Public Class OpenScheduleItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Open"
+        End Sub
     End Class
 
     Public Class PrintItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Print"
+        End Sub
     End Class
 
     Public Class PrintRibbonPageGroup
         Inherits RibbonPageGroup
+
+        Public Sub New()
+            Text = "Print"
+        End Sub
 
         Public Property MergeOrder As Integer
     End Class
 
     Public Class SaveScheduleItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Save"
+        End Sub
     End Class
 
     ' Runs the scheduler commands of its items on its control: new appointment, navigation, zoom, the view switches,
@@ -172,51 +272,99 @@ Namespace DevExpress.XtraScheduler.UI
 
     Public Class SplitAppointmentItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Split"
+        End Sub
     End Class
 
     Public Class SwitchShowWorkTimeOnlyItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Working Hours"
+        End Sub
     End Class
 
     Public Class SwitchTimeScalesCaptionItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Time Scale Captions"
+        End Sub
     End Class
 
     Public Class SwitchTimeScalesItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Time Scales"
+        End Sub
     End Class
 
     Public Class SwitchToDayViewItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Day"
+        End Sub
     End Class
 
     Public Class SwitchToMonthViewItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Month"
+        End Sub
     End Class
 
     Public Class SwitchToWeekViewItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Week"
+        End Sub
     End Class
 
     Public Class SwitchToWorkWeekViewItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Work Week"
+        End Sub
     End Class
 
     Public Class TimeScaleRibbonPageGroup
         Inherits RibbonPageGroup
+
+        Public Sub New()
+            Text = "Time Scale"
+        End Sub
 
         Public Property MergeOrder As Integer
     End Class
 
     Public Class ToggleRecurrenceItem
         Inherits BarCheckItem
+
+        Public Sub New()
+            Caption = "Recurrence"
+        End Sub
     End Class
 
     Public Class ViewZoomInItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Zoom In"
+        End Sub
     End Class
 
     Public Class ViewZoomOutItem
         Inherits BarButtonItem
+
+        Public Sub New()
+            Caption = "Zoom Out"
+        End Sub
     End Class
 End Namespace

@@ -123,7 +123,8 @@ Partial Public Class AppointmentBookView
     Private Sub ShowRemindersUpdated()
         ' VB string equality treats Nothing as empty, so a Nothing value, or one holding only line
         ' breaks, shows no message.
-        If Replace(RemindersUpdated, vbNewLine, "") = String.Empty Then Exit Sub
+        ' The line breaks are StringBuilder.AppendLine's, which are the platform's (\n under Mono).
+        If Replace(RemindersUpdated, Environment.NewLine, "") = String.Empty Then Exit Sub
 
         ' Cancellation text takes priority. A times-changed message is shown only when
         ' Appointment.AppointmentTypeID is 1.

@@ -80,7 +80,8 @@ Public Class ClientDocumentSave
             ' relative form is what the record stores.
             Dim NewFileName As String = String.Format("\{0}\{1}{2}", _clientGUID, DestinationFileName, ext)
 
-            NewFileSaveLocationOnLocalStorage = localDirectorySavePath & NewFileName
+            ' The full path is joined by the system's separator, as the letter editor joins the letters it stores there.
+            NewFileSaveLocationOnLocalStorage = IO.Path.Combine(localDirectorySavePath, _clientGUID.ToString, DestinationFileName & ext)
 
             ' A Letter already at its storage path is neither copied nor renamed, but it still
             ' gets a record. The comparison is an exact, case-sensitive string match.
@@ -100,14 +101,15 @@ Public Class ClientDocumentSave
                 While My.Computer.FileSystem.FileExists(NewFileSaveLocationOnLocalStorage)
                     increment += 1
                     NewFileName = String.Format("\{0}\{1}_{2}{3}", _clientGUID, DestinationFileName, increment, ext)
-                    NewFileSaveLocationOnLocalStorage = localDirectorySavePath & NewFileName
+                    NewFileSaveLocationOnLocalStorage = IO.Path.Combine(localDirectorySavePath, _clientGUID.ToString, String.Format("{0}_{1}{2}", DestinationFileName, increment, ext))
                 End While
 
                 'Save file to local storage location
                 Try
                     ' With AllDialogs and ThrowException, a user cancel also raises an exception
                     ' and lands in the Catch below. No record is added in that case.
-                    My.Computer.FileSystem.CopyFile(CurrentDocumentLocation, NewFileSaveLocationOnLocalStorage, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
+                    ' FileIO.FileSystem's own CopyFile: Mono's My.Computer.FileSystem hands this overload to CopyDirectory.
+                    Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(CurrentDocumentLocation, NewFileSaveLocationOnLocalStorage, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
                 Catch ex As Exception
                     Cursor.Current = Cursors.Default
                     XtraMessageBox.Show(String.Format("Copy of file to local storage failed{0}{0}{1}", vbCrLf, ex.Message), "File copy failed", MessageBoxButtons.OK)
@@ -203,7 +205,7 @@ Public Class ClientDocumentSave
         Try
             ' With OnlyErrorDialogs and DoNothing, a cancel in the error dialog returns without an
             ' exception.
-            My.Computer.FileSystem.CopyFile(localSaveLocation, networkSavePath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+            Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(localSaveLocation, networkSavePath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
         Catch ex As Exception
             Cursor.Current = Cursors.Default
             XtraMessageBox.Show(String.Format("Copying the file to your Shared Network folder failed{0}{0}{1}", vbCrLf, ex.Message), "File copy failed", MessageBoxButtons.OK)

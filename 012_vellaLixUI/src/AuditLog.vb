@@ -79,6 +79,9 @@ Public Class AuditLog
             AuditLogBindingSource.SuspendBinding()
             AuditLogBindingSource.DataSource = value
             AuditLogBindingSource.ResumeBinding()
+            ' Under Mono the grid maps its columns to fields only when bound, so it is bound again to the source's new fields.
+            grdAuditLog.DataSource = Nothing
+            grdAuditLog.DataSource = AuditLogBindingSource
         End Set
     End Property
 

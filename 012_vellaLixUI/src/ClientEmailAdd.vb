@@ -146,6 +146,13 @@ Public Class ClientEmailAdd
                     _OEMsg = Mime.Parse(DirectCast(.GetData("Internet Message (rfc822/rfc1522)"), MemoryStream))
                 End With
                 Me.MemoEdit1.Text = presenter.GetEmailDetails(_OEMsg)
+            Case Else
+                ' A saved .eml file is the message itself.
+                If e.Data.GetDataPresent(DataFormats.FileDrop) AndAlso (CType(e.Data.GetData(DataFormats.FileDrop), Array)).GetValue(0).ToString.EndsWith(".eml") Then
+                    _isOutlookMsg = False
+                    _OEMsg = Mime.Parse(New MemoryStream(File.ReadAllBytes((CType(e.Data.GetData(DataFormats.FileDrop), Array)).GetValue(0).ToString)))
+                    Me.MemoEdit1.Text = presenter.GetEmailDetails(_OEMsg)
+                End If
         End Select
 
     End Sub

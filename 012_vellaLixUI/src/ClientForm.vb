@@ -427,6 +427,10 @@ Public Class ClientForm
         End If
     End Sub
 
+    Private Sub barbtnitmResetClient_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmResetClient.ItemClick
+        cControl.ResetLayout()
+    End Sub
+
     Private Sub barsubitmCustomise_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barsubitmCustomise.ItemClick
 
         cControl.ShowCustomiseForm()
@@ -548,7 +552,8 @@ Public Class ClientForm
         Next
     End Sub
 
-    Private Sub navbaritmStandardLetter_LinkClicked(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub navbaritmStandardLetter_LinkClicked(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmDoctorLetter.ItemClick, barbtnitmMealPlan.ItemClick,
+        barbtnitmActionPlan.ItemClick, barbtnitmApptReminderLetter.ItemClick, barbtnitmIntroLetter.ItemClick
         With DirectCast(My.Application.OpenForms("MainForm"), MainForm)
             .GetLetter(e.Item.Caption, Me.ClientGUID)
         End With
@@ -584,11 +589,11 @@ Public Class ClientForm
         End Try
     End Sub
 
-    Private Sub FirstNameLastNameToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FirstNameLastNameToolStripMenuItem.Click
+    Private Sub FirstNameLastNameToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FirstNameLastNameToolStripMenuItem.Click, barchkitmFirstLast.ItemClick
         SetClientSortOrder(False)
     End Sub
 
-    Private Sub LastNameFirstNameToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LastNameFirstNameToolStripMenuItem.Click
+    Private Sub LastNameFirstNameToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LastNameFirstNameToolStripMenuItem.Click, barchkitmLastFirst.ItemClick
         SetClientSortOrder(True)
     End Sub
 

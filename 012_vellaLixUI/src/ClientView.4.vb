@@ -130,6 +130,16 @@ Partial Public Class ClientView
             grdReferral.EmbeddedNavigator.Buttons.DoClick(grdReferral.EmbeddedNavigator.Buttons.EndEdit)
 
             iRetval = 110
+            ' Under Mono a ribbon click leaves the cursor in the box being typed in, whose value has not
+            ' reached its row yet: that box's bindings write it first.
+            Dim editor As Control = Me
+            Do
+                editor = editor.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.ContainsFocus)
+                If editor Is Nothing Then Exit Do
+                For Each editorBinding As Binding In editor.DataBindings
+                    editorBinding.WriteValue()
+                Next
+            Loop
             ClientBindingSource.EndEdit()
 
             iRetval = 111

@@ -259,6 +259,84 @@ Partial Public Class ClientView
             End With
         End Set
     End Property
+    ''' <summary>
+    ''' Delete clears the lookup, leaving the client with no value for it.
+    ''' </summary>
+    Private Sub LookUpEdit_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles BenefitTypeLookup.KeyDown, EthnicityLookUpEdit.KeyDown, HealthFundIDLookUpEdit.KeyDown,
+        OccupationGUIDLookUpEdit.KeyDown, PaymentTypeIDLookUpEdit.KeyDown, ThirdPartyBillLookupEdit.KeyDown, ddMaritalStatus.KeyDown, lueReferredBy.KeyDown
+        If e.KeyCode = Keys.Delete Then
+            CType(sender, LookUpEdit).CancelPopup()
+            CType(sender, LookUpEdit).EditValue = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A title with a gender (Mr, Mrs ...) sets the client's gender; a title without one leaves it.
+    ''' </summary>
+    Private Sub ClientTitleGUIDLookUpEdit_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ClientTitleGUIDLookUpEdit.EditValueChanged
+        Dim title As Data.Titles = TryCast(ClientTitleGUIDLookUpEdit.GetSelectedDataRow(), Data.Titles)
+        If title IsNot Nothing AndAlso Not String.IsNullOrEmpty(title.TitleGender) Then rgrpGender.EditValue = title.TitleGender
+    End Sub
+
+    ''' <summary>
+    ''' The referring client is kept on the client's XPO record, which SaveClient commits.
+    ''' </summary>
+    Private Sub lueReferredBy_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lueReferredBy.EditValueChanged
+        If thisClient Is Nothing Then Exit Sub
+        thisClient.ReferredByClient = If(lueReferredBy.EditValue Is Nothing OrElse IsDBNull(lueReferredBy.EditValue), Guid.Empty, CType(lueReferredBy.EditValue, Guid))
+    End Sub
+
+    ''' <summary>
+    ''' The Delete and "Clear assigned Practitioner" buttons take the practitioner off the client, so every
+    ''' practitioner may see the client's details.
+    ''' </summary>
+    Private Sub cboPractitioner_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles cboPractitioner.ButtonClick
+        Select Case e.Button.Kind
+            Case DevExpress.XtraEditors.Controls.ButtonPredefines.Delete, DevExpress.XtraEditors.Controls.ButtonPredefines.Ellipsis
+                cboPractitioner.EditValue = Nothing
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The referral lookups' Close button is "Refresh Referrers": the referrers are read again, so one added
+    ''' in Data Maintenance meanwhile can be picked.
+    ''' </summary>
+    Private Sub ReferralLookups_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ReferralReasonLookup.ButtonClick, ReferrerID1LookupEdit.ButtonClick
+        If e.Button.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Close Then presenter.UpdateReferrers()
+    End Sub
+
+    ''' <summary>
+    ''' One referral is the current one: ticking it clears the others.
+    ''' </summary>
+    Private Sub ddCurrentReferral_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ddCurrentReferral.CheckedChanged
+        If Not CType(sender, CheckEdit).Checked Then Exit Sub
+        Dim current As Object = ClientReferralBindingSource.Current
+        For Each referral As DataRowView In ClientReferralBindingSource.List
+            If referral IsNot current Then referral("IsCurrentReferral") = False
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Delete asks first, then takes the referral off the client's appointments and removes it; the client's
+    ''' save stores the removal.
+    ''' </summary>
+    Private Sub gvReferral_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gvReferral.KeyDown, gvReferral1.KeyDown
+        If e.KeyCode <> Keys.Delete Then Exit Sub
+        Dim view As DevExpress.XtraGrid.Views.Base.ColumnView = CType(sender, DevExpress.XtraGrid.Views.Base.ColumnView)
+        Dim referralGUID As Object = view.GetFocusedRowCellValue("ReferralGUID")
+        If referralGUID Is Nothing OrElse IsDBNull(referralGUID) Then Exit Sub
+        If XtraMessageBox.Show("Delete Record?", "Confirm Delete", MessageBoxButtons.OKCancel) = DialogResult.OK Then
+            presenter.RemoveAppointmentReferralLinks(CType(referralGUID, Guid))
+            view.DeleteRow(view.FocusedRowHandle)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A referral layout saved by an older version brings back the insurance type column, which the constructor hides.
+    ''' </summary>
+    Private Sub gvReferral_LayoutUpgrade(ByVal sender As Object, ByVal e As DevExpress.Utils.LayoutUpgadeEventArgs) Handles gvReferral.LayoutUpgrade, gvReferral1.LayoutUpgrade
+        CType(sender, DevExpress.XtraGrid.Views.Base.ColumnView).Columns("InsuranceTypeID").Visible = False
+    End Sub
     Public Property SupplementList() As MPBF.SupplementsDataSet Implements MPPresenter.IClient.SupplementList
         Get
             Return _supplementList
@@ -469,6 +547,12 @@ Partial Public Class ClientView
         Catch ex As Exception
 
         End Try
+    End Sub
+    ''' <summary>
+    ''' The layout as it stood is kept as a backup before the user customises it.
+    ''' </summary>
+    Private Sub ClientLayout_ShowCustomization(ByVal sender As Object, ByVal e As EventArgs) Handles ClientLayout.ShowCustomization
+        SaveLayout(True)
     End Sub
     Friend Sub ShowCustomiseForm()
         ClientLayout.ShowCustomizationForm()

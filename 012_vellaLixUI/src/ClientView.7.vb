@@ -590,6 +590,250 @@ OK:
     End Sub
 
 
+    Private Sub btnAddPhone_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddPhone.Click
+        Dim contact As New ClientContact
+        contact.ProcessPhoneCall(ClientGUID, ClientFullName)
+    End Sub
+
+    Private Sub btnAddEmail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddEmail.Click
+        Dim contact As New ClientContact
+        contact.AddEmail(ClientGUID)
+    End Sub
+
+    Private Sub btnDeletePhoneEmail_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnDeletePhoneEmail.ButtonClick
+        DeleteContact()
+    End Sub
+
+    ''' <summary>
+    ''' The contact report of the phone call, e-mail or SMS in the row.
+    ''' </summary>
+    Private Sub btnPrint_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnPrint.ButtonClick
+        If gvContacts.GetFocusedRowCellValue(colContactGuidContacts) Is Nothing Then Exit Sub
+        Dim report As New rptClientPhoneCallPrint(CType(gvContacts.GetFocusedRowCellValue(colContactGuidContacts), Guid), False)
+        report.ShowPreview()
+    End Sub
+
+    ''' <summary>
+    ''' The contact report of every contact recorded for the client.
+    ''' </summary>
+    Private Sub btnPrintAllContacts_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintAllContacts.Click
+        Dim report As New rptClientPhoneCallPrint(ClientGUID, True)
+        report.ShowPreview()
+    End Sub
+
+    ''' <summary>
+    ''' An e-mail dragged onto the list (a saved .eml file, or a message from Outlook, Outlook Express or
+    ''' Windows Mail) is recorded for the client, as Attach Email records it.
+    ''' </summary>
+    Private Sub grdContacts_DragOver(ByVal sender As Object, ByVal e As DragEventArgs) Handles grdContacts.DragOver
+        Select Case e.Data.GetFormats(False)(0)
+            Case "RenPrivateSourceFolder", "Windows Live Mail Messages", "Windows Mail Messages", "Outlook Express Messages"
+                e.Effect = DragDropEffects.Copy
+            Case Else
+                If e.Data.GetDataPresent(DataFormats.FileDrop) AndAlso CType(e.Data.GetData(DataFormats.FileDrop), String()).All(Function(f) f.EndsWith(".eml", StringComparison.OrdinalIgnoreCase)) Then
+                    e.Effect = DragDropEffects.Copy
+                Else
+                    e.Effect = DragDropEffects.None
+                End If
+        End Select
+    End Sub
+
+    Private Sub grdContacts_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles grdContacts.DragDrop
+        Dim emailSave As New ClientEmailSave
+        Select Case e.Data.GetFormats(False)(0)
+            Case "RenPrivateSourceFolder"
+                emailSave.SaveEmail(ClientGUID)
+            Case "Windows Live Mail Messages", "Windows Mail Messages", "Outlook Express Messages"
+                emailSave.SaveEmail(ClientGUID, LumiSoft.Net.Mime.Mime.Parse(DirectCast(e.Data.GetData("Internet Message (rfc822/rfc1522)"), MemoryStream)))
+            Case Else
+                For Each emlFile As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
+                    emailSave.SaveEmail(ClientGUID, LumiSoft.Net.Mime.Mime.Parse(New MemoryStream(File.ReadAllBytes(emlFile))))
+                Next
+        End Select
+        RefreshContacts()
+    End Sub
+
+#End Region
+
+#Region "Documents"
+
+    Private Sub btnAddDocument_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddDocument.Click
+        Dim contact As New ClientContact
+        contact.AddDocument(ClientGUID)
+    End Sub
+
+    Private Sub btnRefreshDocs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRefreshDocs.Click
+        RefreshContacts()
+    End Sub
+
+    Private Sub gvDocuments_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles gvDocuments.DoubleClick
+        DocumentManagement.OpenEditDocument(CStr(gvDocuments.GetFocusedRowCellValue(colDocumentLocation)), ClientGUID)
+    End Sub
+
+    Private Sub gvDocuments_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gvDocuments.KeyDown
+        If e.KeyCode = Keys.Delete Then DeleteDocument()
+    End Sub
+
+    Private Sub btnDeleteDoc_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnDeleteDoc.ButtonClick
+        DeleteDocument()
+    End Sub
+
+    ''' <summary>
+    ''' Asks first, then deletes the focused document's record and saves at once; the stored file stays.
+    ''' </summary>
+    Private Sub DeleteDocument()
+        If gvDocuments.GetFocusedRowCellValue(colContactGUID) Is Nothing Then Exit Sub
+        If XtraMessageBox.Show("Delete Record?", "Confirm Delete", MessageBoxButtons.OKCancel) = DialogResult.OK Then
+            presenter.DeleteDocumentRecord(CType(gvDocuments.GetFocusedRowCellValue(colContactGUID), Guid))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The description typed into the row is saved with the record.
+    ''' </summary>
+    Private Sub ddDescriptionEdit_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles ddDescriptionEdit.ButtonClick
+        gvDocuments.PostEditor()
+        presenter.UpdateContacts(Contacts)
+    End Sub
+
+    ''' <summary>
+    ''' The record of the document in the row, printed as the contact report prints a contact.
+    ''' </summary>
+    Private Sub btnPrintDoc_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnPrintDoc.ButtonClick
+        If gvDocuments.GetFocusedRowCellValue(colContactGUID) Is Nothing Then Exit Sub
+        Dim report As New rptClientPhoneCallPrint(CType(gvDocuments.GetFocusedRowCellValue(colContactGUID), Guid), False)
+        report.ShowPreview()
+    End Sub
+
+    ''' <summary>
+    ''' The list of the client's documents.
+    ''' </summary>
+    Private Sub btnPrintAllDocs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintAllDocs.Click
+        gvDocuments.ShowPrintPreview()
+    End Sub
+
+    Private Sub gvDocuments_CustomDrawEmptyForeground(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) Handles gvDocuments.CustomDrawEmptyForeground
+        ProcessEmptyDataGrid(sender, e, "Documents")
+    End Sub
+
+    ''' <summary>
+    ''' Files dragged onto the list are stored in the client's folder and listed, each described by its name.
+    ''' </summary>
+    Private Sub grdDocuments_DragOver(ByVal sender As Object, ByVal e As DragEventArgs) Handles grdDocuments.DragOver
+        e.Effect = If(e.Data.GetDataPresent(DataFormats.FileDrop), DragDropEffects.Copy, DragDropEffects.None)
+    End Sub
+
+    Private Sub grdDocuments_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles grdDocuments.DragDrop
+        Dim documentSave As New ClientDocumentSave
+        For Each document As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
+            documentSave.SaveDocumentProcess(ClientGUID, document, Path.GetFileNameWithoutExtension(document), ApplicationEnums.ContactType.Document)
+        Next
+        RefreshContacts()
+    End Sub
+
+    ''' <summary>
+    ''' The photo comes from a file (made small enough to keep) or is deleted; a webcam is a device this
+    ''' screen does not reach.
+    ''' </summary>
+    Private Sub btnAddImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddImage.Click
+        Dim imageDialog As New ClientImageDialog
+        If imageDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Select Case imageDialog.UseWebcam
+            Case 1
+                Using fileDialog As New OpenFileDialog With {.Title = "Please select an image...", .Filter = "Image files|*.jpg;*.jpeg;*.png;*.bmp;*.gif|All files (*.*)|*.*", .InitialDirectory = DocumentManagement.LastUsedFolder}
+                    If fileDialog.ShowDialog() = DialogResult.OK Then PictureEdit1.Image = presenter.SaveClientImage(presenter.ResizeClientImage(fileDialog.FileName), My.MyApplication.Online)
+                End Using
+            Case 2
+                presenter.DeleteClientImage(My.MyApplication.Online)
+                PictureEdit1.Image = My.Resources.anonymous
+        End Select
+    End Sub
+
+#End Region
+
+#Region "Tasks"
+
+    ''' <summary>
+    ''' A new task is the client's, made today by the user.
+    ''' </summary>
+    Private Sub gvTasks_InitNewRow(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles gvTasks.InitNewRow
+        gvTasks.SetRowCellValue(e.RowHandle, colClientGUIDTask, ClientGUID)
+        gvTasks.SetRowCellValue(e.RowHandle, colDateCreated, Today)
+        gvTasks.SetRowCellValue(e.RowHandle, colCreatedBy, CurrentUserID)
+    End Sub
+
+    ''' <summary>
+    ''' A task needs its due date.
+    ''' </summary>
+    Private Sub gvTasks_ValidateRow(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs) Handles gvTasks.ValidateRow
+        Dim dateDue As Object = gvTasks.GetRowCellValue(e.RowHandle, colDateDue)
+        If dateDue Is Nothing OrElse IsDBNull(dateDue) OrElse CDate(dateDue) = Date.MinValue Then
+            gvTasks.SetColumnError(colDateDue, "Due Date can't be empty", ErrorType.Critical)
+            e.Valid = False
+        Else
+            gvTasks.SetColumnError(colDateDue, "")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A task shows its template's colour.
+    ''' </summary>
+    Private Sub gvTasks_RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles gvTasks.RowStyle
+        If e.RowHandle < 0 Then Exit Sub
+        Dim task As Data.Task = TryCast(gvTasks.GetRow(e.RowHandle), Data.Task)
+        If task IsNot Nothing AndAlso task.TaskTemplate IsNot Nothing AndAlso task.TaskTemplate.Colour <> 0 Then
+            e.Appearance.BackColor = Color.FromArgb(task.TaskTemplate.Colour)
+            e.HighPriority = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The new row has no task to delete yet, and a task without an attached resource has nothing to view.
+    ''' </summary>
+    Private Sub gvTasks_CustomRowCellEdit(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.CustomRowCellEditEventArgs) Handles gvTasks.CustomRowCellEdit
+        If e.Column Is colDeleteTask AndAlso gvTasks.IsNewItemRow(e.RowHandle) Then
+            e.RepositoryItem = repoDisabledDeleteBE
+        ElseIf e.Column Is colViewResource AndAlso String.IsNullOrEmpty(CStr(gvTasks.GetRowCellValue(e.RowHandle, colFileAttachment))) Then
+            e.RepositoryItem = repoDisabledViewBE
+        End If
+    End Sub
+
+    Private Sub gvTasks_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles gvTasks.KeyDown
+        If e.KeyCode = Keys.Delete Then DeleteTask()
+    End Sub
+
+    Private Sub repoDeleteBE_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles repoDeleteBE.ButtonClick
+        DeleteTask()
+    End Sub
+
+    ''' <summary>
+    ''' Asks first; the deletion is stored with the client's save.
+    ''' </summary>
+    Private Sub DeleteTask()
+        Dim task As Data.Task = TryCast(gvTasks.GetRow(gvTasks.FocusedRowHandle), Data.Task)
+        If task Is Nothing Then Exit Sub
+        If XtraMessageBox.Show("Are you sure you want to delete this Task?", "Confirm Delete", MessageBoxButtons.OKCancel) = DialogResult.OK Then
+            task.Session.Delete(task)
+            UpdateTaskCount()
+        End If
+    End Sub
+
+    Private Sub repoViewBE_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles repoViewBE.ButtonClick
+        DocumentManagement.OpenEditResource(CStr(gvTasks.GetFocusedRowCellValue(colFileAttachment)), ClientGUID)
+    End Sub
+
+    ''' <summary>
+    ''' The template picked gives the task its message, its due date (today and the template's delay) and its resource.
+    ''' </summary>
+    Private Sub repoTaskTemplateLUE_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles repoTaskTemplateLUE.EditValueChanged
+        Dim template As Data.TaskTemplate = TryCast(CType(sender, LookUpEdit).GetSelectedDataRow(), Data.TaskTemplate)
+        If template Is Nothing Then Exit Sub
+        gvTasks.SetFocusedRowCellValue(colMessage, template.DefaultMessage)
+        gvTasks.SetFocusedRowCellValue(colDateDue, Today.AddDays(template.DefaultDelay))
+        gvTasks.SetFocusedRowCellValue(colFileAttachment, template.FileName)
+    End Sub
+
+
 #End Region
 
 #End Region

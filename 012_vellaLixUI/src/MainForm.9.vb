@@ -24,12 +24,18 @@ Partial Public Class MainForm
     Private Shared _waitDialog As Form
 
     ''' <summary>
+    ''' The window that had the keyboard when the wait dialog showed: it gets the keyboard back when the dialog goes.
+    ''' </summary>
+    Private Shared _waitDialogOwner As Form
+
+    ''' <summary>
     ''' Shows the wait dialog with the caption of the work under way (a dialog already shown takes the new caption).
     ''' </summary>
     Public Shared Sub ShowNewWaitDialog(ByVal caption As String)
         If _waitDialog Is Nothing OrElse _waitDialog.IsDisposed Then
             _waitDialog = New Form With {.Text = "Please wait", .FormBorderStyle = FormBorderStyle.FixedToolWindow, .ControlBox = False, _
                                          .StartPosition = FormStartPosition.CenterScreen, .Size = New Size(340, 90), .ShowInTaskbar = False, .TopMost = True}
+            _waitDialogOwner = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.ContainsFocus)
             _waitDialog.Controls.Add(New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter})
             _waitDialog.Show()
         End If
@@ -40,6 +46,16 @@ Partial Public Class MainForm
     Public Shared Sub HideNewWaitDialog()
         If _waitDialog IsNot Nothing Then _waitDialog.Dispose()
         _waitDialog = Nothing
+        If _waitDialogOwner IsNot Nothing AndAlso Not _waitDialogOwner.IsDisposed AndAlso _waitDialogOwner.Visible Then
+            ' The control that had the keyboard in that window (say the search box being typed in) takes it again.
+            Dim focused As Control = _waitDialogOwner
+            Do While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
+                focused = CType(focused, ContainerControl).ActiveControl
+            Loop
+            _waitDialogOwner.Activate()
+            focused.Focus()
+        End If
+        _waitDialogOwner = Nothing
     End Sub
 
 #End Region

@@ -510,6 +510,12 @@ Partial Public Class ClientView
             Me.ClientBindingSource.ResumeBinding()
             ' Mono drops the designer's DataMember when the DataSource is the data set's type, so it is given again.
             Me.ClientBindingSource.DataMember = "Client"
+            ' The lists bound through the client's relations lost theirs the same way.
+            Me.ClientPhoneBindingSource.DataMember = "Client_Phone"
+            Me.ClientEmailBindingSource.DataMember = "Client_Email"
+            Me.ClientAddressBindingSource.DataMember = "Client_Address"
+            Me.ClientReferralBindingSource.DataMember = "Client_Referral"
+            Me.ClientSupplementsBindingSource.DataMember = "Client_ClientSupplements"
         End Set
     End Property
 

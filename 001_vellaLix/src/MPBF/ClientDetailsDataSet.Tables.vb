@@ -158,6 +158,12 @@ Partial Public Class ClientDetailsDataSet
         MyBase.Tables.Add(Me.tableContacts)
         Me.tableClientMedications = New ClientMedicationsDataTable()
         MyBase.Tables.Add(Me.tableClientMedications)
+        ' The client's lists by its key, under the names the client screen binds through and the Referral table reads.
+        MyBase.Relations.Add("Client_Referral", Me.tableClient.ClientGUIDColumn, Me.tableReferral.ClientGUIDColumn, False)
+        MyBase.Relations.Add("Client_Email", Me.tableClient.ClientGUIDColumn, Me.tableEmail.ClientGUIDColumn, False)
+        MyBase.Relations.Add("Client_Phone", Me.tableClient.ClientGUIDColumn, Me.tablePhone.ClientGUIDColumn, False)
+        MyBase.Relations.Add("Client_Address", Me.tableClient.ClientGUIDColumn, Me.tableAddress.ClientGUIDColumn, False)
+        MyBase.Relations.Add("Client_ClientSupplements", Me.tableClient.ClientGUIDColumn, Me.tableClientSupplements.ClientGUIDColumn, False)
     End Sub
 
     Partial Public Class ClientDataTable

@@ -159,8 +159,8 @@ Imports DevExpress.Data.Filtering
     End Sub
 
     Public Function ClientHasEMailAddress() As Boolean
-        Dim CheckEmail As Email
-        CheckEmail = _session.FindObject(Of Email)(CriteriaOperator.Parse("Client.ClientGUID = ?", _view.ClientGUIDToBeCharged))
+        Dim CheckEmail As Data.Email
+        CheckEmail = _session.FindObject(Of Data.Email)(CriteriaOperator.Parse("Client.ClientGUID = ?", _view.ClientGUIDToBeCharged))
         If CheckEmail Is Nothing Then
             Return False
         End If

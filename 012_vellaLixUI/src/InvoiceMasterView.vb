@@ -436,7 +436,8 @@ Public Class InvoiceMasterView
                     ' Guid is a structure, so Nothing stores Guid.Empty here.
                     _referencedClientGUID = Nothing
                 Else
-                    Me._referencedClientGUID = Me._transaction("GLReferenceToClientGUID")
+                    ' The column is computed (CASE ... UNION), so the solo database gives it as text.
+                    Me._referencedClientGUID = New Guid(Me._transaction("GLReferenceToClientGUID").ToString())
                 End If
 
                 GetTransactionDetails()

@@ -96,7 +96,8 @@ Public Class InvoicePaymentHelper
          ' overwrites it. Returns False if the address prompt is cancelled or anything in the
          ' export throws.
          If My.Computer.FileSystem.FileExists(File) Then
-            My.Computer.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            ' FileIO's own DeleteFile: Mono's My.Computer.FileSystem proxy of this overload deletes a directory instead.
+            FileIO.FileSystem.DeleteFile(File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
          End If
 
          Me.InvTemplate.ExportToPdf(File)

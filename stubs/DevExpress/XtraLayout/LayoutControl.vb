@@ -1,6 +1,6 @@
 ' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
-' gave them, those at its right edge widening and those spanning its height growing when it is larger, and scrolling
-' when it is smaller. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
+' gave them, those at its edges taking the room it has beyond or short of its designed size, and scrolling what
+' does not fit. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
 ' tabbed group shows the controls of its selected page only. Appearance and customization settings are plain.
 Imports System.Collections.ObjectModel
@@ -600,9 +600,10 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         ' As the real layout gives its items the room it has: beyond the size the designer gave it, the controls whose
-        ' items reach its right edge widen and those whose items span its height grow taller; a smaller layout scrolls.
+        ' items reach its right edge widen, and the tall ones (grids, panels, notes) reaching its bottom grow taller;
+        ' in less room those spanning its width narrow and the tall ones shorten, and what still does not fit scrolls.
         Private _designedSize As Size
-        Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean))
+        Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean))
 
         Public Sub New()
             AutoScroll = True
@@ -612,22 +613,40 @@ Namespace DevExpress.XtraLayout
             Dim placed As List(Of Control) = AllItems(_root).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
             If placed.Count = 0 Then Return
             _designedSize = Size
-            Dim right As Integer = placed.Max(Function(c) c.Right), top As Integer = placed.Min(Function(c) c.Top), bottom As Integer = placed.Max(Function(c) c.Bottom)
+            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right), bottom As Integer = placed.Max(Function(c) c.Bottom)
             For Each c As Control In placed
-                _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 2, c.Top <= top + 2 AndAlso c.Bottom >= bottom - 2)
+                c.Anchor = AnchorStyles.Top Or AnchorStyles.Left ' the layout places its controls, not their anchors
+                _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 8, c.Left <= left + 8, c.Bottom >= bottom - 8 AndAlso c.Height >= 40)
+            Next
+        End Sub
+
+        ' A form scaled to its font scales its layout's controls itself: the places kept are scaled with them.
+        Private _scaling As Boolean
+
+        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+            _scaling = True
+            Try
+                MyBase.ScaleControl(factor, specified)
+            Finally
+                _scaling = False
+            End Try
+            _designedSize = New Size(CInt(_designedSize.Width * factor.Width), CInt(_designedSize.Height * factor.Height))
+            For Each c As Control In _placed.Keys.ToList()
+                Dim r As Rectangle = _placed(c).Item1
+                _placed(c) = Tuple.Create(New Rectangle(CInt(r.X * factor.Width), CInt(r.Y * factor.Height), CInt(r.Width * factor.Width), CInt(r.Height * factor.Height)), _placed(c).Item2, _placed(c).Item3, _placed(c).Item4)
             Next
         End Sub
 
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
             MyBase.OnResize(e)
-            Dim room As Size = ClientSize
-            If room.Height < _designedSize.Height Then room.Width -= SystemInformation.VerticalScrollBarWidth
-            If room.Width < _designedSize.Width Then room.Height -= SystemInformation.HorizontalScrollBarHeight
-            Dim wider As Integer = Math.Max(0, room.Width - _designedSize.Width), taller As Integer = Math.Max(0, room.Height - _designedSize.Height)
-            For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean)) In _placed
+            If _placed.Count = 0 OrElse _scaling Then Return
+            Dim dx As Integer = ClientSize.Width - _designedSize.Width, dy As Integer = ClientSize.Height - _designedSize.Height
+            For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean)) In _placed
                 If placed.Key.Parent IsNot Me Then Continue For
                 Dim r As Rectangle = placed.Value.Item1
-                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, r.Width + If(placed.Value.Item2, wider, 0), r.Height + If(placed.Value.Item3, taller, 0))
+                Dim width As Integer = r.Width + If(placed.Value.Item2 AndAlso (dx > 0 OrElse placed.Value.Item3), dx, 0)
+                Dim height As Integer = r.Height + If(placed.Value.Item4, dy, 0)
+                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
             Next
         End Sub
 

@@ -140,6 +140,84 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J62: "Send Securely" sends the letter to the recipient picked in SelectRecipient through the recipient's
+    ' provider: for a Medical-Objects recipient the HL7 REF^I12 referral is written into the drop folder.
+    <Fact>
+    Public Sub SendSecurely_WritesTheReferralForAMedicalObjectsRecipient()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SendSecurely)
+        Assert.Contains("|REF^I12^REF_I12|", CStr(result(0)))
+        Assert.Contains("PRD|RT^Referred to Provider^HL70286|Carter^Amy", CStr(result(0)))
+        Assert.Contains("Hello (First Name)", CStr(result(0)))
+    End Sub
+
+    Private Shared Sub SendSecurely()
+        Dim drop As String = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "drop")).FullName
+        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsActive = True
+        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsDropFolder = drop
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
+        End Using
+        ProgramDomain.Answer = DialogResult.Yes
+        Dim picked As Boolean = False
+        Dim answer As EventHandler = Sub()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) Not picked).ToList()
+                                             picked = True
+                                             recipient.barbtnitmSend.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSendSecurely.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
+    ' sheet it shows in print preview.
+    <Fact>
+    Public Sub LabelWizard_MergesTheTickedClientsLabels()
+        Dim result As Object() = ProgramDomain.Run(AddressOf RunTheLabelWizard)
+        Assert.Equal({"Ann Jones 1 Main St", "Bob Brown 2 High Rd"}, CType(result(0), String()))
+        Assert.Equal(True, result(1))
+    End Sub
+
+    Private Shared Sub RunTheLabelWizard()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            For Each person As String() In {New String() {"Ann", "Jones", "1 Main St"}, New String() {"Bob", "Brown", "2 High Rd"}}
+                Dim client As String = Guid.NewGuid().ToString()
+                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 1)", client, person(0), person(1))
+                SoloDatabase.Execute(con, "INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), client, person(2))
+            Next
+        End Using
+        Dim wizard As vellaLix.UI.LabelWizard = Nothing
+        Dim previewed As Boolean = False
+        Dim steps As Integer = 0
+        Dim answer As EventHandler = Sub()
+                                         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If TypeOf form Is vellaLix.UI.LabelWizard AndAlso form.Visible Then
+                                                 wizard = CType(form, vellaLix.UI.LabelWizard)
+                                                 steps += 1
+                                                 If steps > 10 Then form.Close() : Continue For
+                                                 If wizard.wizardMain.SelectedPage Is wizard.wpListSelection Then wizard.btnSelectAll.PerformClick()
+                                                 wizard.wizardMain.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().First(Function(b) b.Text = "Next >" OrElse b.Text = "Finish").PerformClick()
+                                             ElseIf TypeOf form Is vellaLix.UI.InitLabelMerge Then
+                                                 CType(form, vellaLix.UI.InitLabelMerge).btnOK.PerformClick()
+                                             ElseIf TypeOf form Is PrintPreviewDialog Then
+                                                 previewed = CType(form, PrintPreviewDialog).Document IsNot Nothing
+                                                 form.Close()
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.bbiLabelWizard.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J64: "Save as Template" in a new editor saves the letter under the given name in the template folder.
     <Fact>
     Public Sub SaveAsTemplate_WritesTheTemplateToTheTemplateFolder()

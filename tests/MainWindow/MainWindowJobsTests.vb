@@ -42,6 +42,26 @@ Public Class MainWindowJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
+    ' J104: practice hours typed into Options' time boxes are the ones kept.
+    <Fact>
+    Public Sub OptionsPracticeHours_KeepTheTypedTimes()
+        Assert.Equal(New Object() {New TimeSpan(8, 30, 0), New TimeSpan(17, 45, 0)}, ProgramDomain.Run(AddressOf TypePracticeHours))
+    End Sub
+
+    Private Shared Sub TypePracticeHours()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim leave As Reflection.MethodInfo = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 For Each typed In {Tuple.Create(options.PracticeHoursStartTime, "8:30"), Tuple.Create(options.PracticeHoursEndTime, "17:45")}
+                                                     typed.Item1.Text = typed.Item2
+                                                     leave.Invoke(typed.Item1, New Object() {EventArgs.Empty})
+                                                 Next
+                                                 options.btnOK.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursStart.TimeOfDay, vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursEnd.TimeOfDay)
+    End Sub
+
     ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()

@@ -1,5 +1,5 @@
-' Stand-in for DevExpress.XtraEditors.DateEdit and TimeEdit: Windows Forms DateTimePickers whose EditValue is the date
-' (or time) they show; an empty EditValue shows an empty box.
+' Stand-in for DevExpress.XtraEditors.DateEdit and TimeEdit: a DateEdit is a Windows Forms DateTimePicker whose EditValue
+' is the date it shows (an empty EditValue shows an empty box); a TimeEdit is a text box a time is typed in.
 Imports System.Windows.Forms
 Imports DevExpress.XtraEditors.Repository
 
@@ -84,26 +84,53 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
+    ' A time is typed as text: the box shows the EditValue (a date's time of day, or a time span) in the editor's format,
+    ' and text that reads as a time sets that time (on the value's day) as the focus leaves the box or on Enter.
     Public Class TimeEdit
-        Inherits DateEdit
+        Inherits TextEdit
 
-        Public Sub New()
-            ShowUpDown = True
-        End Sub
+        Protected Overrides Function CreateProperties() As RepositoryItemTextEdit
+            Return New RepositoryItemTimeEdit()
+        End Function
 
-        Protected Overrides ReadOnly Property ShownFormat As DateTimePickerFormat
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemTimeEdit
             Get
-                Return DateTimePickerFormat.Time
+                Return CType(MyBase.Properties, RepositoryItemTimeEdit)
             End Get
         End Property
 
         Public Property Time As DateTime
             Get
-                Return DateTime
+                Return TimeOf(EditValue)
             End Get
             Set(ByVal value As DateTime)
-                DateTime = value
+                EditValue = value
             End Set
         End Property
+
+        Private Shared Function TimeOf(ByVal value As Object) As DateTime
+            If TypeOf value Is DateTime Then Return CType(value, DateTime)
+            If TypeOf value Is TimeSpan Then Return DateTime.MinValue.Add(CType(value, TimeSpan))
+            Return DateTime.MinValue
+        End Function
+
+        Protected Overrides Function FormatEditValue(ByVal value As Object) As String
+            If IsEmpty(value) Then Return ""
+            Dim format As String = If(Properties.Mask.UseMaskAsDisplayFormat AndAlso Properties.Mask.EditMask <> "", Properties.Mask.EditMask, Properties.DisplayFormat.FormatString)
+            Return TimeOf(value).ToString(If(format = "", "t", format))
+        End Function
+
+        Protected Overrides ReadOnly Property CommitsOnLeave As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Protected Overrides Function ParseEditText(ByVal text As String) As Object
+            Dim typed As DateTime
+            If DateTime.TryParse(text, Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.NoCurrentDateDefault, typed) Then Return Time.Date.Add(typed.TimeOfDay)
+            Return EditValue
+        End Function
     End Class
 End Namespace

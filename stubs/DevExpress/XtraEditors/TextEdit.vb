@@ -110,12 +110,32 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
-            If Not _settingValue Then
-                _editValue = ParseEditText(Text)
-                IsModified = True
-                OnEditValueChanged(EventArgs.Empty)
-            End If
+            If Not _settingValue AndAlso Not CommitsOnLeave Then CommitText()
         End Sub
+
+        ' An editor whose text is a value only once typed in full takes it as the focus leaves (or on Enter).
+        Protected Overridable ReadOnly Property CommitsOnLeave As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        ' The typed text becomes the EditValue.
+        Protected Sub CommitText()
+            _editValue = ParseEditText(Text)
+            IsModified = True
+            OnEditValueChanged(EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            If CommitsOnLeave AndAlso Text <> FormatEditValue(_editValue) Then CommitText()
+            MyBase.OnLeave(e)
+        End Sub
+
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If CommitsOnLeave AndAlso keyData = Keys.Enter AndAlso Text <> FormatEditValue(_editValue) Then CommitText()
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
 
         Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
             RaiseEvent EditValueChanged(Me, e)

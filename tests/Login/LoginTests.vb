@@ -57,6 +57,29 @@ Public Class LoginTests
         AppDomain.CurrentDomain.SetData("result", New Object() {refused, loggedIn, vellaLix.UI.My.MyApplication.UserID, vellaLix.UI.My.MyApplication.UserName, vellaLix.UI.My.MyApplication.IsAdmin, vellaLix.UI.My.MyApplication.AccessLevel, vellaLix.UI.My.MyApplication.UserDetails.UserFirstname})
     End Sub
 
+    ' J02: the login opens with the database choice folded away and its OK button within the window.
+    <Fact>
+    Public Sub LogIn_ShowsItsOKButtonWithTheDatabaseFolded()
+        Assert.Equal(New Object() {True, False}, InDomain(AddressOf ShowLogIn))
+    End Sub
+
+    Private Shared Sub ShowLogIn()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "UPDATE [Users] SET [UserFirstname] = ?, [UserLastName] = ?, [UserPassword] = ? WHERE [UserID] = 1", "Ann", "Smith", MPLicense.Config.Encrypt("secret", True))
+        End Using
+        Dim result As Object() = Nothing
+        AddHandler Application.Idle, Sub()
+                                         For Each form As vellaLix.UI.LoginForm In Application.OpenForms.OfType(Of vellaLix.UI.LoginForm)().ToList()
+                                             result = {form.LayoutControl1.ClientRectangle.Contains(form.btnOK.Bounds), form.txtSoloDB.Visible}
+                                             form.txtPassword.Text = "secret"
+                                             form.btnOK.PerformClick()
+                                         Next
+                                     End Sub
+        vellaLix.UI.My.MyApplication.LogIn()
+        AppDomain.CurrentDomain.SetData("result", result)
+    End Sub
+
     ' Runs the step in a domain whose settings name a fresh solo database, on a fresh machine (the
     ' settings that ship), with the data settings made as the start makes them.
     Private Shared Function InDomain(ByVal [step] As CrossAppDomainDelegate) As Object()

@@ -201,7 +201,21 @@ Namespace DevExpress.XtraLayout
                 Size = New Size(Size.Width, value)
             End Set
         End Property
+        Private _minSize As Size
+
+        ' A layout's root, unless given one, needs the room its shown controls take (with the margin left of them).
         Public Property MinSize As Size
+            Get
+                If Not _minSize.IsEmpty OrElse Owner Is Nothing OrElse Owner.Root IsNot Me Then Return _minSize
+                Dim shown As List(Of Control) = Owner.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToList()
+                If shown.Count = 0 Then Return _minSize
+                Dim margin As Integer = shown.Min(Function(c) Math.Min(c.Left, c.Top))
+                Return New Size(shown.Max(Function(c) c.Right) + margin, shown.Max(Function(c) c.Bottom) + margin)
+            End Get
+            Set(ByVal value As Size)
+                _minSize = value
+            End Set
+        End Property
         Public Property TextSize As Size
         Public Property TextVisible As Boolean = True
         Public Property TextLocation As Locations
@@ -387,13 +401,27 @@ Namespace DevExpress.XtraLayout
         Public Property ExpandButtonLocation As GroupElementLocation
         Public Property ExpandButtonMode As DevExpress.Utils.Controls.ExpandButtonMode
         Public Property ExpandOnDoubleClick As Boolean
-        Public Property Expanded As Boolean = True
+        Private _expanded As Boolean = True
+        Friend CollapsedBy As Integer
+
+        ' A collapsed group hides its items, and the layout moves what lies below it up into its room.
+        Public Property Expanded As Boolean
+            Get
+                Return _expanded
+            End Get
+            Set(ByVal value As Boolean)
+                If value = _expanded Then Return
+                _expanded = value
+                ShowControls()
+                Owner?.OnGroupExpandChanged(Me)
+            End Set
+        End Property
         Public ReadOnly Property OptionsItemText As New OptionsItemTextGroup
         Public ReadOnly Property AppearanceGroup As New AppearanceObject
         Public ReadOnly Property AppearanceTabPage As New TabPageAppearance
 
         Friend Overridable Function ShowsChild(ByVal child As BaseLayoutItem) As Boolean
-            Return Shown
+            Return Shown AndAlso _expanded
         End Function
 
         Friend Overrides Sub ShowControls()
@@ -635,6 +663,28 @@ Namespace DevExpress.XtraLayout
                 Dim r As Rectangle = _placed(c).Item1
                 _placed(c) = Tuple.Create(New Rectangle(CInt(r.X * factor.Width), CInt(r.Y * factor.Height), CInt(r.Width * factor.Width), CInt(r.Height * factor.Height)), _placed(c).Item2, _placed(c).Item3, _placed(c).Item4)
             Next
+        End Sub
+
+        ' The controls of the items below a group that collapses move up to where its controls began (and back down
+        ' when it expands again); then GroupExpandChanged.
+        Friend Sub OnGroupExpandChanged(ByVal group As LayoutGroup)
+            Dim placedIn = Function(items As IEnumerable(Of BaseLayoutItem)) items.SelectMany(Function(i) AllItems(i)).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
+            If group.Parent IsNot Nothing Then
+                Dim below = placedIn(group.Parent.Items.Where(Function(i) i IsNot group AndAlso i.Location.Y >= group.Location.Y + group.Size.Height))
+                Dim inside = placedIn({group})
+                If Not group.Expanded AndAlso below.Count > 0 AndAlso inside.Count > 0 Then group.CollapsedBy = Math.Max(0, below.Min(Function(c) c.Top) - inside.Min(Function(c) c.Top))
+                Dim dy As Integer = If(group.Expanded, group.CollapsedBy, -group.CollapsedBy)
+                For Each c As Control In below
+                    c.Top += dy
+                    If _placed.ContainsKey(c) Then
+                        Dim r As Rectangle = _placed(c).Item1
+                        r.Offset(0, dy)
+                        _placed(c) = Tuple.Create(r, _placed(c).Item2, _placed(c).Item3, _placed(c).Item4)
+                    End If
+                Next
+                _designedSize.Height += dy
+            End If
+            RaiseEvent GroupExpandChanged(Me, New LayoutGroupEventArgs(group))
         End Sub
 
         Protected Overrides Sub OnResize(ByVal e As EventArgs)

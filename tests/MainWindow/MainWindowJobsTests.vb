@@ -62,6 +62,28 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursStart.TimeOfDay, vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursEnd.TimeOfDay)
     End Sub
 
+    ' J13: the ribbon's application menu reaches the program's screens (Options here).
+    <Fact>
+    Public Sub ApplicationMenu_OpensOptions()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf OpenOptionsFromTheMenu))
+    End Sub
+
+    Private Shared Sub OpenOptionsFromTheMenu()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim strips = Descendants(main.RibbonControl1).OfType(Of ToolStrip)()
+        Dim menu As ToolStripDropDownButton = strips.SelectMany(Function(s) s.Items.OfType(Of ToolStripDropDownButton)()).First(Function(b) b.Text = "Menu")
+        ProgramDomain.SetResult(False)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 ProgramDomain.SetResult(options.Visible)
+                                                 options.btnCancel.PerformClick()
+                                             End Sub)
+        menu.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Options").PerformClick()
+    End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
     ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()

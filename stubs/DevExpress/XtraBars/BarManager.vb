@@ -181,8 +181,13 @@ Namespace DevExpress.XtraBars
             Dim item = link.Item
             Dim container = TryCast(item, BarLinkContainerItem)
             Dim result As ToolStripItem
-            Dim editor As Control = If(TypeOf item Is BarEditItem, CreateEditor(CType(item, BarEditItem)), Nothing)
-            If editor IsNot Nothing Then
+            Dim linkEdit As XtraEditors.Repository.RepositoryItemHyperLinkEdit = If(TypeOf item Is BarEditItem, TryCast(CType(item, BarEditItem).Edit, XtraEditors.Repository.RepositoryItemHyperLinkEdit), Nothing)
+            Dim editor As Control = If(TypeOf item Is BarEditItem AndAlso linkEdit Is Nothing, CreateEditor(CType(item, BarEditItem)), Nothing)
+            If linkEdit IsNot Nothing Then
+                ' A link item is a link label: its caption (or value), and a click opens the link.
+                result = New ToolStripLabel(If(linkEdit.Caption <> "", linkEdit.Caption, Convert.ToString(CType(item, BarEditItem).EditValue))) With {.IsLink = True}
+                AddHandler result.Click, Sub() linkEdit.OpenFromBar(result, CType(item, BarEditItem).EditValue)
+            ElseIf editor IsNot Nothing Then
                 result = EditorHost(CType(item, BarEditItem), editor)
             ElseIf TypeOf item Is BarStaticItem Then
                 result = New ToolStripLabel()
@@ -199,7 +204,10 @@ Namespace DevExpress.XtraBars
                 AddHandler result.Click, Sub() item.OnClick(link)
             End If
             Dim update = Sub()
-                             If editor IsNot Nothing Then
+                             If linkEdit IsNot Nothing Then
+                                 result.Visible = item.Shown AndAlso link.Visible
+                                 Return
+                             ElseIf editor IsNot Nothing Then
                                  CType(editor, XtraEditors.BaseEdit).EditValue = CType(item, BarEditItem).EditValue
                                  result.Visible = item.Shown AndAlso link.Visible
                                  result.Enabled = item.Enabled
@@ -232,10 +240,6 @@ Namespace DevExpress.XtraBars
                 popup.UseProperties(edit)
                 AddHandler popup.EditValueChanged, Sub() item.EditValue = popup.EditValue
                 Return popup
-            ElseIf TypeOf edit Is XtraEditors.Repository.RepositoryItemHyperLinkEdit Then
-                Dim link As New XtraEditors.HyperLinkEdit()
-                link.UseProperties(CType(edit, XtraEditors.Repository.RepositoryItemHyperLinkEdit))
-                Return link
             ElseIf TypeOf edit Is XtraEditors.Repository.RepositoryItemTextEdit Then
                 Dim text As XtraEditors.TextEdit = If(edit.GetType() Is GetType(XtraEditors.Repository.RepositoryItemButtonEdit), New XtraEditors.ButtonEdit(), New XtraEditors.TextEdit())
                 text.UseProperties(CType(edit, XtraEditors.Repository.RepositoryItemTextEdit))
@@ -306,6 +310,10 @@ Namespace DevExpress.XtraBars
 
         Public Sub AddItems(ByVal items As BarItem())
             ItemLinks.AddRange(items)
+        End Sub
+
+        Friend Sub OnPopup()
+            RaiseEvent Popup(Me, EventArgs.Empty)
         End Sub
 
         Public Sub ShowPopup(ByVal position As Point)

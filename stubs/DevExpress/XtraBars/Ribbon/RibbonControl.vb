@@ -1,6 +1,8 @@
 ' Stand-in for DevExpress.XtraBars.Ribbon: a RibbonForm is an XtraForm (a Windows Forms Form); a RibbonControl is a
 ' Windows Forms Control docked at the top that shows its pages as tabs and each page's groups as rows of tool strip
-' buttons, one per item link, which click their items (ItemClick). The status bar shows its links the same way.
+' buttons, one per item link, which click their items (ItemClick). Above the tabs a strip holds the application
+' menu's button, the quick-access toolbar's links and, at its right, the page header's links. The status bar shows
+' its links the same way.
 ' Animation, skin and style settings are plain properties.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
@@ -211,6 +213,7 @@ Namespace DevExpress.XtraBars.Ribbon
             Dock = DockStyle.Top
             Height = 110
             Controls.Add(_tabs)
+            Controls.Add(_header)
             AddHandler _tabs.SelectedIndexChanged, Sub() RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
         End Sub
 
@@ -296,6 +299,30 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             AddHandler Manager.ItemClick, Sub(s, e) RaiseEvent ItemClick(Me, e)
             ShowPages()
+            ShowHeader()
+        End Sub
+
+        Private ReadOnly _header As New Panel With {.Dock = DockStyle.Top, .Height = 32, .Visible = False}
+
+        ' The application menu (a drop-down of its links) and the quick-access toolbar at the left, the page header's
+        ' links at the right.
+        Private Sub ShowHeader()
+            If _header.Controls.Count > 0 Then Return
+            Dim left As New ToolStrip With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden}
+            Dim right As New ToolStrip With {.Dock = DockStyle.Right, .LayoutStyle = ToolStripLayoutStyle.HorizontalStackWithOverflow, .GripStyle = ToolStripGripStyle.Hidden, .AutoSize = False}
+            Dim menu = TryCast(ApplicationButtonDropDownControl, PopupMenu)
+            If menu IsNot Nothing Then
+                Dim button As New ToolStripDropDownButton(If(String.IsNullOrEmpty(ApplicationButtonText), "Menu", ApplicationButtonText))
+                BarLinks.Fill(button.DropDownItems, menu.ItemLinks)
+                AddHandler button.DropDownOpening, Sub() menu.OnPopup()
+                left.Items.Add(button)
+            End If
+            BarLinks.Fill(left.Items, Toolbar.ItemLinks)
+            BarLinks.Fill(right.Items, PageHeaderItemLinks)
+            right.Width = right.Items.Cast(Of ToolStripItem)().Sum(Function(i) i.GetPreferredSize(Size.Empty).Width + i.Margin.Horizontal) + right.Padding.Horizontal + 16
+            _header.Controls.Add(left)
+            _header.Controls.Add(right)
+            _header.Visible = left.Items.Count + right.Items.Count > 0
         End Sub
 
         ' One tab per visible page; each group is a labelled tool strip of its links.

@@ -196,6 +196,14 @@ Namespace DevExpress.XtraEditors.Repository
         Friend Sub RaiseOpenLink(ByVal sender As Object, ByVal e As OpenLinkEventArgs)
             RaiseEvent OpenLink(sender, e)
         End Sub
+
+        ' A click on the link a bar shows for this item: Click, then OpenLink, then the link opens unless handled.
+        Friend Sub OpenFromBar(ByVal sender As Object, ByVal value As Object)
+            RaiseClick(sender, EventArgs.Empty)
+            Dim e As New OpenLinkEventArgs(value)
+            RaiseEvent OpenLink(sender, e)
+            If Not e.Handled AndAlso Not IsEmpty(e.EditValue) Then Process.Start(e.EditValue.ToString())
+        End Sub
         Public Property Image As Image
         Public Property LinkColor As Color
     End Class

@@ -34,4 +34,20 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
     End Sub
 
+    ' J21: the book's waiting list, folded into the strip at its side, opens from its caption there.
+    <Fact>
+    Public Sub WaitingList_OpensFromItsCaption()
+        Assert.Equal(New Object() {False, True}, ProgramDomain.Run(AddressOf OpenTheWaitingList))
+    End Sub
+
+    Private Shared Sub OpenTheWaitingList()
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        Dim strip As Control = view.hideContainerRight
+        Dim folded As Boolean = view.dockPanelWaitingList.Visible
+        ' The captions stand one under the other, Notes first: the user clicks on "Waiting List", the second.
+        Dim y As Integer = 2 + TextRenderer.MeasureText(view.dockPanelNotes.Text, strip.Font).Width + 12 + 2 + 10
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(strip, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 10, y, 0)})
+        ProgramDomain.SetResult(folded, view.dockPanelWaitingList.Visible)
+    End Sub
+
 End Class

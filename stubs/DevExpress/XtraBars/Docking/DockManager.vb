@@ -1,5 +1,7 @@
 ' Stand-in for DevExpress.XtraBars.Docking: a DockPanel is a Windows Forms Panel docked on its form's side, showing its
-' ControlContainer's controls under a caption; the DockManager holds the panels. Docking options are plain properties.
+' ControlContainer's controls under a caption; the DockManager holds the panels. An auto-hide container is a strip of
+' its panels' captions: a click on one shows that panel beside the strip, over the form, and another click hides it.
+' Docking options are plain properties.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -175,12 +177,18 @@ Namespace DevExpress.XtraBars.Docking
             End Get
             Set(ByVal value As DockVisibility)
                 _visibility = value
-                Visible = value <> DockVisibility.Hidden
+                Visible = value = DockVisibility.Visible OrElse (value = DockVisibility.AutoHide AndAlso Not TypeOf Parent Is AutoHideContainer AndAlso Visible)
+                TryCast(Parent, AutoHideContainer)?.Invalidate()
             End Set
         End Property
 
         Public Sub Close()
             Visibility = DockVisibility.Hidden
+        End Sub
+
+        ' Shown out of its auto-hide strip: placed by the strip rather than docked.
+        Friend Sub SetDockNone()
+            MyBase.Dock = DockStyle.None
         End Sub
 
         Public Sub Show()
@@ -199,6 +207,64 @@ Namespace DevExpress.XtraBars.Docking
 
     Public Class AutoHideContainer
         Inherits Panel
+
+        ' The panels whose captions the strip shows (those of its own that are not hidden), with their places in it.
+        Private Function Slots() As List(Of KeyValuePair(Of DockPanel, Rectangle))
+            Dim slotList As New List(Of KeyValuePair(Of DockPanel, Rectangle))
+            Dim y As Integer = 2
+            For Each panel As DockPanel In _panels.Where(Function(p) p.Visibility <> DockVisibility.Hidden)
+                Dim length As Integer = TextRenderer.MeasureText(panel.Text, Font).Width + 12
+                slotList.Add(New KeyValuePair(Of DockPanel, Rectangle)(panel, New Rectangle(1, y, ClientSize.Width - 2, length)))
+                y += length + 2
+            Next
+            Return slotList
+        End Function
+
+        Private ReadOnly _panels As New List(Of DockPanel)
+        Private _shown As DockPanel
+
+        ' A panel put in the strip waits, hidden, to be shown beside it.
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If TypeOf e.Control Is DockPanel AndAlso Not _panels.Contains(DirectCast(e.Control, DockPanel)) Then
+                _panels.Add(DirectCast(e.Control, DockPanel))
+                e.Control.Visible = False
+            End If
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            For Each slot In Slots()
+                e.Graphics.DrawRectangle(If(slot.Key Is _shown, SystemPens.Highlight, SystemPens.ControlDark), slot.Value)
+                Dim state = e.Graphics.Save()
+                e.Graphics.TranslateTransform(slot.Value.Right - 3, slot.Value.Top + 6)
+                e.Graphics.RotateTransform(90)
+                e.Graphics.DrawString(slot.Key.Text, Font, SystemBrushes.ControlText, 0, 0)
+                e.Graphics.Restore(state)
+            Next
+        End Sub
+
+        ' A click on a caption shows its panel over the form, next to the strip (its original width), or hides it.
+        Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            Dim slot = Slots().FirstOrDefault(Function(s) s.Value.Contains(e.Location))
+            If slot.Key Is Nothing Then Return
+            If _shown IsNot Nothing Then _shown.Visible = False
+            If slot.Key Is _shown Then
+                _shown = Nothing
+            Else
+                _shown = slot.Key
+                Dim width As Integer = If(_shown.OriginalSize.Width > 0, _shown.OriginalSize.Width, _shown.Width)
+                Parent.Controls.Add(_shown)
+                MyBase.Controls.Remove(_shown)
+                _shown.SetDockNone()
+                _shown.Bounds = New Rectangle(If(Dock = DockStyle.Left, Right, Left - width), Top, width, Height)
+                _shown.Visible = True
+                _shown.BringToFront()
+            End If
+            Invalidate()
+        End Sub
     End Class
 End Namespace
 

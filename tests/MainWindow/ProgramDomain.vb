@@ -20,7 +20,7 @@ Public Module ProgramDomain
         Dim key As String = "vellaLix.Tests." & Path.GetFileName(folder)
         Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
         Dim settings As XElement = XElement.Load(ProgramPath & ".config")
-        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\Software\symeLin\" & key
+        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_LOCAL_MACHINE\Software\symeLin\" & key
         settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
         settings.Save(configFile)
         Dim domain As AppDomain = AppDomain.CreateDomain(key, Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
@@ -33,7 +33,7 @@ Public Module ProgramDomain
             Return DirectCast(domain.GetData("result"), Object())
         Finally
             AppDomain.Unload(domain)
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\" & key, False)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\symeLin\" & key, False)
             Directory.Delete(folder, True)
         End Try
     End Function

@@ -74,4 +74,34 @@ Public Class SettingsTests
             Registry.CurrentUser.DeleteSubKeyTree(key)
         End Try
     End Sub
+
+    ' J104: a setting saved as Options saves it (the settings object through Config) is read back at the
+    ' next start, with the registry layout the program's .config ships.
+    <Fact>
+    Public Sub ASavedSettingIsStillSetAfterARestart()
+        Dim programConfig As String = GetType(vellaLix.UI.SplashForm).Assembly.Location & ".config"
+        Try
+            For Each [step] As CrossAppDomainDelegate In New CrossAppDomainDelegate() {AddressOf SavePracticeName, AddressOf ReadPracticeName}
+                Dim domain As AppDomain = AppDomain.CreateDomain("restart", Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = programConfig})
+                domain.DoCallBack([step])
+                If [step].Method.Name = "ReadPracticeName" Then Assert.Equal("Bayside Dietetics", domain.GetData("PracticeName"))
+                AppDomain.Unload(domain)
+            Next
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree("Software\symeLin\vellaLix", False)
+        End Try
+    End Sub
+
+    Private Shared Sub SavePracticeName()
+        Dim settings As New QuadaLia()
+        settings.LoadSettings()
+        settings.PracticeName = "Bayside Dietetics"
+        settings.SaveSettings()
+    End Sub
+
+    Private Shared Sub ReadPracticeName()
+        Dim settings As New QuadaLia()
+        settings.LoadSettings()
+        AppDomain.CurrentDomain.SetData("PracticeName", settings.PracticeName)
+    End Sub
 End Class

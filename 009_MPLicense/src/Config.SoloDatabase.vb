@@ -50,7 +50,8 @@ Partial Public Class Config
     End Sub
 
     ' A fresh machine's value where the registry holds none: a solo install, whose computer does not
-    ' sync, keeps its documents and user folders in My Documents, as it keeps its database there. Other
+    ' sync, keeps its documents and user folders in My Documents, as it keeps its database there, and
+    ' its backups in a Backup folder among its documents (the settings' DatabaseBackupLocation). Other
     ' values are the program's settings that the .config ships (appSettings, by the value's name), or
     ' none.
     Private Shared Function getFirstStartValue(ByVal key As String) As String
@@ -59,6 +60,8 @@ Partial Public Class Config
                 Return Boolean.FalseString
             Case gK_LocalDocumentStorage, gK_RemoteDocumentStorage, gK_UserFiles
                 Return My.Computer.FileSystem.SpecialDirectories.MyDocuments
+            Case "DatabaseBackupLocation"
+                Return Path.Combine(LocalDocumentFolder, "Backup")
         End Select
         Return If(System.Configuration.ConfigurationManager.AppSettings(key), String.Empty)
     End Function

@@ -116,6 +116,23 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(dictionary.Contains("referral"), dictionary.Contains("referal"))
     End Sub
 
+    ' J60, J05: on a first start a letter is saved as the settings' preferred type, and the backup on
+    ' closing goes to the settings' backup folder.
+    <Fact>
+    Public Sub FirstStart_ALetterHasItsTypeAndTheDatabaseItsBackupFolder()
+        Assert.Equal(New Object() {".docx", 1, ""}, ProgramDomain.Run(AddressOf SaveALetterAndBackUp))
+    End Sub
+
+    Private Shared Sub SaveALetterAndBackUp()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim extension As String
+        Using save As New vellaLix.UI.LetterSave(Guid.NewGuid(), "Letter")
+            extension = save.DocumentTypeExtension
+        End Using
+        main.BackupLocalOrNetworkDb(False, False, True)
+        ProgramDomain.SetResult(extension, Directory.GetFiles(Path.Combine(ProgramDomain.Folder, "Backup"), "mpdb_local_*.bak").Length, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
     ' its list.
     <Fact>

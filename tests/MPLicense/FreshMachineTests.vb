@@ -133,6 +133,39 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(extension, Directory.GetFiles(Path.Combine(ProgramDomain.Folder, "Backup"), "mpdb_local_*.bak").Length, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
+    ' J58: on a first start the letter editor opens with no message box and lists the consultation and
+    ' client-history fields of the default client layout.
+    <Fact>
+    Public Sub FirstStart_TheLetterEditorListsTheDefaultLayoutsFields()
+        Assert.Equal(New Object() {"Notes, Plan", "Background", ""}, ProgramDomain.Run(AddressOf OpenTheLetterEditor))
+    End Sub
+
+    Private Shared Sub OpenTheLetterEditor()
+        ProgramDomain.OpenMainWindow().barbtnitmLetters.PerformClick()
+        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        ProgramDomain.SetResult(String.Join(", ", editor.lstConsultation.Items.Cast(Of Object)()), String.Join(", ", editor.lstClientHistory.Items.Cast(Of Object)()), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' J38, J49: the client screen of a psychology practice opens with no message box, its default layout
+    ' placing the consultation's notes and the HoNOS panel on a page of the consultation's tabs.
+    <Fact>
+    Public Sub FirstStart_TheClientScreenPlacesTheDefaultLayoutsFieldsAndPanels()
+        Assert.Equal(New Object() {"Notes", False, "HoNOS", ""}, ProgramDomain.Run(AddressOf OpenAPsychologyClient))
+    End Sub
+
+    Private Shared Sub OpenAPsychologyClient()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim client As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", client, "Bob", "Jones", 1)
+        End Using
+        ProgramDomain.OpenMainWindow().GetClientView(client)
+        Dim layout As DevExpress.XtraLayout.LayoutControl = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.ClientLayout
+        Dim honos As DevExpress.XtraLayout.BaseLayoutItem = layout.Items.FindByName("HoNOSLayoutItem")
+        ProgramDomain.SetResult(layout.Items.FindByName("CText1").Text, honos.IsHidden, honos.Parent.Text, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
     ' its list.
     <Fact>

@@ -642,22 +642,61 @@ Namespace DevExpress.XtraLayout
 
         Private _defaultLayout As XElement
 
-        ' The layout as the user left it: which items are hidden and which are not shown.
+        ' The layout as the user left it, in the serializer's form the program also reads (006 LayoutProcessor):
+        ' the layout's version, then for each item its type, name and caption, the group it is in, whether it is
+        ' hidden, its visibility and where its control is.
         Private Function LayoutXml() As XElement
-            Return New XElement("Layout", New XAttribute("Version", LayoutVersion),
-                                Items.Where(Function(i) i.Name <> "").Select(Function(i) New XElement("Item", New XAttribute("Name", i.Name), New XAttribute("Hidden", i.IsHidden), New XAttribute("Visibility", i.Visibility.ToString()))))
+            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").ToList()
+            Return New XElement("XtraSerializer", LayoutProperty("LayoutVersion", LayoutVersion),
+                                New XElement("property", New XAttribute("name", "Items"), named.Select(Function(i) ItemXml(i, named.IndexOf(i) + 1))))
         End Function
 
+        Private Shared Function ItemXml(ByVal item As BaseLayoutItem, ByVal number As Integer) As XElement
+            Dim parent As BaseLayoutItem = If(CType(item.TabParent, BaseLayoutItem), item.Parent)
+            Dim control As Control = TryCast(item, LayoutControlItem)?.Control
+            Return New XElement("property", New XAttribute("name", "Item" & number),
+                                LayoutProperty("TypeName", item.GetType().Name), LayoutProperty("Name", item.Name), LayoutProperty("Text", item.Text),
+                                LayoutProperty("Parent", parent?.Name), LayoutProperty("Hidden", item.IsHidden), LayoutProperty("Visibility", item.Visibility),
+                                LayoutProperty("Bounds", If(control Is Nothing, Nothing, String.Join(",", control.Left, control.Top, control.Width, control.Height))))
+        End Function
+
+        Private Shared Function LayoutProperty(ByVal name As String, ByVal value As Object) As XElement
+            Return If(value Is Nothing, Nothing, New XElement("property", New XAttribute("name", name), value.ToString()))
+        End Function
+
+        Private Shared Function LayoutValue(ByVal element As XElement, ByVal name As String) As String
+            Return element.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = name).Select(Function(p) p.Value).FirstOrDefault()
+        End Function
+
+        ' Each item the layout names takes its caption, visibility and place again; a tab page it names that the
+        ' layout does not have yet is added to its tabbed group.
         Private Sub ApplyLayout(ByVal doc As XElement)
-            Dim version As String = CStr(doc.Attribute("Version"))
+            Dim version As String = LayoutValue(doc, "LayoutVersion")
             If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
             Dim byName As Dictionary(Of String, BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").GroupBy(Function(i) i.Name).ToDictionary(Function(g) g.Key, Function(g) g.First())
-            For Each element As XElement In doc.Elements("Item")
+            For Each element As XElement In doc.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = "Items").Elements("property")
                 Dim item As BaseLayoutItem = Nothing
-                If Not byName.TryGetValue(CStr(element.Attribute("Name")), item) Then Continue For
-                item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), CStr(element.Attribute("Visibility"))), LayoutVisibility)
-                If CBool(element.Attribute("Hidden")) AndAlso Not item.IsHidden Then item.HideToCustomization()
-                If Not CBool(element.Attribute("Hidden")) AndAlso item.IsHidden Then item.RestoreFromCustomization()
+                Dim parent As BaseLayoutItem = Nothing
+                byName.TryGetValue(If(LayoutValue(element, "Parent"), ""), parent)
+                If Not byName.TryGetValue(If(LayoutValue(element, "Name"), ""), item) Then
+                    If Not TypeOf parent Is TabbedGroup Then Continue For
+                    item = CType(parent, TabbedGroup).AddTabPage()
+                    item.Name = LayoutValue(element, "Name")
+                    byName(item.Name) = item
+                End If
+                item.Owner = Me
+                If LayoutValue(element, "Text") IsNot Nothing Then item.Text = LayoutValue(element, "Text")
+                If LayoutValue(element, "Visibility") IsNot Nothing Then item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), LayoutValue(element, "Visibility")), LayoutVisibility)
+                Dim hidden As Boolean = CBool(If(LayoutValue(element, "Hidden"), "False"))
+                If hidden AndAlso Not item.IsHidden Then item.HideToCustomization()
+                If Not hidden AndAlso item.IsHidden Then
+                    If TypeOf parent Is LayoutGroup Then item.RestoreFromCustomization(CType(parent, LayoutGroup)) Else item.RestoreFromCustomization()
+                End If
+                Dim control As Control = TryCast(item, LayoutControlItem)?.Control
+                If control IsNot Nothing AndAlso LayoutValue(element, "Bounds") IsNot Nothing Then
+                    Dim bounds As Integer() = LayoutValue(element, "Bounds").Split(","c).Select(AddressOf Integer.Parse).ToArray()
+                    control.Bounds = New Rectangle(bounds(0), bounds(1), bounds(2), bounds(3))
+                End If
             Next
         End Sub
 

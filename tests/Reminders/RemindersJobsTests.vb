@@ -86,7 +86,7 @@ Public Class RemindersJobsTests
         Dim client As Guid = AddClientWithMobile(), appointment As Guid = Guid.NewGuid()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [AppointmentCancelled], [PractitionerID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), False, 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [AppointmentCancelled], [PractitionerID], [AppointmentTypeID]) VALUES (?, ?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), False, 1, 1)
             SoloDatabase.Execute(con, "INSERT INTO [AppointmentReminder] ([AppointmentGUID], [AppointmentSMSReminder], [AppointmentSMSReminderSent], [AppointmentEmailReminder], [AppointmentEmailReminderSent]) VALUES (?, ?, ?, ?, ?)", appointment, True, False, False, False)
             SoloDatabase.Execute(con, "INSERT INTO [Templates] ([TemplateID], [DefaultTemplate], [TemplateName], [TemplateText], [ContactTypeID]) VALUES (?, ?, ?, ?, ?)", 1, True, "Reminder", "Hello Bob", 3)
         End Using

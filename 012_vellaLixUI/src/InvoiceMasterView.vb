@@ -436,8 +436,7 @@ Public Class InvoiceMasterView
                     ' Guid is a structure, so Nothing stores Guid.Empty here.
                     _referencedClientGUID = Nothing
                 Else
-                    ' The column is computed (CASE ... UNION), so the solo database gives it as text.
-                    Me._referencedClientGUID = New Guid(Me._transaction("GLReferenceToClientGUID").ToString())
+                    Me._referencedClientGUID = Me._transaction("GLReferenceToClientGUID")
                 End If
 
                 GetTransactionDetails()

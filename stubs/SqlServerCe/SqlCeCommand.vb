@@ -82,7 +82,9 @@ Namespace System.Data.SqlServerCe
 
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
             Try
-                Return ToSqlite().ExecuteReader(behavior)
+                Using reader As SqliteDataReader = ToSqlite().ExecuteReader(behavior)
+                    Return New SqlCeDataReader(reader)
+                End Using
             Catch ex As SqliteException
                 Throw New SqlCeException(ex.Message, ex)
             End Try

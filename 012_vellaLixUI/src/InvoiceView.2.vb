@@ -444,11 +444,8 @@ Partial Public Class InvoiceView
 
         Set(ByVal value As MPBF.InvoiceDetailsDataSet)
             Me.InvoicesBindingSource.DataSource = value
-            ' Mono's BindingSource drops the items' relation member when the invoices' source is swapped, and the
-            ' items grid keeps the fields of what it showed then: both are bound again.
+            ' Mono's BindingSource drops the items' relation member when the invoices' source is swapped.
             Me.InvoicesItemsBindingSource.DataMember = "GeneralLedger_InvoicesItems"
-            Me.grdInvoiceItems.DataSource = Nothing
-            Me.grdInvoiceItems.DataSource = Me.InvoicesItemsBindingSource
 
             ' An empty ledger leaves Invoice and InvoiceItem pointing at the previously loaded
             ' rows.

@@ -150,6 +150,15 @@ Partial Public Class MainForm
         GetReferralReport()
     End Sub
 
+    Private Sub navbaritmReferralValueReport_LinkClicked(sender As System.Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmReferralValueReport.LinkClicked
+        With New ReferralValueReport
+            .Tag = "REPORT"
+            .MdiParent = Me
+            .Show()
+            .BringToFront()
+        End With
+    End Sub
+
     Private Sub navbaritmTransactionSummary_LinkClicked(sender As System.Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmTransactionSummary.LinkClicked
         GetTransactionSummary()
     End Sub

@@ -1,7 +1,8 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: a query's rows, read ahead. SQL Server Compact
 ' gives each result column one type; SQLite gives a computed column (an expression, a CASE, a sum) the type of the
 ' value each row holds, so a money sum of 22 then 114.2 would be read as whole numbers and a GUID as text. Here a
-' computed column takes the type that holds all its values: decimal for mixed numbers, Guid for GUID text.
+' computed column takes the type that holds all its values: money (a decimal of four places) where SQLite's arithmetic
+' gave fractions, Guid for GUID text.
 Imports System.Collections
 Imports System.Data.Common
 Imports System.Globalization
@@ -37,8 +38,9 @@ Namespace System.Data.SqlServerCe
                 Dim held As List(Of Object) = _rows.Select(Function(r) r(i)).Where(Function(v) Not Convert.IsDBNull(v) AndAlso v IsNot Nothing).ToList()
                 Dim kinds As List(Of Type) = held.Select(Function(v) v.GetType()).Distinct().ToList()
                 Dim guidValue As Guid
-                If kinds.Count > 1 AndAlso kinds.All(Function(t) t Is GetType(Long) OrElse t Is GetType(Integer) OrElse t Is GetType(Double) OrElse t Is GetType(Decimal)) Then
-                    Retype(i, GetType(Decimal), Function(v) Convert.ToDecimal(v, CultureInfo.InvariantCulture))
+                If kinds.Count > 0 AndAlso kinds.Any(Function(t) t Is GetType(Double)) AndAlso kinds.All(Function(t) t Is GetType(Long) OrElse t Is GetType(Integer) OrElse t Is GetType(Double) OrElse t Is GetType(Decimal)) Then
+                    ' The solo database's only fractional columns are money, kept to four places.
+                    Retype(i, GetType(Decimal), Function(v) Math.Round(Convert.ToDecimal(v, CultureInfo.InvariantCulture), 4))
                 ElseIf kinds.Count = 1 AndAlso kinds(0) Is GetType(String) AndAlso held.All(Function(v) CStr(v).Length = 36 AndAlso Guid.TryParse(CStr(v), guidValue)) Then
                     Retype(i, GetType(Guid), Function(v) Guid.Parse(CStr(v)))
                 ElseIf kinds.Count = 1 Then

@@ -208,10 +208,29 @@ Namespace DevExpress.XtraGrid
                 Return MyBase.DataSource
             End Get
             Set(ByVal value As Object)
+                Dim previous As BindingSource = TryCast(MyBase.DataSource, BindingSource)
+                If previous IsNot Nothing Then
+                    RemoveHandler previous.DataSourceChanged, AddressOf BoundListChanged
+                    RemoveHandler previous.DataMemberChanged, AddressOf BoundListChanged
+                End If
                 MyBase.DataSource = value
+                Dim source As BindingSource = TryCast(value, BindingSource)
+                If source IsNot Nothing Then
+                    AddHandler source.DataSourceChanged, AddressOf BoundListChanged
+                    AddHandler source.DataMemberChanged, AddressOf BoundListChanged
+                End If
                 ApplyColumns()
             End Set
         End Property
+
+        ' Mono's grid keeps reading the fields of the list it was first bound to: a binding source given another
+        ' list is bound again.
+        Private Sub BoundListChanged(ByVal sender As Object, ByVal e As EventArgs)
+            Dim source As Object = MyBase.DataSource
+            MyBase.DataSource = Nothing
+            MyBase.DataSource = source
+            ApplyColumns()
+        End Sub
 
         Public Shadows Property DataMember As String
             Get

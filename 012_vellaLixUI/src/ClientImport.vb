@@ -129,7 +129,7 @@ Public Class ClientImport
         End Using
         CType(My.Application.OpenForms("MainForm"), MainForm).SyncGroup(MPSync.MPSync.ScopeGroup.Addresses)
 
-        XtraMessageBox.Show(String.Format("{0} clients imported", table.Rows.Count), "Client Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        XtraMessageBox.Show(String.Format("Clients imported: {0}", table.Rows.Count), "Client Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
         grdClients.DataSource = Nothing
         txtFile.Text = ""
     End Sub

@@ -69,6 +69,8 @@ Public Module ProgramDomain
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, folderSetting, Folder)
         Next
         vellaLix.UI.My.MyApplication.LANNEVEL.LoadSettings()
+        ' The user's option "Show Appointment Book on Startup" unticked: the tests that need the book open it.
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowAppointmentBookOnStartup = False
         vellaLix.UI.My.MyApplication.ConnectData()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         vellaLix.UI.My.MyApplication.RegisterDataFactories()

@@ -196,9 +196,11 @@ Public Class Main
             _user = Uow.GetObjectByKey(Of Users)(_userID)
             UserID = _userID
             GSyncEnabled = _user.GoogleSyncEnabled
+            ' The token folder is known before sync is enabled: getting the first access code needs it.
+            FileStore = FileStoreLocation
 
-            ' When sync is disabled, the fields below keep their defaults and FileStore stays
-            ' unset. The public entry points re-check the user's live flag.
+            ' When sync is disabled, the fields below keep their defaults. The public entry
+            ' points re-check the user's live flag.
             If Not GSyncEnabled Then Exit Sub
 
             GCalId = Trim(_user.GCalId)
@@ -209,7 +211,6 @@ Public Class Main
             GLastEvent = _user.LastGoogleEventTime
             GDaysPrev = _user.GSyncDaysPrev
             GDaysFwd = _user.GSyncDaysFwd
-            FileStore = FileStoreLocation
 
 
         Catch ex As Exception

@@ -349,7 +349,8 @@ ExitGetEmailAddress:
                                 Optional ByVal IsEmail2SMS As Boolean = False, _
                                 Optional ByVal _Subject As String = "") As Boolean
         Try
-            GetEMailSettings()
+            ' A test message goes out with the server and sender its caller set (the Options screen's unsaved values).
+            If Not TestMessage Then GetEMailSettings()
             MessageBody = _Message
 
             Dim _From As String = SMTPSendFromName

@@ -128,6 +128,10 @@ Partial Public Class MainForm
 
 
     Private Sub MainForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        ' An error that no screen catches is reported and the program goes on, as .NET's own error
+        ' dialog lets it. Mono ends the program instead (Application.Exit), which closes a modal
+        ' screen such as Options without enabling the main window again.
+        AddHandler Application.ThreadException, Sub(s, ex) HandledExceptionManager.ReportBug(ex.Exception.Message, False)
         Try
             My.Application.WriteToEventLog("Loaded")
 

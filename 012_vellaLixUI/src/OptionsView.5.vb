@@ -537,7 +537,8 @@ Partial Public Class OptionsView
         End With
         Dim fulladdressList As New List(Of String)
         fulladdressList.Add(emailAddress)
-        If emailClient.SendEmailEx(fulladdressList, "Test message from vellaLix", uEmail.EmailMessageType.SMSReminder, Nothing, True, False, "") Then
+        ' An ad hoc message, so that it carries the ad hoc subject set above.
+        If emailClient.SendEmailEx(fulladdressList, "Test message from vellaLix", uEmail.EmailMessageType.Adhoc, Nothing, True, False, "") Then
           DevExpress.XtraEditors.XtraMessageBox.Show("Email message successfully sent", "Email sent", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
       Catch ex As Exception

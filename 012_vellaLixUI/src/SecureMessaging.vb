@@ -125,6 +125,7 @@ Public Class SecureMessaging
             ' Stores the folder in both the settings object and the registry at once, without
             ' waiting for SaveSettings.
             My.MyApplication.LANNEVEL.MedicalObjectsDropFolder = fbd.SelectedPath
+            btnMedObjectsDropFolder.EditValue = fbd.SelectedPath
             MPPresenter.QuadaLia.SetRegistryValue("MedicalObjectsDropFolder", fbd.SelectedPath, False)
         End If
     End Sub

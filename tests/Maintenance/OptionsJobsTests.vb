@@ -1,0 +1,159 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+' The Options screen's jobs, opened from the main window behind the login on a fresh solo database.
+Public Class OptionsJobsTests
+
+    ' J108: "Test Email" sends the test message through the server typed on the Reminders tab (none is
+    ' saved yet), with the test's own subject.
+    <Fact>
+    Public Sub TestEmail_GoesThroughTheServerOnTheTab()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SendTestEmail)
+        Assert.Contains("RCPT TO:<bob@example.org>", CStr(result(0)))
+        Assert.Contains("Subject: vellaLix Test Email", CStr(result(0)))
+        Assert.Contains("Email sent: Email message successfully sent", CType(result(1), String()))
+    End Sub
+
+    Private Shared Sub SendTestEmail()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim received As New Text.StringBuilder()
+        Dim server As New Threading.Thread(Sub() ServeOneMail(listener, received)) With {.IsBackground = True}
+        server.Start()
+        vellaLix.UI.My.MyApplication.LANNEVEL.SMTPTimeout = 5
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        ' The input box asking for the address: a plain form with a text box and OK.
+        WhenOpen(Of Form)(Function(f) f.GetType() Is GetType(Form), Sub(input)
+                                                                      input.Controls.OfType(Of TextBox)().First().Text = "bob@example.org"
+                                                                      input.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                                                  End Sub)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpEmailSMS
+                                                          options.txtSMTPServer.Text = "localhost"
+                                                          options.txtSMTPPort.EditValue = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+                                                          options.btnEmailTest.PerformClick()
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+        server.Join(10000)
+        listener.Stop()
+        ProgramDomain.SetResult(received.ToString(), ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J111: "2 - Get Access Code" for a user whose Google sync is not saved yet opens Google's sign-in window.
+    <Fact>
+    Public Sub GetAccessCode_OpensTheSignInBeforeSyncIsSaved()
+        Dim result As Object() = ProgramDomain.Run(AddressOf GetAccessCode)
+        Assert.DoesNotContain(CType(result(1), String()), Function(message) message.Contains("Error: "))
+        Assert.Equal(True, result(0))
+    End Sub
+
+    Private Shared Sub GetAccessCode()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim signIn As Boolean = False
+        WhenOpen(Of MPGCal.MPBrowser)(Nothing, Sub(browser)
+                                                   signIn = True
+                                                   browser.Close()
+                                               End Sub)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpUserAdmin
+                                                          Dim users As vellaLix.UI.UsersView = options.tbpUserAdmin.Controls.OfType(Of vellaLix.UI.UsersView)().First()
+                                                          users.TabbedControlGroup1.SelectedTabPage = users.lgrpGoogleCal
+                                                          users.chkEnableGCalSync.Checked = True
+                                                          users.btnGetAccessCode.PerformClick()
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(signIn, ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J113: the Medical-Objects drop folder picked in Secure Messaging shows in its box and is kept on Apply.
+    <Fact>
+    Public Sub MedicalObjectsFolder_ShowsThePickedFolderAndKeepsIt()
+        Dim personal As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Assert.Equal(New Object() {personal, personal}, ProgramDomain.Run(AddressOf PickMedicalObjectsFolder))
+    End Sub
+
+    Private Shared Sub PickMedicalObjectsFolder()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        ' The folder picker: its tree's "Personal" folder, then OK.
+        WhenOpen(Of Form)(Function(f) f.Controls.OfType(Of TreeView)().Any(), Sub(picker)
+                                                                                 Dim tree As TreeView = picker.Controls.OfType(Of TreeView)().First()
+                                                                                 tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Personal")
+                                                                                 picker.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                                                             End Sub)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpSecureMessaging
+                                                          Dim secure As vellaLix.UI.SecureMessaging = options.tbpSecureMessaging.Controls.OfType(Of vellaLix.UI.SecureMessaging)().First()
+                                                          secure.btnMedObjectsDropFolder.Controls.OfType(Of Button)().First().PerformClick()
+                                                          options.btnApply.PerformClick()
+                                                          ProgramDomain.SetResult(secure.btnMedObjectsDropFolder.Text, vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsDropFolder)
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+    End Sub
+
+    ' An error that no handler of Options catches is reported; Options then closes to a main window
+    ' that is enabled again (Mono would end the program, leaving the main window disabled when its
+    ' close is cancelled).
+    <Fact>
+    Public Sub ErrorInOptions_IsReportedAndTheMainWindowIsEnabledAfter()
+        Dim result As Object() = ProgramDomain.Run(AddressOf FailInOptions)
+        Assert.Contains("vellaLix: Broken", CType(result(2), String()))
+        Assert.Equal(New Object() {True, True}, result.Take(2).ToArray())
+    End Sub
+
+    Private Shared Sub FailInOptions()
+        vellaLix.UI.My.MyApplication.LANNEVEL.DoNotPromptOnShutdown = True
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          ' A control that fails as it is made, as an editor whose bound value it refuses does.
+                                                          Dim faulty As New TextBox()
+                                                          AddHandler faulty.HandleCreated, Sub() Throw New InvalidOperationException("Broken")
+                                                          options.Controls.Add(faulty)
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+        Application.DoEvents()
+        ProgramDomain.SetResult(main.Visible, main.Enabled, ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' Acts once on the first visible window of the given type that matches (a modal dialog included) as soon as it is open.
+    Private Shared Sub WhenOpen(Of T As Form)(ByVal matches As Func(Of T, Boolean), ByVal act As Action(Of T))
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (matches Is Nothing OrElse matches(f)))
+                      If form IsNot Nothing Then
+                          RemoveHandler Application.Idle, handler
+                          act(form)
+                      End If
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    ' An SMTP server for one message: every command is answered as accepted and written to received.
+    Private Shared Sub ServeOneMail(ByVal listener As Net.Sockets.TcpListener, ByVal received As Text.StringBuilder)
+        Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient(), reader As New StreamReader(client.GetStream()), writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+            writer.WriteLine("220 localhost")
+            Dim inData As Boolean = False
+            Dim line As String = reader.ReadLine()
+            While line IsNot Nothing
+                SyncLock received
+                    received.AppendLine(line)
+                End SyncLock
+                If inData Then
+                    If line = "." Then inData = False : writer.WriteLine("250 OK")
+                ElseIf line.StartsWith("DATA") Then
+                    inData = True : writer.WriteLine("354 Go on")
+                ElseIf line.StartsWith("QUIT") Then
+                    writer.WriteLine("221 Bye") : Exit While
+                Else
+                    writer.WriteLine("250 OK")
+                End If
+                line = reader.ReadLine()
+            End While
+        End Using
+    End Sub
+
+End Class

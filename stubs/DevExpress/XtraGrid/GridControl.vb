@@ -240,6 +240,9 @@ Namespace DevExpress.XtraGrid
         ' Mono's grid keeps reading the fields of the list it was first bound to: a binding source given another
         ' list is bound again.
         Private Sub BoundListChanged(ByVal sender As Object, ByVal e As EventArgs)
+            ' A data set given before its table's name (DataMember, which Mono dropped) is bound once the name follows.
+            Dim bound As BindingSource = DirectCast(sender, BindingSource)
+            If TypeOf bound.DataSource Is System.Data.DataSet AndAlso String.IsNullOrEmpty(bound.DataMember) Then Return
             Dim source As Object = MyBase.DataSource
             MyBase.DataSource = Nothing
             MyBase.DataSource = source

@@ -23,6 +23,12 @@ Public Class Templates
         ' Add any initialization after the InitializeComponent() call.
         Me.MessageType = MessageType
 
+        ' Mono's binding does not turn the Boolean into the check box's CheckState, and back, as .NET's formatting does.
+        With DefaultTemplateCheckBox.DataBindings("CheckState")
+            AddHandler .Format, Sub(s, e) If TypeOf e.Value Is Boolean Then e.Value = If(CBool(e.Value), CheckState.Checked, CheckState.Unchecked)
+            AddHandler .Parse, Sub(s, e) If TypeOf e.Value Is CheckState Then e.Value = (CType(e.Value, CheckState) = CheckState.Checked)
+        End With
+
         ' SMS messages have no subject line.
         If Me.MessageType = "SMS" Then
             MessageSubjectLineTextEdit.Enabled = False

@@ -24,14 +24,38 @@ Public Class AppointmentsJobsTests
     End Sub
 
     Private Shared Sub OpenTheBook()
+        AddAppointment(Today.AddHours(10))
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
+    End Sub
+
+    ' A client's hour-long appointment with the first user, as the book stores one.
+    Private Shared Sub AddAppointment(ByVal start As Date)
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             Dim client As String = Guid.NewGuid().ToString()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, 'Jo', 'Bloggs')", client)
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID], [AppointmentTypeID]) VALUES (?, ?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0, 1)", Guid.NewGuid().ToString(), client, Today.ToString("yyyy-MM-dd"), Today.AddHours(10).ToString("yyyy-MM-dd HH:mm:ss"), Today.AddHours(11).ToString("yyyy-MM-dd HH:mm:ss"))
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID], [AppointmentTypeID], [AppointmentConfirmationLetterSent]) VALUES (?, ?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0, 1, 0)", Guid.NewGuid().ToString(), client, start.Date.ToString("yyyy-MM-dd"), start.ToString("yyyy-MM-dd HH:mm:ss"), start.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss"))
         End Using
+    End Sub
+
+    ' J18: an appointment moved in the book (dropped at another time, outside the practitioner's hours, which the user
+    ' accepts) is stored at its new time, its length kept.
+    <Fact>
+    Public Sub AppointmentBook_MovedAppointmentIsStored()
+        Dim tomorrow As Date = Today.AddDays(1)
+        Assert.Equal(New Object() {tomorrow.AddHours(14), tomorrow.AddHours(15)}, ProgramDomain.Run(AddressOf MoveAnAppointment))
+    End Sub
+
+    Private Shared Sub MoveAnAppointment()
+        Dim tomorrow As Date = Today.AddDays(1)
+        AddAppointment(tomorrow.AddHours(10))
         Dim view As vellaLix.UI.AppointmentBookView = Book()
-        ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
+        view.schAppointments.GoToDate(tomorrow)
+        ProgramDomain.Answer = DialogResult.Yes
+        view.schAppointments.GetVisibleAppointments()(0).Start = tomorrow.AddHours(14)
+        Dim row As DataRow = Query("SELECT [AppointmentStartTime], [AppointmentEndTime] FROM [Appointments]").Rows(0)
+        ProgramDomain.SetResult(CDate(row(0)), CDate(row(1)))
     End Sub
 
 End Class

@@ -143,6 +143,28 @@ Public Class RemindersJobsTests
         End Using
     End Sub
 
+    ' J35: the template dialog opens on a stored default template, shown ticked as the default.
+    <Fact>
+    Public Sub EditSMSTemplate_ShowsTheStoredDefault()
+        Assert.Equal(New Object() {"Reminder", CheckState.Checked}, ProgramDomain.Run(AddressOf ShowTheDefaultTemplate))
+    End Sub
+
+    Private Shared Sub ShowTheDefaultTemplate()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Templates] ([TemplateID], [DefaultTemplate], [TemplateName], [TemplateText], [ContactTypeID]) VALUES (?, ?, ?, ?, ?)", 1, True, "Reminder", "Hello", 3)
+        End Using
+        Dim look As EventHandler = Sub()
+                                       For Each dialog As vellaLix.UI.Templates In Application.OpenForms.OfType(Of vellaLix.UI.Templates)().ToList()
+                                           ProgramDomain.SetResult(dialog.TemplateNameTextEdit.Text, dialog.DefaultTemplateCheckBox.CheckState)
+                                           dialog.btnCancel.PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, look
+        OpenReminders().btnSMSTemplate.PerformClick()
+        RemoveHandler Application.Idle, look
+    End Sub
+
     ' J33: "Send SMS..." to a client: the message goes to the client's mobile through the gateway and
     ' is kept in the client's contacts as an SMS with the gateway's message id.
     <Fact>

@@ -38,6 +38,9 @@ Namespace DevExpress.XtraScheduler
         Public ReadOnly Property TodayButton As New Button() With {.Text = "Today"}
 
         Public Sub New()
+            ' Mono's calendar draws no day whose line is taller than the cell it lays out for it, which the default font's
+            ' 8.25pt gives under DejaVu Sans; at 8pt the days show.
+            Font = New System.Drawing.Font(Font.FontFamily, 8)
             MaxSelectionCount = 1
             AddHandler TodayButton.Click, Sub(s, e) DateTime = Date.Today
         End Sub

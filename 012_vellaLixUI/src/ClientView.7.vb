@@ -103,6 +103,7 @@ Partial Public Class ClientView
             ConsultationBindingSource.DataSource = value
             ConsultationBindingSource.DataMember = value.Consultation.TableName
             ConsultationBindingSource.ResumeBinding()
+            BindLayoutEditors(ConsultationBindingSource)
 
             ' Case 2934
             If value.Consultation.Rows.Count = 1 Then
@@ -160,6 +161,7 @@ Partial Public Class ClientView
             Me.ClientHistoryBindingSource1.DataSource = value
             Me.ClientHistoryBindingSource1.DataMember = value.ClientHistory.TableName
             Me.ClientHistoryBindingSource1.ResumeBinding()
+            BindLayoutEditors(ClientHistoryBindingSource1)
             ' The history list is always shown from its first record after a new dataset is bound.
             Me.ClientHistoryBindingSource1.Position = 0
         End Set

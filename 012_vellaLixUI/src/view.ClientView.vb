@@ -516,9 +516,23 @@ Partial Public Class ClientView
             Me.ClientAddressBindingSource.DataMember = "Client_Address"
             Me.ClientReferralBindingSource.DataMember = "Client_Referral"
             Me.ClientSupplementsBindingSource.DataMember = "Client_ClientSupplements"
+            BindLayoutEditors(Me.ClientBindingSource)
         End Set
     End Property
 
+
+    ''' <summary>
+    ''' Under Mono the editors the constructor binds (custom, consultation and history fields) are not joined to their
+    ''' source until it holds its data: their bindings are given again then.
+    ''' </summary>
+    Private Sub BindLayoutEditors(ByVal source As BindingSource)
+        For Each editor As Control In Me.ClientLayout.Controls
+            For Each editorBinding As Binding In editor.DataBindings.Cast(Of Binding)().Where(Function(b) b.DataSource Is source AndAlso b.BindingManagerBase Is Nothing).ToList()
+                editor.DataBindings.Remove(editorBinding)
+                editor.DataBindings.Add(editorBinding)
+            Next
+        Next
+    End Sub
 
     Public Property Client() As ClientDetailsDataSet.ClientRow Implements MPPresenter.IClient.Client
 

@@ -1100,6 +1100,13 @@ Partial Public Class ConsultationDataSet
             MyBase.Columns.Add(Me.columnCNumeric62)
             Me.columnCNumeric63 = New Global.System.Data.DataColumn("CNumeric63", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnCNumeric63)
+            ' A new consultation's fields hold 0, "" and False rather than nulls: the assessment panels bind to
+            ' the typed row's values, which a null would throw from.
+            For Each column As Global.System.Data.DataColumn In MyBase.Columns
+                If column.DataType Is GetType(Decimal) Then column.DefaultValue = 0D
+                If column.DataType Is GetType(String) Then column.DefaultValue = ""
+                If column.DataType Is GetType(Boolean) Then column.DefaultValue = False
+            Next
             Me.PrimaryKey = New Global.System.Data.DataColumn() {Me.columnConsultationGUID}
         End Sub
     End Class

@@ -277,15 +277,20 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
+    ' A combo box edit whose items are image combo items; its list is picked from.
     Public Class ImageComboBoxEdit
-        Inherits PopupBaseEdit
+        Inherits ComboBoxEdit
+
+        Public Sub New()
+            DropDownStyle = ComboBoxStyle.DropDownList
+        End Sub
 
         Protected Overrides Function CreateProperties() As RepositoryItem
             Return New RepositoryItemImageComboBox()
         End Function
 
         <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
-        Public ReadOnly Property Properties As RepositoryItemImageComboBox
+        Public Shadows ReadOnly Property Properties As RepositoryItemImageComboBox
             Get
                 Return CType(BaseProperties, RepositoryItemImageComboBox)
             End Get

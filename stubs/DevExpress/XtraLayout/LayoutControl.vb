@@ -1,7 +1,9 @@
 ' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
 ' gave them. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
-' tabbed group shows the controls of its selected page only. Appearance and customization settings are plain.
+' tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
+' (its control below the group's) or hides a shown one, and a saved layout keeps each shown item's group and place; the
+' print preview prints the layout as a picture. Appearance and customization settings are plain.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
@@ -539,6 +541,11 @@ Namespace DevExpress.XtraLayout
 
         Public Property EnableCustomizationMode As Boolean Implements ILayoutControl.EnableCustomizationMode
 
+        ' What does not fit is scrolled to.
+        Public Sub New()
+            AutoScroll = True
+        End Sub
+
         Public Property AllowCustomizationMenu As Boolean = True
         Public ReadOnly Property HiddenItems As New LayoutItemCollection With {.Layout = Me}
         Public ReadOnly Property Appearance As New LayoutAppearanceCollection
@@ -606,22 +613,48 @@ Namespace DevExpress.XtraLayout
 
         Private _defaultLayout As XElement
 
-        ' The layout as the user left it: which items are hidden and which are not shown.
+        ' The layout as the user left it: which items are hidden and which are not shown, and of a shown item the group
+        ' it is in and the place of its control.
         Private Function LayoutXml() As XElement
             Return New XElement("Layout", New XAttribute("Version", LayoutVersion),
-                                Items.Where(Function(i) i.Name <> "").Select(Function(i) New XElement("Item", New XAttribute("Name", i.Name), New XAttribute("Hidden", i.IsHidden), New XAttribute("Visibility", i.Visibility.ToString()))))
+                                Items.Where(Function(i) i.Name <> "").Select(Function(i) New XElement("Item", New XAttribute("Name", i.Name), New XAttribute("Hidden", i.IsHidden), New XAttribute("Visibility", i.Visibility.ToString()),
+                                    If(i.IsHidden OrElse i.Parent Is Nothing OrElse i.Parent.Name = "", Nothing, New XAttribute("Parent", i.Parent.Name)),
+                                    If(i.IsHidden OrElse TryCast(i, LayoutControlItem)?.Control Is Nothing, Nothing, New XAttribute("Bounds", New RectangleConverter().ConvertToInvariantString(LayoutBounds(CType(i, LayoutControlItem).Control)))))))
+        End Function
+
+        ' A control's place in the layout, whatever it is scrolled to.
+        Private Function LayoutBounds(ByVal control As Control) As Rectangle
+            Dim bounds As Rectangle = control.Bounds
+            bounds.Offset(-AutoScrollPosition.X, -AutoScrollPosition.Y)
+            Return bounds
         End Function
 
         Private Sub ApplyLayout(ByVal doc As XElement)
             Dim version As String = CStr(doc.Attribute("Version"))
             If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
             Dim byName As Dictionary(Of String, BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").GroupBy(Function(i) i.Name).ToDictionary(Function(g) g.Key, Function(g) g.First())
+            ' Items added while the layout's update is batched learn their layout here, so they can be placed.
+            For Each item As BaseLayoutItem In byName.Values
+                item.Owner = Me
+            Next
             For Each element As XElement In doc.Elements("Item")
                 Dim item As BaseLayoutItem = Nothing
                 If Not byName.TryGetValue(CStr(element.Attribute("Name")), item) Then Continue For
                 item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), CStr(element.Attribute("Visibility"))), LayoutVisibility)
                 If CBool(element.Attribute("Hidden")) AndAlso Not item.IsHidden Then item.HideToCustomization()
-                If Not CBool(element.Attribute("Hidden")) AndAlso item.IsHidden Then item.RestoreFromCustomization()
+                If Not CBool(element.Attribute("Hidden")) AndAlso item.IsHidden Then
+                    Dim parent As BaseLayoutItem = Nothing
+                    If element.Attribute("Parent") IsNot Nothing AndAlso byName.TryGetValue(CStr(element.Attribute("Parent")), parent) AndAlso TypeOf parent Is LayoutGroup Then
+                        item.RestoreFromCustomization(CType(parent, LayoutGroup))
+                    Else
+                        item.RestoreFromCustomization()
+                    End If
+                End If
+                If element.Attribute("Bounds") IsNot Nothing AndAlso TryCast(item, LayoutControlItem)?.Control IsNot Nothing Then
+                    Dim bounds = CType(New RectangleConverter().ConvertFromInvariantString(CStr(element.Attribute("Bounds"))), Rectangle)
+                    bounds.Offset(AutoScrollPosition)
+                    CType(item, LayoutControlItem).Control.Bounds = bounds
+                End If
             Next
         End Sub
 
@@ -638,9 +671,53 @@ Namespace DevExpress.XtraLayout
             If _defaultLayout IsNot Nothing Then ApplyLayout(_defaultLayout)
         End Sub
 
-        ' There is no customization window here: the layout is only told that customizing began and ended.
+        ' The customization window, in its plainest form: a hidden item picked is put into the group picked (its control
+        ' below the controls the group shows), and a shown item picked is hidden again.
         Public Sub ShowCustomizationForm()
             RaiseEvent ShowCustomization(Me, EventArgs.Empty)
+            Using window As New Form With {.Text = "Customization", .Size = New Size(640, 480), .StartPosition = FormStartPosition.CenterParent}
+                Dim hiddenList As New ListBox With {.Location = New Point(8, 28), .Size = New Size(300, 360)}
+                Dim shownList As New ListBox With {.Location = New Point(320, 28), .Size = New Size(300, 360)}
+                Dim groupList As New ComboBox With {.Location = New Point(8, 400), .Size = New Size(200, 24), .DropDownStyle = ComboBoxStyle.DropDownList}
+                Dim place As New Button With {.Text = "Add to group", .Location = New Point(216, 398), .Size = New Size(92, 26)}
+                Dim hide As New Button With {.Text = "Hide", .Location = New Point(320, 398), .Size = New Size(92, 26)}
+                Dim close As New Button With {.Text = "Close", .Location = New Point(528, 398), .Size = New Size(92, 26), .DialogResult = DialogResult.OK}
+                Dim caption As Func(Of BaseLayoutItem, String) = Function(i) If(i.CustomizationFormText <> "", i.CustomizationFormText, If(i.Text <> "", i.Text, i.Name))
+                Dim fill As Action = Sub()
+                                         hiddenList.DataSource = HiddenItems.Where(Function(i) i.ShowInCustomizationForm).OrderBy(caption).Select(Function(i) New KeyValuePair(Of String, BaseLayoutItem)(caption(i), i)).ToList()
+                                         hiddenList.DisplayMember = "Key"
+                                         shownList.DataSource = AllItems(_root).OfType(Of LayoutControlItem)().Where(Function(i) i.Shown AndAlso i.Control IsNot Nothing AndAlso i.AllowHide).Select(Function(i) New KeyValuePair(Of String, BaseLayoutItem)(caption(i), i)).ToList()
+                                         shownList.DisplayMember = "Key"
+                                     End Sub
+                groupList.DataSource = AllItems(_root).OfType(Of LayoutGroup)().Where(Function(g) g.Text <> "").OrderBy(Function(g) g.Text).Select(Function(g) New KeyValuePair(Of String, LayoutGroup)(g.Text, g)).ToList()
+                groupList.DisplayMember = "Key"
+                fill()
+                AddHandler place.Click, Sub()
+                                            If hiddenList.SelectedItem Is Nothing OrElse groupList.SelectedItem Is Nothing Then Return
+                                            Dim item = CType(hiddenList.SelectedItem, KeyValuePair(Of String, BaseLayoutItem)).Value
+                                            Dim group = CType(groupList.SelectedItem, KeyValuePair(Of String, LayoutGroup)).Value
+                                            If group.TabParent IsNot Nothing Then group.TabParent.SelectedTabPage = group
+                                            ' Below what the layout shows with the group's page, in line with the group's own controls.
+                                            Dim shown = Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToList()
+                                            Dim inGroup = AllItems(group).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Visible).ToList()
+                                            item.RestoreFromCustomization(group)
+                                            Dim control = TryCast(item, LayoutControlItem)?.Control
+                                            If control IsNot Nothing Then
+                                                control.Location = New Point(If(inGroup.Count = 0, 120, inGroup.Min(Function(c) c.Left)), If(shown.Count = 0, 40 + AutoScrollPosition.Y, shown.Max(Function(c) c.Bottom) + 6))
+                                                If control.Width < 200 Then control.Width = If(inGroup.Count = 0, 300, Math.Max(200, inGroup.Max(Function(c) c.Width)))
+                                            End If
+                                            fill()
+                                        End Sub
+                AddHandler hide.Click, Sub()
+                                           If shownList.SelectedItem Is Nothing Then Return
+                                           CType(shownList.SelectedItem, KeyValuePair(Of String, BaseLayoutItem)).Value.HideToCustomization()
+                                           fill()
+                                       End Sub
+                window.Controls.AddRange(New Control() {New Label With {.Text = "Hidden items", .Location = New Point(8, 8), .AutoSize = True}, hiddenList,
+                                                         New Label With {.Text = "Layout items", .Location = New Point(320, 8), .AutoSize = True}, shownList, groupList, place, hide, close})
+                window.AcceptButton = close
+                window.ShowDialog(FindForm())
+            End Using
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
         End Sub
 
@@ -650,7 +727,10 @@ Namespace DevExpress.XtraLayout
             End Get
         End Property
 
+        ' The layout as it shows, printed as a picture of it.
         Public Sub ShowPrintPreview()
+            Dim link As New XtraPrinting.PrintableComponentLink() With {.Component = Me}
+            link.ShowPreviewDialog()
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

@@ -444,6 +444,8 @@ Partial Public Class InvoiceView
 
         Set(ByVal value As MPBF.InvoiceDetailsDataSet)
             Me.InvoicesBindingSource.DataSource = value
+            ' Mono's BindingSource drops the items' relation member when the invoices' source is swapped.
+            Me.InvoicesItemsBindingSource.DataMember = "GeneralLedger_InvoicesItems"
 
             ' An empty ledger leaves Invoice and InvoiceItem pointing at the previously loaded
             ' rows.

@@ -9,6 +9,10 @@ Public Module ProgramDomain
 
     Private ReadOnly ProgramPath As String = GetType(vellaLix.UI.MainForm).Assembly.Location
 
+    ' Mono fails on the spelling package's classes (which the main window's dictionary loads) in a domain
+    ' made after one that used them was unloaded, unless the tests' own domain has used them first.
+    Private ReadOnly SpellingClasses As Object = WeCantSpell.Hunspell.WordList.CreateFromWords({"a"})
+
     ''' <summary>Runs the steps, in order, in a fresh program domain, and gives what the last one set with SetResult.</summary>
     Public Function Run(ByVal ParamArray steps() As CrossAppDomainDelegate) As Object()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -16,7 +20,8 @@ Public Module ProgramDomain
         Dim key As String = "vellaLix.Tests." & Path.GetFileName(folder)
         Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
         Dim settings As XElement = XElement.Load(ProgramPath & ".config")
-        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\Software\symeLin\" & key
+        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_LOCAL_MACHINE\Software\symeLin\" & key
+        settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
         settings.Save(configFile)
         Dim domain As AppDomain = AppDomain.CreateDomain(key, Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
         Try
@@ -28,7 +33,7 @@ Public Module ProgramDomain
             Return DirectCast(domain.GetData("result"), Object())
         Finally
             AppDomain.Unload(domain)
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\" & key, False)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\symeLin\" & key, False)
             Directory.Delete(folder, True)
         End Try
     End Function
@@ -57,16 +62,15 @@ Public Module ProgramDomain
         AppDomain.CurrentDomain.SetData("result", values)
     End Sub
 
-    ' The start's settings and data settings on a machine whose registry says solo and keeps the user's
-    ' files in the domain's folder, then the login of user 1.
+    ' The start's settings and data settings on a fresh machine whose user keeps their files in the
+    ' domain's folder, then the login of user 1.
     Private Sub ConnectData()
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, MPLicense.Config.gk_IsNetworkVersion, "False")
-        Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, "", Path.Combine(Folder, "vellaLix.sdf"))
         For Each folderSetting As String In {MPLicense.Config.gK_UserFiles, MPLicense.Config.gK_LocalDocumentStorage, MPLicense.Config.gK_RemoteDocumentStorage}
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, folderSetting, Folder)
         Next
         vellaLix.UI.My.MyApplication.LANNEVEL.LoadSettings()
-        vellaLix.UI.My.MyApplication.LANNEVEL.VersionType = "Solo"
+        ' The user's option "Show Appointment Book on Startup" unticked: the tests that need the book open it.
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowAppointmentBookOnStartup = False
         vellaLix.UI.My.MyApplication.ConnectData()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         vellaLix.UI.My.MyApplication.RegisterDataFactories()

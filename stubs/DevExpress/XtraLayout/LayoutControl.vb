@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
-' gave them. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
+' gave them, those at its edges taking the room it has beyond or short of its designed size, and scrolling what
+' does not fit. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
 ' tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
 ' (its control below the group's) or hides a shown one, and a saved layout keeps each shown item's group and place; the
@@ -541,10 +542,6 @@ Namespace DevExpress.XtraLayout
 
         Public Property EnableCustomizationMode As Boolean Implements ILayoutControl.EnableCustomizationMode
 
-        ' What does not fit is scrolled to.
-        Public Sub New()
-            AutoScroll = True
-        End Sub
 
         Public Property AllowCustomizationMenu As Boolean = True
         Public ReadOnly Property HiddenItems As New LayoutItemCollection With {.Layout = Me}
@@ -599,7 +596,61 @@ Namespace DevExpress.XtraLayout
             For Each item As BaseLayoutItem In HiddenItems
                 item.ShowControls()
             Next
-            If _defaultLayout Is Nothing Then _defaultLayout = LayoutXml()
+            If _defaultLayout Is Nothing Then
+                _defaultLayout = LayoutXml()
+                PlaceAsDesigned()
+            End If
+        End Sub
+
+        ' As the real layout gives its items the room it has: beyond the size the designer gave it, the controls whose
+        ' items reach its right edge widen, and the tall ones (grids, panels, notes) reaching its bottom grow taller;
+        ' in less room those spanning its width narrow and the tall ones shorten, and what still does not fit scrolls.
+        Private _designedSize As Size
+        Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean))
+
+        Public Sub New()
+            AutoScroll = True
+        End Sub
+
+        Private Sub PlaceAsDesigned()
+            Dim placed As List(Of Control) = AllItems(_root).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
+            If placed.Count = 0 Then Return
+            _designedSize = Size
+            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right), bottom As Integer = placed.Max(Function(c) c.Bottom)
+            For Each c As Control In placed
+                c.Anchor = AnchorStyles.Top Or AnchorStyles.Left ' the layout places its controls, not their anchors
+                _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 8, c.Left <= left + 8, c.Bottom >= bottom - 8 AndAlso c.Height >= 40)
+            Next
+        End Sub
+
+        ' A form scaled to its font scales its layout's controls itself: the places kept are scaled with them.
+        Private _scaling As Boolean
+
+        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+            _scaling = True
+            Try
+                MyBase.ScaleControl(factor, specified)
+            Finally
+                _scaling = False
+            End Try
+            _designedSize = New Size(CInt(_designedSize.Width * factor.Width), CInt(_designedSize.Height * factor.Height))
+            For Each c As Control In _placed.Keys.ToList()
+                Dim r As Rectangle = _placed(c).Item1
+                _placed(c) = Tuple.Create(New Rectangle(CInt(r.X * factor.Width), CInt(r.Y * factor.Height), CInt(r.Width * factor.Width), CInt(r.Height * factor.Height)), _placed(c).Item2, _placed(c).Item3, _placed(c).Item4)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            If _placed.Count = 0 OrElse _scaling Then Return
+            Dim dx As Integer = ClientSize.Width - _designedSize.Width, dy As Integer = ClientSize.Height - _designedSize.Height
+            For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean)) In _placed
+                If placed.Key.Parent IsNot Me Then Continue For
+                Dim r As Rectangle = placed.Value.Item1
+                Dim width As Integer = r.Width + If(placed.Value.Item2 AndAlso (dx > 0 OrElse placed.Value.Item3), dx, 0)
+                Dim height As Integer = r.Height + If(placed.Value.Item4, dy, 0)
+                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
+            Next
         End Sub
 
         Public Sub BeginUpdate()
@@ -613,47 +664,60 @@ Namespace DevExpress.XtraLayout
 
         Private _defaultLayout As XElement
 
-        ' The layout as the user left it: which items are hidden and which are not shown, and of a shown item the group
-        ' it is in and the place of its control.
+        ' The layout as the user left it, in the serializer's form the program also reads (006 LayoutProcessor):
+        ' the layout's version, then for each item its type, name and caption, the group it is in, whether it is
+        ' hidden, its visibility and where its control is.
         Private Function LayoutXml() As XElement
-            Return New XElement("Layout", New XAttribute("Version", LayoutVersion),
-                                Items.Where(Function(i) i.Name <> "").Select(Function(i) New XElement("Item", New XAttribute("Name", i.Name), New XAttribute("Hidden", i.IsHidden), New XAttribute("Visibility", i.Visibility.ToString()),
-                                    If(i.IsHidden OrElse i.Parent Is Nothing OrElse i.Parent.Name = "", Nothing, New XAttribute("Parent", i.Parent.Name)),
-                                    If(i.IsHidden OrElse TryCast(i, LayoutControlItem)?.Control Is Nothing, Nothing, New XAttribute("Bounds", New RectangleConverter().ConvertToInvariantString(LayoutBounds(CType(i, LayoutControlItem).Control)))))))
+            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").ToList()
+            Return New XElement("XtraSerializer", LayoutProperty("LayoutVersion", LayoutVersion),
+                                New XElement("property", New XAttribute("name", "Items"), named.Select(Function(i) ItemXml(i, named.IndexOf(i) + 1))))
         End Function
 
-        ' A control's place in the layout, whatever it is scrolled to.
-        Private Function LayoutBounds(ByVal control As Control) As Rectangle
-            Dim bounds As Rectangle = control.Bounds
-            bounds.Offset(-AutoScrollPosition.X, -AutoScrollPosition.Y)
-            Return bounds
+        Private Shared Function ItemXml(ByVal item As BaseLayoutItem, ByVal number As Integer) As XElement
+            Dim parent As BaseLayoutItem = If(CType(item.TabParent, BaseLayoutItem), item.Parent)
+            Dim control As Control = TryCast(item, LayoutControlItem)?.Control
+            Return New XElement("property", New XAttribute("name", "Item" & number),
+                                LayoutProperty("TypeName", item.GetType().Name), LayoutProperty("Name", item.Name), LayoutProperty("Text", item.Text),
+                                LayoutProperty("Parent", parent?.Name), LayoutProperty("Hidden", item.IsHidden), LayoutProperty("Visibility", item.Visibility),
+                                LayoutProperty("Bounds", If(control Is Nothing, Nothing, String.Join(",", control.Left, control.Top, control.Width, control.Height))))
         End Function
 
+        Private Shared Function LayoutProperty(ByVal name As String, ByVal value As Object) As XElement
+            Return If(value Is Nothing, Nothing, New XElement("property", New XAttribute("name", name), value.ToString()))
+        End Function
+
+        Private Shared Function LayoutValue(ByVal element As XElement, ByVal name As String) As String
+            Return element.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = name).Select(Function(p) p.Value).FirstOrDefault()
+        End Function
+
+        ' Each item the layout names takes its caption, visibility and place again; a tab page it names that the
+        ' layout does not have yet is added to its tabbed group.
         Private Sub ApplyLayout(ByVal doc As XElement)
-            Dim version As String = CStr(doc.Attribute("Version"))
+            Dim version As String = LayoutValue(doc, "LayoutVersion")
             If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
             Dim byName As Dictionary(Of String, BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").GroupBy(Function(i) i.Name).ToDictionary(Function(g) g.Key, Function(g) g.First())
-            ' Items added while the layout's update is batched learn their layout here, so they can be placed.
-            For Each item As BaseLayoutItem In byName.Values
-                item.Owner = Me
-            Next
-            For Each element As XElement In doc.Elements("Item")
+            For Each element As XElement In doc.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = "Items").Elements("property")
                 Dim item As BaseLayoutItem = Nothing
-                If Not byName.TryGetValue(CStr(element.Attribute("Name")), item) Then Continue For
-                item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), CStr(element.Attribute("Visibility"))), LayoutVisibility)
-                If CBool(element.Attribute("Hidden")) AndAlso Not item.IsHidden Then item.HideToCustomization()
-                If Not CBool(element.Attribute("Hidden")) AndAlso item.IsHidden Then
-                    Dim parent As BaseLayoutItem = Nothing
-                    If element.Attribute("Parent") IsNot Nothing AndAlso byName.TryGetValue(CStr(element.Attribute("Parent")), parent) AndAlso TypeOf parent Is LayoutGroup Then
-                        item.RestoreFromCustomization(CType(parent, LayoutGroup))
-                    Else
-                        item.RestoreFromCustomization()
-                    End If
+                Dim parent As BaseLayoutItem = Nothing
+                byName.TryGetValue(If(LayoutValue(element, "Parent"), ""), parent)
+                If Not byName.TryGetValue(If(LayoutValue(element, "Name"), ""), item) Then
+                    If Not TypeOf parent Is TabbedGroup Then Continue For
+                    item = CType(parent, TabbedGroup).AddTabPage()
+                    item.Name = LayoutValue(element, "Name")
+                    byName(item.Name) = item
                 End If
-                If element.Attribute("Bounds") IsNot Nothing AndAlso TryCast(item, LayoutControlItem)?.Control IsNot Nothing Then
-                    Dim bounds = CType(New RectangleConverter().ConvertFromInvariantString(CStr(element.Attribute("Bounds"))), Rectangle)
-                    bounds.Offset(AutoScrollPosition)
-                    CType(item, LayoutControlItem).Control.Bounds = bounds
+                item.Owner = Me
+                If LayoutValue(element, "Text") IsNot Nothing Then item.Text = LayoutValue(element, "Text")
+                If LayoutValue(element, "Visibility") IsNot Nothing Then item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), LayoutValue(element, "Visibility")), LayoutVisibility)
+                Dim hidden As Boolean = CBool(If(LayoutValue(element, "Hidden"), "False"))
+                If hidden AndAlso Not item.IsHidden Then item.HideToCustomization()
+                If Not hidden AndAlso item.IsHidden Then
+                    If TypeOf parent Is LayoutGroup Then item.RestoreFromCustomization(CType(parent, LayoutGroup)) Else item.RestoreFromCustomization()
+                End If
+                Dim control As Control = TryCast(item, LayoutControlItem)?.Control
+                If control IsNot Nothing AndAlso LayoutValue(element, "Bounds") IsNot Nothing Then
+                    Dim bounds As Integer() = LayoutValue(element, "Bounds").Split(","c).Select(AddressOf Integer.Parse).ToArray()
+                    control.Bounds = New Rectangle(bounds(0), bounds(1), bounds(2), bounds(3))
                 End If
             Next
         End Sub
@@ -718,6 +782,8 @@ Namespace DevExpress.XtraLayout
                 window.AcceptButton = close
                 window.ShowDialog(FindForm())
             End Using
+            ' Back at the top, so that the places a saved layout keeps are the layout's own.
+            AutoScrollPosition = Point.Empty
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
         End Sub
 

@@ -86,7 +86,7 @@ Public Class RemindersJobsTests
         Dim client As Guid = AddClientWithMobile(), appointment As Guid = Guid.NewGuid()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [AppointmentCancelled], [PractitionerID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), False, 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [AppointmentCancelled], [PractitionerID], [AppointmentTypeID]) VALUES (?, ?, ?, ?, ?, ?, ?, 1)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), False, 1)
             SoloDatabase.Execute(con, "INSERT INTO [AppointmentReminder] ([AppointmentGUID], [AppointmentSMSReminder], [AppointmentSMSReminderSent], [AppointmentEmailReminder], [AppointmentEmailReminderSent]) VALUES (?, ?, ?, ?, ?)", appointment, True, False, False, False)
             SoloDatabase.Execute(con, "INSERT INTO [Templates] ([TemplateID], [DefaultTemplate], [TemplateName], [TemplateText], [ContactTypeID]) VALUES (?, ?, ?, ?, ?)", 1, True, "Reminder", "Hello Bob", 3)
         End Using
@@ -141,6 +141,28 @@ Public Class RemindersJobsTests
             Dim row As DataRow = SoloDatabase.Query(con, "SELECT [TemplateName], [TemplateText], [ContactTypeID] FROM [Templates]").Rows(0)
             ProgramDomain.SetResult(row(0), row(1), CInt(row(2)))
         End Using
+    End Sub
+
+    ' J35: the template dialog opens on a stored default template, shown ticked as the default.
+    <Fact>
+    Public Sub EditSMSTemplate_ShowsTheStoredDefault()
+        Assert.Equal(New Object() {"Reminder", CheckState.Checked}, ProgramDomain.Run(AddressOf ShowTheDefaultTemplate))
+    End Sub
+
+    Private Shared Sub ShowTheDefaultTemplate()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Templates] ([TemplateID], [DefaultTemplate], [TemplateName], [TemplateText], [ContactTypeID]) VALUES (?, ?, ?, ?, ?)", 1, True, "Reminder", "Hello", 3)
+        End Using
+        Dim look As EventHandler = Sub()
+                                       For Each dialog As vellaLix.UI.Templates In Application.OpenForms.OfType(Of vellaLix.UI.Templates)().ToList()
+                                           ProgramDomain.SetResult(dialog.TemplateNameTextEdit.Text, dialog.DefaultTemplateCheckBox.CheckState)
+                                           dialog.btnCancel.PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, look
+        OpenReminders().btnSMSTemplate.PerformClick()
+        RemoveHandler Application.Idle, look
     End Sub
 
     ' J33: "Send SMS..." to a client: the message goes to the client's mobile through the gateway and

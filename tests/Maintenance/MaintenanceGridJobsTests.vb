@@ -28,22 +28,27 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(emptyAccepted, errorText, savedBefore, accepted, saved(0), CInt(saved(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J94: a title's gender, chosen from the list's plain values, shows in its lookup column.
+    ' J94: a title's gender shows in its lookup column, and another picked from its list is saved by Apply.
     <Fact>
-    Public Sub Titles_TheGenderColumnShowsTheStoredGender()
-        Assert.Equal(New Object() {"F"}, ProgramDomain.Run(AddressOf ShowTitle))
+    Public Sub Titles_TheGenderIsShownAndPickedFromItsList()
+        Assert.Equal(New Object() {"F", "M"}, ProgramDomain.Run(AddressOf PickGender))
     End Sub
 
-    Private Shared Sub ShowTitle()
+    Private Shared Sub PickGender()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Titles] ([TitleGUID], [Title], [TitleGender]) VALUES (?, 'Mrs', 'F')", Guid.NewGuid())
         End Using
         Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("TitlesView")
-        Dim list As vellaLix.UI.TitlesView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.TitlesView)().First()
-        Dim gender As DataGridViewColumn = list.MaintenanceGridControl.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is list.colTitleGender)
-        Dim title As DataGridViewColumn = list.MaintenanceGridControl.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is list.colTitle)
-        ProgramDomain.SetResult(list.MaintenanceGridControl.Rows.Cast(Of DataGridViewRow)().First(Function(r) "Mrs".Equals(r.Cells(title.Index).Value)).Cells(gender.Index).FormattedValue)
+        Dim grid As DevExpress.XtraGrid.GridControl = host.PanelControl1.Controls.OfType(Of vellaLix.UI.TitlesView)().First().MaintenanceGridControl
+        Dim mrs As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(0).Value, "Mrs"))
+        Dim shown As Object = mrs.Cells(1).FormattedValue
+        grid.CurrentCell = mrs.Cells(1)
+        grid.BeginEdit(True)
+        Dim list As DevExpress.XtraEditors.LookUpEdit = grid.Controls.OfType(Of DevExpress.XtraEditors.LookUpEdit)().Single()
+        list.SelectedIndex = list.FindStringExact("M")
+        host.btnApply.PerformClick()
+        ProgramDomain.SetResult(shown, Query("SELECT [TitleGender] FROM [Titles] WHERE [Title] = 'Mrs'").Rows(0)(0))
     End Sub
 
     Private Shared Function Query(ByVal sql As String) As DataTable

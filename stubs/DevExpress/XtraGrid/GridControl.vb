@@ -420,9 +420,36 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
             Dim v = TryCast(_mainView, ColumnView)
             If v IsNot Nothing AndAlso Not v.OnShowingEditor() Then e.Cancel = True
-            ' Links and buttons are clicked, not typed into.
-            If IsClickedEditor(CellEditor(e.RowIndex, e.ColumnIndex)) Then e.Cancel = True
+            ' Links and buttons are clicked, not typed into; a lookup's value is picked from its list.
+            Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
+            If IsClickedEditor(editor) Then e.Cancel = True
+            If Not e.Cancel AndAlso TypeOf editor Is XtraEditors.Repository.RepositoryItemLookUpEditBase Then
+                e.Cancel = True
+                ShowLookup(e.RowIndex, e.ColumnIndex, CType(editor, XtraEditors.Repository.RepositoryItemLookUpEditBase))
+            End If
             MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        ' A lookup's list over the cell: the row picked gives the cell its value.
+        Private Sub ShowLookup(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal lookup As XtraEditors.Repository.RepositoryItemLookUpEditBase)
+            Dim column = TryCast(Columns(columnIndex).Tag, GridColumn)
+            Dim list As New XtraEditors.LookUpEdit With {.Bounds = GetCellDisplayRectangle(columnIndex, rowIndex, False)}
+            list.Properties.DataSource = lookup.DataSource
+            list.Properties.DisplayMember = lookup.DisplayMember
+            list.Properties.ValueMember = lookup.ValueMember
+            Controls.Add(list)
+            list.EditValue = CellValue(rowIndex, column.FieldName)
+            AddHandler list.EditValueChanged, Sub()
+                                                  TryCast(_mainView, ColumnView)?.SetRowCellValue(rowIndex, column, list.EditValue)
+                                                  _editedItem = RowItem(rowIndex)
+                                              End Sub
+            AddHandler list.DropDownClosed, Sub() BeginInvoke(New MethodInvoker(Sub()
+                                                                                    Controls.Remove(list)
+                                                                                    list.Dispose()
+                                                                                    Focus()
+                                                                                End Sub))
+            list.Focus()
+            list.DroppedDown = True
         End Sub
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)

@@ -23,9 +23,17 @@ Public Class Templates
         ' Add any initialization after the InitializeComponent() call.
         Me.MessageType = MessageType
 
-        ' Mono's binding does not turn the Boolean into the check box's CheckState, and back, as .NET's formatting does.
+        ' Mono's binding does not turn the Boolean into the check box's CheckState, and back, as .NET's formatting does;
+        ' and it pushes a new row's value after PositionChanged has ticked and locked a lone template's box, where the tick
+        ' stands.
         With DefaultTemplateCheckBox.DataBindings("CheckState")
-            AddHandler .Format, Sub(s, e) If TypeOf e.Value Is Boolean Then e.Value = If(CBool(e.Value), CheckState.Checked, CheckState.Unchecked)
+            AddHandler .Format, Sub(s, e)
+                                    If Not DefaultTemplateCheckBox.Enabled Then
+                                        e.Value = DefaultTemplateCheckBox.CheckState
+                                    ElseIf TypeOf e.Value Is Boolean Then
+                                        e.Value = If(CBool(e.Value), CheckState.Checked, CheckState.Unchecked)
+                                    End If
+                                End Sub
             AddHandler .Parse, Sub(s, e) If TypeOf e.Value Is CheckState Then e.Value = (CType(e.Value, CheckState) = CheckState.Checked)
         End With
 

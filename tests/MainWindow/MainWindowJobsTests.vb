@@ -25,6 +25,65 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length)
     End Sub
 
+    ' J104: Options' Practice Information tab shows the practice's location (its colour not yet chosen).
+    <Fact>
+    Public Sub OptionsPractice_ShowsTheLocation()
+        Assert.Equal(New Object() {"Main", ""}, ProgramDomain.Run(AddressOf ShowPractice))
+    End Sub
+
+    Private Shared Sub ShowPractice()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 options.tbcOptions.SelectedTabPage = options.tbpPractice
+                                                 Application.DoEvents()
+                                                 ProgramDomain.SetResult(options.LocationTextEdit.Text, options.LocationColourColorEdit.Text)
+                                                 options.btnCancel.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+    End Sub
+
+    ' J104: practice hours typed into Options' time boxes are the ones kept.
+    <Fact>
+    Public Sub OptionsPracticeHours_KeepTheTypedTimes()
+        Assert.Equal(New Object() {New TimeSpan(8, 30, 0), New TimeSpan(17, 45, 0)}, ProgramDomain.Run(AddressOf TypePracticeHours))
+    End Sub
+
+    Private Shared Sub TypePracticeHours()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim leave As Reflection.MethodInfo = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 For Each typed In {Tuple.Create(options.PracticeHoursStartTime, "8:30"), Tuple.Create(options.PracticeHoursEndTime, "17:45")}
+                                                     typed.Item1.Text = typed.Item2
+                                                     leave.Invoke(typed.Item1, New Object() {EventArgs.Empty})
+                                                 Next
+                                                 options.btnOK.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursStart.TimeOfDay, vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursEnd.TimeOfDay)
+    End Sub
+
+    ' J13: the ribbon's application menu reaches the program's screens (Options here).
+    <Fact>
+    Public Sub ApplicationMenu_OpensOptions()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf OpenOptionsFromTheMenu))
+    End Sub
+
+    Private Shared Sub OpenOptionsFromTheMenu()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim strips = Descendants(main.RibbonControl1).OfType(Of ToolStrip)()
+        Dim menu As ToolStripDropDownButton = strips.SelectMany(Function(s) s.Items.OfType(Of ToolStripDropDownButton)()).First(Function(b) b.Text = "Menu")
+        ProgramDomain.SetResult(False)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 ProgramDomain.SetResult(options.Visible)
+                                                 options.btnCancel.PerformClick()
+                                             End Sub)
+        menu.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Options").PerformClick()
+    End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
     ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()

@@ -20,7 +20,7 @@ Public Module ProgramDomain
         Dim key As String = "vellaLix.Tests." & Path.GetFileName(folder)
         Dim configFile As String = Path.Combine(folder, "vellaLix.exe.config")
         Dim settings As XElement = XElement.Load(ProgramPath & ".config")
-        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_CURRENT_USER\Software\symeLin\" & key
+        settings.<MPLicense.My.MySettings>.<setting>.<value>.Value = "HKEY_LOCAL_MACHINE\Software\symeLin\" & key
         settings.<connectionStrings>.<add>.@connectionString = "Data Source=" & Path.Combine(folder, "vellaLix.sdf")
         settings.Save(configFile)
         Dim domain As AppDomain = AppDomain.CreateDomain(key, Nothing, New AppDomainSetup() With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configFile})
@@ -33,7 +33,7 @@ Public Module ProgramDomain
             Return DirectCast(domain.GetData("result"), Object())
         Finally
             AppDomain.Unload(domain)
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\" & key, False)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\symeLin\" & key, False)
             Directory.Delete(folder, True)
         End Try
     End Function
@@ -69,6 +69,8 @@ Public Module ProgramDomain
             Microsoft.Win32.Registry.SetValue(MPLicense.Config.RegistryBase_User, folderSetting, Folder)
         Next
         vellaLix.UI.My.MyApplication.LANNEVEL.LoadSettings()
+        ' The user's option "Show Appointment Book on Startup" unticked: the tests that need the book open it.
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowAppointmentBookOnStartup = False
         vellaLix.UI.My.MyApplication.ConnectData()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         vellaLix.UI.My.MyApplication.RegisterDataFactories()

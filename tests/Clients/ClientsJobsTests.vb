@@ -90,6 +90,20 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, record.cControl.LastNameTextEdit.Text, record.cControl.FriendlyIDTextEdit.Text)
     End Sub
 
+    ' J38: Save stores the name still being typed, with the cursor in its box.
+    <Fact>
+    Public Sub ClientRecord_SaveStoresTheValueStillBeingTyped()
+        Assert.Equal(New Object() {"Janet"}, ProgramDomain.Run(AddressOf SaveTypedName))
+    End Sub
+
+    Private Shared Sub SaveTypedName()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.FirstNameTextEdit.Focus()
+        record.cControl.FirstNameTextEdit.Text = "Janet"
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(Query("SELECT [FirstName] FROM [Client]").Rows(0)(0))
+    End Sub
+
     ' J43: the record's Audit Log, loaded, lists the client's changes of the last days.
     <Fact>
     Public Sub AuditLog_ListsTheClientsChanges()
@@ -125,6 +139,49 @@ Public Class ClientsJobsTests
         phoneCall.btnCloseSave.PerformClick()
         Dim contact As DataRow = Query("SELECT [ClientGUID], [MessageDetail] FROM [Contacts]").Rows(0)
         ProgramDomain.SetResult(contact(0).ToString(), contact(1))
+    End Sub
+
+    ' J40: Attach Document for the open client, a path typed and described, stores a copy of the file and lists it.
+    <Fact>
+    Public Sub AttachDocument_StoresACopyOfTheTypedFileForTheClient()
+        Assert.Equal(New Object() {"Referral letter", "letter.txt", "Dear Doctor", 1}, ProgramDomain.Run(AddressOf AttachDocument))
+    End Sub
+
+    Private Shared Sub AttachDocument()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName(), "letter.txt")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, "Dear Doctor")
+        WhenOpen(Of vellaLix.UI.ClientDocumentAdd)(Sub(add)
+                                                       add.btnSelectFile.Text = file
+                                                       add.txtDocumentDescription.Text = "Referral letter"
+                                                       add.btnCloseSave.PerformClick()
+                                                   End Sub)
+        ProgramDomain.OpenMainWindow().barbtnitmClientDocument.PerformClick()
+        Dim contact As DataRow = Query("SELECT [MessageDetail], [DocumentLocation] FROM [Contacts]").Rows(0)
+        ' The record holds the path below the document store, as "\{client}\letter.txt".
+        Dim stored As String = IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString(), IO.Path.GetFileName(contact(1).ToString().Replace("\", "/")))
+        ProgramDomain.SetResult(contact(0), IO.Path.GetFileName(stored), If(stored <> file AndAlso IO.File.Exists(stored), IO.File.ReadAllText(stored), ""), record.cControl.gvDocuments.RowCount)
+    End Sub
+
+    ' J41: Attach Email for the open client, a saved .eml file dropped on it, records the message as an e-mail.
+    <Fact>
+    Public Sub AttachEmail_RecordsTheDroppedEmlFile()
+        Assert.Equal(New Object() {2, "Test-results-for-Jane", True}, ProgramDomain.Run(AddressOf AttachEmail))
+    End Sub
+
+    Private Shared Sub AttachEmail()
+        OpenClient()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".eml")
+        IO.File.WriteAllText(file, "From: Dr Who <dr@example.org>" & vbCrLf & "Subject: Test results for Jane" & vbCrLf & "Date: Mon, 14 Dec 2026 10:00:00 +1000" & vbCrLf & vbCrLf & "The results are fine." & vbCrLf)
+        WhenOpen(Of vellaLix.UI.ClientEmailAdd)(Sub(add)
+                                                    Dim drop As New DataObject(DataFormats.FileDrop, New String() {file})
+                                                    GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(add.MemoEdit1, New Object() {New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                                                    add.btnCloseSave.PerformClick()
+                                                End Sub)
+        ProgramDomain.OpenMainWindow().barbtnitmClientEmail.PerformClick()
+        Dim contact As DataRow = Query("SELECT [ContactTypeID], [MessageDetail], [DocumentLocation] FROM [Contacts]").Rows(0)
+        ProgramDomain.SetResult(contact(0), contact(1).ToString().Split(CChar(vbCr))(0), IO.File.Exists(IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString(), "Test-results-for-Jane.eml")))
     End Sub
 
     ' J49-J57: for a psychology practice the client screen hosts the assessment panels (HoNOS among them).

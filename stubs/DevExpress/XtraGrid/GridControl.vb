@@ -777,9 +777,11 @@ Namespace DevExpress.XtraGrid
                 Next
             End If
             If Dock = DockStyle.Fill AndAlso Parent IsNot Nothing Then
+                _navigatorStrip.Dock = DockStyle.Bottom
                 Parent.Controls.Add(_navigatorStrip)
                 Parent.Controls.SetChildIndex(_navigatorStrip, Parent.Controls.GetChildIndex(Me) + 1)
             ElseIf _navigatorStrip.Parent IsNot Me Then
+                _navigatorStrip.Dock = DockStyle.None
                 Controls.Add(_navigatorStrip)
             End If
         End Sub
@@ -787,6 +789,14 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
             MyBase.OnParentChanged(e)
             PlaceNavigator()
+        End Sub
+
+        ' Within the grid the navigator keeps to its bottom edge (the grid lays out only its own parts).
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If _navigatorStrip Is Nothing OrElse _navigatorStrip.Parent IsNot Me Then Return
+            Dim bottom As Integer = ClientSize.Height - If(HorizontalScrollBar.Visible, HorizontalScrollBar.Height, 0)
+            _navigatorStrip.SetBounds(0, bottom - _navigatorStrip.Height, ClientSize.Width, _navigatorStrip.Height)
         End Sub
 
         Protected Overrides Sub OnDockChanged(ByVal e As EventArgs)

@@ -1481,7 +1481,7 @@ INSERT INTO [AccessLevels] ([AccessLevelID], [AccessLevel]) VALUES (2, 'Practiti
 INSERT INTO [Titles] ([TitleGUID], [Title], [TitleGender]) VALUES ('3b9d2f64-8a17-4c55-b0e2-7d41c6a95e08', 'Dr', '');
 INSERT INTO [Users] ([UserID], [UserFirstname], [UserLastName], [IsAdmin], [UserEnabled], [MustChangePasswordAtLogin], [AccessLevelID], [DefaultA4Printer], [UserTitleGUID]) VALUES (1, 'Default', 'User', 1, 1, 0, 2, '0', '3b9d2f64-8a17-4c55-b0e2-7d41c6a95e08');
 INSERT INTO [CalendarVisibility] ([UserCalendarViewGUID], [UserID], [PractitionerID], [ShowCalendar], [CalendarReadOnly], [CalendarBackColour]) VALUES ('6f1c7a52-3e0b-4d2a-9b61-2c8e5f0d4a17', 1, 1, 1, 0, -4128832);
-INSERT INTO [Locations] ([LocationID], [Location], [LocationNextInvoiceNumber], [LocationNextPaymentNumber], [LocationInactive]) VALUES (1, 'Main', 1, 1, 0);
+INSERT INTO [Locations] ([LocationID], [Location], [LocationNextInvoiceNumber], [LocationNextPaymentNumber], [LocationInactive]) VALUES (0, 'Main', 1, 1, 0);
 INSERT INTO [ClientEntryType] ([ClientEntryTypeID], [ClientEntryType]) VALUES (1, 'Client');
 INSERT INTO [ClientEntryType] ([ClientEntryTypeID], [ClientEntryType]) VALUES (2, 'Meeting');
 INSERT INTO [ClientEntryType] ([ClientEntryTypeID], [ClientEntryType]) VALUES (3, 'Third Party');
@@ -1489,7 +1489,7 @@ INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (1, 'Phone');
 INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (2, 'Email');
 INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (3, 'SMS');
 INSERT INTO [ContactTypes] ([ContactTypeID], [ContactType]) VALUES (4, 'Letter');
-INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (1, 'BaseLocationID', '1');
+INSERT INTO [DBOptions] ([DBOptionID], [DBOption], [DBOptionValue]) VALUES (1, 'BaseLocationID', '0');
 INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (1, 'Accounts', 'AccountView', 'The accounts that items and prices are booked to');
 INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (2, 'Items and Prices', 'ItemsView', 'The items, services and their prices that invoices list');
 INSERT INTO [MaintenanceItems] ([MaintenanceItemID], [MaintenanceItemDescription], [AppComponent], [MaintenanceItemDescriptionLong]) VALUES (3, 'Titles', 'TitlesView', 'The titles of clients, referrers and users');

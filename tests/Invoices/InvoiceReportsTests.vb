@@ -110,12 +110,12 @@ Public Class InvoiceReportsTests
                 If client = PaidUp Then
                     SoloDatabase.Execute(con, "INSERT INTO [GeneralLedgerPayment] ([GeneralLedgerPaymentGUID], [GLGUID], [GLPaymentForGLGUID], [AmountPaid]) VALUES (?, ?, ?, 100)", Guid.NewGuid().ToString(), payment.ToString(), invoice.ToString())
                     Dim appointment As Guid = Guid.NewGuid()
-                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", appointment.ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 0)", appointment.ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
                     Dim item As Guid = Guid.NewGuid()
                     SoloDatabase.Execute(con, "INSERT INTO [Items] ([ItemGUID], [IsSaleable]) VALUES (?, 1)", item.ToString())
                     SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemAppointmentGUID], [ItemGUID], [InvoiceItemDescription], [InvoiceItemSellPrice], [ItemQuantity]) VALUES (?, ?, ?, ?, 'Consultation', 100, 1)", Guid.NewGuid().ToString(), invoice.ToString(), appointment.ToString(), item.ToString())
                 Else
-                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 1)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+                    SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentTypeID], [PractitionerID], [LabelID]) VALUES (?, ?, ?, 1, 1, 0)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
                 End If
             Next
             SoloDatabase.Execute(con, "UPDATE [Client] SET [ReferredByClient] = ? WHERE [ClientGUID] = ?", Owing.ToString(), PaidUp.ToString())

@@ -254,7 +254,7 @@ Public Class FreshMachineTests
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", client, "Bob", "Jones", 1)
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
         End Using
         ProgramDomain.SetResult(New vellaLix.MPPresenter.MessageTransformer().ProcessReminderMessage("Hello [ClientFirstName], see you at [Location]", appointment, "Ann Smith"))
     End Sub

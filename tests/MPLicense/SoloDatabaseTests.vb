@@ -15,7 +15,7 @@ Public Class SoloDatabaseTests
             Assert.Equal("Default User", user("UserFirstname") & " " & user("UserLastName"))
             Assert.True(CBool(user("IsAdmin")))
             Assert.Equal(1, SoloDatabase.Query(con, "SELECT [AccessLevelID] FROM [AccessLevels] WHERE [AccessLevelID] = " & CInt(user("AccessLevelID"))).Rows.Count)
-            Assert.Equal("1", SoloDatabase.Query(con, "SELECT DBOptionValue FROM DBOptions WHERE DBOption = 'BaseLocationID'").Rows(0)(0))
+            Assert.Equal("0", SoloDatabase.Query(con, "SELECT DBOptionValue FROM DBOptions WHERE DBOption = 'BaseLocationID'").Rows(0)(0))
             SoloDatabase.Execute(con, "UPDATE [Users] SET [UserFirstname] = ? WHERE [UserID] = 1", "Ann")
         End Using
 

@@ -210,7 +210,7 @@ Namespace Presenters
                 Connect()
                 Execute("INSERT INTO Client (ClientGUID, FirstName, LastName, ClientEntryTypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301', 'Ann', 'Lee', 1)")
                 For Each appointment As String() In {New String() {"11", "2024-05-02 17:30:00", "1"}, New String() {"12", "2024-05-02 12:00:00", "2"}, New String() {"13", "2024-05-03 09:00:00", "1"}}
-                    Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentDate, ClientGUID, PractitionerID, LabelID, AppointmentTypeID, TypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c33" & appointment(0) & "', '" & appointment(1) & "', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, 1, " & appointment(2) & ", 0)")
+                    Execute("INSERT INTO Appointments (AppointmentGUID, AppointmentDate, ClientGUID, PractitionerID, LabelID, AppointmentTypeID, TypeID) VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c33" & appointment(0) & "', '" & appointment(1) & "', '3f2504e0-4f89-11d3-9a0c-0305e82c3301', 1, 0, " & appointment(2) & ", 0)")
                 Next
                 Dim view As New SummaryView With {.StartDate = #2024-05-01#, .EndDate = #2024-05-02#}
                 Dim presenter As New vellaLix.MPPresenter.AppointmentSummaryReportPresenter(view)
@@ -273,7 +273,7 @@ Namespace Presenters
                 Directory.CreateDirectory(view.DocumentStorageLocal)
                 File.WriteAllText(Path.Combine(view.DocumentStorageLocal, "letter.txt"), "Dear Ann")
                 Dim presenter As New vellaLix.MPPresenter.OptionsPresenter(view)
-                Assert.Equal(2, presenter.GetNextLocationID())
+                Assert.Equal(1, presenter.GetNextLocationID())
                 Assert.Equal(0, presenter.ModelDBOptionsDivisionOfGP.DBOptions.Rows.Count)
                 presenter.Update_DivisionOfGP()
                 Assert.Equal("Northern", New vellaLix.MPPresenter.OptionsPresenter(view).ModelDBOptionsDivisionOfGP.DBOptions(0).DBOptionValue)

@@ -195,7 +195,7 @@ Public Class SqlCeDialectTests
     Public Sub DateDiffAndNestedJoins_AppointmentMergeFields()
         Dim appointmentGUID As Guid = Guid.NewGuid()
         SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)",
-                             appointmentGUID, NewClient("Ann", "Lee"), #3/5/2024#, #3/5/2024 9:00:00 AM#, #3/5/2024 9:50:00 AM#, 1, 1)
+                             appointmentGUID, NewClient("Ann", "Lee"), #3/5/2024#, #3/5/2024 9:00:00 AM#, #3/5/2024 9:50:00 AM#, 1, 0)
         Dim _strSQL_ApptBase As String = "SELECT        TM1.AppointmentGUID, TM1.AppointmentStartTime, TM1.AppointmentDate, DATEDIFF(mi, TM1.AppointmentStartTime, TM1.AppointmentEndTime) AS AppointmentDuration, " & _
                             "T5.UserFirstname AS PractitionerFirstName,  T5.UserLastName AS PractitionerLastName,  " & _
                             "T5.UserFirstname + ' ' + T5.UserLastName AS PractitionerFullName, T5.UserTitleGUID AS PractitionerTitleGUID, T4.Title AS PractitionerTitle, TM1.LabelID, T6.Location, T6.LocationAddressLine1,  " & _

@@ -77,8 +77,30 @@ Namespace DevExpress.XtraScheduler
         End Function
     End Class
 
+    ' A storage's statuses start as one of each standard type (the working-hours dialog sets a storage's third status
+    ' where its designer adds none); statuses a designer adds while its storage initialises take their place.
     Public Class AppointmentStatusCollection
         Inherits Collection(Of AppointmentStatus)
+
+        Friend Initializing As Boolean
+        Private _standard As Boolean
+
+        Public Sub New()
+            Add(New AppointmentStatus(AppointmentStatusType.Free, "Free"))
+            Add(New AppointmentStatus(AppointmentStatusType.Tentative, "Tentative"))
+            Add(New AppointmentStatus(AppointmentStatusType.Busy, "Busy"))
+            Add(New AppointmentStatus(AppointmentStatusType.OutOfOffice, "Out Of Office"))
+            _standard = True
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As AppointmentStatus)
+            If Initializing AndAlso _standard Then
+                Clear()
+                index = 0
+            End If
+            _standard = False
+            MyBase.InsertItem(index, item)
+        End Sub
 
         Public Sub AddRange(ByVal items As AppointmentStatus())
             For Each i As AppointmentStatus In items

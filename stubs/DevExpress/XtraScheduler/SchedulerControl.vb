@@ -413,7 +413,7 @@ Namespace DevExpress.XtraScheduler
 
         ' Delete asks AllowAppointmentDelete before the storage removes the selected appointment.
         Private Sub DeleteSelected()
-            Dim apt As Appointment = SelectedAppointment
+            Dim apt As Appointment = Series(SelectedAppointment)
             If apt Is Nothing OrElse Not Allowed(OptionsCustomization.AllowAppointmentDelete, Sub(a) RaiseEvent AllowAppointmentDelete(Me, a), apt) Then Return
             _storage.Appointments.Remove(apt)
             SelectedAppointment = Nothing
@@ -465,6 +465,11 @@ Namespace DevExpress.XtraScheduler
                        End Sub)
         End Sub
 
+        ' An occurrence is opened, deleted and labelled as its series (no changed occurrences are kept), and not dragged.
+        Private Shared Function Series(ByVal apt As Appointment) As Appointment
+            Return If(apt IsNot Nothing AndAlso apt.IsOccurrence AndAlso apt.RecurrencePattern IsNot Nothing, apt.RecurrencePattern, apt)
+        End Function
+
         ' Raises EditAppointmentFormShowing; the program shows its own form and sets Handled.
         Public Sub ShowEditAppointmentForm(ByVal apt As Appointment, Optional ByVal [readOnly] As Boolean = False)
             RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt) With {.ReadOnly = [readOnly]})
@@ -477,7 +482,7 @@ Namespace DevExpress.XtraScheduler
             Dim hit As SchedulerHitInfo = HitAt(PointToClient(MousePosition), False)
             Dim box As Drawing.AppointmentViewInfo = TryCast(hit.ViewInfo, Drawing.AppointmentViewInfo)
             If box IsNot Nothing Then
-                ShowEditAppointmentForm(box.Appointment)
+                ShowEditAppointmentForm(Series(box.Appointment))
             ElseIf TypeOf hit.ViewInfo Is Drawing.SchedulerViewCellBase Then
                 CreateAppointment(_selectionAllDay, False)
             End If
@@ -535,7 +540,7 @@ Namespace DevExpress.XtraScheduler
             ElseIf Not _dragging Then
                 If Math.Abs(e.Y - _pressed.HitPoint.Y) + Math.Abs(e.X - _pressed.HitPoint.X) < 5 Then Return
                 Dim resize As Boolean = _pressed.HitTest = SchedulerHitTest.AppointmentBottomResize
-                _dragging = If(resize, Allowed(OptionsCustomization.AllowAppointmentResize, Sub(a) RaiseEvent AllowAppointmentResize(Me, a), box.Appointment),
+                _dragging = Not box.Appointment.IsOccurrence AndAlso If(resize, Allowed(OptionsCustomization.AllowAppointmentResize, Sub(a) RaiseEvent AllowAppointmentResize(Me, a), box.Appointment),
                                        Allowed(OptionsCustomization.AllowAppointmentDrag, Sub(a) RaiseEvent AllowAppointmentDrag(Me, a), box.Appointment))
                 If Not _dragging Then _pressed = Nothing
                 State.Dragged = _dragging AndAlso Not resize
@@ -563,7 +568,7 @@ Namespace DevExpress.XtraScheduler
         ' PopupMenuShowing has changed it. It counts as open (IsPopupMenuOpened) until what its item runs is done.
         Private Sub ShowMenu(ByVal location As Point)
             Dim menu As New SchedulerPopupMenu()
-            Dim apt As Appointment = SelectedAppointment
+            Dim apt As Appointment = Series(SelectedAppointment)
             If apt Is Nothing Then
                 menu.Id = SchedulerMenuItemId.DefaultMenu
                 menu.Items.Add(New SchedulerMenuItem("New Appointment", SchedulerMenuItemId.NewAppointment, Sub() CreateAppointment(_selectionAllDay, False)))

@@ -413,9 +413,11 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            Appointments.Statuses.Initializing = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Appointments.Statuses.Initializing = False
             If Not EnableReminders OrElse _reminderTimer IsNot Nothing Then Return
             _reminderTimer = New System.Windows.Forms.Timer() With {.Interval = Math.Max(1000, RemindersCheckInterval)}
             AddHandler _reminderTimer.Tick, Sub(s, e) CheckReminders()
@@ -463,8 +465,25 @@ Namespace DevExpress.XtraScheduler
             Dim interval As New TimeInterval(start, [end])
             RaiseEvent FetchAppointments(Me, New FetchAppointmentsEventArgs(interval))
             Dim result As New AppointmentBaseCollection()
-            For Each apt As Appointment In Appointments.Items
-                If apt.Start < [end] AndAlso (apt.End > start OrElse apt.Start >= start) AndAlso Not IsFilteredOut(apt) Then result.Add(apt)
+            For Each stored As Appointment In Appointments.Items
+                For Each apt As Appointment In If(stored.Type = AppointmentType.Pattern AndAlso stored.RecurrenceInfo IsNot Nothing, Occurrences(stored, interval), {stored})
+                    If apt.Type <> AppointmentType.DeletedOccurrence AndAlso apt.Start < [end] AndAlso (apt.End > start OrElse apt.Start >= start) AndAlso Not IsFilteredOut(apt) Then result.Add(apt)
+                Next
+            Next
+            Return result
+        End Function
+
+        ' A pattern stands for its occurrences in an interval, the same object for the same occurrence from one call to
+        ' the next (taking the pattern's values again).
+        Private ReadOnly _occurrences As New Dictionary(Of Tuple(Of Appointment, Date), Appointment)()
+
+        Private Function Occurrences(ByVal pattern As Appointment, ByVal interval As TimeInterval) As IEnumerable(Of Appointment)
+            Dim result As New List(Of Appointment)()
+            For Each calculated As Appointment In OccurrenceCalculator.CreateInstance(pattern.RecurrenceInfo).CalcOccurrences(interval, pattern)
+                Dim key As Tuple(Of Appointment, Date) = Tuple.Create(pattern, calculated.Start)
+                Dim kept As Appointment = Nothing
+                If _occurrences.TryGetValue(key, kept) Then kept.Assign(calculated) Else _occurrences(key) = calculated
+                result.Add(_occurrences(key))
             Next
             Return result
         End Function

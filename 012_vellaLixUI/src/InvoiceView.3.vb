@@ -422,6 +422,58 @@ Partial Public Class InvoiceView
         SendEmailWithInvoice()
     End Sub
 
+    ''' <summary>
+    ''' The layout as the user left it after customising it.
+    ''' </summary>
+    Private Sub InvoiceView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        LayoutControl1.RestoreLayoutFromRegistry(regKeyInvoiceLayout)
+    End Sub
+
+    Private Sub LayoutControl1_HideCustomization(ByVal sender As Object, ByVal e As System.EventArgs) Handles LayoutControl1.HideCustomization
+        LayoutControl1.SaveLayoutToRegistry(regKeyInvoiceLayout)
+    End Sub
+
+    ''' <summary>
+    ''' A layout saved by another version is dropped, so the designed one stands.
+    ''' </summary>
+    Private Sub LayoutControl1_LayoutUpgrade(ByVal sender As Object, ByVal e As DevExpress.Utils.LayoutUpgadeEventArgs) Handles LayoutControl1.LayoutUpgrade
+        My.Computer.Registry.CurrentUser.DeleteSubKeyTree(regKeyInvoiceLayout, False)
+    End Sub
+
+    ''' <summary>
+    ''' The linked invoice opens under its own client (GetInvoiceInfo notes which).
+    ''' </summary>
+    Private Sub LinkToInvoiceOrClientHyperlinkEdit_OpenLink(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.OpenLinkEventArgs) Handles LinkToInvoiceOrClientHyperlinkEdit.OpenLink
+        e.Handled = True
+        If Invoice Is Nothing OrElse Invoice.IsGLLinkToInvoiceNull OrElse Guid.Empty.Equals(Invoice.GLLinkToInvoice) Then Exit Sub
+        CType(ParentForm, InvoiceMasterForm).LoadGLRecord(LinkedInvoiceClientGUID, Invoice.GLLinkToInvoice, TransactionType.Invoice)
+    End Sub
+
+    ''' <summary>
+    ''' A template of the template folder, kept by its name as ProcessInvoice reads it.
+    ''' </summary>
+    Private Sub btnEditTemplateSelection_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnEditTemplateSelection.ButtonClick
+        Using dialog As New OpenFileDialog With {.InitialDirectory = My.MyApplication.LANNEVEL.InvoiceTemplateLocation, .Filter = "Template Files(*.repx)|*.repx", .Title = "Please select the Invoice Template..."}
+            If dialog.ShowDialog() = DialogResult.OK Then btnEditTemplateSelection.EditValue = IO.Path.GetFileNameWithoutExtension(dialog.FileName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The status the user picks is the invoice's at once, as Save asks about an open invoice.
+    ''' </summary>
+    Private Sub rgrpStatus_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rgrpStatus.EditValueChanged
+        If rgrpStatus.ContainsFocus Then rgrpStatus.DataBindings("EditValue").WriteValue()
+    End Sub
+
+    ''' <summary>
+    ''' The location the user picks is the invoice's at once, and its payments follow it.
+    ''' </summary>
+    Private Sub InvoiceLocationIDLookUpEdit_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles InvoiceLocationIDLookUpEdit.EditValueChanged
+        If Not InvoiceLocationIDLookUpEdit.ContainsFocus OrElse IsNothing(InvoiceLocationIDLookUpEdit.EditValue) OrElse IsDBNull(InvoiceLocationIDLookUpEdit.EditValue) Then Exit Sub
+        InvoiceLocationIDLookUpEdit.DataBindings("EditValue").WriteValue()
+        LocationID = CInt(InvoiceLocationIDLookUpEdit.EditValue)
+    End Sub
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         'save the invoice
         RemoveHandlers()

@@ -780,6 +780,19 @@ Namespace DevExpress.XtraLayout
             ApplyLayout(XElement.Load(path))
         End Sub
 
+        ' The layout kept in a value of a key under the user's registry.
+        Public Sub SaveLayoutToRegistry(ByVal path As String)
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(path)
+                key.SetValue("Layout", LayoutXml().ToString())
+            End Using
+        End Sub
+
+        Public Sub RestoreLayoutFromRegistry(ByVal path As String)
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(path)
+                If key IsNot Nothing AndAlso key.GetValue("Layout") IsNot Nothing Then ApplyLayout(XElement.Parse(CStr(key.GetValue("Layout"))))
+            End Using
+        End Sub
+
         ' Back to the layout the designer made.
         Public Sub RestoreDefaultLayout()
             If _defaultLayout IsNot Nothing Then ApplyLayout(_defaultLayout)

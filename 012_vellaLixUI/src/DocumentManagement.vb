@@ -232,7 +232,8 @@ Module DocumentManagement
 
             ' AllDialogs shows the Windows copy dialogs. Cancelling throws, so the method returns
             ' False and no Contacts record is written.
-            My.Computer.FileSystem.CopyFile(File, fileTo, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
+            ' FileIO.FileSystem's own CopyFile: Mono's My.Computer.FileSystem hands this overload to CopyDirectory.
+            Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(File, fileTo, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
 
             'add a record to Contacts to show the movement of the file
             Dim uow As New UnitOfWork(XpoDefault.DataLayer)

@@ -572,7 +572,7 @@ Partial Public Class TemplateEditorDX
     ''' if a client is selected, as after the Print command.
     ''' </summary>
     Public Class CustomPrintPreviewForm
-        Inherits PrintPreviewDialog
+        Inherits DevExpress.XtraRichEdit.RichEditPrintPreviewForm
 
         Private SavePromptDelegate As SaveAfterPrint
         Private CheckedClientSelectionDelegate As CheckedClientSelection
@@ -585,7 +585,7 @@ Partial Public Class TemplateEditorDX
         End Sub
 
         Private Sub Document_EndPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
-            If e.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter AndAlso CheckedClientSelectionDelegate.Invoke Then
+            If e.PrintAction <> System.Drawing.Printing.PrintAction.PrintToPreview AndAlso CheckedClientSelectionDelegate.Invoke Then
                 SavePromptDelegate.Invoke()
             End If
         End Sub

@@ -32,12 +32,14 @@ Public Class LettersJobsTests
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
         Dim result As Object() = ProgramDomain.Run(AddressOf SaveToClientRecord)
         Assert.Equal(1, result(0))
+        Assert.Equal("Intro for Ann", result(1))
     End Sub
 
     Private Shared Sub SaveToClientRecord()
         vellaLix.UI.My.MyApplication.LANNEVEL.PreferredDocType = "docx"
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        editor.ClientGUID = AddClient()
+        Dim client As Guid = AddClient()
+        editor.ClientGUID = client
         Dim answer As EventHandler = Sub()
                                          For Each save As vellaLix.UI.LetterSave In Application.OpenForms.OfType(Of vellaLix.UI.LetterSave)().ToList()
                                              save.txtFileName.Text = "Intro for Ann"
@@ -47,7 +49,7 @@ Public Class LettersJobsTests
         AddHandler Application.Idle, answer
         editor.btnSaveToClientRecord.PerformClick()
         RemoveHandler Application.Idle, answer
-        ProgramDomain.SetResult(Directory.GetFiles(ProgramDomain.Folder, "Intro for Ann*", SearchOption.AllDirectories).Length, ProgramDomain.Messages.ToArray())
+        ProgramDomain.SetResult(Directory.GetFiles(ProgramDomain.Folder, "Intro for Ann*", SearchOption.AllDirectories).Length, String.Join("|", ClientContacts(client, 4)), ProgramDomain.Messages.ToArray())
     End Sub
 
     ' J61: "Email" sends the letter's text to the entered recipient through the SMTP server the settings name
@@ -58,6 +60,7 @@ Public Class LettersJobsTests
         Assert.Contains("RCPT TO:<bob@example.org>", CStr(result(0)))
         Assert.Contains("Hello (First Name)", CStr(result(0)))
         Assert.DoesNotContain("vellaLix: Error sending email", String.Join("|", CType(result(1), String())))
+        Assert.StartsWith("Your-letter" & vbCrLf & "Sender: ann@example.org", CStr(result(2)))
     End Sub
 
     Private Shared Sub EmailTheLetter()
@@ -73,7 +76,8 @@ Public Class LettersJobsTests
         settings.PracticeName = "Smith Practice"
         settings.SMTPTimeout = 5
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        editor.ClientGUID = AddClient()
+        Dim client As Guid = AddClient()
+        editor.ClientGUID = client
         Dim answer As EventHandler = Sub()
                                          For Each details As vellaLix.UI.EmailDetails In Application.OpenForms.OfType(Of vellaLix.UI.EmailDetails)().ToList()
                                              details.txtOtherRecipients.Text = "bob@example.org"
@@ -86,8 +90,16 @@ Public Class LettersJobsTests
         RemoveHandler Application.Idle, answer
         server.Join(10000)
         listener.Stop()
-        ProgramDomain.SetResult(received.ToString(), ProgramDomain.Messages.ToArray())
+        ProgramDomain.SetResult(received.ToString(), ProgramDomain.Messages.ToArray(), String.Join("|", ClientContacts(client, 2)))
     End Sub
+
+    ' The descriptions of the client's contacts of the given type (2 an e-mail, 4 a document) as the client's screen lists them.
+    Private Shared Function ClientContacts(ByVal client As Guid, ByVal contactType As Integer) As String()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, String.Format("SELECT [MessageDetail] FROM [Contacts] WHERE [ClientGUID] = '{0}' AND [ContactTypeID] = {1}", client, contactType)).Rows.Cast(Of System.Data.DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+        End Using
+    End Function
 
     ' An SMTP server for one message: every command is answered as accepted and written to received.
     Private Shared Sub ServeOneMail(ByVal listener As Net.Sockets.TcpListener, ByVal received As Text.StringBuilder)
@@ -206,8 +218,8 @@ Public Class LettersJobsTests
                                                  wizard.wizardMain.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().First(Function(b) b.Text = "Next >" OrElse b.Text = "Finish").PerformClick()
                                              ElseIf TypeOf form Is vellaLix.UI.InitLabelMerge Then
                                                  CType(form, vellaLix.UI.InitLabelMerge).btnOK.PerformClick()
-                                             ElseIf TypeOf form Is PrintPreviewDialog Then
-                                                 previewed = CType(form, PrintPreviewDialog).Document IsNot Nothing
+                                             ElseIf TypeOf form Is DevExpress.XtraRichEdit.RichEditPrintPreviewForm Then
+                                                 previewed = CType(form, DevExpress.XtraRichEdit.RichEditPrintPreviewForm).Document IsNot Nothing
                                                  form.Close()
                                              End If
                                          Next

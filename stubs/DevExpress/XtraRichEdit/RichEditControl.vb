@@ -151,34 +151,9 @@ Namespace DevExpress.XtraRichEdit
             If args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then args.Menu.ShowPopup(Me, e.Location)
         End Sub
 
-        ' A print document of the text's lines, as many pages as they take, with the text boxes anchored on each
-        ' page drawn at their offsets from its edge (document units, 1/300 inch).
+        ' A print document of the text's lines (RichEditPrintDocument).
         Public Function CreatePrintDocument() As System.Drawing.Printing.PrintDocument
-            Dim lines As String() = _document.Text.Split(ControlChars.Lf)
-            Dim index As Integer = 0
-            Dim page As Integer = 0
-            Dim doc As New System.Drawing.Printing.PrintDocument()
-            AddHandler doc.PrintPage,
-                Sub(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
-                    For Each box As Shape In _document.Shapes
-                        Dim before As String = _document.Text.Substring(0, If(box.Anchor Is Nothing, 0, box.Anchor.ToInt()))
-                        If before.Count(Function(c) c = ChrW(12)) <> page Then Continue For
-                        Dim bounds As New RectangleF(e.PageBounds.Left + box.Offset.X / 3, e.PageBounds.Top + box.Offset.Y / 3, box.Size.Width / 3, box.Size.Height / 3)
-                        If box.Line.Thickness > 0 AndAlso box.Line.Color.A > 0 Then e.Graphics.DrawRectangle(New Pen(box.Line.Color), Rectangle.Round(bounds))
-                        e.Graphics.DrawString(box.TextBox.Document.Text.Replace(vbLf, vbCrLf), Font, Brushes.Black, bounds)
-                    Next
-                    page += 1
-                    Dim y As Single = e.MarginBounds.Top
-                    While index < lines.Length AndAlso y + Font.Height <= e.MarginBounds.Bottom
-                        Dim line As String = lines(index)
-                        index += 1
-                        If line.StartsWith(ChrW(12)) Then Exit While
-                        e.Graphics.DrawString(line, Font, Brushes.Black, e.MarginBounds.Left, y)
-                        y += Font.Height
-                    End While
-                    e.HasMorePages = index < lines.Length
-                End Sub
-            Return doc
+            Return New RichEditPrintDocument(_document, Font)
         End Function
 
         Public Sub New()
@@ -435,13 +410,18 @@ Namespace DevExpress.XtraRichEdit
             End Using
         End Function
 
+        ' Points and bounds are in documents (1/300 inch), as the control's callers measure them.
         Public Function GetPositionFromPoint(ByVal point As Point) As DocumentPosition
-            Return _document.CreatePosition(GetCharIndexFromPosition(point))
+            Dim pixels As New Point(CInt(point.X * DpiX / 300.0F), CInt(point.Y * DpiY / 300.0F))
+            Dim index As Integer = GetCharIndexFromPosition(pixels)
+            ' Past a line's end the box gives the next line's first character; the end of the line pointed at is meant.
+            If index > 0 AndAlso GetPositionFromCharIndex(index).Y > pixels.Y Then index -= 1
+            Return _document.CreatePosition(index)
         End Function
 
         Public Function GetBoundsFromPosition(ByVal pos As DocumentPosition) As Rectangle
             Dim p As Point = GetPositionFromCharIndex(Math.Min(pos.ToInt(), Math.Max(TextLength - 1, 0)))
-            Return New Rectangle(p, New Size(1, Font.Height))
+            Return New Rectangle(CInt(p.X * 300.0F / DpiX), CInt(p.Y * 300.0F / DpiY), CInt(300.0F / DpiX), CInt(Font.Height * 300.0F / DpiY))
         End Function
 
         Public Sub AddService(ByVal serviceType As Type, ByVal service As Object)
@@ -470,8 +450,8 @@ Namespace DevExpress.XtraRichEdit
         End Sub
 
         Public Sub ShowPrintPreview()
-            Using doc As System.Drawing.Printing.PrintDocument = CreatePrintDocument(), dialog As New PrintPreviewDialog() With {.Document = doc}
-                dialog.ShowDialog()
+            Using doc As System.Drawing.Printing.PrintDocument = CreatePrintDocument(), preview As New RichEditPrintPreviewForm() With {.Document = doc}
+                preview.ShowDialog()
             End Using
         End Sub
     End Class

@@ -131,9 +131,7 @@ Namespace DevExpress.XtraRichEdit.Commands
         End Sub
 
         Protected Overrides Sub ExecuteCore()
-            Using doc As PrintDocument = Editor.CreatePrintDocument(), dialog As New PrintPreviewDialog() With {.Document = doc}
-                dialog.ShowDialog()
-            End Using
+            Editor.ShowPrintPreview()
         End Sub
     End Class
 

@@ -688,7 +688,7 @@ Partial Public Class TemplateEditorDX
         Select Case recipientForm.SecureMessagingProvider
             Case MPPresenter.ApplicationEnums.SecureMessagingProvider.R
                 ' The service answers a delivered referral with its request ID.
-                result = New LORRORIA.HL7_ReferralNet().ProcessREFI12(settings.ReferralNetID, settings.ReferralNetPassword, settings.UserEmailAddress, client, recipient, user, settings.PracticeName, "ReferralNet", settings.CountryCode.ToString, Guid.NewGuid.ToString, RichEditControl.RtfText)
+                result = New LORRORIA.HL7_ReferralNet().ProcessREFI12(settings.ReferralNetID, settings.ReferralNetPassword, settings.PKICertificateEmail, client, recipient, user, settings.PracticeName, "ReferralNet", settings.CountryCode.ToString, Guid.NewGuid.ToString, RichEditControl.RtfText)
                 sent = Not String.IsNullOrEmpty(result) AndAlso Not result.StartsWith("ERR")
             Case MPPresenter.ApplicationEnums.SecureMessagingProvider.M
                 result = New LORRORIA.HL7_MedicalObjects().ProcessREFI12(client, recipient, user, settings.MedicalObjectsNameSpaceID, "MO", settings.CountryCode.ToString, Guid.NewGuid.ToString, RichEditControl.RtfText, settings.MedicalObjectsDropFolder)

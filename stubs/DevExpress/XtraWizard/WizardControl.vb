@@ -1,5 +1,6 @@
-' Stand-in for DevExpress.XtraWizard: a WizardControl is a Panel that shows one of its pages at a time, with Back, Next
-' (Finish on the last page) and Cancel buttons; SelectedPageChanging may send the user to another page.
+' Stand-in for DevExpress.XtraWizard: a WizardControl is a Panel that shows one of its pages at a time under the page's
+' title, with Back, Next (Finish on the last page) and Cancel buttons; SelectedPageChanging may send the user to another
+' page. A welcome page shows its introduction.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -39,6 +40,13 @@ Namespace DevExpress.XtraWizard
         Inherits BaseWizardPage
 
         Public Property IntroductionText As String = ""
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim area As Rectangle = ClientRectangle
+            area.Inflate(-12, -12)
+            TextRenderer.DrawText(e.Graphics, IntroductionText, Font, area, ForeColor, TextFormatFlags.WordBreak)
+        End Sub
     End Class
 
     Public Class CompletionWizardPage
@@ -102,6 +110,7 @@ Namespace DevExpress.XtraWizard
         Private ReadOnly _cancel As New Button With {.Text = "Cancel"}
         Private ReadOnly _next As New Button With {.Text = "Next >"}
         Private ReadOnly _back As New Button With {.Text = "< Back"}
+        Private ReadOnly _title As New Label With {.Dock = DockStyle.Top, .Height = 36, .Padding = New Padding(12, 10, 12, 0), .Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)}
         Private _selected As BaseWizardPage
 
         Public Event SelectedPageChanging As WizardPageChangingEventHandler
@@ -111,6 +120,7 @@ Namespace DevExpress.XtraWizard
         Public Sub New()
             _buttons.Controls.AddRange(New Control() {_cancel, _next, _back})
             Controls.Add(_buttons)
+            Controls.Add(_title)
             AddHandler _back.Click, Sub(s, e) MoveTo(Pages.IndexOf(_selected) - 1, Direction.Backward)
             AddHandler _next.Click, AddressOf NextButton_Click
             AddHandler _cancel.Click, Sub(s, e) FindForm()?.Close()
@@ -150,6 +160,7 @@ Namespace DevExpress.XtraWizard
 
         Private Overloads Sub Show(ByVal page As BaseWizardPage)
             _selected = page
+            _title.Text = page.Text
             For Each p As BaseWizardPage In Pages
                 p.Visible = p Is page
                 If p Is page Then p.Dock = DockStyle.Fill : p.BringToFront()

@@ -295,16 +295,24 @@ Namespace DevExpress.XtraLayout
         Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
             If Owner Is Nothing Then Return
             Owner.HiddenItems.Remove(Me)
-            Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, Owner.Root)
+            ' A tab page stays among its tabbed group's pages.
+            Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, If(TabParent Is Nothing, Owner.Root, Nothing))
             If group IsNot Nothing AndAlso Not group.Items.Contains(Me) Then group.Items.Add(Me)
             ShowControls()
         End Sub
 
-        ' Back from the hidden items into the given group.
+        ' Back from the hidden items into the given group (an item hidden since it was made learns its layout from
+        ' the group); a control with no place yet, put in a tab page, takes the place the pages give their controls.
         Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
+            If Owner Is Nothing AndAlso parent IsNot Nothing Then Owner = parent.Owner
             If Owner Is Nothing Then Return
             Owner.HiddenItems.Remove(Me)
             If parent IsNot Nothing AndAlso Not parent.Items.Contains(Me) Then parent.Items.Add(Me)
+            Dim control As Control = TryCast(Me, LayoutControlItem)?.Control
+            If control IsNot Nothing AndAlso control.Location.IsEmpty AndAlso parent?.TabParent IsNot Nothing Then
+                Dim area As Rectangle = Owner.PageArea(parent.TabParent, control)
+                If Not area.IsEmpty Then control.Bounds = area
+            End If
             ShowControls()
         End Sub
 
@@ -718,7 +726,7 @@ Namespace DevExpress.XtraLayout
         ' the layout's version, then for each item its type, name and caption, the group it is in, whether it is
         ' hidden, its visibility and where its control is.
         Private Function LayoutXml() As XElement
-            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").ToList()
+            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").Distinct().ToList() ' a hidden tab page once
             Return New XElement("XtraSerializer", LayoutProperty("LayoutVersion", LayoutVersion),
                                 New XElement("property", New XAttribute("name", "Items"), named.Select(Function(i) ItemXml(i, named.IndexOf(i) + 1))))
         End Function
@@ -757,6 +765,11 @@ Namespace DevExpress.XtraLayout
                     byName(item.Name) = item
                 End If
                 item.Owner = Me
+                ' A group saved as a tab page is among that tabbed group's pages, shown or hidden.
+                If TypeOf parent Is TabbedGroup AndAlso TypeOf item Is LayoutGroup AndAlso Not CType(parent, TabbedGroup).TabPages.Contains(CType(item, LayoutGroup)) Then
+                    CType(parent, TabbedGroup).TabPages.Add(CType(item, LayoutGroup))
+                    item.TabParent = CType(parent, TabbedGroup)
+                End If
                 If LayoutValue(element, "Text") IsNot Nothing Then item.Text = LayoutValue(element, "Text")
                 If LayoutValue(element, "Visibility") IsNot Nothing Then item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), LayoutValue(element, "Visibility")), LayoutVisibility)
                 Dim hidden As Boolean = CBool(If(LayoutValue(element, "Hidden"), "False"))
@@ -884,22 +897,28 @@ Namespace DevExpress.XtraLayout
             Next
         End Sub
 
+        ' The place a tabbed group's pages give their controls (with their captions), the given control left out.
+        Friend Function PageArea(ByVal group As TabbedGroup, ByVal except As Control) As Rectangle
+            Dim area As Rectangle = Rectangle.Empty
+            For Each item As LayoutControlItem In group.TabPages.SelectMany(Function(p) AllItems(p)).OfType(Of LayoutControlItem)()
+                If item.Control Is Nothing OrElse item.Control Is except OrElse item.Control.Parent IsNot Me Then Continue For
+                Dim bounds As Rectangle = item.Control.Bounds
+                If item.TextVisible AndAlso item.Text <> "" Then bounds = Rectangle.Union(bounds, New Rectangle(bounds.Left - item.TextToControlDistance - TextRenderer.MeasureText(item.Text, Font).Width, bounds.Top, 1, 1))
+                area = If(area.IsEmpty, bounds, Rectangle.Union(area, bounds))
+            Next
+            Return area
+        End Function
+
         ' The headers of the shown tabbed groups' pages, in a row just above the place their controls take.
         Private Function TabHeaders() As List(Of KeyValuePair(Of LayoutGroup, Rectangle))
             Dim headers As New List(Of KeyValuePair(Of LayoutGroup, Rectangle))
             For Each group As TabbedGroup In AllItems(_root).OfType(Of TabbedGroup)()
                 If Not group.Shown Then Continue For
-                Dim area As Rectangle = Rectangle.Empty
-                For Each item As LayoutControlItem In group.TabPages.SelectMany(Function(p) AllItems(p)).OfType(Of LayoutControlItem)()
-                    If item.Control Is Nothing OrElse item.Control.Parent IsNot Me Then Continue For
-                    Dim bounds As Rectangle = item.Control.Bounds
-                    If item.TextVisible AndAlso item.Text <> "" Then bounds = Rectangle.Union(bounds, New Rectangle(bounds.Left - item.TextToControlDistance - TextRenderer.MeasureText(item.Text, Font).Width, bounds.Top, 1, 1))
-                    area = If(area.IsEmpty, bounds, Rectangle.Union(area, bounds))
-                Next
+                Dim area As Rectangle = PageArea(group, Nothing)
                 If area.IsEmpty Then Continue For
                 Dim x As Integer = area.Left
                 For Each page As LayoutGroup In group.TabPages
-                    If page.Visibility = LayoutVisibility.Never OrElse page.Visibility = LayoutVisibility.OnlyInCustomization Then Continue For
+                    If page.IsHidden OrElse page.Visibility = LayoutVisibility.Never OrElse page.Visibility = LayoutVisibility.OnlyInCustomization Then Continue For
                     Dim width As Integer = TextRenderer.MeasureText(page.Text, Font).Width + 12
                     headers.Add(New KeyValuePair(Of LayoutGroup, Rectangle)(page, New Rectangle(x, Math.Max(0, area.Top - 24), width, 20)))
                     x += width + 2

@@ -166,6 +166,32 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(layout.Items.FindByName("CText1").Text, honos.IsHidden, honos.Parent.Text, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
+    ' J46, J47: on a first start the client screen's upgrade of the default layout adds the Charts page,
+    ' holding the measurement charts, and the Body Chart page, hidden for a practice of no particular type;
+    ' once Options' Show Body Chart is ticked, the next client window shows that page with the body chart.
+    <Fact>
+    Public Sub FirstStart_TheClientScreenHasItsChartsAndBodyChartPages()
+        Assert.Equal(New Object() {"DietChartsLayoutItem", True, "BodyChartLayoutItem", False, ""}, ProgramDomain.Run(AddressOf OpenAClientsChartPages))
+    End Sub
+
+    Private Shared Sub OpenAClientsChartPages()
+        Dim client As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", client, "Bob", "Jones", 1)
+        End Using
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.GetClientView(client)
+        Dim first As vellaLix.UI.ClientForm = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+        Dim charts As DevExpress.XtraLayout.LayoutGroup = first.cControl.tbcClient.TabPages.FindByName("tbpCharts")
+        Dim bodyChartHidden As Boolean = first.cControl.tbcClient.TabPages.FindByName("tbpBodyChart").IsHidden
+        first.Dispose()
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowBodyChart = True
+        main.GetClientView(client)
+        Dim bodyChart As DevExpress.XtraLayout.LayoutGroup = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.tbcClient.TabPages.FindByName("tbpBodyChart")
+        ProgramDomain.SetResult(charts.Items(0).Name, bodyChartHidden, bodyChart.Items(0).Name, bodyChart.IsHidden, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
     ' its list.
     <Fact>

@@ -886,7 +886,12 @@ Namespace DevExpress.XtraLayout
                     If c Is Nothing OrElse c.Parent IsNot Me Then Continue For
                     Dim width As Integer = Math.Max(item.TextSize.Width, TextRenderer.MeasureText(item.Text, Font).Width)
                     Dim area As New Rectangle(c.Left - item.TextToControlDistance - width, c.Top, width, c.Height)
-                    TextRenderer.DrawText(e.Graphics, item.Text, Font, area, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
+                    ' A caption that this machine's wider font would run under a shown control to its left is drawn
+                    ' smaller, in the room left between the two.
+                    Dim room As Integer = Controls.Cast(Of Control)().Where(Function(o) o IsNot c AndAlso o.Visible AndAlso o.Right > area.Left AndAlso o.Right < area.Right AndAlso o.Top < area.Bottom AndAlso o.Bottom > area.Top).Select(Function(o) area.Right - o.Right).DefaultIfEmpty(width).Min()
+                    Using captionFont As New Font(Font.FontFamily, Font.Size * Math.Max(room, 1) / width, Font.Style)
+                        TextRenderer.DrawText(e.Graphics, item.Text, captionFont, New Rectangle(area.Right - room, area.Top, room, area.Height), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
+                    End Using
                 End If
             Next
             For Each header As KeyValuePair(Of LayoutGroup, Rectangle) In TabHeaders()

@@ -395,6 +395,8 @@ Namespace DevExpress.XtraGrid
                 CType(item, DataRowView).Delete()
             ElseIf TypeOf MyBase.DataSource Is System.Collections.IList AndAlso item IsNot Nothing Then
                 CType(MyBase.DataSource, System.Collections.IList).Remove(item)
+                ' A plain list tells the grid nothing of it.
+                If Not TypeOf MyBase.DataSource Is IBindingList Then RefreshDataSource()
             ElseIf rowHandle >= 0 AndAlso rowHandle < Rows.Count AndAlso MyBase.DataSource Is Nothing Then
                 Rows.RemoveAt(rowHandle)
             End If
@@ -590,9 +592,29 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         ' A click on a link raises its editor's Click and OpenLink, on a button its ButtonClick, with an in-place
-        ' editor of the grid holding the cell's value as the sender.
+        ' editor of the grid holding the cell's value as the sender; from the mouse, once the grid has handled the
+        ' click (a handler may remove the clicked row, which the grid still reads).
+        Private _clicking As Boolean
+        Private _clicked As DataGridViewCellMouseEventArgs
+
+        Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
+            _clicking = True
+            Try
+                MyBase.OnMouseClick(e)
+            Finally
+                _clicking = False
+            End Try
+            Dim clicked = _clicked
+            _clicked = Nothing
+            If clicked IsNot Nothing Then CellEditorClick(clicked)
+        End Sub
+
         Protected Overrides Sub OnCellMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
             MyBase.OnCellMouseClick(e)
+            If _clicking Then _clicked = e Else CellEditorClick(e)
+        End Sub
+
+        Private Sub CellEditorClick(ByVal e As DataGridViewCellMouseEventArgs)
             If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
             If Not IsClickedEditor(editor) AndAlso Not IsButtonEditor(editor) Then Return

@@ -1,5 +1,5 @@
 ' Stand-in for DevExpress.XtraEditors.CheckEdit: a Windows Forms CheckBox whose EditValue is Properties.ValueChecked or
-' ValueUnchecked as it is checked or not.
+' ValueUnchecked as it is checked or not; a value it is given (an empty field's) stands until the check changes.
 Imports System.Windows.Forms
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
@@ -10,6 +10,9 @@ Namespace DevExpress.XtraEditors
         Implements BaseEdit
 
         Private ReadOnly _properties As New RepositoryItemCheckEdit
+        Private _given As Object
+        Private _keepsGiven As Boolean
+        Private _giving As Boolean
 
         Public Event EditValueChanged As EventHandler
 
@@ -67,14 +70,23 @@ Namespace DevExpress.XtraEditors
 
         Public Property EditValue As Object Implements BaseEdit.EditValue
             Get
+                If _keepsGiven Then Return _given
                 Return If(Checked, Properties.ValueChecked, Properties.ValueUnchecked)
             End Get
             Set(ByVal value As Object)
-                Checked = Not IsEmpty(value) AndAlso (Object.Equals(value, Properties.ValueChecked) OrElse (TypeOf value Is Boolean AndAlso CBool(value) AndAlso TypeOf Properties.ValueChecked Is Boolean))
+                _given = value
+                _keepsGiven = True
+                _giving = True
+                Try
+                    Checked = Not IsEmpty(value) AndAlso (Object.Equals(value, Properties.ValueChecked) OrElse (TypeOf value Is Boolean AndAlso CBool(value) AndAlso TypeOf Properties.ValueChecked Is Boolean))
+                Finally
+                    _giving = False
+                End Try
             End Set
         End Property
 
         Protected Overrides Sub OnCheckedChanged(ByVal e As EventArgs)
+            If Not _giving Then _keepsGiven = False
             MyBase.OnCheckedChanged(e)
             RaiseEvent EditValueChanged(Me, e)
             Properties.RaiseEditValueChanged(Me, e)

@@ -30,9 +30,17 @@ Namespace DevExpress.XtraEditors
                 b.Dispose()
             Next
             shown.Clear()
+            ' A drop-down's own arrow keeps its right edge: the other buttons stand left of it.
+            Dim left As Integer = editor.ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 2 - buttons.Where(Function(eb) eb.Visible AndAlso eb.Kind <> Controls.ButtonPredefines.Combo).Sum(Function(eb) If(eb.Width > 0, eb.Width, 20))
             For Each eb As Controls.EditorButton In buttons
                 If Not eb.Visible OrElse (TypeOf editor Is ComboBox AndAlso eb.Kind = Controls.ButtonPredefines.Combo) Then Continue For
                 Dim b As New Button With {.Text = eb.DisplayText, .Image = eb.Image, .Tag = eb, .Enabled = eb.Enabled, .Dock = DockStyle.Right, .Width = If(eb.Width > 0, eb.Width, 20), .Cursor = Cursors.Default, .TabStop = False, .FlatStyle = FlatStyle.Flat, .Padding = Padding.Empty}
+                If TypeOf editor Is ComboBox Then
+                    b.Dock = DockStyle.None
+                    b.SetBounds(left, 0, b.Width, editor.ClientSize.Height)
+                    b.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Right
+                    left += b.Width
+                End If
                 AddHandler b.Click, Sub(s, e) click(CType(CType(s, Button).Tag, Controls.EditorButton))
                 shown.Add(b)
                 editor.Controls.Add(b)

@@ -213,7 +213,7 @@ Namespace DevExpress.XtraEditors
             Dim index As Integer = -1
             If row IsNot Nothing Then
                 For i As Integer = 0 To Items.Count - 1
-                    If Object.Equals(LookUpProperties.FieldValue(Items(i), LookUpProperties.ValueMember), value) Then index = i : Exit For
+                    If RepositoryItemLookUpEditBase.SameKey(LookUpProperties.FieldValue(Items(i), LookUpProperties.ValueMember), value) Then index = i : Exit For
                 Next
             End If
             SelectedIndex = index
@@ -346,6 +346,7 @@ Namespace DevExpress.XtraEditors
             ShowEditValue()
         End Sub
 
+        ' The data source's rows become the items when they are first needed (its members are set after it).
         Protected Overrides Sub FillItems()
             If Properties.DataSource IsNot Nothing AndAlso Properties.Items.Count = 0 Then
                 Dim source As New RepositoryItemLookUpEdit With {.DataSource = Properties.DataSource}
@@ -357,6 +358,7 @@ Namespace DevExpress.XtraEditors
 
         ' Checks the items whose values the EditValue lists, and shows their names.
         Protected Overrides Sub SelectItemFor(ByVal value As Object)
+            FillItems()
             Dim values As String() = If(IsEmpty(value), New String() {}, value.ToString().Split(Properties.SeparatorChar).Select(Function(v) v.Trim()).ToArray())
             For Each item As CheckedListBoxItem In Properties.Items
                 item.CheckState = If(values.Contains(Convert.ToString(item.Value)), CheckState.Checked, CheckState.Unchecked)
@@ -366,6 +368,11 @@ Namespace DevExpress.XtraEditors
             SelectedIndex = 0
         End Sub
 
+        ' The one item shown stands for the checked values.
+        Protected Overrides Function ValueOfSelection() As Object
+            Return Properties.GetCheckedItems()
+        End Function
+
         Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
             MyBase.OnDropDown(e)
             BeginInvoke(New MethodInvoker(AddressOf ShowCheckedList))
@@ -373,6 +380,7 @@ Namespace DevExpress.XtraEditors
 
         Private Sub ShowCheckedList()
             DroppedDown = False
+            FillItems()
             Dim list As New CheckedListBox With {.CheckOnClick = True, .Width = Width, .Height = Math.Min(200, 18 * Math.Max(1, Properties.Items.Count) + 4)}
             For Each item As CheckedListBoxItem In Properties.Items
                 list.Items.Add(item, item.CheckState = CheckState.Checked)

@@ -106,9 +106,21 @@ Namespace DevExpress.XtraEditors.Repository
 
         Friend Function GetDataSourceRowByKeyValue(ByVal keyValue As Object) As Object
             For Each item As Object In ListItems()
-                If Object.Equals(FieldValue(item, ValueMember), keyValue) Then Return item
+                If SameKey(FieldValue(item, ValueMember), keyValue) Then Return item
             Next
             Return Nothing
+        End Function
+
+        ' A row's value member and a key given as another type (the text "4" for the number 4) are compared as the
+        ' value member's type.
+        Friend Shared Function SameKey(ByVal member As Object, ByVal key As Object) As Boolean
+            If Object.Equals(member, key) Then Return True
+            If member Is Nothing OrElse key Is Nothing OrElse IsDBNull(member) OrElse IsDBNull(key) OrElse member.GetType() Is key.GetType() OrElse Not TypeOf key Is IConvertible Then Return False
+            Try
+                Return Object.Equals(member, Convert.ChangeType(key, member.GetType()))
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+                Return False
+            End Try
         End Function
 
         Public Function GetDisplayValueByKeyValue(ByVal keyValue As Object) As Object

@@ -325,13 +325,14 @@ Namespace DevExpress.XtraBars.Ribbon
             _header.Visible = left.Items.Count + right.Items.Count > 0
         End Sub
 
-        ' One tab per visible page; each group is a labelled tool strip of its links.
+        ' One tab per visible page; each group is a labelled tool strip of its links, in rows (Mono draws the items
+        ' of a strip's overflow over its first ones).
         Public Sub ShowPages()
             _tabs.TabPages.Clear()
             For Each page In Pages.Concat(PageCategories.SelectMany(Function(c) c.Pages))
                 If Not page.Visible Then Continue For
                 Dim tab As New TabPage(page.Text)
-                Dim strip As New ToolStrip() With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden}
+                Dim strip As New ToolStrip() With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden, .LayoutStyle = ToolStripLayoutStyle.Flow}
                 For Each group In page.Groups
                     If Not group.Visible Then Continue For
                     If strip.Items.Count > 0 Then strip.Items.Add(New ToolStripSeparator())

@@ -138,12 +138,13 @@ Namespace DevExpress.XtraReports.UI
                 ' A running summary: the sum of the bound column over the rows (one group, one page here).
                 Dim total As Decimal = 0
                 For Each r As Object In If(_currentRows, New Object() {})
-                    Dim value As Object = ValueOf(r, binding.DataMember)
+                    Dim value As Object = ValueOf(r, binding.DataMember, _currentRows)
                     If value IsNot Nothing AndAlso Not IsDBNull(value) Then total += CDec(value)
                 Next
                 text = String.Format(If(String.IsNullOrEmpty(c.Summary.FormatString), "{0}", c.Summary.FormatString), total)
             ElseIf binding IsNot Nothing Then
-                Dim value As Object = ValueOf(If(binding.DataSource Is Nothing, row, FirstRow(ListBindingHelper.GetList(binding.DataSource))), binding.DataMember)
+                Dim rows As IList = If(binding.DataSource Is Nothing, _currentRows, ListBindingHelper.GetList(binding.DataSource))
+                Dim value As Object = ValueOf(If(binding.DataSource Is Nothing, row, FirstRow(rows)), binding.DataMember, rows)
                 If value Is Nothing OrElse IsDBNull(value) Then
                     text = ""
                 ElseIf String.IsNullOrEmpty(binding.FormatString) Then
@@ -169,18 +170,20 @@ Namespace DevExpress.XtraReports.UI
             Return If(text, "")
         End Function
 
-        ' The row's value for a data member; "Table.Column" names are read by their last part.
-        Private Shared Function ValueOf(ByVal row As Object, ByVal member As String) As Object
+        ' The row's value for a data member; "Table.Column" names are read by their last part. A list that describes its
+        ' rows' fields (an XPView's) gives them.
+        Private Shared Function ValueOf(ByVal row As Object, ByVal member As String, ByVal rows As IList) As Object
             If row Is Nothing OrElse String.IsNullOrEmpty(member) Then Return Nothing
             Dim name As String = member.Substring(member.LastIndexOf("."c) + 1)
-            Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row).Find(name, True)
+            Dim p As PropertyDescriptor = If(TypeOf rows Is ITypedList, DirectCast(rows, ITypedList).GetItemProperties(Nothing), TypeDescriptor.GetProperties(row)).Find(name, True)
             Return If(p Is Nothing, Nothing, p.GetValue(row))
         End Function
 
         ' The value in the row being laid out (in a band's BeforePrint), else in the first row.
         Public Function GetCurrentColumnValue(ByVal columnName As String) As Object
-            If _currentRow IsNot Nothing Then Return ValueOf(_currentRow, columnName)
-            Return ValueOf(FirstRow(If(DataSource Is Nothing, Nothing, ListBindingHelper.GetList(DataSource, DataMember))), columnName)
+            If _currentRow IsNot Nothing Then Return ValueOf(_currentRow, columnName, _currentRows)
+            Dim rows As IList = If(DataSource Is Nothing, Nothing, ListBindingHelper.GetList(DataSource, DataMember))
+            Return ValueOf(FirstRow(rows), columnName, rows)
         End Function
 
         Public Sub ShowPreview()

@@ -292,8 +292,9 @@ Namespace DevExpress.XtraLayout
             RestoreFromCustomization(Nothing, InsertType.Bottom)
         End Sub
 
+        ' Only a hidden item comes back; one in the layout stays where it is.
         Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
-            If Owner Is Nothing Then Return
+            If Owner Is Nothing OrElse Not IsHidden Then Return
             Owner.HiddenItems.Remove(Me)
             Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, Owner.Root)
             If group IsNot Nothing AndAlso Not group.Items.Contains(Me) Then group.Items.Add(Me)
@@ -631,8 +632,9 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         ' As the real layout gives its items the room it has: beyond the size the designer gave it, the controls whose
-        ' items reach its right edge widen, and the tall ones (grids, panels, notes) reaching its bottom grow taller;
-        ' in less room those spanning its width narrow and the tall ones shorten, and what still does not fit scrolls.
+        ' items reach its right edge widen, and the lowest tall ones (grids, panels, notes) grow taller, moving what lies
+        ' below them down; in less room those spanning its width narrow and the tall ones shorten, moving what lies below
+        ' them up, and what still does not fit scrolls.
         Private _designedSize As Size
         Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean))
 
@@ -644,7 +646,8 @@ Namespace DevExpress.XtraLayout
             Dim placed As List(Of Control) = AllItems(_root).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
             If placed.Count = 0 Then Return
             _designedSize = Size
-            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right), bottom As Integer = placed.Max(Function(c) c.Bottom)
+            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right)
+            Dim bottom As Integer = placed.Where(Function(c) c.Height >= 40).Select(Function(c) c.Bottom).DefaultIfEmpty().Max()
             For Each c As Control In placed
                 c.Anchor = AnchorStyles.Top Or AnchorStyles.Left ' the layout places its controls, not their anchors
                 _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 8, c.Left <= left + 8, c.Bottom >= bottom - 8 AndAlso c.Height >= 40)
@@ -661,6 +664,21 @@ Namespace DevExpress.XtraLayout
             Finally
                 _scaling = False
             End Try
+            ScalePlaces(factor)
+        End Sub
+
+        ' Mono scales a form sized by its AutoScaleBaseSize through ScaleCore.
+        Protected Overrides Sub ScaleCore(ByVal dx As Single, ByVal dy As Single)
+            _scaling = True
+            Try
+                MyBase.ScaleCore(dx, dy)
+            Finally
+                _scaling = False
+            End Try
+            ScalePlaces(New SizeF(dx, dy))
+        End Sub
+
+        Private Sub ScalePlaces(ByVal factor As SizeF)
             _designedSize = New Size(CInt(_designedSize.Width * factor.Width), CInt(_designedSize.Height * factor.Height))
             For Each c As Control In _placed.Keys.ToList()
                 Dim r As Rectangle = _placed(c).Item1
@@ -694,12 +712,15 @@ Namespace DevExpress.XtraLayout
             MyBase.OnResize(e)
             If _placed.Count = 0 OrElse _scaling Then Return
             Dim dx As Integer = ClientSize.Width - _designedSize.Width, dy As Integer = ClientSize.Height - _designedSize.Height
+            Dim growing As List(Of Rectangle) = _placed.Values.Where(Function(p) p.Item4).Select(Function(p) p.Item1).ToList()
+            Dim line As Integer = If(growing.Count = 0, Integer.MaxValue, growing.Max(Function(r) r.Bottom))
+            Dim shift As Integer = If(growing.Count = 0, 0, Math.Max(dy, growing.Max(Function(r) Math.Min(r.Height, 40) - r.Height)))
             For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean)) In _placed
                 If placed.Key.Parent IsNot Me Then Continue For
                 Dim r As Rectangle = placed.Value.Item1
                 Dim width As Integer = r.Width + If(placed.Value.Item2 AndAlso (dx > 0 OrElse placed.Value.Item3), dx, 0)
                 Dim height As Integer = r.Height + If(placed.Value.Item4, dy, 0)
-                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
+                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + If(r.Top >= line, shift, 0) + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
             Next
         End Sub
 

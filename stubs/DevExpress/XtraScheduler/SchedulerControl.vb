@@ -516,6 +516,7 @@ Namespace DevExpress.XtraScheduler
             Dim hit As SchedulerHitInfo = HitAt(e.Location, False)
             Dim box As Drawing.AppointmentViewInfo = TryCast(hit.ViewInfo, Drawing.AppointmentViewInfo)
             SelectedAppointment = If(box Is Nothing, Nothing, box.Appointment)
+            If box IsNot Nothing Then _selection = Nothing
             Dim cell As Drawing.SchedulerViewCellBase = TryCast(hit.ViewInfo, Drawing.SchedulerViewCellBase)
             If cell IsNot Nothing AndAlso Not (e.Button = MouseButtons.Right AndAlso cell.Selected) Then
                 _anchor = Nothing
@@ -564,7 +565,7 @@ Namespace DevExpress.XtraScheduler
             Invalidate()
         End Sub
 
-        ' The scheduler's menu (an appointment's: open, delete, its label and status; else: a new appointment), shown once
+        ' The scheduler's menu (an appointment's: delete, its label and status; else: a new appointment), shown once
         ' PopupMenuShowing has changed it. It counts as open (IsPopupMenuOpened) until what its item runs is done.
         Private Sub ShowMenu(ByVal location As Point)
             Dim menu As New SchedulerPopupMenu()
@@ -574,7 +575,6 @@ Namespace DevExpress.XtraScheduler
                 menu.Items.Add(New SchedulerMenuItem("New Appointment", SchedulerMenuItemId.NewAppointment, Sub() CreateAppointment(_selectionAllDay, False)))
             Else
                 menu.Id = SchedulerMenuItemId.AppointmentMenu
-                menu.Items.Add(New SchedulerMenuItem("Open", SchedulerMenuItemId.OpenAppointment, Sub() ShowEditAppointmentForm(apt)))
                 menu.Items.Add(New SchedulerMenuItem("Delete", SchedulerMenuItemId.DeleteAppointment, Sub() DeleteSelected()))
                 menu.Items.Add(ChoiceMenu("Label As", SchedulerMenuItemId.LabelSubMenu, _storage.Appointments.Labels, apt.LabelId, Sub(i) apt.LabelId = i))
                 menu.Items.Add(ChoiceMenu("Show Time As", SchedulerMenuItemId.StatusSubMenu, _storage.Appointments.Statuses, apt.StatusId, Sub(i) apt.StatusId = i))

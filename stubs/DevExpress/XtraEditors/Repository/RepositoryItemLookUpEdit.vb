@@ -89,18 +89,21 @@ Namespace DevExpress.XtraEditors.Repository
             Return Nothing
         End Function
 
-        ' The rows of the data source.
+        ' The rows of the data source; members named "Table.Field" (a data set's) name the table first.
         Friend Function ListItems() As IList
             If DataSource Is Nothing Then Return New Object() {}
-            Return ListBindingHelper.GetList(DataSource)
+            Dim member As String = If(ValueMember.Contains("."), ValueMember, DisplayMember)
+            If Not TypeOf DataSource Is System.Data.DataSet OrElse Not member.Contains(".") Then Return ListBindingHelper.GetList(DataSource)
+            Return ListBindingHelper.GetList(DataSource, member.Substring(0, member.LastIndexOf("."c)))
         End Function
 
         ' A field of a data source row (the row itself when no field is named), found on the row or among the
         ' columns its list gives (a view's rows hold their values by the view's columns).
         Friend Function FieldValue(ByVal item As Object, ByVal field As String) As Object
             If item Is Nothing OrElse field = "" Then Return item
+            If TypeOf DataSource Is System.Data.DataSet Then field = field.Substring(field.LastIndexOf("."c) + 1)
             Dim prop As PropertyDescriptor = TypeDescriptor.GetProperties(item).Find(field, True)
-            If prop Is Nothing AndAlso DataSource IsNot Nothing Then prop = ListBindingHelper.GetListItemProperties(DataSource).Find(field, True)
+            If prop Is Nothing AndAlso DataSource IsNot Nothing Then prop = ListBindingHelper.GetListItemProperties(ListItems()).Find(field, True)
             Return If(prop Is Nothing, Nothing, prop.GetValue(item))
         End Function
 

@@ -128,6 +128,10 @@ Public Class ClientImport
             uow.CommitChanges()
         End Using
         CType(My.Application.OpenForms("MainForm"), MainForm).SyncGroup(MPSync.MPSync.ScopeGroup.Addresses)
+        ' A client window already open lists the imported clients too, so one opened from the search shows its name.
+        For Each frm As ClientForm In Application.OpenForms.OfType(Of ClientForm)().ToList()
+            frm.LoadClients()
+        Next
 
         XtraMessageBox.Show(String.Format("Clients imported: {0}", table.Rows.Count), "Client Import", MessageBoxButtons.OK, MessageBoxIcon.Information)
         grdClients.DataSource = Nothing

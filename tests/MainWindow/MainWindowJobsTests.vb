@@ -189,16 +189,18 @@ Public Class MainWindowJobsTests
     End Sub
 
     ' J117: Client Import lists the rows whose suburb and postcode the program's list lacks and imports nothing;
-    ' once the pair is listed, the same file imports the client with its address.
+    ' once the pair is listed, the same file imports the client with its address, and a client window open
+    ' before the import shows the imported client by name (J13: so it is listed among the recent clients).
     <Fact>
     Public Sub ClientImport_WaitsForTheSuburbsThenImportsTheClients()
-        Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton"}, ProgramDomain.Run(AddressOf ImportClients))
+        Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton", "Jane Doe"}, ProgramDomain.Run(AddressOf ImportClients))
     End Sub
 
     Private Shared Sub ImportClients()
         Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
         Dim csv As String = Path.Combine(ProgramDomain.Folder, "clients.csv")
         File.WriteAllText(csv, "FirstName,LastName,DateOfBirth,AddressLine1,Suburb,Postcode" & vbLf & "Jane,Doe,,1 Main St,Carlton,3053" & vbLf)
+        main.GetClientView(Guid.Empty)
         main.barbtnitemClientImport.PerformClick()
         Dim import As vellaLix.UI.ClientImport = ProgramDomain.OpenForm(Of vellaLix.UI.ClientImport)()
         import.txtFile.Text = csv
@@ -216,7 +218,9 @@ Public Class MainWindowJobsTests
             Using check As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
                 Dim client As vellaLix.Data.Client = New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Client)(check).Single()
                 Dim address As vellaLix.Data.Address = client.Addresses.Single()
-                ProgramDomain.SetResult(listed, before, String.Format("{0}: {1}, {2}", client.ClientFirstLastName, address.AddressLine1, address.Postcode.Suburb))
+                main.GetClientView(client.ClientGUID)
+                ProgramDomain.SetResult(listed, before, String.Format("{0}: {1}, {2}", client.ClientFirstLastName, address.AddressLine1, address.Postcode.Suburb),
+                                        main.pnlMRUClients.Controls.OfType(Of vellaLix.UI.AppMenuFileLabel)().Single().Text)
             End Using
         End Using
     End Sub

@@ -17,6 +17,8 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             _properties = CreateProperties()
             _properties.OwnerEdit = Me
+            ' Mono's drop-down calendar draws its days at 8pt only.
+            CalendarFont = New System.Drawing.Font(CalendarFont.FontFamily, 8.0F)
             ShowValue()
         End Sub
 
@@ -73,6 +75,12 @@ Namespace DevExpress.XtraEditors
             Finally
                 _updating = False
             End Try
+        End Sub
+
+        ' An empty box takes the day picked in its calendar, also when that is the day it held hidden.
+        Protected Overrides Sub OnCloseUp(ByVal e As EventArgs)
+            MyBase.OnCloseUp(e)
+            If Not TypeOf _editValue Is DateTime AndAlso Not _updating Then OnValueChanged(e)
         End Sub
 
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)

@@ -427,7 +427,7 @@ Public Class ClientForm
         End If
     End Sub
 
-    Private Sub barbtnitmResetClient_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmResetClient.ItemClick
+    Private Sub barbtnitmResetClient_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmResetClient.ItemClick, barbtnitmResetConsult.ItemClick
         cControl.ResetLayout()
     End Sub
 

@@ -121,6 +121,12 @@ Partial Public Class ClientView
     Private Sub LoadOtherDetails(ByVal MyClientID As Guid)
         thisClient = presenter.OtherDetailsSession.FindObject(Of Data.Client)(CriteriaOperator.Parse("ClientGUID = ?", MyClientID.ToString))
         If IsNothing(thisClient) Then Exit Sub
+        ' The referring client is picked from the practice's clients, listed as the task form lists them.
+        With lueReferredBy.Properties
+            .ValueMember = "ClientGUID"
+            .DisplayMember = "FullName"
+            .DataSource = New DevExpress.Xpo.XPCollection(Of Data.Client)(presenter.OtherDetailsSession, Nothing, New DevExpress.Xpo.SortProperty("FullName", DevExpress.Xpo.DB.SortingDirection.Ascending))
+        End With
         lueReferredBy.EditValue = thisClient.ReferredByClient
         grdConsultationType.EditValue = thisClient.DefaultConsultationTypeGUID
     End Sub

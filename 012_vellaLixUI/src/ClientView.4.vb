@@ -131,10 +131,11 @@ Partial Public Class ClientView
 
             iRetval = 110
             ' Under Mono a ribbon click leaves the cursor in the box being typed in, whose value has not
-            ' reached its row yet: that box's bindings write it first.
+            ' reached its row yet: that box's bindings write it first (the view's active box, when its window
+            ' has not the keyboard).
             Dim editor As Control = Me
             Do
-                editor = editor.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.ContainsFocus)
+                editor = editor.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.ContainsFocus OrElse c Is ActiveControl OrElse c.Contains(ActiveControl))
                 If editor Is Nothing Then Exit Do
                 For Each editorBinding As Binding In editor.DataBindings
                     editorBinding.WriteValue()

@@ -103,6 +103,7 @@ Partial Public Class ClientView
             ConsultationBindingSource.DataSource = value
             ConsultationBindingSource.DataMember = value.Consultation.TableName
             ConsultationBindingSource.ResumeBinding()
+            ConsultationBindingSource.ResetBindings(False)
             BindLayoutEditors(ConsultationBindingSource)
 
             ' Case 2934
@@ -161,6 +162,7 @@ Partial Public Class ClientView
             Me.ClientHistoryBindingSource1.DataSource = value
             Me.ClientHistoryBindingSource1.DataMember = value.ClientHistory.TableName
             Me.ClientHistoryBindingSource1.ResumeBinding()
+            Me.ClientHistoryBindingSource1.ResetBindings(False)
             BindLayoutEditors(ClientHistoryBindingSource1)
             ' The history list is always shown from its first record after a new dataset is bound.
             Me.ClientHistoryBindingSource1.Position = 0

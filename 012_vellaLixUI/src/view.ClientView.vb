@@ -516,6 +516,8 @@ Partial Public Class ClientView
             Me.ClientAddressBindingSource.DataMember = "Client_Address"
             Me.ClientReferralBindingSource.DataMember = "Client_Referral"
             Me.ClientSupplementsBindingSource.DataMember = "Client_ClientSupplements"
+            ' Mono's ResumeBinding shows no new data: the editors would keep the last client's values and save them over this one.
+            Me.ClientBindingSource.ResetBindings(False)
             BindLayoutEditors(Me.ClientBindingSource)
         End Set
     End Property

@@ -104,6 +104,35 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(Query("SELECT [FirstName] FROM [Client]").Rows(0)(0))
     End Sub
 
+    ' J38: the next client opened in the client window is shown, and saved, as itself (not with the last client's values).
+    <Fact>
+    Public Sub ClientRecord_TheNextClientOpenedIsShownAndSavedAsItself()
+        Assert.Equal(New Object() {"Bob", "Bob Jane"}, ProgramDomain.Run(AddressOf OpenNextClient))
+    End Sub
+
+    Private Shared Sub OpenNextClient()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim other As New Guid("44444444-4444-4444-4444-444444444444")
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Bob', 'Doyne', 1)", other.ToString())
+        End Using
+        ProgramDomain.OpenMainWindow().GetClientView(other)
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, String.Join(" ", Query("SELECT [FirstName] FROM [Client] ORDER BY [FirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+    End Sub
+
+    ' J43: a saved change is logged under the user logged in (the audit log's User column).
+    <Fact>
+    Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()
+        Assert.Equal(New Object() {1}, ProgramDomain.Run(AddressOf SaveAuditedName))
+    End Sub
+
+    Private Shared Sub SaveAuditedName()
+        SaveTypedName()
+        ProgramDomain.SetResult(Query("SELECT [AuditUserID] FROM [AuditLog] WHERE [AuditFieldName] = 'FirstName'").Rows(0)(0))
+    End Sub
+
     ' J43: the record's Audit Log, loaded, lists the client's changes of the last days.
     <Fact>
     Public Sub AuditLog_ListsTheClientsChanges()

@@ -40,7 +40,9 @@ Namespace My
         End Property
 
         ''' <summary>
-        ''' The user who last logged in, offered first at the next login (network version).
+        ''' The user who last logged in, offered first at the next login (network version). The audit log's
+        ''' Logger.GetUserID reads it from the settings section of the .config, which holds only the saved
+        ''' value (none under Mono): the section is given the logged-in user too.
         ''' </summary>
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
         Public Property LastUser() As Integer
@@ -49,6 +51,8 @@ Namespace My
             End Get
             Set(ByVal value As Integer)
                 Me("LastUser") = value
+                Dim section = TryCast(Global.System.Configuration.ConfigurationManager.GetSection("userSettings/vellaLix.UI.My.MySettings"), Global.System.Configuration.ClientSettingsSection)
+                If section IsNot Nothing AndAlso section.Settings.Get("LastUser") IsNot Nothing Then section.Settings.Get("LastUser").Value.ValueXml.InnerText = CStr(value)
             End Set
         End Property
 

@@ -6,6 +6,15 @@ Imports DevExpress.XtraBars
 Imports DevExpress.XtraBars.Ribbon
 
 Namespace DevExpress.XtraRichEdit.UI
+    ' A rich-edit page the designer gives no caption shows its name (PageLayoutRibbonPage: "Page Layout").
+    Public Class RichEditRibbonPage
+        Inherits RibbonPage
+
+        Public Sub New()
+            Text = System.Text.RegularExpressions.Regex.Replace(Me.GetType().Name.Replace("RibbonPage", ""), "(?<=[a-z])(?=[A-Z])", " ")
+        End Sub
+    End Class
+
     ' The gallery of a gallery item, with the display options the designer sets.
     Public Class CommandGallery
         Inherits InDropDownGallery
@@ -187,7 +196,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class FileRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
     End Class
 
     Public Class FileSaveAsItem
@@ -285,7 +294,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class HeaderFooterToolsDesignRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -298,7 +307,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class HomeRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -360,7 +369,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class InsertRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -450,7 +459,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class PageLayoutRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -730,7 +739,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class TableDesignRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -740,7 +749,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class TableLayoutRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class
@@ -974,7 +983,7 @@ Namespace DevExpress.XtraRichEdit.UI
     End Class
 
     Public Class ViewRibbonPage
-        Inherits RibbonPage
+        Inherits RichEditRibbonPage
 
         Public Property MergeOrder As Integer
     End Class

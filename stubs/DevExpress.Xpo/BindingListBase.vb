@@ -245,6 +245,97 @@ Namespace DevExpress.Xpo
         End Function
     End Class
 
+    ''' <summary>The properties of persistent objects, as bindings and grids see them.</summary>
+    Friend Class PersistentTypeDescriptionProvider
+        Inherits TypeDescriptionProvider
+
+        Public Sub New()
+            MyBase.New(TypeDescriptor.GetProvider(GetType(Object)))
+        End Sub
+
+        Public Overrides Function GetTypeDescriptor(ByVal objectType As Type, ByVal instance As Object) As ICustomTypeDescriptor
+            Return New PersistentTypeDescriptor(MyBase.GetTypeDescriptor(objectType, instance))
+        End Function
+    End Class
+
+    Friend Class PersistentTypeDescriptor
+        Inherits CustomTypeDescriptor
+
+        Public Sub New(ByVal parent As ICustomTypeDescriptor)
+            MyBase.New(parent)
+        End Sub
+
+        Public Overrides Function GetProperties() As PropertyDescriptorCollection
+            Return Wrap(MyBase.GetProperties())
+        End Function
+
+        Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
+            Return Wrap(MyBase.GetProperties(attributes))
+        End Function
+
+        Private Shared Function Wrap(ByVal properties As PropertyDescriptorCollection) As PropertyDescriptorCollection
+            Return New PropertyDescriptorCollection(properties.Cast(Of PropertyDescriptor)().Select(Function(p) New ObjectPropertyDescriptor(p)).ToArray())
+        End Function
+    End Class
+
+    ''' <summary>A persistent property: an empty value (DBNull, which Mono's bindings write for an empty editor) is written as Nothing.</summary>
+    Friend Class ObjectPropertyDescriptor
+        Inherits PropertyDescriptor
+        Private ReadOnly _inner As PropertyDescriptor
+
+        Public Sub New(ByVal inner As PropertyDescriptor)
+            MyBase.New(inner)
+            _inner = inner
+        End Sub
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return _inner.ComponentType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return _inner.IsReadOnly
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return _inner.PropertyType
+            End Get
+        End Property
+
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Return _inner.GetValue(component)
+        End Function
+
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            TryCast(component, PersistentBase)?.BeginEdit()
+            _inner.SetValue(component, If(IsDBNull(value), Nothing, value))
+        End Sub
+
+        Public Overrides Sub AddValueChanged(ByVal component As Object, ByVal handler As EventHandler)
+            _inner.AddValueChanged(component, handler)
+        End Sub
+
+        Public Overrides Sub RemoveValueChanged(ByVal component As Object, ByVal handler As EventHandler)
+            _inner.RemoveValueChanged(component, handler)
+        End Sub
+
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return _inner.CanResetValue(component)
+        End Function
+
+        Public Overrides Sub ResetValue(ByVal component As Object)
+            _inner.ResetValue(component)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return _inner.ShouldSerializeValue(component)
+        End Function
+    End Class
+
     Friend Interface IRecord
         Function GetValue(ByVal index As Integer) As Object
     End Interface

@@ -27,8 +27,9 @@ Namespace DevExpress.Xpo
 
     Public Delegate Sub ObjectChangeEventHandler(ByVal sender As Object, ByVal e As ObjectChangeEventArgs)
 
+    <ComponentModel.TypeDescriptionProvider(GetType(PersistentTypeDescriptionProvider))>
     Public MustInherit Class PersistentBase
-        Implements ComponentModel.INotifyPropertyChanged
+        Implements ComponentModel.INotifyPropertyChanged, ComponentModel.IEditableObject
 
         Private ReadOnly _session As Session
         Private ReadOnly _collections As New Dictionary(Of String, XPBaseCollection)
@@ -69,6 +70,24 @@ Namespace DevExpress.Xpo
         End Property
 
         Public Overridable Sub AfterConstruction()
+        End Sub
+
+        ' A bound editor or grid edits the object between BeginEdit and EndEdit; EndEdit saves it (in a unit of
+        ' work, marks it to save), so a property that records no change of its own is saved too.
+        Private _editing As Boolean
+
+        Public Sub BeginEdit() Implements ComponentModel.IEditableObject.BeginEdit
+            _editing = True
+        End Sub
+
+        Public Sub EndEdit() Implements ComponentModel.IEditableObject.EndEdit
+            If Not _editing Then Return
+            _editing = False
+            _session.Save(Me)
+        End Sub
+
+        Public Sub CancelEdit() Implements ComponentModel.IEditableObject.CancelEdit
+            _editing = False
         End Sub
 
         Protected Friend Overridable Sub OnSaving()

@@ -375,6 +375,9 @@ Namespace DevExpress.XtraGrid
             Dim item = RowItem(rowHandle)
             Dim prop = FieldProperty(item, field)
             If prop IsNot Nothing Then
+                ' A value of another type is converted to the field's type (0 for a Boolean field).
+                Dim fieldType = If(Nullable.GetUnderlyingType(prop.PropertyType), prop.PropertyType)
+                If TypeOf value Is IConvertible AndAlso Not IsDBNull(value) AndAlso Not fieldType.IsInstanceOfType(value) AndAlso Not fieldType.IsEnum AndAlso GetType(IConvertible).IsAssignableFrom(fieldType) Then value = Convert.ChangeType(value, fieldType)
                 prop.SetValue(item, If(value, DBNull.Value))
                 InvalidateRow(rowHandle)
             End If

@@ -136,6 +136,10 @@ Public Class MaintenanceReferentialIntegrity
             Case ApplicationEnums.MaintenanceTables.GSTCode
                 Dim ItemsCol As New XPCollection(Of Items)(uowDeletion, CriteriaOperator.Parse("GSTCodeGUID = '" & ID.ToString & "'"))
                 Return ItemsCol.Count = 0
+            Case ApplicationEnums.MaintenanceTables.Task
+                ' The tasks made from the template, as the linked-records view lists them.
+                Dim TasksCol As New XPCollection(Of vellaLix.Data.Task)(uowDeletion, CriteriaOperator.Parse("TaskTemplate = ?", ID))
+                Return TasksCol.Count = 0
             ' This case always returns True, because no other table is checked for snippets.
             Case ApplicationEnums.MaintenanceTables.Snippets
                 'Ok to delete snippets as there is no link table

@@ -51,6 +51,51 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(shown, Query("SELECT [TitleGender] FROM [Titles] WHERE [Title] = 'Mrs'").Rows(0)(0))
     End Sub
 
+    ' J98: a referrer added through the grid's navigator starts active and is saved by Apply with the name
+    ' typed in its detail form, the fields left empty saved empty.
+    <Fact>
+    Public Sub Referrers_ANewReferrerIsSavedWithItsEmptyFields()
+        Assert.Equal(New Object() {True, "Jane", "Smith", False, True, ""}, ProgramDomain.Run(AddressOf AddReferrer))
+    End Sub
+
+    Private Shared Sub AddReferrer()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("ReferrersMainView")
+        Dim list As vellaLix.UI.ReferrersMainView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.ReferrersMainView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        grid.EmbeddedNavigator.Buttons.DoClick(grid.EmbeddedNavigator.Buttons.Append)
+        list.ReferrerFirstNameTextEdit.Text = "Jane"
+        list.ReferrerLastNameTextEdit.Text = "Smith"
+        Dim accepted As Boolean = list.ValidateChildren()
+        host.btnApply.PerformClick()
+        Dim saved As DataRow = Query("SELECT [ReferrerFirstName], [ReferrerLastName], [ReferrerInactive], [ReferrerOrganisation] FROM [Referrers]").Rows(0)
+        ProgramDomain.SetResult(accepted, saved(0), saved(1), CBool(saved(2)), IsDBNull(saved(3)), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' J100: a custom list's item renamed in its grid is saved by Apply.
+    <Fact>
+    Public Sub CustomListItems_ARenamedItemIsSaved()
+        Assert.Equal(New Object() {"Squash", ""}, ProgramDomain.Run(AddressOf RenameItem))
+    End Sub
+
+    Private Shared Sub RenameItem()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Dim sport As Guid = Guid.NewGuid()
+            SoloDatabase.Execute(con, "INSERT INTO [CustomList] ([CustomListGUID], [CustomListDescription], [SystemList]) VALUES (?, 'Sport', 0)", sport)
+            SoloDatabase.Execute(con, "INSERT INTO [CustomListItem] ([CustomListItemGUID], [CustomListGUID], [ItemName]) VALUES (?, ?, 'Tennis')", Guid.NewGuid(), sport)
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("CustomListItemView")
+        Dim list As vellaLix.UI.CustomListItemView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.CustomListItemView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        grid.CurrentCell = grid.Rows(0).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "ItemName").Index)
+        ProgramDomain.Messages.Clear()
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = "Squash"
+        list.ValidateChildren()
+        host.btnApply.PerformClick()
+        ProgramDomain.SetResult(Query("SELECT [ItemName] FROM [CustomListItem]").Rows(0)(0), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     Private Shared Function Query(ByVal sql As String) As DataTable
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()

@@ -48,4 +48,19 @@ Public Class MaintenanceViewTests
         Assert.True(integrity.OKToDelete(ApplicationEnums.MaintenanceTables.Titles, free))
     End Sub
 
+    ' J102: TaskTemplateView asks with MaintenanceTables.TaskTemplate: a template a task was made from is
+    ' refused, an unused one may go.
+    <Fact>
+    Public Sub TaskTemplates_ATemplateATaskUsesIsRefusedDeletion()
+        Dim used As Guid = Guid.NewGuid()
+        Dim free As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [TaskTemplate] ([TaskTemplateGUID], [Name]) VALUES (?, ?)", used, "Call back")
+        SoloDatabase.Execute(con, "INSERT INTO [TaskTemplate] ([TaskTemplateGUID], [Name]) VALUES (?, ?)", free, "Review")
+        SoloDatabase.Execute(con, "INSERT INTO [Task] ([TaskGUID], [TaskTemplate]) VALUES (?, ?)", Guid.NewGuid(), used)
+
+        Dim integrity As New MaintenanceReferentialIntegrity()
+        Assert.False(integrity.OKToDelete(ApplicationEnums.MaintenanceTables.TaskTemplate, used))
+        Assert.True(integrity.OKToDelete(ApplicationEnums.MaintenanceTables.TaskTemplate, free))
+    End Sub
+
 End Class

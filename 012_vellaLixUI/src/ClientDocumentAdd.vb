@@ -70,8 +70,8 @@ Public Class ClientDocumentAdd
 
     Private Sub btnCloseSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloseSave.Click
         _document.DocumentDescription = txtDocumentDescription.Text
-        ' A path typed into the file box counts as the file picked.
-        If _document.DocumentLocation = "" AndAlso Not btnSelectFile.Properties.ReadOnly Then _document.DocumentLocation = btnSelectFile.Text
+        ' A path typed into the file box counts as the file picked (also when it was put right after a first try).
+        If btnSelectFile.Text <> "" AndAlso Not btnSelectFile.Properties.ReadOnly Then _document.DocumentLocation = btnSelectFile.Text
         ' A description is required, and the dialog stays open until one is entered.
         If _document.DocumentDescription = "" Then
             XtraMessageBox.Show("No File Description entered", "Add Document", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -122,6 +122,23 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, String.Join(" ", Query("SELECT [FirstName] FROM [Client] ORDER BY [FirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
+    ' J38: Referred by (Client) lists the practice's clients; the one picked is shown and stored.
+    <Fact>
+    Public Sub ClientRecord_ReferredByListsAndStoresTheReferringClient()
+        Assert.Equal(New Object() {"Doyne, Bob", "44444444-4444-4444-4444-444444444444"}, ProgramDomain.Run(AddressOf PickReferringClient))
+    End Sub
+
+    Private Shared Sub PickReferringClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES ('44444444-4444-4444-4444-444444444444', 'Bob', 'Doyne', 1)")
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.lueReferredBy.EditValue = New Guid("44444444-4444-4444-4444-444444444444")
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(record.cControl.lueReferredBy.Text, Query("SELECT [ReferredByClient] FROM [Client] WHERE [FirstName] = 'Jane'").Rows(0)(0).ToString())
+    End Sub
+
     ' J43: a saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()

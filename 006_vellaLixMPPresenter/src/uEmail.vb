@@ -349,8 +349,9 @@ ExitGetEmailAddress:
                                 Optional ByVal IsEmail2SMS As Boolean = False, _
                                 Optional ByVal _Subject As String = "") As Boolean
         Try
-            ' A test message goes out with the server and sender its caller set (the Options screen's unsaved values).
-            If Not TestMessage Then GetEMailSettings()
+            ' A test message goes out with the server and sender its caller set (the Options screen's unsaved values); one
+            ' whose caller set none (the daily list's) with the saved settings.
+            If Not TestMessage OrElse String.IsNullOrEmpty(SMTPServer) Then GetEMailSettings()
             MessageBody = _Message
 
             Dim _From As String = SMTPSendFromName

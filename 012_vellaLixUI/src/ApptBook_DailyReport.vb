@@ -173,6 +173,14 @@ Public Class ApptBook_DailyReport
         End If
     End Sub
 
+    ''' <summary>
+    ''' A custom field's value, Nothing where the appointment's row holds DBNull (a booking with no referral or notes).
+    ''' </summary>
+    Private Shared Function Field(ByVal apt As Appointment, ByVal name As String) As Object
+        Dim value As Object = apt.CustomFields(name)
+        Return If(IsDBNull(value), Nothing, value)
+    End Function
+
     Private Sub ProcessAppt(apt As Appointment)
         'get appt information out of custom fields and put inot datatablce 
 
@@ -180,36 +188,36 @@ Public Class ApptBook_DailyReport
         If apt.Start.Date.Equals(CDate(AppointmentDate.Value)) Then
             Dim appointments As AppointmentDayList.AppointmentsRow = AppointmentDayList1.Appointments.NewAppointmentsRow()
             With appointments
-                .AppointmentCancelled = apt.CustomFields("AppointmentCancelled")
-                .AppointmentDate = apt.CustomFields("AppointmentDate")
+                .AppointmentCancelled = Field(apt, "AppointmentCancelled")
+                .AppointmentDate = Field(apt, "AppointmentDate")
                 .AppointmentEndTime = apt.End
                 .AppointmentStartTime = apt.Start
-                .ClientGUID = If(apt.CustomFields("ClientGUID"), Nothing)
-                .AppointmentReferralGUID = If(apt.CustomFields("AppointmentReferralGUID"), Nothing)
-                .AppointmentNotes = apt.CustomFields("AppointmentNotes")
-                .AppointmentCreated = apt.CustomFields("AppointmentCreated")
-                .AppointmentCreatedBy = apt.CustomFields("AppointmentCreatedBy")
-                .ReminderSent = apt.CustomFields("ReminderSent")
-                .ClientHasArrived = apt.CustomFields("ClientHasArrived")
-                .AppointmentSMSReminder = apt.CustomFields("AppointmentSMSReminder")
-                .AppointmentSMSReminderSent = apt.CustomFields("AppointmentSMSReminderSent")
-                .AppointmentEmailReminder = apt.CustomFields("AppointmentEmailReminder")
-                .AppointmentEmailReminderSent = apt.CustomFields("AppointmentEmailReminderSent")
-                .AppointmentConfirmationLetter = apt.CustomFields("AppointmentConfirmationLetter")
-                .AppointmentConfirmationLetterSent = apt.CustomFields("AppointmentConfirmationLetterSent")
-                .AppointmentPhoneReminder = apt.CustomFields("AppointmentPhoneReminder")
-                .AppointmentPhoneReminderSent = apt.CustomFields("AppointmentPhoneReminderSent")
+                .ClientGUID = If(Field(apt, "ClientGUID"), Nothing)
+                .AppointmentReferralGUID = If(Field(apt, "AppointmentReferralGUID"), Nothing)
+                .AppointmentNotes = Field(apt, "AppointmentNotes")
+                .AppointmentCreated = Field(apt, "AppointmentCreated")
+                .AppointmentCreatedBy = Field(apt, "AppointmentCreatedBy")
+                .ReminderSent = Field(apt, "ReminderSent")
+                .ClientHasArrived = Field(apt, "ClientHasArrived")
+                .AppointmentSMSReminder = Field(apt, "AppointmentSMSReminder")
+                .AppointmentSMSReminderSent = Field(apt, "AppointmentSMSReminderSent")
+                .AppointmentEmailReminder = Field(apt, "AppointmentEmailReminder")
+                .AppointmentEmailReminderSent = Field(apt, "AppointmentEmailReminderSent")
+                .AppointmentConfirmationLetter = Field(apt, "AppointmentConfirmationLetter")
+                .AppointmentConfirmationLetterSent = Field(apt, "AppointmentConfirmationLetterSent")
+                .AppointmentPhoneReminder = Field(apt, "AppointmentPhoneReminder")
+                .AppointmentPhoneReminderSent = Field(apt, "AppointmentPhoneReminderSent")
                 .PractitionerID = apt.ResourceId
                 ' AllDay is always written as False, whatever the scheduler holds.
                 .AllDay = False
                 .StatusID = apt.StatusId
                 .TypeID = apt.Type
                 .LabelID = apt.LabelId
-                .AppointmentTypeID = apt.CustomFields("AppointmentTypeID")
+                .AppointmentTypeID = Field(apt, "AppointmentTypeID")
                 ' A new GUID is made for each row, so several occurrences of one recurring
                 ' appointment get distinct keys. The row does not carry the scheduler's own id.
                 .AppointmentGUID = Guid.NewGuid
-                .AppointmentInvoiced = apt.CustomFields("AppointmentInvoiced")
+                .AppointmentInvoiced = Field(apt, "AppointmentInvoiced")
                 .ConsultationType = apt.Location
             End With
             AppointmentDayList1.Appointments.AddAppointmentsRow(appointments)
@@ -227,33 +235,33 @@ Public Class ApptBook_DailyReport
         If apt.Start.Date.Equals(CDate(AppointmentDate.Value)) Then
             Dim appointments As AppointmentDayListCE.AppointmentsRow = AppointmentDayList2.Appointments.NewAppointmentsRow()
             With appointments
-                .AppointmentCancelled = apt.CustomFields("AppointmentCancelled")
-                .AppointmentDate = apt.CustomFields("AppointmentDate")
+                .AppointmentCancelled = Field(apt, "AppointmentCancelled")
+                .AppointmentDate = Field(apt, "AppointmentDate")
                 .AppointmentEndTime = apt.End
                 .AppointmentStartTime = apt.Start
-                .ClientGUID = If(apt.CustomFields("ClientGUID"), Nothing)
-                .AppointmentReferralGUID = If(apt.CustomFields("AppointmentReferralGUID"), Nothing)
-                .AppointmentNotes = apt.CustomFields("AppointmentNotes")
-                .AppointmentCreated = apt.CustomFields("AppointmentCreated")
-                .AppointmentCreatedBy = apt.CustomFields("AppointmentCreatedBy")
-                .ReminderSent = apt.CustomFields("ReminderSent")
-                .ClientHasArrived = apt.CustomFields("ClientHasArrived")
-                .AppointmentSMSReminder = apt.CustomFields("AppointmentSMSReminder")
-                .AppointmentSMSReminderSent = apt.CustomFields("AppointmentSMSReminderSent")
-                .AppointmentEmailReminder = apt.CustomFields("AppointmentEmailReminder")
-                .AppointmentEmailReminderSent = apt.CustomFields("AppointmentEmailReminderSent")
-                .AppointmentConfirmationLetter = apt.CustomFields("AppointmentConfirmationLetter")
-                .AppointmentConfirmationLetterSent = apt.CustomFields("AppointmentConfirmationLetterSent")
-                .AppointmentPhoneReminder = apt.CustomFields("AppointmentPhoneReminder")
-                .AppointmentPhoneReminderSent = apt.CustomFields("AppointmentPhoneReminderSent")
+                .ClientGUID = If(Field(apt, "ClientGUID"), Nothing)
+                .AppointmentReferralGUID = If(Field(apt, "AppointmentReferralGUID"), Nothing)
+                .AppointmentNotes = Field(apt, "AppointmentNotes")
+                .AppointmentCreated = Field(apt, "AppointmentCreated")
+                .AppointmentCreatedBy = Field(apt, "AppointmentCreatedBy")
+                .ReminderSent = Field(apt, "ReminderSent")
+                .ClientHasArrived = Field(apt, "ClientHasArrived")
+                .AppointmentSMSReminder = Field(apt, "AppointmentSMSReminder")
+                .AppointmentSMSReminderSent = Field(apt, "AppointmentSMSReminderSent")
+                .AppointmentEmailReminder = Field(apt, "AppointmentEmailReminder")
+                .AppointmentEmailReminderSent = Field(apt, "AppointmentEmailReminderSent")
+                .AppointmentConfirmationLetter = Field(apt, "AppointmentConfirmationLetter")
+                .AppointmentConfirmationLetterSent = Field(apt, "AppointmentConfirmationLetterSent")
+                .AppointmentPhoneReminder = Field(apt, "AppointmentPhoneReminder")
+                .AppointmentPhoneReminderSent = Field(apt, "AppointmentPhoneReminderSent")
                 .PractitionerID = apt.ResourceId
                 .AllDay = False
                 .StatusID = apt.StatusId
                 .TypeID = apt.Type
                 .LabelID = apt.LabelId
-                .AppointmentTypeID = apt.CustomFields("AppointmentTypeID")
+                .AppointmentTypeID = Field(apt, "AppointmentTypeID")
                 .AppointmentGUID = Guid.NewGuid
-                .AppointmentInvoiced = apt.CustomFields("AppointmentInvoiced")
+                .AppointmentInvoiced = Field(apt, "AppointmentInvoiced")
                 .ConsultationType = apt.Location
             End With
             AppointmentDayList2.Appointments.AddAppointmentsRow(appointments)

@@ -58,6 +58,21 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(CDate(row(0)), CDate(row(1)))
     End Sub
 
+    ' J22: the daily list of a practitioner's day lists each appointment with its client's name, a booking with no
+    ' referral and no phone reminder (their columns empty) included.
+    <Fact>
+    Public Sub DailyList_ListsTheDaysClients()
+        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf PrintTheDailyList))
+    End Sub
+
+    Private Shared Sub PrintTheDailyList()
+        AddAppointment(Today.AddHours(10))
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        Dim report As New vellaLix.UI.ApptBook_DailyReport(Today, 1, "Anna", view.SchedulerStorage1)
+        report.CreateDocument()
+        ProgramDomain.SetResult(report.Lines.Any(Function(l) l.Contains("Jo  Bloggs")))
+    End Sub
+
     ' J21: the book's waiting list, folded into the strip at its side, opens from its caption there.
     <Fact>
     Public Sub WaitingList_OpensFromItsCaption()

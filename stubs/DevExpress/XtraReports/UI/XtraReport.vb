@@ -1,8 +1,10 @@
 ' Stand-in for DevExpress.XtraReports.UI.XtraReport, a renderer: the report holds its DataSource, bands, controls and
 ' parameters, and CreateDocument lays them out in the simplest readable form, as lines of text: the report and page
-' headers, each group header, the detail band once per data row (bound texts filled from that row), the footers
-' (a bound text with a running summary shows the sum of its column over the rows).
-' The preview shows those lines in a window, Print sends them to the printer, ExportToPdf writes them to a PDF file.
+' headers, each group header, the detail band once per data row (bound texts filled from that row; a detail report
+' over a relation follows with that row's child rows), the footers (a bound text with a running summary shows the sum
+' of its column over the rows).
+' The preview shows those lines in a window, Print sends them to the printer, ExportToPdf writes them to a PDF file
+' (each lays the report out first unless CreateDocument has already done so).
 ' SaveLayoutToXml/LoadLayout keep and restore the controls' texts by name (in a plain XML of this stand-in's own).
 ' Enumerating a report gives all its controls, at every depth; FindControl looks one up by name.
 Imports System.ComponentModel
@@ -77,10 +79,14 @@ Namespace DevExpress.XtraReports.UI
                 Else
                     For Each row As Object In rows
                         RenderControl(b, row)
+                        ' A detail report over "Master.Relation" lays out, under each row, that row's child rows.
+                        For Each d As DetailReportBand In bands.OfType(Of DetailReportBand)().Where(Function(x) IsChildMember(x.DataMember, member))
+                            If TypeOf row Is DataRowView AndAlso d.OnBeforePrint() Then RenderBands(d.Bands, DirectCast(row, DataRowView).CreateChildView(d.DataMember.Substring(member.Length + 1)), Nothing)
+                        Next
                     Next
                 End If
             Next
-            For Each d As DetailReportBand In bands.OfType(Of DetailReportBand)()
+            For Each d As DetailReportBand In bands.OfType(Of DetailReportBand)().Where(Function(x) Not IsChildMember(x.DataMember, member))
                 If d.OnBeforePrint() Then RenderBands(d.Bands, If(d.DataSource, source), d.DataMember)
             Next
             For Each t As Type In {GetType(GroupFooterBand), GetType(ReportFooterBand), GetType(PageFooterBand)}
@@ -90,6 +96,10 @@ Namespace DevExpress.XtraReports.UI
             Next
             _currentRows = outerRows
         End Sub
+
+        Private Shared Function IsChildMember(ByVal dataMember As String, ByVal member As String) As Boolean
+            Return Not String.IsNullOrEmpty(member) AndAlso dataMember IsNot Nothing AndAlso dataMember.StartsWith(member & ".", StringComparison.OrdinalIgnoreCase)
+        End Function
 
         Private Shared Function FirstRow(ByVal rows As IList) As Object
             Return If(rows Is Nothing OrElse rows.Count = 0, Nothing, rows(0))
@@ -108,7 +118,7 @@ Namespace DevExpress.XtraReports.UI
                     If TypeOf c Is XRTable Then
                         For Each r As XRTableRow In DirectCast(c, XRTable).Rows
                             If r.Visible AndAlso r.OnBeforePrint() Then
-                                _lines.Add(String.Join("  ", r.Cells.Where(Function(x) x.Visible AndAlso x.OnBeforePrint()).Select(Function(x) TextOf(x, row))))
+                                _lines.Add(String.Join("  ", r.Cells.Where(Function(x) x.Visible AndAlso x.OnBeforePrint()).Select(Function(x) CellText(x, row))))
                             End If
                         Next
                     Else
@@ -129,6 +139,12 @@ Namespace DevExpress.XtraReports.UI
             If line.Length > 0 Then _lines.AddRange(line.Split({vbCrLf, vbLf}, StringSplitOptions.None))
             texts.Clear()
         End Sub
+
+        ' A table cell shows the controls it holds, else its own text.
+        Private Function CellText(ByVal cell As XRTableCell, ByVal row As Object) As String
+            If cell.Controls.Count = 0 Then Return TextOf(cell, row)
+            Return String.Join(" ", cell.Controls.Where(Function(c) c.Visible AndAlso c.OnBeforePrint()).Select(Function(c) TextOf(c, row)))
+        End Function
 
         ' A control's text: its "Text" binding's value from the row (formatted), else the text it holds.
         Private Function TextOf(ByVal c As XRControl, ByVal row As Object) As String
@@ -169,10 +185,19 @@ Namespace DevExpress.XtraReports.UI
             Return If(text, "")
         End Function
 
-        ' The row's value for a data member; "Table.Column" names are read by their last part.
+        ' The row's value for a data member; "Table.Column" names are read by their last part, and a relation between them
+        ' ("Table.Relation.Column") by the row's first child row over it.
         Private Shared Function ValueOf(ByVal row As Object, ByVal member As String) As Object
             If row Is Nothing OrElse String.IsNullOrEmpty(member) Then Return Nothing
-            Dim name As String = member.Substring(member.LastIndexOf("."c) + 1)
+            Dim parts As String() = member.Split("."c)
+            For i As Integer = 1 To parts.Length - 2
+                Dim view As DataRowView = TryCast(row, DataRowView)
+                If view Is Nothing OrElse Not view.Row.Table.ChildRelations.Contains(parts(i)) Then Continue For
+                Dim children As DataView = view.CreateChildView(parts(i))
+                If children.Count = 0 Then Return Nothing
+                row = children(0)
+            Next
+            Dim name As String = parts(parts.Length - 1)
             Dim p As PropertyDescriptor = TypeDescriptor.GetProperties(row).Find(name, True)
             Return If(p Is Nothing, Nothing, p.GetValue(row))
         End Function
@@ -202,7 +227,7 @@ Namespace DevExpress.XtraReports.UI
         End Sub
 
         Private Function PreviewForm() As Form
-            CreateDocument()
+            If _lines Is Nothing Then CreateDocument()
             Dim f As New Form() With {.Text = If(DisplayName, If(Name, GetType(XtraReport).Name)), .Width = 800, .Height = 900}
             f.Controls.Add(New TextBox() With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill,
                                                .Font = New Font(FontFamily.GenericMonospace, 9), .Text = String.Join(vbCrLf, Lines)})
@@ -210,7 +235,7 @@ Namespace DevExpress.XtraReports.UI
         End Function
 
         Public Sub Print(Optional ByVal printerName As String = Nothing)
-            CreateDocument()
+            If _lines Is Nothing Then CreateDocument()
             Dim index As Integer = 0
             Using doc As New PrintDocument()
                 If Not String.IsNullOrEmpty(printerName) Then doc.PrinterSettings.PrinterName = printerName
@@ -231,12 +256,12 @@ Namespace DevExpress.XtraReports.UI
         End Sub
 
         Public Sub ExportToPdf(ByVal path As String)
-            CreateDocument()
+            If _lines Is Nothing Then CreateDocument()
             TextPdfWriter.Write(path, _lines)
         End Sub
 
         Public Sub ExportToPdf(ByVal stream As Stream)
-            CreateDocument()
+            If _lines Is Nothing Then CreateDocument()
             TextPdfWriter.Write(stream, _lines)
         End Sub
 

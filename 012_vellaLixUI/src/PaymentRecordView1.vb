@@ -31,7 +31,7 @@ Public Class PaymentRecordView1
     Private ddPractitioner As New LookUpEdit
     Private PaymentNotesMemoEdit As New MemoEdit With {.Height = 40}
     Private AccountCreditLabel As New LabelControl With {.AutoSize = True}
-    Private WithEvents grdOutstandingInvoices As New GridControl With {.Dock = DockStyle.Fill}
+    Friend WithEvents grdOutstandingInvoices As New GridControl With {.Dock = DockStyle.Fill}
     Private WithEvents gvOutstandingInvoices As New GridView
     Private WithEvents grdInvoicesToBePaid As New GridControl With {.Dock = DockStyle.Fill}
     Private WithEvents gvInvoicesToBePaid As New GridView
@@ -139,6 +139,12 @@ Public Class PaymentRecordView1
         PaymentBindingSource.EndEdit()
         ' What the payment does not pay out on invoices stays with the client as credit.
         _accountCredit = PaymentAmount - AssignedToInvoices
+        ' Each invoice paid carries its share of the invoice's GST, as an automatic payment's does (InvoicePresenter).
+        For Each row As DataRow In InvoicesToBePaid.Tables(0).Rows
+            If row.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(row("InvoiceAmount")) AndAlso CDec(row("InvoiceAmount")) <> 0 Then
+                row("PaidGSTAmount") = If(IsDBNull(row("InvoiceGSTAmount")), 0D, CDec(row("InvoiceGSTAmount"))) * CDec(row("PaidAmount")) / CDec(row("InvoiceAmount"))
+            End If
+        Next
         presenter.SavePayment()
         presenter.SavePaymentDetail(InvoicesToBePaid)
         SetReadOnly(True)

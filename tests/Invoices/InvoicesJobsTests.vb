@@ -83,6 +83,36 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
+    ' J69: paying part of an invoice that holds GST stores the payment's share of that GST (half paid, half the GST).
+    <Fact>
+    Public Sub NewPayment_PaysItsShareOfTheInvoicesGST()
+        Assert.Equal(New Object() {50D, 5D}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf PayHalfTheInvoice))
+    End Sub
+
+    Private Shared Sub AddClientWithGSTItem()
+        AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemSellPrice], [ItemDiscount], [ItemGSTAmount], [ItemQuantity]) VALUES (?, ?, 90, 0, 10, 1)", Guid.NewGuid().ToString(), Invoice.ToString())
+        End Using
+    End Sub
+
+    Private Shared Sub PayHalfTheInvoice()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        invoicing.barbtnitmNewPayment.PerformClick()
+        Dim payment As vellaLix.UI.PaymentRecordView1 = invoicing.InvMasterView.ctlPayment
+        payment.PaymentAmountTextEdit.EditValue = 50D
+        payment.PaymentAmountTextEdit.DataBindings("EditValue").WriteValue()
+        ' the user double-clicks the outstanding invoice to pay it from this payment
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(payment.grdOutstandingInvoices, {EventArgs.Empty})
+        payment.btnSave.PerformClick()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Dim paid As DataTable = SoloDatabase.Query(con, "SELECT [AmountPaid], [GeneralLedgerPaymentGST] FROM [GeneralLedgerPayment] WHERE [GLPaymentForGLGUID] = '" & Invoice.ToString() & "'")
+            ProgramDomain.SetResult(CDec(paid.Rows(0)(0)), CDec(paid.Rows(0)(1)))
+        End Using
+    End Sub
+
     ' J70: Transaction Search finds the invoice by its number, and Go to opens it in invoicing.
     <Fact>
     Public Sub TransactionSearch_FindsAndOpensTheInvoice()

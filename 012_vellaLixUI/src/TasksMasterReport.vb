@@ -11,6 +11,8 @@ Public Class TasksMasterReport
 
     Private presenter As MPPresenter.TasksMasterReportPresenter
     Private _practitionerList As XPCollection(Of Users)
+    Private _clientList As XPCollection(Of Client)
+    Private _taskTemplateList As XPCollection(Of TaskTemplate)
     Private WithEvents btnSave As New DevExpress.XtraEditors.SimpleButton With {.Text = "Save", .Width = 75}
 
     Public Sub New()
@@ -43,11 +45,15 @@ Public Class TasksMasterReport
         Set(ByVal value As XPCollection(Of Task))
             ShowData(value)
             SetLookup("CreatedByUserID", _practitionerList, "UserID", "UserFirstLastName")
+            ' A task's client and template are the objects themselves: shown by their names.
+            SetLookup("Client", _clientList, "", "FullName")
+            SetLookup("TaskTemplate", _taskTemplateList, "", "Name")
         End Set
     End Property
 
     Public WriteOnly Property ClientList() As XPCollection(Of Client) Implements MPPresenter.ITasksMasterReport.ClientList
         Set(ByVal value As XPCollection(Of Client))
+            _clientList = value
         End Set
     End Property
 
@@ -59,6 +65,7 @@ Public Class TasksMasterReport
 
     Public WriteOnly Property TaskTemplateList() As XPCollection(Of TaskTemplate) Implements MPPresenter.ITasksMasterReport.TaskTemplateList
         Set(ByVal value As XPCollection(Of TaskTemplate))
+            _taskTemplateList = value
         End Set
     End Property
 

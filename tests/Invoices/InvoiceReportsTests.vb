@@ -47,10 +47,10 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, "Stationery"}, RunInDomain(AddressOf Expenses))
     End Sub
 
-    ' The tasks due in the week to today are listed; an SMS reply is not a task of the list.
+    ' The tasks due in the week to today are listed, with their client's name; an SMS reply is not a task of the list.
     <Fact>
     Public Sub TasksMasterReport_ListsTheTasksDue()
-        Assert.Equal(New Object() {1, "Call back"}, RunInDomain(AddressOf Tasks))
+        Assert.Equal(New Object() {1, "Call back", "Smith, Ann"}, RunInDomain(AddressOf Tasks))
     End Sub
 
     ' The items sold in the week to today are listed, with the client they were sold to.
@@ -123,7 +123,7 @@ Public Class InvoiceReportsTests
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 55, 'Stationery', 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
             SoloDatabase.Execute(con, "INSERT INTO [Expenses] ([ExpenseGUID], [ExpenseDate], [TotalAmount], [Description], [IsGSTIncluded]) VALUES (?, ?, 80, 'Rent', 0)", Guid.NewGuid().ToString(), Date.Today.AddDays(-60).ToString("yyyy-MM-dd HH:mm:ss"))
             For Each reply As Integer In {0, 1}
-                SoloDatabase.Execute(con, "INSERT INTO [Task] ([TaskGUID], [DateDue], [Message], [IsSMSReply], [Completed]) VALUES (?, ?, ?, ?, 0)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"), If(reply = 0, "Call back", "SMS reply"), reply)
+                SoloDatabase.Execute(con, "INSERT INTO [Task] ([TaskGUID], [DateDue], [Message], [IsSMSReply], [Completed], [Client]) VALUES (?, ?, ?, ?, 0, ?)", Guid.NewGuid().ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"), If(reply = 0, "Call back", "SMS reply"), reply, Owing.ToString())
             Next
         End Using
     End Sub
@@ -178,8 +178,11 @@ Public Class InvoiceReportsTests
 
     Private Shared Sub Tasks()
         Using view As New vellaLix.UI.TasksMasterReport
-            Dim list As IList = CType(view.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, IList)
-            AppDomain.CurrentDomain.SetData("result", New Object() {list.Count, CType(list(0), vellaLix.Data.Task).Message})
+            Dim grid As DevExpress.XtraGrid.GridControl = view.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First()
+            Dim list As IList = CType(grid.DataSource, IList)
+            view.Show()
+            Dim client As DataGridViewColumn = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "Client")
+            AppDomain.CurrentDomain.SetData("result", New Object() {list.Count, CType(list(0), vellaLix.Data.Task).Message, grid.Rows(0).Cells(client.Index).FormattedValue})
         End Using
     End Sub
 

@@ -52,6 +52,30 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(recent.Text, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()?.ClientGUID = jane)
     End Sub
 
+    ' J13: a previous appointment of the client, double-clicked in the navigation pane, opens that visit in the
+    ' client's window.
+    <Fact>
+    Public Sub PreviousAppointment_OpensTheVisitInTheClientsWindow()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf OpenAPreviousAppointment))
+    End Sub
+
+    Private Shared Sub OpenAPreviousAppointment()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim jane, visit As Guid
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Dim client As New vellaLix.Data.Client(uow) With {.ClientGUID = Guid.NewGuid(), .FirstName = "Jane", .LastName = "Doe", .ClientEntryTypeID = 1}
+            Dim appointment As New vellaLix.Data.Appointments(uow) With {.AppointmentGUID = Guid.NewGuid(), .Client = client, .PractitionerID = 1,
+                                                                         .AppointmentStartTime = Today.AddDays(-1).AddHours(9), .AppointmentEndTime = Today.AddDays(-1).AddHours(10)}
+            uow.CommitChanges()
+            jane = client.ClientGUID
+            visit = appointment.AppointmentGUID
+        End Using
+        main.GetClientView(jane)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.grdClientAppt, New Object() {EventArgs.Empty})
+        Dim view As vellaLix.UI.ClientView = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl
+        ProgramDomain.SetResult(view.tbcClient.SelectedTabPage Is view.tbpAppointments, visit.Equals(view.AppointmentLookUpEdit.EditValue))
+    End Sub
+
     ' J13: a click on a group of the navigation bar shows that group's ribbon page.
     <Fact>
     Public Sub NavigationGroupClick_ShowsTheGroupsRibbonPage()

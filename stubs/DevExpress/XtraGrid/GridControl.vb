@@ -364,6 +364,14 @@ Namespace DevExpress.XtraGrid
             Dim item = RowItem(rowHandle)
             Dim prop = FieldProperty(item, field)
             If prop IsNot Nothing Then Return prop.GetValue(item)
+            ' A field such as "Client.ClientGUID" is read through the row's related object.
+            If item IsNot Nothing AndAlso field IsNot Nothing AndAlso field.Contains(".") Then
+                For Each part In field.Split("."c)
+                    prop = FieldProperty(item, part)
+                    item = If(prop Is Nothing, Nothing, prop.GetValue(item))
+                Next
+                Return item
+            End If
             If rowHandle < 0 OrElse rowHandle >= Rows.Count Then Return Nothing
             For Each c As DataGridViewColumn In Columns
                 If c.DataPropertyName = field OrElse c.Name = field Then Return Rows(rowHandle).Cells(c.Index).Value

@@ -94,6 +94,7 @@ Public Class InvoicesJobsTests
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [InvoicesItems] ([InvoiceItemGUID], [GLGUID], [InvoiceItemSellPrice], [ItemDiscount], [ItemGSTAmount], [ItemQuantity]) VALUES (?, ?, 90, 0, 10, 1)", Guid.NewGuid().ToString(), Invoice.ToString())
+            SoloDatabase.Execute(con, "UPDATE [GeneralLedger] SET [GLPractitionerID] = 1, [GLLocationID] = 0 WHERE [GLGUID] = ?", Invoice.ToString())
         End Using
     End Sub
 
@@ -111,6 +112,49 @@ Public Class InvoicesJobsTests
             Dim paid As DataTable = SoloDatabase.Query(con, "SELECT [AmountPaid], [GeneralLedgerPaymentGST] FROM [GeneralLedgerPayment] WHERE [GLPaymentForGLGUID] = '" & Invoice.ToString() & "'")
             ProgramDomain.SetResult(CDec(paid.Rows(0)(0)), CDec(paid.Rows(0)(1)))
         End Using
+    End Sub
+
+    ' J67: Preview shows the invoice through the template the program falls back to: its item with its GST, and its total.
+    <Fact>
+    Public Sub Preview_ShowsTheInvoicesItemsGSTAndTotal()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf PreviewInvoice))
+    End Sub
+
+    Private Shared Sub PreviewInvoice()
+        ' Options > Invoices: the template folder is the one the program ships.
+        vellaLix.UI.My.MyApplication.LANNEVEL.InvoiceTemplateLocation = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UserFiles", "InvoiceTemplates")
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim shown As String = ""
+        Dim dialogs As EventHandler = Sub()
+                                          For Each search As vellaLix.UI.InvoiceSearch In Application.OpenForms.OfType(Of vellaLix.UI.InvoiceSearch)().ToList()
+                                              search.txtGLID.EditValue = "1"
+                                              search.GoToGLRecord()
+                                          Next
+                                          For Each preview As Form In Application.OpenForms.OfType(Of Form)().Where(Function(f) f.Modal AndAlso f.Controls.OfType(Of TextBox)().Any()).ToList()
+                                              shown = preview.Controls.OfType(Of TextBox)().First().Text
+                                              preview.Close()
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, dialogs
+        invoicing.barbtnitmSearch.PerformClick()
+        invoicing.InvMasterView.ctlInvoice.btnPrintPreview.PerformClick()
+        RemoveHandler Application.Idle, dialogs
+        ProgramDomain.SetResult(shown.Contains("1  $100.00  $10.00  $100.00"), shown.Contains("Total Amount Due  $100.00"))
+    End Sub
+
+    ' J73: the Transaction Summary lists the invoice dated today with its total and GST.
+    <Fact>
+    Public Sub TransactionSummary_ListsTodaysInvoiceWithItsGST()
+        Assert.Equal(New Object() {1, 100D, 10D}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf SummariseTransactions))
+    End Sub
+
+    Private Shared Sub SummariseTransactions()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmTransactionSummary.PerformClick()
+        Dim report As vellaLix.UI.TransactionReport = ProgramDomain.OpenForm(Of vellaLix.UI.TransactionReport)()
+        report.btnLoad.PerformClick()
+        Dim invoices As DataTable = report.TransactionList.Tables(0)
+        ProgramDomain.SetResult(invoices.Rows.Count, CDec(invoices.Rows(0)("InvoiceTotal")), CDec(invoices.Rows(0)("InvoiceGSTTotal")))
     End Sub
 
     ' J70: Transaction Search finds the invoice by its number, and Go to opens it in invoicing.

@@ -142,6 +142,71 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(shown.Contains("1  $100.00  $10.00  $100.00"), shown.Contains("Total Amount Due  $100.00"))
     End Sub
 
+    ' J68: E-mail Invoice sends the invoice to the client's e-mail address, with the invoice attached as a PDF.
+    <Fact>
+    Public Sub EmailInvoice_SendsTheInvoiceAsAPdfToTheClient()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf EmailInvoice))
+    End Sub
+
+    Private Shared Sub EmailInvoice()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Email] ([EmailGUID], [ClientGUID], [PrimaryEmail], [EmailAddress]) VALUES (?, ?, 1, 'ann@example.test')", Guid.NewGuid().ToString(), Client.ToString())
+        End Using
+        ' A mail server on this machine that keeps the one message it is sent.
+        Dim listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim message As New System.Text.StringBuilder()
+        Dim server As New System.Threading.Thread(
+            Sub()
+                Using connection As System.Net.Sockets.TcpClient = listener.AcceptTcpClient(), reader As New IO.StreamReader(connection.GetStream()), writer As New IO.StreamWriter(connection.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    writer.WriteLine("220 ready")
+                    Dim line As String = reader.ReadLine()
+                    While line IsNot Nothing AndAlso Not line.StartsWith("QUIT")
+                        If line.StartsWith("DATA") Then
+                            writer.WriteLine("354 go on")
+                            line = reader.ReadLine()
+                            While line IsNot Nothing AndAlso line <> "."
+                                message.AppendLine(line)
+                                line = reader.ReadLine()
+                            End While
+                        End If
+                        writer.WriteLine("250 ok")
+                        line = reader.ReadLine()
+                    End While
+                    writer.WriteLine("221 bye")
+                End Using
+            End Sub) With {.IsBackground = True}
+        server.Start()
+        ' Options > Invoices, > Reminders and > Practice Information: the shipped template folder, this machine's mail server, the practice's name.
+        With vellaLix.UI.My.MyApplication.LANNEVEL
+            .InvoiceTemplateLocation = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UserFiles", "InvoiceTemplates")
+            .SMTPServer = "127.0.0.1"
+            .SMTPPort = CType(listener.LocalEndpoint, System.Net.IPEndPoint).Port
+            .SMTPTimeout = 10
+            .UserEmailAddress = "practice@example.test"
+            .PracticeName = "Test Practice"
+        End With
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim dialogs As EventHandler = Sub()
+                                          For Each search As vellaLix.UI.InvoiceSearch In Application.OpenForms.OfType(Of vellaLix.UI.InvoiceSearch)().ToList()
+                                              search.txtGLID.EditValue = "1"
+                                              search.GoToGLRecord()
+                                          Next
+                                          For Each details As vellaLix.UI.EmailDetails In Application.OpenForms.OfType(Of vellaLix.UI.EmailDetails)().ToList()
+                                              details.btnOK.PerformClick()
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, dialogs
+        invoicing.barbtnitmSearch.PerformClick()
+        invoicing.InvMasterView.ctlInvoice.btnEmail.PerformClick()
+        RemoveHandler Application.Idle, dialogs
+        server.Join(10000)
+        listener.Stop()
+        Dim sent As String = message.ToString()
+        ProgramDomain.SetResult(sent.Contains("ann@example.test"), sent.Contains("application/pdf") AndAlso sent.Contains("Client_Invoice.pdf"))
+    End Sub
+
     ' J73: the Transaction Summary lists the invoice dated today with its total and GST.
     <Fact>
     Public Sub TransactionSummary_ListsTodaysInvoiceWithItsGST()

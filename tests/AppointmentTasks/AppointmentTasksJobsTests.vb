@@ -68,6 +68,27 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(row(0), CLng(row(1)))
     End Sub
 
+    ' J23: a template picked in the template cell of a client's new task fills in the task's message and due date.
+    <Fact>
+    Public Sub TaskList_TemplatePicked_FillsTheTask()
+        Assert.Equal(New Object() {"Ring the client", Today.AddDays(7)}, ProgramDomain.Run(AddressOf PickTaskTemplate))
+    End Sub
+
+    Private Shared Sub PickTaskTemplate()
+        Execute("INSERT INTO [TaskTemplate] ([TaskTemplateGUID], [Name], [DefaultDelay], [DefaultMessage]) VALUES ('44444444-4444-4444-4444-444444444444', 'Review', 7, 'Ring the client')")
+        ProgramDomain.OpenMainWindow()
+        Using tasks As New vellaLix.UI.TasksForm(Today, Guid.NewGuid())
+            tasks.Show()
+            tasks.gvTasksAssigned.AddNewRow()
+            Dim grid As DevExpress.XtraGrid.GridControl = tasks.gcTasksAssigned
+            Dim cell As DataGridViewCell = grid.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) grid.Columns(c.ColumnIndex).Tag Is tasks.colTaskTemplateGUID)
+            grid.CurrentCell = cell
+            grid.BeginEdit(True)
+            grid.Controls.OfType(Of DevExpress.XtraEditors.LookUpEdit)().Last().EditValue = New Guid("44444444-4444-4444-4444-444444444444")
+            ProgramDomain.SetResult(tasks.gvTasksAssigned.GetRowCellValue(0, tasks.colMessage), tasks.gvTasksAssigned.GetRowCellValue(0, tasks.colDateDue))
+        End Using
+    End Sub
+
     ' J28: a client's appointment list shows the client's appointments, and "delete selected" removes the
     ' ticked one once the user says yes.
     <Fact>

@@ -356,7 +356,10 @@ Namespace DevExpress.XtraGrid
 
         Private Function FieldProperty(ByVal item As Object, ByVal field As String) As PropertyDescriptor
             If item Is Nothing OrElse String.IsNullOrEmpty(field) Then Return Nothing
-            Return TypeDescriptor.GetProperties(item).Find(field, True)
+            ' A typed list's own columns first (an XPO reference's "Name!Key"), then the item's properties.
+            Dim typed = TryCast(MyBase.DataSource, ITypedList)
+            Dim listProp = If(typed Is Nothing, Nothing, typed.GetItemProperties(Nothing).Find(field, True))
+            Return If(listProp, TypeDescriptor.GetProperties(item).Find(field, True))
         End Function
 
         ' A cell value comes from the bound row; without a data source, from the grid's own cell.
@@ -375,7 +378,8 @@ Namespace DevExpress.XtraGrid
             Dim item = RowItem(rowHandle)
             Dim prop = FieldProperty(item, field)
             If prop IsNot Nothing Then
-                prop.SetValue(item, If(value, DBNull.Value))
+                ' No value is DBNull in a data row, Nothing in an object's property.
+                prop.SetValue(item, If(value Is Nothing AndAlso TypeOf item Is DataRowView, DBNull.Value, value))
                 InvalidateRow(rowHandle)
             End If
         End Sub
@@ -430,7 +434,8 @@ Namespace DevExpress.XtraGrid
             MyBase.OnCellBeginEdit(e)
         End Sub
 
-        ' A lookup's list over the cell: the row picked gives the cell its value.
+        ' A lookup's list over the cell: the row picked is its editor's new value (the repository item's EditValueChanged),
+        ' and gives the cell its value.
         Private Sub ShowLookup(ByVal rowIndex As Integer, ByVal columnIndex As Integer, ByVal lookup As XtraEditors.Repository.RepositoryItemLookUpEditBase)
             Dim column = TryCast(Columns(columnIndex).Tag, GridColumn)
             Dim list As New XtraEditors.LookUpEdit With {.Bounds = GetCellDisplayRectangle(columnIndex, rowIndex, False)}
@@ -440,6 +445,7 @@ Namespace DevExpress.XtraGrid
             Controls.Add(list)
             list.EditValue = CellValue(rowIndex, column.FieldName)
             AddHandler list.EditValueChanged, Sub()
+                                                  lookup.RaiseEditValueChanged(list, EventArgs.Empty)
                                                   TryCast(_mainView, ColumnView)?.SetRowCellValue(rowIndex, column, list.EditValue)
                                                   _editedItem = RowItem(rowIndex)
                                               End Sub

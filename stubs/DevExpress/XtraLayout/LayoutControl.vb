@@ -292,19 +292,28 @@ Namespace DevExpress.XtraLayout
             RestoreFromCustomization(Nothing, InsertType.Bottom)
         End Sub
 
+        ' Only a hidden item comes back; one in the layout stays where it is.
         Public Sub RestoreFromCustomization(ByVal baseItem As BaseLayoutItem, ByVal insertType As InsertType)
-            If Owner Is Nothing Then Return
+            If Owner Is Nothing OrElse Not IsHidden Then Return
             Owner.HiddenItems.Remove(Me)
-            Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, Owner.Root)
+            ' A tab page stays among its tabbed group's pages.
+            Dim group As LayoutGroup = If(baseItem IsNot Nothing AndAlso baseItem.Parent IsNot Nothing, baseItem.Parent, If(TabParent Is Nothing, Owner.Root, Nothing))
             If group IsNot Nothing AndAlso Not group.Items.Contains(Me) Then group.Items.Add(Me)
             ShowControls()
         End Sub
 
-        ' Back from the hidden items into the given group.
+        ' Back from the hidden items into the given group (an item hidden since it was made learns its layout from
+        ' the group); a control with no place yet, put in a tab page, takes the place the pages give their controls.
         Public Sub RestoreFromCustomization(ByVal parent As LayoutGroup)
+            If Owner Is Nothing AndAlso parent IsNot Nothing Then Owner = parent.Owner
             If Owner Is Nothing Then Return
             Owner.HiddenItems.Remove(Me)
             If parent IsNot Nothing AndAlso Not parent.Items.Contains(Me) Then parent.Items.Add(Me)
+            Dim control As Control = TryCast(Me, LayoutControlItem)?.Control
+            If control IsNot Nothing AndAlso control.Location.IsEmpty AndAlso parent?.TabParent IsNot Nothing Then
+                Dim area As Rectangle = Owner.PageArea(parent.TabParent, control)
+                If Not area.IsEmpty Then control.Bounds = area
+            End If
             ShowControls()
         End Sub
 
@@ -631,8 +640,9 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         ' As the real layout gives its items the room it has: beyond the size the designer gave it, the controls whose
-        ' items reach its right edge widen, and the tall ones (grids, panels, notes) reaching its bottom grow taller;
-        ' in less room those spanning its width narrow and the tall ones shorten, and what still does not fit scrolls.
+        ' items reach its right edge widen, and the lowest tall ones (grids, panels, notes) grow taller, moving what lies
+        ' below them down; in less room those spanning its width narrow and the tall ones shorten, moving what lies below
+        ' them up, and what still does not fit scrolls.
         Private _designedSize As Size
         Private ReadOnly _placed As New Dictionary(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean))
 
@@ -644,7 +654,8 @@ Namespace DevExpress.XtraLayout
             Dim placed As List(Of Control) = AllItems(_root).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Parent Is Me).ToList()
             If placed.Count = 0 Then Return
             _designedSize = Size
-            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right), bottom As Integer = placed.Max(Function(c) c.Bottom)
+            Dim left As Integer = placed.Min(Function(c) c.Left), right As Integer = placed.Max(Function(c) c.Right)
+            Dim bottom As Integer = placed.Where(Function(c) c.Height >= 40).Select(Function(c) c.Bottom).DefaultIfEmpty().Max()
             For Each c As Control In placed
                 c.Anchor = AnchorStyles.Top Or AnchorStyles.Left ' the layout places its controls, not their anchors
                 _placed(c) = Tuple.Create(c.Bounds, c.Right >= right - 8, c.Left <= left + 8, c.Bottom >= bottom - 8 AndAlso c.Height >= 40)
@@ -661,6 +672,21 @@ Namespace DevExpress.XtraLayout
             Finally
                 _scaling = False
             End Try
+            ScalePlaces(factor)
+        End Sub
+
+        ' Mono scales a form sized by its AutoScaleBaseSize through ScaleCore.
+        Protected Overrides Sub ScaleCore(ByVal dx As Single, ByVal dy As Single)
+            _scaling = True
+            Try
+                MyBase.ScaleCore(dx, dy)
+            Finally
+                _scaling = False
+            End Try
+            ScalePlaces(New SizeF(dx, dy))
+        End Sub
+
+        Private Sub ScalePlaces(ByVal factor As SizeF)
             _designedSize = New Size(CInt(_designedSize.Width * factor.Width), CInt(_designedSize.Height * factor.Height))
             For Each c As Control In _placed.Keys.ToList()
                 Dim r As Rectangle = _placed(c).Item1
@@ -694,12 +720,15 @@ Namespace DevExpress.XtraLayout
             MyBase.OnResize(e)
             If _placed.Count = 0 OrElse _scaling Then Return
             Dim dx As Integer = ClientSize.Width - _designedSize.Width, dy As Integer = ClientSize.Height - _designedSize.Height
+            Dim growing As List(Of Rectangle) = _placed.Values.Where(Function(p) p.Item4).Select(Function(p) p.Item1).ToList()
+            Dim line As Integer = If(growing.Count = 0, Integer.MaxValue, growing.Max(Function(r) r.Bottom))
+            Dim shift As Integer = If(growing.Count = 0, 0, Math.Max(dy, growing.Max(Function(r) Math.Min(r.Height, 40) - r.Height)))
             For Each placed As KeyValuePair(Of Control, Tuple(Of Rectangle, Boolean, Boolean, Boolean)) In _placed
                 If placed.Key.Parent IsNot Me Then Continue For
                 Dim r As Rectangle = placed.Value.Item1
                 Dim width As Integer = r.Width + If(placed.Value.Item2 AndAlso (dx > 0 OrElse placed.Value.Item3), dx, 0)
                 Dim height As Integer = r.Height + If(placed.Value.Item4, dy, 0)
-                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
+                placed.Key.SetBounds(r.X + AutoScrollPosition.X, r.Y + If(r.Top >= line, shift, 0) + AutoScrollPosition.Y, Math.Max(width, Math.Min(r.Width, 40)), Math.Max(height, Math.Min(r.Height, 40)))
             Next
         End Sub
 
@@ -718,7 +747,7 @@ Namespace DevExpress.XtraLayout
         ' the layout's version, then for each item its type, name and caption, the group it is in, whether it is
         ' hidden, its visibility and where its control is.
         Private Function LayoutXml() As XElement
-            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").ToList()
+            Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").Distinct().ToList() ' a hidden tab page once
             Return New XElement("XtraSerializer", LayoutProperty("LayoutVersion", LayoutVersion),
                                 New XElement("property", New XAttribute("name", "Items"), named.Select(Function(i) ItemXml(i, named.IndexOf(i) + 1))))
         End Function
@@ -757,6 +786,11 @@ Namespace DevExpress.XtraLayout
                     byName(item.Name) = item
                 End If
                 item.Owner = Me
+                ' A group saved as a tab page is among that tabbed group's pages, shown or hidden.
+                If TypeOf parent Is TabbedGroup AndAlso TypeOf item Is LayoutGroup AndAlso Not CType(parent, TabbedGroup).TabPages.Contains(CType(item, LayoutGroup)) Then
+                    CType(parent, TabbedGroup).TabPages.Add(CType(item, LayoutGroup))
+                    item.TabParent = CType(parent, TabbedGroup)
+                End If
                 If LayoutValue(element, "Text") IsNot Nothing Then item.Text = LayoutValue(element, "Text")
                 If LayoutValue(element, "Visibility") IsNot Nothing Then item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), LayoutValue(element, "Visibility")), LayoutVisibility)
                 Dim hidden As Boolean = CBool(If(LayoutValue(element, "Hidden"), "False"))
@@ -873,7 +907,12 @@ Namespace DevExpress.XtraLayout
                     If c Is Nothing OrElse c.Parent IsNot Me Then Continue For
                     Dim width As Integer = Math.Max(item.TextSize.Width, TextRenderer.MeasureText(item.Text, Font).Width)
                     Dim area As New Rectangle(c.Left - item.TextToControlDistance - width, c.Top, width, c.Height)
-                    TextRenderer.DrawText(e.Graphics, item.Text, Font, area, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
+                    ' A caption that this machine's wider font would run under a shown control to its left is drawn
+                    ' smaller, in the room left between the two.
+                    Dim room As Integer = Controls.Cast(Of Control)().Where(Function(o) o IsNot c AndAlso o.Visible AndAlso o.Right > area.Left AndAlso o.Right < area.Right AndAlso o.Top < area.Bottom AndAlso o.Bottom > area.Top).Select(Function(o) area.Right - o.Right).DefaultIfEmpty(width).Min()
+                    Using captionFont As New Font(Font.FontFamily, Font.Size * Math.Max(room, 1) / width, Font.Style)
+                        TextRenderer.DrawText(e.Graphics, item.Text, captionFont, New Rectangle(area.Right - room, area.Top, room, area.Height), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoClipping)
+                    End Using
                 End If
             Next
             For Each header As KeyValuePair(Of LayoutGroup, Rectangle) In TabHeaders()
@@ -884,22 +923,28 @@ Namespace DevExpress.XtraLayout
             Next
         End Sub
 
+        ' The place a tabbed group's pages give their controls (with their captions), the given control left out.
+        Friend Function PageArea(ByVal group As TabbedGroup, ByVal except As Control) As Rectangle
+            Dim area As Rectangle = Rectangle.Empty
+            For Each item As LayoutControlItem In group.TabPages.SelectMany(Function(p) AllItems(p)).OfType(Of LayoutControlItem)()
+                If item.Control Is Nothing OrElse item.Control Is except OrElse item.Control.Parent IsNot Me Then Continue For
+                Dim bounds As Rectangle = item.Control.Bounds
+                If item.TextVisible AndAlso item.Text <> "" Then bounds = Rectangle.Union(bounds, New Rectangle(bounds.Left - item.TextToControlDistance - TextRenderer.MeasureText(item.Text, Font).Width, bounds.Top, 1, 1))
+                area = If(area.IsEmpty, bounds, Rectangle.Union(area, bounds))
+            Next
+            Return area
+        End Function
+
         ' The headers of the shown tabbed groups' pages, in a row just above the place their controls take.
         Private Function TabHeaders() As List(Of KeyValuePair(Of LayoutGroup, Rectangle))
             Dim headers As New List(Of KeyValuePair(Of LayoutGroup, Rectangle))
             For Each group As TabbedGroup In AllItems(_root).OfType(Of TabbedGroup)()
                 If Not group.Shown Then Continue For
-                Dim area As Rectangle = Rectangle.Empty
-                For Each item As LayoutControlItem In group.TabPages.SelectMany(Function(p) AllItems(p)).OfType(Of LayoutControlItem)()
-                    If item.Control Is Nothing OrElse item.Control.Parent IsNot Me Then Continue For
-                    Dim bounds As Rectangle = item.Control.Bounds
-                    If item.TextVisible AndAlso item.Text <> "" Then bounds = Rectangle.Union(bounds, New Rectangle(bounds.Left - item.TextToControlDistance - TextRenderer.MeasureText(item.Text, Font).Width, bounds.Top, 1, 1))
-                    area = If(area.IsEmpty, bounds, Rectangle.Union(area, bounds))
-                Next
+                Dim area As Rectangle = PageArea(group, Nothing)
                 If area.IsEmpty Then Continue For
                 Dim x As Integer = area.Left
                 For Each page As LayoutGroup In group.TabPages
-                    If page.Visibility = LayoutVisibility.Never OrElse page.Visibility = LayoutVisibility.OnlyInCustomization Then Continue For
+                    If page.IsHidden OrElse page.Visibility = LayoutVisibility.Never OrElse page.Visibility = LayoutVisibility.OnlyInCustomization Then Continue For
                     Dim width As Integer = TextRenderer.MeasureText(page.Text, Font).Width + 12
                     headers.Add(New KeyValuePair(Of LayoutGroup, Rectangle)(page, New Rectangle(x, Math.Max(0, area.Top - 24), width, 20)))
                     x += width + 2

@@ -238,11 +238,26 @@ Public Class OptionsPresenter
     ''' The document folder zipped into the backup folder.
     ''' </summary>
     Public Sub DocumentBackup(ByVal documentFolder As String, ByVal versionType As String)
-        ZipFile.CreateFromDirectory(documentFolder, BackupFileName(BackupLocation(), If(versionType = STR_Network, "mpdocs_network", "mpdocs_local"), ".zip"))
+        ZipFolder(documentFolder, If(versionType = STR_Network, "mpdocs_network", "mpdocs_local"))
     End Sub
 
     Public Sub SettingsBackup(ByVal settingsFolder As String)
-        ZipFile.CreateFromDirectory(settingsFolder, BackupFileName(BackupLocation(), "mpsettings", ".zip"))
+        ZipFolder(settingsFolder, "mpsettings")
+    End Sub
+
+    ''' <summary>
+    ''' A folder zipped into the backup folder; a backup folder kept inside it (as a fresh machine keeps
+    ''' it among the documents) is left out of the zip, which is written there.
+    ''' </summary>
+    Private Sub ZipFolder(ByVal folder As String, ByVal name As String)
+        Dim location As String = Path.GetFullPath(BackupLocation()).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        folder = Path.GetFullPath(folder).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Using archive As ZipArchive = ZipFile.Open(BackupFileName(location, name, ".zip"), ZipArchiveMode.Create)
+            For Each file As String In Directory.GetFiles(folder, "*", SearchOption.AllDirectories)
+                If file.StartsWith(location) Then Continue For
+                archive.CreateEntryFromFile(file, file.Substring(folder.Length).Replace(Path.DirectorySeparatorChar, "/"c))
+            Next
+        End Using
     End Sub
 
     ''' <summary>

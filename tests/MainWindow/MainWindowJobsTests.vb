@@ -25,6 +25,39 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length)
     End Sub
 
+    ' J107: a database backup restored in Options puts back what it holds (a client added since is gone) and
+    ' closes the program, its appointment book open too, with no error.
+    <Fact>
+    Public Sub OptionsRestore_PutsTheBackupBackAndCloses()
+        Dim confirm As String = "Confirm Restoration: Warning! If you click 'Yes' to continue, your Databases will be overwritten from the Backup File you have selected and vellaLix will shutdown." & vbNewLine & vbNewLine & "Are you sure you wish to continue?"
+        Assert.Equal(New Object() {0, True, confirm & "|vellaLix Closing now: vellaLix must immediately close to finalise the Restoration of your Databases"}, ProgramDomain.Run(AddressOf RestoreInOptions))
+    End Sub
+
+    Private Shared Sub RestoreInOptions()
+        vellaLix.UI.My.MyApplication.LANNEVEL.DoNotPromptOnShutdown = True
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.GetAppointmentBook()
+        Dim clients As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Sub(options)
+                                                 options.DBBackupLocationTextEdit.EditValue = Path.Combine(ProgramDomain.Folder, "Backups")
+                                                 options.btnApply.PerformClick()
+                                                 options.tbcOptions.SelectedTabPage = options.tbpBackup
+                                                 options.btnDBBackup.PerformClick()
+                                                 clients.Open()
+                                                 SoloDatabase.Execute(clients, "INSERT INTO [Client] ([ClientGUID], [FirstName]) VALUES (?, 'Carl')", Guid.NewGuid())
+                                                 clients.Close()
+                                                 options.tlBackupFiles.SelectedNode = options.tlBackupFiles.Nodes(0).Nodes(0).Nodes(0)
+                                                 ProgramDomain.Messages.Clear()
+                                                 ProgramDomain.Answer = DialogResult.Yes
+                                                 options.btnRestore.PerformClick()
+                                             End Sub)
+        main.barbtnitmOptions.PerformClick()
+        Application.DoEvents()
+        clients.Open()
+        ProgramDomain.SetResult(SoloDatabase.Query(clients, "SELECT [FirstName] FROM [Client]").Rows.Count, main.IsDisposed, String.Join("|", ProgramDomain.Messages))
+        clients.Close()
+    End Sub
+
     ' J104: Options' Practice Information tab shows the practice's location (its colour not yet chosen).
     <Fact>
     Public Sub OptionsPractice_ShowsTheLocation()

@@ -303,7 +303,8 @@ Namespace Presenters
             Public ReadOnly Property ShowUserAdmin As Boolean Implements vellaLix.MPPresenter.IOptions.ShowUserAdmin
             Public ReadOnly Property BackupLocation As String Implements vellaLix.MPPresenter.IOptions.BackupLocation
                 Get
-                    Return Path.Combine(Folder, "backup")
+                    ' Among the documents, as a fresh machine keeps its backups.
+                    Return Path.Combine(Folder, "documents", "Backup")
                 End Get
             End Property
             Public ReadOnly Property UserList As vellaLix.MPBF.dpUserListDataSet.UsersDataTable Implements vellaLix.MPPresenter.IOptions.UserList

@@ -126,6 +126,13 @@ Namespace My
         ''' Ends the program.
         ''' </summary>
         Public Sub [Exit]()
+            ' Mono's Application.Exit raises the closing events of every window it found open, also of the main
+            ' window's children that closing the main window has closed already: the main window closes first.
+            Dim main As Form = OpenForms("MainForm")
+            If main IsNot Nothing Then
+                main.Close()
+                If Not main.IsDisposed Then Return
+            End If
             System.Windows.Forms.Application.Exit()
         End Sub
 

@@ -188,6 +188,7 @@ Namespace DevExpress.XtraNavBar
             Set(ByVal value As Boolean)
                 _expanded = value
                 NavBar?.ShowGroups()
+                If value Then NavBar?.ScrollToGroup(Me)
             End Set
         End Property
 
@@ -337,9 +338,12 @@ Namespace DevExpress.XtraNavBar
             EndInit()
         End Sub
 
-        ' Lays the groups out top to bottom: a caption button per group, then its links or its container.
+        ' Lays the groups out top to bottom: a caption button per group, then its links or its container. The bar
+        ' scrolls when they are taller than it, and stays where it was scrolled to.
         Friend Sub ShowGroups()
             If _initializing Then Return
+            Dim scrolled = -AutoScrollPosition.Y
+            AutoScrollPosition = Point.Empty
             SuspendLayout()
             For Each c In Controls.Cast(Of Control)().Where(Function(x) Not TypeOf x Is NavBarGroupControlContainer).ToList()
                 Controls.Remove(c)
@@ -351,7 +355,11 @@ Namespace DevExpress.XtraNavBar
                                                  .FlatStyle = FlatStyle.Flat, .TextAlign = ContentAlignment.MiddleLeft, .Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top}
                 Dim g = group
                 AddHandler header.Click, Sub() g.Expanded = Not g.Expanded
-                AddHandler header.MouseUp, Sub(s, e) OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + header.Left, e.Y + header.Top, e.Delta))
+                AddHandler header.MouseUp, Sub(s, e)
+                                               ' The click has laid the bar out again: the mouse-up counts on the group's header where it now stands.
+                                               Dim shown = If(GroupHeader(g), header)
+                                               OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + shown.Left, e.Y + shown.Top, e.Delta))
+                                           End Sub
                 Controls.Add(header)
                 y += header.Height
                 If Not group.Expanded Then
@@ -374,6 +382,17 @@ Namespace DevExpress.XtraNavBar
                 Next
             Next
             ResumeLayout()
+            AutoScrollPosition = New Point(0, scrolled)
+        End Sub
+
+        Private Function GroupHeader(ByVal group As NavBarGroup) As Button
+            Return Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Tag Is group)
+        End Function
+
+        ' A group expanded is scrolled to the top of the bar, its links below it.
+        Friend Sub ScrollToGroup(ByVal group As NavBarGroup)
+            Dim header = GroupHeader(group)
+            If header IsNot Nothing Then AutoScrollPosition = New Point(0, header.Top - AutoScrollPosition.Y)
         End Sub
 
         ' Mouse-up comes as a DXMouseEventArgs, as the program's handlers take it; one on a group header counts as the control's own.

@@ -90,6 +90,16 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, record.cControl.LastNameTextEdit.Text, record.cControl.FriendlyIDTextEdit.Text)
     End Sub
 
+    ' J38: in the solo version the client's practitioner can't be changed, even by a user allowed to edit it.
+    <Fact>
+    Public Sub ClientRecord_SoloKeepsThePractitionerDisabled()
+        Assert.Equal(New Object() {False}, ProgramDomain.Run(AddressOf ShowPractitioner))
+    End Sub
+
+    Private Shared Sub ShowPractitioner()
+        ProgramDomain.SetResult(OpenClient().cControl.cboPractitioner.Enabled)
+    End Sub
+
     ' J38: Save stores the name still being typed, with the cursor in its box.
     <Fact>
     Public Sub ClientRecord_SaveStoresTheValueStillBeingTyped()

@@ -20,6 +20,7 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
 
         Private _readOnly As Boolean
+        Private _disabledByReadOnly As Boolean
         Private _ownerEdit As Control
 
         ' The editor these properties belong to (Nothing for a repository item of a grid column).
@@ -68,8 +69,13 @@ Namespace DevExpress.XtraEditors.Repository
                 _readOnly = value
                 If TypeOf OwnerEdit Is TextBoxBase Then
                     CType(OwnerEdit, TextBoxBase).ReadOnly = value
-                ElseIf OwnerEdit IsNot Nothing Then
-                    OwnerEdit.Enabled = Not value
+                ElseIf value AndAlso OwnerEdit IsNot Nothing AndAlso OwnerEdit.Enabled Then
+                    OwnerEdit.Enabled = False
+                    _disabledByReadOnly = True
+                ElseIf Not value AndAlso _disabledByReadOnly Then
+                    ' Only an editor that read-only switched off is switched back on: one the program disabled stays so.
+                    OwnerEdit.Enabled = True
+                    _disabledByReadOnly = False
                 End If
             End Set
         End Property

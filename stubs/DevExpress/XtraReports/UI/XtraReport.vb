@@ -3,8 +3,9 @@
 ' headers, each group header, the detail band once per data row (bound texts filled from that row; a detail report
 ' over a relation follows with that row's child rows), the footers (a bound text with a running summary shows the sum
 ' of its column over the rows).
-' The preview shows those lines in a window, Print sends them to the printer, ExportToPdf writes them to a PDF file
-' (each lays the report out first unless CreateDocument has already done so).
+' The preview shows those lines in a window with Print... (the print dialog, then Print) and Close, Print sends them to
+' the printer, ExportToPdf writes them to a PDF file (each lays the report out first unless CreateDocument has already
+' done so).
 ' SaveLayoutToXml/LoadLayout keep and restore the controls' texts by name (in a plain XML of this stand-in's own).
 ' Enumerating a report gives all its controls, at every depth; FindControl looks one up by name.
 Imports System.ComponentModel
@@ -232,11 +233,22 @@ Namespace DevExpress.XtraReports.UI
 
         Private Function PreviewForm() As Form
             If _lines Is Nothing Then CreateDocument()
-            Dim f As New Form() With {.Text = If(DisplayName, If(Name, GetType(XtraReport).Name)), .Width = 800, .Height = 900}
+            Dim f As New Form() With {.Text = If(DisplayName, If(Name, Me.GetType().Name)) & " - Print Preview", .Width = 800, .Height = 900}
             f.Controls.Add(New TextBox() With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill,
                                                .Font = New Font(FontFamily.GenericMonospace, 9), .Text = String.Join(vbCrLf, Lines)})
+            Dim bar As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden}
+            bar.Items.Add("&Print...", Nothing, Sub(s, a) PrintDlg())
+            bar.Items.Add("&Close", Nothing, Sub(s, a) f.Close())
+            f.Controls.Add(bar)
             Return f
         End Function
+
+        ' The print dialog, then printing to the printer picked when it is confirmed.
+        Private Sub PrintDlg()
+            Using dialog As New PrintDialog() With {.UseEXDialog = True}
+                If dialog.ShowDialog() = DialogResult.OK Then Print(dialog.PrinterSettings.PrinterName)
+            End Using
+        End Sub
 
         Public Sub Print(Optional ByVal printerName As String = Nothing)
             If _lines Is Nothing Then CreateDocument()

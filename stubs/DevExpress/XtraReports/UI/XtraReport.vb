@@ -199,7 +199,7 @@ Namespace DevExpress.XtraReports.UI
                 Dim children As DataView = view.CreateChildView(parts(i))
                 If children.Count = 0 Then Return Nothing
                 row = children(0)
-                rows = Nothing
+                rows = children
             Next
             Dim name As String = parts(parts.Length - 1)
             Dim p As PropertyDescriptor = If(TypeOf rows Is ITypedList, DirectCast(rows, ITypedList).GetItemProperties(Nothing), TypeDescriptor.GetProperties(row)).Find(name, True)

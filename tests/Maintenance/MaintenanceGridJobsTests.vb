@@ -28,6 +28,59 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(emptyAccepted, errorText, savedBefore, accepted, saved(0), CInt(saved(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J96: a click on the new-item row that nothing is typed in adds no meeting type; one typed in is saved by
+    ' Apply with the type the list gives new rows.
+    <Fact>
+    Public Sub MeetingTypes_AnUntouchedNewItemRowIsDropped()
+        Assert.Equal(New Object() {0, 1, "Initial visit", 2, ""}, ProgramDomain.Run(AddressOf AddThroughNewItemRow))
+    End Sub
+
+    Private Shared Sub AddThroughNewItemRow()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("MeetingTypeView")
+        Dim list As vellaLix.UI.MeetingTypeView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.MeetingTypeView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        Dim band As New MouseEventArgs(MouseButtons.Left, 1, 40, grid.ColumnHeadersHeight - 4, 0)
+        MouseDown(grid, band)
+        list.ValidateChildren()
+        Dim rowsLeft As Integer = grid.RowCount
+        MouseDown(grid, band)
+        MouseDown(grid, band)
+        grid.EditingControl.Text = "Initial visit"
+        list.ValidateChildren()
+        host.btnApply.PerformClick()
+        Dim saved As DataTable = Query("SELECT [FirstName], [ClientEntryTypeID] FROM [Client]")
+        ProgramDomain.SetResult(rowsLeft, saved.Rows.Count, saved.Rows(0)(0), CInt(saved.Rows(0)(1)), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' J97: a click on a row's indicator focuses that row, so the list deletes the payment type clicked.
+    <Fact>
+    Public Sub PaymentTypes_TheRowWhoseIndicatorIsClickedIsDeleted()
+        Assert.Equal(New Object() {1, False, "Confirm Delete: Delete Record?"}, ProgramDomain.Run(AddressOf DeleteClickedPaymentType))
+    End Sub
+
+    Private Shared Sub DeleteClickedPaymentType()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [PaymentTypes] ([PaymentTypeGUID], [PaymentType]) VALUES (?, 'Cash')", Guid.NewGuid())
+            SoloDatabase.Execute(con, "INSERT INTO [PaymentTypes] ([PaymentTypeGUID], [PaymentType]) VALUES (?, 'Card')", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("PaymentTypesView")
+        Dim list As vellaLix.UI.PaymentTypesView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.PaymentTypesView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        Dim clicked As DataGridViewRow = grid.Rows(If(grid.CurrentCellAddress.Y = 0, 1, 0))
+        Dim name As Object = clicked.Cells(0).Value
+        Dim indicator As System.Drawing.Rectangle = grid.GetCellDisplayRectangle(-1, clicked.Index, False)
+        MouseDown(grid, New MouseEventArgs(MouseButtons.Left, 1, indicator.X + 4, indicator.Y + 4, 0))
+        list.DeleteRecord()
+        host.btnApply.PerformClick()
+        Dim left As List(Of Object) = Query("SELECT [PaymentType] FROM [PaymentTypes]").Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToList()
+        ProgramDomain.SetResult(left.Count, left.Contains(name), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    Private Shared Sub MouseDown(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal e As MouseEventArgs)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {e})
+    End Sub
+
     ' J94: a title's gender shows in its lookup column, and another picked from its list is saved by Apply.
     <Fact>
     Public Sub Titles_TheGenderIsShownAndPickedFromItsList()

@@ -434,7 +434,10 @@ Namespace DevExpress.XtraGrid
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         End Sub
 
+        Private _editingItem As Object
+
         Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            _editingItem = RowItem(e.RowIndex)
             Dim v = TryCast(_mainView, ColumnView)
             If v IsNot Nothing AndAlso Not v.OnShowingEditor() Then e.Cancel = True
             ' Links and buttons are clicked, not typed into; a lookup's value is picked from its list.
@@ -677,6 +680,7 @@ Namespace DevExpress.XtraGrid
         Private _newRowBand As Integer
         Private _bandPressed As Boolean
         Private _newItem As Object
+        Private _newItemValues As Object()
         Private _editedItem As Object
         Private _leavingRow As Boolean
 
@@ -705,6 +709,24 @@ Namespace DevExpress.XtraGrid
             Return New System.Drawing.Rectangle(0, ColumnHeadersHeight - _newRowBand, ClientSize.Width, _newRowBand)
         End Function
 
+        ' Mono's grid adds a row for each ItemAdded of its list, and a data view raises it again as its new row is
+        ' committed: the rows past the end of the list are dropped (after the grid's own handler, bound before it).
+        Private _watched As CurrencyManager
+
+        Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)
+            MyBase.OnDataBindingComplete(e)
+            If _watched IsNot Nothing Then RemoveHandler _watched.ListChanged, AddressOf DropRowsPastList
+            _watched = Manager
+            If _watched IsNot Nothing Then AddHandler _watched.ListChanged, AddressOf DropRowsPastList
+        End Sub
+
+        Private Sub DropRowsPastList(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            If e.ListChangedType <> ListChangedType.ItemAdded Then Return
+            For i = BoundRowCount - 1 To _watched.Count Step -1
+                Rows.RemoveAt(i)
+            Next
+        End Sub
+
         Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
             MyBase.OnBindingContextChanged(e)
             UpdateNewItemRow()
@@ -721,16 +743,19 @@ Namespace DevExpress.XtraGrid
             End Get
         End Property
 
-        ' A new row from the data source, focused, set up by InitNewRow and opened for typing.
-        Friend Sub AddNewItemRow()
+        ' A new row from the data source, focused, set up by InitNewRow and opened for typing. One from the new-item
+        ' row keeps its values as InitNewRow left them, to be dropped if nothing is entered in it.
+        Friend Sub AddNewItemRow(Optional ByVal fromNewItemRow As Boolean = False)
             Dim cm = Manager
             If cm Is Nothing OrElse Not PostRow() Then Return
             cm.AddNew()
             _newItem = cm.Current
+            _newItemValues = Nothing
             Dim row = NewItemRowIndex
             If row < 0 Then Return
             FocusRow(row)
             TryCast(_mainView, GridView)?.OnInitNewRow(row)
+            If fromNewItemRow Then _newItemValues = ItemValues(_newItem)
             Dim first = Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
             If first IsNot Nothing Then
                 CurrentCell = Rows(row).Cells(first.Index)
@@ -749,6 +774,13 @@ Namespace DevExpress.XtraGrid
                 Dim row = CurrentCellAddress.Y
                 Dim item = RowItem(row)
                 If v Is Nothing OrElse item Is Nothing OrElse (item IsNot _newItem AndAlso item IsNot _editedItem) Then Return True
+                ' A row from the new-item row that nothing was entered in (an empty text is nothing) is dropped, as the
+                ' grid's own new row is.
+                If item Is _newItem AndAlso _newItemValues IsNot Nothing AndAlso ItemValues(item).Zip(_newItemValues,
+                        Function(a, b) Object.Equals(a, b) OrElse (XtraEditors.IsEmpty(a) AndAlso XtraEditors.IsEmpty(b))).All(Function(same) same) Then
+                    CancelRowEdit()
+                    Return True
+                End If
                 If Not v.OnValidateRow(row) Then Return False
                 _newItem = Nothing
                 _editedItem = Nothing
@@ -758,6 +790,12 @@ Namespace DevExpress.XtraGrid
             Finally
                 _leavingRow = False
             End Try
+        End Function
+
+        ' The values of a row's fields (lists left out).
+        Private Function ItemValues(ByVal item As Object) As Object()
+            Return ListBindingHelper.GetListItemProperties(ListBindingHelper.GetList(MyBase.DataSource, MyBase.DataMember)).Cast(Of PropertyDescriptor)().
+                Where(Function(p) Not GetType(System.Collections.IList).IsAssignableFrom(p.PropertyType)).Select(Function(p) p.GetValue(item)).ToArray()
         End Function
 
         ' The changes of the focused row dropped (a new row taken away again).
@@ -780,6 +818,9 @@ Namespace DevExpress.XtraGrid
         ' Moving to another row first leaves the focused one: BeforeLeaveRow, then validation and posting.
         Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
             Dim current = CurrentCellAddress.Y
+            ' An editor whose row was deleted (Mono moves off it once the list has dropped the row's item) is closed,
+            ' not written into the row that took its place.
+            If IsCurrentCellInEditMode AndAlso current >= 0 AndAlso RowItem(current) IsNot _editingItem Then CancelEdit()
             If Not _leavingRow AndAlso current >= 0 AndAlso rowIndex <> current AndAlso current < BoundRowCount Then
                 Dim v = TryCast(_mainView, ColumnView)
                 If v IsNot Nothing AndAlso Not v.OnBeforeLeaveRow(current) Then Return False
@@ -867,13 +908,22 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             _bandPressed = _newRowBand > 0 AndAlso e.Button = MouseButtons.Left AndAlso NewItemBand().Contains(e.Location)
             If _bandPressed Then
-                AddNewItemRow()
+                AddNewItemRow(True)
                 Return
             End If
             ' Under Mono a grid whose editor was closed as the focus left it can stay its form's active control
             ' without the focus; a click takes the focus back.
             If Not ContainsFocus AndAlso CanFocus Then Focus()
             MyBase.OnMouseDown(e)
+            ' Mono's grid only selects a row whose indicator is clicked: the row is focused too, as by a click on a cell,
+            ' and keeps the selection; a row that may not be left keeps the focus and the selection.
+            Dim hit = HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso hit.Type = DataGridViewHitTestType.RowHeader AndAlso hit.RowIndex <> CurrentCellAddress.Y Then
+                Dim selected = SelectedRows.Cast(Of DataGridViewRow)().ToList()
+                FocusRow(hit.RowIndex)
+                If CurrentCellAddress.Y <> hit.RowIndex Then selected = Rows.Cast(Of DataGridViewRow)().Where(Function(r) r Is CurrentRow).ToList() : ClearSelection()
+                selected.ForEach(Sub(r) r.Selected = True)
+            End If
             _mainView?.OnGridMouseDown(e)
         End Sub
 

@@ -486,7 +486,8 @@ Namespace DevExpress.XtraGrid
             Dim g = TryCast(_mainView, GridView)
             If g IsNot Nothing AndAlso e.RowIndex >= 0 Then
                 Dim appearance = g.GetRowAppearance(e.RowIndex)
-                If appearance.BackColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.BackColor = appearance.BackColor
+                ' A transparent colour (a task template's colour 0) leaves the row's own, as a cell editor can't take it.
+                If appearance.BackColor.A > 0 Then Rows(e.RowIndex).DefaultCellStyle.BackColor = appearance.BackColor
                 If appearance.ForeColor <> System.Drawing.Color.Empty Then Rows(e.RowIndex).DefaultCellStyle.ForeColor = appearance.ForeColor
             End If
             MyBase.OnRowPrePaint(e)

@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress XPO: what XPCollection, XPView and XPDataView share as data sources of grids and
 ' lookups (IBindingList with change notification, ITypedList for the columns, designer initialisation).
 Imports System.ComponentModel
+Imports DevExpress.Xpo.Metadata
 
 Namespace DevExpress.Xpo
 
@@ -333,6 +334,60 @@ Namespace DevExpress.Xpo
 
         Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
             Return _inner.ShouldSerializeValue(component)
+        End Function
+    End Class
+
+    ''' <summary>"Reference!" (the referenced object) or, given the key member, "Reference!Key" (its key; set, it points
+    ''' the reference at the object with that key).</summary>
+    Friend Class ReferencePropertyDescriptor
+        Inherits PropertyDescriptor
+        Private ReadOnly _reference As PropertyDescriptor
+        Private ReadOnly _key As XPMemberInfo
+
+        Public Sub New(ByVal name As String, ByVal reference As PropertyDescriptor, ByVal key As XPMemberInfo)
+            MyBase.New(name, New Attribute() {BrowsableAttribute.No})
+            _reference = reference
+            _key = key
+        End Sub
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return _reference.ComponentType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return _reference.IsReadOnly
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return If(_key Is Nothing, _reference.PropertyType, _key.MemberType)
+            End Get
+        End Property
+
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Dim referenced As Object = _reference.GetValue(component)
+            If _key Is Nothing OrElse referenced Is Nothing Then Return referenced
+            Return _key.GetValue(referenced)
+        End Function
+
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            If _key IsNot Nothing AndAlso value IsNot Nothing AndAlso Not IsDBNull(value) Then value = DirectCast(component, PersistentBase).Session.GetObjectByKey(_key.Owner.ClassType, value)
+            _reference.SetValue(component, value)
+        End Sub
+
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub ResetValue(ByVal component As Object)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return False
         End Function
     End Class
 

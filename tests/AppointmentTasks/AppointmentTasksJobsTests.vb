@@ -43,6 +43,20 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(Query("SELECT [Client] FROM [Task]").Rows(0)(0).ToString())
     End Sub
 
+    ' J23: the appointment book's client-task grid shows a task's client, through its "Client!Key" column.
+    <Fact>
+    Public Sub AppointmentBook_ClientTasks_ShowTheTasksClient()
+        Assert.Equal(New Object() {"33333333-3333-3333-3333-333333333333"}, ProgramDomain.Run(AddressOf ShowClientTask))
+    End Sub
+
+    Private Shared Sub ShowClientTask()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES ('33333333-3333-3333-3333-333333333333', 'Jane', 'Doyle', 1)")
+        Execute("INSERT INTO [Task] ([TaskGUID], [Client], [UserIDs], [Message], [Completed]) VALUES (?, '33333333-3333-3333-3333-333333333333', '1', 'Call back', 0)", Guid.NewGuid().ToString())
+        ProgramDomain.OpenMainWindow().barbtnitmAppointments.PerformClick()
+        Dim book As vellaLix.UI.AppointmentBookView = ProgramDomain.OpenForm(Of vellaLix.UI.AppointmentBookView)()
+        ProgramDomain.SetResult(Convert.ToString(book.gvClientTasks.GetRowCellValue(0, book.colClient)))
+    End Sub
+
     ' J23: "Add new Task Template" on a client's task list writes the template named in its dialog.
     <Fact>
     Public Sub TaskList_AddNewTemplate_SavesTheTemplate()

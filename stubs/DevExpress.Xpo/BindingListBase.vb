@@ -266,16 +266,28 @@ Namespace DevExpress.Xpo
             MyBase.New(parent)
         End Sub
 
+        ' Its classes are shared by every dictionary.
+        Private Shared ReadOnly Dictionary As New XPDictionary()
+
         Public Overrides Function GetProperties() As PropertyDescriptorCollection
-            Return Wrap(MyBase.GetProperties())
+            Return Wrap(MyBase.GetProperties(), Nothing)
         End Function
 
         Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
-            Return Wrap(MyBase.GetProperties(attributes))
+            Return Wrap(MyBase.GetProperties(attributes), attributes)
         End Function
 
-        Private Shared Function Wrap(ByVal properties As PropertyDescriptorCollection) As PropertyDescriptorCollection
-            Return New PropertyDescriptorCollection(properties.Cast(Of PropertyDescriptor)().Select(Function(p) New ObjectPropertyDescriptor(p)).ToArray())
+        ' A reference also gives "Reference!" (the object) and "Reference!Key" (its key), as XPO names them.
+        Private Shared Function Wrap(ByVal properties As PropertyDescriptorCollection, ByVal attributes() As Attribute) As PropertyDescriptorCollection
+            Dim wrapped As New List(Of PropertyDescriptor)
+            For Each p As PropertyDescriptor In properties
+                Dim prop As New ObjectPropertyDescriptor(p)
+                wrapped.Add(prop)
+                Dim referenced As XPClassInfo = Dictionary.QueryClassInfo(p.PropertyType)
+                If referenced Is Nothing Then Continue For
+                wrapped.AddRange(New PropertyDescriptor() {New ReferencePropertyDescriptor(p.Name & "!", prop, Nothing), New ReferencePropertyDescriptor(p.Name & "!Key", prop, referenced.KeyProperty)}.Where(Function(r) attributes Is Nothing OrElse r.Attributes.Contains(attributes)))
+            Next
+            Return New PropertyDescriptorCollection(wrapped.ToArray())
         End Function
     End Class
 

@@ -267,18 +267,11 @@ Namespace DevExpress.Xpo
             Return created
         End Function
 
-        ''' <summary>The columns: the class's own public properties, or those DisplayableProperties names; a reference
-        ''' also gives "Reference!" (the object) and "Reference!Key" (its key), hidden from generated columns.</summary>
+        ''' <summary>The columns: the class's own public properties, or those DisplayableProperties names.</summary>
         Public Overrides Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection
             Dim shown As New List(Of PropertyDescriptor)
             Dim names As String() = If(String.IsNullOrEmpty(DisplayableProperties), Nothing, DisplayableProperties.Split(";"c))
             For Each prop As PropertyDescriptor In TypeDescriptor.GetProperties(_objectType)
-                Dim referenced As XPClassInfo = ObjectClassInfo.Dictionary.QueryClassInfo(prop.PropertyType)
-                If referenced IsNot Nothing Then
-                    For Each name As String In New String() {prop.Name & "!", prop.Name & "!Key"}
-                        If names Is Nothing OrElse Array.IndexOf(names, name) >= 0 Then shown.Add(New ReferencePropertyDescriptor(name, prop, If(name.EndsWith("!"), Nothing, referenced.KeyProperty)))
-                    Next
-                End If
                 If names IsNot Nothing AndAlso Array.IndexOf(names, prop.Name) < 0 Then Continue For
                 If names Is Nothing AndAlso (prop.ComponentType Is GetType(PersistentBase) OrElse prop.ComponentType Is GetType(XPLiteObject) OrElse GetType(XPBaseCollection).IsAssignableFrom(prop.PropertyType)) Then Continue For
                 shown.Add(prop)

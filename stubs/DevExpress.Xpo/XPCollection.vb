@@ -275,59 +275,8 @@ Namespace DevExpress.Xpo
                 If names IsNot Nothing AndAlso Array.IndexOf(names, prop.Name) < 0 Then Continue For
                 If names Is Nothing AndAlso (prop.ComponentType Is GetType(PersistentBase) OrElse prop.ComponentType Is GetType(XPLiteObject) OrElse GetType(XPBaseCollection).IsAssignableFrom(prop.PropertyType)) Then Continue For
                 shown.Add(prop)
-                ' A reference also gives its "Reference!Key" column: the referenced object's key.
-                If GetType(PersistentBase).IsAssignableFrom(prop.PropertyType) Then shown.Add(New ReferenceKeyDescriptor(prop))
             Next
             Return New PropertyDescriptorCollection(shown.ToArray())
-        End Function
-    End Class
-
-    ' A reference's "Name!Key" column: it reads the referenced object's key, and a key written to it picks that object.
-    Friend Class ReferenceKeyDescriptor
-        Inherits PropertyDescriptor
-        Private ReadOnly _reference As PropertyDescriptor
-
-        Public Sub New(ByVal reference As PropertyDescriptor)
-            MyBase.New(reference.Name & "!Key", Nothing)
-            _reference = reference
-        End Sub
-
-        Public Overrides ReadOnly Property ComponentType As Type
-            Get
-                Return _reference.ComponentType
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property IsReadOnly As Boolean
-            Get
-                Return _reference.IsReadOnly
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property PropertyType As Type
-            Get
-                Return GetType(Object)
-            End Get
-        End Property
-
-        Public Overrides Function GetValue(ByVal component As Object) As Object
-            Dim target As PersistentBase = TryCast(_reference.GetValue(component), PersistentBase)
-            Return If(target Is Nothing, Nothing, target.ClassInfo.KeyProperty.GetValue(target))
-        End Function
-
-        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
-            _reference.SetValue(component, DirectCast(component, PersistentBase).Session.GetObjectByKey(_reference.PropertyType, value))
-        End Sub
-
-        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
-            Return False
-        End Function
-
-        Public Overrides Sub ResetValue(ByVal component As Object)
-        End Sub
-
-        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
-            Return False
         End Function
     End Class
 

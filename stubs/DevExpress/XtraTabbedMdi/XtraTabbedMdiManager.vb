@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraTabbedMdi: the manager follows the MDI children of its MdiParent form, keeps one page per
 ' child (added when the child is shown, removed when it closes), shows each child maximized and raises PageAdded and
-' SelectedPageChanged as the children come and go and are activated. Tab header settings are plain properties.
+' SelectedPageChanged as the children come and go and are activated; a child brought to the front is activated.
+' Tab header settings are plain properties.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -44,6 +45,7 @@ Namespace DevExpress.XtraTabbedMdi
 
         Private _mdiParent As Form
         Private _selected As XtraMdiTabPage
+        Private _mdiClient As MdiClient
 
         Public Sub New()
         End Sub
@@ -93,14 +95,18 @@ Namespace DevExpress.XtraTabbedMdi
         Private Sub ChildActivated(ByVal sender As Object, ByVal e As EventArgs)
             Dim child = _mdiParent.ActiveMdiChild
             Dim page As XtraMdiTabPage = Nothing
+            If _mdiClient Is Nothing Then
+                _mdiClient = _mdiParent.Controls.OfType(Of MdiClient)().FirstOrDefault()
+                If _mdiClient IsNot Nothing Then AddHandler _mdiClient.Layout, AddressOf ClientLayout
+            End If
             If child IsNot Nothing Then
+                ' Every page fills the area. Mono keeps a child that is maximized while it is being shown at its
+                ' first size, and restores the others when one is maximized: it is maximized once it shows.
+                child.BeginInvoke(New MethodInvoker(Sub() If Not child.IsDisposed Then child.WindowState = FormWindowState.Maximized))
                 page = Pages.FirstOrDefault(Function(p) p.MdiChild Is child)
                 If page Is Nothing Then
                     page = New XtraMdiTabPage(child)
                     Pages.Add(page)
-                    ' Mono keeps a child that is maximized while it is being shown at its first size: it is
-                    ' maximized once it shows.
-                    child.BeginInvoke(New MethodInvoker(Sub() child.WindowState = FormWindowState.Maximized))
                     AddHandler child.FormClosed, Sub()
                                                      Pages.Remove(page)
                                                      RaiseEvent PageRemoved(Me, New MdiTabPageEventArgs(page))
@@ -112,6 +118,16 @@ Namespace DevExpress.XtraTabbedMdi
                 _selected = page
                 RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
             End If
+        End Sub
+
+        ' Mono only brings a child that is shown again or brought to the front (a view already open) before the
+        ' others, without activating it: once that call is done, the child in front is activated as its tab's.
+        Private Sub ClientLayout(ByVal sender As Object, ByVal e As LayoutEventArgs)
+            Dim front = _mdiParent.ActiveMdiChild
+            If front Is Nothing OrElse (_selected IsNot Nothing AndAlso _selected.MdiChild Is front) Then Return
+            front.BeginInvoke(New MethodInvoker(Sub()
+                                                    If _mdiParent.ActiveMdiChild Is front AndAlso (_selected Is Nothing OrElse _selected.MdiChild IsNot front) Then front.Activate()
+                                                End Sub))
         End Sub
     End Class
 End Namespace

@@ -673,6 +673,11 @@ Namespace DevExpress.XtraLayout
                 _scaling = False
             End Try
             ScalePlaces(factor)
+            ' Mono then moves a control that scales to its own font (a user control) without sizing it: it takes the
+            ' size of its place.
+            For Each c As ContainerControl In _placed.Keys.OfType(Of ContainerControl)().Where(Function(x) x.Parent Is Me AndAlso x.AutoScaleMode <> AutoScaleMode.Inherit)
+                c.Size = _placed(c).Item1.Size
+            Next
         End Sub
 
         ' Mono scales a form sized by its AutoScaleBaseSize through ScaleCore.

@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraEditors.DateEdit and TimeEdit: a DateEdit is a Windows Forms DateTimePicker whose EditValue
-' is the date it shows (an empty EditValue shows an empty box); a TimeEdit is a text box a time is typed in.
+' is the date it shows (an empty EditValue shows an empty box), and a date typed in it is taken as the focus leaves it or
+' on Enter; a TimeEdit is a text box a time is typed in.
 Imports System.Windows.Forms
 Imports DevExpress.XtraEditors.Repository
 
@@ -10,6 +11,7 @@ Namespace DevExpress.XtraEditors
 
         Private _editValue As Object
         Private _updating As Boolean
+        Private _typed As String
         Private ReadOnly _properties As RepositoryItemDateEdit
 
         Public Event EditValueChanged As EventHandler
@@ -82,6 +84,41 @@ Namespace DevExpress.XtraEditors
             MyBase.OnCloseUp(e)
             If Not TypeOf _editValue Is DateTime AndAlso Not _updating Then OnValueChanged(e)
         End Sub
+
+        ' Digits and separators typed are shown as typed (the picker's own keys change only a clicked part of the date);
+        ' text that reads as a date in the culture's format becomes the EditValue, other text gives the date back.
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            If Char.IsDigit(e.KeyChar) OrElse Char.IsPunctuation(e.KeyChar) OrElse e.KeyChar = ControlChars.Back Then
+                Dim typed As String = If(_typed, "")
+                If e.KeyChar = ControlChars.Back Then typed = typed.Substring(0, Math.Max(0, typed.Length - 1)) Else typed &= e.KeyChar
+                _typed = typed
+                Format = DateTimePickerFormat.Custom
+                CustomFormat = If(_typed = "", " ", _typed)
+                Invalidate()
+                e.Handled = True
+            Else
+                MyBase.OnKeyPress(e)
+            End If
+        End Sub
+
+        Private Sub TakeTyped()
+            If _typed Is Nothing Then Return
+            Dim typed As DateTime
+            Dim text As String = _typed
+            _typed = Nothing
+            ShowValue()
+            If DateTime.TryParse(text, Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, typed) Then EditValue = typed.Date
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            TakeTyped()
+            MyBase.OnLeave(e)
+        End Sub
+
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If keyData = Keys.Enter Then TakeTyped()
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
 
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
             MyBase.OnValueChanged(e)

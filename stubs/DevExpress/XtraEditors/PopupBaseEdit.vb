@@ -223,6 +223,16 @@ Namespace DevExpress.XtraEditors
             Return LookUpProperties.FieldValue(SelectedItem, LookUpProperties.ValueMember)
         End Function
 
+        ' With no value chosen the text is the NullText.
+        Public Overrides Property Text As String
+            Get
+                Return If(SelectedIndex < 0 AndAlso IsEmpty(EditValue) AndAlso BaseProperties IsNot Nothing, LookUpProperties.NullText, MyBase.Text)
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+
         ' A field of the chosen row.
         Public Function GetColumnValue(ByVal fieldName As String) As Object
             Dim row As Object = GetSelectedDataRow()

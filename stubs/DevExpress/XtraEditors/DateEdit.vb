@@ -28,9 +28,10 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemDateEdit()
         End Function
 
-        Protected Overridable ReadOnly Property ShownFormat As DateTimePickerFormat
+        ' The culture's short date, given as a custom format: the picker's format stays Custom, so typing only changes the text.
+        Protected Overridable ReadOnly Property ShownFormat As String
             Get
-                Return DateTimePickerFormat.Short
+                Return Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
             End Get
         End Property
 
@@ -69,11 +70,11 @@ Namespace DevExpress.XtraEditors
             Try
                 If TypeOf _editValue Is DateTime AndAlso CType(_editValue, DateTime) >= MinDate AndAlso CType(_editValue, DateTime) <= MaxDate Then
                     Value = CType(_editValue, DateTime)
-                    Format = ShownFormat
+                    CustomFormat = ShownFormat
                 Else
-                    Format = DateTimePickerFormat.Custom
                     CustomFormat = " "
                 End If
+                Format = DateTimePickerFormat.Custom
             Finally
                 _updating = False
             End Try
@@ -92,7 +93,6 @@ Namespace DevExpress.XtraEditors
                 Dim typed As String = If(_typed, "")
                 If e.KeyChar = ControlChars.Back Then typed = typed.Substring(0, Math.Max(0, typed.Length - 1)) Else typed &= e.KeyChar
                 _typed = typed
-                Format = DateTimePickerFormat.Custom
                 CustomFormat = If(_typed = "", " ", _typed)
                 Invalidate()
                 e.Handled = True
@@ -123,7 +123,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
             MyBase.OnValueChanged(e)
             If _updating Then Return
-            Format = ShownFormat
+            CustomFormat = ShownFormat
             _editValue = Value
             RaiseEvent EditValueChanged(Me, e)
         End Sub

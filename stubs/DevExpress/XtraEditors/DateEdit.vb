@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraEditors.DateEdit and TimeEdit: a DateEdit is a Windows Forms DateTimePicker whose EditValue
-' is the date it shows (an empty EditValue shows an empty box); a TimeEdit is a text box a time is typed in.
+' is the date it shows (an empty EditValue shows an empty box), and a date typed in it is taken as the focus leaves it or
+' on Enter; a TimeEdit is a text box a time is typed in.
 Imports System.Windows.Forms
 Imports DevExpress.XtraEditors.Repository
 
@@ -10,6 +11,7 @@ Namespace DevExpress.XtraEditors
 
         Private _editValue As Object
         Private _updating As Boolean
+        Private _typed As String
         Private ReadOnly _properties As RepositoryItemDateEdit
 
         Public Event EditValueChanged As EventHandler
@@ -26,9 +28,10 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemDateEdit()
         End Function
 
-        Protected Overridable ReadOnly Property ShownFormat As DateTimePickerFormat
+        ' The culture's short date, given as a custom format: the picker's format stays Custom, so typing only changes the text.
+        Protected Overridable ReadOnly Property ShownFormat As String
             Get
-                Return DateTimePickerFormat.Short
+                Return Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
             End Get
         End Property
 
@@ -67,11 +70,11 @@ Namespace DevExpress.XtraEditors
             Try
                 If TypeOf _editValue Is DateTime AndAlso CType(_editValue, DateTime) >= MinDate AndAlso CType(_editValue, DateTime) <= MaxDate Then
                     Value = CType(_editValue, DateTime)
-                    Format = ShownFormat
+                    CustomFormat = ShownFormat
                 Else
-                    Format = DateTimePickerFormat.Custom
                     CustomFormat = " "
                 End If
+                Format = DateTimePickerFormat.Custom
             Finally
                 _updating = False
             End Try
@@ -83,10 +86,44 @@ Namespace DevExpress.XtraEditors
             If Not TypeOf _editValue Is DateTime AndAlso Not _updating Then OnValueChanged(e)
         End Sub
 
+        ' Digits and separators typed are shown as typed (the picker's own keys change only a clicked part of the date);
+        ' text that reads as a date in the culture's format becomes the EditValue, other text gives the date back.
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            If Char.IsDigit(e.KeyChar) OrElse Char.IsPunctuation(e.KeyChar) OrElse e.KeyChar = ControlChars.Back Then
+                Dim typed As String = If(_typed, "")
+                If e.KeyChar = ControlChars.Back Then typed = typed.Substring(0, Math.Max(0, typed.Length - 1)) Else typed &= e.KeyChar
+                _typed = typed
+                CustomFormat = If(_typed = "", " ", _typed)
+                Invalidate()
+                e.Handled = True
+            Else
+                MyBase.OnKeyPress(e)
+            End If
+        End Sub
+
+        Private Sub TakeTyped()
+            If _typed Is Nothing Then Return
+            Dim typed As DateTime
+            Dim text As String = _typed
+            _typed = Nothing
+            ShowValue()
+            If DateTime.TryParse(text, Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, typed) Then EditValue = typed.Date
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            TakeTyped()
+            MyBase.OnLeave(e)
+        End Sub
+
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If keyData = Keys.Enter Then TakeTyped()
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
+
         Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
             MyBase.OnValueChanged(e)
             If _updating Then Return
-            Format = ShownFormat
+            CustomFormat = ShownFormat
             _editValue = Value
             RaiseEvent EditValueChanged(Me, e)
         End Sub

@@ -113,6 +113,37 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(seen, String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J85: the e-mails exported list a client with no e-mail and no flags set beside one with them, and
+    ' the grid draws both.
+    <Fact>
+    Public Sub ContactDetailsExport_DrawsAClientWithNoEmail()
+        Assert.Equal(New Object() {2, ""}, ProgramDomain.Run(AddressOf ExportEmails))
+    End Sub
+
+    Private Shared Sub ExportEmails()
+        Dim amy As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [Deceased], [MailingList]) VALUES (?, ?, ?, ?, ?)", amy, "Amy", "Mailed", False, True)
+        Execute("INSERT INTO [Email] ([EmailGUID], [ClientGUID], [PrimaryEmail], [EmailAddress]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), amy, True, "amy@example.com")
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, ?, ?)", Guid.NewGuid(), "Bob", "Nomail")
+        Dim clicked As Boolean
+        Dim export As EventHandler = Sub()
+                                         For Each form As vellaLix.UI.ContactDetailExportForm In Application.OpenForms.OfType(Of vellaLix.UI.ContactDetailExportForm)().ToList()
+                                             If clicked Then Return
+                                             clicked = True
+                                             form.chkEmail.Checked = True
+                                             form.btnOK.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, export
+        ClickLink("Contact Details Export")
+        RemoveHandler Application.Idle, export
+        Dim grid As vellaLix.UI.ContactDetailsExportGrid = ProgramDomain.OpenForm(Of vellaLix.UI.ContactDetailsExportGrid)()
+        Using bitmap As New System.Drawing.Bitmap(grid.GridControl1.Width, grid.GridControl1.Height)
+            grid.GridControl1.DrawToBitmap(bitmap, grid.GridControl1.ClientRectangle)
+        End Using
+        ProgramDomain.SetResult(grid.GridView1.DataRowCount, String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' J90: a custom SQL report on the reports bar runs its query.
     <Fact>
     Public Sub CustomReport_RunsItsQuery()

@@ -504,7 +504,7 @@ Namespace DevExpress.XtraGrid
             Dim g = TryCast(_mainView, GridView)
             If g IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, New Utils.AppearanceObject(), e.RowIndex,
-                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
+                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, Convert.ToString(e.FormattedValue))
                 If g.OnCustomDrawCell(args) Then e.Handled = True : Return
                 Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
                 If IsClickedEditor(editor) OrElse IsButtonEditor(editor) Then

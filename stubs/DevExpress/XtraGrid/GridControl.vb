@@ -172,7 +172,7 @@ Namespace DevExpress.XtraGrid
             For i = 0 To BoundRowCount - 1
                 Dim row As New System.Xml.Linq.XElement(ss + "Row")
                 For Each c As DataGridViewColumn In Columns
-                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), CStr(If(Rows(i).Cells(c.Index).FormattedValue, "")))))
+                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), Convert.ToString(Rows(i).Cells(c.Index).FormattedValue))))
                 Next
                 table.Add(row)
             Next

@@ -172,7 +172,7 @@ Namespace DevExpress.XtraGrid
             For i = 0 To BoundRowCount - 1
                 Dim row As New System.Xml.Linq.XElement(ss + "Row")
                 For Each c As DataGridViewColumn In Columns
-                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), CStr(If(Rows(i).Cells(c.Index).FormattedValue, "")))))
+                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), Convert.ToString(Rows(i).Cells(c.Index).FormattedValue))))
                 Next
                 table.Add(row)
             Next
@@ -508,7 +508,7 @@ Namespace DevExpress.XtraGrid
             Dim g = TryCast(_mainView, GridView)
             If g IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Dim args As New RowCellCustomDrawEventArgs(e.Graphics, e.CellBounds, New Utils.AppearanceObject(), e.RowIndex,
-                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, CStr(If(e.FormattedValue, "")))
+                                                           TryCast(Columns(e.ColumnIndex).Tag, GridColumn), e.Value, Convert.ToString(e.FormattedValue))
                 If g.OnCustomDrawCell(args) Then e.Handled = True : Return
                 Dim editor = CellEditor(e.RowIndex, e.ColumnIndex)
                 If IsClickedEditor(editor) OrElse IsButtonEditor(editor) Then

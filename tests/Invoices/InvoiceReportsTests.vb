@@ -85,11 +85,17 @@ Public Class InvoiceReportsTests
             domain.DoCallBack(report)
             Return domain.GetData("result")
         Finally
+            domain.DoCallBack(AddressOf ForgetSettings)
             AppDomain.Unload(domain)
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests.Reports", False)
             Directory.Delete(folder, True)
         End Try
     End Function
+
+    ' The settings are deleted inside the domain, so that Mono's registry there doesn't write them back to a
+    ' deleted folder as the domain is unloaded.
+    Private Shared Sub ForgetSettings()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\symeLin\vellaLix.Tests.Reports", False)
+    End Sub
 
     ' Two clients with an invoice of 100 each today, and an appointment yesterday: one has paid 30
     ' and left the invoice open, the other, whom the first referred, has paid all of it and

@@ -38,6 +38,12 @@ Namespace DevExpress.Xpo
             If TypeOf criteria Is FunctionOperator Then
                 Dim func As FunctionOperator = DirectCast(criteria, FunctionOperator)
                 Dim first As Object = Evaluate(target, func.Operands(0))
+                If func.OperatorType <> FunctionOperatorType.IsNull Then
+                    Dim text As String = If(IsNullValue(first), Nothing, first.ToString()), part As Object = Evaluate(target, func.Operands(1))
+                    If text Is Nothing OrElse IsNullValue(part) Then Return False
+                    If func.OperatorType = FunctionOperatorType.Contains Then Return text.Contains(part.ToString())
+                    Return If(func.OperatorType = FunctionOperatorType.StartsWith, text.StartsWith(part.ToString(), StringComparison.Ordinal), text.EndsWith(part.ToString(), StringComparison.Ordinal))
+                End If
                 If func.Operands.Count = 1 Then Return IsNullValue(first)
                 Return If(IsNullValue(first), Evaluate(target, func.Operands(1)), first)
             End If

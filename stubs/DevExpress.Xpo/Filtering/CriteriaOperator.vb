@@ -163,9 +163,12 @@ Namespace DevExpress.Data.Filtering
 
     Public Enum FunctionOperatorType
         IsNull
+        Contains
+        StartsWith
+        EndsWith
     End Enum
 
-    ''' <summary>IsNull(x) tests x for null; IsNull(x, y) gives y where x is null.</summary>
+    ''' <summary>IsNull(x) tests x for null; IsNull(x, y) gives y where x is null; Contains, StartsWith and EndsWith(text, part) test a text.</summary>
     Public Class FunctionOperator
         Inherits CriteriaOperator
 

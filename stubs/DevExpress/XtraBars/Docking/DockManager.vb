@@ -199,6 +199,15 @@ Namespace DevExpress.XtraBars.Docking
             MyBase.OnPaint(e)
             e.Graphics.DrawString(Text, Font, SystemBrushes.ControlText, 2, 2)
         End Sub
+
+        ' The control container fills the panel under its caption at whatever size the panel is shown (an auto-hide
+        ' panel takes its strip's height), so controls docked at its bottom stay in sight.
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            For Each panelContainer In Controls.OfType(Of ControlContainer)()
+                panelContainer.SetBounds(2, 24, ClientSize.Width - 4, ClientSize.Height - 26)
+            Next
+            MyBase.OnLayout(e)
+        End Sub
     End Class
 
     Public Class ControlContainer

@@ -46,7 +46,23 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Property Name As String
         Public Property Tag As Object
+        Private _gridControl As GridControl
+
+        ' A grid bound again shows every row: the view's active filter hides those that fail it.
         Public Property GridControl As GridControl
+            Get
+                Return _gridControl
+            End Get
+            Set(ByVal value As GridControl)
+                If _gridControl IsNot Nothing Then RemoveHandler _gridControl.DataBindingComplete, AddressOf GridRowsBound
+                _gridControl = value
+                If value IsNot Nothing Then AddHandler value.DataBindingComplete, AddressOf GridRowsBound
+            End Set
+        End Property
+
+        Private Sub GridRowsBound(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs)
+            TryCast(Me, ColumnView)?.ApplyActiveFilter()
+        End Sub
         Public ReadOnly Property Appearance As New ViewAppearances()
         Public ReadOnly Property AppearancePrint As New ViewAppearances()
 
@@ -186,7 +202,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public ReadOnly Property Columns As GridColumnCollection
+        Private _activeFilterString As String
+
         Public Property ActiveFilterString As String
+            Get
+                Return _activeFilterString
+            End Get
+            Set(ByVal value As String)
+                _activeFilterString = value
+                GridControl?.ApplyFilter()
+                ApplyActiveFilter()
+            End Set
+        End Property
         Public ReadOnly Property ActiveFilter As New ViewFilter(Me)
         Public Property ActiveFilterEnabled As Boolean = True
         Public Property ShowButtonMode As ShowButtonModeEnum
@@ -431,6 +458,28 @@ Namespace DevExpress.XtraGrid.Views.Base
             If GridControl Is Nothing Then Return
             GridControl.FindText = text
             GridControl.ApplyFilter()
+            ApplyActiveFilter()
+        End Sub
+
+        Private _ownContext As BindingContext
+
+        ' Hides the shown rows that fail the active filter, evaluated on each row's object by the criteria evaluator.
+        ' A filtered grid keeps a currency of its own, so another grid of the same list keeps its focused row; as Mono
+        ' cannot hide the row at the currency's position, the position first moves to a row that stays (when one does).
+        Friend Sub ApplyActiveFilter()
+            If GridControl Is Nothing OrElse String.IsNullOrEmpty(ActiveFilterString) OrElse Not ActiveFilterEnabled Then Return
+            If GridControl.BindingContext IsNot _ownContext Then
+                _ownContext = New BindingContext()
+                GridControl.BindingContext = _ownContext
+            End If
+            Dim criteria = DevExpress.Data.Filtering.CriteriaOperator.Parse(ActiveFilterString)
+            Dim shown = Enumerable.Range(0, GridControl.BoundRowCount).Where(Function(i) GridControl.Rows(i).Visible AndAlso
+                DevExpress.Data.Filtering.CriteriaParser.IsTrue(DevExpress.Xpo.CriteriaEvaluator.Evaluate(GetRow(i), criteria))).ToList()
+            Dim cm = TryCast(If(GridControl.DataSource Is Nothing, Nothing, _ownContext(GridControl.DataSource, GridControl.DataMember)), CurrencyManager)
+            If cm IsNot Nothing AndAlso shown.Count > 0 AndAlso Not shown.Contains(cm.Position) Then cm.Position = shown(0)
+            For i = 0 To GridControl.BoundRowCount - 1
+                If Not shown.Contains(i) AndAlso GridControl.Rows(i).Visible AndAlso (cm Is Nothing OrElse cm.Position <> i) Then GridControl.Rows(i).Visible = False
+            Next
         End Sub
 
         Public Function GetVisibleRowHandle(ByVal rowVisibleIndex As Integer) As Integer

@@ -255,30 +255,34 @@ Namespace DevExpress.Xpo
         End Sub
 
         Public Overrides Function GetTypeDescriptor(ByVal objectType As Type, ByVal instance As Object) As ICustomTypeDescriptor
-            Return New PersistentTypeDescriptor(MyBase.GetTypeDescriptor(objectType, instance))
+            Return New PersistentTypeDescriptor(MyBase.GetTypeDescriptor(objectType, instance), objectType)
         End Function
     End Class
 
     Friend Class PersistentTypeDescriptor
         Inherits CustomTypeDescriptor
 
-        Public Sub New(ByVal parent As ICustomTypeDescriptor)
+        Private ReadOnly _type As Type
+
+        Public Sub New(ByVal parent As ICustomTypeDescriptor, ByVal type As Type)
             MyBase.New(parent)
+            _type = type
         End Sub
 
         ' Its classes are shared by every dictionary.
         Private Shared ReadOnly Dictionary As New XPDictionary()
 
         Public Overrides Function GetProperties() As PropertyDescriptorCollection
-            Return Wrap(MyBase.GetProperties(), Nothing)
+            Return Wrap(MyBase.GetProperties(), Nothing, _type)
         End Function
 
         Public Overrides Function GetProperties(ByVal attributes() As Attribute) As PropertyDescriptorCollection
-            Return Wrap(MyBase.GetProperties(attributes), attributes)
+            Return Wrap(MyBase.GetProperties(attributes), attributes, _type)
         End Function
 
-        ' A reference also gives "Reference!" (the object) and "Reference!Key" (its key), as XPO names them.
-        Private Shared Function Wrap(ByVal properties As PropertyDescriptorCollection, ByVal attributes() As Attribute) As PropertyDescriptorCollection
+        ' A reference also gives "Reference!" (the object) and "Reference!Key" (its key), and the object gives "This"
+        ' (itself), as XPO names them.
+        Private Shared Function Wrap(ByVal properties As PropertyDescriptorCollection, ByVal attributes() As Attribute, ByVal type As Type) As PropertyDescriptorCollection
             Dim wrapped As New List(Of PropertyDescriptor)
             For Each p As PropertyDescriptor In properties
                 Dim prop As New ObjectPropertyDescriptor(p)
@@ -287,6 +291,8 @@ Namespace DevExpress.Xpo
                 If referenced Is Nothing Then Continue For
                 wrapped.AddRange(New PropertyDescriptor() {New ReferencePropertyDescriptor(p.Name & "!", prop, Nothing), New ReferencePropertyDescriptor(p.Name & "!Key", prop, referenced.KeyProperty)}.Where(Function(r) attributes Is Nothing OrElse r.Attributes.Contains(attributes)))
             Next
+            Dim this As New ThisPropertyDescriptor(type)
+            If attributes Is Nothing OrElse this.Attributes.Contains(attributes) Then wrapped.Add(this)
             Return New PropertyDescriptorCollection(wrapped.ToArray())
         End Function
     End Class
@@ -389,6 +395,54 @@ Namespace DevExpress.Xpo
         Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
             If _key IsNot Nothing AndAlso value IsNot Nothing AndAlso Not IsDBNull(value) Then value = DirectCast(component, PersistentBase).Session.GetObjectByKey(_key.Owner.ClassType, value)
             _reference.SetValue(component, value)
+        End Sub
+
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub ResetValue(ByVal component As Object)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>"This": the persistent object itself.</summary>
+    Friend Class ThisPropertyDescriptor
+        Inherits PropertyDescriptor
+        Private ReadOnly _type As Type
+
+        Public Sub New(ByVal type As Type)
+            MyBase.New("This", New Attribute() {BrowsableAttribute.No})
+            _type = type
+        End Sub
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return _type
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return _type
+            End Get
+        End Property
+
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Return component
+        End Function
+
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            Throw New NotSupportedException()
         End Sub
 
         Public Overrides Function CanResetValue(ByVal component As Object) As Boolean

@@ -60,21 +60,11 @@ Namespace DevExpress.XtraRichEdit
             Return _index < _lines.Length
         End Function
 
-        ' The pages on A4 paper with inch margins, drawn without a printer: one picture a page, a pixel a hundredth
-        ' of an inch.
+        ' The pages on A4 paper with inch margins, drawn without a printer (as the component print preview draws its
+        ' pages): one picture a page, a pixel a hundredth of an inch.
         Friend Function PreviewPages() As List(Of Bitmap)
-            Dim pages As New List(Of Bitmap)
             StartPages()
-            Do
-                Dim page As New Bitmap(827, 1169)
-                page.SetResolution(100, 100)
-                pages.Add(page)
-                Using g As Graphics = Graphics.FromImage(page)
-                    g.Clear(Color.White)
-                    If Not DrawPage(g, New Rectangle(0, 0, 827, 1169), New Rectangle(100, 100, 627, 969)) Then Exit Do
-                End Using
-            Loop
-            Return pages
+            Return XtraPrinting.PagePreview.Drawn(New Size(827, 1169), New Margins(100, 100, 100, 100), Sub(s, e) e.HasMorePages = DrawPage(e.Graphics, e.PageBounds, e.MarginBounds))
         End Function
     End Class
 

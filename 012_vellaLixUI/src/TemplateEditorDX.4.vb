@@ -295,6 +295,45 @@ Partial Public Class TemplateEditorDX
         SpellChecker1.Check(RichEditControl)
     End Sub
 
+    ' F3 finds the selected text (or the text last searched) again after the selection, Shift+F3 before it, and
+    ' selects what it finds.
+    Private Sub RichEditControl_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RichEditControl.KeyDown
+        If e.KeyCode <> Keys.F3 Then Return
+        Dim selection As DocumentRange = Document.Selection
+        If selection.Length > 0 Then searchString = Document.GetText(selection)
+        If searchString = "" Then Return
+        direction = If(e.Shift, SearchDirection.Backward, SearchDirection.Forward)
+        Dim search As ISearchResult = Document.StartSearch(searchString, options, direction, If(e.Shift, Document.CreateRange(0, selection.Start.ToInt()), Document.CreateRange(selection.End, Document.Length - selection.End.ToInt())))
+        If search.FindNext() Then Document.Selection = search.CurrentResult
+    End Sub
+
+    ' Switch goes between the first section's header and footer (from the letter, to the footer).
+    Private Sub barbtnitmSwitchHF_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmSwitchHF.ItemClick
+        If Not GoToHeaderFooter(True, HeaderFooterType.Primary) Then GoToHeaderFooter(False, HeaderFooterType.Primary)
+    End Sub
+
+    Private Sub barbtnitmGoToNormal_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmGoToNormal.ItemClick
+        GoToHeaderFooter(False, HeaderFooterType.Primary)
+    End Sub
+
+    Private Sub barbtnitmGoToFirst_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmGoToFirst.ItemClick
+        GoToHeaderFooter(False, HeaderFooterType.First)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the editing into the first section's header or footer of the given type and returns True; when the
+    ''' editing is there already, moves it back to the letter and returns False.
+    ''' </summary>
+    Private Function GoToHeaderFooter(ByVal footer As Boolean, ByVal type As HeaderFooterType) As Boolean
+        Dim section As Section = Document.Sections(0)
+        Dim part As SubDocument = If(footer, section.BeginUpdateFooter(type), section.BeginUpdateHeader(type))
+        Dim caretPart As SubDocument = Document.CaretPosition.BeginUpdateDocument()
+        Document.CaretPosition.EndUpdateDocument(caretPart)
+        GoToHeaderFooter = caretPart IsNot part
+        Document.ChangeActiveDocument(If(GoToHeaderFooter, part, Document))
+        If footer Then section.EndUpdateFooter(part) Else section.EndUpdateHeader(part)
+    End Function
+
     Private Sub DoSavePromptAfterPrint()
         If _
             XtraMessageBox.Show("Do you wish to save the document to the Clients Record?", "Save Document", _

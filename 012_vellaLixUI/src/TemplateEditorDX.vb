@@ -211,6 +211,11 @@ Partial Public Class TemplateEditorDX
 
     Private Sub PrintLayoutView_PageCountChanged(sender As System.Object, e As System.EventArgs)
     End Sub
+    ' The caret's page and the page count, as the print layout lays the letter out now.
+    Private Sub TemplateEditorDX_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
+        PageIndex = RichEditControl.Views.PrintLayoutView.CurrentPageIndex
+        PageCount = GetTotalPages()
+    End Sub
     Private ReadOnly Property Document() As DevExpress.XtraRichEdit.API.Native.Document
         Get
             Return RichEditControl.Document

@@ -3,7 +3,8 @@
 ' RTF (also for .doc), plain text, HTML or a minimal Word document (.docx: one paragraph a line); ExportToPdf writes
 ' its lines as a plain PDF. Text typed into the box goes back to the document. Mouse presses go through the
 ' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box. It takes
-' drops, as the editor does; the program's DragOver and DragDrop handlers place what is dropped.
+' drops, as the editor does; the program's DragOver and DragDrop handlers place what is dropped. The box's selection is the
+' document's; the box shows, and takes typing into, the part the program makes active (a section's header or footer).
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.IO
@@ -202,7 +203,8 @@ Namespace DevExpress.XtraRichEdit
         End Sub
 
         Private Sub NewDocument()
-            _document = New Document()
+            _document = New Document() With {.Box = Me}
+            _shown = _document
             AddHandler _document.TextChanged, AddressOf OnDocumentTextChanged
             ShowDocumentText()
         End Sub
@@ -222,18 +224,50 @@ Namespace DevExpress.XtraRichEdit
             If _syncing Then Return
             _syncing = True
             Try
-                MyBase.Text = _document.Text.Replace(vbLf, vbCrLf)
+                MyBase.Text = _shown.Text.Replace(vbLf, vbCrLf)
             Finally
                 _syncing = False
             End Try
         End Sub
 
-        ' Text typed into the box (or set through the box) becomes the document's text.
+        ' The part of the document the box shows and edits: the document, or a header or footer of its sections.
+        Private _shown As Document
+
+        Friend Sub ShowPart(ByVal part As Document)
+            _shown = part
+            ShowDocumentText()
+        End Sub
+
+        ' The box's selection as a range of the part it shows, and a range shown as the box's selection.
+        Friend Function BoxSelection() As DocumentRange
+            Dim start As Integer = DocumentOffset(SelectionStart)
+            Return _shown.CreateRange(start, DocumentOffset(SelectionStart + SelectionLength) - start)
+        End Function
+
+        Friend Sub ShowSelection(ByVal range As DocumentRange)
+            Dim start As Integer = BoxIndex(range.Start.ToInt())
+            [Select](start, BoxIndex(range.End.ToInt()) - start)
+        End Sub
+
+        ' The box holds a line break as CR LF where the document holds LF, so its indexes run ahead by the CRs before them.
+        Private Function DocumentOffset(ByVal index As Integer) As Integer
+            Return index - MyBase.Text.Take(index).Count(Function(c) c = ControlChars.Cr)
+        End Function
+
+        Private Function BoxIndex(ByVal offset As Integer) As Integer
+            Dim index As Integer = offset
+            While index < TextLength AndAlso DocumentOffset(index) < offset
+                index += 1
+            End While
+            Return index
+        End Function
+
+        ' Text typed into the box (or set through the box) becomes the shown part's text.
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             If Not _syncing AndAlso _document IsNot Nothing Then
                 _syncing = True
                 Try
-                    _document.SetText(MyBase.Text)
+                    _shown.SetText(MyBase.Text)
                 Finally
                     _syncing = False
                 End Try

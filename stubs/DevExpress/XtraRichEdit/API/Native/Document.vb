@@ -1,7 +1,8 @@
 ' Stand-in for DevExpress.XtraRichEdit.API.Native.Document: the document is its text. Positions are character offsets
 ' that move with text inserted or removed before them; ranges are two positions. Tables are written into the text (cells
 ' separated by tabs, rows ended by line breaks) and keep each cell's range. Variables, sections, styles and character or
-' paragraph formatting are held as given; the text shows none of the formatting.
+' paragraph formatting are held as given; the text shows none of the formatting. A section's header, first-page header
+' and footer are documents of their own text. A document shown in a RichEditControl has the box's selection as its own.
 Imports System.Collections.ObjectModel
 Imports System.Drawing
 Imports System.Text
@@ -140,9 +141,36 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Property Bottom As Single = 300
     End Class
 
+    Public Enum HeaderFooterType
+        First
+        Primary
+    End Enum
+
+    ' A section's headers and footers are documents of their own text, made when first asked for.
     Public Class Section
+        Private ReadOnly _parts As New Dictionary(Of String, Document)()
+
         Public ReadOnly Property Page As New SectionPage()
         Public ReadOnly Property Margins As New SectionMargins()
+
+        Private Function Part(ByVal name As String) As Document
+            If Not _parts.ContainsKey(name) Then _parts(name) = New Document()
+            Return _parts(name)
+        End Function
+
+        Public Function BeginUpdateHeader(ByVal type As HeaderFooterType) As SubDocument
+            Return Part("Header" & type.ToString())
+        End Function
+
+        Public Sub EndUpdateHeader(ByVal document As SubDocument)
+        End Sub
+
+        Public Function BeginUpdateFooter(ByVal type As HeaderFooterType) As SubDocument
+            Return Part("Footer" & type.ToString())
+        End Function
+
+        Public Sub EndUpdateFooter(ByVal document As SubDocument)
+        End Sub
     End Class
 
     Public Class SectionCollection
@@ -315,13 +343,23 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Return found
         End Function
 
+        ' The control whose box shows the document: the box's selection is the document's.
+        Friend Box As RichEditControl
+
+        ' Moves the editing into a section's header or footer, or back into the document itself.
+        Public Sub ChangeActiveDocument(ByVal document As SubDocument)
+            If Box IsNot Nothing Then Box.ShowPart(DirectCast(document, Document))
+        End Sub
+
         Public Property Selection As DocumentRange
             Get
+                If Box IsNot Nothing Then Return Box.BoxSelection()
                 If _selection Is Nothing Then _selection = CreateRange(_text.Length, 0)
                 Return _selection
             End Get
             Set(ByVal value As DocumentRange)
                 _selection = value
+                If Box IsNot Nothing Then Box.ShowSelection(value)
             End Set
         End Property
 
@@ -330,7 +368,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
                 Return Selection.End
             End Get
             Set(ByVal value As DocumentPosition)
-                _selection = CreateRange(value.Offset, 0)
+                Selection = value.Document.CreateRange(value.Offset, 0)
             End Set
         End Property
 

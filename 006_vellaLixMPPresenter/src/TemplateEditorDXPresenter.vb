@@ -294,7 +294,8 @@ Public Class TemplateEditorDXPresenter
             .Connection.Open()
             Dim io_result = .ExecuteScalar()
             .Connection.Close()
-            If IsNothing(io_result) Then
+            ' MIN() over no rows gives one row holding DBNull.
+            If IsNothing(io_result) OrElse IsDBNull(io_result) Then
                 Return Nothing
             Else
                 Return CDate(io_result)

@@ -336,9 +336,14 @@ Partial Public Class TemplateEditorDX
     ''' </summary>
     Private Sub ProcessCommonFields()
         If Me.ClientGUID.Equals(Guid.Empty) Then Exit Sub
-        Document.ReplaceAll("(FirstAppointmentDate)", Format(presenter.GetFirstAppointmentDate, "d MMMM yyyy"), SearchOptions.None)
-        Document.ReplaceAll("(NextAppointmentDate)", Format(presenter.GetNextAppointmentDate, "d MMMM yyyy"), SearchOptions.None)
+        Document.ReplaceAll("(FirstAppointmentDate)", FormatAppointmentDate(presenter.GetFirstAppointmentDate), SearchOptions.None)
+        Document.ReplaceAll("(NextAppointmentDate)", FormatAppointmentDate(presenter.GetNextAppointmentDate), SearchOptions.None)
     End Sub
+
+    ' The presenter gives Nothing (DateTime.MinValue) for a date that isn't there, which merges as empty text.
+    Private Shared Function FormatAppointmentDate(ByVal appointmentDate As Date) As String
+        Return If(appointmentDate = Nothing, "", Format(appointmentDate, "d MMMM yyyy"))
+    End Function
 
 #End Region
 

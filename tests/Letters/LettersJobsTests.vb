@@ -27,6 +27,21 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J59: the appointment dates of a client with no appointment merge as empty text.
+    <Fact>
+    Public Sub Merge_LeavesTheAppointmentDatesOfAClientWithNoneEmpty()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeForAClientWithNoAppointment)
+        Assert.Equal("Hello Ann, first , next .", result(0))
+        Assert.Empty(CType(result(1), String()))
+    End Sub
+
+    Private Shared Sub MergeForAClientWithNoAppointment()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate("Hello (First Name), first (FirstAppointmentDate), next (NextAppointmentDate).")
+        editor.ClientGUID = AddClient(False)
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
     <Fact>
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
@@ -125,22 +140,22 @@ Public Class LettersJobsTests
         End Using
     End Sub
 
-    Private Shared Function AddClient() As Guid
+    Private Shared Function AddClient(Optional ByVal withAppointment As Boolean = True) As Guid
         Dim client As Guid = Guid.NewGuid()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Ann', 'Jones', 1)", client.ToString())
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentCancelled]) VALUES (?, ?, ?, 0)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(1))
+            If withAppointment Then SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentCancelled]) VALUES (?, ?, ?, 0)", Guid.NewGuid().ToString(), client.ToString(), Date.Today.AddDays(1))
         End Using
         Return client
     End Function
 
-    Private Shared Sub PutTemplate()
-        File.WriteAllText(Path.Combine(ProgramDomain.Folder, "Intro Letter.rtf"), "{\rtf1\ansi Hello (First Name)\par}")
+    Private Shared Sub PutTemplate(ByVal text As String)
+        File.WriteAllText(Path.Combine(ProgramDomain.Folder, "Intro Letter.rtf"), "{\rtf1\ansi " & text & "\par}")
     End Sub
 
-    Private Shared Function OpenTemplate() As vellaLix.UI.TemplateEditorDX
-        PutTemplate()
+    Private Shared Function OpenTemplate(Optional ByVal text As String = "Hello (First Name)") As vellaLix.UI.TemplateEditorDX
+        PutTemplate(text)
         Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
         Dim link As DevExpress.XtraNavBar.NavBarItemLink = main.navgrpLetters.ItemLinks.Cast(Of DevExpress.XtraNavBar.NavBarItemLink)().First(Function(l) l.Caption = "Intro Letter")
         main.NavBarControlMain.ClickLink(link)
@@ -184,6 +199,46 @@ Public Class LettersJobsTests
         editor.btnSendSecurely.PerformClick()
         RemoveHandler Application.Idle, answer
         ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J62/J98: a recipient made with New... in Send Securely's list is stored with its names at the first Save,
+    ' and the letter then goes to it.
+    <Fact>
+    Public Sub SendSecurely_StoresANewRecipientAndSendsToIt()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SendSecurelyToANewRecipient)
+        Assert.Equal({"Olivia Grant MO4471"}, CType(result(0), String()))
+        Assert.Contains("PRD|RT^Referred to Provider^HL70286|Grant^Olivia^^^Dr|||||MO4471^PROV#", CStr(result(1)))
+    End Sub
+
+    Private Shared Sub SendSecurelyToANewRecipient()
+        Dim drop As String = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "drop")).FullName
+        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsActive = True
+        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsDropFolder = drop
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ClientGUID = AddClient()
+        Dim stored As String() = Nothing
+        ProgramDomain.Answer = DialogResult.Yes
+        Dim answer As EventHandler = Sub()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) stored Is Nothing).ToList()
+                                             recipient.barbtnitmNew.PerformClick()
+                                             Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+                                             entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+                                             entered("ReferrerFirstName") = "Olivia"
+                                             entered("ReferrerLastName") = "Grant"
+                                             entered("ReferrerSecureMessagingProvider") = CInt(vellaLix.MPPresenter.ApplicationEnums.SecureMessagingProvider.M).ToString()
+                                             entered("MedicalObjectsUserID") = "MO4471"
+                                             recipient.barbtnitmSave.PerformClick()
+                                             Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                                                 con.Open()
+                                                 stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                                             End Using
+                                             recipient.barbtnitmSend.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSendSecurely.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
     ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
@@ -230,17 +285,19 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J64: "Save as Template" in a new editor saves the letter under the given name in the template folder.
+    ' J64: "Save as Template" saves the letter under the given name in the template folder and loads it as
+    ' the template being edited.
     <Fact>
     Public Sub SaveAsTemplate_WritesTheTemplateToTheTemplateFolder()
         Dim result As Object() = ProgramDomain.Run(AddressOf SaveAsTemplate)
         Assert.Equal(True, result(0))
+        Assert.Empty(CType(result(1), String()))
+        Assert.Equal("Thanks [Untitled]", result(2))
+        Assert.Equal("Thanks", result(3))
     End Sub
 
     Private Shared Sub SaveAsTemplate()
-        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
-        main.barbtnitmLetters.PerformClick()
-        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
         editor.RichEditControl.Text = "Dear client"
         Dim answer As EventHandler = Sub()
                                          For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Template Name").ToList()
@@ -251,7 +308,7 @@ Public Class LettersJobsTests
         AddHandler Application.Idle, answer
         editor.barbtnitmSaveAsTemplate.PerformClick()
         RemoveHandler Application.Idle, answer
-        ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "Thanks.docx")), ProgramDomain.Messages.ToArray())
+        ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "Thanks.docx")), ProgramDomain.Messages.ToArray(), editor.Text, editor.ddTemplates.GetDisplayText(editor.ddTemplatesContainer.EditValue))
     End Sub
 
 End Class

@@ -25,18 +25,26 @@ Namespace Deklarit.Data
             Return NewConnection(connectionString)
         End Function
 
+        ' A lookup that found no row reads as NULL: the generated code reads the looked-up columns after
+        ' a miss on an empty key and takes the empty values (an empty postcode gives state 0, which the
+        ' state lookup then skips).
+        Private Shared Function IsNullOrNoRow(ByVal reader As IDataReader, ByVal ordinal As Integer) As Boolean
+            Dim results As DbDataReader = TryCast(reader, DbDataReader)
+            Return (results IsNot Nothing AndAlso Not results.HasRows) OrElse reader.IsDBNull(ordinal)
+        End Function
+
         Public Function GetString(ByVal reader As IDataReader, ByVal ordinal As Integer) As String
             Return GetString(reader, ordinal, False)
         End Function
 
         Public Function GetString(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As String
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return String.Empty
             Return Convert.ToString(reader.GetValue(ordinal), CultureInfo.InvariantCulture)
         End Function
 
         Public Function GetStringNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetString(reader, ordinal)
         End Function
 
@@ -45,7 +53,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetInt16NE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return Convert.ToInt16(reader.GetValue(ordinal), CultureInfo.InvariantCulture)
         End Function
 
@@ -54,13 +62,13 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetInt32(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Integer
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return 0
             Return Convert.ToInt32(reader.GetValue(ordinal), CultureInfo.InvariantCulture)
         End Function
 
         Public Function GetInt32NE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetInt32(reader, ordinal)
         End Function
 
@@ -73,13 +81,13 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetDecimal(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Decimal
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return 0D
             Return Convert.ToDecimal(reader.GetValue(ordinal), CultureInfo.InvariantCulture)
         End Function
 
         Public Function GetDecimalNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetDecimal(reader, ordinal)
         End Function
 
@@ -92,7 +100,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetBoolean(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Boolean
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return False
             Dim value As Object = reader.GetValue(ordinal)
             If TypeOf value Is String Then
@@ -103,7 +111,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetBooleanNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetBoolean(reader, ordinal)
         End Function
 
@@ -116,7 +124,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetGuid(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Guid
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return Guid.Empty
             Dim value As Object = reader.GetValue(ordinal)
             If TypeOf value Is Guid Then Return DirectCast(value, Guid)
@@ -125,7 +133,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetGuidNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetGuid(reader, ordinal)
         End Function
 
@@ -138,7 +146,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetDateTime(ByVal reader As IDataReader, ByVal ordinal As Integer, ByRef isNull As Boolean) As Date
-            isNull = reader.IsDBNull(ordinal)
+            isNull = IsNullOrNoRow(reader, ordinal)
             If isNull Then Return Date.MinValue
             Dim value As Object = reader.GetValue(ordinal)
             If TypeOf value Is Date Then Return DirectCast(value, Date)
@@ -146,7 +154,7 @@ Namespace Deklarit.Data
         End Function
 
         Public Function GetDateTimeNE(ByVal reader As IDataReader, ByVal ordinal As Integer) As Object
-            If reader.IsDBNull(ordinal) Then Return DBNull.Value
+            If IsNullOrNoRow(reader, ordinal) Then Return DBNull.Value
             Return GetDateTime(reader, ordinal, False)
         End Function
 

@@ -201,7 +201,10 @@ Namespace DevExpress.XtraBars
                 result = menu
             Else
                 result = New ToolStripButton()
-                AddHandler result.Click, Sub() item.OnClick(link)
+                AddHandler result.Click, Sub()
+                                             CommitFocusedEditor(result)
+                                             item.OnClick(link)
+                                         End Sub
             End If
             Dim update = Sub()
                              If linkEdit IsNot Nothing Then
@@ -230,6 +233,23 @@ Namespace DevExpress.XtraBars
             If TypeOf item Is BarCheckItem Then AddHandler CType(item, BarCheckItem).CheckedChanged, Sub() update()
             Return result
         End Function
+
+        ' A click on a bar takes no focus, so the editor being typed in keeps it and is not validated. Windows
+        ' Forms' EndCurrentEdit then takes that editor's value into its data source, Mono's does not: the click
+        ' hands a value that differs from the data source's to the editor's bindings first.
+        Private Sub CommitFocusedEditor(ByVal button As ToolStripItem)
+            Dim focused As Control = If(button.Owner?.FindForm(), Form.ActiveForm)
+            While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
+                focused = CType(focused, ContainerControl).ActiveControl
+            End While
+            If focused Is Nothing Then Return
+            For Each b As Binding In focused.DataBindings
+                If b.BindingManagerBase Is Nothing OrElse b.BindingManagerBase.Count = 0 Then Continue For
+                Dim field = b.BindingManagerBase.GetItemProperties().Find(b.BindingMemberInfo.BindingField, True)
+                Dim shown = TypeDescriptor.GetProperties(focused).Find(b.PropertyName, True)
+                If field IsNot Nothing AndAlso shown IsNot Nothing AndAlso Not Object.Equals(field.GetValue(b.BindingManagerBase.Current), shown.GetValue(focused)) Then b.WriteValue()
+            Next
+        End Sub
 
         ' The editor of an edit item's repository item, with the repository item as its properties.
         Private Function CreateEditor(ByVal item As BarEditItem) As Control

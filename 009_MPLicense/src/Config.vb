@@ -727,9 +727,10 @@ resultFound:
                 addOptionParameter(o, "@option", DBOption)
                 .Connection.Open()
 
-                Dim value_ As Integer = CInt(.ExecuteScalar())
+                ' No row gives Nothing: a missing option is inserted and a present one updated.
+                Dim value_ As Object = .ExecuteScalar()
                 .Parameters.Clear()
-                If value_ = 0 Then
+                If value_ IsNot Nothing Then
                     Dim sSQL2 As String = "Update Options set value = @value where option_ = @option"
                     .CommandText = sSQL2
                 Else

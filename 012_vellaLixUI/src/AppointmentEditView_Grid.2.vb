@@ -27,6 +27,11 @@ Partial Public Class AppointmentEditView_Grid
         End Try
         ' Add any initialization after the InitializeComponent() call.
         AddHandler rgrpApptType.EditValueChanged, AddressOf rgrpApptType_EditValueChanged
+        ' Mono closes a modal form as soon as a button sets its DialogResult, before the button's Click
+        ' handler runs (Windows closes it after), so OK's checks could not keep it open: OK and Cancel set
+        ' the result in their handlers.
+        btnOK.DialogResult = DialogResult.None
+        btnCancel.DialogResult = DialogResult.None
         UpdateForm()
     End Sub
     ''' <summary>
@@ -429,7 +434,7 @@ LoadClientDetails:
         presenter.AppointmentReminderUOW.Dispose()
 
 
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
         Cursor.Current = Cursors.Default
     End Sub
 

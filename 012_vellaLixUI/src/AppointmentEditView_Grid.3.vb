@@ -532,6 +532,7 @@ Partial Public Class AppointmentEditView_Grid
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Clearing DisableClose lets the form close after Cancel.
         DisableClose = False
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub chkAppointmentCancelled_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -443,6 +443,9 @@ Partial Public Class InvoiceView
         End Get
 
         Set(ByVal value As MPBF.InvoiceDetailsDataSet)
+            ' Mono's items source, joined by its relation, reads the invoices' current row while the source
+            ' is swapped, before the position of a list left empty (a deleted invoice) is set again.
+            Me.InvoicesItemsBindingSource.DataMember = String.Empty
             Me.InvoicesBindingSource.DataSource = value
             ' Mono's BindingSource drops the items' relation member when the invoices' source is swapped.
             Me.InvoicesItemsBindingSource.DataMember = "GeneralLedger_InvoicesItems"

@@ -413,8 +413,15 @@ Partial Public Class InvoiceView
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' Unsaved edits are dropped and the invoice shows again as it was saved.
+        ' Unsaved edits are dropped and the invoice shows again as it was saved. A new invoice, stored
+        ' as it was made so that its items could refer to it, is removed as Delete removes one.
         InvoicesBindingSource.CancelEdit()
+        If InvoiceIsNew AndAlso presenter.DeleteInvoice(False) Then
+            Me.Visible = False
+            _parentView.EditingRecord = False
+            ReloadTransactions()
+            Exit Sub
+        End If
         LoadInvoice(Invoice.GLGUID)
     End Sub
 

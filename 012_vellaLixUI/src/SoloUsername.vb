@@ -16,6 +16,9 @@ Public Class SoloUsername
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         presenter = New AuthorisePresenter(Me)
+        ' Mono closes a modal form as soon as a button sets its DialogResult, before the button's Click
+        ' handler runs (Windows closes it after), so btnNext_Click sets the result once its checks pass.
+        btnNext.DialogResult = DialogResult.None
     End Sub
     Private Sub btnNext_Click(sender As System.Object, e As System.EventArgs) Handles btnNext.Click
 
@@ -54,7 +57,7 @@ Public Class SoloUsername
         UpdateName(txtFirst.Text, txtLast.Text)
 
 
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
 
     End Sub
 

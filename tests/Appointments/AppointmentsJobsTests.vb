@@ -39,6 +39,47 @@ Public Class AppointmentsJobsTests
         End Using
     End Sub
 
+    ' J17: New Appointment's OK with no client says so and keeps the form open; with the client picked, OK
+    ' stores the appointment and closes it.
+    <Fact>
+    Public Sub NewAppointment_StaysOpenUntilAClientIsPicked()
+        Assert.Equal(New Object() {"No Client Selected: You must select a Client before setting the Appointment", True, 1}, ProgramDomain.Run(AddressOf BookWithoutAClient))
+    End Sub
+
+    Private Shared Sub BookWithoutAClient()
+        Dim client As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Jo', 'Bloggs', 1)", client.ToString())
+        End Using
+        ' Options: appointments may start in the past, whatever the time of the run.
+        vellaLix.UI.My.MyApplication.LANNEVEL.AllowPostDatedAppointments = True
+        ProgramDomain.Answer = DialogResult.Yes
+        Dim stillOpen As Boolean
+        Dim presses As Integer = 0
+        Dim pressing As Boolean
+        Dim press As EventHandler = Sub()
+                                        Dim form As vellaLix.UI.AppointmentEditView_Grid = Application.OpenForms.OfType(Of vellaLix.UI.AppointmentEditView_Grid)().FirstOrDefault()
+                                        If form Is Nothing OrElse pressing Then Return
+                                        presses += 1
+                                        If presses = 2 Then
+                                            stillOpen = form.Visible
+                                            form.cboClients.EditValue = client
+                                        End If
+                                        If presses <= 2 Then
+                                            ' One press at a time, as a user presses: its message is answered before the next.
+                                            pressing = True
+                                            form.btnOK.PerformClick()
+                                            pressing = False
+                                        End If
+                                    End Sub
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        AddHandler Application.Idle, press
+        CType(Application.OpenForms("MainForm"), vellaLix.UI.MainForm).barbtnitmNewAppointment.PerformClick()
+        RemoveHandler Application.Idle, press
+        ProgramDomain.SetResult(ProgramDomain.Messages.First(Function(m) m.StartsWith("No Client")), stillOpen, Query("SELECT * FROM [Appointments]").Rows.Count)
+    End Sub
+
     ' J18: an appointment moved in the book (dropped at another time, outside the practitioner's hours, which the user
     ' accepts) is stored at its new time, its length kept.
     <Fact>

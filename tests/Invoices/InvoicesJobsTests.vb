@@ -244,6 +244,70 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(found, invoicing.InvMasterView.ctlInvoice.Visible, invoicing.InvMasterView.ctlInvoice.Invoice.GLGUID.ToString())
     End Sub
 
+    ' J66: Delete removes the invoice and its item, and the client's other invoice then opens.
+    <Fact>
+    Public Sub DeleteInvoice_RemovesItsRowsAndTheOtherInvoiceOpens()
+        Assert.Equal(New Object() {0L, 0L, Invoice}, ProgramDomain.Run(AddressOf AddClientWithCodedItem, AddressOf DeleteNewInvoice))
+    End Sub
+
+    Private Shared Sub DeleteNewInvoice()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        Dim editor As vellaLix.UI.InvoiceView = NewInvoiceWithItem(invoicing)
+        editor.btnSave.PerformClick()
+        Dim deleted As Guid = editor.Invoice.GLGUID
+        ProgramDomain.Answer = DialogResult.Yes
+        editor.btnEdit.PerformClick()
+        editor.btnDelete.PerformClick()
+        ProgramDomain.Answer = DialogResult.OK
+        ' A click on the other invoice's row.
+        invoicing.InvMasterView.gvTransactions.FocusedRowHandle = invoicing.InvMasterView.TransactionList.Rows.IndexOf(invoicing.InvMasterView.TransactionList.Select("GLGUID = '" & Invoice.ToString() & "'")(0))
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(invoicing.InvMasterView.grdTransactions, {EventArgs.Empty})
+        ProgramDomain.SetResult(CountRows("GeneralLedger", deleted), CountRows("InvoicesItems", deleted), editor.Invoice.GLGUID)
+    End Sub
+
+    ' J66: Cancel on a new invoice leaves neither the invoice nor its item.
+    <Fact>
+    Public Sub CancelNewInvoice_LeavesNoRows()
+        Assert.Equal(New Object() {0L, 0L}, ProgramDomain.Run(AddressOf AddClientWithCodedItem, AddressOf CancelNewInvoice))
+    End Sub
+
+    Private Shared Sub CancelNewInvoice()
+        Dim editor As vellaLix.UI.InvoiceView = NewInvoiceWithItem(OpenClient())
+        Dim cancelled As Guid = editor.Invoice.GLGUID
+        editor.btnCancel.PerformClick()
+        ProgramDomain.SetResult(CountRows("GeneralLedger", cancelled), CountRows("InvoicesItems", cancelled))
+    End Sub
+
+    ' The client's invoice with an item, and an item code for the items a new invoice bills.
+    Private Shared Sub AddClientWithCodedItem()
+        AddClientWithGSTItem()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "UPDATE [Items] SET [ItemCode] = 'MAS'")
+        End Using
+    End Sub
+
+    ' New Invoice, its item dialog answered with the first item.
+    Private Shared Function NewInvoiceWithItem(ByVal invoicing As vellaLix.UI.InvoiceMasterForm) As vellaLix.UI.InvoiceView
+        Dim addItem As EventHandler = Sub()
+                                          For Each dialog As vellaLix.UI.AddInvoiceItem In Application.OpenForms.OfType(Of vellaLix.UI.AddInvoiceItem)().ToList()
+                                              dialog.gvAccountItems.FocusedRowHandle = 0
+                                              dialog.btnAdd.PerformClick()
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, addItem
+        invoicing.barbtnitmNewInvoice.PerformClick()
+        RemoveHandler Application.Idle, addItem
+        Return invoicing.InvMasterView.ctlInvoice
+    End Function
+
+    Private Shared Function CountRows(ByVal table As String, ByVal transaction As Guid) As Long
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return CLng(SoloDatabase.Query(con, "SELECT COUNT(*) FROM [" & table & "] WHERE [GLGUID] = '" & transaction.ToString() & "'").Rows(0)(0))
+        End Using
+    End Function
+
     Private Shared Sub AddClient()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()

@@ -31,6 +31,45 @@ Public Class LoginTests
         AppDomain.CurrentDomain.SetData("result", New Object() {presenter.GetUserList().Users(0).UserFullName, presenter.Authenticate(1, "secret"), presenter.Authenticate(1, "wrong")})
     End Sub
 
+    ' J03: the set-up's OK with the names left empty says so and keeps it open; with the names typed in,
+    ' OK saves them and closes it as accepted.
+    <Fact>
+    Public Sub FirstRun_EmptyNamesKeepTheSetUpOpen()
+        Assert.Equal(New Object() {"Name Validation: Please enter your First and Last names before continuing", True, DialogResult.OK, "Bea Jones"}, ProgramDomain.Run(AddressOf SetUpWithoutNames))
+    End Sub
+
+    Private Shared Sub SetUpWithoutNames()
+        Dim stillOpen As Boolean
+        Dim presses As Integer = 0
+        Dim pressing As Boolean
+        Dim press As EventHandler = Sub()
+                                        Dim setup As vellaLix.UI.SoloUsername = Application.OpenForms.OfType(Of vellaLix.UI.SoloUsername)().FirstOrDefault()
+                                        If setup Is Nothing OrElse pressing Then Return
+                                        presses += 1
+                                        If presses = 1 Then
+                                            setup.txtPwd1.Text = "secret"
+                                            setup.txtPwd2.Text = "secret"
+                                        ElseIf presses = 2 Then
+                                            stillOpen = setup.Visible
+                                            setup.txtFirst.Text = "Bea"
+                                            setup.txtLast.Text = "Jones"
+                                        End If
+                                        If presses <= 2 Then
+                                            ' One press at a time, as a user presses: its message is answered before the next.
+                                            pressing = True
+                                            setup.btnNext.PerformClick()
+                                            pressing = False
+                                        End If
+                                    End Sub
+        AddHandler Application.Idle, press
+        Dim result As DialogResult
+        Using setup As New vellaLix.UI.SoloUsername
+            result = setup.ShowDialog()
+        End Using
+        RemoveHandler Application.Idle, press
+        ProgramDomain.SetResult(ProgramDomain.Messages.Single(), stillOpen, result, New vellaLix.MPPresenter.LoginPresenter(New vellaLix.UI.LoginForm).GetUserList().Users(0).UserFullName)
+    End Sub
+
     ' J02: the start's login step shows the login; a wrong password is refused, the right one lets the
     ' user in, and the user, their rights and details are what every screen reads on My.Application.
     <Fact>

@@ -94,6 +94,30 @@ Public Class OptionsJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
+    ' J104: the bank details of Options are kept in the database: a first OK stores them, a second
+    ' changes them, and Options shows them again when it opens.
+    <Fact>
+    Public Sub BankDetails_AreStoredChangedAndShownAgain()
+        Assert.Equal(New Object() {"Second Bank", "062-000"}, ProgramDomain.Run(AddressOf SaveBankDetails))
+    End Sub
+
+    Private Shared Sub SaveBankDetails()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        For Each bank As String In {"First Bank", "Second Bank"}
+            WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                              options.teBankName.Text = bank
+                                                              options.teBSBNumber.Text = "062-000"
+                                                              options.btnOK.PerformClick()
+                                                          End Sub)
+            main.barbtnitmOptions.PerformClick()
+        Next
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          ProgramDomain.SetResult(options.teBankName.Text, options.teBSBNumber.Text)
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+    End Sub
+
     ' An error that no handler of Options catches is reported; Options then closes to a main window
     ' that is enabled again (Mono would end the program, leaving the main window disabled when its
     ' close is cancelled).

@@ -63,7 +63,8 @@ Partial Public Class InvoiceDetailsDataSet
         Me.tableInvoicesItems = New InvoicesItemsDataTable()
         MyBase.Tables.Add(Me.tableInvoicesItems)
         ' The invoice's items, by its GLGUID: the pieces' GetInvoicesItemsRows and the invoice screen's items list read it.
-        Me.relationGeneralLedger_InvoicesItems = New Global.System.Data.DataRelation("GeneralLedger_InvoicesItems", New Global.System.Data.DataColumn() {Me.tableGeneralLedger.GLGUIDColumn}, New Global.System.Data.DataColumn() {Me.tableInvoicesItems.GLGUIDColumn}, False)
+        ' Its constraint deletes an invoice's items with it, which the adapter's Delete writes before the invoice.
+        Me.relationGeneralLedger_InvoicesItems = New Global.System.Data.DataRelation("GeneralLedger_InvoicesItems", New Global.System.Data.DataColumn() {Me.tableGeneralLedger.GLGUIDColumn}, New Global.System.Data.DataColumn() {Me.tableInvoicesItems.GLGUIDColumn}, True)
         Me.Relations.Add(Me.relationGeneralLedger_InvoicesItems)
     End Sub
 

@@ -1563,3 +1563,14 @@ INSERT INTO [TemplateVariables] ([TemplateVariableID], [TemplateVariable], [Data
 INSERT INTO [TemplateVariables] ([TemplateVariableID], [TemplateVariable], [DatabaseField]) VALUES (10, '[LocationPhone]', 'LocationPhone');
 INSERT INTO [TemplateVariables] ([TemplateVariableID], [TemplateVariable], [DatabaseField]) VALUES (11, '[PractitionerFullName]', 'UserFullName');
 INSERT INTO [TemplateVariables] ([TemplateVariableID], [TemplateVariable], [DatabaseField]) VALUES (12, '[LocationReturnEmail]', 'LocationEmail');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (1, 'NT');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (2, 'NSW');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (3, 'VIC');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (4, 'QLD');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (5, 'SA');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (6, 'WA');
+INSERT INTO [StateRegion] ([StateID], [StateRegion]) VALUES (7, 'TAS');
+INSERT INTO [AddressType] ([AddressTypeGUID], [AddressType]) VALUES ('11d0407b-d914-4e09-83fb-70a85e5c9ced', 'Home');
+INSERT INTO [AddressType] ([AddressTypeGUID], [AddressType]) VALUES ('cb3b4dc9-a8e6-428c-a142-94efa7e8f95f', 'Work');
+INSERT INTO [PhoneType] ([PhoneTypeGUID], [IsMobilePhoneType], [PhoneType]) VALUES ('8dda4e67-3d58-4fdf-ac1a-175fa24b4f84', 0, 'Home');
+INSERT INTO [PhoneType] ([PhoneTypeGUID], [IsMobilePhoneType], [PhoneType]) VALUES ('34c527fe-4ade-4def-bbda-f1b16b928ee3', 0, 'Work');

@@ -222,11 +222,12 @@ Public Class MainWindowJobsTests
     End Sub
 
     ' J117: Client Import lists the rows whose suburb and postcode the program's list lacks and imports nothing;
-    ' once the pair is listed, the same file imports the client with its address, and a client window open
-    ' before the import shows the imported client by name (J13: so it is listed among the recent clients).
+    ' once the pair is added from that list (under the state its postcode names, in Australia), the same file
+    ' imports the client with its home address, and a client window open before the import shows the imported
+    ' client by name (J13: so it is listed among the recent clients).
     <Fact>
     Public Sub ClientImport_WaitsForTheSuburbsThenImportsTheClients()
-        Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton", "Jane Doe"}, ProgramDomain.Run(AddressOf ImportClients))
+        Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton VIC, Home", "Jane Doe"}, ProgramDomain.Run(AddressOf ImportClients))
     End Sub
 
     Private Shared Sub ImportClients()
@@ -237,22 +238,22 @@ Public Class MainWindowJobsTests
         main.barbtnitemClientImport.PerformClick()
         Dim import As vellaLix.UI.ClientImport = ProgramDomain.OpenForm(Of vellaLix.UI.ClientImport)()
         import.txtFile.Text = csv
+        vellaLix.UI.My.MyApplication.LANNEVEL.CountryCode = 61
         Dim listed As String = Nothing
         WhenOpen(Of vellaLix.UI.ClientImportErrors)(Sub(errors)
                                                         listed = errors.GridView1.GetRowCellDisplayText(0, errors.colError)
+                                                        errors.btneditAddSuburb.GetType().GetMethod("RaiseButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(errors.btneditAddSuburb, New Object() {errors.btneditAddSuburb, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(errors.btneditAddSuburb.Buttons(0))})
                                                         errors.Close()
                                                     End Sub)
         import.btnImport.PerformClick()
         Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
             Dim before As Integer = New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Client)(uow).Count
-            Dim carlton As New vellaLix.Data.Postcode(uow) With {.Suburb = "Carlton", .Postcode_ = "3053"}
-            uow.CommitChanges()
             import.btnImport.PerformClick()
             Using check As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
                 Dim client As vellaLix.Data.Client = New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Client)(check).Single()
                 Dim address As vellaLix.Data.Address = client.Addresses.Single()
                 main.GetClientView(client.ClientGUID)
-                ProgramDomain.SetResult(listed, before, String.Format("{0}: {1}, {2}", client.ClientFirstLastName, address.AddressLine1, address.Postcode.Suburb),
+                ProgramDomain.SetResult(listed, before, String.Format("{0}: {1}, {2} {3}, {4}", client.ClientFirstLastName, address.AddressLine1, address.Postcode.Suburb, address.Postcode.StateRegion.StateRegion, address.AddressType.AddressType_),
                                         main.pnlMRUClients.Controls.OfType(Of vellaLix.UI.AppMenuFileLabel)().Single().Text)
             End Using
         End Using

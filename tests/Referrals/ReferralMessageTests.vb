@@ -35,12 +35,8 @@ Namespace Referrals
 
         <Fact>
         Public Sub ReferralIsWrittenAsAPipeEncodedRefI12()
-            Dim home As Guid
-            Using uow As New UnitOfWork(XpoDefault.DataLayer)
-                Dim type As New vellaLix.Data.AddressType(uow) With {.AddressType_ = "Home"}
-                uow.CommitChanges()
-                home = type.AddressTypeGUID
-            End Using
+            ' The shipped "Home" address type.
+            Dim home As Guid = New UnitOfWork(XpoDefault.DataLayer).FindObject(Of vellaLix.Data.AddressType)(DevExpress.Data.Filtering.CriteriaOperator.Parse("AddressType_ = ?", "Home")).AddressTypeGUID
 
             Dim client As New ClientDetailsDataSet()
             Dim person As ClientDetailsDataSet.ClientRow = client.Client.NewClientRow()

@@ -144,6 +144,35 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(grid.GridView1.DataRowCount, String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J85: with Addresses ticked, a client's address is listed under its shipped type, with its state.
+    <Fact>
+    Public Sub ContactDetailsExport_ListsTheAddressUnderItsType()
+        Assert.Equal(New Object() {"1 Main St Fitzroy VIC", ""}, ProgramDomain.Run(AddressOf ExportAddresses))
+    End Sub
+
+    Private Shared Sub ExportAddresses()
+        Dim client As Guid = Guid.NewGuid()
+        Dim postcode As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, ?, ?)", client, "Amy", "Housed")
+        Execute("INSERT INTO [Postcode] ([PostcodeGUID], [Suburb], [Postcode], [StateID]) SELECT ?, ?, ?, [StateID] FROM [StateRegion] WHERE [StateRegion] = ?", postcode, "Fitzroy", "3065", "VIC")
+        Execute("INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1], [PostcodeGUID], [AddressTypeGUID]) SELECT ?, ?, ?, ?, [AddressTypeGUID] FROM [AddressType] WHERE [AddressType] = ?", Guid.NewGuid(), client, "1 Main St", postcode, "Home")
+        Dim clicked As Boolean
+        Dim export As EventHandler = Sub()
+                                         For Each form As vellaLix.UI.ContactDetailExportForm In Application.OpenForms.OfType(Of vellaLix.UI.ContactDetailExportForm)().ToList()
+                                             If clicked Then Return
+                                             clicked = True
+                                             form.chkAddress.Checked = True
+                                             form.btnOK.PerformClick()
+                                             form.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, export
+        ClickLink("Contact Details Export")
+        RemoveHandler Application.Idle, export
+        Dim row As System.Data.DataRow = DirectCast(ProgramDomain.OpenForm(Of vellaLix.UI.ContactDetailsExportGrid)().GridControl1.DataSource, System.Data.DataTable).Rows(0)
+        ProgramDomain.SetResult(String.Join(" ", row("HomeAddressLine1"), row("HomeSuburb"), row("HomeStateRegion")), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' J90: a custom SQL report on the reports bar runs its query.
     <Fact>
     Public Sub CustomReport_RunsItsQuery()
@@ -174,20 +203,52 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(Query("SELECT [Title] FROM [Titles] WHERE [Title] = 'Prof'").Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J91: the dashboard opens the user's copy of the template chosen.
+    ' J91: each dashboard opens from the user's copy of the shipped template, its data source given the
+    ' solo database's connection by the program's handler.
     <Fact>
-    Public Sub Dashboard_OpensTheUsersCopyOfTheTemplate()
-        Assert.Equal(New Object() {"Visits", True, ""}, ProgramDomain.Run(AddressOf OpenDashboard))
+    Public Sub Dashboard_OpensTheUsersCopyOfTheShippedTemplate()
+        Assert.Equal(New Object() {"Appointments|  Appointments|  Appointments by Practitioner", "Referrals|  Referrals|  Referrals by Month", "MsSqlCEConnectionParameters", True, ""}, ProgramDomain.Run(AddressOf OpenDashboard))
     End Sub
 
     Private Shared Sub OpenDashboard()
-        IO.Directory.CreateDirectory(IO.Path.Combine(ProgramDomain.Folder, "Dashboards"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(ProgramDomain.Folder, "1"))
-        IO.File.WriteAllText(IO.Path.Combine(ProgramDomain.Folder, "Dashboards", "Appointments.xml"), "<Dashboard><Title Text=""Visits"" /></Dashboard>")
         ClickLink("Dashboard")
         Dim viewer As vellaLix.UI.DashboardViewer = ProgramDomain.OpenForm(Of vellaLix.UI.DashboardViewer)()
         viewer.rgrpDashboard.EditValue = 0
-        ProgramDomain.SetResult(viewer.DashboardViewer1.Dashboard.Title, IO.File.Exists(IO.Path.Combine(ProgramDomain.Folder, "1", "Appointments.xml")), String.Join("|", ProgramDomain.Messages))
+        Dim appointments As String = viewer.DashboardViewer1.Text.Replace(Environment.NewLine, "|")
+        viewer.rgrpDashboard.EditValue = 1
+        ProgramDomain.SetResult(appointments, viewer.DashboardViewer1.Text.Replace(Environment.NewLine, "|"), viewer.DashboardViewer1.Connections.Single().GetType().Name,
+                                IO.File.Exists(IO.Path.Combine(ProgramDomain.Folder, "1", "Referrals.xml")), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' J99: a third party's details, edited from its list, are saved with its address and phone under the
+    ' shipped work types.
+    <Fact>
+    Public Sub ThirdPartyBillers_EditedDetailsAreSavedUnderTheWorkTypes()
+        Assert.Equal(New Object() {"Work", "Work", ""}, ProgramDomain.Run(AddressOf EditThirdParty))
+    End Sub
+
+    Private Shared Sub EditThirdParty()
+        Dim postcode As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [Postcode] ([PostcodeGUID], [Suburb], [Postcode]) VALUES (?, ?, ?)", postcode, "Fitzroy", "3065")
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), "Acme", "", 3)
+        Dim view As vellaLix.UI.ThirdPartyBillersView = OpenMaintenance("ThirdPartyBillersView").PanelControl1.Controls.OfType(Of vellaLix.UI.ThirdPartyBillersView)().First()
+        Dim edited As Boolean
+        Dim edit As EventHandler = Sub()
+                                       For Each form As vellaLix.UI.ThirdPartyAddition In Application.OpenForms.OfType(Of vellaLix.UI.ThirdPartyAddition)().ToList()
+                                           If edited Then Return
+                                           edited = True
+                                           form.AddressLine1TextEdit.Text = "1 Work St"
+                                           form.PostcodeIDLookUpEdit.EditValue = postcode
+                                           form.PhoneNoTextEdit.Text = "9999 0000"
+                                           form.btnOK.PerformClick()
+                                           form.Close()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, edit
+        view.btnEdit.GetType().GetMethod("RaiseButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view.btnEdit, New Object() {view.btnEdit, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(view.btnEdit.Buttons(0))})
+        RemoveHandler Application.Idle, edit
+        Dim types As System.Data.DataTable = Query("SELECT t.[AddressType], p.[PhoneType] FROM [Address] a INNER JOIN [AddressType] t ON t.[AddressTypeGUID] = a.[AddressTypeGUID] INNER JOIN [Phone] ph ON ph.[ClientGUID] = a.[ClientGUID] INNER JOIN [PhoneType] p ON p.[PhoneTypeGUID] = ph.[PhoneTypeGUID]")
+        ProgramDomain.SetResult(types.Rows(0)(0), CStr(types.Rows(0)(1)).Trim(), String.Join("|", ProgramDomain.Messages))
     End Sub
 
     ' J98 referrers, J100 custom lists, J101 snippets, J102 task templates,

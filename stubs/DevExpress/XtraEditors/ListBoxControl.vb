@@ -72,6 +72,14 @@ Namespace DevExpress.XtraEditors
         ' Multiple selection is kept as a plain property: the checks are the selection shown.
         Public Shadows Property SelectionMode As SelectionMode
 
+        ' The values of the checked items: an item's Value, or a bound list's checked rows.
+        Public Shadows ReadOnly Property CheckedItems As IList
+            Get
+                If Items.Count = 0 Then Return MyBase.CheckedItems.Cast(Of Object)().ToList()
+                Return Items.Where(Function(i) i.CheckState = CheckState.Checked).Select(Function(i) i.Value).ToList()
+            End Get
+        End Property
+
         Private Sub FillList()
             _filling = True
             MyBase.Items.Clear()

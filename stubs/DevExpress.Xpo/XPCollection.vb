@@ -49,6 +49,7 @@ Namespace DevExpress.Xpo
 
     Public MustInherit Class XPBaseCollection
         Inherits XPBindingListBase
+        Implements ICancelAddNew
 
         Private _session As Session
         Private _objectType As Type
@@ -233,6 +234,10 @@ Namespace DevExpress.Xpo
                 Dim reference As XPMemberInfo = AssociationMember.GetAssociatedMember()
                 If reference.GetValue(theObject) Is _owner Then reference.SetValue(theObject, Nothing)
             End If
+            If theObject Is _addedNew Then
+                _addedNew = Nothing
+                If Session.IsNewObject(theObject) Then Session.Delete(theObject)
+            End If
             If DeleteObjectOnRemove Then Session.Delete(theObject)
         End Sub
 
@@ -264,8 +269,21 @@ Namespace DevExpress.Xpo
         Public Overrides Function AddNew() As Object
             Dim created As Object = ObjectClassInfo.CreateNewObject(Session)
             Add(created)
+            _addedNew = created
             Return created
         End Function
+
+        ' The object AddNew gave, until it is kept (EndNew) or given up (CancelNew, or removed as a binding source
+        ' gives it up): given up, it leaves the collection and its session, and is never saved.
+        Private _addedNew As Object
+
+        Private Sub CancelNew(ByVal itemIndex As Integer) Implements ICancelAddNew.CancelNew
+            If _addedNew IsNot Nothing AndAlso itemIndex >= 0 AndAlso itemIndex < Items.Count AndAlso Items(itemIndex) Is _addedNew Then Remove(_addedNew)
+        End Sub
+
+        Private Sub EndNew(ByVal itemIndex As Integer) Implements ICancelAddNew.EndNew
+            If itemIndex >= 0 AndAlso itemIndex < Items.Count AndAlso Items(itemIndex) Is _addedNew Then _addedNew = Nothing
+        End Sub
 
         ''' <summary>The columns: the class's own public properties, or those DisplayableProperties names.</summary>
         Public Overrides Function GetItemProperties(ByVal listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection

@@ -89,4 +89,35 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(folded, view.dockPanelWaitingList.Visible)
     End Sub
 
+    ' J21: a client added through the waiting list's new-item row is stored with the note typed for them; a new-item
+    ' row nothing is entered in is not stored as the focus leaves the list, which saves it.
+    <Fact>
+    Public Sub WaitingList_OnlyTheRowEnteredIsStored()
+        Assert.Equal(New Object() {1, "Prefers mornings"}, ProgramDomain.Run(AddressOf AddToTheWaitingList))
+    End Sub
+
+    Private Shared Sub AddToTheWaitingList()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Jo', 'Bloggs', 1)", Guid.NewGuid().ToString())
+        End Using
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        view.dockPanelWaitingList.Show()
+        Dim grid As DevExpress.XtraGrid.GridControl = view.grdWaitList
+        Dim band As New MouseEventArgs(MouseButtons.Left, 1, 40, grid.ColumnHeadersHeight - 4, 0)
+        Dim press As Reflection.MethodInfo = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        press.Invoke(grid, New Object() {band})
+        Dim clients As DevExpress.XtraEditors.LookUpEdit = grid.Controls.OfType(Of DevExpress.XtraEditors.LookUpEdit)().Single()
+        clients.SelectedIndex = clients.FindStringExact("Jo Bloggs")
+        grid.CurrentCell = grid.CurrentRow.Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is view.colWaitingListNotes).Index)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = "Prefers mornings"
+        press.Invoke(grid, New Object() {band})
+        Dim leave As Reflection.MethodInfo = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        leave.Invoke(grid, New Object() {EventArgs.Empty})
+        leave.Invoke(view.dockPanelWaitingList, New Object() {EventArgs.Empty})
+        Dim stored As DataTable = Query("SELECT [WaitingListNotes] FROM [WaitingList]")
+        ProgramDomain.SetResult(stored.Rows.Count, stored.Rows(0)(0))
+    End Sub
+
 End Class

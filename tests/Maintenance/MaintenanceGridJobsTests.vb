@@ -124,6 +124,43 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(accepted, saved(0), saved(1), CBool(saved(2)), IsDBNull(saved(3)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J98: a click on the referrers' new-item row that nothing is typed in, left for Apply, stores no referrer.
+    <Fact>
+    Public Sub Referrers_AnUntouchedNewItemRowIsNotStored()
+        Assert.Equal(New Object() {0, 0}, ProgramDomain.Run(AddressOf LeaveANewReferrerRow))
+    End Sub
+
+    Private Shared Sub LeaveANewReferrerRow()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("ReferrersMainView")
+        Dim list As vellaLix.UI.ReferrersMainView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.ReferrersMainView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        MouseDown(grid, New MouseEventArgs(MouseButtons.Left, 1, 40, grid.ColumnHeadersHeight - 4, 0))
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {EventArgs.Empty})
+        host.btnApply.PerformClick()
+        ProgramDomain.SetResult(grid.RowCount, Query("SELECT [ReferrerGUID] FROM [Referrers]").Rows.Count)
+    End Sub
+
+    ' J93: a list exported to Excel is an Open XML workbook with the list's column captions and rows.
+    <Fact>
+    Public Sub TaskTemplates_TheExportIsAWorkbookOfTheList()
+        Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf ExportTaskTemplates))
+    End Sub
+
+    Private Shared Sub ExportTaskTemplates()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [TaskTemplate] ([TaskTemplateGUID], [Name], [DefaultDelay]) VALUES (?, 'Recall', 7)", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("TaskTemplatesView")
+        Dim file As String = IO.Path.Combine(ProgramDomain.Folder, "Task Templates.xlsx")
+        host.PanelControl1.Controls.OfType(Of vellaLix.UI.TaskTemplateView)().First().ExcelExport(file)
+        Using book As DocumentFormat.OpenXml.Packaging.SpreadsheetDocument = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Open(file, False)
+            Dim rows As List(Of List(Of String)) = book.WorkbookPart.WorksheetParts.Single().Worksheet.Descendants(Of DocumentFormat.OpenXml.Spreadsheet.Row)().
+                Select(Function(r) r.Elements(Of DocumentFormat.OpenXml.Spreadsheet.Cell)().Select(Function(c) c.InnerText).ToList()).ToList()
+            ProgramDomain.SetResult(rows(0).Contains("Task Name"), rows.Count = 2 AndAlso rows(1).Contains("Recall"))
+        End Using
+    End Sub
+
     ' J100: a custom list's item renamed in its grid is saved by Apply.
     <Fact>
     Public Sub CustomListItems_ARenamedItemIsSaved()

@@ -9,6 +9,7 @@ Imports System.Windows.Forms
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
+Imports Sheet = DocumentFormat.OpenXml.Spreadsheet
 
 Namespace DevExpress.XtraGrid
     Public Class GridLevelNode
@@ -159,26 +160,26 @@ Namespace DevExpress.XtraGrid
             link.Print()
         End Sub
 
-        ' The shown columns and rows written as a spreadsheet file (SpreadsheetML, which Excel opens).
+        ' The shown columns and rows written as an Excel workbook (Open XML, through DocumentFormat.OpenXml): a row of
+        ' column captions, then one text cell for each value the grid shows.
         Public Sub ExportToXlsx(ByVal path As String)
-            Dim doc As New System.Xml.Linq.XDocument()
-            Dim ss As System.Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
-            Dim table As New System.Xml.Linq.XElement(ss + "Table")
-            Dim header As New System.Xml.Linq.XElement(ss + "Row")
-            For Each c As DataGridViewColumn In Columns
-                If c.Visible Then header.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), c.HeaderText)))
-            Next
-            table.Add(header)
+            Dim shown = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+            Dim data As New Sheet.SheetData(SheetRow(shown.Select(Function(c) c.HeaderText)))
             For i = 0 To BoundRowCount - 1
-                Dim row As New System.Xml.Linq.XElement(ss + "Row")
-                For Each c As DataGridViewColumn In Columns
-                    If c.Visible Then row.Add(New System.Xml.Linq.XElement(ss + "Cell", New System.Xml.Linq.XElement(ss + "Data", New System.Xml.Linq.XAttribute(ss + "Type", "String"), Convert.ToString(Rows(i).Cells(c.Index).FormattedValue))))
-                Next
-                table.Add(row)
+                Dim row = Rows(i)
+                If row.Visible Then data.Append(SheetRow(shown.Select(Function(c) Convert.ToString(row.Cells(c.Index).FormattedValue))))
             Next
-            doc.Add(New System.Xml.Linq.XElement(ss + "Workbook", New System.Xml.Linq.XElement(ss + "Worksheet", New System.Xml.Linq.XAttribute(ss + "Name", "Sheet1"), table)))
-            doc.Save(path)
+            Using book = DocumentFormat.OpenXml.Packaging.SpreadsheetDocument.Create(path, DocumentFormat.OpenXml.SpreadsheetDocumentType.Workbook)
+                Dim workbook = book.AddWorkbookPart()
+                Dim worksheet = workbook.AddNewPart(Of DocumentFormat.OpenXml.Packaging.WorksheetPart)()
+                worksheet.Worksheet = New Sheet.Worksheet(data)
+                workbook.Workbook = New Sheet.Workbook(New Sheet.Sheets(New Sheet.Sheet() With {.Id = workbook.GetIdOfPart(worksheet), .SheetId = 1UI, .Name = "Sheet1"}))
+            End Using
         End Sub
+
+        Private Shared Function SheetRow(ByVal texts As IEnumerable(Of String)) As Sheet.Row
+            Return New Sheet.Row(texts.Select(Function(t) New Sheet.Cell(New Sheet.InlineString(New Sheet.Text(t))) With {.DataType = Sheet.CellValues.InlineString}))
+        End Function
 
         Public Sub BeginUpdate()
             SuspendLayout()
@@ -281,7 +282,22 @@ Namespace DevExpress.XtraGrid
                 MultiSelect = g.OptionsSelection.MultiSelect
                 MyBase.ReadOnly = Not g.OptionsBehavior.Editable OrElse g.OptionsBehavior.ReadOnly
             End If
+            FitColumns()
             UpdateNewItemRow()
+        End Sub
+
+        ' With ColumnAutoWidth the columns share the grid's width in the proportions of their widths; without it each
+        ' keeps its own.
+        Friend Sub FitColumns()
+            Dim g = TryCast(_mainView, GridView)
+            If g Is Nothing Then Return
+            For Each gc As DataGridViewColumn In Columns
+                Dim c = TryCast(gc.Tag, GridColumn)
+                If c Is Nothing Then Continue For
+                gc.FillWeight = Math.Max(1, c.Width)
+                gc.AutoSizeMode = If(g.OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnMode.Fill, DataGridViewAutoSizeColumnMode.NotSet)
+                If Not g.OptionsView.ColumnAutoWidth Then gc.Width = c.Width
+            Next
         End Sub
 
         Friend Sub PopulateViewColumns(ByVal v As ColumnView)
@@ -577,18 +593,23 @@ Namespace DevExpress.XtraGrid
         End Function
 
         ' The places of a button editor's shown buttons in a cell: they share the cell when it has no text box,
-        ' else they stand at its right as wide as their captions.
+        ' else they stand at its right, each as wide as it is given or as its image or caption, and the text has the rest.
         Private Function ButtonPlaces(ByVal bounds As System.Drawing.Rectangle, ByVal editor As XtraEditors.Repository.RepositoryItem) As List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
             Dim shown = editor.Buttons.Where(Function(b) b.Visible).ToList()
             Dim places As New List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle))
             Dim right = bounds.Right
             For i = shown.Count - 1 To 0 Step -1
                 Dim width = If(editor.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor, bounds.Width \ shown.Count,
-                               If(shown(i).Width > 0, shown(i).Width, TextRenderer.MeasureText(ButtonText(shown(i)), Font).Width + 10))
+                               If(shown(i).Width > 0, shown(i).Width, If(ButtonImage(shown(i)) IsNot Nothing, ButtonImage(shown(i)).Width, TextRenderer.MeasureText(ButtonText(shown(i)), Font).Width) + 6))
                 right -= width
                 places.Insert(0, New KeyValuePair(Of XtraEditors.Controls.EditorButton, System.Drawing.Rectangle)(shown(i), New System.Drawing.Rectangle(right + 1, bounds.Y + 1, width - 2, bounds.Height - 3)))
             Next
             Return places
+        End Function
+
+        ' A glyph button shows its image.
+        Private Shared Function ButtonImage(ByVal button As XtraEditors.Controls.EditorButton) As System.Drawing.Image
+            Return If(button.Kind = XtraEditors.Controls.ButtonPredefines.Glyph, button.Image, Nothing)
         End Function
 
         Private Shared Function ButtonText(ByVal button As XtraEditors.Controls.EditorButton) As String
@@ -608,7 +629,14 @@ Namespace DevExpress.XtraGrid
                 TextRenderer.DrawText(g, text, Font, textArea, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             End If
             For Each place In places
-                ButtonRenderer.DrawButton(g, place.Value, ButtonText(place.Key), Font, False, If(place.Key.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
+                Dim state = If(place.Key.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled)
+                Dim image = ButtonImage(place.Key)
+                If image Is Nothing Then
+                    ButtonRenderer.DrawButton(g, place.Value, ButtonText(place.Key), Font, False, state)
+                Else
+                    ButtonRenderer.DrawButton(g, place.Value, False, state)
+                    g.DrawImage(image, place.Value.X + (place.Value.Width - image.Width) \ 2, place.Value.Y + (place.Value.Height - image.Height) \ 2, image.Width, image.Height)
+                End If
             Next
         End Sub
 
@@ -775,10 +803,8 @@ Namespace DevExpress.XtraGrid
                 Dim row = CurrentCellAddress.Y
                 Dim item = RowItem(row)
                 If v Is Nothing OrElse item Is Nothing OrElse (item IsNot _newItem AndAlso item IsNot _editedItem) Then Return True
-                ' A row from the new-item row that nothing was entered in (an empty text is nothing) is dropped, as the
-                ' grid's own new row is.
-                If item Is _newItem AndAlso _newItemValues IsNot Nothing AndAlso ItemValues(item).Zip(_newItemValues,
-                        Function(a, b) Object.Equals(a, b) OrElse (XtraEditors.IsEmpty(a) AndAlso XtraEditors.IsEmpty(b))).All(Function(same) same) Then
+                ' A row from the new-item row that nothing was entered in is dropped, as the grid's own new row is.
+                If IsUntouchedNewItem(item) Then
                     CancelRowEdit()
                     Return True
                 End If
@@ -792,6 +818,19 @@ Namespace DevExpress.XtraGrid
                 _leavingRow = False
             End Try
         End Function
+
+        ' A row from the new-item row whose values are still those InitNewRow left (an empty text is nothing).
+        Private Function IsUntouchedNewItem(ByVal item As Object) As Boolean
+            Return item IsNot Nothing AndAlso item Is _newItem AndAlso _newItemValues IsNot Nothing AndAlso ItemValues(item).Zip(_newItemValues,
+                Function(a, b) Object.Equals(a, b) OrElse (XtraEditors.IsEmpty(a) AndAlso XtraEditors.IsEmpty(b))).All(Function(same) same)
+        End Function
+
+        ' An untouched row from the new-item row is given up as the focus leaves the grid, before the Leave handlers
+        ' of the grid's containers (which may save the list) run.
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            If Not IsCurrentCellDirty AndAlso IsUntouchedNewItem(RowItem(CurrentCellAddress.Y)) Then CancelRowEdit()
+            MyBase.OnLeave(e)
+        End Sub
 
         ' The values of a row's fields (lists left out).
         Private Function ItemValues(ByVal item As Object) As Object()
@@ -904,6 +943,28 @@ Namespace DevExpress.XtraGrid
             MyBase.OnKeyDown(e)
             _mainView?.OnGridKeyDown(e)
         End Sub
+
+        ' A key typed into a cell starts its editor and goes into it. The characters that come while the editor is
+        ' being started (a ShowingEditor handler may run the message loop) are kept and given to it once it is open.
+        Private _startingEditor As Boolean
+        Private ReadOnly _keptCharacters As New List(Of Message)
+
+        Protected Overrides Function ProcessKeyEventArgs(ByRef m As Message) As Boolean
+            Const WM_KEYDOWN As Integer = &H100, WM_CHAR As Integer = &H102
+            If _startingEditor AndAlso m.Msg = WM_CHAR Then _keptCharacters.Add(m) : Return True
+            If m.Msg <> WM_KEYDOWN OrElse IsCurrentCellInEditMode OrElse _startingEditor Then Return MyBase.ProcessKeyEventArgs(m)
+            _startingEditor = True
+            Try
+                Return MyBase.ProcessKeyEventArgs(m)
+            Finally
+                _startingEditor = False
+                Dim kept = _keptCharacters.ToArray()
+                _keptCharacters.Clear()
+                For Each character In kept
+                    MyBase.ProcessKeyEventArgs(character)
+                Next
+            End Try
+        End Function
 
         ' A click on the new-item row's band adds a row (the header under it is not clicked).
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)

@@ -31,7 +31,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowColumnHeaders As Boolean = True
         Public Property ShowHorizontalLines As DefaultBoolean
         Public Property ShowVerticalLines As DefaultBoolean
-        Public Property ColumnAutoWidth As Boolean = True
+        Private _columnAutoWidth As Boolean = True
+
+        ' The grid's columns fill its width (or keep their own) as soon as this is set.
+        Public Property ColumnAutoWidth As Boolean
+            Get
+                Return _columnAutoWidth
+            End Get
+            Set(ByVal value As Boolean)
+                _columnAutoWidth = value
+                View?.GridControl?.FitColumns()
+            End Set
+        End Property
         Public Property EnableAppearanceEvenRow As Boolean
         Public Property EnableAppearanceOddRow As Boolean
         Private _newItemRowPosition As NewItemRowPosition

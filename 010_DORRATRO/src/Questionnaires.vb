@@ -73,11 +73,20 @@ Public Class DASS21
         Return total
     End Function
 
+    Public Overrides Sub LoadConsultation(ByRef ConsultationRow As vellaLix.MPBF.ConsultationDataSet.ConsultationRow, ByRef ClientName As String)
+        MyBase.LoadConsultation(ConsultationRow, ClientName)
+        ShowTotals()
+    End Sub
+
+    Private Sub ShowTotals()
+        _totals.Text = String.Format("Depression {0}, Anxiety {1}, Stress {2}", SubscaleScore("D"c), SubscaleScore("A"c), SubscaleScore("S"c))
+    End Sub
+
     Protected Overrides Sub Recorded()
         _consultationRow.Item(Fields(1)) = SubscaleScore("D"c)
         _consultationRow.Item(Fields(2)) = SubscaleScore("A"c)
         _consultationRow.Item(Fields(3)) = SubscaleScore("S"c)
-        _totals.Text = String.Format("Depression {0}, Anxiety {1}, Stress {2}", SubscaleScore("D"c), SubscaleScore("A"c), SubscaleScore("S"c))
+        ShowTotals()
     End Sub
 End Class
 

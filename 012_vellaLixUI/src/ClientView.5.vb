@@ -474,7 +474,9 @@ Partial Public Class ClientView
                             ' Fixed names let saved layouts refer to the same item and control
                             ' every time.
                             layoutItem.Control.Name = String.Format("{0}Control", itemName)
-                            layoutItem.RestoreFromCustomization(tbpBodyChart)
+                            ' Into the tab page of that name: in the first window the layout upgrade adds it
+                            ' as a new page, not the designer's hidden tbpBodyChart.
+                            layoutItem.RestoreFromCustomization(tbcClient.TabPages.FindByName("tbpBodyChart"))
                         Else
                             BodyChart.pageImageViewer.Images.ClearAndDisposeItems()
                             BodyChart.LoadClient(presenter.LocalSaveLocation)

@@ -240,16 +240,104 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(contact(0), contact(1).ToString().Split(CChar(vbCr))(0), IO.File.Exists(IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString(), "Test-results-for-Jane.eml")))
     End Sub
 
-    ' J49-J57: for a psychology practice the client screen hosts the assessment panels (HoNOS among them).
+    ' J49-J57: for a psychology practice the client screen shows each assessment panel on its page of the
+    ' consultation; K10 and DASS-21 answers are scored and saved, and shown again with their scores when the
+    ' record is reopened.
     <Fact>
     Public Sub ClientScreen_HostsThePracticesAssessmentPanels()
-        Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowPsychologyClient))
+        Assert.Equal(New Object() {True, "K10 score: 6", True, "Depression 2, Anxiety 6, Stress 4", "6 2 6 4", ""}, ProgramDomain.Run(AddressOf AnswerAndReopenAssessments))
     End Sub
 
-    Private Shared Sub ShowPsychologyClient()
+    Private Shared Sub AnswerAndReopenAssessments()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim appointment As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.LoadAppointment(appointment)
+        Dim k10 = ShowPanel(Of DORRATRO.K10)(record)
+        Dim k10Answers = k10.Controls(0).Controls.OfType(Of DORRATRO.rbK10)().ToList()
+        For i = 0 To 2
+            k10Answers(i).rgrpK10.EditValue = CDec(3 - i)
+        Next
+        Dim dass21 = ShowPanel(Of DORRATRO.DASS21)(record)
+        Dim dassAnswers = dass21.Controls(0).Controls.OfType(Of DORRATRO.rbDASS21)().ToList()
+        dassAnswers(0).RadioGroup1.EditValue = 4
+        dassAnswers(1).RadioGroup1.EditValue = 6
+        dassAnswers(2).RadioGroup1.EditValue = 2
+        record.barbtnitmSave.PerformClick()
+        record.Close()
+
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        Dim reopened As vellaLix.UI.ClientForm = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+        reopened.cControl.LoadAppointment(appointment)
+        k10 = ShowPanel(Of DORRATRO.K10)(reopened)
+        Dim k10Shown As Boolean = k10.Visible
+        Dim k10Score As String = k10.Controls(0).Controls.OfType(Of DevExpress.XtraEditors.LabelControl)().Last().Text
+        dass21 = ShowPanel(Of DORRATRO.DASS21)(reopened)
+        Dim saved As DataRow = Query("SELECT [CNumeric64], [CNumeric61], [CNumeric62], [CNumeric63] FROM [Consultation]").Rows(0)
+        ProgramDomain.SetResult(k10Shown, k10Score, dass21.Visible, dass21.Controls(0).Controls.OfType(Of DevExpress.XtraEditors.LabelControl)().Last().Text,
+                                String.Join(" ", saved.ItemArray.Select(Function(v) CInt(v))), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' J45: Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back
+    ' on its own page.
+    <Fact>
+    Public Sub ResetClientLayout_PutsAMovedPanelBackOnItsPage()
+        Assert.Equal(New Object() {"Consultation Details", "DASS (21)", True}, ProgramDomain.Run(AddressOf ResetAMovedPanel))
+    End Sub
+
+    Private Shared Sub ResetAMovedPanel()
         vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
         Dim record As vellaLix.UI.ClientForm = OpenClient()
-        ProgramDomain.SetResult(record.cControl.ClientLayout.Controls.OfType(Of DORRATRO.HONOS)().Any())
+        Dim item = record.cControl.ClientLayout.Items.FindByName("DASS21LayoutItem")
+        item.HideToCustomization()
+        item.RestoreFromCustomization(record.cControl.grpConsultationDetails)
+        Dim movedTo As String = item.Parent.Text
+        record.cControl.ResetLayout()
+        ProgramDomain.SetResult(movedTo, item.Parent.Text, ShowPanel(Of DORRATRO.DASS21)(record).Visible)
     End Sub
+
+    ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
+    ' Chart page) shows the body chart on that page; the picture added there is shown when the record is reopened.
+    <Fact>
+    Public Sub BodyChart_ShowsOnItsPageAndKeepsItsPicture()
+        Assert.Equal(New Object() {True, True, ""}, ProgramDomain.Run(AddressOf AddABodyChartPicture))
+    End Sub
+
+    Private Shared Sub AddABodyChartPicture()
+        Dim picture As String = IO.Path.Combine(ProgramDomain.Folder, "body.png")
+        Using bitmap As New Drawing.Bitmap(40, 60)
+            bitmap.Save(picture)
+        End Using
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowBodyChart = True
+        vellaLix.UI.My.MyApplication.LANNEVEL.DefaultBodyChart = picture
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim bodyChart As vellaLix.UI.BodyChart = ShowBodyChart(record)
+        Dim shown As Boolean = bodyChart.Visible
+        bodyChart.btnOpen.PerformClick()
+        record.Close()
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        bodyChart = ShowBodyChart(ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)())
+        ProgramDomain.SetResult(shown, bodyChart.pageImageViewer.Image IsNot Nothing, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    Private Shared Function ShowBodyChart(ByVal record As vellaLix.UI.ClientForm) As vellaLix.UI.BodyChart
+        record.cControl.tbcClient.SelectedTabPage = record.cControl.tbcClient.TabPages.FindByName("tbpBodyChart")
+        Application.DoEvents()
+        Return record.cControl.ClientLayout.Controls.OfType(Of vellaLix.UI.BodyChart)().Single()
+    End Function
+
+    ' The client screen's panel of the given type, its page of the consultation's tabs picked as a user picks them.
+    Private Shared Function ShowPanel(Of T As Control)(ByVal record As vellaLix.UI.ClientForm) As T
+        Dim panel As T = record.cControl.ClientLayout.Controls.OfType(Of T)().Single()
+        Dim item = record.cControl.ClientLayout.Items.OfType(Of DevExpress.XtraLayout.LayoutControlItem)().Single(Function(i) i.Control Is panel)
+        record.cControl.tbcClient.SelectedTabPage = record.cControl.tbpAppointments
+        record.cControl.grpConsultationLayout.SelectedTabPage = item.Parent
+        Application.DoEvents()
+        Return panel
+    End Function
 
 End Class

@@ -1,5 +1,6 @@
 ' Stand-in for DevExpress.XtraEditors.XtraForm: a Windows Forms Form with a plain look-and-feel setting. A key that is the
-' shortcut of an item of its ribbon clicks the item, pressed in the form or in a window inside it (an MDI child).
+' shortcut of an item of its ribbon clicks the item, pressed in the form or in a window inside it (an MDI child). As it
+' closes, only its focused control is validated, as on Windows (Mono validates every control).
 Imports System.Windows.Forms
 Imports DevExpress.LookAndFeel
 
@@ -19,6 +20,20 @@ Namespace DevExpress.XtraEditors
                 End If
             Next
             Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
+        ' Mono's close validates every control, so an editor bound to a row that code has changed since would write its
+        ' old value back; Windows validates the focused control only (Mono's Validate does nothing).
+        Public Overrides Function ValidateChildren() As Boolean
+            Dim focused As Control = Me
+            While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
+                focused = CType(focused, ContainerControl).ActiveControl
+            End While
+            If focused Is Me OrElse Not focused.CausesValidation Then Return True
+            Dim e As New System.ComponentModel.CancelEventArgs()
+            GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(focused, New Object() {e})
+            If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(focused, New Object() {EventArgs.Empty})
+            Return Not e.Cancel
         End Function
     End Class
 End Namespace

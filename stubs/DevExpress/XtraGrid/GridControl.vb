@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraGrid.GridControl: a Windows Forms DataGridView that shows its DataSource through its
-' MainView: one grid column per visible view column (all of the source's fields when the view has none), and answers the
-' view's questions about the focused row and cell values. The row handle of a row is its index in the grid.
+' MainView: one grid column per visible view column (a card view's: those its cards show; all of the source's fields
+' when the view has none), and answers the view's questions about the focused row and cell values. The row handle of a
+' row is its index in the grid; a new data source focuses its first row.
 ' Rows are added through the new-item row (a band under the column headers) or the embedded navigator; a row the
 ' user changed is validated (ValidateRow) before the focus leaves it or the grid, and then posted (RowUpdated).
 ' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons.
@@ -227,6 +228,8 @@ Namespace DevExpress.XtraGrid
                     RemoveHandler previous.DataSourceChanged, AddressOf BoundListChanged
                     RemoveHandler previous.DataMemberChanged, AddressOf BoundListChanged
                 End If
+                ' The focus passes rows of the old list on its way: the view's focused row is where it ends, in the new list.
+                _rebinding = True
                 MyBase.DataSource = value
                 Dim source As BindingSource = TryCast(value, BindingSource)
                 If source IsNot Nothing Then
@@ -234,6 +237,9 @@ Namespace DevExpress.XtraGrid
                     AddHandler source.DataMemberChanged, AddressOf BoundListChanged
                 End If
                 ApplyColumns()
+                _rebinding = False
+                _lastRow = InvalidRowHandle
+                ReportFocusedRow()
             End Set
         End Property
 
@@ -266,14 +272,21 @@ Namespace DevExpress.XtraGrid
             ' A view without columns shows every field of the source, as the grid's own columns.
             AutoGenerateColumns = v.Columns.Count = 0
             If AutoGenerateColumns Then Return
+            ' While the columns are made again the grid's focus passes rows that are not the view's focused row.
+            Dim outer = _rebinding
+            _rebinding = True
             Columns.Clear()
-            For Each c In v.VisibleColumns
-                Dim gc As New DataGridViewTextBoxColumn() With {.DataPropertyName = c.FieldName, .HeaderText = c.GetCaption(),
-                    .Name = If(c.Name, c.FieldName), .Width = c.Width, .Tag = c,
-                    .ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly}
+            ' A card view shows the columns whose fields its cards hold (not among its hidden items); a picture column its pictures.
+            Dim cards = TryCast(v, Views.Layout.LayoutView)
+            For Each c In If(cards Is Nothing, v.VisibleColumns, v.Columns.OfType(Of LayoutViewColumn)().Where(Function(l) Not cards.HiddenItems.Contains(l.LayoutViewField)).Cast(Of GridColumn)().ToList())
+                Dim gc As DataGridViewColumn = If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemPictureEdit, New DataGridViewImageColumn() With {.ImageLayout = DataGridViewImageCellLayout.Zoom}, New DataGridViewTextBoxColumn())
+                gc.DataPropertyName = c.FieldName : gc.HeaderText = c.GetCaption() : gc.Name = If(c.Name, c.FieldName) : gc.Width = c.Width : gc.Tag = c
+                gc.ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
                 If c.DisplayFormat.FormatString <> "" Then gc.DefaultCellStyle.Format = c.DisplayFormat.FormatString
                 Columns.Add(gc)
             Next
+            _rebinding = outer
+            If Not outer Then ReportFocusedRow()
             If TypeOf v Is GridView Then
                 Dim g = CType(v, GridView)
                 RowHeadersVisible = g.OptionsView.ShowIndicator
@@ -419,6 +432,12 @@ Namespace DevExpress.XtraGrid
 
         Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
+            If Not _rebinding Then ReportFocusedRow()
+        End Sub
+
+        Private _rebinding As Boolean
+
+        Private Sub ReportFocusedRow()
             Dim current = FocusedRowIndex
             If current <> _lastRow Then
                 Dim previous = _lastRow

@@ -3,7 +3,8 @@
 ' does not fit. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
 ' tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
-' (its control below the group's) or hides a shown one, and a saved layout keeps each shown item's group and place; the
+' (its control below the group's) or hides a shown one, and a right-click on a shown one gives the layout's menu (Rename);
+' a saved layout keeps each shown item's group and place, and restoring it puts each item in the group it names; the
 ' print preview prints the layout as a picture. Appearance and customization settings are plain.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
@@ -799,6 +800,8 @@ Namespace DevExpress.XtraLayout
                 If LayoutValue(element, "Text") IsNot Nothing Then item.Text = LayoutValue(element, "Text")
                 If LayoutValue(element, "Visibility") IsNot Nothing Then item.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), LayoutValue(element, "Visibility")), LayoutVisibility)
                 Dim hidden As Boolean = CBool(If(LayoutValue(element, "Hidden"), "False"))
+                ' An item the layout puts in another group leaves the one it is in, to be restored into that group below.
+                If Not hidden AndAlso TypeOf parent Is LayoutGroup AndAlso item.Parent IsNot Nothing AndAlso item.Parent IsNot parent AndAlso Not item.IsHidden Then item.HideToCustomization()
                 If hidden AndAlso Not item.IsHidden Then item.HideToCustomization()
                 If Not hidden AndAlso item.IsHidden Then
                     If TypeOf parent Is LayoutGroup Then item.RestoreFromCustomization(CType(parent, LayoutGroup)) Else item.RestoreFromCustomization()
@@ -879,11 +882,31 @@ Namespace DevExpress.XtraLayout
                                            CType(shownList.SelectedItem, KeyValuePair(Of String, BaseLayoutItem)).Value.HideToCustomization()
                                            fill()
                                        End Sub
+                ' A right-click on a layout item shows the layout's menu for it (PopupMenuShowing, in customization mode):
+                ' Rename gives the item the caption typed.
+                AddHandler shownList.MouseUp, Sub(sender, e)
+                                                  Dim index As Integer = shownList.IndexFromPoint(e.Location)
+                                                  If e.Button <> MouseButtons.Right OrElse index < 0 Then Return
+                                                  shownList.SelectedIndex = index
+                                                  Dim item As BaseLayoutItem = CType(shownList.SelectedItem, KeyValuePair(Of String, BaseLayoutItem)).Value
+                                                  Dim rename As New DevExpress.Utils.Menu.DXMenuItem(Localization.LayoutLocalizer.Active.GetLocalizedString(Localization.LayoutStringId.MenuItemRename),
+                                                                                    Sub()
+                                                                                        Dim text As String = Microsoft.VisualBasic.Interaction.InputBox("Caption", rename.Caption, item.Text)
+                                                                                        If text <> "" Then item.Text = text : fill()
+                                                                                    End Sub)
+                                                  Dim args As New PopupMenuShowingEventArgs With {.Menu = New DevExpress.Utils.Menu.DXPopupMenu()}
+                                                  args.Menu.Items.Add(rename)
+                                                  args.HitInfo.Item = item
+                                                  EnableCustomizationMode = True
+                                                  RaiseEvent PopupMenuShowing(Me, args)
+                                                  If args.Allow Then args.Menu.ShowPopup(shownList, e.Location)
+                                              End Sub
                 window.Controls.AddRange(New Control() {New Label With {.Text = "Hidden items", .Location = New Point(8, 8), .AutoSize = True}, hiddenList,
                                                          New Label With {.Text = "Layout items", .Location = New Point(320, 8), .AutoSize = True}, shownList, groupList, place, hide, close})
                 window.AcceptButton = close
                 window.ShowDialog(FindForm())
             End Using
+            EnableCustomizationMode = False
             ' Back at the top, so that the places a saved layout keeps are the layout's own.
             AutoScrollPosition = Point.Empty
             RaiseEvent HideCustomization(Me, EventArgs.Empty)

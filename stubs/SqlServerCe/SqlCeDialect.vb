@@ -1,8 +1,8 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) on SQLite: puts the T-SQL the program sends
 ' into SQLite's dialect (only what SQLite lacks: + joining text, CONVERT(DATETIME ...), DATEADD, DATEDIFF, DATEPART,
-' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets, a date written
-' without its time meaning midnight) and gives values their stored forms: GUIDs as lowercase text, dates
-' as ISO text, booleans as 0/1.
+' GETDATE(), TOP, {ts ...} literals, ISNULL, WITH (NOLOCK), joins nested without brackets and the names of the
+' columns read through them, a date written without its time meaning midnight) and gives values their stored forms:
+' GUIDs as lowercase text, dates as ISO text, booleans as 0/1.
 Imports System.Collections.Generic
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -111,7 +111,35 @@ Namespace System.Data.SqlServerCe
             For index As Integer = brackets.Count - 1 To 0 Step -1
                 result.Insert(brackets.Keys(index), brackets.Values(index))
             Next
-            Return result
+            Return If(brackets.Count = 0, result, NameColumns(result))
+        End Function
+
+        ' SQLite names a column read through those brackets as the bracketed join's own column ("ClientGUID:1" where
+        ' both sides have one); SQL Server names it after the column, so each plain table.column selected is named so.
+        Private Function NameColumns(ByVal tokens As List(Of String)) As List(Of String)
+            Dim names As New SortedList(Of Integer, String)
+            Dim item As New List(Of Integer)
+            Dim inList As Boolean = False
+            Dim i As Integer = 0
+            While i < tokens.Count
+                Dim upper As String = tokens(i).ToUpperInvariant()
+                If upper = "SELECT" Then
+                    inList = True
+                    item.Clear()
+                ElseIf inList AndAlso (upper = "," OrElse upper = "FROM") Then
+                    If item.Count = 1 AndAlso Regex.IsMatch(tokens(item(0)), "^\w+\.\w+$") Then names(item(0) + 1) = " AS " & tokens(item(0)).Split("."c)(1)
+                    item.Clear()
+                    inList = upper = ","
+                ElseIf inList AndAlso Not IsBlank(tokens(i)) AndAlso upper <> "DISTINCT" Then
+                    item.Add(i)
+                End If
+                If tokens(i) = "(" Then i = Closing(tokens, i)
+                i += 1
+            End While
+            For index As Integer = names.Count - 1 To 0 Step -1
+                tokens.Insert(names.Keys(index), names.Values(index))
+            Next
+            Return tokens
         End Function
 
         Private Function Rewrite(ByVal tokens As List(Of String)) As String

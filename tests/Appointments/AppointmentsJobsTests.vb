@@ -73,6 +73,28 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(report.Lines.Any(Function(l) l.Contains("Jo  Bloggs")))
     End Sub
 
+    ' J22: the book's Print Preview shows the day's page, with no printer on the machine.
+    <Fact>
+    Public Sub PrintPreview_ShowsTheDaysPageWithoutAPrinter()
+        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf PreviewTheDay))
+    End Sub
+
+    Private Shared Sub PreviewTheDay()
+        AddAppointment(Today.AddHours(10))
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        Dim pages As Integer
+        Dim close As EventHandler = Sub()
+                                        For Each preview As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            pages = preview.Controls.OfType(Of FlowLayoutPanel)().SelectMany(Function(p) p.Controls.OfType(Of PictureBox)()).Count()
+                                            preview.Close()
+                                        Next
+                                    End Sub
+        AddHandler Application.Idle, close
+        view.barbtnitmPrintPreview.PerformClick()
+        RemoveHandler Application.Idle, close
+        ProgramDomain.SetResult(pages, String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' J21: the book's waiting list, folded into the strip at its side, opens from its caption there.
     <Fact>
     Public Sub WaitingList_OpensFromItsCaption()

@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The invoice reports (J75-J80, J86-J89), each opened as the main window opens it, on a fresh solo database
-' made from the shipped schema. The program's settings are given to a domain of their own.
+' Banking (J74) and the invoice reports (J75-J80, J86-J89), each opened as the main window opens it, on a fresh solo
+' database made from the shipped schema. The program's settings are given to a domain of their own.
 Public Class InvoiceReportsTests
 
     Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.OutstandingBalance).Assembly.Location
@@ -69,6 +69,12 @@ Public Class InvoiceReportsTests
     <Fact>
     Public Sub ReferralValueReport_CountsTheReferredClientsInvoicesToTheReferrer()
         Assert.Equal(New Object() {1, "Ann Smith", 100D}, RunInDomain(AddressOf ReferrerRevenue))
+    End Sub
+
+    ' J74: a payment whose Banked box is clicked is stamped banked today, and saved so.
+    <Fact>
+    Public Sub Banking_AClickedPaymentIsBankedToday()
+        Assert.Equal(New Object() {1, Date.Today}, RunInDomain(AddressOf Banking))
     End Sub
 
     Private Shared Function RunInDomain(ByVal report As CrossAppDomainDelegate) As Object
@@ -203,6 +209,27 @@ Public Class InvoiceReportsTests
         Using view As New vellaLix.UI.ReferralReport
             Dim referrals As DataTable = Rows(view)
             AppDomain.CurrentDomain.SetData("result", New Object() {referrals.Rows.Count, referrals.Rows(0)("ClientGUID").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub Banking()
+        Using view As New vellaLix.UI.PaymentSummary
+            view.Show()
+            view.btnGo.PerformClick()
+            Dim grid As DevExpress.XtraGrid.GridControl = view.grdPayments
+            Dim banked As DataGridViewColumn = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "GLPaymentBanked")
+            Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(banked.Index, 0, False)
+            ' A click at the middle of the first payment's Banked cell.
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+            For Each press As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                GetType(DataGridView).GetMethod(press, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
+            Next
+            view.btnSave.PerformClick()
+            Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                con.Open()
+                Dim stamped As DataTable = SoloDatabase.Query(con, "SELECT [GLPaymentBankedDate] FROM [GeneralLedger] WHERE [GLPaymentBanked] = 1")
+                AppDomain.CurrentDomain.SetData("result", New Object() {stamped.Rows.Count, CDate(stamped.Rows(0)(0))})
+            End Using
         End Using
     End Sub
 

@@ -51,30 +51,68 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(view.ClientBindingSource.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J82: the statistics screen gets its data.
+    ' A client seen today, with a medical condition and a mobile phone.
+    Private Shared Sub AddClientSeenToday()
+        Dim client As Guid = Guid.NewGuid(), condition As Guid = Guid.NewGuid(), mobile As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [Deceased]) VALUES (?, ?, ?, ?, ?)", client, "Jo", "Seen", 1, False)
+        Execute("INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [PractitionerID]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), client, Date.Today, 1)
+        Execute("INSERT INTO [MedicalConditions] ([MedicalConditionGUID], [MedicalConditionDescription]) VALUES (?, ?)", condition, "Asthma")
+        Execute("INSERT INTO [ClientMedicalConditions] ([ClientMedicalConditionGUID], [ClientGUID], [MedicalConditionGUID]) VALUES (?, ?, ?)", Guid.NewGuid(), client, condition)
+        Execute("INSERT INTO [PhoneType] ([PhoneTypeGUID], [PhoneType]) VALUES (?, ?)", mobile, "Mobile")
+        Execute("INSERT INTO [Phone] ([PhoneGUID], [ClientGUID], [PhoneTypeGUID], [PhoneNo], [PrimaryPhone]) VALUES (?, ?, ?, ?, ?)", Guid.NewGuid(), client, mobile, "0412 345 678", True)
+    End Sub
+
+    ' J82: the statistics of the medical conditions are charted, a bar a condition.
     <Fact>
-    Public Sub Statistics_GetData()
+    Public Sub Statistics_ChartsTheConditions()
         Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf GetStatistics))
     End Sub
 
     Private Shared Sub GetStatistics()
+        AddClientSeenToday()
         ClickLink("Statistics")
         Dim view As vellaLix.UI.ClientStats = ProgramDomain.OpenForm(Of vellaLix.UI.ClientStats)()
+        view.cboFilter.EditValue = "Medical Condition"
         view.btnGetData.PerformClick()
-        ProgramDomain.SetResult(view IsNot Nothing, String.Join("|", ProgramDomain.Messages))
+        Dim bars As Integer ' the pixels in the colour of the chart's first series
+        Using bitmap As New System.Drawing.Bitmap(view.ChartControl1.Width, view.ChartControl1.Height)
+            view.ChartControl1.DrawToBitmap(bitmap, view.ChartControl1.ClientRectangle)
+            For x As Integer = 0 To bitmap.Width - 1
+                For y As Integer = 0 To bitmap.Height - 1
+                    If bitmap.GetPixel(x, y).ToArgb() = System.Drawing.Color.SteelBlue.ToArgb() Then bars += 1
+                Next
+            Next
+        End Using
+        ProgramDomain.SetResult(bars > 0, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J83: the analysis screen gets its data.
+    ' J83 and J85: the clients the analysis lists are exported with their phones of the types ticked (all of them,
+    ' as ticking the phones ticks them).
     <Fact>
-    Public Sub Analysis_GetData()
-        Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf GetAnalysis))
+    Public Sub Analysis_ExportsItsClientsPhones()
+        Assert.Equal(New Object() {1, "0412 345 678", ""}, ProgramDomain.Run(AddressOf ExportAnalysedPhones))
     End Sub
 
-    Private Shared Sub GetAnalysis()
+    Private Shared Sub ExportAnalysedPhones()
+        AddClientSeenToday()
         ClickLink("Analysis")
         Dim view As vellaLix.UI.ClientReports = ProgramDomain.OpenForm(Of vellaLix.UI.ClientReports)()
         view.btnGetData.PerformClick()
-        ProgramDomain.SetResult(view IsNot Nothing, String.Join("|", ProgramDomain.Messages))
+        Dim clicked As Boolean
+        Dim export As EventHandler = Sub()
+                                         For Each form As vellaLix.UI.ContactDetailExportForm In Application.OpenForms.OfType(Of vellaLix.UI.ContactDetailExportForm)().ToList()
+                                             If clicked Then form.Close() : Return
+                                             clicked = True
+                                             form.chkPhone.Checked = True
+                                             form.btnOK.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, export
+        view.btnExportAddresses.PerformClick()
+        RemoveHandler Application.Idle, export
+        Dim grid As vellaLix.UI.ContactDetailsExportGrid = ProgramDomain.OpenForm(Of vellaLix.UI.ContactDetailsExportGrid)()
+        Dim contacts As System.Data.DataTable = If(grid Is Nothing, New System.Data.DataTable(), DirectCast(grid.GridControl1.DataSource, System.Data.DataTable))
+        ProgramDomain.SetResult(contacts.Rows.Count, If(contacts.Columns.Contains("MobilePhoneNo"), contacts.Rows(0)("MobilePhoneNo"), Nothing), String.Join("|", ProgramDomain.Messages))
     End Sub
 
     ' J84: the full client list gets its data (the rows it shows are not checked yet: a fresh client

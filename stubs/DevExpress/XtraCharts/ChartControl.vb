@@ -1,7 +1,8 @@
 ' Stand-in for DevExpress.XtraCharts, a chart renderer: a ChartControl is a Windows Forms Control that holds the series,
 ' titles, diagram and constant lines the program gives it and paints them in the simplest readable form: the titles,
-' one polyline per series (its own points, or the rows of its DataSource read through ArgumentDataMember and the first
-' ValueDataMembers column), each series' name, and the constant lines with their titles. Styling settings are plain.
+' each series' points (its own, or the rows of its DataSource, else the chart's, read through ArgumentDataMember and the
+' first ValueDataMembers column) as a polyline in a line view and as labelled bars in any other, each series' name, and
+' the constant lines with their titles. Styling settings are plain.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
@@ -262,34 +263,36 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property ValueDataMembers As New ValueDataMemberCollection()
         Public ReadOnly Property Points As New SeriesPointCollection()
 
-        ' The points drawn: from the data source when one is bound, else the points the program added.
-        Public Function GetPlottedPoints() As List(Of PointF)
+        ' The points drawn: from the data source when one is bound (the chart's when the series has none), else the
+        ' points the program added; their arguments' texts go to arguments.
+        Public Function GetPlottedPoints(ByVal chartDataSource As Object, ByVal arguments As List(Of String)) As List(Of PointF)
             Dim result As New List(Of PointF)
-            If DataSource IsNot Nothing AndAlso ValueDataMembers.Count > 0 Then
-                Dim list = ListBindingHelper.GetList(DataSource)
+            Dim source = If(DataSource, chartDataSource)
+            If source IsNot Nothing AndAlso ValueDataMembers.Count > 0 Then
+                Dim list = ListBindingHelper.GetList(source)
                 Dim rows = TryCast(list, System.Collections.IEnumerable)
                 If rows IsNot Nothing Then
-                    Dim props = ListBindingHelper.GetListItemProperties(DataSource)
+                    Dim props = ListBindingHelper.GetListItemProperties(source)
                     Dim argProp = If(String.IsNullOrEmpty(ArgumentDataMember), Nothing, props.Find(ArgumentDataMember, True))
                     Dim valProp = props.Find(ValueDataMembers(0), True)
                     If valProp Is Nothing Then Return result
                     Dim index = 0
                     For Each row In rows
                         Dim arg = If(argProp Is Nothing, CObj(index), argProp.GetValue(row))
-                        AddPoint(result, arg, valProp.GetValue(row), index)
+                        AddPoint(result, arguments, arg, valProp.GetValue(row), index)
                         index += 1
                     Next
                 End If
             Else
                 For i = 0 To Points.Count - 1
                     Dim v = If(Points(i).Values IsNot Nothing AndAlso Points(i).Values.Length > 0, Points(i).Values(0), Nothing)
-                    AddPoint(result, Points(i).Argument, v, i)
+                    AddPoint(result, arguments, Points(i).Argument, v, i)
                 Next
             End If
             Return result
         End Function
 
-        Private Shared Sub AddPoint(ByVal result As List(Of PointF), ByVal arg As Object, ByVal value As Object, ByVal index As Integer)
+        Private Shared Sub AddPoint(ByVal result As List(Of PointF), ByVal arguments As List(Of String), ByVal arg As Object, ByVal value As Object, ByVal index As Integer)
             If value Is Nothing OrElse IsDBNull(value) Then Return
             Dim x As Single
             If TypeOf arg Is Date Then
@@ -300,12 +303,20 @@ Namespace DevExpress.XtraCharts
                 x = index
             End If
             result.Add(New PointF(x, CSng(value)))
+            arguments.Add(Convert.ToString(arg))
         End Sub
     End Class
 
     Public Class SeriesCollection
         Inherits Collection(Of Series)
         Public Event Changed As EventHandler
+
+        ' The series of that name (Nothing when there is none).
+        Default Public Overloads ReadOnly Property Item(ByVal name As String) As Series
+            Get
+                Return Me.FirstOrDefault(Function(s) s.Name = name)
+            End Get
+        End Property
 
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Series)
             MyBase.InsertItem(index, item)
@@ -437,7 +448,17 @@ Namespace DevExpress.XtraCharts
         Public Property RuntimeHitTesting As Boolean
         Public Property RuntimeSelection As Boolean
         Public Property RuntimeSeriesSelectionMode As SeriesSelectionMode
+        Private _dataSource As Object
+
         Public Property DataSource As Object
+            Get
+                Return _dataSource
+            End Get
+            Set(ByVal value As Object)
+                _dataSource = value
+                Invalidate()
+            End Set
+        End Property
 
         Public ReadOnly Property IsPrintingAvailable As Boolean
             Get
@@ -446,7 +467,7 @@ Namespace DevExpress.XtraCharts
         End Property
 
         Public Function GetSeriesByName(ByVal name As String) As Series
-            Return _series.FirstOrDefault(Function(s) s.Name = name)
+            Return _series(name)
         End Function
 
         Public Sub ClearSelection()
@@ -530,8 +551,10 @@ Namespace DevExpress.XtraCharts
             g.DrawRectangle(Pens.Gray, plot)
 
             Dim lines As New List(Of List(Of PointF))
+            Dim arguments As New List(Of List(Of String))
             For Each s In _series
-                lines.Add(If(s.Visible, s.GetPlottedPoints(), New List(Of PointF)))
+                arguments.Add(New List(Of String))
+                lines.Add(If(s.Visible, s.GetPlottedPoints(DataSource, arguments.Last()), New List(Of PointF)))
             Next
             Dim constants As New List(Of ConstantLine)
             Dim xy = TryCast(Diagram, XYDiagram)
@@ -573,13 +596,25 @@ Namespace DevExpress.XtraCharts
             Dim legendX As Single = plot.Left
             For i = 0 To lines.Count - 1
                 Dim color = Palette(i Mod Palette.Length)
-                Dim pts = lines(i).OrderBy(Function(p) p.X).Select(toScreen).ToArray()
-                Using pen As New Pen(color, 2)
-                    If pts.Length > 1 Then g.DrawLines(pen, pts)
-                    For Each p In pts
-                        g.FillEllipse(New SolidBrush(color), p.X - 3, p.Y - 3, 6, 6)
+                If TypeOf _series(i).View Is LineSeriesView Then
+                    Dim pts = lines(i).OrderBy(Function(p) p.X).Select(toScreen).ToArray()
+                    Using pen As New Pen(color, 2)
+                        If pts.Length > 1 Then g.DrawLines(pen, pts)
+                        For Each p In pts
+                            g.FillEllipse(New SolidBrush(color), p.X - 3, p.Y - 3, 6, 6)
+                        Next
+                    End Using
+                Else
+                    ' Any other view (a pie, a bar): a bar a point, side by side, its argument and value above it.
+                    Dim slot = plot.Width / CSng(Math.Max(1, lines(i).Count))
+                    Dim zero = toScreen(New PointF(minX, 0)).Y
+                    For k = 0 To lines(i).Count - 1
+                        Dim barTop = toScreen(lines(i)(k)).Y
+                        Dim bar = RectangleF.FromLTRB(plot.Left + (k + 0.15F) * slot, Math.Min(barTop, zero), plot.Left + (k + 0.85F) * slot, Math.Max(barTop, zero))
+                        g.FillRectangle(New SolidBrush(color), bar)
+                        g.DrawString(String.Format("{0} ({1:0.##})", arguments(i)(k), lines(i)(k).Y), Font, Brushes.Black, bar.Left, Math.Max(plot.Top + 1, bar.Top - Font.Height))
                     Next
-                End Using
+                End If
                 If Legend.Visible Then
                     Dim name = If(_series(i).LegendText, _series(i).Name)
                     Using b As New SolidBrush(color)

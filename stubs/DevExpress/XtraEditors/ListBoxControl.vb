@@ -1,5 +1,5 @@
 ' Stand-in for DevExpress.XtraEditors list boxes: ListBoxControl and ImageListBoxControl are Windows Forms ListBoxes,
-' CheckedListBoxControl a CheckedListBox whose Items are CheckedListBoxItems.
+' CheckedListBoxControl a CheckedListBox whose Items are CheckedListBoxItems and whose CheckedItems are their values.
 Imports System.Windows.Forms
 Imports DevExpress.XtraEditors.Controls
 
@@ -52,7 +52,8 @@ Namespace DevExpress.XtraEditors
         Public Property ImageList As Object
     End Class
 
-    ' Its Items are CheckedListBoxItems, whose CheckState follows the list; ItemCheck comes after the change.
+    ' Its Items are CheckedListBoxItems, whose CheckState follows the list and the list theirs; ItemCheck comes after the
+    ' change.
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
         Implements System.ComponentModel.ISupportInitialize
@@ -72,19 +73,37 @@ Namespace DevExpress.XtraEditors
         ' Multiple selection is kept as a plain property: the checks are the selection shown.
         Public Shadows Property SelectionMode As SelectionMode
 
+        ' The checked items as the program reads them: the values of the checked CheckedListBoxItems, a bound list's rows.
+        Public Shadows ReadOnly Property CheckedItems As List(Of Object)
+            Get
+                If Items.Count = 0 Then Return MyBase.CheckedItems.Cast(Of Object)().ToList()
+                Return Items.Where(Function(i) i.CheckState = CheckState.Checked).Select(Function(i) i.Value).ToList()
+            End Get
+        End Property
+
         Private Sub FillList()
             _filling = True
             MyBase.Items.Clear()
             For Each item As CheckedListBoxItem In Items
                 MyBase.Items.Add(item, item.CheckState)
+                RemoveHandler item.CheckStateChanged, AddressOf ShowCheckState
+                AddHandler item.CheckStateChanged, AddressOf ShowCheckState
             Next
+            _filling = False
+        End Sub
+
+        Private Sub ShowCheckState(ByVal sender As Object, ByVal e As EventArgs)
+            Dim index = MyBase.Items.IndexOf(sender)
+            If _filling OrElse index < 0 Then Return
+            _filling = True
+            SetItemCheckState(index, CType(sender, CheckedListBoxItem).CheckState)
             _filling = False
         End Sub
 
         Protected Overrides Sub OnItemCheck(ByVal e As System.Windows.Forms.ItemCheckEventArgs)
             MyBase.OnItemCheck(e)
             If _filling Then Return
-            Items(e.Index).CheckState = e.NewValue
+            _filling = True : Items(e.Index).CheckState = e.NewValue : _filling = False
             RaiseEvent ItemCheck(Me, New Controls.ItemCheckEventArgs(e.Index, e.NewValue))
         End Sub
 

@@ -3,7 +3,7 @@
 ' view's questions about the focused row and cell values. The row handle of a row is its index in the grid.
 ' Rows are added through the new-item row (a band under the column headers) or the embedded navigator; a row the
 ' user changed is validated (ValidateRow) before the focus leaves it or the grid, and then posted (RowUpdated).
-' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons.
+' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons, a check box.
 Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.XtraGrid.Columns
@@ -268,9 +268,13 @@ Namespace DevExpress.XtraGrid
             If AutoGenerateColumns Then Return
             Columns.Clear()
             For Each c In v.VisibleColumns
-                Dim gc As New DataGridViewTextBoxColumn() With {.DataPropertyName = c.FieldName, .HeaderText = c.GetCaption(),
-                    .Name = If(c.Name, c.FieldName), .Width = c.Width, .Tag = c,
-                    .ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly}
+                ' A check edit's column shows check boxes, the others text.
+                Dim gc As DataGridViewColumn = If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemCheckEdit, New DataGridViewCheckBoxColumn(), CType(New DataGridViewTextBoxColumn(), DataGridViewColumn))
+                With gc
+                    .DataPropertyName = c.FieldName : .HeaderText = c.GetCaption()
+                    .Name = If(c.Name, c.FieldName) : .Width = c.Width : .Tag = c
+                    .ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
+                End With
                 If c.DisplayFormat.FormatString <> "" Then gc.DefaultCellStyle.Format = c.DisplayFormat.FormatString
                 Columns.Add(gc)
             Next
@@ -432,6 +436,17 @@ Namespace DevExpress.XtraGrid
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             _editedItem = RowItem(e.RowIndex)
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        End Sub
+
+        ' A check box clicked in a cell raises its editor's CheckedChanged (an in-place check edit holding the new state
+        ' is the sender) before the state is posted to the row.
+        Protected Overrides Sub OnCellContentClick(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            Dim cell = TryCast(CurrentCell, DataGridViewCheckBoxCell)
+            Dim check = TryCast(CellEditor(e.RowIndex, e.ColumnIndex), XtraEditors.Repository.RepositoryItemCheckEdit)
+            If cell Is Nothing OrElse check Is Nothing OrElse Not cell.EditingCellValueChanged Then Return
+            check.RaiseCheckedChanged(InplaceEditor(New XtraEditors.CheckEdit(), cell.EditingCellFormattedValue), EventArgs.Empty)
+            EndEdit()
         End Sub
 
         Private _editingItem As Object

@@ -135,10 +135,14 @@ Namespace DevExpress.XtraScheduler
             If args.Allow Then ShowEditAppointmentForm(apt)
         End Sub
 
+        ' The style's pages on A4 paper with inch margins, in the printing stand-in's preview, which needs no printer.
         Public Sub ShowPrintPreview(ByVal style As Printing.SchedulerPrintStyle)
-            Using dialog As New PrintPreviewDialog() With {.Document = style.CreateDocument(Me)}
-                dialog.ShowDialog(FindForm())
-            End Using
+            XtraPrinting.PagePreview.ShowDialog(If(FindForm()?.Text, ""), New Size(827, 1169), New Global.System.Drawing.Printing.Margins(100, 100, 100, 100), style.PagePrinter(Me),
+                Sub()
+                    Using document = style.CreateDocument(Me), dialog As New PrintDialog() With {.Document = document, .UseEXDialog = True}
+                        If dialog.ShowDialog() = DialogResult.OK Then document.Print()
+                    End Using
+                End Sub)
         End Sub
 
         Public Property Storage As SchedulerStorage

@@ -144,9 +144,22 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
 
         Private _description As String
+        Private _checkState As CheckState
 
         Public Property Value As Object
+
+        ' A state set in code shows in the list the item is in.
+        Friend Event CheckStateChanged As EventHandler
+
         Public Property CheckState As CheckState
+            Get
+                Return _checkState
+            End Get
+            Set(ByVal value As CheckState)
+                _checkState = value
+                RaiseEvent CheckStateChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
 
         ' The text shown for the item: its value's text unless a description was given.
         Public Property Description As String

@@ -46,6 +46,15 @@ Namespace DevExpress.XtraScheduler.Printing
         End Function
 
         Public Function CreateDocument(ByVal control As SchedulerControl) As PrintDocument
+            Dim document As New PrintDocument() With {.DocumentName = DisplayName}
+            Dim printPage As PrintPageEventHandler = Nothing
+            AddHandler document.BeginPrint, Sub(s, e) printPage = PagePrinter(control)
+            AddHandler document.PrintPage, Sub(s, e) printPage(s, e)
+            Return document
+        End Function
+
+        ' Draws the pages of the range one after another, a page a call (for a document or a preview).
+        Friend Function PagePrinter(ByVal control As SchedulerControl) As PrintPageEventHandler
             Dim range As TimeInterval = GetRange(control)
             Dim lines As New List(Of KeyValuePair(Of Font, String))()
             Dim day As Date = range.Start.Date
@@ -58,19 +67,16 @@ Namespace DevExpress.XtraScheduler.Printing
                 End If
                 day = day.AddDays(1)
             End While
-            Dim document As New PrintDocument() With {.DocumentName = DisplayName}
             Dim index As Integer = 0
-            AddHandler document.BeginPrint, Sub(s, e) index = 0
-            AddHandler document.PrintPage, Sub(s, e)
-                                               Dim y As Single = e.MarginBounds.Top
-                                               While index < lines.Count AndAlso y + lines(index).Key.GetHeight(e.Graphics) <= e.MarginBounds.Bottom
-                                                   e.Graphics.DrawString(lines(index).Value, lines(index).Key, Brushes.Black, e.MarginBounds.Left, y)
-                                                   y += lines(index).Key.GetHeight(e.Graphics)
-                                                   index += 1
-                                               End While
-                                               e.HasMorePages = index < lines.Count
-                                           End Sub
-            Return document
+            Return Sub(s, e)
+                       Dim y As Single = e.MarginBounds.Top
+                       While index < lines.Count AndAlso y + lines(index).Key.GetHeight(e.Graphics) <= e.MarginBounds.Bottom
+                           e.Graphics.DrawString(lines(index).Value, lines(index).Key, Brushes.Black, e.MarginBounds.Left, y)
+                           y += lines(index).Key.GetHeight(e.Graphics)
+                           index += 1
+                       End While
+                       e.HasMorePages = index < lines.Count
+                   End Sub
         End Function
     End Class
 

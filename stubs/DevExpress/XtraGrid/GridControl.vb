@@ -4,7 +4,7 @@
 ' row is its index in the grid; a new data source focuses its first row.
 ' Rows are added through the new-item row (a band under the column headers) or the embedded navigator; a row the
 ' user changed is validated (ValidateRow) before the focus leaves it or the grid, and then posted (RowUpdated).
-' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons.
+' Cells show their editor: a lookup's display text, a hyperlink's caption, a button editor's buttons, a check box.
 Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports DevExpress.XtraGrid.Columns
@@ -277,10 +277,12 @@ Namespace DevExpress.XtraGrid
             Dim outer = _rebinding
             _rebinding = True
             Columns.Clear()
-            ' A card view shows the columns whose fields its cards hold (not among its hidden items); a picture column its pictures.
+            ' A card view shows the columns whose fields its cards hold (not among its hidden items); a picture column its
+            ' pictures, a check edit's column check boxes, the others text.
             Dim cards = TryCast(v, Views.Layout.LayoutView)
             For Each c In If(cards Is Nothing, v.VisibleColumns, v.Columns.OfType(Of LayoutViewColumn)().Where(Function(l) Not cards.HiddenItems.Contains(l.LayoutViewField)).Cast(Of GridColumn)().ToList())
-                Dim gc As DataGridViewColumn = If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemPictureEdit, New DataGridViewImageColumn() With {.ImageLayout = DataGridViewImageCellLayout.Zoom}, New DataGridViewTextBoxColumn())
+                Dim gc As DataGridViewColumn = If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemPictureEdit, New DataGridViewImageColumn() With {.ImageLayout = DataGridViewImageCellLayout.Zoom},
+                    If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemCheckEdit, New DataGridViewCheckBoxColumn(), CType(New DataGridViewTextBoxColumn(), DataGridViewColumn)))
                 gc.DataPropertyName = c.FieldName : gc.HeaderText = c.GetCaption() : gc.Name = If(c.Name, c.FieldName) : gc.Width = c.Width : gc.Tag = c
                 gc.ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
                 If c.DisplayFormat.FormatString <> "" Then gc.DefaultCellStyle.Format = c.DisplayFormat.FormatString
@@ -467,6 +469,17 @@ Namespace DevExpress.XtraGrid
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             _editedItem = RowItem(e.RowIndex)
             TryCast(_mainView, ColumnView)?.OnCellValueChanged(e.RowIndex, TryCast(Columns(e.ColumnIndex).Tag, GridColumn), Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        End Sub
+
+        ' A check box clicked in a cell raises its editor's CheckedChanged (an in-place check edit holding the new state
+        ' is the sender) before the state is posted to the row.
+        Protected Overrides Sub OnCellContentClick(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            Dim cell = TryCast(CurrentCell, DataGridViewCheckBoxCell)
+            Dim check = TryCast(CellEditor(e.RowIndex, e.ColumnIndex), XtraEditors.Repository.RepositoryItemCheckEdit)
+            If cell Is Nothing OrElse check Is Nothing OrElse Not cell.EditingCellValueChanged Then Return
+            check.RaiseCheckedChanged(InplaceEditor(New XtraEditors.CheckEdit(), cell.EditingCellFormattedValue), EventArgs.Empty)
+            EndEdit()
         End Sub
 
         Private _editingItem As Object

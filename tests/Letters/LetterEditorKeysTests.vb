@@ -44,4 +44,26 @@ Partial Public Class LettersJobsTests
         ProgramDomain.SetResult(seen.ToArray(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' Fields double-clicked in the client field list go in at the caret, one after the other.
+    <Fact>
+    Public Sub FieldList_InsertsEachFieldAtTheCaret()
+        Dim result As Object() = ProgramDomain.Run(AddressOf InsertTwoFields)
+        Dim seen As String() = CType(result(0), String())
+        Assert.Equal("Dear " & seen(0) & seen(1) & ",", seen(2))
+    End Sub
+
+    Private Shared Sub InsertTwoFields()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.RichEditControl.Text = "Dear ,"
+        editor.RichEditControl.Select(5, 0)
+        Dim seen As New List(Of String)
+        For i As Integer = 0 To 1
+            editor.lstClient.SelectedIndex = i
+            seen.Add("(" & editor.lstClient.Text & ")")
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(editor.lstClient, {EventArgs.Empty})
+        Next
+        seen.Add(editor.RichEditControl.Text.Trim())
+        ProgramDomain.SetResult(seen.ToArray(), ProgramDomain.Messages.ToArray())
+    End Sub
+
 End Class

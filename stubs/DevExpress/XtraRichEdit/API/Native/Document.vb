@@ -424,6 +424,8 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Dim offset As Integer = range.Start.Offset
             RemoveAt(offset, range.Length)
             InsertAt(offset, value)
+            ' In a box the caret stands after the text put in, as after typing it.
+            If Box IsNot Nothing Then CaretPosition = CreatePosition(offset + If(value, "").Replace(vbCrLf, vbLf).Length)
         End Sub
 
         Private Function Pattern(ByVal find As String, ByVal options As SearchOptions) As Regex

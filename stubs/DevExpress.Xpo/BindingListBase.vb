@@ -202,8 +202,8 @@ Namespace DevExpress.Xpo
         Private ReadOnly _index As Integer
         Private ReadOnly _type As Type
 
-        Public Sub New(ByVal name As String, ByVal index As Integer, ByVal type As Type)
-            MyBase.New(name, Nothing)
+        Public Sub New(ByVal name As String, ByVal index As Integer, ByVal type As Type, ByVal ParamArray attributes() As Attribute)
+            MyBase.New(name, attributes)
             _index = index
             _type = If(type, GetType(Object))
         End Sub
@@ -409,51 +409,22 @@ Namespace DevExpress.Xpo
         End Function
     End Class
 
-    ''' <summary>"This": the persistent object itself.</summary>
+    ''' <summary>"This": the persistent object itself, read-only as a record's column is.</summary>
     Friend Class ThisPropertyDescriptor
-        Inherits PropertyDescriptor
-        Private ReadOnly _type As Type
+        Inherits RecordPropertyDescriptor
 
         Public Sub New(ByVal type As Type)
-            MyBase.New("This", New Attribute() {BrowsableAttribute.No})
-            _type = type
+            MyBase.New("This", -1, type, BrowsableAttribute.No)
         End Sub
 
         Public Overrides ReadOnly Property ComponentType As Type
             Get
-                Return _type
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property IsReadOnly As Boolean
-            Get
-                Return True
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property PropertyType As Type
-            Get
-                Return _type
+                Return PropertyType
             End Get
         End Property
 
         Public Overrides Function GetValue(ByVal component As Object) As Object
             Return component
-        End Function
-
-        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
-            Throw New NotSupportedException()
-        End Sub
-
-        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
-            Return False
-        End Function
-
-        Public Overrides Sub ResetValue(ByVal component As Object)
-        End Sub
-
-        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
-            Return False
         End Function
     End Class
 

@@ -177,12 +177,18 @@ Public Class LettersJobsTests
         Assert.Contains("Hello (First Name)", CStr(result(0)))
     End Sub
 
-    Private Shared Sub SendSecurely()
-        Dim drop As String = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "drop")).FullName
+    ' The template opened for a client, with Medical-Objects sending into a drop folder of the domain's.
+    Private Shared Function OpenForMedicalObjects(ByRef drop As String) As vellaLix.UI.TemplateEditorDX
+        drop = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "drop")).FullName
         vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsActive = True
         vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsDropFolder = drop
-        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        editor.ClientGUID = AddClient()
+        OpenForMedicalObjects = OpenTemplate()
+        OpenForMedicalObjects.ClientGUID = AddClient()
+    End Function
+
+    Private Shared Sub SendSecurely()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
@@ -211,11 +217,8 @@ Public Class LettersJobsTests
     End Sub
 
     Private Shared Sub SendSecurelyToANewRecipient()
-        Dim drop As String = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "drop")).FullName
-        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsActive = True
-        vellaLix.UI.My.MyApplication.LANNEVEL.MedicalObjectsDropFolder = drop
-        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        editor.ClientGUID = AddClient()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
         Dim stored As String() = Nothing
         ProgramDomain.Answer = DialogResult.Yes
         Dim answer As EventHandler = Sub()

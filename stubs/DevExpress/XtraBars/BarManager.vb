@@ -238,10 +238,7 @@ Namespace DevExpress.XtraBars
         ' Forms' EndCurrentEdit then takes that editor's value into its data source, Mono's does not: the click
         ' hands a value that differs from the data source's to the editor's bindings first.
         Private Sub CommitFocusedEditor(ByVal button As ToolStripItem)
-            Dim focused As Control = If(button.Owner?.FindForm(), Form.ActiveForm)
-            While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
-                focused = CType(focused, ContainerControl).ActiveControl
-            End While
+            Dim focused As Control = XtraEditors.XtraForm.FocusedControl(If(button.Owner?.FindForm(), Form.ActiveForm))
             If focused Is Nothing Then Return
             For Each b As Binding In focused.DataBindings
                 If b.BindingManagerBase Is Nothing OrElse b.BindingManagerBase.Count = 0 Then Continue For

@@ -25,15 +25,21 @@ Namespace DevExpress.XtraEditors
         ' Mono's close validates every control, so an editor bound to a row that code has changed since would write its
         ' old value back; Windows validates the focused control only (Mono's Validate does nothing).
         Public Overrides Function ValidateChildren() As Boolean
-            Dim focused As Control = Me
-            While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
-                focused = CType(focused, ContainerControl).ActiveControl
-            End While
+            Dim focused As Control = FocusedControl(Me)
             If focused Is Me OrElse Not focused.CausesValidation Then Return True
             Dim e As New System.ComponentModel.CancelEventArgs()
             GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(focused, New Object() {e})
             If Not e.Cancel Then GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(focused, New Object() {EventArgs.Empty})
             Return Not e.Cancel
+        End Function
+
+        ' The control that has the focus inside a form (the form itself when none has).
+        Friend Shared Function FocusedControl(ByVal form As Control) As Control
+            Dim focused As Control = form
+            While TypeOf focused Is ContainerControl AndAlso CType(focused, ContainerControl).ActiveControl IsNot Nothing
+                focused = CType(focused, ContainerControl).ActiveControl
+            End While
+            Return focused
         End Function
     End Class
 End Namespace

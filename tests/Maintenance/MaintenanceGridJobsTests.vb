@@ -52,6 +52,30 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(rowsLeft, saved.Rows.Count, saved.Rows(0)(0), CInt(saved.Rows(0)(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J94: a click on the occupations' new-item row (a DataSet's list) gives a row to type into, the rows there
+    ' before still shown; the text typed is stored by Apply, which takes the focus from the grid.
+    <Fact>
+    Public Sub Occupations_ARowTypedInTheNewItemRowIsStored()
+        Assert.Equal(New Object() {2, "Nurse|Teacher"}, ProgramDomain.Run(AddressOf TypeOccupation))
+    End Sub
+
+    Private Shared Sub TypeOccupation()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Occupations] ([OccupationGUID], [Occupation]) VALUES (?, 'Nurse')", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("OccupationsView")
+        Dim grid As DevExpress.XtraGrid.GridControl = host.PanelControl1.Controls.OfType(Of vellaLix.UI.OccupationsView)().First().MaintenanceGridControl
+        Dim band As New MouseEventArgs(MouseButtons.Left, 1, 40, grid.ColumnHeadersHeight - 4, 0)
+        MouseDown(grid, band)
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {band})
+        grid.EditingControl.Text = "Teacher"
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {EventArgs.Empty})
+        host.btnApply.PerformClick()
+        Dim saved As IEnumerable(Of String) = Query("SELECT [Occupation] FROM [Occupations] ORDER BY [Occupation]").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)))
+        ProgramDomain.SetResult(grid.RowCount, String.Join("|", saved))
+    End Sub
+
     ' J97: a click on a row's indicator focuses that row, so the list deletes the payment type clicked.
     <Fact>
     Public Sub PaymentTypes_TheRowWhoseIndicatorIsClickedIsDeleted()
@@ -138,6 +162,26 @@ Public Class MaintenanceGridJobsTests
         GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {EventArgs.Empty})
         host.btnApply.PerformClick()
         ProgramDomain.SetResult(grid.RowCount, Query("SELECT [ReferrerGUID] FROM [Referrers]").Rows.Count)
+    End Sub
+
+    ' J98: a new referrer's grid row is drawn again once the names typed in its detail form reach it.
+    <Fact>
+    Public Sub Referrers_ANewReferrersRowShowsItsName()
+        Assert.Equal(New Object() {True, "Smith"}, ProgramDomain.Run(AddressOf NameReferrer))
+    End Sub
+
+    Private Shared Sub NameReferrer()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("ReferrersMainView")
+        Dim list As vellaLix.UI.ReferrersMainView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.ReferrersMainView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        grid.EmbeddedNavigator.Buttons.DoClick(grid.EmbeddedNavigator.Buttons.Append)
+        Dim row As DataGridViewRow = grid.CurrentRow
+        Dim drawn As Boolean = False
+        AddHandler grid.Invalidated, Sub(sender, e) drawn = drawn OrElse e.InvalidRect.Contains(grid.GetRowDisplayRectangle(row.Index, False))
+        list.ReferrerLastNameTextEdit.Text = "Smith"
+        list.ValidateChildren()
+        host.btnApply.PerformClick()
+        ProgramDomain.SetResult(drawn, row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.OwningColumn.DataPropertyName = "ReferrerLastName").FormattedValue)
     End Sub
 
     ' J93: a list exported to Excel is an Open XML workbook with the list's column captions and rows.

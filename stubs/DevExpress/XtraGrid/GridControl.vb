@@ -457,11 +457,29 @@ Namespace DevExpress.XtraGrid
 
         Private Sub ReportFocusedRow()
             Dim current = FocusedRowIndex
+            WatchRowItem(RowItem(current))
             If current <> _lastRow Then
                 Dim previous = _lastRow
                 _lastRow = current
                 TryCast(_mainView, ColumnView)?.OnFocusedRowChanged(previous, current)
             End If
+        End Sub
+
+        ' The focused row's object, changed outside the grid (by editors bound to the same list), is drawn again, as
+        ' Windows' binding source reports a change of its current object to the grid (Mono's does not).
+        Private _watchedItem As INotifyPropertyChanged
+
+        Private Sub WatchRowItem(ByVal item As Object)
+            If item Is _watchedItem Then Return
+            If _watchedItem IsNot Nothing Then RemoveHandler _watchedItem.PropertyChanged, AddressOf WatchedItemChanged
+            _watchedItem = TryCast(item, INotifyPropertyChanged)
+            If _watchedItem IsNot Nothing Then AddHandler _watchedItem.PropertyChanged, AddressOf WatchedItemChanged
+        End Sub
+
+        Private Sub WatchedItemChanged(ByVal sender As Object, ByVal e As PropertyChangedEventArgs)
+            For i = 0 To BoundRowCount - 1
+                If Rows(i).DataBoundItem Is sender Then InvalidateRow(i)
+            Next
         End Sub
 
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
@@ -679,6 +697,8 @@ Namespace DevExpress.XtraGrid
         Private _clicked As DataGridViewCellMouseEventArgs
 
         Protected Overrides Sub OnMouseClick(ByVal e As MouseEventArgs)
+            ' A click on the new-item row's band is not one on the column header under it (which Mono's grid sorts by).
+            If _newRowBand > 0 AndAlso NewItemBand().Contains(e.Location) Then Return
             _clicking = True
             Try
                 MyBase.OnMouseClick(e)
@@ -858,9 +878,11 @@ Namespace DevExpress.XtraGrid
         End Function
 
         ' An untouched row from the new-item row is given up as the focus leaves the grid, before the Leave handlers
-        ' of the grid's containers (which may save the list) run.
+        ' of the grid's containers (which may save the list) run. Text typed in its open editor counts (Mono leaves it
+        ' out of IsCurrentCellDirty).
         Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            If Not IsCurrentCellDirty AndAlso IsUntouchedNewItem(RowItem(CurrentCellAddress.Y)) Then CancelRowEdit()
+            Dim typed = IsCurrentCellDirty OrElse If(TryCast(EditingControl, IDataGridViewEditingControl)?.EditingControlValueChanged, False)
+            If Not typed AndAlso IsUntouchedNewItem(RowItem(CurrentCellAddress.Y)) Then CancelRowEdit()
             MyBase.OnLeave(e)
         End Sub
 

@@ -50,7 +50,7 @@ Public Class DASS21
     Inherits FieldPanel
 
     ' Subscale of questions 1 to 21.
-    Private Const Subscales As String = "SADASDASADSSDSADDSAAD"
+    Private Const Subscales As String = "SADADSASADSSDSADDSAAD"
     Private ReadOnly _totals As DevExpress.XtraEditors.LabelControl
 
     Public Sub New()

@@ -149,6 +149,34 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.lueReferredBy.Text, Query("SELECT [ReferredByClient] FROM [Client] WHERE [FirstName] = 'Jane'").Rows(0)(0).ToString())
     End Sub
 
+    ' J38: a yes/no column of the client's medical conditions that names no editor (Current) shows a check box; a
+    ' click ticks it, and Save stores the tick.
+    <Fact>
+    Public Sub MedicalConditions_AClickTicksCurrentAndSaveStoresIt()
+        Assert.Equal(New Object() {"DataGridViewCheckBoxColumn", True}, ProgramDomain.Run(AddressOf TickCurrentCondition))
+    End Sub
+
+    Private Shared Sub TickCurrentCondition()
+        Dim asthma As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [MedicalConditions] ([MedicalConditionGUID], [MedicalConditionDescription]) VALUES (?, 'Asthma')", asthma)
+            SoloDatabase.Execute(con, "INSERT INTO [ClientMedicalConditions] ([ClientMedicalConditionGUID], [ClientGUID], [MedicalConditionGUID], [MedicalConditionCurrent], [MedicalConditionPast]) VALUES (?, ?, ?, 0, 0)", Guid.NewGuid(), Client, asthma)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.tbcClient.SelectedTabPage = record.cControl.tbpAppointments
+        Application.DoEvents()
+        Dim grid As DevExpress.XtraGrid.GridControl = record.cControl.ClientMedicalConditionsGridControl
+        Dim current As DataGridViewColumn = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "MedicalConditionCurrent")
+        Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(current.Index, 0, False)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each press As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(press, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
+        Next
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(current.GetType().Name, CBool(Query("SELECT [MedicalConditionCurrent] FROM [ClientMedicalConditions]").Rows(0)(0)))
+    End Sub
+
     ' J43: a saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()

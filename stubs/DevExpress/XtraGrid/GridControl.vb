@@ -278,11 +278,13 @@ Namespace DevExpress.XtraGrid
             _rebinding = True
             Columns.Clear()
             ' A card view shows the columns whose fields its cards hold (not among its hidden items); a picture column its
-            ' pictures, a check edit's column check boxes, the others text.
+            ' pictures, a check edit's column and a Boolean field's column that names no editor check boxes, the others text.
             Dim cards = TryCast(v, Views.Layout.LayoutView)
+            Dim fields = ListBindingHelper.GetListItemProperties(ListBindingHelper.GetList(MyBase.DataSource, MyBase.DataMember))
             For Each c In If(cards Is Nothing, v.VisibleColumns, v.Columns.OfType(Of LayoutViewColumn)().Where(Function(l) Not cards.HiddenItems.Contains(l.LayoutViewField)).Cast(Of GridColumn)().ToList())
+                Dim yesNo = c.ColumnEdit Is Nothing AndAlso fields.Find(c.FieldName, False)?.PropertyType Is GetType(Boolean)
                 Dim gc As DataGridViewColumn = If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemPictureEdit, New DataGridViewImageColumn() With {.ImageLayout = DataGridViewImageCellLayout.Zoom},
-                    If(TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemCheckEdit, New DataGridViewCheckBoxColumn(), CType(New DataGridViewTextBoxColumn(), DataGridViewColumn)))
+                    If(yesNo OrElse TypeOf c.ColumnEdit Is XtraEditors.Repository.RepositoryItemCheckEdit, New DataGridViewCheckBoxColumn(), CType(New DataGridViewTextBoxColumn(), DataGridViewColumn)))
                 gc.DataPropertyName = c.FieldName : gc.HeaderText = c.GetCaption() : gc.Name = If(c.Name, c.FieldName) : gc.Width = c.Width : gc.Tag = c
                 gc.ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly
                 If c.DisplayFormat.FormatString <> "" Then gc.DefaultCellStyle.Format = c.DisplayFormat.FormatString

@@ -183,7 +183,8 @@ Public Class BodyChart
       grdThumbs.RefreshDataSource()
       AddHandler LayoutViewThumbs.FocusedRowChanged, AddressOf LayoutViewThumbs_FocusedRowChanged
 
-      Dim rowHandle As Integer = FindRowHandleForFile(newFileName)
+      ' The row holds the file's full name (on Mono with "/" where the client folder's path has "\").
+      Dim rowHandle As Integer = FindRowHandleForFile(_il.Last().FullName)
       ' Integer.MinValue means no row holds this path.
       If rowHandle <> Integer.MinValue Then
          LayoutViewThumbs.FocusedRowHandle = rowHandle

@@ -329,10 +329,11 @@ Public Class ClientsJobsTests
     End Sub
 
     ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
-    ' Chart page) shows the body chart on that page; the picture added there is shown when the record is reopened.
+    ' Chart page) shows the body chart on that page; the picture added there is shown at once, takes a line drawn
+    ' across it, which is saved in it, and is shown when the record is reopened.
     <Fact>
     Public Sub BodyChart_ShowsOnItsPageAndKeepsItsPicture()
-        Assert.Equal(New Object() {True, True, ""}, ProgramDomain.Run(AddressOf AddABodyChartPicture))
+        Assert.Equal(New Object() {True, True, True, True, ""}, ProgramDomain.Run(AddressOf AddABodyChartPicture))
     End Sub
 
     Private Shared Sub AddABodyChartPicture()
@@ -346,10 +347,26 @@ Public Class ClientsJobsTests
         Dim bodyChart As vellaLix.UI.BodyChart = ShowBodyChart(record)
         Dim shown As Boolean = bodyChart.Visible
         bodyChart.btnOpen.PerformClick()
+        Dim atOnce As Boolean = bodyChart.pageImageViewer.Image IsNot Nothing
+        ' A black line, 4 wide, dragged corner to corner across the drawing area, passes through the picture's centre.
+        bodyChart.btnCol1.Checked = True
+        bodyChart.btnLine2.Checked = True
+        bodyChart.chkbtnLine.Checked = True
+        Dim viewer As Control = bodyChart.pageImageViewer
+        For Each [step] In {"OnMouseDown", "OnMouseUp"}
+            Dim corner As Drawing.Point = If([step] = "OnMouseDown", Drawing.Point.Empty, New Drawing.Point(viewer.ClientSize.Width - 1, viewer.ClientSize.Height - 1))
+            GetType(Control).GetMethod([step], Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer, New Object() {New MouseEventArgs(MouseButtons.Left, 1, corner.X, corner.Y, 0)})
+        Next
+        bodyChart.btnSave.PerformClick()
+        Dim saved As String = IO.Directory.GetFiles(IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString()), "BodyChart_*").Single()
+        Dim drawn As Boolean
+        Using bitmap As New Drawing.Bitmap(saved)
+            drawn = bitmap.GetPixel(20, 30).A > 0
+        End Using
         record.Close()
         ProgramDomain.OpenMainWindow().GetClientView(Client)
         bodyChart = ShowBodyChart(ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)())
-        ProgramDomain.SetResult(shown, bodyChart.pageImageViewer.Image IsNot Nothing, String.Join(" | ", ProgramDomain.Messages))
+        ProgramDomain.SetResult(shown, atOnce, drawn, bodyChart.pageImageViewer.Image IsNot Nothing, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
     Private Shared Function ShowBodyChart(ByVal record As vellaLix.UI.ClientForm) As vellaLix.UI.BodyChart

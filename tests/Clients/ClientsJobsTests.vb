@@ -149,6 +149,34 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.lueReferredBy.Text, Query("SELECT [ReferredByClient] FROM [Client] WHERE [FirstName] = 'Jane'").Rows(0)(0).ToString())
     End Sub
 
+    ' J38: a yes/no column of the client's medical conditions that names no editor (Current) shows a check box; a
+    ' click ticks it, and Save stores the tick.
+    <Fact>
+    Public Sub MedicalConditions_AClickTicksCurrentAndSaveStoresIt()
+        Assert.Equal(New Object() {"DataGridViewCheckBoxColumn", True}, ProgramDomain.Run(AddressOf TickCurrentCondition))
+    End Sub
+
+    Private Shared Sub TickCurrentCondition()
+        Dim asthma As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [MedicalConditions] ([MedicalConditionGUID], [MedicalConditionDescription]) VALUES (?, 'Asthma')", asthma)
+            SoloDatabase.Execute(con, "INSERT INTO [ClientMedicalConditions] ([ClientMedicalConditionGUID], [ClientGUID], [MedicalConditionGUID], [MedicalConditionCurrent], [MedicalConditionPast]) VALUES (?, ?, ?, 0, 0)", Guid.NewGuid(), Client, asthma)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.tbcClient.SelectedTabPage = record.cControl.tbpAppointments
+        Application.DoEvents()
+        Dim grid As DevExpress.XtraGrid.GridControl = record.cControl.ClientMedicalConditionsGridControl
+        Dim current As DataGridViewColumn = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "MedicalConditionCurrent")
+        Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(current.Index, 0, False)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each press As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(press, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
+        Next
+        record.barbtnitmSave.PerformClick()
+        ProgramDomain.SetResult(current.GetType().Name, CBool(Query("SELECT [MedicalConditionCurrent] FROM [ClientMedicalConditions]").Rows(0)(0)))
+    End Sub
+
     ' J43: a saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()
@@ -301,10 +329,11 @@ Public Class ClientsJobsTests
     End Sub
 
     ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
-    ' Chart page) shows the body chart on that page; the picture added there is shown when the record is reopened.
+    ' Chart page) shows the body chart on that page; the picture added there is shown at once, takes a line drawn
+    ' across it, which is saved in it, and is shown when the record is reopened.
     <Fact>
     Public Sub BodyChart_ShowsOnItsPageAndKeepsItsPicture()
-        Assert.Equal(New Object() {True, True, ""}, ProgramDomain.Run(AddressOf AddABodyChartPicture))
+        Assert.Equal(New Object() {True, True, True, True, ""}, ProgramDomain.Run(AddressOf AddABodyChartPicture))
     End Sub
 
     Private Shared Sub AddABodyChartPicture()
@@ -318,10 +347,26 @@ Public Class ClientsJobsTests
         Dim bodyChart As vellaLix.UI.BodyChart = ShowBodyChart(record)
         Dim shown As Boolean = bodyChart.Visible
         bodyChart.btnOpen.PerformClick()
+        Dim atOnce As Boolean = bodyChart.pageImageViewer.Image IsNot Nothing
+        ' A black line, 4 wide, dragged corner to corner across the drawing area, passes through the picture's centre.
+        bodyChart.btnCol1.Checked = True
+        bodyChart.btnLine2.Checked = True
+        bodyChart.chkbtnLine.Checked = True
+        Dim viewer As Control = bodyChart.pageImageViewer
+        For Each [step] In {"OnMouseDown", "OnMouseUp"}
+            Dim corner As Drawing.Point = If([step] = "OnMouseDown", Drawing.Point.Empty, New Drawing.Point(viewer.ClientSize.Width - 1, viewer.ClientSize.Height - 1))
+            GetType(Control).GetMethod([step], Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer, New Object() {New MouseEventArgs(MouseButtons.Left, 1, corner.X, corner.Y, 0)})
+        Next
+        bodyChart.btnSave.PerformClick()
+        Dim saved As String = IO.Directory.GetFiles(IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString()), "BodyChart_*").Single()
+        Dim drawn As Boolean
+        Using bitmap As New Drawing.Bitmap(saved)
+            drawn = bitmap.GetPixel(20, 30).A > 0
+        End Using
         record.Close()
         ProgramDomain.OpenMainWindow().GetClientView(Client)
         bodyChart = ShowBodyChart(ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)())
-        ProgramDomain.SetResult(shown, bodyChart.pageImageViewer.Image IsNot Nothing, String.Join(" | ", ProgramDomain.Messages))
+        ProgramDomain.SetResult(shown, atOnce, drawn, bodyChart.pageImageViewer.Image IsNot Nothing, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
     Private Shared Function ShowBodyChart(ByVal record As vellaLix.UI.ClientForm) As vellaLix.UI.BodyChart

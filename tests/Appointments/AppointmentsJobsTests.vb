@@ -29,13 +29,15 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
     End Sub
 
-    ' A client's hour-long appointment with the first user, as the book stores one.
-    Private Shared Sub AddAppointment(ByVal start As Date)
+    ' A client's hour-long appointment with the first user, as New Appointment stores one (a reminder: its minutes before
+    ' the start, and the appointment's reminder settings).
+    Private Shared Sub AddAppointment(ByVal start As Date, Optional ByVal reminder As String = Nothing)
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            Dim client As String = Guid.NewGuid().ToString()
-            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName]) VALUES (?, 'Jo', 'Bloggs')", client)
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID], [AppointmentTypeID], [AppointmentConfirmationLetterSent]) VALUES (?, ?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0, 1, 0)", Guid.NewGuid().ToString(), client, start.Date.ToString("yyyy-MM-dd"), start.ToString("yyyy-MM-dd HH:mm:ss"), start.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss"))
+            Dim client As String = Guid.NewGuid().ToString(), appointment As String = Guid.NewGuid().ToString()
+            If reminder IsNot Nothing Then SoloDatabase.Execute(con, "INSERT INTO [AppointmentReminder] ([AppointmentGUID], [AppointmentPhoneReminder], [AppointmentPhoneReminderSent], [AppointmentSMSReminder], [AppointmentSMSReminderSent], [AppointmentEmailReminder], [AppointmentEmailReminderSent]) VALUES (?, 0, 0, 0, 0, 0, 0)", appointment)
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Jo', 'Bloggs', 1)", client)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [AppointmentNotes], [AppointmentCancelled], [AllDay], [StatusID], [LabelID], [TypeID], [AppointmentTypeID], [AppointmentConfirmationLetterSent], [AppointmentConfirmationLetter], [ReminderSent], [ClientHasArrived], [AppointmentInvoiced], [AppointmentCreatedBy], [AppointmentCreated], [ReminderInfo]) VALUES (?, ?, ?, ?, ?, 1, 'J16', 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 1, ?, ?)", appointment, client, start.Date.ToString("yyyy-MM-dd"), start.ToString("yyyy-MM-dd HH:mm:ss"), start.AddHours(1).ToString("yyyy-MM-dd HH:mm:ss"), start.Date.ToString("yyyy-MM-dd"), If(reminder, CObj(DBNull.Value)))
         End Using
     End Sub
 
@@ -98,6 +100,57 @@ Public Class AppointmentsJobsTests
         Dim row As DataRow = Query("SELECT [AppointmentStartTime], [AppointmentEndTime] FROM [Appointments]").Rows(0)
         ProgramDomain.SetResult(CDate(row(0)), CDate(row(1)))
     End Sub
+
+    ' J24: an appointment whose reminder has come due is listed in the reminders window; Dismiss ends the reminder, which
+    ' the book stores (so it is not listed again after a restart), and the window closes with it.
+    <Fact>
+    Public Sub Reminder_DismissedIsStoredWithoutItsReminder()
+        Assert.Equal(New Object() {"1 Reminder", False, True}, ProgramDomain.Run(AddressOf DismissAReminder))
+    End Sub
+
+    Private Shared Sub DismissAReminder()
+        AddAppointment(Now.AddMinutes(30), "60")
+        Dim reminders As vellaLix.UI.AppointmentRemindersView = DueReminders(Book())
+        Dim caption As String = reminders.Text
+        ' The change falls outside the practitioner's hours (none are set): the user goes on.
+        ProgramDomain.Answer = DialogResult.Yes
+        ReminderButton(reminders, "Dismiss").PerformClick()
+        ProgramDomain.SetResult(caption, reminders.Visible, IsDBNull(Query("SELECT [ReminderInfo] FROM [Appointments]").Rows(0)(0)))
+    End Sub
+
+    ' J24: Open Item in the reminders window opens the reminder's appointment.
+    <Fact>
+    Public Sub Reminder_OpenItemOpensTheAppointment()
+        Assert.Equal(New Object() {"Jo Bloggs"}, ProgramDomain.Run(AddressOf OpenAReminder))
+    End Sub
+
+    Private Shared Sub OpenAReminder()
+        AddAppointment(Now.AddMinutes(30), "60")
+        Dim reminders As vellaLix.UI.AppointmentRemindersView = DueReminders(Book())
+        Dim opened As String = Nothing
+        Dim cancel As EventHandler = Sub()
+                                         Dim form As vellaLix.UI.AppointmentEditView_Grid = Application.OpenForms.OfType(Of vellaLix.UI.AppointmentEditView_Grid)().FirstOrDefault(Function(f) f.Visible)
+                                         If form Is Nothing Then Return
+                                         opened = form.cboClients.Text
+                                         form.btnCancel.PerformClick()
+                                     End Sub
+        ' Opening writes the referral the form starts from, outside the practitioner's hours: the user goes on.
+        ProgramDomain.Answer = DialogResult.Yes
+        AddHandler Application.Idle, cancel
+        ReminderButton(reminders, "Open Item").PerformClick()
+        RemoveHandler Application.Idle, cancel
+        ProgramDomain.SetResult(opened)
+    End Sub
+
+    ' The reminders window the book opens for the reminders come due, as the storage's timer finds them.
+    Private Shared Function DueReminders(ByVal view As vellaLix.UI.AppointmentBookView) As vellaLix.UI.AppointmentRemindersView
+        GetType(DevExpress.XtraScheduler.SchedulerStorageBase).GetMethod("CheckReminders", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view.SchedulerStorage1, Nothing)
+        Return ProgramDomain.OpenForm(Of vellaLix.UI.AppointmentRemindersView)()
+    End Function
+
+    Private Shared Function ReminderButton(ByVal reminders As Form, ByVal text As String) As Button
+        Return reminders.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single(Function(b) b.Text = text)
+    End Function
 
     ' J22: the daily list of a practitioner's day lists each appointment with its client's name, a booking with no
     ' referral and no phone reminder (their columns empty) included.

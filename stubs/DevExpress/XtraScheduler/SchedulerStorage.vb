@@ -379,15 +379,26 @@ Namespace DevExpress.XtraScheduler
         Public Event FilterResource As PersistentObjectCancelEventHandler
         Public Event AppointmentCollectionAutoReloading As CancelListChangedEventHandler
         ' Raised every RemindersCheckInterval (from the designer's EndInit, with reminders enabled) for the reminders that
-        ' have come due on appointments not yet over, each once.
+        ' have come due on appointments not yet over, each once, and again for a snoozed one once its time has come.
         Public Event ReminderAlert As ReminderEventHandler
 
         Private _reminderTimer As System.Windows.Forms.Timer
         Private ReadOnly _alerted As New HashSet(Of Tuple(Of Appointment, Date))()
+        Private ReadOnly _snoozed As New Dictionary(Of Appointment, Date)()
+
+        ' The reminders window's Snooze: the appointment's reminder alerts again after the time given.
+        Friend Sub Snooze(ByVal apt As Appointment, ByVal time As TimeSpan)
+            _snoozed(apt) = Date.Now + time
+        End Sub
 
         Friend Sub CheckReminders()
             Dim e As New ReminderEventArgs()
             For Each apt As Appointment In Appointments.Items.ToArray()
+                Dim snoozedUntil As Date
+                If _snoozed.TryGetValue(apt, snoozedUntil) AndAlso snoozedUntil <= Date.Now Then
+                    _snoozed.Remove(apt)
+                    If apt.HasReminder Then e.AlertNotifications.Add(New ReminderAlertNotification(apt))
+                End If
                 For Each r As Reminder In apt.Reminders
                     Dim alertTime As Date = apt.Start - r.TimeBeforeStart
                     If alertTime <= Date.Now AndAlso apt.End > Date.Now AndAlso _alerted.Add(Tuple.Create(apt, alertTime)) Then e.AlertNotifications.Add(New ReminderAlertNotification(apt))
@@ -602,24 +613,44 @@ Namespace DevExpress.XtraScheduler.Localization
 End Namespace
 
 Namespace DevExpress.XtraScheduler.Forms
-    ' Stand-in for the reminders window: lists the alerted appointments; a double-click opens one.
+    ' Stand-in for the reminders window: lists the alerted appointments; Dismiss and Dismiss All end the selected or all
+    ' reminders (the appointment's reminders are cleared, which its storage writes through the ReminderInfo mapping),
+    ' Snooze has them alert again after the time chosen beside it, and Open Item (or a double-click) opens the selected one.
     Public Class RemindersForm
         Inherits XtraEditors.XtraForm
 
         Protected lbItems As New System.Windows.Forms.ListBox()
         Protected lblSubject As New System.Windows.Forms.Label()
         Protected lblStart As New System.Windows.Forms.Label()
+        Private ReadOnly _snoozeTimes As New System.Windows.Forms.ComboBox() With {.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList, .Width = 100}
+        Private Shared ReadOnly SnoozeMinutes As Integer() = {5, 10, 15, 30, 60, 120, 240, 1440}
 
         Public Sub New(ByVal storage As SchedulerStorage)
             Me.Storage = storage
+            ClientSize = New System.Drawing.Size(420, 260)
             lbItems.Dock = System.Windows.Forms.DockStyle.Fill
             lblStart.Dock = System.Windows.Forms.DockStyle.Top
             lblSubject.Dock = System.Windows.Forms.DockStyle.Top
             lbItems.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
-            Controls.AddRange(New System.Windows.Forms.Control() {lbItems, lblStart, lblSubject})
+            For Each minutes As Integer In SnoozeMinutes
+                _snoozeTimes.Items.Add(If(minutes >= 1440, minutes \ 1440 & " day", If(minutes >= 60, minutes \ 60 & If(minutes = 60, " hour", " hours"), minutes & " minutes")))
+            Next
+            _snoozeTimes.SelectedIndex = 0
+            Dim buttons As New System.Windows.Forms.FlowLayoutPanel() With {.Dock = System.Windows.Forms.DockStyle.Bottom, .AutoSize = True}
+            buttons.Controls.AddRange(New System.Windows.Forms.Control() {
+                Button("Dismiss All", Sub() Dismiss(lbItems.Items.Cast(Of ReminderItem)())), Button("Open Item", AddressOf OpenItem), Button("Dismiss", Sub() Dismiss(GetSelectedReminderItems())),
+                New System.Windows.Forms.Label() With {.Text = "Click Snooze to be reminded again in:", .AutoSize = True, .Padding = New System.Windows.Forms.Padding(0, 6, 0, 0)}, _snoozeTimes, Button("Snooze", AddressOf SnoozeSelected)})
+            buttons.SetFlowBreak(buttons.Controls(2), True)
+            Controls.AddRange(New System.Windows.Forms.Control() {lbItems, buttons, lblStart, lblSubject})
             AddHandler lbItems.SelectedIndexChanged, Sub(s, e) UpdateCaptions()
-            AddHandler lbItems.DoubleClick, AddressOf ItemDoubleClick
+            AddHandler lbItems.DoubleClick, Sub(s, e) OpenItem()
         End Sub
+
+        Private Shared Function Button(ByVal text As String, ByVal click As Action) As System.Windows.Forms.Button
+            Dim result As New System.Windows.Forms.Button() With {.Text = text, .AutoSize = True}
+            AddHandler result.Click, Sub(s, e) click()
+            Return result
+        End Function
 
         Public ReadOnly Property Storage As SchedulerStorage
 
@@ -632,9 +663,35 @@ Namespace DevExpress.XtraScheduler.Forms
             If Not Visible Then Show()
         End Sub
 
-        Private Sub ItemDoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OpenItem()
             Dim item As ReminderItem = TryCast(lbItems.SelectedItem, ReminderItem)
             If item IsNot Nothing AndAlso CanEditAppointment(item.ActualAppointment) Then EditAppointment(item.ActualAppointment)
+        End Sub
+
+        Private Sub Dismiss(ByVal items As IEnumerable(Of ReminderItem))
+            For Each item As ReminderItem In items.ToList()
+                item.ActualAppointment.Reminders.Clear()
+                lbItems.Items.Remove(item)
+            Next
+            ItemsRemoved()
+        End Sub
+
+        Private Sub SnoozeSelected()
+            For Each item As ReminderItem In GetSelectedReminderItems()
+                Storage.Snooze(item.ActualAppointment, TimeSpan.FromMinutes(SnoozeMinutes(_snoozeTimes.SelectedIndex)))
+                lbItems.Items.Remove(item)
+            Next
+            ItemsRemoved()
+        End Sub
+
+        ' The window closes with its last reminder; else the first one left is selected.
+        Private Sub ItemsRemoved()
+            If lbItems.Items.Count = 0 Then
+                Close()
+            Else
+                lbItems.SelectedIndex = 0
+                UpdateCaptions()
+            End If
         End Sub
 
         Protected Function GetSelectedReminderItems() As List(Of ReminderItem)

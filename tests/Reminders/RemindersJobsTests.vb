@@ -99,12 +99,14 @@ Public Class RemindersJobsTests
         End Using
     End Sub
 
-    ' J34: the status bar's refresh button asks the gateway for the account's credit and shows it.
+    ' J34: the status bar's refresh button asks the gateway for the account's credit and shows it, the whole text in
+    ' the room its item leaves beside the button.
     <Fact>
     Public Sub RefreshSMSBalance_ShowsTheGatewaysCredit()
         Dim result As Object() = ProgramDomain.Run(AddressOf RefreshTheBalance)
         Assert.Equal("SMS Balance : 57", result(0))
         Assert.StartsWith("/credit-api.php?user=ann&password=pw&country=", CStr(result(1)))
+        Assert.Equal(New Object() {True, True}, result.Skip(2).ToArray())
     End Sub
 
     Private Shared Sub RefreshTheBalance()
@@ -112,8 +114,15 @@ Public Class RemindersJobsTests
         SetSMSAccount()
         Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
         main.btnRefreshSMSBalance.GetType().GetMethod("RaiseButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.btnRefreshSMSBalance, New Object() {main.btnRefreshSMSBalance, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(Nothing)})
-        ProgramDomain.SetResult(main.SMSBalance.EditValue, smsGateway.Requests.Last())
+        Dim shown As Control = Descendants(main).Single(Function(c) TypeOf c Is DevExpress.XtraEditors.ButtonEdit AndAlso c.Text = "SMS Balance : 57")
+        Dim refresh As Button = Descendants(shown.Parent).OfType(Of Button)().Single()
+        ProgramDomain.SetResult(main.SMSBalance.EditValue, smsGateway.Requests.Last(), TextRenderer.MeasureText(shown.Text, shown.Font).Width <= shown.ClientSize.Width,
+                                refresh.Parent.RectangleToScreen(refresh.Bounds).Left >= shown.Parent.RectangleToScreen(shown.Bounds).Right)
     End Sub
+
+    Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
 
     ' J35: Reminders › "Edit SMS Template": a new template, OK, is saved as an SMS template.
     <Fact>

@@ -269,8 +269,14 @@ Namespace DevExpress.XtraBars
         ' The item's caption, then its editor, as one tool strip item.
         Private Function EditorHost(ByVal item As BarEditItem, ByVal editor As Control) As ToolStripItem
             Dim panel As New Panel With {.Height = Math.Max(editor.Height, item.EditHeight) + 2, .BackColor = Color.Transparent}
+            ' The editor keeps the editors' font, not the tool strip's (11pt under Mono), and a button editor's buttons stand
+            ' beside its text, each its own width, with the text in the rest (Mono's text box draws under its child controls).
+            editor.Font = Control.DefaultFont
             editor.Dock = DockStyle.Fill
             panel.Controls.Add(editor)
+            For Each b As Button In editor.Controls.OfType(Of Button)().ToArray()
+                panel.Controls.Add(b)
+            Next
             If item.Caption <> "" Then panel.Controls.Add(New Label With {.Text = item.Caption, .AutoSize = True, .Dock = DockStyle.Left, .TextAlign = ContentAlignment.MiddleLeft})
             panel.Width = If(item.EditWidth > 0, item.EditWidth, item.Width) + If(item.Caption = "", 0, TextRenderer.MeasureText(item.Caption, panel.Font).Width + 6)
             panel.MinimumSize = panel.Size

@@ -304,7 +304,8 @@ Partial Public Class TemplateEditorDX
 
     ''' <summary>
     ''' Replaces each "(Field)" of the field list with the row's value in its FieldName column.
-    ''' Fields the row does not hold are left for the other tables and Process subs.
+    ''' Fields the row does not hold are left for the other tables and Process subs. A date (a value with
+    ''' no time of day) merges in the merge's date format.
     ''' </summary>
     Private Sub ProcessDataTableNEW(ByVal row As DataRow, ByVal items As DataTable)
         If items Is Nothing Then Exit Sub
@@ -312,10 +313,18 @@ Partial Public Class TemplateEditorDX
             Dim fieldName As String = CStr(item("FieldName"))
             If row.Table.Columns.Contains(fieldName) Then
                 Dim value As Object = row(fieldName)
-                Document.ReplaceAll("(" & CStr(item("Field")) & ")", If(IsDBNull(value), "", value.ToString), SearchOptions.None)
+                Dim text As String = If(IsDBNull(value), "", value.ToString)
+                If TypeOf value Is Date AndAlso CDate(value).TimeOfDay = TimeSpan.Zero Then text = FormatMergeDate(CDate(value))
+                Document.ReplaceAll("(" & CStr(item("Field")) & ")", text, SearchOptions.None)
             End If
         Next
     End Sub
+
+    ' The merge's date format is the one chosen in Options (Default Date Format); with none chosen, the short date.
+    Private Shared Function FormatMergeDate(ByVal value As Date) As String
+        Dim dateFormat As String = My.Application.LANNEVEL.DefaultDateFormat
+        Return Format(value, If(String.IsNullOrEmpty(dateFormat), "d", dateFormat))
+    End Function
 
     Private Sub ProcessGenderExpanded(ByVal gender As String)
         Dim expanded As String = gender
@@ -347,7 +356,7 @@ Partial Public Class TemplateEditorDX
 
     ' The presenter gives Nothing (DateTime.MinValue) for a date that isn't there, which merges as empty text.
     Private Shared Function FormatAppointmentDate(ByVal appointmentDate As Date) As String
-        Return If(appointmentDate = Nothing, "", Format(appointmentDate, "d MMMM yyyy"))
+        Return If(appointmentDate = Nothing, "", FormatMergeDate(appointmentDate))
     End Function
 
 #End Region

@@ -42,6 +42,35 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J59: a merged date carries no time of day: the short date on a fresh machine, the Default Date Format once
+    ' Options has one.
+    <Fact>
+    Public Sub Merge_WritesDatesInTheDefaultDateFormat()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheDates)
+        Assert.Equal({"Born 5/07/1975, first 22/12/2026.", "Born Saturday, 5 July 1975, first Tuesday, 22 December 2026."}, CType(result(0), String()))
+    End Sub
+
+    Private Shared Sub MergeTheDates()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-AU")
+        Const template As String = "Born (Date Of Birth), first (FirstAppointmentDate)."
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate(template)
+        Dim client As Guid = AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "UPDATE [Client] SET [DateOfBirth] = ? WHERE [ClientGUID] = ?", New Date(1975, 7, 5), client.ToString())
+            SoloDatabase.Execute(con, "UPDATE [Appointments] SET [AppointmentDate] = ? WHERE [ClientGUID] = ?", New Date(2026, 12, 22), client.ToString())
+        End Using
+        editor.ClientGUID = client
+        Dim merged As New List(Of String)
+        For Each dateFormat As String In {Nothing, "dddd, d MMMM yyyy"}
+            If dateFormat IsNot Nothing Then vellaLix.UI.My.MyApplication.LANNEVEL.DefaultDateFormat = dateFormat
+            editor.RichEditControl.Text = template
+            editor.btnMerge.PerformClick()
+            merged.Add(editor.RichEditControl.Text.Trim())
+        Next
+        ProgramDomain.SetResult(merged.ToArray(), ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
     <Fact>
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()

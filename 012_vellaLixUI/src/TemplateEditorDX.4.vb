@@ -312,8 +312,11 @@ Partial Public Class TemplateEditorDX
         If Not GoToHeaderFooter(True, HeaderFooterType.Primary) Then GoToHeaderFooter(False, HeaderFooterType.Primary)
     End Sub
 
+    ' Goto Normal goes from the letter into the normal header, and from any header or footer back to the letter.
     Private Sub barbtnitmGoToNormal_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmGoToNormal.ItemClick
-        GoToHeaderFooter(False, HeaderFooterType.Primary)
+        Dim caretPart As SubDocument = Document.CaretPosition.BeginUpdateDocument()
+        Document.CaretPosition.EndUpdateDocument(caretPart)
+        If caretPart Is Document Then GoToHeaderFooter(False, HeaderFooterType.Primary) Else Document.ChangeActiveDocument(Document)
     End Sub
 
     Private Sub barbtnitmGoToFirst_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles barbtnitmGoToFirst.ItemClick

@@ -25,18 +25,19 @@ Partial Public Class LettersJobsTests
     End Sub
 
     ' The header/footer items move the editing into the header, the footer and the first-page header, each
-    ' keeping its own text, and back to the letter with its text unchanged.
+    ' keeping its own text, and back to the letter with its text unchanged; Goto Normal goes back to the letter
+    ' from any of them.
     <Fact>
     Public Sub HeaderFooterItems_MoveTheEditingIntoEachPartAndBackToTheLetter()
         Dim result As Object() = ProgramDomain.Run(AddressOf EditTheHeadersAndFooter)
-        Assert.Equal({"", "", "Head", "", "Hello (First Name)", "Foot", "Head", "Hello (First Name)"}, CType(result(0), String()))
+        Assert.Equal({"", "", "Hello (First Name)", "", "Hello (First Name)", "Foot", "Head", "Hello (First Name)", "First", "Hello (First Name)"}, CType(result(0), String()))
     End Sub
 
     Private Shared Sub EditTheHeadersAndFooter()
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
         Dim seen As New List(Of String)
         Dim typed As New Dictionary(Of Integer, String) From {{0, "Head"}, {1, "Foot"}, {3, "First"}}
-        For Each item As DevExpress.XtraBars.BarItem In {editor.barbtnitmGoToNormal, editor.barbtnitmSwitchHF, editor.barbtnitmSwitchHF, editor.barbtnitmGoToFirst, editor.barbtnitmGoToFirst, editor.barbtnitmSwitchHF, editor.barbtnitmSwitchHF, editor.barbtnitmGoToNormal}
+        For Each item As DevExpress.XtraBars.BarItem In {editor.barbtnitmGoToNormal, editor.barbtnitmSwitchHF, editor.barbtnitmGoToNormal, editor.barbtnitmGoToFirst, editor.barbtnitmGoToNormal, editor.barbtnitmSwitchHF, editor.barbtnitmSwitchHF, editor.barbtnitmGoToNormal, editor.barbtnitmGoToFirst, editor.barbtnitmGoToFirst}
             item.PerformClick()
             seen.Add(editor.RichEditControl.Text.Trim())
             If typed.ContainsKey(seen.Count - 1) Then editor.RichEditControl.Text = typed(seen.Count - 1)

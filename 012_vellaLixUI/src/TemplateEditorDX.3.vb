@@ -605,6 +605,8 @@ Partial Public Class TemplateEditorDX
             If Not SaveVariablesOnly Then
                 Me.RichEditControl.SaveDocument(Path.Combine(My.MyApplication.LANNEVEL.TemplateLocation, String.Format("{0}.docx", TemplateName)), DocumentFormat.OpenXml)
                 AlreadySaved = True
+                ' The list is read again so that LoadTemplate finds the new template in it.
+                presenter.GetLetterTemplateList()
                 LoadTemplate(TemplateName, False)
             Else
                 AlreadySaved = False

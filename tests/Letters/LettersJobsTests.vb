@@ -317,6 +317,32 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J63: Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
+    ' as the template edited, with no error box and no wait box left.
+    <Fact>
+    Public Sub LabelSaveTemplate_SavesAndLoadsTheMergedLabelTemplate()
+        Dim result As Object() = ProgramDomain.Run(AddressOf RunTheLabelWizard, AddressOf SaveTheLabelTemplate)
+        Assert.Equal(True, result(0))
+        Assert.Equal("My Labels [Untitled]", result(1))
+        Assert.Empty(CType(result(2), String()))
+    End Sub
+
+    Private Shared Sub SaveTheLabelTemplate()
+        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        ProgramDomain.Messages.Clear()
+        Dim answer As EventHandler = Sub()
+                                         For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Template Name").ToList()
+                                             box.Controls.OfType(Of TextBox)().First().Text = "My Labels"
+                                             box.AcceptButton.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.bbiSaveAsTemplate.PerformClick()
+        RemoveHandler Application.Idle, answer
+        Dim waitBoxes = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Please wait").Select(Function(f) "Please wait: " & f.Controls(0).Text)
+        ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "My Labels.docx")), editor.Text, ProgramDomain.Messages.Concat(waitBoxes).ToArray())
+    End Sub
+
     ' J64: "Save as Template" saves the letter under the given name in the template folder and loads it as
     ' the template being edited.
     <Fact>

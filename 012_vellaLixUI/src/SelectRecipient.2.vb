@@ -207,6 +207,8 @@ Partial Public Class SelectRecipient
 
     Private Sub barbtnitmNew_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmNew.ItemClick
         ReferrersBindingSource.AddNew()
+        ' A BindingSource's AddNew makes the new row (a data view's last) the current one; Mono's leaves the position where it was.
+        ReferrersBindingSource.Position = ReferrersBindingSource.Count - 1
     End Sub
 
     Private Sub barbtnitmDelete_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmDelete.ItemClick

@@ -273,6 +273,54 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J62: New... in Send Securely's list with a referrer listed shows the new row's empty fields (a new referrer is
+    ' Unknown/None, so the provider look-up takes it), a click on either row shows that row, and the new referrer
+    ' is stored beside the listed one, which stays as it was.
+    <Fact>
+    Public Sub SendSecurely_NewMovesToTheNewRowBesideAListedReferrer()
+        Dim result As Object() = ProgramDomain.Run(AddressOf AddARecipientBesideAListedOne)
+        Assert.Equal({"Amy", "", "Amy", ""}, CType(result(0), String()))
+        Assert.Equal({"Amy Carter MO123", "Ben Stone MO456"}, CType(result(1), String()))
+        Assert.Empty(CType(result(2), String()))
+    End Sub
+
+    Private Shared Sub AddARecipientBesideAListedOne()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
+        End Using
+        Dim shown As New List(Of String)
+        Dim stored As String() = Nothing
+        Dim answer As EventHandler = Sub()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) stored Is Nothing).ToList()
+                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             recipient.barbtnitmNew.PerformClick()
+                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             For Each row As Integer In {0, 1}
+                                                 recipient.gvAddress.FocusedRowHandle = row
+                                                 shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             Next
+                                             Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+                                             entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+                                             entered("ReferrerFirstName") = "Ben"
+                                             entered("ReferrerLastName") = "Stone"
+                                             entered("MedicalObjectsUserID") = "MO456"
+                                             recipient.barbtnitmSave.PerformClick()
+                                             Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                                                 con.Open()
+                                                 stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                                             End Using
+                                             recipient.barbtnitmCancel.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSendSecurely.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
     ' sheet it shows in print preview.
     <Fact>

@@ -416,6 +416,8 @@ Public Class ReferrersDataSet
             Me.columnReferrerSecureMessagingProvider = New DataColumn("ReferrerSecureMessagingProvider", GetType(System.String), Nothing, MappingType.Element)
             Me.columnReferrerSecureMessagingProvider.Caption = "Referrer Secure Messaging Provider"
             Me.columnReferrerSecureMessagingProvider.MaxLength = 1
+            ' A new referrer starts as Unknown/None (SecureMessagingProvider.U), the provider Send Securely's recipient screen reads on every row.
+            Me.columnReferrerSecureMessagingProvider.DefaultValue = "1"
             Me.Columns.Add(Me.columnReferrerSecureMessagingProvider)
             Me.columnReferralNetUserID = New DataColumn("ReferralNetUserID", GetType(System.String), Nothing, MappingType.Element)
             Me.columnReferralNetUserID.Caption = "Referral Net User ID"

@@ -42,6 +42,35 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J59: a merged date carries no time of day: the short date on a fresh machine, the Default Date Format once
+    ' Options has one.
+    <Fact>
+    Public Sub Merge_WritesDatesInTheDefaultDateFormat()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheDates)
+        Assert.Equal({"Born 5/07/1975, first 22/12/2026.", "Born Saturday, 5 July 1975, first Tuesday, 22 December 2026."}, CType(result(0), String()))
+    End Sub
+
+    Private Shared Sub MergeTheDates()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-AU")
+        Const template As String = "Born (Date Of Birth), first (FirstAppointmentDate)."
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate(template)
+        Dim client As Guid = AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "UPDATE [Client] SET [DateOfBirth] = ? WHERE [ClientGUID] = ?", New Date(1975, 7, 5), client.ToString())
+            SoloDatabase.Execute(con, "UPDATE [Appointments] SET [AppointmentDate] = ? WHERE [ClientGUID] = ?", New Date(2026, 12, 22), client.ToString())
+        End Using
+        editor.ClientGUID = client
+        Dim merged As New List(Of String)
+        For Each dateFormat As String In {Nothing, "dddd, d MMMM yyyy"}
+            If dateFormat IsNot Nothing Then vellaLix.UI.My.MyApplication.LANNEVEL.DefaultDateFormat = dateFormat
+            editor.RichEditControl.Text = template
+            editor.btnMerge.PerformClick()
+            merged.Add(editor.RichEditControl.Text.Trim())
+        Next
+        ProgramDomain.SetResult(merged.ToArray(), ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
     <Fact>
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
@@ -244,6 +273,54 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J62: New... in Send Securely's list with a referrer listed shows the new row's empty fields (a new referrer is
+    ' Unknown/None, so the provider look-up takes it), a click on either row shows that row, and the new referrer
+    ' is stored beside the listed one, which stays as it was.
+    <Fact>
+    Public Sub SendSecurely_NewMovesToTheNewRowBesideAListedReferrer()
+        Dim result As Object() = ProgramDomain.Run(AddressOf AddARecipientBesideAListedOne)
+        Assert.Equal({"Amy", "", "Amy", ""}, CType(result(0), String()))
+        Assert.Equal({"Amy Carter MO123", "Ben Stone MO456"}, CType(result(1), String()))
+        Assert.Empty(CType(result(2), String()))
+    End Sub
+
+    Private Shared Sub AddARecipientBesideAListedOne()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
+        End Using
+        Dim shown As New List(Of String)
+        Dim stored As String() = Nothing
+        Dim answer As EventHandler = Sub()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) stored Is Nothing).ToList()
+                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             recipient.barbtnitmNew.PerformClick()
+                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             For Each row As Integer In {0, 1}
+                                                 recipient.gvAddress.FocusedRowHandle = row
+                                                 shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                             Next
+                                             Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+                                             entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+                                             entered("ReferrerFirstName") = "Ben"
+                                             entered("ReferrerLastName") = "Stone"
+                                             entered("MedicalObjectsUserID") = "MO456"
+                                             recipient.barbtnitmSave.PerformClick()
+                                             Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                                                 con.Open()
+                                                 stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                                             End Using
+                                             recipient.barbtnitmCancel.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSendSecurely.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
     ' sheet it shows in print preview.
     <Fact>
@@ -286,6 +363,32 @@ Public Class LettersJobsTests
         editor.bbiLabelWizard.PerformClick()
         RemoveHandler Application.Idle, answer
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J63: Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
+    ' as the template edited, with no error box and no wait box left.
+    <Fact>
+    Public Sub LabelSaveTemplate_SavesAndLoadsTheMergedLabelTemplate()
+        Dim result As Object() = ProgramDomain.Run(AddressOf RunTheLabelWizard, AddressOf SaveTheLabelTemplate)
+        Assert.Equal(True, result(0))
+        Assert.Equal("My Labels [Untitled]", result(1))
+        Assert.Empty(CType(result(2), String()))
+    End Sub
+
+    Private Shared Sub SaveTheLabelTemplate()
+        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        ProgramDomain.Messages.Clear()
+        Dim answer As EventHandler = Sub()
+                                         For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Template Name").ToList()
+                                             box.Controls.OfType(Of TextBox)().First().Text = "My Labels"
+                                             box.AcceptButton.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.bbiSaveAsTemplate.PerformClick()
+        RemoveHandler Application.Idle, answer
+        Dim waitBoxes = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Please wait").Select(Function(f) "Please wait: " & f.Controls(0).Text)
+        ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "My Labels.docx")), editor.Text, ProgramDomain.Messages.Concat(waitBoxes).ToArray())
     End Sub
 
     ' J64: "Save as Template" saves the letter under the given name in the template folder and loads it as

@@ -149,6 +149,47 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.lueReferredBy.Text, Query("SELECT [ReferredByClient] FROM [Client] WHERE [FirstName] = 'Jane'").Rows(0)(0).ToString())
     End Sub
 
+    ' J38: a psychology practice's default layout shows the referral grid on History > Referrals; a referral entered there
+    ' (reason, referrer, date, current) is stored with the client, shown again with no message box when the record is
+    ' reopened (the ATAPS panel binds the referral too) and listed by the Referral Report.
+    <Fact>
+    Public Sub Referrals_AnEnteredReferralIsStoredShownAgainAndReported()
+        Assert.Equal(New Object() {True, "1 True", 1, "Doyle, Jane", ""}, ProgramDomain.Run(AddressOf EnterAReferral))
+    End Sub
+
+    Private Shared Sub EnterAReferral()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim reason As Guid = Guid.NewGuid(), referrer As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [ReferralReason] ([ReferralReasonGUID], [ReferralReason]) VALUES (?, 'Anxiety')", reason)
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName]) VALUES (?, 'Gregory', 'House')", referrer)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim shown As Boolean = ShowReferrals(record).Visible
+        record.cControl.grdReferral.EmbeddedNavigator.Buttons.DoClick(record.cControl.grdReferral.EmbeddedNavigator.Buttons.Append)
+        record.cControl.gvReferral1.SetFocusedRowCellValue("ReferralReasonGUID", reason)
+        record.cControl.gvReferral1.SetFocusedRowCellValue("ReferrerGUID", referrer)
+        record.cControl.gvReferral1.SetFocusedRowCellValue("ReferralDate", Date.Today)
+        record.barbtnitmSave.PerformClick()
+        record.Close()
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        Dim reopened As vellaLix.UI.ClientForm = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+        ShowReferrals(reopened)
+        Dim view = reopened.cControl.gvReferral1
+        ProgramDomain.OpenMainWindow().barbtnitmReferralReport.PerformClick()
+        Dim report As DataTable = DirectCast(ProgramDomain.OpenForm(Of vellaLix.UI.ReferralReport)().Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, DataTable)
+        ProgramDomain.SetResult(shown, view.RowCount & " " & Equals(view.GetRowCellValue(0, "ReferrerGUID"), referrer), report.Rows.Count, report.Rows(0)("ClientLastFirstName"), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' The client screen's referral grid, its pages History and Referrals picked as a user picks them.
+    Private Shared Function ShowReferrals(ByVal record As vellaLix.UI.ClientForm) As DevExpress.XtraGrid.GridControl
+        record.cControl.tbcClient.SelectedTabPage = record.cControl.tbpHistory
+        record.cControl.grpHistoryLayout.SelectedTabPage = record.cControl.grpReferrals
+        Application.DoEvents()
+        Return record.cControl.grdReferral
+    End Function
+
     ' J43: a saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()
@@ -283,10 +324,10 @@ Public Class ClientsJobsTests
     End Sub
 
     ' J45: Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back
-    ' on its own page.
+    ' on its own page, and hides a field Customise added, also in the next client window.
     <Fact>
-    Public Sub ResetClientLayout_PutsAMovedPanelBackOnItsPage()
-        Assert.Equal(New Object() {"Consultation Details", "DASS (21)", True}, ProgramDomain.Run(AddressOf ResetAMovedPanel))
+    Public Sub ResetClientLayout_PutsAMovedPanelBackOnItsPageAndHidesAnAddedField()
+        Assert.Equal(New Object() {"Consultation Details", "DASS (21)", True, True, True}, ProgramDomain.Run(AddressOf ResetAMovedPanel))
     End Sub
 
     Private Shared Sub ResetAMovedPanel()
@@ -296,8 +337,14 @@ Public Class ClientsJobsTests
         item.HideToCustomization()
         item.RestoreFromCustomization(record.cControl.grpConsultationDetails)
         Dim movedTo As String = item.Parent.Text
+        record.cControl.ClientLayout.Items.FindByName("CNumeric1").RestoreFromCustomization(record.cControl.grpConsultationDetails)
+        record.cControl.SaveLayout(False)
         record.cControl.ResetLayout()
-        ProgramDomain.SetResult(movedTo, item.Parent.Text, ShowPanel(Of DORRATRO.DASS21)(record).Visible)
+        Dim movedBack As String = item.Parent.Text, panelShown As Boolean = ShowPanel(Of DORRATRO.DASS21)(record).Visible
+        Dim hidden As Boolean = record.cControl.ClientLayout.Items.FindByName("CNumeric1").IsHidden
+        record.Close()
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        ProgramDomain.SetResult(movedTo, movedBack, panelShown, hidden, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.ClientLayout.Items.FindByName("CNumeric1").IsHidden)
     End Sub
 
     ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body

@@ -5,11 +5,19 @@ Namespace Deklarit.Data
         Private Sub New()
         End Sub
 
-        ''' <summary>Whether the row has a change to save: added, modified or deleted.</summary>
+        ''' <summary>Whether the row has a change to save: it, or a row of a level under it (a child row through the data
+        ''' set's relations, deleted ones included), is added, modified or deleted; a component saves its levels with
+        ''' their parent row.</summary>
         Public Shared Function IsRowChanged(ByVal row As DataRow) As Boolean
             Select Case row.RowState
                 Case DataRowState.Added, DataRowState.Modified, DataRowState.Deleted
                     Return True
+                Case DataRowState.Unchanged
+                    For Each relation As DataRelation In row.Table.ChildRelations
+                        If row.GetChildRows(relation).Any(AddressOf IsRowChanged) Then Return True
+                        If relation.ChildTable.Select("", "", DataViewRowState.Deleted).Any(Function(child) child.GetParentRow(relation, DataRowVersion.Original) Is row) Then Return True
+                    Next
+                    Return False
                 Case Else
                     Return False
             End Select

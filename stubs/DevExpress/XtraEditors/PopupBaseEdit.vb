@@ -31,7 +31,15 @@ Namespace DevExpress.XtraEditors
             DropDownStyle = ComboBoxStyle.DropDownList
             _properties = CreateProperties()
             _properties.OwnerEdit = Me
+            ' A binding gives an empty value as Nothing, as Windows Forms does (Mono's gives DBNull): its Format
+            ' event marks the value it is about to give.
+            AddHandler DataBindings.CollectionChanged, Sub(s, e)
+                                                           If e.Action <> System.ComponentModel.CollectionChangeAction.Add Then Return
+                                                           AddHandler CType(e.Element, Binding).Format, Sub(b, f) _boundEmpty = CType(b, Binding).PropertyName = "EditValue" AndAlso (IsDBNull(f.Value) OrElse f.Value Is Nothing)
+                                                       End Sub
         End Sub
+
+        Private _boundEmpty As Boolean
 
         Protected MustOverride Function CreateProperties() As RepositoryItem
 
@@ -78,6 +86,8 @@ Namespace DevExpress.XtraEditors
                 Return _editValue
             End Get
             Set(ByVal value As Object)
+                If _boundEmpty AndAlso IsDBNull(value) Then value = Nothing
+                _boundEmpty = False
                 If Object.Equals(value, _editValue) Then Return
                 _editValue = value
                 ShowEditValue()

@@ -4,8 +4,9 @@
 ' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
 ' tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
 ' (its control below the group's) or hides a shown one, and a right-click on a shown one gives the layout's menu (Rename);
-' a saved layout keeps each shown item's group and place, and restoring it puts each item in the group it names; the
-' print preview prints the layout as a picture. Appearance and customization settings are plain.
+' a saved layout keeps each shown item's group and place, and restoring it puts each item in the group it names and hides
+' the items it does not name; the print preview prints the layout as a picture. Appearance and customization settings
+' are plain.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
@@ -776,7 +777,7 @@ Namespace DevExpress.XtraLayout
         End Function
 
         ' Each item the layout names takes its caption, visibility and place again; a tab page it names that the
-        ' layout does not have yet is added to its tabbed group.
+        ' layout does not have yet is added to its tabbed group; the items it does not name are hidden.
         Private Sub ApplyLayout(ByVal doc As XElement)
             Dim version As String = LayoutValue(doc, "LayoutVersion")
             If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
@@ -810,6 +811,20 @@ Namespace DevExpress.XtraLayout
                 If control IsNot Nothing AndAlso LayoutValue(element, "Bounds") IsNot Nothing Then
                     Dim bounds As Integer() = LayoutValue(element, "Bounds").Split(","c).Select(AddressOf Integer.Parse).ToArray()
                     control.Bounds = New Rectangle(bounds(0), bounds(1), bounds(2), bounds(3))
+                End If
+            Next
+            ' The items the layout does not hold are hidden (a group with the items in it).
+            Dim held As New HashSet(Of String)(doc.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = "Items").Elements("property").Select(Function(p) LayoutValue(p, "Name")))
+            Dim gone As New HashSet(Of BaseLayoutItem)
+            For Each item As BaseLayoutItem In AllItems(_root).ToList()
+                Dim parent As BaseLayoutItem = If(CType(item.TabParent, BaseLayoutItem), item.Parent)
+                If item Is _root Then Continue For
+                ' What a hidden group holds stays in it.
+                If item.IsHidden OrElse (parent IsNot Nothing AndAlso gone.Contains(parent)) Then
+                    gone.Add(item)
+                ElseIf Not held.Contains(item.Name) Then
+                    gone.Add(item)
+                    item.HideToCustomization()
                 End If
             Next
         End Sub
@@ -865,14 +880,21 @@ Namespace DevExpress.XtraLayout
                                             If hiddenList.SelectedItem Is Nothing OrElse groupList.SelectedItem Is Nothing Then Return
                                             Dim item = CType(hiddenList.SelectedItem, KeyValuePair(Of String, BaseLayoutItem)).Value
                                             Dim group = CType(groupList.SelectedItem, KeyValuePair(Of String, LayoutGroup)).Value
-                                            If group.TabParent IsNot Nothing Then group.TabParent.SelectedTabPage = group
-                                            ' Below what the layout shows with the group's page, in line with the group's own controls.
+                                            ' The group's page is picked in each tabbed group it lies in, so that the layout shows the group.
+                                            Dim page As BaseLayoutItem = group
+                                            Do While page IsNot Nothing
+                                                If page.TabParent IsNot Nothing Then page.TabParent.SelectedTabPage = CType(page, LayoutGroup)
+                                                page = If(CType(page.TabParent, BaseLayoutItem), page.Parent)
+                                            Loop
+                                            ' Below what the layout shows with the group's page, in line with the group's own controls; on a
+                                            ' page that shows nothing, at the top of the place the pages give their controls.
                                             Dim shown = Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToList()
                                             Dim inGroup = AllItems(group).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso c.Visible).ToList()
                                             item.RestoreFromCustomization(group)
                                             Dim control = TryCast(item, LayoutControlItem)?.Control
                                             If control IsNot Nothing Then
-                                                control.Location = New Point(If(inGroup.Count = 0, 120, inGroup.Min(Function(c) c.Left)), If(shown.Count = 0, 40 + AutoScrollPosition.Y, shown.Max(Function(c) c.Bottom) + 6))
+                                                Dim area As Rectangle = If(group.TabParent Is Nothing, Rectangle.Empty, PageArea(group.TabParent, control))
+                                                control.Location = New Point(If(inGroup.Count = 0, 120, inGroup.Min(Function(c) c.Left)), If(shown.Count > 0, shown.Max(Function(c) c.Bottom) + 6, If(area.IsEmpty, 40 + AutoScrollPosition.Y, area.Top)))
                                                 If control.Width < 200 Then control.Width = If(inGroup.Count = 0, 300, Math.Max(200, inGroup.Max(Function(c) c.Width)))
                                             End If
                                             fill()

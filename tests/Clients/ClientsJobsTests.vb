@@ -347,6 +347,42 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(movedTo, movedBack, panelShown, hidden, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.ClientLayout.Items.FindByName("CNumeric1").IsHidden)
     End Sub
 
+    ' J44: Print Consultations lists a consultation's answers under their captions: a numeric field Customise added
+    ' and renamed, and the K10 panel's answers and score.
+    <Fact>
+    Public Sub PrintConsultations_ListsTheRenamedFieldAndThePanelsAnswers()
+        Assert.Equal(New Object() {"Weight kg|72.5", "K10 answers|3;2;1;0;0;0;0;0;0;0;", "K10 score|6", ""}, ProgramDomain.Run(AddressOf PrintAConsultation))
+    End Sub
+
+    Private Shared Sub PrintAConsultation()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim appointment As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.LoadAppointment(appointment)
+        Dim weight = record.cControl.ClientLayout.Items.FindByName("CNumeric1")
+        weight.RestoreFromCustomization(record.cControl.grpConsultationDetails)
+        weight.Text = "Weight kg"
+        record.cControl.SaveLayout(False)
+        Dim k10Answers = ShowPanel(Of DORRATRO.K10)(record).Controls(0).Controls.OfType(Of DORRATRO.rbK10)().ToList()
+        For i = 0 To 2
+            k10Answers(i).rgrpK10.EditValue = CDec(3 - i)
+        Next
+        record.cControl.grpConsultationLayout.SelectedTabPage = record.cControl.grpConsultationDetails
+        Dim box As Control = record.cControl.ClientLayout.Controls("CNumeric1SpinEdit")
+        box.Focus()
+        box.Text = "72.5"
+        record.barbtnitmSave.PerformClick()
+        record.barbtnitmPrintConsultations.PerformClick()
+        Dim preview As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text.EndsWith("Print Preview"))
+        Dim lines As List(Of String) = preview.Controls.OfType(Of TextBox)().Single().Lines.Select(Function(l) l.Trim()).ToList()
+        Dim answer = Function(caption As String) caption & "|" & If(lines.Contains(caption), lines(lines.IndexOf(caption) + 1), "")
+        ProgramDomain.SetResult(answer("Weight kg"), answer("K10 answers"), answer("K10 score"), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
     ' Chart page) shows the body chart on that page; the picture added there is shown when the record is reopened.
     <Fact>

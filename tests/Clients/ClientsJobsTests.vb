@@ -64,6 +64,11 @@ Public Class ClientsJobsTests
     End Sub
 
     Private Shared Sub OpenFoundClient()
+        ProgramDomain.SetResult(FindAndOpenClient().cControl.FirstNameTextEdit.Text)
+    End Sub
+
+    ' The client's record opened as a user opens it: Find Client, then the result's Client Record link.
+    Private Shared Function FindAndOpenClient() As vellaLix.UI.ClientForm
         AddClient()
         Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
         WhenOpen(Of vellaLix.UI.ClientSearch)(Sub(search)
@@ -76,8 +81,8 @@ Public Class ClientsJobsTests
                                                    GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
                                                End Sub)
         main.barbtnitmFindClient.PerformClick()
-        ProgramDomain.SetResult(ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.FirstNameTextEdit.Text)
-    End Sub
+        Return ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+    End Function
 
     ' J38: the client's record, opened from the main window, shows the client's details.
     <Fact>
@@ -349,6 +354,25 @@ Public Class ClientsJobsTests
         Dim saved As DataRow = Query("SELECT [CNumeric64], [CNumeric61], [CNumeric62], [CNumeric63] FROM [Consultation]").Rows(0)
         ProgramDomain.SetResult(k10Shown, k10Score, dass21.Visible, dass21.Controls(0).Controls.OfType(Of DevExpress.XtraEditors.LabelControl)().Last().Text,
                                 String.Join(" ", saved.ItemArray.Select(Function(v) CInt(v))), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' J49: the consultation's panels take no answers until an appointment is picked, and do once one is.
+    <Fact>
+    Public Sub ClientScreen_ThePanelsAreEnabledOnlyWithAnAppointmentPicked()
+        Assert.Equal(New Object() {False, True}, ProgramDomain.Run(AddressOf PickAnAppointment))
+    End Sub
+
+    Private Shared Sub PickAnAppointment()
+        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        Dim appointment As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = FindAndOpenClient()
+        Dim before As Boolean = ShowPanel(Of DORRATRO.K10)(record).Enabled
+        record.cControl.LoadAppointment(appointment)
+        ProgramDomain.SetResult(before, ShowPanel(Of DORRATRO.K10)(record).Enabled)
     End Sub
 
     ' J45: Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back

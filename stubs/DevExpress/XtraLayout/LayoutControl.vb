@@ -1,8 +1,8 @@
 ' Stand-in for DevExpress.XtraLayout: a LayoutControl is a Windows Forms Panel whose controls keep the places the designer
 ' gave them, those at its edges taking the room it has beyond or short of its designed size, and scrolling what
 ' does not fit. Its layout items hold their control and caption: the panel paints each shown caption left of its control,
-' an item's Visibility shows or hides its control, items can be hidden to and restored from the hidden list, and a
-' tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
+' an item's Visibility shows or hides its control, a disabled group disables its items' controls, items can be hidden
+' to and restored from the hidden list, and a tabbed group shows the controls of its selected page only. The customization window puts a hidden item into a group
 ' (its control below the group's) or hides a shown one, and a right-click on a shown one gives the layout's menu (Rename);
 ' a saved layout keeps each shown item's group and place, and restoring it puts each item in the group it names and hides
 ' the items it does not name; the print preview prints the layout as a picture. Appearance and customization settings
@@ -405,7 +405,24 @@ Namespace DevExpress.XtraLayout
         Public Property GroupBordersVisible As Boolean = True
         Public Property EnableIndentsWithoutBorders As DefaultBoolean
         Public Property AllowDrawBackground As Boolean = True
-        Public Property Enabled As Boolean = True
+        Private _enabled As Boolean = True
+        Private ReadOnly _disabled As New HashSet(Of Control)
+
+        ' Disabling a group disables its items' controls; enabling it again enables only those it disabled. A control
+        ' reads as disabled while its window is (Mono disables the windows under a modal dialog): it counts as enabled.
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(ByVal value As Boolean)
+                _enabled = value
+                If Not value Then _disabled.UnionWith(LayoutControl.AllItems(Me).OfType(Of LayoutControlItem)().Select(Function(i) i.Control).Where(Function(c) c IsNot Nothing AndAlso (c.Enabled OrElse (c.Parent IsNot Nothing AndAlso Not c.Parent.Enabled))))
+                For Each c As Control In _disabled
+                    c.Enabled = value
+                Next
+                If value Then _disabled.Clear()
+            End Set
+        End Property
         Public Property CaptionImage As Image
         Public Property CaptionImageVisible As Boolean = True
         Public Property CaptionImagePadding As Utils.Padding

@@ -322,13 +322,18 @@ Public Class ClientsJobsTests
         Assert.Equal(New Object() {True, "K10 score: 6", True, "Depression 2, Anxiety 6, Stress 4", "6 2 6 4", ""}, ProgramDomain.Run(AddressOf AnswerAndReopenAssessments))
     End Sub
 
-    Private Shared Sub AnswerAndReopenAssessments()
+    ' A psychology practice (its assessment panels) and an appointment of the client's today.
+    Private Shared Function AddPsychologyAppointment() As Guid
         vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
-        Dim appointment As Guid = Guid.NewGuid()
+        AddPsychologyAppointment = Guid.NewGuid()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", AddPsychologyAppointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
         End Using
+    End Function
+
+    Private Shared Sub AnswerAndReopenAssessments()
+        Dim appointment As Guid = AddPsychologyAppointment()
         Dim record As vellaLix.UI.ClientForm = OpenClient()
         record.cControl.LoadAppointment(appointment)
         Dim k10 = ShowPanel(Of DORRATRO.K10)(record)
@@ -363,12 +368,7 @@ Public Class ClientsJobsTests
     End Sub
 
     Private Shared Sub PickAnAppointment()
-        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
-        Dim appointment As Guid = Guid.NewGuid()
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
-        End Using
+        Dim appointment As Guid = AddPsychologyAppointment()
         Dim record As vellaLix.UI.ClientForm = FindAndOpenClient()
         Dim before As Boolean = ShowPanel(Of DORRATRO.K10)(record).Enabled
         record.cControl.LoadAppointment(appointment)
@@ -407,12 +407,7 @@ Public Class ClientsJobsTests
     End Sub
 
     Private Shared Sub PrintAConsultation()
-        vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
-        Dim appointment As Guid = Guid.NewGuid()
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", appointment, Client, Date.Today, Date.Today.AddHours(10), Date.Today.AddHours(11), 1, 0)
-        End Using
+        Dim appointment As Guid = AddPsychologyAppointment()
         Dim record As vellaLix.UI.ClientForm = OpenClient()
         record.cControl.LoadAppointment(appointment)
         Dim weight = record.cControl.ClientLayout.Items.FindByName("CNumeric1")

@@ -215,13 +215,18 @@ Public Class LettersJobsTests
         OpenForMedicalObjects.ClientGUID = AddClient()
     End Function
 
-    Private Shared Sub SendSecurely()
-        Dim drop As String = Nothing
-        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+    ' A referrer listed for Medical-Objects: Amy Carter, MO123.
+    Private Shared Sub AddListedReferrer()
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
             SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
         End Using
+    End Sub
+
+    Private Shared Sub SendSecurely()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        AddListedReferrer()
         ProgramDomain.Answer = DialogResult.Yes
         Dim picked As Boolean = False
         Dim answer As EventHandler = Sub()
@@ -287,10 +292,7 @@ Public Class LettersJobsTests
     Private Shared Sub AddARecipientBesideAListedOne()
         Dim drop As String = Nothing
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
-        End Using
+        AddListedReferrer()
         Dim shown As New List(Of String)
         Dim stored As String() = Nothing
         Dim answer As EventHandler = Sub()

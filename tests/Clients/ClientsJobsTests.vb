@@ -376,14 +376,16 @@ Public Class ClientsJobsTests
     End Sub
 
     ' J45: Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back
-    ' on its own page, and hides a field Customise added, also in the next client window.
+    ' on its own page, and hides a field Customise added, also in the next client window; done with the layout scrolled
+    ' down, it leaves the next window's body chart where it stands unscrolled.
     <Fact>
     Public Sub ResetClientLayout_PutsAMovedPanelBackOnItsPageAndHidesAnAddedField()
-        Assert.Equal(New Object() {"Consultation Details", "DASS (21)", True, True, True}, ProgramDomain.Run(AddressOf ResetAMovedPanel))
+        Assert.Equal(New Object() {"Consultation Details", "DASS (21)", True, True, True, True, 0}, ProgramDomain.Run(AddressOf ResetAMovedPanel))
     End Sub
 
     Private Shared Sub ResetAMovedPanel()
         vellaLix.UI.My.MyApplication.LANNEVEL.PracticeType = DORRATRO.PracticeTypes.Psychology
+        vellaLix.UI.My.MyApplication.LANNEVEL.ShowBodyChart = True
         Dim record As vellaLix.UI.ClientForm = OpenClient()
         Dim item = record.cControl.ClientLayout.Items.FindByName("DASS21LayoutItem")
         item.HideToCustomization()
@@ -391,12 +393,16 @@ Public Class ClientsJobsTests
         Dim movedTo As String = item.Parent.Text
         record.cControl.ClientLayout.Items.FindByName("CNumeric1").RestoreFromCustomization(record.cControl.grpConsultationDetails)
         record.cControl.SaveLayout(False)
+        Dim top As Integer = record.cControl.ClientLayout.Controls.OfType(Of vellaLix.UI.BodyChart)().Single().Top
+        record.cControl.ClientLayout.AutoScrollPosition = New Drawing.Point(0, 200)
+        Dim scrolled As Boolean = record.cControl.ClientLayout.AutoScrollPosition.Y < 0
         record.cControl.ResetLayout()
         Dim movedBack As String = item.Parent.Text, panelShown As Boolean = ShowPanel(Of DORRATRO.DASS21)(record).Visible
         Dim hidden As Boolean = record.cControl.ClientLayout.Items.FindByName("CNumeric1").IsHidden
         record.Close()
         ProgramDomain.OpenMainWindow().GetClientView(Client)
-        ProgramDomain.SetResult(movedTo, movedBack, panelShown, hidden, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl.ClientLayout.Items.FindByName("CNumeric1").IsHidden)
+        Dim reopened As vellaLix.UI.ClientView = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)().cControl
+        ProgramDomain.SetResult(movedTo, movedBack, panelShown, hidden, reopened.ClientLayout.Items.FindByName("CNumeric1").IsHidden, scrolled, reopened.ClientLayout.Controls.OfType(Of vellaLix.UI.BodyChart)().Single().Top - top)
     End Sub
 
     ' J44: Print Consultations lists a consultation's answers under their captions: a numeric field Customise added

@@ -769,20 +769,20 @@ Namespace DevExpress.XtraLayout
 
         ' The layout as the user left it, in the serializer's form the program also reads (006 LayoutProcessor):
         ' the layout's version, then for each item its type, name and caption, the group it is in, whether it is
-        ' hidden, its visibility and where its control is.
+        ' hidden, its visibility and where its control is in the layout (as it lies unscrolled).
         Private Function LayoutXml() As XElement
             Dim named As List(Of BaseLayoutItem) = Items.Where(Function(i) i.Name <> "").Distinct().ToList() ' a hidden tab page once
             Return New XElement("XtraSerializer", LayoutProperty("LayoutVersion", LayoutVersion),
                                 New XElement("property", New XAttribute("name", "Items"), named.Select(Function(i) ItemXml(i, named.IndexOf(i) + 1))))
         End Function
 
-        Private Shared Function ItemXml(ByVal item As BaseLayoutItem, ByVal number As Integer) As XElement
+        Private Function ItemXml(ByVal item As BaseLayoutItem, ByVal number As Integer) As XElement
             Dim parent As BaseLayoutItem = If(CType(item.TabParent, BaseLayoutItem), item.Parent)
             Dim control As Control = TryCast(item, LayoutControlItem)?.Control
             Return New XElement("property", New XAttribute("name", "Item" & number),
                                 LayoutProperty("TypeName", item.GetType().Name), LayoutProperty("Name", item.Name), LayoutProperty("Text", item.Text),
                                 LayoutProperty("Parent", parent?.Name), LayoutProperty("Hidden", item.IsHidden), LayoutProperty("Visibility", item.Visibility),
-                                LayoutProperty("Bounds", If(control Is Nothing, Nothing, String.Join(",", control.Left, control.Top, control.Width, control.Height))))
+                                LayoutProperty("Bounds", If(control Is Nothing, Nothing, String.Join(",", control.Left - AutoScrollPosition.X, control.Top - AutoScrollPosition.Y, control.Width, control.Height))))
         End Function
 
         Private Shared Function LayoutProperty(ByVal name As String, ByVal value As Object) As XElement
@@ -793,8 +793,8 @@ Namespace DevExpress.XtraLayout
             Return element.Elements("property").Where(Function(p) CStr(p.Attribute("name")) = name).Select(Function(p) p.Value).FirstOrDefault()
         End Function
 
-        ' Each item the layout names takes its caption, visibility and place again; a tab page it names that the
-        ' layout does not have yet is added to its tabbed group; the items it does not name are hidden.
+        ' Each item the layout names takes its caption, visibility and place again (shown at the layout's scroll); a tab
+        ' page it names that the layout does not have yet is added to its tabbed group; the items it does not name are hidden.
         Private Sub ApplyLayout(ByVal doc As XElement)
             Dim version As String = LayoutValue(doc, "LayoutVersion")
             If version <> LayoutVersion Then RaiseEvent LayoutUpgrade(Me, New LayoutUpgadeEventArgs(version))
@@ -827,7 +827,7 @@ Namespace DevExpress.XtraLayout
                 Dim control As Control = TryCast(item, LayoutControlItem)?.Control
                 If control IsNot Nothing AndAlso LayoutValue(element, "Bounds") IsNot Nothing Then
                     Dim bounds As Integer() = LayoutValue(element, "Bounds").Split(","c).Select(AddressOf Integer.Parse).ToArray()
-                    control.Bounds = New Rectangle(bounds(0), bounds(1), bounds(2), bounds(3))
+                    control.Bounds = New Rectangle(bounds(0) + AutoScrollPosition.X, bounds(1) + AutoScrollPosition.Y, bounds(2), bounds(3))
                 End If
             Next
             ' The items the layout does not hold are hidden (a group with the items in it).

@@ -215,11 +215,11 @@ Public Class LettersJobsTests
         OpenForMedicalObjects.ClientGUID = AddClient()
     End Function
 
-    ' A referrer listed for Medical-Objects: Amy Carter, MO123.
-    Private Shared Sub AddListedReferrer()
+    ' A referrer listed for Medical-Objects: Amy Carter, MO123 (or stored with the given provider).
+    Private Shared Sub AddListedReferrer(Optional ByVal provider As Object = "3")
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', '3', 'MO123', 0)", Guid.NewGuid().ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', ?, 'MO123', 0)", Guid.NewGuid().ToString(), provider)
         End Using
     End Sub
 
@@ -321,6 +321,32 @@ Public Class LettersJobsTests
         editor.btnSendSecurely.PerformClick()
         RemoveHandler Application.Idle, answer
         ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J62: a referrer stored with no provider (as Data Maintenance stores one when none is picked) is listed in
+    ' the recipient window, which opens with no error.
+    <Fact>
+    Public Sub SendSecurely_ListsAReferrerStoredWithNoProvider()
+        Dim result As Object() = ProgramDomain.Run(AddressOf ListAReferrerWithNoProvider)
+        Assert.Equal("Amy", result(0))
+        Assert.Empty(CType(result(1), String()))
+    End Sub
+
+    Private Shared Sub ListAReferrerWithNoProvider()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        AddListedReferrer(DBNull.Value)
+        Dim shown As String = Nothing
+        Dim answer As EventHandler = Sub()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) shown Is Nothing).ToList()
+                                             shown = recipient.ReferrerFirstNameTextEdit.Text
+                                             recipient.barbtnitmCancel.PerformClick()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.btnSendSecurely.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(shown, ProgramDomain.Messages.ToArray())
     End Sub
 
     ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label

@@ -32,10 +32,12 @@ Namespace DevExpress.XtraEditors
             _properties = CreateProperties()
             _properties.OwnerEdit = Me
             ' A binding gives an empty value as Nothing, as Windows Forms does (Mono's gives DBNull): its Format
-            ' event marks the value it is about to give.
+            ' event marks the value it is about to give. Mono's Binding constructors drop formattingEnabled (the
+            ' designers' True): set again, an error in a push or pull is reported to BindingComplete, not thrown.
             AddHandler DataBindings.CollectionChanged, Sub(s, e)
                                                            If e.Action <> System.ComponentModel.CollectionChangeAction.Add Then Return
                                                            AddHandler CType(e.Element, Binding).Format, Sub(b, f) _boundEmpty = CType(b, Binding).PropertyName = "EditValue" AndAlso (IsDBNull(f.Value) OrElse f.Value Is Nothing)
+                                                           CType(e.Element, Binding).FormattingEnabled = True
                                                        End Sub
         End Sub
 

@@ -73,21 +73,22 @@ Namespace DevExpress.Xpo
         End Sub
 
         ' A bound editor or grid edits the object between BeginEdit and EndEdit; EndEdit saves it (in a unit of
-        ' work, marks it to save), so a property that records no change of its own is saved too.
-        Private _editing As Boolean
+        ' work, marks it to save), so a property that records no change of its own is saved too. A commit that
+        ' writes the object writes its edit too, so an edit it finds open has nothing left to save.
+        Friend IsEditing As Boolean
 
         Public Sub BeginEdit() Implements ComponentModel.IEditableObject.BeginEdit
-            _editing = True
+            IsEditing = True
         End Sub
 
         Public Sub EndEdit() Implements ComponentModel.IEditableObject.EndEdit
-            If Not _editing Then Return
-            _editing = False
+            If Not IsEditing Then Return
+            IsEditing = False
             _session.Save(Me)
         End Sub
 
         Public Sub CancelEdit() Implements ComponentModel.IEditableObject.CancelEdit
-            _editing = False
+            IsEditing = False
         End Sub
 
         Protected Friend Overridable Sub OnSaving()

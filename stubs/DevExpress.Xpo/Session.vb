@@ -341,6 +341,7 @@ Namespace DevExpress.Xpo
                 _identityMap.Remove(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target)))
             Next
             For Each target As PersistentBase In saving
+                target.IsEditing = False
                 _toSave.Remove(target)
                 _newObjects.Remove(target)
                 _identityMap(MapKey(target.ClassInfo, target.ClassInfo.KeyProperty.GetValue(target))) = target

@@ -155,10 +155,11 @@ Public Class ClientsJobsTests
     End Sub
 
     ' J38: a yes/no column of the client's medical conditions that names no editor (Current) shows a check box; a
-    ' click ticks it, and Save stores the tick.
+    ' click ticks it, and Save stores the tick; the grid posting the row as the focus leaves it afterwards leaves
+    ' nothing to save (no "Client History Details have changed" box on moving on).
     <Fact>
     Public Sub MedicalConditions_AClickTicksCurrentAndSaveStoresIt()
-        Assert.Equal(New Object() {"DataGridViewCheckBoxColumn", True}, ProgramDomain.Run(AddressOf TickCurrentCondition))
+        Assert.Equal(New Object() {"DataGridViewCheckBoxColumn", True, False}, ProgramDomain.Run(AddressOf TickCurrentCondition))
     End Sub
 
     Private Shared Sub TickCurrentCondition()
@@ -179,7 +180,8 @@ Public Class ClientsJobsTests
             GetType(DataGridView).GetMethod(press, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {click})
         Next
         record.barbtnitmSave.PerformClick()
-        ProgramDomain.SetResult(current.GetType().Name, CBool(Query("SELECT [MedicalConditionCurrent] FROM [ClientMedicalConditions]").Rows(0)(0)))
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {New System.ComponentModel.CancelEventArgs()})
+        ProgramDomain.SetResult(current.GetType().Name, CBool(Query("SELECT [MedicalConditionCurrent] FROM [ClientMedicalConditions]").Rows(0)(0)), record.cControl.presenter.ClientHistoryExtendedTablesHaveChanges())
     End Sub
 
     ' J38: a psychology practice's default layout shows the referral grid on History > Referrals; a referral entered there

@@ -223,21 +223,26 @@ Public Class LettersJobsTests
         End Using
     End Sub
 
-    Private Shared Sub SendSecurely()
-        Dim drop As String = Nothing
-        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
-        AddListedReferrer()
-        ProgramDomain.Answer = DialogResult.Yes
-        Dim picked As Boolean = False
+    ' Send Securely, and what the user does in the recipient window it opens (once).
+    Private Shared Sub InRecipientWindow(ByVal editor As vellaLix.UI.TemplateEditorDX, ByVal inWindow As Action(Of vellaLix.UI.SelectRecipient))
+        Dim done As Boolean = False
         Dim answer As EventHandler = Sub()
-                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) Not picked).ToList()
-                                             picked = True
-                                             recipient.barbtnitmSend.PerformClick()
+                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) Not done).ToList()
+                                             done = True
+                                             inWindow(recipient)
                                          Next
                                      End Sub
         AddHandler Application.Idle, answer
         editor.btnSendSecurely.PerformClick()
         RemoveHandler Application.Idle, answer
+    End Sub
+
+    Private Shared Sub SendSecurely()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        AddListedReferrer()
+        ProgramDomain.Answer = DialogResult.Yes
+        InRecipientWindow(editor, Sub(recipient) recipient.barbtnitmSend.PerformClick())
         ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
@@ -255,26 +260,21 @@ Public Class LettersJobsTests
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
         Dim stored As String() = Nothing
         ProgramDomain.Answer = DialogResult.Yes
-        Dim answer As EventHandler = Sub()
-                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) stored Is Nothing).ToList()
-                                             recipient.barbtnitmNew.PerformClick()
-                                             Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
-                                             entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
-                                             entered("ReferrerFirstName") = "Olivia"
-                                             entered("ReferrerLastName") = "Grant"
-                                             entered("ReferrerSecureMessagingProvider") = CInt(vellaLix.MPPresenter.ApplicationEnums.SecureMessagingProvider.M).ToString()
-                                             entered("MedicalObjectsUserID") = "MO4471"
-                                             recipient.barbtnitmSave.PerformClick()
-                                             Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-                                                 con.Open()
-                                                 stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
-                                             End Using
-                                             recipient.barbtnitmSend.PerformClick()
-                                         Next
-                                     End Sub
-        AddHandler Application.Idle, answer
-        editor.btnSendSecurely.PerformClick()
-        RemoveHandler Application.Idle, answer
+        InRecipientWindow(editor, Sub(recipient)
+                                     recipient.barbtnitmNew.PerformClick()
+                                     Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+                                     entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+                                     entered("ReferrerFirstName") = "Olivia"
+                                     entered("ReferrerLastName") = "Grant"
+                                     entered("ReferrerSecureMessagingProvider") = CInt(vellaLix.MPPresenter.ApplicationEnums.SecureMessagingProvider.M).ToString()
+                                     entered("MedicalObjectsUserID") = "MO4471"
+                                     recipient.barbtnitmSave.PerformClick()
+                                     Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                                         con.Open()
+                                         stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                                     End Using
+                                     recipient.barbtnitmSend.PerformClick()
+                                 End Sub)
         ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
@@ -295,31 +295,26 @@ Public Class LettersJobsTests
         AddListedReferrer()
         Dim shown As New List(Of String)
         Dim stored As String() = Nothing
-        Dim answer As EventHandler = Sub()
-                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) stored Is Nothing).ToList()
-                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
-                                             recipient.barbtnitmNew.PerformClick()
-                                             shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
-                                             For Each row As Integer In {0, 1}
-                                                 recipient.gvAddress.FocusedRowHandle = row
-                                                 shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
-                                             Next
-                                             Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
-                                             entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
-                                             entered("ReferrerFirstName") = "Ben"
-                                             entered("ReferrerLastName") = "Stone"
-                                             entered("MedicalObjectsUserID") = "MO456"
-                                             recipient.barbtnitmSave.PerformClick()
-                                             Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-                                                 con.Open()
-                                                 stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
-                                             End Using
-                                             recipient.barbtnitmCancel.PerformClick()
-                                         Next
-                                     End Sub
-        AddHandler Application.Idle, answer
-        editor.btnSendSecurely.PerformClick()
-        RemoveHandler Application.Idle, answer
+        InRecipientWindow(editor, Sub(recipient)
+                                     shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                     recipient.barbtnitmNew.PerformClick()
+                                     shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                     For Each row As Integer In {0, 1}
+                                         recipient.gvAddress.FocusedRowHandle = row
+                                         shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
+                                     Next
+                                     Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+                                     entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+                                     entered("ReferrerFirstName") = "Ben"
+                                     entered("ReferrerLastName") = "Stone"
+                                     entered("MedicalObjectsUserID") = "MO456"
+                                     recipient.barbtnitmSave.PerformClick()
+                                     Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+                                         con.Open()
+                                         stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                                     End Using
+                                     recipient.barbtnitmCancel.PerformClick()
+                                 End Sub)
         ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())
     End Sub
 
@@ -337,15 +332,10 @@ Public Class LettersJobsTests
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
         AddListedReferrer(DBNull.Value)
         Dim shown As String = Nothing
-        Dim answer As EventHandler = Sub()
-                                         For Each recipient As vellaLix.UI.SelectRecipient In Application.OpenForms.OfType(Of vellaLix.UI.SelectRecipient)().Where(Function(f) shown Is Nothing).ToList()
-                                             shown = recipient.ReferrerFirstNameTextEdit.Text
-                                             recipient.barbtnitmCancel.PerformClick()
-                                         Next
-                                     End Sub
-        AddHandler Application.Idle, answer
-        editor.btnSendSecurely.PerformClick()
-        RemoveHandler Application.Idle, answer
+        InRecipientWindow(editor, Sub(recipient)
+                                     shown = recipient.ReferrerFirstNameTextEdit.Text
+                                     recipient.barbtnitmCancel.PerformClick()
+                                 End Sub)
         ProgramDomain.SetResult(shown, ProgramDomain.Messages.ToArray())
     End Sub
 

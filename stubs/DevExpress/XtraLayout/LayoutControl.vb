@@ -946,8 +946,6 @@ Namespace DevExpress.XtraLayout
                 window.ShowDialog(FindForm())
             End Using
             EnableCustomizationMode = False
-            ' Back at the top, so that the places a saved layout keeps are the layout's own.
-            AutoScrollPosition = Point.Empty
             RaiseEvent HideCustomization(Me, EventArgs.Empty)
         End Sub
 

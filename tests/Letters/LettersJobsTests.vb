@@ -384,7 +384,8 @@ Public Class LettersJobsTests
     End Sub
 
     ' J63: Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
-    ' as the template edited, with no error box and no wait box left.
+    ' as the template edited, with no error box and no wait box left, also while the main window shows its System page
+    ' (where Options is opened).
     <Fact>
     Public Sub LabelSaveTemplate_SavesAndLoadsTheMergedLabelTemplate()
         Dim result As Object() = ProgramDomain.Run(AddressOf RunTheLabelWizard, AddressOf SaveTheLabelTemplate)
@@ -395,6 +396,8 @@ Public Class LettersJobsTests
 
     Private Shared Sub SaveTheLabelTemplate()
         Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        Dim pages As TabControl = vellaLix.UI.My.MyProject.Forms.MainForm.RibbonControl1.Controls.OfType(Of TabControl)().Single()
+        pages.SelectedTab = pages.TabPages.Cast(Of TabPage)().Single(Function(t) t.Text = "System")
         ProgramDomain.Messages.Clear()
         Dim answer As EventHandler = Sub()
                                          For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Text = "Template Name").ToList()

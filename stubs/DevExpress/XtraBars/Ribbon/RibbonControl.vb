@@ -273,7 +273,8 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property SelectedPage As RibbonPage
             Get
                 Dim index = _tabs.SelectedIndex
-                Dim shown = Pages.Where(Function(p) p.Visible).ToList()
+                ' The tabs are the shown pages of the ribbon and of its page categories (the main window's System, Help).
+                Dim shown = Pages.Concat(PageCategories.SelectMany(Function(c) c.Pages)).Where(Function(p) p.Visible).ToList()
                 Return If(index >= 0 AndAlso index < shown.Count, shown(index), _selectedPage)
             End Get
             Set(ByVal value As RibbonPage)

@@ -237,6 +237,21 @@ Public Class LettersJobsTests
         RemoveHandler Application.Idle, answer
     End Sub
 
+    ' In the recipient window, the new referrer's title, names and Medical-Objects ID typed in and saved; the
+    ' referrers then stored, by first name.
+    Private Shared Function SaveReferrer(ByVal recipient As vellaLix.UI.SelectRecipient, ByVal firstName As String, ByVal lastName As String, ByVal userID As String) As String()
+        Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
+        entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
+        entered("ReferrerFirstName") = firstName
+        entered("ReferrerLastName") = lastName
+        entered("MedicalObjectsUserID") = userID
+        recipient.barbtnitmSave.PerformClick()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Return SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+        End Using
+    End Function
+
     Private Shared Sub SendSecurely()
         Dim drop As String = Nothing
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
@@ -262,17 +277,8 @@ Public Class LettersJobsTests
         ProgramDomain.Answer = DialogResult.Yes
         InRecipientWindow(editor, Sub(recipient)
                                      recipient.barbtnitmNew.PerformClick()
-                                     Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
-                                     entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
-                                     entered("ReferrerFirstName") = "Olivia"
-                                     entered("ReferrerLastName") = "Grant"
-                                     entered("ReferrerSecureMessagingProvider") = CInt(vellaLix.MPPresenter.ApplicationEnums.SecureMessagingProvider.M).ToString()
-                                     entered("MedicalObjectsUserID") = "MO4471"
-                                     recipient.barbtnitmSave.PerformClick()
-                                     Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-                                         con.Open()
-                                         stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
-                                     End Using
+                                     CType(recipient.ReferrersBindingSource.Current, DataRowView)("ReferrerSecureMessagingProvider") = CInt(vellaLix.MPPresenter.ApplicationEnums.SecureMessagingProvider.M).ToString()
+                                     stored = SaveReferrer(recipient, "Olivia", "Grant", "MO4471")
                                      recipient.barbtnitmSend.PerformClick()
                                  End Sub)
         ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
@@ -303,16 +309,7 @@ Public Class LettersJobsTests
                                          recipient.gvAddress.FocusedRowHandle = row
                                          shown.Add(recipient.ReferrerFirstNameTextEdit.Text)
                                      Next
-                                     Dim entered As DataRowView = CType(recipient.ReferrersBindingSource.Current, DataRowView)
-                                     entered("ReferrerTitleGUID") = CType(recipient.ReferrerTitleGUIDLookUpEdit.Properties.DataSource, DataTable).Rows(0)("TitleGUID")
-                                     entered("ReferrerFirstName") = "Ben"
-                                     entered("ReferrerLastName") = "Stone"
-                                     entered("MedicalObjectsUserID") = "MO456"
-                                     recipient.barbtnitmSave.PerformClick()
-                                     Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-                                         con.Open()
-                                         stored = SoloDatabase.Query(con, "SELECT [ReferrerFirstName] || ' ' || [ReferrerLastName] || ' ' || [MedicalObjectsUserID] FROM [Referrers] ORDER BY [ReferrerFirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
-                                     End Using
+                                     stored = SaveReferrer(recipient, "Ben", "Stone", "MO456")
                                      recipient.barbtnitmCancel.PerformClick()
                                  End Sub)
         ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())

@@ -105,6 +105,8 @@ Public Class Templates
         Select Case e.Button.ButtonType
             Case DevExpress.XtraEditors.NavigatorButtonType.Append
                 TemplatesBindingSource.AddNew()
+                ' A BindingSource's AddNew makes the new row (a data view's last) the current one; Mono's leaves the position where it was.
+                TemplatesBindingSource.Position = TemplatesBindingSource.Count - 1
                 ' A new row gets the form's message type, because the lookup is disabled for the
                 ' user.
                 ContactTypeIDLookUpEdit.Text = Me.MessageType

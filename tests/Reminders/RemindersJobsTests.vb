@@ -131,11 +131,17 @@ Public Class RemindersJobsTests
     End Sub
 
     Private Shared Sub AddAnSMSTemplate()
+        Dim row As DataRow = EnterAnSMSTemplate("Reminder", "See you at <time>")(0)
+        ProgramDomain.SetResult(row(0), row(1), CInt(row(2)))
+    End Sub
+
+    ' Reminders › "Edit SMS Template": "+", a name and text typed in, OK; the templates then stored, in the order made.
+    Private Shared Function EnterAnSMSTemplate(ByVal name As String, ByVal text As String) As DataRow()
         Dim fill As EventHandler = Sub()
                                        For Each dialog As vellaLix.UI.Templates In Application.OpenForms.OfType(Of vellaLix.UI.Templates)().ToList()
                                            dialog.DataNavigator1.Controls.OfType(Of Button)().First(Function(b) b.Text = "+").PerformClick()
-                                           dialog.TemplateNameTextEdit.Text = "Reminder"
-                                           dialog.TemplateTextMemoEdit.Text = "See you at <time>"
+                                           dialog.TemplateNameTextEdit.Text = name
+                                           dialog.TemplateTextMemoEdit.Text = text
                                            ' The user leaves each field before pressing OK.
                                            dialog.TemplateNameTextEdit.DoValidate()
                                            dialog.TemplateTextMemoEdit.DoValidate()
@@ -147,9 +153,23 @@ Public Class RemindersJobsTests
         RemoveHandler Application.Idle, fill
         Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
             con.Open()
-            Dim row As DataRow = SoloDatabase.Query(con, "SELECT [TemplateName], [TemplateText], [ContactTypeID] FROM [Templates]").Rows(0)
-            ProgramDomain.SetResult(row(0), row(1), CInt(row(2)))
+            Return SoloDatabase.Query(con, "SELECT [TemplateName], [TemplateText], [ContactTypeID], [DefaultTemplate] FROM [Templates] ORDER BY [TemplateID]").Rows.Cast(Of DataRow)().ToArray()
         End Using
+    End Function
+
+    ' J35: "+" with a template stored moves to the new row, so a second template is stored beside the first, which
+    ' stays as it was.
+    <Fact>
+    Public Sub EditSMSTemplate_StoresASecondTemplateBesideTheFirst()
+        Assert.Equal({"Reminder|Hello|3|True", "Follow-up|See you soon|3|False"}, CType(ProgramDomain.Run(AddressOf AddASecondSMSTemplate)(0), String()))
+    End Sub
+
+    Private Shared Sub AddASecondSMSTemplate()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Templates] ([TemplateID], [DefaultTemplate], [TemplateName], [TemplateText], [ContactTypeID]) VALUES (?, ?, ?, ?, ?)", 1, True, "Reminder", "Hello", 3)
+        End Using
+        ProgramDomain.SetResult(New Object() {EnterAnSMSTemplate("Follow-up", "See you soon").Select(Function(r) String.Join("|", r.ItemArray)).ToArray()})
     End Sub
 
     ' J35: the template dialog opens on a stored default template, shown ticked as the default.

@@ -100,6 +100,8 @@ Partial Public Class ATAPS_Main
         ' AddNew creates the referral in the referral collection's unit of work and makes it the
         ' current item.
         ReferralsBindingSource.AddNew()
+        ' A BindingSource's AddNew makes the new referral (the collection's last) the current one; Mono's leaves the position where it was.
+        ReferralsBindingSource.Position = ReferralsBindingSource.Count - 1
 
         ' The client is fetched again through referralUOW because XPO objects from different
         ' sessions cannot be assigned to each other; the client held by clientUOW would belong to

@@ -225,6 +225,29 @@ Public Class ClientsJobsTests
         Return record.cControl.grdReferral
     End Function
 
+    ' J56: New on the ATAPS tab, details typed and saved, twice: two referrals are stored for the client, the first
+    ' keeping its details.
+    <Fact>
+    Public Sub ATAPS_NewASecondTimeStoresASecondReferral()
+        Assert.Equal(New Object() {"First True|Second True", ""}, ProgramDomain.Run(AddressOf EnterTwoATAPSReferrals))
+    End Sub
+
+    Private Shared Sub EnterTwoATAPSReferrals()
+        Dim appointment As Guid = AddPsychologyAppointment()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.LoadAppointment(appointment)
+        Dim ataps As Control = ShowPanel(Of DORRATRO.ATAPS_Main)(record)
+        For Each details As String In {"First", "Second"}
+            CType(ataps.Controls.Find("btnNewReferral", True).Single(), Button).PerformClick()
+            Dim box As Control = ataps.Controls.Find("ReferralDetailsTextEdit", True).Single()
+            box.Focus()
+            box.Text = details
+            record.barbtnitmSave.PerformClick()
+        Next
+        Dim stored = Query("SELECT [ReferralDetails], [ClientGUID] FROM [Referral] ORDER BY [ReferralDetails]").Rows.Cast(Of DataRow)()
+        ProgramDomain.SetResult(String.Join("|", stored.Select(Function(r) r(0) & " " & (r(1).ToString() = Client.ToString()))), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J43: a saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()

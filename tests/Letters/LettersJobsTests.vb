@@ -409,6 +409,32 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "My Labels.docx")), editor.Text, ProgramDomain.Messages.Concat(waitBoxes).ToArray())
     End Sub
 
+    ' J63: the saved label template is offered in Labels › Existing Label Template of a new editor, and picking it brings
+    ' back its label setup (kept as the document's variables) and its label frames.
+    <Fact>
+    Public Sub LabelTemplateList_OffersTheSavedTemplateAndPickingItLoadsItsSetup()
+        Dim result As Object() = ProgramDomain.Run(AddressOf RunTheLabelWizard, AddressOf SaveTheLabelTemplate, AddressOf PickTheLabelTemplate)
+        Assert.Equal({"My Labels"}, CType(result(0), String()))
+        Assert.Equal(CType(result(1), String), CType(result(2), String))
+        Assert.Equal(CType(result(3), Integer), CType(result(4), Integer))
+    End Sub
+
+    Private Shared Sub PickTheLabelTemplate()
+        Dim editor As vellaLix.UI.TemplateEditorDX = ProgramDomain.OpenForm(Of vellaLix.UI.TemplateEditorDX)()
+        Dim setupField As Reflection.FieldInfo = GetType(vellaLix.UI.TemplateEditorDX).GetField("frmLabelSetup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim saved As vellaLix.UI.LabelSetupForm = CType(setupField.GetValue(editor), vellaLix.UI.LabelSetupForm)
+        Dim savedSetup As String = String.Join("|", saved.NoOfRows, saved.NoOfColumns, saved.LabelWidth, saved.LabelHeight, saved.LabelText)
+        vellaLix.UI.My.MyProject.Forms.MainForm.barbtnitmLetters.PerformClick()
+        ' The list drops down as its editor is shown.
+        editor.beiLabelTemplates.GetType().GetMethod("OnShowingEditor", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.beiLabelTemplates, New Object() {Nothing})
+        Dim offered As List(Of vellaLix.UI.TemplateEditorDX.LabelTemplateFile) = CType(editor.repoLabelTemplates.DataSource, List(Of vellaLix.UI.TemplateEditorDX.LabelTemplateFile))
+        Dim list As DevExpress.XtraEditors.LookUpEdit = CType(editor.repoLabelTemplates.GetType().GetProperty("OwnerEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(editor.repoLabelTemplates), DevExpress.XtraEditors.LookUpEdit)
+        list.EditValue = offered.Single().FilePath
+        Dim loaded As vellaLix.UI.LabelSetupForm = CType(setupField.GetValue(editor), vellaLix.UI.LabelSetupForm)
+        ProgramDomain.SetResult(offered.Select(Function(t) t.Name).ToArray(), savedSetup, String.Join("|", loaded.NoOfRows, loaded.NoOfColumns, loaded.LabelWidth, loaded.LabelHeight, loaded.LabelText),
+                                saved.NoOfRows * saved.NoOfColumns, editor.RichEditControl.Document.Shapes.Count)
+    End Sub
+
     ' J64: "Save as Template" saves the letter under the given name in the template folder and loads it as
     ' the template being edited.
     <Fact>

@@ -494,6 +494,11 @@ Namespace DevExpress.XtraBars
         Public Event EditValueChanged As EventHandler
         Public Event ShowingEditor As ItemCancelEventHandler
 
+        ' The bar's editor is about to take the user's input: it gets the focus.
+        Friend Sub OnShowingEditor(ByVal link As BarItemLink)
+            RaiseEvent ShowingEditor(Me, New ItemCancelEventArgs(Me, link))
+        End Sub
+
         Public Sub Refresh()
         End Sub
 

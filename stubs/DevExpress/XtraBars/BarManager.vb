@@ -1,6 +1,7 @@
 ' Stand-in for DevExpress.XtraBars' BarManager and bars: the manager holds its items and bars; each bar is shown as a
 ' Windows Forms ToolStrip docked on the manager's form, one button per link, and a click on a button clicks the item.
 ' An edit item shows its caption and hosts an editor of its repository item, which keeps the item's EditValue.
+' The editor taking the focus raises the item's ShowingEditor.
 ' PopupMenu shows its links as a ContextMenuStrip. Customization and look-and-feel settings are plain properties.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
@@ -189,6 +190,7 @@ Namespace DevExpress.XtraBars
                 AddHandler result.Click, Sub() linkEdit.OpenFromBar(result, CType(item, BarEditItem).EditValue)
             ElseIf editor IsNot Nothing Then
                 result = EditorHost(CType(item, BarEditItem), editor)
+                AddHandler editor.Enter, Sub() CType(item, BarEditItem).OnShowingEditor(link)
             ElseIf TypeOf item Is BarStaticItem Then
                 result = New ToolStripLabel()
             ElseIf container IsNot Nothing Then

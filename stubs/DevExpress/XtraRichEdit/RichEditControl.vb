@@ -5,6 +5,7 @@
 ' IMouseHandlerService the program may wrap: a press the service does not pass on does not reach the box. It takes
 ' drops, as the editor does; the program's DragOver and DragDrop handlers place what is dropped. The box's selection is the
 ' document's; the box shows, and takes typing into, the part the program makes active (a section's header or footer).
+' A .docx keeps the document's variables (w:docVars in word/settings.xml) and its text boxes (VML) too.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.IO
@@ -340,18 +341,20 @@ Namespace DevExpress.XtraRichEdit
         End Sub
 
         Public Sub LoadDocument(ByVal stream As Stream, ByVal format As DocumentFormat)
-            Dim text As String
+            ' A document loaded holds the variables and text boxes of its file and no others.
+            _document.Variables.Clear()
+            _document.Shapes.Clear()
             If format = DocumentFormat.OpenXml Then
-                text = ReadDocx(stream)
+                ReadDocx(stream, _document)
             Else
-                text = New StreamReader(stream).ReadToEnd()
+                Dim text As String = New StreamReader(stream).ReadToEnd()
                 If text.StartsWith("{\rtf") Then
                     text = RichTextConverter.RtfToText(text)
                 ElseIf format = DocumentFormat.Html Then
                     text = RichTextConverter.HtmlToText(text)
                 End If
+                _document.Text = text
             End If
-            _document.Text = text
             Options.DocumentSaveOptions.CurrentFormat = format
             Modified = False
             RaiseEvent DocumentLoaded(Me, EventArgs.Empty)
@@ -373,7 +376,7 @@ Namespace DevExpress.XtraRichEdit
         Public Sub SaveDocument(ByVal stream As Stream, ByVal format As DocumentFormat)
             Select Case format
                 Case DocumentFormat.OpenXml
-                    WriteDocx(stream, _document.Text)
+                    WriteDocx(stream, _document)
                 Case DocumentFormat.PlainText
                     WriteText(stream, _document.Text)
                 Case DocumentFormat.Html
@@ -417,15 +420,32 @@ Namespace DevExpress.XtraRichEdit
         End Sub
 
         Private Shared ReadOnly W As XNamespace = "http://schemas.openxmlformats.org/wordprocessingml/2006/main"
+        Private Shared ReadOnly V As XNamespace = "urn:schemas-microsoft-com:vml"
 
-        Private Shared Sub WriteDocx(ByVal stream As Stream, ByVal text As String)
+        ' One paragraph a line; the document's variables are kept as Word keeps them, as w:docVars in word/settings.xml, and
+        ' its text boxes as Word's VML text boxes in the paragraph of their anchor, placed from the page's edge in points.
+        Private Shared Sub WriteDocx(ByVal stream As Stream, ByVal document As Document)
             Using zip As New ZipArchive(stream, ZipArchiveMode.Create, True)
-                AddEntry(zip, "[Content_Types].xml", "<?xml version=""1.0"" encoding=""UTF-8""?><Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/word/document.xml"" ContentType=""application/vnd.openxmlformats-officedocument.wordprocessingml.document.main+xml""/></Types>")
+                AddEntry(zip, "[Content_Types].xml", "<?xml version=""1.0"" encoding=""UTF-8""?><Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/word/document.xml"" ContentType=""application/vnd.openxmlformats-officedocument.wordprocessingml.document.main+xml""/><Override PartName=""/word/settings.xml"" ContentType=""application/vnd.openxmlformats-officedocument.wordprocessingml.settings+xml""/></Types>")
                 AddEntry(zip, "_rels/.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/officeDocument"" Target=""word/document.xml""/></Relationships>")
-                Dim body As New XElement(W + "body", text.Split(ControlChars.Lf).Select(Function(line) New XElement(W + "p", New XElement(W + "r", New XElement(W + "t", New XAttribute(XNamespace.Xml + "space", "preserve"), line)))))
-                AddEntry(zip, "word/document.xml", New XDocument(New XElement(W + "document", New XAttribute(XNamespace.Xmlns + "w", W.NamespaceName), body)).ToString())
+                AddEntry(zip, "word/_rels/document.xml.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/settings"" Target=""settings.xml""/></Relationships>")
+                Dim body As New XElement(W + "body", Paragraphs(document.Text))
+                For Each box As Shape In document.Shapes
+                    Dim style As String = String.Format(Globalization.CultureInfo.InvariantCulture, "position:absolute;margin-left:{0}pt;margin-top:{1}pt;width:{2}pt;height:{3}pt;mso-position-horizontal-relative:page;mso-position-vertical-relative:page", box.Offset.X * 0.24F, box.Offset.Y * 0.24F, box.Size.Width * 0.24F, box.Size.Height * 0.24F)
+                    Dim lined As Boolean = box.Line.Thickness > 0 AndAlso box.Line.Color.A > 0
+                    Dim paragraph As Integer = document.Text.Substring(0, If(box.Anchor Is Nothing, 0, box.Anchor.ToInt())).Count(Function(c) c = ControlChars.Lf)
+                    body.Elements(W + "p").ElementAt(paragraph).Add(New XElement(W + "r", New XElement(W + "pict", New XElement(V + "shape", New XAttribute("style", style), New XAttribute("stroked", If(lined, "t", "f")),
+                        If(lined, New XAttribute("strokecolor", ColorTranslator.ToHtml(box.Line.Color)), Nothing), New XElement(V + "textbox", New XElement(W + "txbxContent", Paragraphs(box.TextBox.Document.Text)))))))
+                Next
+                AddEntry(zip, "word/document.xml", New XDocument(New XElement(W + "document", New XAttribute(XNamespace.Xmlns + "w", W.NamespaceName), New XAttribute(XNamespace.Xmlns + "v", V.NamespaceName), body)).ToString())
+                Dim vars = document.Variables._values.Select(Function(v) New XElement(W + "docVar", New XAttribute(W + "name", v.Key), New XAttribute(W + "val", Convert.ToString(v.Value)))).ToList()
+                AddEntry(zip, "word/settings.xml", New XDocument(New XElement(W + "settings", New XAttribute(XNamespace.Xmlns + "w", W.NamespaceName), If(vars.Any(), New XElement(W + "docVars", vars), Nothing))).ToString())
             End Using
         End Sub
+
+        Private Shared Function Paragraphs(ByVal text As String) As IEnumerable(Of XElement)
+            Return text.Split(ControlChars.Lf).Select(Function(line) New XElement(W + "p", New XElement(W + "r", New XElement(W + "t", New XAttribute(XNamespace.Xml + "space", "preserve"), line))))
+        End Function
 
         Private Shared Sub AddEntry(ByVal zip As ZipArchive, ByVal name As String, ByVal content As String)
             Using w As New StreamWriter(zip.CreateEntry(name).Open())
@@ -433,15 +453,42 @@ Namespace DevExpress.XtraRichEdit
             End Using
         End Sub
 
-        Private Shared Function ReadDocx(ByVal stream As Stream) As String
+        Private Shared Sub ReadDocx(ByVal stream As Stream, ByVal document As Document)
             Using zip As New ZipArchive(stream, ZipArchiveMode.Read, True)
+                Dim settings As ZipArchiveEntry = zip.GetEntry("word/settings.xml")
+                If settings IsNot Nothing Then
+                    Using s As Stream = settings.Open()
+                        For Each v As XElement In XDocument.Load(s).Descendants(W + "docVar")
+                            document.Variables.Add(v.Attribute(W + "name").Value, v.Attribute(W + "val").Value)
+                        Next
+                    End Using
+                End If
                 Dim entry As ZipArchiveEntry = zip.GetEntry("word/document.xml")
-                If entry Is Nothing Then Return ""
+                If entry Is Nothing Then document.Text = "" : Return
                 Using s As Stream = entry.Open()
-                    Dim doc As XDocument = XDocument.Load(s)
-                    Return String.Join(vbLf, doc.Descendants(W + "p").Select(Function(p) String.Concat(p.Descendants().Where(Function(e) e.Name = W + "t" OrElse e.Name = W + "tab").Select(Function(e) If(e.Name = W + "tab", vbTab, e.Value)))))
+                    ' The document's own paragraphs, not those of its text boxes.
+                    Dim ps = XDocument.Load(s).Descendants(W + "p").Where(Function(p) Not p.Ancestors(W + "txbxContent").Any()).ToList()
+                    document.Text = String.Join(vbLf, ps.Select(AddressOf ParagraphText))
+                    Dim start As Integer = 0
+                    For Each p As XElement In ps
+                        For Each vml As XElement In p.Descendants(V + "shape").Where(Function(e) e.Ancestors(W + "p").First() Is p)
+                            Dim box As Shape = document.InsertTextBox(document.CreatePosition(start))
+                            Dim style As String = CStr(vml.Attribute("style"))
+                            Dim points = Function(name As String) CSng(Val(System.Text.RegularExpressions.Regex.Match(style, name & ":([^;]*)").Groups(1).Value) / 0.24)
+                            box.Offset = New PointF(points("margin-left"), points("margin-top"))
+                            box.Size = New SizeF(points("width"), points("height"))
+                            box.TextBox.Document.Text = String.Join(vbLf, vml.Descendants(W + "p").Select(AddressOf ParagraphText))
+                            If CStr(vml.Attribute("stroked")) <> "f" Then box.Line.Color = ColorTranslator.FromHtml(If(CStr(vml.Attribute("strokecolor")), "black")) : box.Line.Thickness = 1
+                        Next
+                        start += ParagraphText(p).Length + 1
+                    Next
                 End Using
             End Using
+        End Sub
+
+        ' A paragraph's own text (a tab as a tab), without that of the text boxes in it.
+        Private Shared Function ParagraphText(ByVal p As XElement) As String
+            Return String.Concat(p.Descendants().Where(Function(e) (e.Name = W + "t" OrElse e.Name = W + "tab") AndAlso e.Ancestors(W + "p").First() Is p).Select(Function(e) If(e.Name = W + "tab", vbTab, e.Value)))
         End Function
 
         ' Points and bounds are in documents (1/300 inch), as the control's callers measure them.

@@ -99,7 +99,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
     End Interface
 
     Public Class DocumentVariableCollection
-        Private ReadOnly _values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Friend ReadOnly _values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
         Public Sub Add(ByVal name As String, ByVal value As Object)
             _values(name) = value

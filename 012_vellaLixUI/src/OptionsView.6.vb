@@ -286,6 +286,8 @@ Partial Public Class OptionsView
         newrow("LocationInactive") = False
         newrow("LocationAbbreviation") = "TMP"
         newrow("LocationColour") = -64
+        ' A BindingSource's AddNew makes the new row (a data view's last) the current one; Mono's leaves the position where it was (moved once the values are set, the editors show them).
+        LocationsBindingSource.Position = LocationsBindingSource.Count - 1
         ' Pushes the values set on the row to the bound editors.
         LocationsBindingSource.ResetCurrentItem()
         ' Stops the navigator from appending a second row of its own. Buttons other than Append

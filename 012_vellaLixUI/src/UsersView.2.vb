@@ -24,6 +24,8 @@ Partial Public Class UsersView
         If e.Button.ButtonType = DevExpress.XtraEditors.NavigatorButtonType.Append Then
             Dim u As Data.Users = TryCast(UsersBindingSource.AddNew, Data.Users)
             u.UserID = UsersPresenter.GetNextUserID
+            ' A BindingSource's AddNew makes the new user (the collection's last) the current one; Mono's leaves the position where it was (moved once the UserID is set, the editors show it).
+            UsersBindingSource.Position = UsersBindingSource.Count - 1
             ' Refreshes the bound editors so they show the UserID set after AddNew.
             UsersBindingSource.ResetCurrentItem()
             ' Stops the navigator's own append, which would add a second record.

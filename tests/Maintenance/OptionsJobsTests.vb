@@ -118,6 +118,36 @@ Public Class OptionsJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
+    ' J104: Practice Information's "+" (Add Location), shown within the navigator's width, moves to the new location,
+    ' so the name and abbreviation typed in are stored in a second location and Main stays as it was.
+    <Fact>
+    Public Sub AddLocation_StoresASecondLocationBesideMain()
+        Assert.Equal(New Object() {True, New String() {"0|Main|", "1|North Clinic|NTH"}}, ProgramDomain.Run(AddressOf AddLocation))
+    End Sub
+
+    Private Shared Sub AddLocation()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim fits As Boolean
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpPractice
+                                                          Dim shown As Button() = options.LocationsDataNavigator.Controls.OfType(Of Button)().Where(Function(b) b.Visible).ToArray()
+                                                          fits = shown.Length = 5 AndAlso shown.All(Function(b) b.Right <= options.LocationsDataNavigator.ClientSize.Width)
+                                                          shown.First(Function(b) b.Text = "+").PerformClick()
+                                                          options.LocationTextEdit.Text = "North Clinic"
+                                                          options.txtLocationAbbreviation.Text = "NTH"
+                                                          ' The user leaves each field before pressing OK.
+                                                          options.LocationTextEdit.DoValidate()
+                                                          options.txtLocationAbbreviation.DoValidate()
+                                                          options.btnOK.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Dim rows As DataTable = SoloDatabase.Query(con, "SELECT [LocationID], [Location], [LocationAbbreviation] FROM [Locations] ORDER BY [LocationID]")
+            ProgramDomain.SetResult(fits, rows.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        End Using
+    End Sub
+
     ' An error that no handler of Options catches is reported; Options then closes to a main window
     ' that is enabled again (Mono would end the program, leaving the main window disabled when its
     ' close is cancelled).

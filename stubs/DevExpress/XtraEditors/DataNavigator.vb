@@ -55,11 +55,15 @@ Namespace DevExpress.XtraEditors
             End Select
         End Function
 
+        ' The visibility set, also while the navigator is not on screen.
+        Private _visible As Boolean = True
+
         Public Property Visible As Boolean
             Get
-                Return Button.Visible
+                Return _visible
             End Get
             Set(ByVal value As Boolean)
+                _visible = value
                 Button.Visible = value
             End Set
         End Property
@@ -196,6 +200,19 @@ Namespace DevExpress.XtraEditors
                 Return TryCast(BindingContext(_dataSource, DataMember), CurrencyManager)
             End Get
         End Property
+
+        ' The visible buttons share the navigator's width, 28 px each at most and none narrower than its symbol needs
+        ' (a button's text takes 4 px of border each side, and Mono wraps text that doesn't fit).
+        Protected Overrides Sub OnLayout(ByVal levent As LayoutEventArgs)
+            Dim shown As Integer = Enumerable.Count(Buttons, Function(b) b.Visible)
+            If shown > 0 Then
+                For Each b As NavigatorButton In Buttons
+                    Dim needed As Integer = TextRenderer.MeasureText(b.Button.Text, b.Button.Font, Drawing.Size.Empty, TextFormatFlags.NoPadding).Width + 8
+                    b.Button.Width = Math.Min(28, Math.Max(needed, ClientSize.Width \ shown))
+                Next
+            End If
+            MyBase.OnLayout(levent)
+        End Sub
 
         Private Sub PerformClick(ByVal button As NavigatorButton)
             Dim args As New NavigatorButtonClickEventArgs(button)

@@ -380,6 +380,47 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J63: in Labels › List Selection a click on the first client and a Ctrl+click on the third pick those two,
+    ' without the second between them.
+    <Fact>
+    Public Sub LabelListSelection_CtrlClickAddsAClientThatIsNotNextToThePickedOne()
+        Dim result As Object() = ProgramDomain.Run(AddressOf PickTheFirstAndThirdClient)
+        Assert.Equal({"Amy Adams", "Cat Clark"}, CType(result(0), String()))
+    End Sub
+
+    Private Shared Sub PickTheFirstAndThirdClient()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            For Each name As String In {"Amy Adams", "Ben Brown", "Cat Clark"}
+                Dim client As String = Guid.NewGuid().ToString()
+                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 1)", client, name.Split(" "c)(0), name.Split(" "c)(1))
+                SoloDatabase.Execute(con, "INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1]) VALUES (?, ?, '1 Main St')", Guid.NewGuid().ToString(), client)
+            Next
+        End Using
+        ' Ctrl is held as Mono's keyboard records a key press, which Control.ModifierKeys reads.
+        Dim driver As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetField("driver", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim keyboard As Object = driver.GetType().GetField("Keyboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim keyStates As Byte() = CType(keyboard.GetType().GetField("key_state_table", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(keyboard), Byte())
+        Dim picked As String() = Nothing
+        Dim answer As EventHandler = Sub()
+                                         For Each list As vellaLix.UI.InsertLabelSelectionList In Application.OpenForms.OfType(Of vellaLix.UI.InsertLabelSelectionList)().Where(Function(f) f.Visible).ToList()
+                                             For Each row As Integer In {0, 2}
+                                                 keyStates(Keys.ControlKey) = If(row = 0, CByte(0), CByte(&H80))
+                                                 Dim cell As Drawing.Rectangle = list.gcSelectionList.GetCellDisplayRectangle(0, row, False)
+                                                 GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.gcSelectionList, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 4, cell.Y + 4, 0)})
+                                             Next
+                                             keyStates(Keys.ControlKey) = 0
+                                             list.btnOK.PerformClick()
+                                             picked = list.SelectedClients.Select(Function(a) a.FirstName & " " & a.LastName).ToArray()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.bbiListSelection.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(picked, ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J63: Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
     ' as the template edited, with no error box and no wait box left, also while the main window shows its System page
     ' (where Options is opened).

@@ -1032,10 +1032,18 @@ Namespace DevExpress.XtraGrid
             ' Under Mono a grid whose editor was closed as the focus left it can stay its form's active control
             ' without the focus; a click takes the focus back.
             If Not ContainsFocus AndAlso CanFocus Then Focus()
+            Dim picked = If(MultiSelect AndAlso (ModifierKeys And Keys.Control) = Keys.Control, SelectedRows.Cast(Of DataGridViewRow)().ToList(), Nothing)
             MyBase.OnMouseDown(e)
+            Dim hit = HitTest(e.X, e.Y)
+            ' Mono's grid moves onto a row Ctrl+clicked by selecting it alone, then toggles it off again: in a multi-select
+            ' grid the rows selected before stay selected and the clicked row is added to them or taken from them.
+            If picked IsNot Nothing AndAlso e.Button = MouseButtons.Left AndAlso hit.Type = DataGridViewHitTestType.Cell Then
+                Dim clicked = Rows(hit.RowIndex)
+                picked.ForEach(Sub(r) r.Selected = r IsNot clicked)
+                clicked.Selected = Not picked.Contains(clicked)
+            End If
             ' Mono's grid only selects a row whose indicator is clicked: the row is focused too, as by a click on a cell,
             ' and keeps the selection; a row that may not be left keeps the focus and the selection.
-            Dim hit = HitTest(e.X, e.Y)
             If e.Button = MouseButtons.Left AndAlso hit.Type = DataGridViewHitTestType.RowHeader AndAlso hit.RowIndex <> CurrentCellAddress.Y Then
                 Dim selected = SelectedRows.Cast(Of DataGridViewRow)().ToList()
                 FocusRow(hit.RowIndex)

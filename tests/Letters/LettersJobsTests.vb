@@ -336,6 +336,18 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(shown, ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' Clients with an address (first name, last name, address line), which the label lists show.
+    Private Shared Sub AddClientsWithAddresses(ByVal ParamArray people As String()())
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            For Each person As String() In people
+                Dim client As String = Guid.NewGuid().ToString()
+                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 1)", client, person(0), person(1))
+                SoloDatabase.Execute(con, "INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), client, person(2))
+            Next
+        End Using
+    End Sub
+
     ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
     ' sheet it shows in print preview.
     <Fact>
@@ -347,14 +359,7 @@ Public Class LettersJobsTests
 
     Private Shared Sub RunTheLabelWizard()
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            For Each person As String() In {New String() {"Ann", "Jones", "1 Main St"}, New String() {"Bob", "Brown", "2 High Rd"}}
-                Dim client As String = Guid.NewGuid().ToString()
-                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 1)", client, person(0), person(1))
-                SoloDatabase.Execute(con, "INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), client, person(2))
-            Next
-        End Using
+        AddClientsWithAddresses({"Ann", "Jones", "1 Main St"}, {"Bob", "Brown", "2 High Rd"})
         Dim wizard As vellaLix.UI.LabelWizard = Nothing
         Dim previewed As Boolean = False
         Dim steps As Integer = 0
@@ -390,14 +395,7 @@ Public Class LettersJobsTests
 
     Private Shared Sub PickTheFirstAndThirdClient()
         Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
-        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
-            con.Open()
-            For Each name As String In {"Amy Adams", "Ben Brown", "Cat Clark"}
-                Dim client As String = Guid.NewGuid().ToString()
-                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, ?, ?, 1)", client, name.Split(" "c)(0), name.Split(" "c)(1))
-                SoloDatabase.Execute(con, "INSERT INTO [Address] ([AddressGUID], [ClientGUID], [AddressLine1]) VALUES (?, ?, '1 Main St')", Guid.NewGuid().ToString(), client)
-            Next
-        End Using
+        AddClientsWithAddresses({"Amy", "Adams", "1 Main St"}, {"Ben", "Brown", "2 High Rd"}, {"Cat", "Clark", "3 Low Lane"})
         ' Ctrl is held as Mono's keyboard records a key press, which Control.ModifierKeys reads.
         Dim driver As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetField("driver", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
         Dim keyboard As Object = driver.GetType().GetField("Keyboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)

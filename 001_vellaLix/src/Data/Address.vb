@@ -104,7 +104,7 @@ Public Class Address
         Get
             ' Every read opens its own UnitOfWork on the default data layer and looks up the user
             ' by the client's ClientPractitionerID.
-            Dim unitOfWork1 As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Using unitOfWork1 As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
             Dim user As Users = unitOfWork1.FindObject(Of Users)(DevExpress.Data.Filtering.CriteriaOperator.Parse("UserID = ?", m_client.ClientPractitionerID))
             If user Is Nothing Then
                 ' Assigning to the property name sets the return value. No matching user gives an
@@ -113,6 +113,7 @@ Public Class Address
             Else
                 Practitioner = user.UserFirstLastName
             End If
+            End Using
 
         End Get
     End Property

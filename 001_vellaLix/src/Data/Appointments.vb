@@ -314,7 +314,7 @@ Public Class Appointments
                 ' Each read opens its own UnitOfWork on the default data layer and queries the
                 ' database, separate from this object's Session. A grid that shows this column
                 ' runs one query per row and per repaint.
-                Dim uow As New UnitOfWork(XpoDefault.DataLayer)
+                Using uow As New UnitOfWork(XpoDefault.DataLayer)
                 Dim description As String = ""
                 Try
                     ' FindObject returns Nothing when no Items row has this GUID. Reading
@@ -327,6 +327,7 @@ Public Class Appointments
                     Return description
                 End Try
                 Return description
+                End Using
             End If
         End Get
     End Property
@@ -405,8 +406,8 @@ Public Class Appointments
     <NonPersistent>
     Public ReadOnly Property ClientFirstLastName() As String
         Get
-            ' This needs a linked Client. Subject below is the variant that returns Nothing when
-            ' there is none.
+            ' With no linked client this returns Nothing, as Subject below does.
+            If Client Is Nothing Then Return Nothing
             Return Client.ClientFirstLastName
         End Get
     End Property

@@ -34,7 +34,7 @@ Namespace DevExpress.Xpo
         Private ReadOnly _session As Session
         Private ReadOnly _collections As New Dictionary(Of String, XPBaseCollection)
         ''' <summary>Set while the session fills the object from its row: no change is recorded then.</summary>
-        Friend IsLoading As Boolean
+        Protected Friend IsLoading As Boolean
 
         Public Event Changed As ObjectChangeEventHandler
         Public Event PropertyChanged As ComponentModel.PropertyChangedEventHandler Implements ComponentModel.INotifyPropertyChanged.PropertyChanged

@@ -68,6 +68,7 @@ Public Class Client
             a.AuditClientGUID = ClientGUID
             a.Save()
         Next
+        changes.Clear()
     End Sub
 
     Protected Overrides Sub OnSaving()
@@ -108,6 +109,7 @@ Public Class Client
     ''' </summary>
     Protected Overrides Sub OnChanged(ByVal propertyName As String, ByVal oldValue As Object, ByVal newValue As Object)
         MyBase.OnChanged(propertyName, oldValue, newValue)
+        If IsLoading Then Return
         Dim chg As New Change
         chg.PropertyName = propertyName
         ' Null is stored as the literal <NULL>, so the log can tell a null value apart from an
@@ -237,7 +239,7 @@ Public Class Client
 
     Public ReadOnly Property DOBYear As Integer
         Get
-            If IsDBNull(DateOfBirth) Then
+            If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
                 Return CInt(Year(DateOfBirth))
@@ -247,7 +249,7 @@ Public Class Client
 
     Public ReadOnly Property DOBMonth As Integer
         Get
-            If IsDBNull(DateOfBirth) Then
+            If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
                 Return CInt(Month(DateOfBirth))
@@ -257,7 +259,7 @@ Public Class Client
 
     Public ReadOnly Property DOBDay As Integer
         Get
-            If IsDBNull(DateOfBirth) Then
+            If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
                 Return CInt(Day(DateOfBirth))
@@ -282,7 +284,7 @@ Public Class Client
     ''' </summary>
     Public ReadOnly Property ClientAge As Long
         Get
-            If IsDBNull(DateOfBirth) Then
+            If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
                 Dim nAge As Long = DateDiff(DateInterval.Year, DateOfBirth, System.DateTime.Now)

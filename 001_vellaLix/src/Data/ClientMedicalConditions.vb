@@ -32,7 +32,7 @@ Namespace Data
                 Return fMedicalConditions
             End Get
             Set(value As MedicalConditions)
-                SetPropertyValue("MedicalConditions", fMedicalConditions, value)
+                SetPropertyValue("MedicalCondition", fMedicalConditions, value)
             End Set
         End Property
 

@@ -67,8 +67,8 @@ Namespace Data
                 Return _medicationCurrent
             End Get
             Set(value As Boolean)
-                ' The field is assigned directly, without going through SetPropertyValue.
-                _medicationCurrent = value
+                ' The field is assigned through SetPropertyValue.
+                SetPropertyValue("MedicationCurrent", _medicationCurrent, value)
             End Set
         End Property
 
@@ -77,7 +77,7 @@ Namespace Data
                 Return _medicationPast
             End Get
             Set(value As Boolean)
-                _medicationPast = value
+                SetPropertyValue("MedicationPast", _medicationPast, value)
             End Set
         End Property
 
@@ -89,7 +89,7 @@ Namespace Data
                 Return _medicationPastDate
             End Get
             Set(value As Date)
-                _medicationPastDate = value
+                SetPropertyValue("MedicationPastDate", _medicationPastDate, value)
             End Set
         End Property
 

@@ -89,18 +89,18 @@ Namespace Data
 
             Public ReadOnly Property fSupplementGUID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fSupplementGUID"))
+                    Return New OperandProperty(GetNestedName("Supplements"))
                 End Get
             End Property
 
             Public ReadOnly Property SupplementGUID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("SupplementGUID"))
+                    Return New OperandProperty(GetNestedName("Supplements"))
                 End Get
             End Property
             Public ReadOnly Property fSupplementQty() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fSupplementQty"))
+                    Return New OperandProperty(GetNestedName("SupplementQty"))
                 End Get
             End Property
             Public ReadOnly Property SupplementQty() As OperandProperty

@@ -28,8 +28,8 @@ Namespace Data
 
         Private _customListItemGUID As Guid
         ''' <summary>
-        ''' These setters write the fields directly instead of calling SetPropertyValue, so setting
-        ''' them raises no Changed event.
+        ''' This setter writes the field directly instead of calling SetPropertyValue, so setting
+        ''' it raises no Changed event.
         ''' </summary>
         <Key>
         Public Property CustomListItemGUID As Guid
@@ -52,7 +52,7 @@ Namespace Data
                 Return _customListGUID
             End Get
             Set(value As Guid)
-                _customListGUID = value
+                SetPropertyValue("CustomListGUID", _customListGUID, value)
             End Set
         End Property
 
@@ -66,7 +66,7 @@ Namespace Data
                 Return _itemName
             End Get
             Set(value As String)
-                _itemName = value
+                SetPropertyValue("ItemName", _itemName, value)
             End Set
         End Property
 

@@ -91,10 +91,7 @@ Public Class Expenses
             Return _gSTAmount
         End Get
         Set(ByVal value As Decimal)
-            If _gSTAmount = value Then
-                Return
-            End If
-            _gSTAmount = value
+            SetPropertyValue("GSTAmount", _gSTAmount, value)
         End Set
     End Property
 

@@ -41,8 +41,8 @@ Public Class Permissions
         MyBase.New(session)
     End Sub
     ''' <summary>
-    ''' Numbers a new permission as the highest stored PermissionID plus one, so 1004 gives 1005. An
-    ''' empty table starts at 1000. The lookup runs in its own session on the default data layer.
+    ''' Numbers a new permission as the highest stored or unsaved PermissionID plus one, so 1004 gives 1005. An
+    ''' empty table starts at 1000. The stored lookup runs in its own session on the default data layer.
     ''' </summary>
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
@@ -58,6 +58,13 @@ Public Class Permissions
             End If
 
         End Using
+        ' Permissions created in this object's session but not yet saved also hold numbers.
+        For Each pending As Object In Me.Session.GetObjectsToSave()
+            Dim other As Permissions = TryCast(pending, Permissions)
+            If other IsNot Nothing AndAlso other IsNot Me AndAlso other.PermissionID >= PermissionID Then
+                PermissionID = other.PermissionID + 1
+            End If
+        Next
     End Sub
 End Class
 End Namespace

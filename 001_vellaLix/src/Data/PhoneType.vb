@@ -105,7 +105,7 @@ Public Class PhoneType
 
         Public ReadOnly Property fPhoneTypeGUID() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fPhoneTypeGUID"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("PhoneTypeGUID"))
             End Get
         End Property
 

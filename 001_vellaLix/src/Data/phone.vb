@@ -139,7 +139,7 @@ Public Class Phone
         End Sub
         ''' <summary>
         ''' Returns PhoneType's helper nested under "PhoneType", so
-        ''' Phone.Fields.PhoneType.fPhoneTypeGUID builds the path "PhoneType.fPhoneTypeGUID".
+        ''' Phone.Fields.PhoneType.fPhoneTypeGUID builds the path "PhoneType.PhoneTypeGUID".
         ''' </summary>
         Public ReadOnly Property PhoneType() As PhoneType.FieldsClass
             Get

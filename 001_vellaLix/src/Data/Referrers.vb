@@ -386,7 +386,7 @@ Public Class Referrers
 
         Public ReadOnly Property fReferrerGUID() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fReferrerGUID"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("ReferrerGUID"))
             End Get
         End Property
     End Class

@@ -14,15 +14,16 @@ Public Class StateRegion
         MyBase.New(DevExpress.Xpo.Session.DefaultSession)
     End Sub
     ''' <summary>
-    ''' The new StateID is one more than the highest saved StateID. For example, a highest value of
-    ''' 7 gives 8, and an empty table gives 1.
+    ''' The new StateID is one more than the highest StateID saved or pending in this session. For
+    ''' example, a highest value of 7 gives 8, and an empty table gives 1.
     ''' </summary>
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
 
         ' The query runs in a new session on the default data layer. It sees only rows already
         ' saved, not unsaved regions in the caller's session.
-        Dim _stateRegion As New DevExpress.Xpo.XPCollection(Of StateRegion)(New DevExpress.Xpo.Session(DevExpress.Xpo.XpoDefault.DataLayer), Nothing, New DevExpress.Xpo.SortProperty("StateID", DevExpress.Xpo.DB.SortingDirection.Descending))
+        Using _querySession As New DevExpress.Xpo.Session(DevExpress.Xpo.XpoDefault.DataLayer)
+        Dim _stateRegion As New DevExpress.Xpo.XPCollection(Of StateRegion)(_querySession, Nothing, New DevExpress.Xpo.SortProperty("StateID", DevExpress.Xpo.DB.SortingDirection.Descending))
         ' Only the top row of the descending sort is needed to find the current maximum.
         _stateRegion.TopReturnedObjects = 1
 
@@ -31,6 +32,14 @@ Public Class StateRegion
         Else
             fStateID = 1
         End If
+        End Using
+        ' Regions created in this object's session but not yet saved also hold numbers.
+        For Each pending As Object In Me.Session.GetObjectsToSave()
+            Dim other As StateRegion = TryCast(pending, StateRegion)
+            If other IsNot Nothing AndAlso other IsNot Me AndAlso other.StateID >= fStateID Then
+                fStateID = other.StateID + 1
+            End If
+        Next
 
     End Sub
 #End Region

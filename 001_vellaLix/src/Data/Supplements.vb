@@ -7,6 +7,7 @@ Public Class Supplements
 
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
+        fSupplementGUID = Guid.NewGuid()
     End Sub
 
     Sub New()

@@ -65,9 +65,9 @@ Public Class UserPermissions
 
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
-        ' Uses its own Session on XpoDefault.DataLayer instead of this object's session, so only
-        ' rows already stored in the database are considered.
-        Dim uow As New Session(XpoDefault.DataLayer)
+        ' Uses its own Session on XpoDefault.DataLayer instead of this object's session, so the
+        ' lookup sees only rows already stored in the database.
+        Using uow As New Session(XpoDefault.DataLayer)
         Dim sortTitleID As New SortProperty("UserPermissionID", SortingDirection.Descending)
 
         Dim userPermissionList As New XPCollection(Of UserPermissions)(uow, Nothing, New SortProperty() {sortTitleID})
@@ -79,6 +79,14 @@ Public Class UserPermissions
         Else
             UserPermissionID = 1
         End If
+        End Using
+        ' Rows created in this object's session but not yet saved also hold numbers.
+        For Each pending As Object In Me.Session.GetObjectsToSave()
+            Dim other As UserPermissions = TryCast(pending, UserPermissions)
+            If other IsNot Nothing AndAlso other IsNot Me AndAlso other.UserPermissionID >= UserPermissionID Then
+                UserPermissionID = other.UserPermissionID + 1
+            End If
+        Next
     End Sub
 
 #End Region

@@ -27,9 +27,9 @@ Public Class Layout
             Return _layoutDetails
         End Get
         Set(ByVal value As String)
-            ' This setter also writes the field directly, with no change notification. The column
+            ' This setter raises change notification through SetPropertyValue. The column
             ' has the default string size because no Size attribute is given.
-            _layoutDetails = value
+            SetPropertyValue("LayoutDetails", _layoutDetails, value)
         End Set
     End Property
 
@@ -229,7 +229,7 @@ Public Class Locations
             ' pending in this object's own session. Binding this property to a grid costs one
             ' lookup per row each time it is read.
             If IsDBNull(PostcodeGUID) = False Then
-                Dim unit As New UnitOfWork(XpoDefault.DataLayer)
+                Using unit As New UnitOfWork(XpoDefault.DataLayer)
                 Dim p As Postcode = unit.GetObjectByKey(Of Postcode)(PostcodeGUID)
                 If p IsNot Nothing Then
                     ' Suburb and postcode are joined by one space, so suburb "Springfield" with
@@ -240,6 +240,7 @@ Public Class Locations
                     ' and lands here. The caller gets an empty string rather than Nothing.
                     _suburbPostcode = ""
                 End If
+                End Using
             Else
                 _suburbPostcode = ""
             End If
@@ -948,7 +949,7 @@ Public Class InvoicesItems
         End Property
         Public ReadOnly Property GLGUID() As OperandProperty
             Get
-                Return New OperandProperty(GetNestedName("GLGUID"))
+                Return New OperandProperty(GetNestedName("GeneralLedger"))
             End Get
         End Property
         Public ReadOnly Property ItemGUID() As OperandProperty

@@ -17,7 +17,8 @@ Public Class AutoReminderHistory
     End Sub
     ''' <summary>
     ''' This runs only when a new object is created, not when one is loaded. It picks the next key:
-    ''' one more than the highest ARHID already stored, or 1 when the table is empty. For example,
+    ''' one more than the highest ARHID already stored or already given out in this process, or 1
+    ''' when there is none. For example,
     ''' if the highest saved ARHID is 41, the new record gets 42.
     ''' </summary>
     Public Overrides Sub AfterConstruction()
@@ -45,7 +46,17 @@ Public Class AutoReminderHistory
         ' already copied into fARHID stays.
         s.Dispose()
 
+        SyncLock _arhidLock
+            If Me.fARHID <= _lastARHID Then
+                Me.fARHID = _lastARHID + 1
+            End If
+            _lastARHID = Me.fARHID
+        End SyncLock
+
     End Sub
+
+    Private Shared ReadOnly _arhidLock As New Object()
+    Private Shared _lastARHID As Integer
 
     Private fARHID As Integer
     ''' <summary>

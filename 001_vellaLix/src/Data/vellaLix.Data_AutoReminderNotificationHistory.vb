@@ -17,11 +17,16 @@ Public Class AutoReminderNotificationHistory
     End Sub
     ''' <summary>
     ''' Numbering works as in AutoReminderHistory: the new ARNHID is one more than the highest
-    ''' stored ARNHID, or 1 if none exist. With 7 as the highest, the next is 8. This runs only for
+    ''' stored ARNHID, or 1 if none exist. With 7 as the highest, the next is 8. A number already
+    ''' handed out in this process but not yet stored is never handed out again. This runs only for
     ''' newly created objects.
     ''' </summary>
+    Private Shared ReadOnly _arnhidLock As New Object()
+    Private Shared _lastIssuedARNHID As Integer
+
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
+        SyncLock _arnhidLock
         ' The lookup uses its own session, so it reads the database independently of the session
         ' this object belongs to.
         Dim s As New Session(XpoDefault.DataLayer)
@@ -41,8 +46,13 @@ Public Class AutoReminderNotificationHistory
 
 
         End If
+        If Me.fARNHID <= _lastIssuedARNHID Then
+            Me.fARNHID = _lastIssuedARNHID + 1
+        End If
+        _lastIssuedARNHID = Me.fARNHID
         ' The lookup session is released once the number has been copied into fARNHID.
         s.Dispose()
+        End SyncLock
     End Sub
 
     Private fARNHID As Integer

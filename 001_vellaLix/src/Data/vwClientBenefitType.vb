@@ -7,7 +7,7 @@ Public Class vwClientBenefitType
     ''' Otherwise returns the benefit type's name.
     ''' </summary>
     Public Shared Function GetBT(ClientGUID As Guid) As String
-        Dim uow As New Session(XpoDefault.DataLayer)
+        Using uow As New Session(XpoDefault.DataLayer)
         Dim Cl As XPView = New XPView(uow, GetType(Client))
         Cl.CriteriaString = "ClientGUID = '" & ClientGUID.ToString & "'"
         Cl.Properties.AddRange(New ViewProperty() {New ViewProperty("BenefitTypeGUID", DevExpress.Xpo.SortDirection.None, "BenefitTypeGUID", False, True)})
@@ -21,7 +21,9 @@ Public Class vwClientBenefitType
         Dim BT As XPView = New XPView(uow, GetType(BenefitType))
         BT.CriteriaString = "BenefitTypeGUID = '" & BTguid.ToString & "'"
         BT.Properties.AddRange(New ViewProperty() {New ViewProperty("BenefitType", DevExpress.Xpo.SortDirection.None, "BenefitType_", False, True)})
+        If BT.Count = 0 Then Return ""
         Return BT(0).Item(0)
+        End Using
     End Function
 
 End Class

@@ -490,7 +490,7 @@ Namespace MPBF
                 type.Attributes.Add(attribute1)
                 Dim attribute2 As New XmlSchemaAttribute()
                 attribute2.Name = "tableTypeName"
-                attribute2.FixedValue = "InvoiceDataTable"
+                attribute2.FixedValue = "AppointmentsDataTable"
                 type.Attributes.Add(attribute2)
                 type.Particle = sequence
                 Return type

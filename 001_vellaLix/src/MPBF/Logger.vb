@@ -28,7 +28,7 @@ Public Class Logger
         Dim settingElementCollection As SettingElementCollection = settings.Settings
         Dim settingElement As SettingElement = settingElementCollection.Get("LastUser")
 
-        If IsNothing(settingElement) OrElse IsNothing(settingElement.Value.ValueXml.InnerText) Then
+        If IsNothing(settingElement) OrElse String.IsNullOrEmpty(settingElement.Value.ValueXml.InnerText) Then
             _userID = 1
         Else
             _userID = CType(settingElement.Value.ValueXml.InnerText, Integer)
@@ -46,6 +46,7 @@ Public Class Logger
 
     Public Shared Sub Log(ByVal tablename As String, ByVal AuditAction As String, ByVal drw As DataRow)
         Dim _appointmentGUID As Guid
+        Dim ver As DataRowVersion = If(drw.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Default)
 
         ' Called for its side effect of refreshing _userID before any entries are written.
         GetUserID()
@@ -53,7 +54,7 @@ Public Class Logger
         ' The compare is case-sensitive, so only "Consultation" takes the lookup. Consultation
         ' rows take their client from their appointment.
         If (String.Compare(tablename, "Consultation", False) = 0) Then
-            _appointmentGUID = CType(drw("AppointmentGUID"), Guid)
+            _appointmentGUID = CType(drw("AppointmentGUID", ver), Guid)
 
             GetClientGUID(_appointmentGUID)
         End If
@@ -75,9 +76,9 @@ Public Class Logger
                 Case "Consultation"
                     logRow(tablename, AuditAction, _clientGUID)
                 Case "Appointments"
-                    logRow(tablename, AuditAction, CType(drw("ClientGUID"), Guid), "", CType(drw("AppointmentGUID"), Guid).ToString, drw("AppointmentStartTime"), drw("AppointmentEndTime"))
+                    logRow(tablename, AuditAction, CType(drw("ClientGUID", ver), Guid), "", CType(drw("AppointmentGUID", ver), Guid).ToString, drw("AppointmentStartTime", ver), drw("AppointmentEndTime", ver))
                 Case Else
-                    logRow(tablename, AuditAction, CType(drw("ClientGUID"), Guid))
+                    logRow(tablename, AuditAction, CType(drw("ClientGUID", ver), Guid))
             End Select
         ElseIf drw.RowState = DataRowState.Modified Then
 

@@ -392,7 +392,7 @@ Public Class PhoneDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "PhoneDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type

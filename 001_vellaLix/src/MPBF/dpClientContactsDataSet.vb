@@ -795,7 +795,7 @@ Namespace MPBF
             Dim attribute2 As New XmlSchemaAttribute()
 
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "ContactsDataTable"
 
             type.Attributes.Add(attribute2)
 

@@ -428,7 +428,7 @@ Namespace MPBF
                 type.Attributes.Add(attribute1)
                 Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
                 attribute2.Name = "tableTypeName"
-                attribute2.FixedValue = "InvoiceDataTable"
+                attribute2.FixedValue = "TemplatesDataTable"
                 type.Attributes.Add(attribute2)
                 type.Particle = sequence
                 Return type

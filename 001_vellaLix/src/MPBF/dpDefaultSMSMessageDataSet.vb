@@ -425,7 +425,7 @@ Public Class dpDefaultSMSMessageDataSet
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
             ' The attribute value is fixed and written as it stands.
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "TemplatesDataTable"
             type.Attributes.Add(attribute2)
 
             type.Particle = sequence

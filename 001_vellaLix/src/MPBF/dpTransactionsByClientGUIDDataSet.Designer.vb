@@ -352,7 +352,7 @@ Public Class dpTransactionsByClientGUIDDataSet
             type.Attributes.Add(attribute1)
             Dim attribute2 As System.Xml.Schema.XmlSchemaAttribute = New System.Xml.Schema.XmlSchemaAttribute()
             attribute2.Name = "tableTypeName"
-            attribute2.FixedValue = "InvoiceDataTable"
+            attribute2.FixedValue = "GeneralLedgerDataTable"
             type.Attributes.Add(attribute2)
             type.Particle = sequence
             Return type

@@ -115,8 +115,8 @@ Namespace MPBF.SQL
 		#Region " Fill "
 		
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim tables(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+			Dim tables(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(tables, 0)
 			Return tables
 		End Function
 		
@@ -158,10 +158,9 @@ Namespace MPBF.SQL
 		' ReferenceKey: RoutineE0615516-DAF4-4C17-9A93-8416099A3EFA
 		'************************************************************************
 		Public Overridable Overloads Function Fill(ByVal dataSet As AccountDataSet) As Integer Implements IAccountDataAdapter.Fill
-			' After GetFillParameters has been called, this overload loads only the account whose
-			' GUID is in that parameter's Value. The Value must therefore be a GUID, or a string
-			' that parses as one, before Fill is called.
-			If Not (fillDataParameters Is Nothing) Then
+			' Once a Value is set on the GetFillParameters parameter, this overload loads only the
+			' account whose GUID it holds. The Value must be a GUID, or a string that parses as one.
+			If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Me.Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 				Return 0
 			End If
@@ -208,9 +207,9 @@ Namespace MPBF.SQL
 		' ReferenceKey: Routine4E5E38D1-EAFB-4579-8BCC-502066B38DB1
 		'************************************************************************
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IAccountDataAdapter.Fill
-			' Under Option Strict Off this assignment is a runtime cast, so a DataSet that is not
-			' an AccountDataSet throws InvalidCastException.
-			AccountSet = dataSet
+			' A DataSet that is not an AccountDataSet is filled through a new AccountDataSet,
+			' which is then merged into it.
+			AccountSet = TryCast(dataSet, AccountDataSet)
 			If Not (AccountSet Is Nothing) Then
 				Return Me.Fill(AccountSet)
 			End If
@@ -349,10 +348,10 @@ Namespace MPBF.SQL
 							End If
 						End If
 					Next
-					' Changes are accepted only after every row has been written, so the dataset
-					' keeps its pending state if any row fails.
-					dataSet.AcceptChanges()
+					' Changes are accepted only after every row has been written and committed, so
+					' the dataset keeps its pending state if any row or the commit fails.
 					connDefault.Commit()  'DBMS_Commit
+					dataSet.AcceptChanges()
 				Catch ex1 As Exception
 					connDefault.Rollback() 'DBMS_Rollback
 					Throw ex1
@@ -360,6 +359,7 @@ Namespace MPBF.SQL
 					Me.Cleanup()
 				End Try
 			Else
+				Me.Cleanup()
 				Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -24,6 +24,7 @@ Public Class AddressTypeDataReader
 
 		Private Sub init_reader()
 
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 
 			dsDefault = New DataStore(New SqlServer2005Handler(),"System.Data.SqlClient",Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -64,10 +65,10 @@ Public Class AddressTypeDataReader
 			' Nested Finally blocks still close the connection and dispose the data store when an
 			' earlier close throws.
 			Try
-				AddressTypeSelect5.Close()
+				If AddressTypeSelect5 IsNot Nothing Then AddressTypeSelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -79,7 +80,7 @@ Public Class AddressTypeDataReader
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

@@ -150,8 +150,8 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim schemaTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(schemaTables, dataSet.Tables.Count)
+		Dim schemaTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(schemaTables, 0)
 		Return schemaTables
 	End Function
 

@@ -29,6 +29,11 @@ Public Class CreditCardTypesDataReader
     End Sub
 
     Private Sub init_reader()
+        ' Release whatever a previous Open left behind.
+        Dispose()
+        CreditCardTypesSelect5 = Nothing
+        connDefault = Nothing
+
         ' Initialise base class.
         Initialize()
 
@@ -86,12 +91,12 @@ Public Class CreditCardTypesDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                CreditCardTypesSelect5.Close()
+                If CreditCardTypesSelect5 IsNot Nothing Then CreditCardTypesSelect5.Close()
             Finally
                 ' The nested Finally blocks still close the connection and dispose the store if
                 ' closing the reader throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     ' Cleanup base class.
                     Cleanup()
@@ -111,7 +116,7 @@ Public Class CreditCardTypesDataReader
     '  Cleanup
     '========================================
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub 'Cleanup
 
 #End Region

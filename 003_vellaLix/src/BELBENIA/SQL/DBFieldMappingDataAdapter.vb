@@ -167,8 +167,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
             Dim dataTables() As System.Data.DataTable
-            ReDim dataTables(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            ReDim dataTables(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -194,10 +194,10 @@ Namespace MPBF.SQL
 		'COMPLEX STATEMENT
 		
 		Public Overridable Overloads Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer Implements IDBFieldMappingDataAdapter.Fill
-			' Once GetFillParameters has been called, this overload loads the single row whose ID
-			' is in the first parameter instead of all rows. That value must hold text that parses
+			' Once a Value is set on the first GetFillParameters parameter, this overload loads the
+			' single row with that ID instead of all rows. That value must hold text that parses
 			' as an integer.
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
 			Else
 				Try
@@ -437,10 +437,10 @@ Namespace MPBF.SQL
                             End If
                         End If
                     Next
-                    ' Changes are accepted before the commit. If the commit then throws, the set
-                    ' already shows no pending changes.
-                    dataSet.AcceptChanges()
+                    ' Changes are accepted after the commit. If the commit throws, the set keeps
+                    ' its pending changes.
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch oe As Exception
                     connDefault.Rollback()
                     Throw oe
@@ -448,6 +448,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
             End If
             Return 0
@@ -635,6 +636,9 @@ Namespace MPBF.SQL
 				rowDBFieldMapping.DBFieldMappingID = System.Convert.ToInt32(dataPage.GetDecimal(0))
 				dataPage.Close()
 			End If
+			If cmInsert.DupKey Then
+				Throw New System.Data.ConstraintException(Me.resourceManagerTables.GetString("DBFieldMapping"))
+			End If
 			If cmInsert.ForeignKeyError Then
 				CheckIntegrityErrorsDbfieldmapping()
 			End If
@@ -696,6 +700,9 @@ Namespace MPBF.SQL
 			cmDelete.SetParameter(0, rowDBFieldMapping("DBFieldMappingID"))
 			
 			cmDelete.ExecuteStmt()
+			If cmDelete.ForeignKeyError Then
+				Throw New ForeignKeyNotFoundException(Me.resourceManager.GetString("refinterror"))
+			End If
 			OnDBFieldMappingUpdated(New DBFieldMappingEventArgs(rowDBFieldMapping, StatementType.Delete))
 			' The Updated event is raised before the row is marked deleted, so handlers can still
 			' read its values.

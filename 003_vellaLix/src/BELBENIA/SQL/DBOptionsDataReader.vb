@@ -8,8 +8,8 @@ Imports Deklarit.Utils
 
 Namespace MPBF.SQL
 ''' <summary>
-''' Each instance holds one reader at a time; each Open call overwrites the fields Dispose releases,
-''' so use one instance per Open and dispose it when the returned reader is no longer needed.
+''' Each instance holds one reader at a time; each Open call releases the earlier one first, and
+''' Dispose releases the latest when the returned reader is no longer needed.
 ''' </summary>
 Public Class DBOptionsDataReader
     Implements IDisposable
@@ -35,6 +35,7 @@ Public Class DBOptionsDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -132,10 +133,6 @@ Public Class DBOptionsDataReader
         Return DBOptionsSelect6
     End Function
 
-    ''' <summary>
-    ''' Call one of the Open methods first, because the reader, connection and data store that
-    ''' Dispose closes are only assigned there.
-    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not m_Disposed Then
             m_Disposed = True                             ' mark this as being disposed to prevent being disposed more than once
@@ -143,10 +140,10 @@ Public Class DBOptionsDataReader
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' closing the reader throws.
             Try
-                DBOptionsSelect6.Close()
+                If DBOptionsSelect6 IsNot Nothing Then DBOptionsSelect6.Close()
             Finally
                 Try
-                    connDefault.Close()                       ' close the connection
+                    If connDefault IsNot Nothing Then connDefault.Close() ' close the connection
                 Finally
                     Cleanup()                                 ' perform whatever cleanup to release any resources I obtained when I created this data reader
                 End Try
@@ -159,7 +156,7 @@ Public Class DBOptionsDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

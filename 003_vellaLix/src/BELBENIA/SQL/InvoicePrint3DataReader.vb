@@ -100,6 +100,7 @@ Public Class InvoicePrint3DataReader
     Private reverseOrderString As String
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.[Order], True)
         reverseOrderString = GetOrderString(Me.[Order], False)
@@ -200,10 +201,10 @@ Public Class InvoicePrint3DataReader
             m_Disposed = True
 
             Try
-                AddressSelect3.Close()
+                If AddressSelect3 IsNot Nothing Then AddressSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
 
 
@@ -217,7 +218,7 @@ Public Class InvoicePrint3DataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 End Class

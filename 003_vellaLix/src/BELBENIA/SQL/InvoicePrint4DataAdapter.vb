@@ -126,8 +126,8 @@ Public Class InvoicePrint4DataAdapter
     Dim AV9UserID As Integer
     Public Overridable Function FillSchema(ByVal dataSet As system.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements system.Data.IDataAdapter.FillSchema
         'temp variable to be populated and returned
-        Dim dataTableArray As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(dataTableArray, dataSet.Tables.Count)
+        Dim dataTableArray As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(dataTableArray, 0)
         Return dataTableArray
     End Function
     Public Overridable Function Update(ByVal dataSet As system.Data.DataSet) As Integer Implements system.Data.IDataAdapter.Update
@@ -159,9 +159,9 @@ Public Class InvoicePrint4DataAdapter
 
         If Me.fillDataParameters Is Nothing Then
             Me.GetFillParameters()
-            Me.fillDataParameters(0).Value = locationID
-            Me.fillDataParameters(1).Value = userID
         End If
+        Me.fillDataParameters(0).Value = locationID
+        Me.fillDataParameters(1).Value = userID
     End Sub
 
     ''' <summary>
@@ -367,7 +367,11 @@ Public Class InvoicePrint4DataAdapter
                 End If
 
                 'other pages
-                scmdbuf = " SELECT * FROM ( " + "SELECT  TM1.[LocationID], TM1.[UserID], TM1.[ProviderDetailsGUID], TM1.[HealthFundGUID], TM1.[ProviderNumber], T2.[HealthFund], ROW_NUMBER() OVER " + " ( " + orderString + " ) AS DK_PAGENUM  " + " FROM ([ProviderDetails] TM1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = TM1.[HealthFundGUID]) " + m_WhereString + " ) AS DK_PAGE WHERE DK_PAGENUM BETWEEN " + (startRow + 1).ToString + " AND " + (startRow + maxRows).ToString
+                Dim pageOrder As String = orderString
+                If pageOrder = "" Then
+                    pageOrder = " ORDER BY " & GetAttributeName(Attribute.LocationID)
+                End If
+                scmdbuf = " SELECT * FROM ( " + "SELECT  TM1.[LocationID], TM1.[UserID], TM1.[ProviderDetailsGUID], TM1.[HealthFundGUID], TM1.[ProviderNumber], T2.[HealthFund], ROW_NUMBER() OVER " + " ( " + pageOrder + " ) AS DK_PAGENUM  " + " FROM ([ProviderDetails] TM1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = TM1.[HealthFundGUID]) " + m_WhereString + " ) AS DK_PAGE WHERE DK_PAGENUM BETWEEN " + (startRow + 1).ToString + " AND " + (startRow + maxRows).ToString + " ORDER BY DK_PAGENUM"
             End If
         Else
             'No paging

@@ -80,6 +80,9 @@ Namespace MPBF.SQL
             Me.m_Disposed = False
         End Sub
         Public Function Open(ByVal gLReferencedClientGUID As System.Guid) As IDataReader
+            If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+                Me.Dispose()
+            End If
             Me.init_reader()
             Me.connDefault = Me.dsDefault.GetReadWriteConnection
             ' The filter text goes directly before the GUID condition; an unset filter adds
@@ -112,10 +115,10 @@ Namespace MPBF.SQL
             ' Nested Finally blocks make the connection close and Cleanup run even if closing the
             ' reader throws.
             Try
-                ClientSelect3.Close()
+                If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -174,7 +177,7 @@ Namespace MPBF.SQL
             Return attributeNames(attribute)
         End Function
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
         Private Sub Initialize()
             m_Disposed = False

@@ -28,6 +28,7 @@ Namespace MPBF.SQL
         End Enum
         Private InvoicePrint7Set As InvoicePrint7DataSet
         Private daCurrentTransaction As IDbTransaction
+        Private transactionFromSlot As Boolean
         Private filterCondition As String
         Private filterString As String
         Private filterStringCond As String
@@ -100,6 +101,7 @@ Namespace MPBF.SQL
             End Get
             Set(Value As IDbTransaction)
                 daCurrentTransaction = Value
+                transactionFromSlot = False
             End Set
         End Property
         Public Property Order() As ArrayList
@@ -166,8 +168,8 @@ Namespace MPBF.SQL
         End Property
         Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() _
             Implements IInvoicePrint7DataAdapter.FillSchema
-            Dim tabResults(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(tabResults, dataSet.Tables.Count)
+            Dim tabResults(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(tabResults, 0)
             Return tabResults
         End Function
         Public Overridable Function Update(dataSet As DataSet) As Integer _
@@ -190,8 +192,8 @@ Namespace MPBF.SQL
                     ByVal gLThirdPartyBillableGUID As System.Guid)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = gLThirdPartyBillableGUID
             End If
+            fillDataParameters(0).Value = gLThirdPartyBillableGUID
         End Sub
         ''' <summary>
         ''' Returns 0 whatever the number of rows read; GetRecordCount gives the count.
@@ -271,7 +273,10 @@ Namespace MPBF.SQL
         End Function
         Public Overridable Function Fill(dataSet As DataSet) As Integer _
             Implements IDataAdapter.Fill, IInvoicePrint7DataAdapter.Fill
-            InvoicePrint7Set = dataSet
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
+            InvoicePrint7Set = TryCast(dataSet, InvoicePrint7DataSet)
             If Not InvoicePrint7Set Is Nothing Then
                 Return Fill(InvoicePrint7Set)
             Else
@@ -284,7 +289,10 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(dataSet As DataSet, _
             startRow As Integer, maxRows As Integer) As Integer _
             Implements IInvoicePrint7DataAdapter.FillPage
-            InvoicePrint7Set = dataSet
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
+            InvoicePrint7Set = TryCast(dataSet, InvoicePrint7DataSet)
             If Not InvoicePrint7Set Is Nothing Then
                 Return FillPage(InvoicePrint7Set, startRow, maxRows)
             Else
@@ -436,8 +444,9 @@ Namespace MPBF.SQL
             m_ClientEntryTypeID = 0
             ' With no Transaction set, the one stored in the thread's named slot is used, so work
             ' already open on this thread is joined; an empty slot leaves Transaction as Nothing.
-            If Transaction Is Nothing Then
-                Transaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+            If Transaction Is Nothing OrElse transactionFromSlot Then
+                daCurrentTransaction = DirectCast(Thread.GetData(Thread.GetNamedDataSlot(DeklaritTransaction.TransactionSlotName)), IDbTransaction)
+                transactionFromSlot = True
             End If
         End Sub
     End Class

@@ -24,6 +24,9 @@ Namespace MPBF.SQL
         '!+
         '!!LocationsReaderInit
         Private Sub init_reader()
+            If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+                Dispose()
+            End If
             Initialize()
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             ' Clearing the flag lets a closed instance be opened and disposed again.
@@ -86,12 +89,16 @@ Namespace MPBF.SQL
                 ' nothing even if the first one threw partway.
                 m_Disposed = True
                 Try
-                    LocationsSelect6.Close()
+                    If LocationsSelect6 IsNot Nothing Then
+                        LocationsSelect6.Close()
+                    End If
                 Finally
                     ' The nested Finally blocks still close the connection and dispose the data
                     ' store when closing the reader throws.
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then
+                            connDefault.Close()
+                        End If
                     Finally
                         Cleanup()
                     End Try
@@ -108,7 +115,9 @@ Namespace MPBF.SQL
         '!-
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then
+                dsDefault.Dispose()
+            End If
         End Sub
 
 #End Region

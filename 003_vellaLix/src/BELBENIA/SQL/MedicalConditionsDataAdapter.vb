@@ -102,8 +102,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() _
         Implements IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -178,7 +178,7 @@ Namespace MPBF.SQL
             Return True
         End Function
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IMedicalConditionsDataAdapter.Fill
-            MedicalConditionsSet = dataSet
+            MedicalConditionsSet = TryCast(dataSet, MedicalConditionsDataSet)
 
             If Not (MedicalConditionsSet Is Nothing) Then
                 Return Fill(MedicalConditionsSet)
@@ -272,10 +272,10 @@ Namespace MPBF.SQL
                             End If
                         End If
                     Next
-                    ' Changes are accepted before the commit, so a failed commit still leaves the
-                    ' rows marked as unchanged in the DataSet.
-                    dataSet.AcceptChanges()
+                    ' Changes are accepted only after the commit, so a failed commit leaves the
+                    ' rows pending in the DataSet.
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -284,6 +284,7 @@ Namespace MPBF.SQL
                 End Try
             Else
                 ' A null DataSet is rejected before any row is written.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -16,6 +16,7 @@ Namespace MPBF.SQL
         Private MedicalConditionsSelect5 As IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -61,12 +62,12 @@ Namespace MPBF.SQL
                 ' call does nothing.
                 m_Disposed = True
                 Try
-                    MedicalConditionsSelect5.Close()
+                    If MedicalConditionsSelect5 IsNot Nothing Then MedicalConditionsSelect5.Close()
                 Finally
                     ' Nested Finally blocks still close the connection and dispose the data store
                     ' when an earlier close throws.
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -80,7 +81,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         'Sub to perform initiailization tasks

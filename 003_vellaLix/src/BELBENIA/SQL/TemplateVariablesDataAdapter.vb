@@ -97,8 +97,8 @@ Public Class TemplateVariablesDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -168,7 +168,7 @@ Public Class TemplateVariablesDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ITemplateVariablesDataAdapter.Fill
-        TemplateVariablesSet = CType(dataSet, TemplateVariablesDataSet)
+        TemplateVariablesSet = TryCast(dataSet, TemplateVariablesDataSet)
         If Not (TemplateVariablesSet Is Nothing) Then
             Return Fill(TemplateVariablesSet)
         End If
@@ -229,8 +229,9 @@ Public Class TemplateVariablesDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, _
                                                                            ITemplateVariablesDataAdapter.Update
+        Dim typedSet As TemplateVariablesDataSet = CType(dataSet, TemplateVariablesDataSet)
         InitializeMembers()
-        TemplateVariablesSet = CType(dataSet, TemplateVariablesDataSet)
+        TemplateVariablesSet = typedSet
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If Not (TemplateVariablesSet Is Nothing) Then
@@ -259,9 +260,9 @@ Public Class TemplateVariablesDataAdapter
                     End If
                 Next row
 
-                ' Changes are accepted only after every row has been written without error.
-                dataSet.AcceptChanges()
+                ' Changes are accepted only after every row has been written and committed.
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch x As Exception
                 connDefault.Rollback()
@@ -272,6 +273,7 @@ Public Class TemplateVariablesDataAdapter
         Else
             ' Update needs a TemplateVariablesDataSet. A null dataset is rejected here after the
             ' connection has been obtained.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
@@ -373,6 +375,9 @@ Public Class TemplateVariablesDataAdapter
         cmInsertTemplateVariables.SetParameter(0, rowTemplateVariables("TemplateVariable"))
         cmInsertTemplateVariables.SetParameter(1, rowTemplateVariables("DatabaseField"))
         Dim TemplateVariablesReader As IDataReader = cmInsertTemplateVariables.FetchData
+        If cmInsertTemplateVariables.DupKey Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+        End If
 
         ' SCOPE_IDENTITY() comes back as a decimal even for an int identity column, so it is read
         ' as decimal and narrowed. The new key is written back into the row so the caller sees it
@@ -423,6 +428,9 @@ Public Class TemplateVariablesDataAdapter
         cmDeleteTemplateVariables.ErrorMask = cmDeleteTemplateVariables.ErrorMask Or ErrorMask.ErrForeignKey
         cmDeleteTemplateVariables.SetParameter(0, rowTemplateVariables("TemplateVariableID"))
         cmDeleteTemplateVariables.ExecuteStmt()
+        If cmDeleteTemplateVariables.ForeignKeyError Then
+            Throw New Deklarit.ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
+        End If
 
 
         OnTemplateVariablesUpdated(New TemplateVariablesEventArgs(rowTemplateVariables, System.Data.StatementType.Delete))

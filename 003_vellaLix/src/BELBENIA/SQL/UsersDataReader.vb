@@ -30,11 +30,12 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             Dim dbmsHandler As IDbmsHandler = New SqlServer2005Handler()
             dsDefault = New DataStore(dbmsHandler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
-            ' Each Open runs this again, so the data store, connection, command and reader fields
-            ' are replaced, and Dispose acts only on the most recent set.
+            ' Each Open runs this again, so the earlier data store, connection and reader are
+            ' released and replaced, and Dispose acts on the most recent set.
             m_Disposed = False
         End Sub
 
@@ -118,10 +119,10 @@ Namespace MPBF.SQL
                 ' The nested Try/Finally blocks make the connection close and the data store
                 ' cleanup run even when closing the reader throws.
                 Try
-                    UsersSelect7.Close()
+                    If UsersSelect7 IsNot Nothing Then UsersSelect7.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -138,7 +139,7 @@ Namespace MPBF.SQL
 
         Protected Sub Cleanup()
             ' This runs last, after both the reader and the connection have been closed.
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub ' Cleanup
 
         Private Sub Initialize()

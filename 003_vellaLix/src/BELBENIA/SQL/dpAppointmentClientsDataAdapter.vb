@@ -155,8 +155,8 @@ Public Class dpAppointmentClientsDataAdapter
    End Property
 
     Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arrayDataTable(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(arrayDataTable, dataSet.Tables.Count)
+        Dim arrayDataTable(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(arrayDataTable, 0)
         Return arrayDataTable
     End Function
 
@@ -182,12 +182,11 @@ Public Class dpAppointmentClientsDataAdapter
     End Function
 
     Private Sub SetFillParameters(ByVal appointmentGUID As Guid)
-        ' The value is written only when the array is first built. A later call with a different
-        ' GUID leaves the stored value as it was.
+        ' The array is built when needed, and the value is written on every call.
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            Me.fillDataParameters(0).Value = appointmentGUID
         End If
+        Me.fillDataParameters(0).Value = appointmentGUID
     End Sub
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
@@ -237,10 +236,9 @@ Public Class dpAppointmentClientsDataAdapter
 	End Function
 	Private Function GetInternalRecordCount(ByVal appointmentGUID As Guid) As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		' The count ignores Filter and uses no TM1 alias, so it can differ from the rows Fill
-		' loads when a filter is set.
-		Dim WhereStatement As String = " WHERE [AppointmentGUID] = @AppointmentGUID"
-		scmdbuf = "SELECT COUNT(*) FROM [Appointments]" + WhereStatement + "  "
+		' The count applies Filter and the TM1 alias in the same way as the rows Fill loads.
+		Dim WhereStatement As String = " WHERE " + filterString + "  TM1.[AppointmentGUID] = @AppointmentGUID"
+		scmdbuf = "SELECT COUNT(*) FROM [Appointments] TM1" + WhereStatement + "  "
 		cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
 
 		If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -260,8 +258,8 @@ Public Class dpAppointmentClientsDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpAppointmentClientsDataAdapter.Fill
-        ' CType throws InvalidCastException when given a DataSet of another type.
-        dpAppointmentClientsSet = CType(dataSet, dpAppointmentClientsDataSet)
+        ' TryCast gives Nothing when given a DataSet of another type.
+        dpAppointmentClientsSet = TryCast(dataSet, dpAppointmentClientsDataSet)
 		If Not dpAppointmentClientsSet Is Nothing Then
 			Return Fill(dpAppointmentClientsSet)
 		Else
@@ -273,7 +271,7 @@ Public Class dpAppointmentClientsDataAdapter
     End Function
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
-        dpAppointmentClientsSet = CType(dataSet, dpAppointmentClientsDataSet)
+        dpAppointmentClientsSet = TryCast(dataSet, dpAppointmentClientsDataSet)
         If Not dpAppointmentClientsSet Is Nothing Then
             Return FillPage(dpAppointmentClientsSet, startRow, maxRows)
         Else

@@ -57,6 +57,7 @@ Public Class dpAppointmentClientsDataReader
     End Sub
 #Region "Methods"
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -96,12 +97,12 @@ Public Class dpAppointmentClientsDataReader
             ' The nested Finally blocks make the connection close and Cleanup run even if an
             ' earlier close throws.
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then Cleanup()
                 End Try
             End Try
         End If

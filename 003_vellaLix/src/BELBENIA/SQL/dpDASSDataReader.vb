@@ -83,6 +83,7 @@ Public Class dpDASSDataReader
 
 
     Public Function Open(ByVal clientGUID As System.Guid) As IDataReader
+        If dsDefault IsNot Nothing Then Dispose()
         init_reader()
 
         connDefault = dsDefault.GetReadWriteConnection
@@ -115,10 +116,10 @@ Public Class dpDASSDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ConsultationSelect3.Close()
+                If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -206,7 +207,7 @@ Public Class dpDASSDataReader
 #Region "Cleanup code."
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

@@ -202,8 +202,8 @@ Public Class dpDefaultEmailMessageDataAdapter
 
 #Region "Fill Schema"
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim t(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(t, dataSet.Tables.Count)
+    Dim t(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(t, 0)
     Return (t)
   End Function
 #End Region
@@ -235,7 +235,7 @@ Public Class dpDefaultEmailMessageDataAdapter
   ''' Always returns 0, not the number of rows loaded.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpDefaultEmailMessageDataAdapter.Fill
-    dpDefaultEmailMessageSet = CType(dataSet, TemplatesDataSet)
+    dpDefaultEmailMessageSet = TryCast(dataSet, TemplatesDataSet)
 
     If Not (dpDefaultEmailMessageSet Is Nothing) Then
       Return (Fill(dpDefaultEmailMessageSet))
@@ -254,7 +254,7 @@ Public Class dpDefaultEmailMessageDataAdapter
 
 #Region "FillPage of the dataset"
   Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
-    dpDefaultEmailMessageSet = CType(dataSet, TemplatesDataSet)
+    dpDefaultEmailMessageSet = TryCast(dataSet, TemplatesDataSet)
 
     If Not (dpDefaultEmailMessageSet Is Nothing) Then
       Return (FillPage(dpDefaultEmailMessageSet, startRow, maxRows))

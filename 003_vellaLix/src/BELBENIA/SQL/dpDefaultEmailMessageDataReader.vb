@@ -81,6 +81,9 @@ Public Class dpDefaultEmailMessageDataReader
 
 
     Public Function Open() As IDataReader
+        Dispose()
+        TemplatesSelect3 = Nothing
+        connDefault = Nothing
         init_reader()
 
         connDefault = dsDefault.GetReadWriteConnection
@@ -106,10 +109,10 @@ Public Class dpDefaultEmailMessageDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                TemplatesSelect3.Close()
+                If TemplatesSelect3 IsNot Nothing Then TemplatesSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -202,7 +205,7 @@ Public Class dpDefaultEmailMessageDataReader
 #Region "Cleanup code."
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

@@ -85,6 +85,7 @@ Public Class dpDietChartsDataReader
 	''' effect. Every call also creates a new DataStore.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		orderString = GetOrderString(Order, True)
 		reverseOrderString = GetOrderString(Order, False)
@@ -130,10 +131,10 @@ Public Class dpDietChartsDataReader
 			' The nested Finally blocks close the connection and run Cleanup even when closing the
 			' reader throws.
 			Try
-				ConsultationSelect3.Close()
+				If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -215,7 +216,7 @@ Public Class dpDietChartsDataReader
 	' Cleanup the schema
 	'------------------------------
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -58,6 +58,9 @@ Imports System.Resources
 		End Sub
 
 		Private Sub init_reader()
+			If Not m_Disposed AndAlso GeneralLedgerSelect3 IsNot Nothing Then
+				Dispose()
+			End If
 			Initialize()
 
 			orderString = GetOrderString(Order, True)
@@ -114,10 +117,10 @@ SCMDBuf = "SELECT TM1.[GLGUID], TM1.[ClientGUID], T2.[FirstName], T2.[LastName],
 				' The nested Finally blocks still close the connection and run Cleanup when an
 				' earlier close throws. m_Disposed is set first, so a second call does nothing.
 				Try
-					GeneralLedgerSelect3.Close ()
+					If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close ()
 				Finally
 					Try
-						connDefault.Close ()
+						If connDefault IsNot Nothing Then connDefault.Close ()
 					Finally
 						Cleanup ()
 					End Try
@@ -183,7 +186,7 @@ SCMDBuf = "SELECT TM1.[GLGUID], TM1.[ClientGUID], T2.[FirstName], T2.[LastName],
 		End Function
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose ()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose ()
 		End Sub
 
 		Private Sub Initialize()

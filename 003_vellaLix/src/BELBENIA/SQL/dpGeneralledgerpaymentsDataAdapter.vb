@@ -184,14 +184,14 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 		Return fillDataParameters
 	End Function
 	''' <summary>
-	''' A value is stored only on the call that creates the array. Later calls leave the cached
-	''' value unchanged. The query itself reads its GUID from AV8Invoice.
+	''' The array is created on the first call, and every call stores its value in the cached
+	''' parameter. The query itself reads its GUID from AV8Invoice.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal invoiceGUID As [Guid])
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = invoiceGUID
 		End If
+		fillDataParameters(0).Value = invoiceGUID
 	End Sub
 	''' <summary>
 	''' Returns 0 rather than a row count. A maxRows of -1 makes executePrivate load every matching
@@ -268,11 +268,11 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	End Function
 
 	''' <summary>
-	''' CType throws InvalidCastException when dataSet is a DataSet but not a
-	''' GeneralLedgerPaymentDataSet.
+	''' A DataSet that is not a GeneralLedgerPaymentDataSet is filled through a new one and
+	''' merged.
 	''' </summary>
 	Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill, System.Data.IDataAdapter.Fill
-		dpGeneralLedgerPaymentsSet = CType(dataSet, GeneralLedgerPaymentDataSet)
+		dpGeneralLedgerPaymentsSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
 		If Not dpGeneralLedgerPaymentsSet Is Nothing Then
 			Return Fill(dpGeneralLedgerPaymentsSet)
 		Else
@@ -285,7 +285,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	End Function
 
 	Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
-		dpGeneralLedgerPaymentsSet = CType(dataSet, GeneralLedgerPaymentDataSet)
+		dpGeneralLedgerPaymentsSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
 		If Not dpGeneralLedgerPaymentsSet Is Nothing Then
 			Return FillPage(dpGeneralLedgerPaymentsSet, startRow, maxRows)
 		Else
@@ -394,9 +394,10 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
 	Private Sub Init_order_Generalledgerpayment()
 		Order = New ArrayList
-		' The WHERE clause fixes GLGUID to one value, so this default alone leaves the order of
-		' rows within an invoice to the server.
+		' The WHERE clause fixes GLGUID to one value, so GeneralLedgerPaymentGUID follows it to
+		' fix the order of rows within an invoice.
 		Order.Add(New OrderAttribute(Attribute.GLGUID, True))
+		Order.Add(New OrderAttribute(Attribute.GeneralLedgerPaymentGUID, True))
 	End Sub
 
 	Shared Function GetAttributeName(ByVal attribute As Attribute) As String

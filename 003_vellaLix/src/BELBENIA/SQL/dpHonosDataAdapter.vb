@@ -159,8 +159,8 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-			Dim result(dataSet.Tables.Count) As System.Data.DataTable
-			dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+			Dim result(dataSet.Tables.Count - 1) As System.Data.DataTable
+			dataSet.Tables.CopyTo(result, 0)
 
 			Return result
 
@@ -193,8 +193,8 @@ Namespace MPBF.SQL
 
 			If fillDataParameters Is Nothing Then
 				GetFillParameters()
-				fillDataParameters(0).Value = clientGUID
 			End If
+			fillDataParameters(0).Value = clientGUID
 
 		End Sub
 
@@ -306,7 +306,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 
 		Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpHonosDataAdapter.Fill
 	
-			dpHonosSet = dataSet
+			dpHonosSet = TryCast(dataSet, dpHonosDataSet)
 
 			If dpHonosSet IsNot Nothing Then
 				Return Fill(dpHonosSet)
@@ -318,7 +318,9 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 
 			Fill(dpHonosSet)
 
-			dataSet.Merge(dpHonosSet)
+			If dataSet IsNot Nothing Then
+				dataSet.Merge(dpHonosSet)
+			End If
 
 			Return 0
 
@@ -326,7 +328,7 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 
 		Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
-			dpHonosSet = dataSet
+			dpHonosSet = TryCast(dataSet, dpHonosDataSet)
 
 			If dpHonosSet IsNot Nothing Then
 				Return FillPage(dpHonosSet, startRow, maxRows)

@@ -83,8 +83,8 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim tblR(dataSet.Tables.Count) As System.Data.DataTable
-            dataSet.Tables.CopyTo(tblR, dataSet.Tables.Count)
+            Dim tblR(dataSet.Tables.Count - 1) As System.Data.DataTable
+            dataSet.Tables.CopyTo(tblR, 0)
             Return tblR
         End Function
 #End Region
@@ -129,7 +129,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <returns>An Integer representing the records filled.</returns>
         Public Overridable Function Fill(ByVal dataSet As MPBF.AccessLevelsDataSet) As Integer Implements IAccessLevelsDataAdapter.Fill
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 ' After GetFillParameters has been called, Fill loads only the row whose key is in
                 ' the first parameter's Value, and that Value must hold an integer.
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
@@ -187,7 +187,7 @@ Namespace MPBF.SQL
         ''' <param name="dataSet">The DataSet to Fill.</param>
         ''' <returns>An Integer representing the records filled.</returns>
         Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IAccessLevelsDataAdapter.Fill, Data.IDataAdapter.Fill
-            AccessLevelsSet = DirectCast(dataSet, AccessLevelsDataSet)
+            AccessLevelsSet = TryCast(dataSet, AccessLevelsDataSet)
             If Not AccessLevelsSet Is Nothing Then
                 ' A typed AccessLevelsDataSet is filled in place, and all rows are loaded.
                 Return Fill(AccessLevelsSet)
@@ -282,7 +282,7 @@ Namespace MPBF.SQL
         ''' <returns>An Integer that represent the updated records.</returns>
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IAccessLevelsDataAdapter.Update, Data.IDataAdapter.Update
             InitializeMembers()
-            AccessLevelsSet = DirectCast(dataSet, AccessLevelsDataSet)
+            AccessLevelsSet = TryCast(dataSet, AccessLevelsDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ' A dataset that is not an AccessLevelsDataSet instance, or is Nothing, is refused
             ' with ArgumentException.
@@ -310,8 +310,8 @@ Namespace MPBF.SQL
                     Next
                     ' This is reached only if every row succeeded. Any exception above skips it
                     ' and goes to the rollback, so the rows keep their pending state.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch t As Exception
                     ' A failure on any row undoes every row already written in this call, and the
                     ' exception is then passed on to the caller.
@@ -321,6 +321,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -135,8 +135,8 @@ Namespace MPBF.SQL
             ' Once GetFillParameters has been called, this overload stops loading the whole table
             ' and loads a single address instead. The key comes from the string form of the first
             ' parameter's value. A value that is not a GUID makes the Guid constructor throw
-            ' FormatException, and a missing value fails on ToString.
-            If Not (Me.fillDataParameters Is Nothing) Then
+            ' FormatException. With no value set, the whole table is loaded.
+            If Not (Me.fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
             Else
                 Try
@@ -581,9 +581,9 @@ Namespace MPBF.SQL
                     Next
 
 
-                    dataSet.AcceptChanges()
-
                     connDefault.Commit()
+
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
                     connDefault.Rollback()
@@ -594,6 +594,7 @@ Namespace MPBF.SQL
                 End Try
 
             Else
+                Me.Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
 
             End If
@@ -860,6 +861,7 @@ Namespace MPBF.SQL
 
             cmAddressInsert.ErrorMask = cmAddressInsert.ErrorMask Or ErrorMask.StatementScope
             cmAddressInsert.ErrorMask = cmAddressInsert.ErrorMask Or ErrorMask.ForeignKey
+            cmAddressInsert.ErrorMask = cmAddressInsert.ErrorMask Or ErrorMask.DuplicateKey
 
             cmAddressInsert.SetParameterGuid(0, rowAddress.Item("AddressGUID"))
             cmAddressInsert.SetParameter(1, rowAddress.Item("AddressLine1"))
@@ -907,6 +909,7 @@ Namespace MPBF.SQL
             End If
 
             cmAddressUpdate.ErrorMask = cmAddressUpdate.ErrorMask Or ErrorMask.StatementScope
+            cmAddressUpdate.ErrorMask = cmAddressUpdate.ErrorMask Or ErrorMask.ForeignKey
 
             cmAddressUpdate.SetParameter(0, rowAddress.Item("AddressLine1"))
             cmAddressUpdate.SetParameter(1, rowAddress.Item("AddressLine2"))

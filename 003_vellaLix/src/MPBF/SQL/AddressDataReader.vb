@@ -25,9 +25,9 @@ Public Class AddressDataReader : Implements IDisposable
     ''' Resets the disposed flag, so an instance can be opened again after Dispose.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
-        ' Each Open call builds a new DataStore and overwrites these fields, so Dispose releases
-        ' only the most recent reader, connection and store.
+        ' Each Open call first releases what an earlier Open left, then builds a new DataStore.
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
@@ -111,11 +111,11 @@ Public Class AddressDataReader : Implements IDisposable
             ' The nested Finally blocks make the connection close and the DataStore disposal run
             ' even when closing the reader fails.
             Try
-                Me.AddressSelect8.Close()
+                If Me.AddressSelect8 IsNot Nothing Then Me.AddressSelect8.Close()
             Finally
                 Try
                     ' Explicitly close connections, in case of connection pool exhaustion. 
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -129,7 +129,7 @@ Public Class AddressDataReader : Implements IDisposable
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -333,9 +333,9 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
             ' Build Schema based on current row set
-            Dim additionalTables(dataSet.Tables.Count) As DataTable
+            Dim additionalTables(dataSet.Tables.Count - 1) As DataTable
             ' Perserve current tables
-            dataSet.Tables.CopyTo(additionalTables, dataSet.Tables.Count)
+            dataSet.Tables.CopyTo(additionalTables, 0)
             Return additionalTables
         End Function 'FillSchema
 
@@ -360,12 +360,12 @@ Namespace MPBF.SQL
 
 
         ''' <summary>
-        ''' Once GetFillParameters has created the parameter list, this overload stops loading every
-        ''' row. It loads only the key held in parameter 0, and that parameter's Value must then be
-        ''' set to a GUID or its text form.
+        ''' Once GetFillParameters has created the parameter list and its Value is set, this
+        ''' overload stops loading every row. It loads only the key held in parameter 0, which must
+        ''' be a GUID or its text form.
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer Implements IAddressTypeDataAdapter.Fill
-            If fillDataParameters Is Nothing Then
+            If fillDataParameters Is Nothing OrElse fillDataParameters(0).Value Is Nothing Then
                 Try
                     InitializeMembers()
 
@@ -421,7 +421,7 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IAddressTypeDataAdapter.Fill
 
-            AddressTypeSet = CType(dataSet, AddressTypeDataSet)
+            AddressTypeSet = TryCast(dataSet, AddressTypeDataSet)
             If AddressTypeSet IsNot Nothing Then
                 Return Fill(AddressTypeSet)
             Else
@@ -512,7 +512,12 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IAddressTypeDataAdapter.Update
 
             InitializeMembers()
-            AddressTypeSet = CType(dataSet, AddressTypeDataSet)
+            Try
+                AddressTypeSet = CType(dataSet, AddressTypeDataSet)
+            Catch
+                Cleanup()
+                Throw
+            End Try
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -543,9 +548,9 @@ Namespace MPBF.SQL
 
                     ' Changes are accepted only after every changed row has been written without
                     ' an exception.
-                    dataSet.AcceptChanges()
-
                     connDefault.Commit()
+
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -553,6 +558,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -69,8 +69,8 @@ Public Class AppointmentAlterationsDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         Dim arrDT() As DataTable
-        arrDT = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(arrDT, dataSet.Tables.Count)
+        arrDT = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(arrDT, 0)
         Return arrDT
 
     End Function
@@ -101,7 +101,7 @@ Public Class AppointmentAlterationsDataAdapter
 
         ' Once GetFillParameters has been called, this overload loads a single row using the ID
         ' held in the first parameter's Value instead of loading the whole table.
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -225,10 +225,10 @@ Public Class AppointmentAlterationsDataAdapter
     End Function
 
     ''' <summary>
-    ''' A typed set is filled in place. The cast fails for a DataSet of any other type.
+    ''' A typed set is filled in place. Any other DataSet is filled through a new typed set and merged.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IAppointmentAlterationsDataAdapter.Fill
-        AppointmentAlterationsSet = CType(dataSet, AppointmentAlterationsDataSet)
+        AppointmentAlterationsSet = TryCast(dataSet, AppointmentAlterationsDataSet)
         If Not AppointmentAlterationsSet Is Nothing Then
             Return Fill(AppointmentAlterationsSet)
         Else
@@ -327,11 +327,11 @@ Public Class AppointmentAlterationsDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
+
                 ' AcceptChanges clears the row states of the caller's set. Rows are then marked
                 ' unchanged, so a second Update with no new edits saves nothing.
                 dataSet.AcceptChanges()
-
-                connDefault.Commit()
             Catch ex As Exception
                 ' Any failure, including concurrency, lock, foreign key and handler exceptions,
                 ' rolls back every row saved so far in this call before the exception is rethrown.
@@ -343,6 +343,7 @@ Public Class AppointmentAlterationsDataAdapter
         Else
             ' A null set, or one that converts to a null AppointmentAlterationsDataSet, is
             ' rejected before any transaction begins.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
@@ -612,6 +613,7 @@ Public Class AppointmentAlterationsDataAdapter
         End If
 
         cmUpdate.ErrorMask = cmUpdate.ErrorMask Or Deklarit.Data.ErrorMask.DupKey
+        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKeyError
 
         cmUpdate.SetParameter(0, rowAppointmentAlterations("AppointmentID_Original"))
         cmUpdate.SetParameter(1, rowAppointmentAlterations("AppointmentID_New"))

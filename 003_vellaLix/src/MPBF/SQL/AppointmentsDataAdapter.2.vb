@@ -74,7 +74,7 @@ Partial Public Class AppointmentsDataAdapter
         cmAppointments.SetParameter(9, rowAppointments.Item("AppointmentCancelled"))
         cmAppointments.SetParameter(10, rowAppointments.Item("AppointmentTypeID"))
         cmAppointments.SetParameter(11, rowAppointments.Item("AppointmentInvoiced"))
-        cmAppointments.SetParameterDate(12, rowAppointments.Item("AppointmentLastUpdated"))
+        cmAppointments.SetParameterDateTimeObject(12, rowAppointments.Item("AppointmentLastUpdated"))
         cmAppointments.SetParameter(13, rowAppointments.Item("AppointmentNotes"))
         cmAppointments.SetParameterDateTimeObject(14, rowAppointments.Item("AppointmentStartTime"))
         cmAppointments.SetParameterDateTimeObject(15, rowAppointments.Item("AppointmentEndTime"))
@@ -211,11 +211,11 @@ Partial Public Class AppointmentsDataAdapter
 
 
     ''' <summary>
-    ''' A VB array declared with Count as its bound holds Count + 1 slots, so the last slot stays
-    ''' Nothing. For example, 3 tables give an array of 4. The schemaType argument is not used.
+    ''' The array is declared with Count - 1 as its upper bound, so it holds exactly one slot per
+    ''' table. For example, 3 tables give an array of 3. The schemaType argument is not used.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
+        Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
         dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
@@ -250,7 +250,7 @@ Partial Public Class AppointmentsDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IAppointmentsDataAdapter.Fill
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' When fill parameters are set, the first value is parsed as a Guid string and the
             ' keyed Fill is used. A value that is not a Guid string throws a FormatException. Exit
             ' Function then returns 0.

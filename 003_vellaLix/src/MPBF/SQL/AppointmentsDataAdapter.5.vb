@@ -40,20 +40,20 @@ Namespace MPBF.SQL
           If _Condition OrElse Not m__AllDayOriginal.Equals(dsDefault.Db.GetBoolean(rdr, 7)) OrElse (Not m__TypeIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 8))) OrElse (Not m__StatusIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 9))) OrElse (Not m__AppointmentCancelledOriginal.Equals(dsDefault.Db.GetBoolean(rdr, 10))) Then
             _Condition = True
           End If
-          If _Condition OrElse Not m__AppointmentTypeIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 17)) OrElse (Not m__AppointmentInvoicedOriginal.Equals(dsDefault.Db.GetBoolean(rdr, 18))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentLastUpdatedOriginal, dsDefault.Db.GetDateTimeNE(rdr, 19))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__AppointmentNotesOriginal, dsDefault.Db.GetString(rdr, 20))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentStartTimeOriginal, dsDefault.Db.GetDateTime(rdr, 21))) Then
+          If _Condition OrElse Not m__AppointmentTypeIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 11)) OrElse (Not m__AppointmentInvoicedOriginal.Equals(dsDefault.Db.GetBoolean(rdr, 12))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentLastUpdatedOriginal, dsDefault.Db.GetDateTimeNE(rdr, 13))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__AppointmentNotesOriginal, dsDefault.Db.GetString(rdr, 14))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentStartTimeOriginal, dsDefault.Db.GetDateTime(rdr, 15))) Then
             _Condition = True
           End If
           ' The confirmation letter date is compared by date only, matching its Date-typed insert
           ' parameter. Any time part is ignored.
-          If _Condition OrElse Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentEndTimeOriginal, dsDefault.Db.GetDateTime(rdr, 22)) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__RecurrenceInfoOriginal, dsDefault.Db.GetString(rdr, 23))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__ReminderInfoOriginal, dsDefault.Db.GetString(rdr, 24))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateEquals(m__AppointmentConfirmationLetterDateOriginal, dsDefault.Db.GetDateTimeNE(rdr, 25))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__OutlookEntryIDOriginal, dsDefault.Db.GetStringNE(rdr, 26))) Then
+          If _Condition OrElse Not Deklarit.Utils.DateTimeUtil.ObjectDateTimeEquals(m__AppointmentEndTimeOriginal, dsDefault.Db.GetDateTime(rdr, 16)) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__RecurrenceInfoOriginal, dsDefault.Db.GetString(rdr, 17))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__ReminderInfoOriginal, dsDefault.Db.GetString(rdr, 18))) OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateEquals(m__AppointmentConfirmationLetterDateOriginal, dsDefault.Db.GetDateTimeNE(rdr, 19))) OrElse (Not Deklarit.Utils.StringUtil.ObjectStringEquals(m__OutlookEntryIDOriginal, dsDefault.Db.GetStringNE(rdr, 20))) Then
             _Condition = True
           End If
-          If _Condition OrElse Not m__AppointmentReferralGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 27)) OrElse (Not m__AppointmentGLGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 28))) OrElse (Not m__ClientGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 29))) OrElse (Not m__CancellationReasonGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 30))) OrElse (Not m__AppointmentCreatedByOriginal.Equals(dsDefault.Db.GetInt32(rdr, 31))) Then
+          If _Condition OrElse Not m__AppointmentReferralGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 21)) OrElse (Not m__AppointmentGLGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 22))) OrElse (Not m__ClientGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 23))) OrElse (Not m__CancellationReasonGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(rdr, 24))) OrElse (Not m__AppointmentCreatedByOriginal.Equals(dsDefault.Db.GetInt32(rdr, 25))) Then
             _Condition = True
           End If
           ' Last block of the chain. Any earlier mismatch or one here throws, and the reader is
           ' closed on both branches.
-          If _Condition OrElse Not m__PractitionerIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 32)) OrElse (Not m__LabelIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 33))) OrElse (Not m__AppointmentItemGUIDOriginal.Equals(dsDefault.Db.GetGuid(rdr, 34))) Then
+          If _Condition OrElse Not m__PractitionerIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 26)) OrElse (Not m__LabelIDOriginal.Equals(dsDefault.Db.GetInt32(rdr, 27))) OrElse (Not m__AppointmentItemGUIDOriginal.Equals(dsDefault.Db.GetGuid(rdr, 28))) Then
             rdr.Close()
             Throw New AppointmentsDataChangedException(System.String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("waschg"), resourceManagerTables.GetString("Appointments")))
           Else
@@ -129,7 +129,7 @@ Namespace MPBF.SQL
       sql.SetParameter(10, rowAppointments("AppointmentCancelled"))
       sql.SetParameter(11, rowAppointments("AppointmentTypeID"))
       sql.SetParameter(12, rowAppointments("AppointmentInvoiced"))
-      sql.SetParameterDate(13, rowAppointments("AppointmentLastUpdated"))
+      sql.SetParameterDateTimeObject(13, rowAppointments("AppointmentLastUpdated"))
       sql.SetParameter(14, rowAppointments("AppointmentNotes"))
       sql.SetParameterDateTimeObject(15, rowAppointments("AppointmentStartTime"))
       sql.SetParameterDateTimeObject(16, rowAppointments("AppointmentEndTime"))

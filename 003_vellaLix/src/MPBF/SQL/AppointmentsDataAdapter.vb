@@ -138,8 +138,8 @@ Partial Public Class AppointmentsDataAdapter
 
                 ' Reached only when every row succeeded, so a failure leaves the row states
                 ' pending and the dataset can be submitted again.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch ex As Exception
                 ' Undoes every statement already run in this batch before the exception goes to
@@ -153,6 +153,7 @@ Partial Public Class AppointmentsDataAdapter
 
         Else
             ' A null dataset is rejected here without a transaction having been started.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
@@ -224,7 +225,7 @@ Partial Public Class AppointmentsDataAdapter
         scmdbuf.SetParameter(10, rowAppointments("AppointmentCancelled"))
         scmdbuf.SetParameter(11, rowAppointments("AppointmentTypeID"))
         scmdbuf.SetParameter(12, rowAppointments("AppointmentInvoiced"))
-        scmdbuf.SetParameterDate(13, rowAppointments("AppointmentLastUpdated"))
+        scmdbuf.SetParameterDateTimeObject(13, rowAppointments("AppointmentLastUpdated"))
         scmdbuf.SetParameter(14, rowAppointments("AppointmentNotes"))
         scmdbuf.SetParameterDateTimeObject(15, rowAppointments("AppointmentStartTime"))
         scmdbuf.SetParameterDateTimeObject(16, rowAppointments("AppointmentEndTime"))

@@ -126,8 +126,8 @@ Namespace MPBF.SQL
 		''' <para>See <see cref="IDbDataAdapter.FillSchema" /> for more information.</para>
 		''' </summary>
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IAuditLogDataAdapter.FillSchema
-            Dim addedTable(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(addedTable, dataSet.Tables.Count)
+            Dim addedTable(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(addedTable, 0)
             Return addedTable
         End Function
 
@@ -179,10 +179,10 @@ Namespace MPBF.SQL
         Public Overridable Function Fill(ByVal dataSet As AuditLogDataSet) As Integer Implements IAuditLogDataAdapter.Fill
             Dim hasExplicitRowData As Boolean = False
 
-            ' When GetFillParameters has been called, this Fill loads a single entry by the
-            ' AuditID parameter. Its Value must then hold a GUID or its string form, or the Guid
-            ' constructor fails.
-            If (Me.fillDataParameters IsNot Nothing) Then
+            ' When GetFillParameters has been called and its Value set, this Fill loads a single
+            ' entry by the AuditID parameter. The Value must hold a GUID or its string form, or the
+            ' Guid constructor fails.
+            If (Me.fillDataParameters IsNot Nothing) AndAlso fillDataParameters(0).Value IsNot Nothing Then
                 Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 
                 hasExplicitRowData = True
@@ -215,18 +215,18 @@ Namespace MPBF.SQL
         ''' <param name="auditID" >Key parameter.</param>
         ''' <returns>True if record found, false otherwise.</returns>
         Public Overridable Function FillByAuditID(ByVal dataSet As AuditLogDataSet, ByVal auditID As System.Guid) As Boolean Implements IAuditLogDataAdapter.FillByAuditID
-            InitializeMembers()
-
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.AuditLogSet = dataSet
-
-            rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
-            ' The new row is not added to the table. It only carries the key used as the query
-            ' parameter, and the first matching record overwrites it before it is added.
-            rowAuditLog.AuditID = auditID
-
             Try
+                InitializeMembers()
+
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.AuditLogSet = dataSet
+
+                rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
+                ' The new row is not added to the table. It only carries the key used as the query
+                ' parameter, and the first matching record overwrites it before it is added.
+                rowAuditLog.AuditID = auditID
+
                 LoadByAuditID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -248,18 +248,18 @@ Namespace MPBF.SQL
         ''' <param name="auditClientGUID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
         Public Overridable Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.FillByAuditClientGUID
-            InitializeMembers()
-
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.AuditLogSet = dataSet
-
-            rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
-            ' The holder row carries only AuditClientGUID for the query. It enters the table only
-            ' if a matching entry is read into it.
-            rowAuditLog.AuditClientGUID = auditClientGUID
-
             Try
+                InitializeMembers()
+
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.AuditLogSet = dataSet
+
+                rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
+                ' The holder row carries only AuditClientGUID for the query. It enters the table only
+                ' if a matching entry is read into it.
+                rowAuditLog.AuditClientGUID = auditClientGUID
+
                 LoadByAuditClientGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -279,16 +279,16 @@ Namespace MPBF.SQL
         ''' <param name="auditClientGUID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
         Public Overridable Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditClientGUID
-            InitializeMembers()
-
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.AuditLogSet = dataSet
-
-            rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
-            rowAuditLog.AuditClientGUID = auditClientGUID
-
             Try
+                InitializeMembers()
+
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.AuditLogSet = dataSet
+
+                rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
+                rowAuditLog.AuditClientGUID = auditClientGUID
+
                 LoadByAuditClientGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -353,18 +353,18 @@ Namespace MPBF.SQL
         ''' <param name="auditUserID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
         Public Overridable Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer) As Integer Implements IAuditLogDataAdapter.FillByAuditUserID
-            InitializeMembers()
-
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.AuditLogSet = dataSet
-
-            rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
-            ' The holder row carries only AuditUserID for the query. It enters the table only if a
-            ' matching entry is read into it.
-            rowAuditLog.AuditUserID = auditUserID
-
             Try
+                InitializeMembers()
+
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.AuditLogSet = dataSet
+
+                rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
+                ' The holder row carries only AuditUserID for the query. It enters the table only if a
+                ' matching entry is read into it.
+                rowAuditLog.AuditUserID = auditUserID
+
                 LoadByAuditUserID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -384,16 +384,16 @@ Namespace MPBF.SQL
         ''' <param name="auditUserID" >Key parameter.</param>
         ''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
         Public Overridable Function FillPageByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditUserID
-            InitializeMembers()
-
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.AuditLogSet = dataSet
-
-            rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
-            rowAuditLog.AuditUserID = auditUserID
-
             Try
+                InitializeMembers()
+
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.AuditLogSet = dataSet
+
+                rowAuditLog = Me.AuditLogSet.AuditLog.NewAuditLogRow()
+                rowAuditLog.AuditUserID = auditUserID
+
                 LoadByAuditUserID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -453,7 +453,7 @@ Namespace MPBF.SQL
 		''' <param name="dataSet">The <see cref="DataSet" /> to add the data to.</param>
 		''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IAuditLogDataAdapter.Fill
-            Me.AuditLogSet = CType(dataSet, AuditLogDataSet)
+            Me.AuditLogSet = TryCast(dataSet, AuditLogDataSet)
 
             If Not Me.AuditLogSet Is Nothing Then
                 Return Me.Fill(Me.AuditLogSet)
@@ -475,13 +475,13 @@ Namespace MPBF.SQL
 		''' <param name="maxRows">Maximum number of rows to retrieve from the start row (zero-based).</param>
 		''' <returns>See <see cref="IDataAdapter.Fill" /> for more information.</returns>
 		Public Overridable Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPage
-			InitializeMembers()
-
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			Me.AuditLogSet = dataSet
-
 			Try
+				InitializeMembers()
+
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				Me.AuditLogSet = dataSet
+
 				LoadChildAuditlog(startRow, maxRows)
 				dataSet.AcceptChanges()
             Finally
@@ -583,8 +583,8 @@ Namespace MPBF.SQL
                         End If
                     Next
 
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -592,6 +592,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 
@@ -842,8 +843,8 @@ Namespace MPBF.SQL
 				deleteCommand.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@AuditID", DbType.Guid))
 			End If
 
-			' Integrity errors are added to the error mask for this DELETE.
-			deleteCommand.ErrorMask = deleteCommand.ErrorMask Or Deklarit.Data.ErrorMask.IgnoreIntegrityError
+			' Integrity errors are kept out of the error mask for this DELETE, so ExecuteStmt raises them.
+			deleteCommand.ErrorMask = deleteCommand.ErrorMask And Not Deklarit.Data.ErrorMask.IgnoreIntegrityError
 			deleteCommand.SetParameter(0, rowAuditLog("AuditID"))
 
 			deleteCommand.ExecuteStmt()

@@ -30,6 +30,7 @@ Namespace MPBF.SQL
 		''' most recent one.
 		''' </summary>
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing AndAlso Not m_Disposed Then dsDefault.Dispose()
 			Initialize()
 
 			dsDefault = New Deklarit.Data.DataStore( _
@@ -99,12 +100,12 @@ Namespace MPBF.SQL
 				' if an earlier close threw.
 				Me.m_Disposed = True
 				' The nested Finally blocks still close the connection and dispose the store when
-				' closing the reader throws; an Open must have come first.
+				' closing the reader throws.
 				Try
-					AuditLogSelect7.Close()
+					If AuditLogSelect7 IsNot Nothing Then AuditLogSelect7.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -117,7 +118,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 #End Region

@@ -109,8 +109,8 @@ Namespace MPBF.SQL
 #Region " DeklaritFillSchema "
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
             Dim tables As System.Data.DataTable()
-            ReDim tables(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            ReDim tables(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(tables, 0)
             Return tables
         End Function
 #End Region
@@ -138,10 +138,10 @@ Namespace MPBF.SQL
         End Function
 
         Public Overloads Overridable Function Fill(ByVal dataSet As BenefitTypeDataSet) As Integer Implements IBenefitTypeDataAdapter.Fill
-            ' Once GetFillParameters has been called, this overload loads only the record named by
-            ' that parameter. Its Value must then be a Guid or its string form, otherwise the Guid
-            ' constructor throws.
-            If Not fillDataParameters Is Nothing Then
+            ' Once GetFillParameters has been called and its Value set, this overload loads only the
+            ' record named by that parameter. The Value must be a Guid or its string form, otherwise
+            ' the Guid constructor throws.
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
             Else
                 Try
@@ -183,7 +183,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IBenefitTypeDataAdapter.Fill
-            BenefitTypeSet = CType(dataSet, BenefitTypeDataSet)
+            BenefitTypeSet = TryCast(dataSet, BenefitTypeDataSet)
             If Not BenefitTypeSet Is Nothing Then
                 Return Fill(BenefitTypeSet)
             Else
@@ -298,8 +298,8 @@ Namespace MPBF.SQL
                         End If
                     End Try
                     '
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch e As Exception
                     connDefault.Rollback()
@@ -308,6 +308,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

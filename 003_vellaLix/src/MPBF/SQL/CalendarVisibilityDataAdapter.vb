@@ -144,8 +144,8 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function Fill(ByVal dataSet As CalendarVisibilityDataSet) As System.Int32 Implements ICalendarVisibilityDataAdapter.Fill
 			' After GetFillParameters has been called, its first parameter selects one row by key.
 			' Its Value must then hold a GUID or its string form, or the conversion throws.
-			' Without fill parameters the whole table is loaded.
-			If Not fillDataParameters Is Nothing Then
+			' Without fill parameters or a Value the whole table is loaded.
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 			Else
 				Try
@@ -334,7 +334,7 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As System.Int32 Implements IDataAdapter.Fill, ICalendarVisibilityDataAdapter.Fill
 			' A CalendarVisibilityDataSet is filled in place through the typed overload, which
 			' honours any fill parameters.
-			Me.CalendarVisibilitySet = CType(dataSet, CalendarVisibilityDataSet)
+			Me.CalendarVisibilitySet = TryCast(dataSet, CalendarVisibilityDataSet)
 			If Not Me.CalendarVisibilitySet Is Nothing Then
 				Return Fill(CalendarVisibilitySet)
 			End If
@@ -446,8 +446,8 @@ Namespace MPBF.SQL
 					Next
 					' Reached only when every row was written. If any row fails, the row states
 					' stay as they were, so the same dataset can be corrected and passed again.
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch GXe As Exception
 					connDefault.Rollback()
 					Throw GXe
@@ -455,6 +455,7 @@ Namespace MPBF.SQL
 					Me.Cleanup()
 				End Try
 			Else
+				Me.Cleanup()
 				Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

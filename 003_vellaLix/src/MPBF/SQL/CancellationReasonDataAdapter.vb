@@ -109,8 +109,8 @@ Public Class CancellationReasonDataAdapter
     '----------------------------------------------------------------------
     Public Overloads Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim dataTables() As DataTable
-        ReDim dataTables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        ReDim dataTables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
 
     End Function
@@ -150,7 +150,7 @@ Public Class CancellationReasonDataAdapter
     ' Populate the dataset based onbuffer structure
     '----------------------------------------------------------------------
     Public Overloads Overridable Function Fill(ByVal dataSet As CancellationReasonDataSet) As Integer Implements ICancellationReasonDataAdapter.Fill
-        If Not Me.fillDataParameters Is Nothing Then
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             ' After GetFillParameters, a caller that sets parameter 0 to a GUID, or its string
             ' form, gets a single-row Fill by key. A key that is not found throws
             ' CancellationReasonNotFoundException.
@@ -312,8 +312,8 @@ Public Class CancellationReasonDataAdapter
                 Next
                 ' The dataset changes are accepted only after every row has been written without
                 ' an exception. A failed batch leaves the rows in their pending states.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -323,6 +323,7 @@ Public Class CancellationReasonDataAdapter
         Else
             ' A Nothing dataset is rejected. The connection has already been taken, but no
             ' transaction was begun.
+            Me.Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return (0)

@@ -30,6 +30,7 @@ Public Class CancellationReasonDataReader
 	End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -105,10 +106,10 @@ Public Class CancellationReasonDataReader
 			' The nested Finally blocks still close the connection and dispose the DataStore if
 			' closing the reader throws.
 			Try
-				CancellationReasonSelect5.Close()
+				If CancellationReasonSelect5 IsNot Nothing Then CancellationReasonSelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -130,7 +131,7 @@ Public Class CancellationReasonDataReader
 	''' </summary>
 	Protected Sub Cleanup()
 
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -366,10 +366,13 @@ Partial Public Class ClientDataAdapter
 #Region "Fill Methods"
 
     ''' <summary>
-    ''' Non-ClientDataSet arguments fail in the cast below with an InvalidCastException.
+    ''' Non-ClientDataSet arguments are filled through a new ClientDataSet and merged in.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
-        ClientSet = CType(dataSet, ClientDataSet)
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        ClientSet = TryCast(dataSet, ClientDataSet)
 
         If (Not ClientSet Is Nothing) Then
             Return Fill(ClientSet)
@@ -489,10 +492,10 @@ Partial Public Class ClientDataAdapter
                         End If
                     End If
                 Next
-                ' AcceptChanges runs before Commit, so if it throws, the Catch still rolls the
+                ' AcceptChanges runs after Commit, so if the commit fails, the Catch rolls the
                 ' database back and the dataset keeps its pending changes.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch e As Exception
                 ' Every insert, update and delete in this call shares one transaction, so one
@@ -505,6 +508,7 @@ Partial Public Class ClientDataAdapter
         Else
             ' A Nothing dataset fails with the localized "nulldset" message, and no transaction is
             ' started.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

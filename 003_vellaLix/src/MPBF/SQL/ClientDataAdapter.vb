@@ -249,8 +249,8 @@ Partial Public Class ClientDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dummyArray(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dummyArray, dataSet.Tables.Count)
+        Dim dummyArray(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dummyArray, 0)
         Return dummyArray
     End Function
 
@@ -292,7 +292,7 @@ Partial Public Class ClientDataAdapter
     ''' which throws ClientNotFoundException when that GUID has no row.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ClientDataSet) As Integer Implements IClientDataAdapter.Fill
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' The value is converted to text and parsed, so it may be a Guid or a GUID string.
             ' Anything else makes the Guid constructor throw FormatException.
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))

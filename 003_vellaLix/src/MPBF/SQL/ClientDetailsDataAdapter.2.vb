@@ -574,7 +574,7 @@ Partial Public Class ClientDetailsDataAdapter
     ''' A typed set is passed straight to the typed overload.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As Data.DataSet) As Integer
-        ClientDetailsSet = CType(dataSet, ClientDetailsDataSet)
+        ClientDetailsSet = TryCast(dataSet, ClientDetailsDataSet)
         If Not ClientDetailsSet Is Nothing Then
             Return Me.Fill(ClientDetailsSet)
         Else
@@ -686,10 +686,10 @@ Partial Public Class ClientDetailsDataAdapter
                        End If
                 Next
 
+                 connDefault.Commit()
                 ' AcceptChanges marks every row Unchanged. If an exception is thrown before this
                 ' line, the set keeps its pending changes and can be submitted again.
                 dataset.AcceptChanges()
-                 connDefault.Commit()
 				Catch exception As Exception
 					' Any failure, including one from a single row, rolls back every row already
 					' written in this call, then the exception is thrown again for the caller.
@@ -699,6 +699,7 @@ Partial Public Class ClientDetailsDataAdapter
 					Me.Cleanup
 				End Try
 		Else
+			Me.Cleanup
 			Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
 		End If
 		Return 0

@@ -447,6 +447,10 @@ Partial Public Class ClientDetailsDataAdapter
 
         cmd.ExecuteStmt()
 
+        If cmd.ForeignKeyError Then
+            Throw New ClientDetailsDataAdapter.ForeignKeyNotFoundException(Me.resourceManager.GetString("refinterror"))
+        End If
+
         ' The log and event use rowReferral before Delete is called. For a row that was already
         ' deleted, this is the copy made from its original values.
         Logger.Log("Referral", "D", rowReferral)

@@ -313,11 +313,10 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     ''' <param name="dataSet">DataSet object of type System.Data.DataSet.</param>
     ''' <param name="schemaType">SchemaType enumeration of type System.Data.SchemaType</param>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        ' Visual Basic sizes arrays by upper bound, so this array holds dataSet.Tables.Count + 1
-        ' elements. CopyTo fills the first Count slots and the last one stays Nothing. Callers
-        ' walking the result must allow for that trailing Nothing. schemaType is never read: the
+        ' Visual Basic sizes arrays by upper bound, so the bound is dataSet.Tables.Count - 1 and
+        ' the array holds exactly Count elements. CopyTo fills every slot. schemaType is never read: the
         ' result comes only from tables already in dataSet, and no database call is made.
-        Dim retVal(dataSet.Tables.Count) As DataTable
+        Dim retVal(dataSet.Tables.Count - 1) As DataTable
         dataSet.Tables.CopyTo(retVal, 0)
         Return retVal
     End Function
@@ -374,11 +373,11 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As ClientDetailsDataSet) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.Fill
-        ' When fillDataParameters is set, only its first entry is used. Its value's string form
+        ' When fillDataParameters and its Value are set, only its first entry is used. Its value's string form
         ' must parse as a Guid, or New Guid throws FormatException. The call goes through
         ' Fill(dataSet, Guid), which throws ClientNotFoundException when no row matches. Its
         ' return value is discarded.
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
         Else
             ' Unlike the keyed overloads, here InitializeMembers and the connection request sit

@@ -21,6 +21,7 @@ Public Class ClientEntryTypeDataReader
 
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
         dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler(), _
                 "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -71,10 +72,10 @@ Public Class ClientEntryTypeDataReader
             ' The nested Finally blocks still close the connection and dispose the DataStore when
             ' closing the reader throws.
             Try
-                ClientEntryTypeSelect5.Close()
+                If ClientEntryTypeSelect5 IsNot Nothing Then ClientEntryTypeSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -89,7 +90,7 @@ Public Class ClientEntryTypeDataReader
 #Region " Protected Methods "
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

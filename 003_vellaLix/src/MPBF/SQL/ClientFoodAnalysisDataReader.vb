@@ -2,8 +2,8 @@ Imports Deklarit.Data
 Namespace MPBF.SQL
 ''' <summary>
 ''' Opens a forward-only reader over client food-intake records joined to their serve size and food
-''' nutrient values. Each instance holds one reader at a time. A second Open replaces the stored
-''' reader and connection, and Dispose closes only the latest.
+''' nutrient values. Each instance holds one reader at a time. A second Open first closes the
+''' stored reader and connection.
 ''' </summary>
 Public Class ClientFoodAnalysisDataReader
       Implements IDisposable
@@ -17,6 +17,7 @@ Public Class ClientFoodAnalysisDataReader
 		Private ClientFoodAnalysisSelect8 As IDataReader
 	    
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' A fresh DataStore is built on every open and released in Cleanup, so an instance can be
         ' opened again after Close.
@@ -95,13 +96,13 @@ Public Class ClientFoodAnalysisDataReader
 			Try
 				' The flag is set before anything is closed, so a second Dispose does nothing even
 				' if this close throws.
-				ClientFoodAnalysisSelect8.Close()
+				If ClientFoodAnalysisSelect8 IsNot Nothing Then ClientFoodAnalysisSelect8.Close()
 			Finally
 			' The nested Finally blocks make sure the connection close and Cleanup still run when
 			' closing the reader throws.
 			Try
 				' Close connections
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 			Cleanup()
 			End Try
@@ -121,7 +122,7 @@ Public Class ClientFoodAnalysisDataReader
 		Protected Sub Cleanup()
 			' This runs last, after the reader and connection are closed, because they were
 			' obtained from this store.
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
     
     ' Initialization

@@ -47,8 +47,8 @@ Partial Public Class ClientHistoryDataAdapter
 				End Try
 				' Reached only when every row succeeded. On any error the rollback runs and the
 				' dataset keeps its pending changes.
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e As Exception
 				connDefault.Rollback()
 				Throw e
@@ -56,6 +56,7 @@ Partial Public Class ClientHistoryDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		' Always 0, not the number of rows written.

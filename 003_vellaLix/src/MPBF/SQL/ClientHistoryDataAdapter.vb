@@ -431,9 +431,9 @@ Partial Public Class ClientHistoryDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		' The array has Tables.Count + 1 slots.
-		Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		' The array has one slot per table.
+		Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function
 
@@ -465,12 +465,11 @@ Partial Public Class ClientHistoryDataAdapter
 	End Function
 
 	Public Overridable Function Fill(ByVal dataSet As ClientHistoryDataSet) As Integer Implements IClientHistoryDataAdapter.Fill
-		' Once GetFillParameters has been called, this overload always loads one record by key and
-		' never the whole table, because nothing resets fillDataParameters. The parameter's Value
-		' must be set first. If it is Nothing, the ToString call throws NullReferenceException. If
-		' its text does not parse as a Guid, the constructor throws FormatException. A key with no
+		' Once GetFillParameters has been called and its Value set, this overload loads one record
+		' by key and never the whole table. With no Value set the whole table is loaded. If its
+		' text does not parse as a Guid, the constructor throws FormatException. A key with no
 		' matching row throws ClientHistoryNotFoundException.
-		If Not Me.fillDataParameters Is Nothing Then
+		If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
 			' The result of the keyed fill is discarded. This overload returns 0 either way.
 			Me.Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString))
 		Else

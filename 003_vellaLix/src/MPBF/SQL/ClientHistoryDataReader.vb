@@ -8,8 +8,8 @@ Namespace MPBF.SQL
 ''' <summary>
 ''' This class reads ClientHistory rows as a forward-only IDataReader. Each open method builds a
 ''' store, opens a connection and runs one query. The connection stays open until the reader or this
-''' object is closed. Each open overwrites the fields, so Dispose reaches only the resources of the
-''' latest open.
+''' object is closed. Each open first disposes the resources of any previous open still live, then
+''' overwrites the fields.
 ''' </summary>
 Public Class ClientHistoryDataReader
     Implements IDisposable
@@ -44,6 +44,9 @@ Public Class ClientHistoryDataReader
     ''' instance that was already disposed becomes live again when any open method is called on it.
     ''' </summary>
     Private Sub init_reader()
+        If Not m_Disposed AndAlso ClientHistorySelect6 IsNot Nothing Then
+            Me.Dispose()
+        End If
         Initialize()
 
         ' The store uses the SQL Server 2005 handler over System.Data.SqlClient and the shared
@@ -1146,10 +1149,10 @@ Public Class ClientHistoryDataReader
             ' caller. When several steps throw, an exception raised in a Finally replaces the
             ' pending one, so the caller sees only the last.
             Try
-                ClientHistorySelect6.Close()
+                If ClientHistorySelect6 IsNot Nothing Then ClientHistorySelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -1169,7 +1172,7 @@ Public Class ClientHistoryDataReader
     ''' is disposed only once nothing opened from it is still in use.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>

@@ -19,6 +19,7 @@ Public Class ClientMedicalConditionsDataReader
     Private cmClientMedicalConditionsSelect7 As Data.ReadWriteCommand
     Private ClientMedicalConditionsSelect7 As System.Data.IDataReader
     Private Sub init_reader()
+        If Not m_Disposed AndAlso ClientMedicalConditionsSelect7 IsNot Nothing Then Me.Dispose()
         Me.Initialize()
         ' Every Open builds a new data store from the configured connection string.
         dsDefault = New Data.DataStore(New Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -75,10 +76,10 @@ Public Class ClientMedicalConditionsDataReader
         ' The nested Finally blocks run in order: reader, then connection, then data store. Each
         ' later step still runs if an earlier Close throws.
         Try
-                Me.ClientMedicalConditionsSelect7.Close()
+                If Me.ClientMedicalConditionsSelect7 IsNot Nothing Then Me.ClientMedicalConditionsSelect7.Close()
         Finally
             Try
-                CType(connDefault, Data.Connection).Close()
+                If connDefault IsNot Nothing Then CType(connDefault, Data.Connection).Close()
             Finally
             Cleanup()
             End Try
@@ -93,7 +94,7 @@ Public Class ClientMedicalConditionsDataReader
       Dispose()
     End Sub
     Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
       m_Disposed = False

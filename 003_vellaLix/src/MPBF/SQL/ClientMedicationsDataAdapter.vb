@@ -177,8 +177,8 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicationsDataSet) As Integer Implements IClientMedicationsDataAdapter.Fill
             ' After GetFillParameters has been called, this overload loads only the single record
             ' named by the parameter's Value, which must be a GUID or its text. An unset Value
-            ' fails on ToString.
-            If Not fillDataParameters Is Nothing Then
+            ' loads every record.
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -384,8 +384,8 @@ Namespace MPBF.SQL
         ' Fill methods
         '****************************************************
         Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IClientMedicationsDataAdapter.Fill
-            ' A DataSet of any other type fails this cast with InvalidCastException.
-            ClientMedicationsSet = CType(dataSet, ClientMedicationsDataSet)
+            ' A DataSet of any other type yields Nothing here and is filled through a merge.
+            ClientMedicationsSet = TryCast(dataSet, ClientMedicationsDataSet)
             If Not ClientMedicationsSet Is Nothing Then
                 Return Fill(ClientMedicationsSet)
             Else
@@ -508,11 +508,11 @@ Namespace MPBF.SQL
                         End If
                     Next clientMedicationsRow
 
-                    ' Changes are accepted only after every row was written. An exception while
-                    ' writing rows skips this, so the DataSet keeps its row states for a retry.
-                    dataSet.AcceptChanges()
-
+                    ' Changes are accepted only after the commit. An exception while writing rows
+                    ' or committing skips this, so the DataSet keeps its row states for a retry.
                     connDefault.Commit()
+
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -522,6 +522,7 @@ Namespace MPBF.SQL
             Else
                 ' A Nothing data set ends here. A DataSet of another type has already failed in
                 ' the cast above.
+                Cleanup()
                 Throw New System.ArgumentException(m_resourceManager.GetString("nulldset"))
             End If
             Return 0
@@ -712,6 +713,7 @@ Namespace MPBF.SQL
             ' These flags go with the DupKey and ForeignKeyError tests made after ExecuteStmt.
             cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_FK
             cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_DK
+            cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
             cmClientMedicationsInsert.SetParameterGuid(0, rowClientMedications("ClientMedicationGUID"))
             cmClientMedicationsInsert.SetParameter(1, rowClientMedications("MedicationNotes"))
             cmClientMedicationsInsert.SetParameterGuid(2, rowClientMedications("ClientGUID"))

@@ -24,8 +24,8 @@ Namespace MPBF.SQL
 
 
 	''' <summary>
-	''' Each Open method replaces the fields from the previous call, so only the most recently
-	''' opened reader is closed by Dispose.
+	''' Each Open method first closes the reader of the previous call, so Dispose closes the most
+	''' recently opened one.
 	''' </summary>
 	Public Class ClientMedicationsDataReader
 		Implements IDisposable
@@ -43,6 +43,7 @@ Namespace MPBF.SQL
 		''' the disposed flag, so Dispose works again after reopening.
 		''' </summary>
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			m_Disposed = False
@@ -115,10 +116,10 @@ Namespace MPBF.SQL
 				' The nested Finally blocks make the connection close and the DataStore disposal
 				' run even when closing the reader throws.
 				Try
-					ClientMedicationsSelect7.Close()
+					If ClientMedicationsSelect7 IsNot Nothing Then ClientMedicationsSelect7.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -131,7 +132,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

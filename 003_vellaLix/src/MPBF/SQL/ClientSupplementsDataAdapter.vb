@@ -118,8 +118,8 @@ Public Class ClientSupplementsDataAdapter
     End Property
 
     Public Overridable Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim vReturn(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(vReturn, dataSet.Tables.Count)
+        Dim vReturn(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(vReturn, 0)
         Return vReturn
     End Function
 
@@ -155,9 +155,9 @@ Public Class ClientSupplementsDataAdapter
     ''' 0. Otherwise it loads the whole table without paging.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer Implements IClientSupplementsDataAdapter.Fill
-        If Not fillDataParameters Is Nothing Then
-            ' The parameter Value must be set to a GUID or its text form. Nothing fails on
-            ' ToString, and other text fails in the Guid constructor.
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            ' The parameter Value must be a GUID or its text form; other text fails in the
+            ' Guid constructor. An unset Value loads the whole table.
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -484,8 +484,8 @@ Public Class ClientSupplementsDataAdapter
                         TryCast(rowClientSupplements_Enumerator, IDisposable).Dispose()
                     End If
                 End Try
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch exApp As Exception
                 connDefault.Rollback()
                 Throw exApp
@@ -493,6 +493,7 @@ Public Class ClientSupplementsDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw (New ArgumentException(resourceManager.GetString("nulldset")))
         End If
         Return 0

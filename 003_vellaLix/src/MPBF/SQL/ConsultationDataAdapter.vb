@@ -165,10 +165,10 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-			' In Visual Basic the bound given is the upper bound, so this array has Tables.Count +
-			' 1 elements; with 3 tables it has 4.
-			Dim ds As DataTable() = New DataTable(dataSet.Tables.Count) {}
-			dataSet.Tables.CopyTo(ds, dataSet.Tables.Count)
+			' In Visual Basic the bound given is the upper bound, so this array has Tables.Count
+			' elements; with 3 tables it has 3.
+			Dim ds As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+			dataSet.Tables.CopyTo(ds, 0)
 			Return ds
 
 		End Function
@@ -236,9 +236,9 @@ Namespace MPBF.SQL
     Public Overridable Overloads Function Fill(ByVal dataSet As ConsultationDataSet) As Integer Implements IConsultationDataAdapter.Fill
       ' A parameter list exists once GetFillParameters has been called; its first Value is then
       ' read as the single key to load, for example a Guid assigned by the caller.
-      If fillDataParameters IsNot Nothing Then
-        ' A Value of Nothing throws NullReferenceException on ToString, and text not in Guid
-        ' format throws FormatException; a key that is not found raises
+      If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+        ' A Value of Nothing loads every row instead, text not in Guid format throws
+        ' FormatException, and a key that is not found raises
         ' ConsultationNotFoundException.
         Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
       Else
@@ -553,10 +553,10 @@ Namespace MPBF.SQL
 					' AcceptChanges is reached only when every changed row was written without an
 					' exception; on failure the rows keep their RowState, so the same dataset can
 					' be passed to Update again.
-					dataSet.AcceptChanges()
-
-
 					connDefault.Commit()
+
+
+					dataSet.AcceptChanges()
 
 
 				Catch exp As Exception
@@ -573,6 +573,7 @@ Namespace MPBF.SQL
 			Else
 				' A DataSet that is Nothing or not a ConsultationDataSet raises ArgumentException
 				' before any transaction is begun.
+				Me.Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 

@@ -123,8 +123,8 @@ Public Class ContactTypesDataAdapter
     '  Returns an array holding the tables of the provided DataSet instance.
     '</summary> 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -171,9 +171,9 @@ Public Class ContactTypesDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As ContactTypesDataSet) As Integer Implements IContactTypesDataAdapter.Fill
 
         ' Once GetFillParameters has been called, Fill loads only the record whose key is in
-        ' parameter 0. That parameter's Value must then hold an integer, or ToString or
-        ' Integer.Parse throws.
-        If not fillDataParameters Is Nothing Then
+        ' parameter 0. That parameter's Value must then hold an integer, or Integer.Parse
+        ' throws; an unset Value loads every row.
+        If not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
 
@@ -389,10 +389,10 @@ Public Class ContactTypesDataAdapter
                         TryCast(rowContactTypesEnumerator, System.IDisposable).Dispose()
                     End If
                 End Try
-                ' AcceptChanges runs before Commit. If Commit throws, the rollback still runs, but
-                ' the dataset has already accepted its changes.
-                dataSet.AcceptChanges()
+                ' AcceptChanges runs after Commit. If Commit throws, the rollback runs and the
+                ' dataset keeps its changes.
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -403,6 +403,7 @@ Public Class ContactTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -14,6 +14,7 @@ Public Class ContactTypesDataReader
   Private ContactTypesSelect5 As System.Data.IDataReader
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -66,10 +67,10 @@ Public Class ContactTypesDataReader
     If m_Disposed = False Then
       m_Disposed = True
       Try
-        ContactTypesSelect5.Close()
+        If ContactTypesSelect5 IsNot Nothing Then ContactTypesSelect5.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -83,7 +84,7 @@ Public Class ContactTypesDataReader
   End Sub
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 #End Region
 

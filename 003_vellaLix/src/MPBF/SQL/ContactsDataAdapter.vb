@@ -196,10 +196,10 @@ Public Class ContactsDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ContactsDataSet) As Integer Implements IContactsDataAdapter.Fill
 
-        ' Once GetFillParameters has been called, this overload always loads the single contact
-        ' whose GUID is the parameter's Value. That Value must be set and must be a GUID string,
-        ' or New Guid fails.
-        If (fillDataParameters IsNot Nothing) Then
+        ' Once GetFillParameters has been called, this overload loads the single contact
+        ' whose GUID is the parameter's Value, which must be a GUID string, or New Guid fails.
+        ' An unset Value loads every contact.
+        If (fillDataParameters IsNot Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Fill(dataSet, Guid) throws ContactsNotFoundException when no row matches, so
             ' reaching the return means one row was loaded.
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
@@ -743,8 +743,8 @@ Public Class ContactsDataAdapter
 
                 ' Changes are accepted only after every row has been saved. Deleted rows then
                 ' leave the table, and added or modified rows become Unchanged.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch e As Exception
                 ' The dataset keeps its pending changes after a rollback, so the caller can retry
@@ -757,6 +757,7 @@ Public Class ContactsDataAdapter
 
         Else
             ' Also reached when dataSet is Nothing, because TryCast returns Nothing for that too.
+            Me.Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
@@ -1139,6 +1140,7 @@ Public Class ContactsDataAdapter
         ' it.
         cmInsert.ErrorMask = cmInsert.ErrorMask Or ErrorMask.DeadlockError
         cmInsert.ErrorMask = cmInsert.ErrorMask Or ErrorMask.DuplicateRow
+        cmInsert.ErrorMask = cmInsert.ErrorMask Or ErrorMask.ForeignKey
 
         ' Parameters are set by position. Indexes 0 to 12 must follow the order in which they were
         ' added above.
@@ -1258,6 +1260,7 @@ Public Class ContactsDataAdapter
         End If
 
         cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.DeadlockError
+        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.ForeignKey
         ' Set DBMS Parameters
 
         cmUpdate.SetParameterDateObject(0, rowContacts("ContactDate"))

@@ -32,6 +32,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            Call Dispose()
             Call Initialize()
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, TransactionSlotName)
             m_Disposed = False

@@ -29,6 +29,9 @@ Namespace MPBF.SQL
 
 
         Private Sub init_reader()
+            If Not m_Disposed Then
+                Dispose()
+            End If
             Initialize()
             dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -65,10 +68,14 @@ Namespace MPBF.SQL
                 m_Disposed = True
                 ' Nested Finally blocks still run the later closes when an earlier one throws.
                 Try
-                    CountriesSelect5.Close()
+                    If CountriesSelect5 IsNot Nothing Then
+                        CountriesSelect5.Close()
+                    End If
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then
+                            connDefault.Close()
+                        End If
                     Finally
                         Cleanup()
                     End Try
@@ -81,7 +88,9 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then
+                dsDefault.Dispose()
+            End If
         End Sub
 
         Private Sub Initialize()

@@ -109,8 +109,8 @@ Namespace MPBF.SQL
 		
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 			
-			Dim tableSchemas(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(tableSchemas, dataSet.Tables.Count)
+			Dim tableSchemas(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(tableSchemas, 0)
 			Return tableSchemas
 		End Function
 		
@@ -136,7 +136,7 @@ Namespace MPBF.SQL
 		
 		Public Overridable Overloads Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer Implements ICreditCardTypesDataAdapter.Fill
 			
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' Once GetFillParameters has been called, this overload loads only the ID in the
 				' first parameter. That value must parse as an Int32, otherwise Int32.Parse
 				' throws.
@@ -185,7 +185,7 @@ Namespace MPBF.SQL
 		
 		Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, ICreditCardTypesDataAdapter.Fill
 			
-			Me.CreditCardTypesSet = CType(dataSet, CreditCardTypesDataSet)
+			Me.CreditCardTypesSet = TryCast(dataSet, CreditCardTypesDataSet)
 			
 			If Not Me.CreditCardTypesSet Is Nothing Then
 				Return Me.Fill(Me.CreditCardTypesSet)
@@ -296,8 +296,8 @@ Namespace MPBF.SQL
 							End If
 						End If
 					Next
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch ex As Exception
 					connDefault.Rollback()
 					Throw ex
@@ -305,6 +305,7 @@ Namespace MPBF.SQL
 					Me.Cleanup()
 				End Try
 			Else
+				Me.Cleanup()
 				Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -24,6 +24,7 @@ Public Class DBFieldMappingDataReader
 	End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		
 		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -76,10 +77,10 @@ Public Class DBFieldMappingDataReader
 			' The nested Finally blocks still close the connection and dispose the data store when
 			' an earlier close throws.
 			Try
-				DBFieldMappingSelect6.Close()
+				If DBFieldMappingSelect6 IsNot Nothing Then DBFieldMappingSelect6.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -92,7 +93,7 @@ Public Class DBFieldMappingDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 

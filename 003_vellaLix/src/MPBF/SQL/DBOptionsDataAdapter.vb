@@ -105,8 +105,8 @@ Namespace MPBF.SQL
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-			Dim dt(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+			Dim dt(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(dt, 0)
 			Return dt
 		End Function
 		Overridable Overloads Function Fill(ByVal dataSet As DBOptionsDataSet, ByVal dataRecord As IDataRecord) As Integer
@@ -132,7 +132,7 @@ Namespace MPBF.SQL
 			' Once GetFillParameters has been called, this overload loads only the row whose ID is
 			' in the first parameter's Value, which must then hold integer text; otherwise it
 			' loads all rows.
-			If (Not fillDataParameters Is Nothing) Then
+			If (Not fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
 			Else
 				Try
@@ -239,7 +239,8 @@ Namespace MPBF.SQL
 
 		Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IDBOptionsDataAdapter.Fill
 
-			DBOptionsSet = dataSet
+			If dataSet Is Nothing Then Throw New ArgumentNullException("dataSet")
+			DBOptionsSet = TryCast(dataSet, DBOptionsDataSet)
 
 			If (Not DBOptionsSet Is Nothing) Then
 				Return Fill(DBOptionsSet)
@@ -310,8 +311,13 @@ Namespace MPBF.SQL
 			Dim row As DBOptionsDataSet.DBOptionsRow
 			InitializeMembers()
 			DBOptionsSet = dataSet
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			If (Not DBOptionsSet Is Nothing) Then
+				Try
+					connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				Catch
+					Cleanup()
+					Throw
+				End Try
 				Try
 					' All rows of one call share this transaction, which also keeps the UPDLOCK
 					' row locks in place until commit or rollback.
@@ -332,8 +338,8 @@ Namespace MPBF.SQL
 							End If
 						End If
 					Next row
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch ex As Exception
 					' An exception from any row, including a concurrency or lock exception or one
 					' thrown by an event handler, rolls back every row already written in this
@@ -345,6 +351,7 @@ Namespace MPBF.SQL
 				End Try
 			Else
 				' A Nothing dataset is rejected before any transaction is started.
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

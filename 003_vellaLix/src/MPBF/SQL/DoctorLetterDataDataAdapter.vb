@@ -296,8 +296,8 @@ Namespace MPBF.SQL
         Private Sub SetFillParameters(ByVal appointmentGUID As System.Guid)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = appointmentGUID
             End If
+            fillDataParameters(0).Value = appointmentGUID
         End Sub
 
         ''' <summary>
@@ -506,7 +506,7 @@ Namespace MPBF.SQL
                 m_Suburb = dsDefault.Db.GetString(AppointmentsSelect2, 16, m__SuburbIsNull)
                 m_ClientGUID = dsDefault.Db.GetGuidNE(AppointmentsSelect2, 17, m__ClientGUIDIsNull)
                 m_ClientLastUpdatedBy = dsDefault.Db.GetInt32(AppointmentsSelect2, 18, m__ClientLastUpdatedByIsNull)
-                m_PractitionerID = dsDefault.Db.GetInt32(AppointmentsSelect2, 19, m__PractitionerIDIsNull)
+                m_PractitionerID = dsDefault.Db.GetInt32(AppointmentsSelect2, AppointmentsSelect2.GetOrdinal("PractitionerID"), m__PractitionerIDIsNull)
 
                 If Not m__PractitionerFirstNameIsNull AndAlso Not m__PractitionerLastNameIsNull Then
                     m_PractitionerFullName = m_PractitionerFirstName + " " + m_PractitionerLastName

@@ -14,6 +14,11 @@ Namespace MPBF.SQL
 		End Sub
 
 		Private Sub init_reader()
+			' A reader opened again without Dispose releases the previous store, connection and
+			' reader first.
+			If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+				Dispose()
+			End If
 			Initialize()
 			' Order strings are rebuilt on every Open, so changes to Order after construction take
 			' effect.
@@ -90,10 +95,14 @@ Namespace MPBF.SQL
 			If Not m_Disposed Then
 				m_Disposed = True
 				Try
-					AppointmentsSelect3.Close()
+					If AppointmentsSelect3 IsNot Nothing Then
+						AppointmentsSelect3.Close()
+					End If
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then
+							connDefault.Close()
+						End If
 					Finally
 						Cleanup()
 					End Try
@@ -213,7 +222,9 @@ Namespace MPBF.SQL
 		Private m_WhereString As String
 
 		Protected Sub	Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then
+				dsDefault.Dispose()
+			End If
 		End Sub
 
 		Private Sub Initialize()

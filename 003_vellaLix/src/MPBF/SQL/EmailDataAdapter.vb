@@ -128,8 +128,8 @@ Public Class EmailDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		FillSchema = dataTables
 	End Function
 
@@ -159,7 +159,7 @@ Public Class EmailDataAdapter
 	Public Overloads Overridable Function Fill(ByVal dataSet As EmailDataSet) As Integer Implements IEmailDataAdapter.Fill
 		' After GetFillParameters, the first parameter's Value must hold a GUID, and that single
 		' record is loaded.
-		If fillDataParameters IsNot Nothing Then
+		If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Me.Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
 		Else
 
@@ -286,7 +286,7 @@ Public Class EmailDataAdapter
 	End Function
 
 	Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IEmailDataAdapter.Fill
-		Me.EmailSet = dataSet
+		Me.EmailSet = TryCast(dataSet, EmailDataSet)
 
 		If (Not (Me.EmailSet) Is Nothing) Then
 			Fill = Me.Fill(Me.EmailSet)
@@ -415,9 +415,9 @@ Public Class EmailDataAdapter
 
 				Next
 
-				dataSet.AcceptChanges()
-
 				connDefault.Commit()
+
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw ex
@@ -425,6 +425,7 @@ Public Class EmailDataAdapter
 				Me.Cleanup()
 			End Try
 		Else
+			Me.Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

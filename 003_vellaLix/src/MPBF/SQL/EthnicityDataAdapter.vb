@@ -86,9 +86,8 @@ Public Class EthnicityDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements IEthnicityDataAdapter.FillSchema
       'Not Supported for this DataAdapter.
-      Dim tables(dataSet.Tables.Count) As DataTable
-      ' A VB array declared with Count as its upper bound has Count + 1 slots, so the last entry
-      ' stays Nothing.
+      Dim tables(dataSet.Tables.Count - 1) As DataTable
+      ' A VB array declared with Count - 1 as its upper bound has Count slots, one per table.
       dataSet.Tables.CopyTo(tables, 0)
       Return tables
     End Function
@@ -117,7 +116,7 @@ Public Class EthnicityDataAdapter
     Public Overloads Overridable Function Fill(ByVal dataSet As EthnicityDataSet) As Integer Implements IEthnicityDataAdapter.Fill
       ' Once GetFillParameters has been called, Fill loads only the row whose key is in the first
       ' parameter. Its Value must hold a GUID or a GUID string.
-      If (Not Me.fillDataParameters Is Nothing) Then
+      If (Not Me.fillDataParameters Is Nothing) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
         Fill(dataSet, New Guid(CType(fillDataParameters(0).Value.ToString, String)))
       Else
         Try
@@ -238,7 +237,7 @@ Public Class EthnicityDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IEthnicityDataAdapter.Update
       InitializeMembers()
-      EthnicitySet = dataSet
+      EthnicitySet = TryCast(dataSet, EthnicityDataSet)
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       If (Not EthnicitySet Is Nothing) Then
         Try
@@ -265,8 +264,8 @@ Public Class EthnicityDataAdapter
           Next
             ' AcceptChanges runs only after every row has been written, so a failure leaves the
             ' row states for a retry.
-            dataSet.AcceptChanges()
             connDefault.Commit()
+            dataSet.AcceptChanges()
         Catch ex As Exception
           connDefault.Rollback()
           Throw (ex)
@@ -274,8 +273,9 @@ Public Class EthnicityDataAdapter
           Cleanup()
         End Try
       Else
-        ' A Nothing dataset is rejected only after InitializeMembers, so Cleanup is not reached on
-        ' this path.
+        ' A Nothing dataset is rejected only after InitializeMembers, so Cleanup is called before
+        ' throwing.
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
 
@@ -469,6 +469,7 @@ Public Class EthnicityDataAdapter
         cmbuf.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@EthnicityGUID", DbType.Guid))
       End If
       cmbuf.ErrorMask = cmbuf.ErrorMask Or ErrorMask.MissingKey
+      cmbuf.ErrorMask = cmbuf.ErrorMask Or ErrorMask.ForeignKey
       cmbuf.SetParameterGuid(0, rowEthnicity("EthnicityGUID"))
 
       cmbuf.ExecuteStmt()

@@ -61,8 +61,8 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim list(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(list, dataSet.Tables.Count)
+            Dim list(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(list, 0)
             Return list
         End Function
 
@@ -89,10 +89,10 @@ Namespace MPBF.SQL
 
         Public Overridable Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer Implements IFoodAnalysisDataAdapter.Fill
 
-            ' Once GetFillParameters has created fillDataParameters, this overload always fills
-            ' the single group whose key is in that parameter's Value. A Value of Nothing makes
-            ' ToString throw NullReferenceException.
-            If fillDataParameters IsNot Nothing Then
+            ' Once GetFillParameters has created fillDataParameters, this overload fills
+            ' the single group whose key is in that parameter's Value. A Value of Nothing loads
+            ' every group.
+            If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 ' Adaptor was constructed without command, arguments provided directly by DataSet
                 ' Each call to a Fill is based on a unique argument
                 [Fill](dataSet, fillDataParameters(0).Value.ToString)
@@ -150,11 +150,11 @@ Namespace MPBF.SQL
 #Region " Fill handling when a DataSet is passed as argument "
 
         ''' <summary>
-        ''' A DataSet of any other type makes CType throw InvalidCastException before anything is
-        ''' read.
+        ''' A DataSet of any other type is filled through a new typed set that is then merged into
+        ''' it.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IFoodAnalysisDataAdapter.Fill
-            Me.FoodAnalysisSet = CType(dataSet, FoodAnalysisDataSet)
+            Me.FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)
             If Me.FoodAnalysisSet IsNot Nothing Then
                 Return Fill(Me.FoodAnalysisSet)
             Else
@@ -298,8 +298,8 @@ Namespace MPBF.SQL
                     ' Runs only after every statement succeeded. AcceptChanges marks rows
                     ' Unchanged and removes deleted ones, so the same dataset sent again writes
                     ' nothing.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
                     ' Rolls back and rethrows. Concurrency, lock, duplicate-key, delete and
@@ -314,6 +314,7 @@ Namespace MPBF.SQL
             Else
                 ' A Nothing dataset is refused only after the connection was requested, and before
                 ' any transaction begins.
+                Cleanup()
                 Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
             End If
 
@@ -1214,6 +1215,9 @@ Namespace MPBF.SQL
             cmFood.SetParameter(0, rowFood("FoodID"))
 
             cmFood.ExecuteStmt()
+            If cmFood.ForeignKeyError Then
+                Throw New Deklarit.InvalidDeleteException(String.Format(m_resourceManager.GetString("del"), "ServeSize"))
+            End If
 
             OnFoodUpdated(New FoodEventArgs(rowFood, StatementType.Delete))
             rowFood.Delete()
@@ -1675,6 +1679,9 @@ Namespace MPBF.SQL
             cmFoodcategory.SetParameter(0, rowFoodCategory("FoodCategoryID"))
 
             cmFoodcategory.ExecuteStmt()
+            If cmFoodcategory.ForeignKeyError Then
+                Throw New Deklarit.InvalidDeleteException(String.Format(m_resourceManager.GetString("del"), "Food"))
+            End If
 
             OnFoodCategoryUpdated(New FoodCategoryEventArgs(rowFoodCategory, StatementType.Delete))
             rowFoodCategory.Delete()
@@ -2138,6 +2145,9 @@ Namespace MPBF.SQL
             cmFoodgroups.SetParameter(0, rowFoodGroups("FoodGroupID"))
 
             cmFoodgroups.ExecuteStmt()
+            If cmFoodgroups.ForeignKeyError Then
+                Throw New Deklarit.InvalidDeleteException(String.Format(m_resourceManager.GetString("del"), "FoodCategory"))
+            End If
 
             OnFoodGroupsUpdated(New FoodGroupsEventArgs(rowFoodGroups, StatementType.Delete))
             rowFoodGroups.Delete()

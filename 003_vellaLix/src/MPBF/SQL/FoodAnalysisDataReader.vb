@@ -16,6 +16,7 @@ Public Class FoodAnalysisDataReader
    Private FoodGroupsSelect5 As IDataReader
 
    Private Sub init_reader()
+      Dispose()
       Me.Initialize()
       dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
       m_Disposed = False
@@ -65,11 +66,11 @@ Public Class FoodAnalysisDataReader
          ' closing the reader throws.
          Try
             ' Close Database connections if not previously closed (Exception may have occurred)
-            FoodGroupsSelect5.Close()
+            If FoodGroupsSelect5 IsNot Nothing Then FoodGroupsSelect5.Close()
          Finally
             Try
                ' Close Database connections if not previously closed (Exception may have occurred)
-               connDefault.Close()
+               If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                Cleanup()
             End Try
@@ -85,7 +86,7 @@ Public Class FoodAnalysisDataReader
       Dispose()
    End Sub
    Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
    End Sub
 
    Private Sub Initialize()

@@ -20,8 +20,9 @@ Public Class FoodCategoryDataReader
     End Sub
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
-        ' Each Open method builds a new DataStore, replacing the previous one.
+        ' Each Open method builds a new DataStore, replacing the previous one once it is released.
         dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
         m_Disposed = False
@@ -89,12 +90,12 @@ Public Class FoodCategoryDataReader
             Try
                 ' The nested Try/Finally blocks make the connection close and the store dispose
                 ' run even when an earlier close throws.
-                FoodCategorySelect6.Close()
+                If FoodCategorySelect6 IsNot Nothing Then FoodCategorySelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    Cleanup()
+                    If dsDefault IsNot Nothing Then Cleanup()
                 End Try
             End Try
         End If

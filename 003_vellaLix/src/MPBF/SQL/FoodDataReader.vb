@@ -18,6 +18,7 @@ Public Class FoodDataReader
 #Region "Reader code behind"
 
 Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, _
                 "System.Data.SqlClient", _
@@ -87,10 +88,10 @@ Public Sub Dispose() Implements System.IDisposable.Dispose
         ' The nested Finally blocks make the connection close and the data store disposal run even
         ' when an earlier close throws.
         Try
-            Me.FoodSelect6.Close()
+            If Me.FoodSelect6 IsNot Nothing Then Me.FoodSelect6.Close()
         Finally
             Try
-                Me.connDefault.Close()
+                If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -105,7 +106,7 @@ Public Sub Close()
         Dispose()
 End Sub
 Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 #End Region
 #Region "Private methods"

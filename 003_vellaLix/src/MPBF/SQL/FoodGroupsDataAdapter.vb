@@ -116,9 +116,9 @@ Namespace MPBF.SQL
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
                                                ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-            Dim dt(dataSet.Tables.Count) As DataTable
+            Dim dt(dataSet.Tables.Count - 1) As DataTable
 
-            dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+            dataSet.Tables.CopyTo(dt, 0)
 
             Return dt
 
@@ -170,7 +170,7 @@ Namespace MPBF.SQL
 
             ' When fill parameters have been created, the first one is used as the key and only
             ' that row is loaded.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, fillDataParameters(0).Value.ToString())
             Else
                 Try
@@ -343,8 +343,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IFoodGroupsDataAdapter.Update
 
+            Dim typedSet As FoodGroupsDataSet = DirectCast(dataSet, FoodGroupsDataSet)
             InitializeMembers()
-            FoodGroupsSet = DirectCast(dataSet, FoodGroupsDataSet)
+            FoodGroupsSet = typedSet
 
             connDefault = dsDefault.GetReadWriteConnection(Transaction)
             If Not FoodGroupsSet Is Nothing Then
@@ -381,10 +382,10 @@ Namespace MPBF.SQL
                         End If
                     Next
 
-                    ' Changes are accepted only after every row has been written, so after a
+                    ' Changes are accepted only after the commit succeeds, so after a
                     ' failure the caller still holds the pending changes.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
                     connDefault.Rollback()
@@ -393,6 +394,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 
@@ -560,6 +562,7 @@ Namespace MPBF.SQL
             ' With the Insert error mask set, a duplicate key sets DupKey and does not throw, so
             ' the check below reports it.
             command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.Insert
+            command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
             command.SetParameter(0, rowFoodGroups("FoodGroupID"))
             command.SetParameter(1, rowFoodGroups("FoodGroup"))
 
@@ -640,6 +643,7 @@ Namespace MPBF.SQL
             End If
 
             command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.Delete
+            command.ErrorMask = command.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKey
             command.SetParameter(0, rowFoodGroups("FoodGroupID"))
             command.ExecuteStmt()
 

@@ -30,6 +30,7 @@ Public Class FoodGroupsDataReader
    Dim FoodGroupsSelect5 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
 
@@ -76,10 +77,10 @@ Public Class FoodGroupsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                FoodGroupsSelect5.Close()
+                If FoodGroupsSelect5 IsNot Nothing Then FoodGroupsSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -91,7 +92,7 @@ Public Class FoodGroupsDataReader
     End Sub
     Protected Sub Cleanup()
         'release references
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False

@@ -30,6 +30,7 @@ Partial Public Class GeneralLedgerDataAdapter
         End If
 
         aSqlCommand.ErrorMask = aSqlCommand.ErrorMask Or ErrorMask.RecordChanged
+        aSqlCommand.ErrorMask = aSqlCommand.ErrorMask Or ErrorMask.ForeignKey
 
         aSqlCommand.SetParameter(0, Me.rowGeneralLedger("GLGUID"))
         aSqlCommand.ExecuteStmt()
@@ -94,6 +95,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
 
         aSqlCommand.ErrorMask = aSqlCommand.ErrorMask Or ErrorMask.RecordChanged
+        aSqlCommand.ErrorMask = aSqlCommand.ErrorMask Or ErrorMask.ForeignKey
 
         aSqlCommand.SetParameter(0, Me.rowGeneralLedger("InvoicePrinted"))
         aSqlCommand.SetParameter(1, Me.rowGeneralLedger("InvoiceStatus"))
@@ -394,9 +396,9 @@ Partial Public Class GeneralLedgerDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim ds(dataSet.Tables.Count) As DataTable
+        Dim ds(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(ds, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(ds, 0)
         Return ds
     End Function
 
@@ -433,7 +435,7 @@ Partial Public Class GeneralLedgerDataAdapter
 
         ' When fillDataParameters is set, its first value is parsed as a Guid string and only that
         ' entry is loaded, which throws if no such entry exists. Otherwise every entry is loaded.
-        If Me.fillDataParameters Is Nothing = False Then
+        If Me.fillDataParameters Is Nothing = False AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString))
             Return 0
         End If

@@ -300,9 +300,12 @@ Partial Public Class GeneralLedgerDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Fill, IGeneralLedgerDataAdapter.Fill
-        ' Under Option Strict Off this assignment narrows implicitly. A DataSet that is not a
-        ' GeneralLedgerDataSet throws InvalidCastException here, before anything is loaded.
-        Me.GeneralLedgerSet = dataSet
+        ' A DataSet that is not a GeneralLedgerDataSet leaves GeneralLedgerSet empty here, and is
+        ' filled through a typed set merged into it below.
+        If (dataSet Is Nothing) Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        Me.GeneralLedgerSet = TryCast(dataSet, GeneralLedgerDataSet)
         If Not (Me.GeneralLedgerSet Is Nothing) Then
             Return Me.Fill(Me.GeneralLedgerSet)
         End If
@@ -406,8 +409,8 @@ Partial Public Class GeneralLedgerDataAdapter
                 Next
                 ' After this, every row is Unchanged, so calling Update again with the same set
                 ' writes nothing.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch e As Exception
                 ' A failure inside the loop skips AcceptChanges, so the rollback leaves the
                 ' database unchanged and the dataset's rows keep their pending states.
@@ -418,6 +421,7 @@ Partial Public Class GeneralLedgerDataAdapter
             End Try
         Else
             ' A null dataset is rejected before any transaction is begun.
+            Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -10,6 +10,7 @@ Namespace MPBF.SQL
 Partial Public Class GeneralLedgerDataAdapter
     Implements IGeneralLedgerDataAdapter
     Private m_ConfirmInvoicePrintedOK As Boolean
+    Private m_AllowInvoicePriceEditing As Boolean
     Private m_invoiceID As Integer
     Private m_locationID As Integer
     Private m_MultipleClientsPerInvoice As Boolean
@@ -79,8 +80,11 @@ Partial Public Class GeneralLedgerDataAdapter
             cm.Connection.Open()
             ' The scalar goes through CInt, so a missing row gives 0 and a NULL GLNextID throws,
             ' unlike the Local read, which gives 1 for NULL.
-            m_invoiceID = CInt(cm.ExecuteScalar())
-            cm.Connection.Close()
+            Try
+                m_invoiceID = CInt(cm.ExecuteScalar())
+            Finally
+                cm.Connection.Close()
+            End Try
 
             retVal = True
             Return m_invoiceID
@@ -116,8 +120,11 @@ Partial Public Class GeneralLedgerDataAdapter
             Dim cm As SqlCommand = getNetworkDBCommand(10)
             cm.CommandText = "SELECT [GLNextID] FROM [GeneralLedgerNextID] WHERE [GLNextIDTransactionTypeID] = 2 AND [GLNextIDLocationID]  = " & LocationID
             cm.Connection.Open()
-            m_invoiceID = CInt(cm.ExecuteScalar())
-            cm.Connection.Close()
+            Try
+                m_invoiceID = CInt(cm.ExecuteScalar())
+            Finally
+                cm.Connection.Close()
+            End Try
 
             retVal = True
             Return m_invoiceID
@@ -160,14 +167,14 @@ Partial Public Class GeneralLedgerDataAdapter
                 'Some versions of no sql data where using "0" and "1" as false and true
                 'We now use true and false
                 resultString = CStr(.ExecuteScalar)
-                ' Only "true" and "false" are recognised, in any case. Other stored values, such
-                ' as the older 0 and 1, match neither case and leave m_invoiceNumberingPerLocation
+                ' Only "true" and "false", in any case, and the older "0" and "1" are recognised.
+                ' Other stored values match no case and leave m_invoiceNumberingPerLocation
                 ' at whatever it held before.
                 Select Case resultString.ToLower
-                    Case "false"
+                    Case "false", "0"
                         m_invoiceNumberingPerLocation = False
 
-                    Case "true"
+                    Case "true", "1"
                         m_invoiceNumberingPerLocation = True
                 End Select
             End With
@@ -210,27 +217,31 @@ Partial Public Class GeneralLedgerDataAdapter
                 'Some versions of no sql data where using "0" and "1" as false and true
                 'We now use true and false
                 resultString = CStr(.ExecuteScalar)
-                ' The result is kept in m_invoiceNumberingPerLocation, the same field
-                ' GetInvoiceNumberingPerLocation returns.
+                ' The result is kept in m_AllowInvoicePriceEditing.
                 Select Case resultString.ToLower
-                    Case "false"
-                        m_invoiceNumberingPerLocation = False
-                    Case "true"
-                        m_invoiceNumberingPerLocation = True
+                    Case "false", "0"
+                        m_AllowInvoicePriceEditing = False
+                    Case "true", "1"
+                        m_AllowInvoicePriceEditing = True
                 End Select
             End With
         Catch ex As Exception
-            ' A missing or unreadable option row ends up here, so the option is created as 'False'
-            ' and False is returned. If this insert throws, the exception leaves the method after
+            ' A missing option row is created here as 'False', and False is returned. Other read
+            ' failures insert nothing. If the insert throws, the exception leaves the method after
             ' Finally closes the connection.
-            command.CommandText = "INSERT INTO DBOptions( DBOption, DBOptionValue) VALUES  ( 'AllowInvoicePriceEditing', 'False')"
-            command.ExecuteNonQuery()
-            m_invoiceNumberingPerLocation = False
+            If command.Connection.State = ConnectionState.Open Then
+                command.CommandText = "SELECT COUNT(*) FROM DBOptions WHERE DBOption = 'AllowInvoicePriceEditing'"
+                If CInt(command.ExecuteScalar()) = 0 Then
+                    command.CommandText = "INSERT INTO DBOptions( DBOption, DBOptionValue) VALUES  ( 'AllowInvoicePriceEditing', 'False')"
+                    command.ExecuteNonQuery()
+                End If
+            End If
+            m_AllowInvoicePriceEditing = False
         Finally
             command.Connection.Close()
         End Try
 
-        Return m_invoiceNumberingPerLocation
+        Return m_AllowInvoicePriceEditing
     End Function
     Public Function GetConfirmInvoicePrintedOK() As Boolean Implements IGeneralLedgerDataAdapter1.GetConfirmInvoicePrintedOK
         Dim command As System.Data.IDbCommand = getDBCommand()
@@ -244,17 +255,22 @@ Partial Public Class GeneralLedgerDataAdapter
                 'We now use true and false
                 resultString = CStr(.ExecuteScalar)
                 Select Case resultString.ToLower
-                    Case "false"
+                    Case "false", "0"
                         m_ConfirmInvoicePrintedOK = False
-                    Case "true"
+                    Case "true", "1"
                         m_ConfirmInvoicePrintedOK = True
                 End Select
             End With
         Catch ex As Exception
-            ' Same fallback as for AllowInvoicePriceEditing: on any read failure a 'False' row is
-            ' inserted and False is returned.
-            command.CommandText = "INSERT INTO DBOptions( DBOption, DBOptionValue) VALUES  ( 'ConfirmInvoicePrintedOK', 'False')"
-            command.ExecuteNonQuery()
+            ' A missing option row is created here as 'False', and False is returned. Other read
+            ' failures insert nothing.
+            If command.Connection.State = ConnectionState.Open Then
+                command.CommandText = "SELECT COUNT(*) FROM DBOptions WHERE DBOption = 'ConfirmInvoicePrintedOK'"
+                If CInt(command.ExecuteScalar()) = 0 Then
+                    command.CommandText = "INSERT INTO DBOptions( DBOption, DBOptionValue) VALUES  ( 'ConfirmInvoicePrintedOK', 'False')"
+                    command.ExecuteNonQuery()
+                End If
+            End If
             m_ConfirmInvoicePrintedOK = False
         Finally
             command.Connection.Close()
@@ -347,8 +363,11 @@ Partial Public Class GeneralLedgerDataAdapter
             Dim cm As SqlCommand = getNetworkDBCommand(10)
             cm.CommandText = "SELECT [GLNextID] FROM [GeneralLedgerNextID] WHERE [GLNextIDTransactionTypeID] = 1 AND [GLNextIDLocationID]  = -1 "
             cm.Connection.Open()
-            m_paymentID = CInt(cm.ExecuteScalar())
-            cm.Connection.Close()
+            Try
+                m_paymentID = CInt(cm.ExecuteScalar())
+            Finally
+                cm.Connection.Close()
+            End Try
 
             retVal = True
             Return m_paymentID
@@ -382,8 +401,11 @@ Partial Public Class GeneralLedgerDataAdapter
             Dim cm As SqlCommand = getNetworkDBCommand(10)
             cm.CommandText = "SELECT [GLNextID] FROM [GeneralLedgerNextID] WHERE [GLNextIDTransactionTypeID] = 1 AND [GLNextIDLocationID]  = " & LocationID
             cm.Connection.Open()
-            m_paymentID = CInt(cm.ExecuteScalar())
-            cm.Connection.Close()
+            Try
+                m_paymentID = CInt(cm.ExecuteScalar())
+            Finally
+                cm.Connection.Close()
+            End Try
 
             retVal = True
             Return m_paymentID
@@ -438,8 +460,8 @@ Partial Public Class GeneralLedgerDataAdapter
                 ' AcceptChanges is reached only when every changed row went through. If any row
                 ' throws, it is skipped and the rows keep their states, while Rollback undoes the
                 ' rows already written.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch Exx As Exception
                 connDefault.Rollback()
@@ -449,6 +471,7 @@ Partial Public Class GeneralLedgerDataAdapter
             End Try
 
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset")) 'ADO.NET 2.0 BETA Behavior
         End If
 

@@ -110,8 +110,8 @@ Public Class GeneralLedgerNextIDDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim arrayDataTable As DataTable()
-        ReDim arrayDataTable(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(arrayDataTable, dataSet.Tables.Count)
+        ReDim arrayDataTable(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(arrayDataTable, 0)
 
         Return arrayDataTable
     End Function
@@ -139,7 +139,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload only loads the row whose key is in
         ' the first parameter's Value. That Value must hold a GUID or its string form.
-        If Not (Me.fillDataParameters Is Nothing) Then
+        If Not (Me.fillDataParameters Is Nothing) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
 
             Return 0
@@ -368,8 +368,11 @@ Public Class GeneralLedgerNextIDDataAdapter
 
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerNextIDDataAdapter.Fill
-        ' A DataSet of any other type fails this cast with an exception.
-        GeneralLedgerNextIDSet = CType(dataSet, GeneralLedgerNextIDDataSet)
+        ' A DataSet of any other type is filled through a new GeneralLedgerNextIDDataSet and merged in.
+        If dataSet Is Nothing Then
+            Throw New System.ArgumentNullException("dataSet")
+        End If
+        GeneralLedgerNextIDSet = TryCast(dataSet, GeneralLedgerNextIDDataSet)
 
         If (GeneralLedgerNextIDSet IsNot Nothing) Then
             Return Fill(GeneralLedgerNextIDSet)
@@ -456,9 +459,13 @@ Public Class GeneralLedgerNextIDDataAdapter
 
         GeneralLedgerNextIDSet = CType(dataSet, GeneralLedgerNextIDDataSet)
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
         If (GeneralLedgerNextIDSet IsNot Nothing) Then
+            Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Catch
+                Call Cleanup()
+                Throw
+            End Try
             Try
                 ' All rows are written in one transaction. Any exception on a single row, such as
                 ' a change conflict, a lock or a duplicate key, rolls back every row and is
@@ -482,8 +489,8 @@ Public Class GeneralLedgerNextIDDataAdapter
                 Next
                 ' Reached only after every row was written. An exception inside the loop leaves
                 ' the Added, Modified and Deleted states of the DataSet as they were.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch exp As Exception
                 connDefault.Rollback()
                 Throw exp
@@ -492,6 +499,7 @@ Public Class GeneralLedgerNextIDDataAdapter
             End Try
         Else
             ' Only a Nothing argument reaches this branch.
+            Call Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

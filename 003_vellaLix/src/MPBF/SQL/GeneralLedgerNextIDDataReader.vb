@@ -40,6 +40,7 @@ Public Class GeneralLedgerNextIDDataReader
     '	one argument is supplied then the arguments form a conjunction ('and').
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         
  
         Initialize()
@@ -158,12 +159,12 @@ cmGeneralLedgerNextIDSelect7.SetParameter(1, gLNextIDLocationID)
                 Try
                     ' The nested Try/Finally blocks make sure the connection is closed and the
                     ' data store disposed even if closing the reader throws.
-                    GeneralLedgerNextIDSelect7.Close()
+                    If GeneralLedgerNextIDSelect7 IsNot Nothing Then GeneralLedgerNextIDSelect7.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
-                        Cleanup()
+                        If dsDefault IsNot Nothing Then Cleanup()
                     End Try
                 End Try
 

@@ -128,9 +128,9 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim ingredientCopy As System.Data.DataTable() = New System.Data.DataTable((dataSet.Tables.Count)) {}
+            Dim ingredientCopy As System.Data.DataTable() = New System.Data.DataTable((dataSet.Tables.Count) - 1) {}
 
-            dataSet.Tables.CopyTo(ingredientCopy, dataSet.Tables.Count)
+            dataSet.Tables.CopyTo(ingredientCopy, 0)
 
             Return ingredientCopy
         End Function
@@ -171,10 +171,10 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 
 
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
-                ' The parameter value must be a Guid or a string that Guid accepts. ToString on a
-                ' Nothing value fails before any query runs.
+                ' The parameter value must be a Guid or a string that Guid accepts. A Nothing
+                ' value loads every row instead.
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 
             Else
@@ -538,8 +538,8 @@ Namespace MPBF.SQL
 
         ''' <summary>
         ''' Created on the first call and kept for the life of the instance. From then on
-        ''' Fill(dataSet) loads only the row whose key is in parameter 0, so its Value must be set
-        ''' before filling.
+        ''' Fill(dataSet) loads only the row whose key is in parameter 0, once its Value is set;
+        ''' with no Value it loads every row.
         ''' </summary>
         Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters
             If fillDataParameters Is Nothing Then
@@ -600,9 +600,9 @@ Namespace MPBF.SQL
                     ' Changes are accepted only after every row has been written. An exception
                     ' before this point leaves the caller's row states as they were, so the same
                     ' data set can be passed in again.
-                    dataSet.AcceptChanges()
-
                     connDefault.Commit()
+
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
 
@@ -613,6 +613,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -123,8 +123,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
             Dim dta As DataTable() = Nothing
-            ReDim dta(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(dta, dataSet.Tables.Count)
+            ReDim dta(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(dta, 0)
             FillSchema = dta
         End Function
 
@@ -153,7 +153,7 @@ Namespace MPBF.SQL
         ''' string in GUID form. Without them every fund is loaded.
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As HealthFundDataSet) As Integer Implements IHealthFundDataAdapter.Fill
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, CType(New Guid(fillDataParameters(0).Value.ToString), System.Guid))
             Else
                 Try
@@ -196,7 +196,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IHealthFundDataAdapter.Fill
-            Me.HealthFundSet = dataSet
+            Me.HealthFundSet = TryCast(dataSet, HealthFundDataSet)
             If Not Me.HealthFundSet Is Nothing Then
                 Return Fill(Me.HealthFundSet)
             End If
@@ -300,8 +300,8 @@ Namespace MPBF.SQL
                     Next rowHealthFund
                     ' AcceptChanges clears the row states, so passing the same dataset again does
                     ' not write these rows a second time.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -309,6 +309,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 
@@ -465,6 +466,7 @@ Namespace MPBF.SQL
             ' ForeignKeyError instead of being raised. It can then become an exception naming the
             ' table that still refers to this fund.
             cmHealthFundDelete.ErrorMask = cmHealthFundDelete.ErrorMask Or ErrorMask.NoDelete
+            cmHealthFundDelete.ErrorMask = cmHealthFundDelete.ErrorMask Or ErrorMask.ForeignKey
             cmHealthFundDelete.SetParameterGuid(0, rowHealthFund("HealthFundGUID"))
             cmHealthFundDelete.ExecuteStmt()
             If cmHealthFundDelete.ForeignKeyError Then

@@ -31,6 +31,7 @@ Namespace MPBF.SQL
 
 #Region "Reader Methods"
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -73,10 +74,10 @@ Namespace MPBF.SQL
             ' The nested Finally blocks still close the connection and dispose the store if
             ' closing the reader throws.
             Try
-                Me.HealthFundSelect5.Close()
+                If Me.HealthFundSelect5 IsNot Nothing Then Me.HealthFundSelect5.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -89,7 +90,7 @@ Namespace MPBF.SQL
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -177,7 +177,7 @@ Namespace MPBF.SQL
 
       ' The InsuranceTypeDataAdapter's parameters where specified by now
       ' Call GetFillParameters() to check.
-      If Not fillDataParameters Is Nothing Then
+      If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
         ' Once GetFillParameters has created the parameter, this overload loads only the key held
         ' in its Value. The Value must be set to a number, because it is parsed from its string
         ' form.
@@ -325,8 +325,9 @@ Namespace MPBF.SQL
     ' Writes the changed rows of the data set to the database in one transaction.
     '
     Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IInsuranceTypeDataAdapter.Update
+      Dim typedSet As InsuranceTypeDataSet = CType(dataSet, InsuranceTypeDataSet)
       InitializeMembers()
-      InsuranceTypeSet = CType(dataSet, InsuranceTypeDataSet)
+      InsuranceTypeSet = typedSet
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -352,8 +353,8 @@ Namespace MPBF.SQL
           Next
           ' AcceptChanges turns added and modified rows into unchanged rows and removes deleted
           ' ones, so the same data set can be saved again without repeating these statements.
-          dataSet.AcceptChanges()
           connDefault.Commit()
+          dataSet.AcceptChanges()
         Catch e As System.Exception
           connDefault.Rollback()
           Throw e
@@ -363,6 +364,7 @@ Namespace MPBF.SQL
       Else
         ' Reached only when the data set is Nothing. Any other non-typed data set fails the CType
         ' conversion above.
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

@@ -29,6 +29,7 @@ Public Class InsuranceTypeDataReader
 
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 
 		' Every open call builds its own datastore from Configuration.ConnectionString.
@@ -37,6 +38,8 @@ Public Class InsuranceTypeDataReader
 
 
 		' Reset on each open so that Dispose releases the resources of the most recent call.
+		connDefault = Nothing
+		InsuranceTypeSelect5 = Nothing
 		m_Disposed = False
 	End Sub
 
@@ -45,6 +48,7 @@ Public Class InsuranceTypeDataReader
 		init_reader()
 
 
+		Try
 		connDefault = dsDefault.GetReadWriteConnection()
 
 		' NOLOCK reads without shared locks, so rows from uncommitted transactions can appear.
@@ -57,6 +61,10 @@ Public Class InsuranceTypeDataReader
 
 		' Open main reader
 		InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
+		Catch
+			Dispose()
+			Throw
+		End Try
 
 		Return InsuranceTypeSelect5
 	End Function
@@ -69,6 +77,7 @@ Public Class InsuranceTypeDataReader
 		init_reader()
 
 
+		Try
 		connDefault = dsDefault.GetReadWriteConnection()
 
 		cmInsuranceTypeSelect5 = connDefault.GetCommand( _
@@ -87,6 +96,10 @@ Public Class InsuranceTypeDataReader
 
 		' Open main reader
 		InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
+		Catch
+			Dispose()
+			Throw
+		End Try
 
 		Return InsuranceTypeSelect5
 	End Function
@@ -103,10 +116,10 @@ Public Class InsuranceTypeDataReader
 			m_Disposed = True
 
 			Try
-				InsuranceTypeSelect5.Close()
+				If InsuranceTypeSelect5 IsNot Nothing Then InsuranceTypeSelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -120,7 +133,7 @@ Public Class InsuranceTypeDataReader
 
 	' This method cleans up unmanaged resources.
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 #End Region

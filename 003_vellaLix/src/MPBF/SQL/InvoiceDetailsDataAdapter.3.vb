@@ -91,7 +91,7 @@ Namespace MPBF.SQL
     ''' <param name="dataSet">Deklarit.MPBF.InvoiceDetailsDataSet object to load data into</param>
     ''' <returns></returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As Global.System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Fill, IInvoiceDetailsDataAdapter.Fill
-      Me.InvoiceDetailsSet = CType(dataSet, InvoiceDetailsDataSet)
+      Me.InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
       If Not Me.InvoiceDetailsSet Is Nothing Then
         Return Fill(InvoiceDetailsSet)
       Else
@@ -197,8 +197,8 @@ Namespace MPBF.SQL
           Next
           ' This is reached only when every row succeeded. On an exception in the loop, the rows
           ' keep their RowState and changes.
-          dataSet.AcceptChanges()
           connDefault.Commit()
+          dataSet.AcceptChanges()
         Catch ex As Exception
           connDefault.Rollback()
           Throw ex
@@ -208,6 +208,7 @@ Namespace MPBF.SQL
         End Try
 
       Else
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

@@ -116,7 +116,7 @@ Partial Public Class InvoiceDetailsDataAdapter
 		End If 
 		' These flags let the command report DupKey and ForeignKeyError, which are tested after
 		' execution instead of surfacing as raw SQL errors.
-		cmInvoicesItemsInsert.ErrorMask = cmInvoicesItemsInsert.ErrorMask Or ErrorMask.DictionarySQLError
+		cmInvoicesItemsInsert.ErrorMask = cmInvoicesItemsInsert.ErrorMask Or ErrorMask.DictionarySQLError Or ErrorMask.DuplicateKey
 		cmInvoicesItemsInsert.ErrorMask = cmInvoicesItemsInsert.ErrorMask Or ErrorMask.ForeignKeyError
 		cmInvoicesItemsInsert.SetParameterGuid(0,rowInvoicesItems("GLGUID"))
 		cmInvoicesItemsInsert.SetParameterGuid(1,rowInvoicesItems("InvoiceItemGUID"))
@@ -163,6 +163,7 @@ Partial Public Class InvoiceDetailsDataAdapter
 			cmInvoicesItemsUpdate.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InvoiceItemReferencedClientGUID",DbType.Guid))
 		End If 
 		cmInvoicesItemsUpdate.ErrorMask = cmInvoicesItemsUpdate.ErrorMask Or ErrorMask.DictionarySQLError
+		cmInvoicesItemsUpdate.ErrorMask = cmInvoicesItemsUpdate.ErrorMask Or ErrorMask.ForeignKeyError
 		cmInvoicesItemsUpdate.SetParameterGuid(0,rowInvoicesItems("GLGUID"))
 		cmInvoicesItemsUpdate.SetParameter(1,rowInvoicesItems("InvoiceItemSellPrice"))
 		cmInvoicesItemsUpdate.SetParameter(2,rowInvoicesItems("ItemDiscount"))

@@ -58,6 +58,7 @@ Namespace MPBF.SQL
             reverseOrderString = GetOrderString(Order, False)
         End Sub
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Read the ordering attributes
@@ -124,10 +125,10 @@ Namespace MPBF.SQL
             End If
             m_Disposed = True
             Try
-                ProviderDetailsSelect3.Close()
+                If ProviderDetailsSelect3 IsNot Nothing Then ProviderDetailsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -183,7 +184,7 @@ Namespace MPBF.SQL
             Return attributeNames(attribute)
         End Function
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -56,6 +56,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' The order strings are rebuilt on each Open, so changes made to Order after
             ' construction take effect.
@@ -107,10 +108,10 @@ Namespace MPBF.SQL
             If Not m_Disposed Then
                 m_Disposed = True
                 Try
-                    ClientSelect3.Close()
+                    If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -207,7 +208,7 @@ Namespace MPBF.SQL
 
         Protected Sub Cleanup()
             ' Dispose the datastores
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         ' perform variables initialization (called by Open)

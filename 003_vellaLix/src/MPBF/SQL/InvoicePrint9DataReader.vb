@@ -74,6 +74,7 @@ Public Class InvoicePrint9DataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         Me.orderString = GetOrderString(Me.Order, True)
         Me.reverseOrderString = GetOrderString(Me.Order, False)
@@ -137,11 +138,11 @@ Public Class InvoicePrint9DataReader
         If Not (Me.m_Disposed) Then
             Me.m_Disposed = True
             Try
-                Me.AddressSelect3.Close()
+                If Me.AddressSelect3 IsNot Nothing Then Me.AddressSelect3.Close()
 
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
 
                 Finally
                     Me.Cleanup()
@@ -200,7 +201,7 @@ Public Class InvoicePrint9DataReader
     End Function
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
 

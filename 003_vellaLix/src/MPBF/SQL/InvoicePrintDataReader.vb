@@ -16,6 +16,10 @@ Public Class InvoicePrintDataReader
     End Sub
 
 	Private Sub init_reader()
+		Me.Dispose()
+		InvoicesItemsSelect3 = Nothing
+		connDefault = Nothing
+		dsDefault = Nothing
 		Initialize()
 		' The order strings are rebuilt on each Open, so changes made to Order after construction
 		' take effect here.
@@ -99,10 +103,10 @@ Public Class InvoicePrintDataReader
             ' The nested Finally blocks close the connection and dispose the data store even if
             ' closing the reader throws.
             Try
-                InvoicesItemsSelect3.Close()
+                If InvoicesItemsSelect3 IsNot Nothing Then InvoicesItemsSelect3.Close()
             Finally
                 Try
-                    CType(connDefault, Deklarit.Data.Connection).Close()
+                    If connDefault IsNot Nothing Then CType(connDefault, Deklarit.Data.Connection).Close()
                 Finally
                     Cleanup()
                 End Try
@@ -278,7 +282,7 @@ Public Class InvoicePrintDataReader
 	}
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -119,8 +119,8 @@ Private Sub InitializeMembers()
     ''' No schema is read from the database, and schemaType is not used.
     ''' </summary>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -151,7 +151,7 @@ Private Sub InitializeMembers()
     ''' limit.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet) As Integer Implements IInvoicesItemsDataAdapter.Fill
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -444,8 +444,9 @@ Private Sub InitializeMembers()
     ''' InvoicesItemsUpdated handler, rolls back every row and is rethrown.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IInvoicesItemsDataAdapter.Update
+        Dim typedSet As InvoicesItemsDataSet = CType(dataSet, InvoicesItemsDataSet)
         InitializeMembers()
-        InvoicesItemsSet = CType(dataSet, InvoicesItemsDataSet)
+        InvoicesItemsSet = typedSet
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If InvoicesItemsSet IsNot Nothing Then
             Try
@@ -465,10 +466,9 @@ Private Sub InitializeMembers()
                         End If
                     End If
                 Next
-                ' AcceptChanges runs before Commit, so the rows are marked unchanged while the
-                ' transaction is still open.
-                dataSet.AcceptChanges()
+                ' AcceptChanges runs after Commit, so a failed commit leaves the rows pending.
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -476,6 +476,7 @@ Private Sub InitializeMembers()
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

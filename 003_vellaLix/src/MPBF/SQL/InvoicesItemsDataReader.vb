@@ -28,6 +28,7 @@ Public Class InvoicesItemsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Each open builds a new data store, and Cleanup disposes it.
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -195,10 +196,10 @@ Public Class InvoicesItemsDataReader
             ' The nested Finally blocks make the connection close and the data store dispose run
             ' even when closing the reader throws.
             Try
-                InvoicesItemsSelect8.Close()
+                If InvoicesItemsSelect8 IsNot Nothing Then InvoicesItemsSelect8.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -219,7 +220,7 @@ Public Class InvoicesItemsDataReader
     ''' This method cleans-up all private objects.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -18,6 +18,7 @@ Public Class ItemsDataReader : Implements IDisposable
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -88,11 +89,11 @@ Public Class ItemsDataReader : Implements IDisposable
         ' The nested Finally blocks still close the connection and dispose the data store when an
         ' earlier close throws.
         Try
-            ItemsSelect6.Close()
+            If ItemsSelect6 IsNot Nothing Then ItemsSelect6.Close()
         Finally
 
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
 
@@ -106,7 +107,7 @@ Public Class ItemsDataReader : Implements IDisposable
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

@@ -209,9 +209,9 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-            Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
+            Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
 
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            dataSet.Tables.CopyTo(dataTables, 0)
 
             FillSchema = dataTables
 
@@ -248,7 +248,7 @@ Namespace MPBF.SQL
             ' After GetFillParameters, a caller that sets the parameter's Value gets just that
             ' letter loaded. Value must hold an integer, because it is parsed from its string
             ' form.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -305,7 +305,10 @@ Namespace MPBF.SQL
 
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ILettersDataAdapter.Fill
-            LettersSet = CType(dataSet, LettersDataSet)
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
+            LettersSet = TryCast(dataSet, LettersDataSet)
 
             If Not (LettersSet Is Nothing) Then
                 Fill = Fill(LettersSet)
@@ -423,9 +426,9 @@ Namespace MPBF.SQL
                             End If
                         End If
                     Next
-                    dataSet.AcceptChanges()
-
                     connDefault.Commit()
+
+                    dataSet.AcceptChanges()
 
                 Catch ex As System.Exception
                     connDefault.Rollback()
@@ -437,6 +440,7 @@ Namespace MPBF.SQL
             Else
                 ' This is reached only when dataSet is Nothing. A DataSet of another type already
                 ' fails in the CType cast above.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -18,6 +18,11 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then
+                Me.Dispose()
+                LettersSelect5 = Nothing
+                connDefault = Nothing
+            End If
             Initialize()
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -63,10 +68,10 @@ Namespace MPBF.SQL
             If Not Me.m_Disposed Then
                 Me.m_Disposed = True
                 Try
-                    LettersSelect5.Close()
+                    If LettersSelect5 IsNot Nothing Then LettersSelect5.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Me.Cleanup()
                     End Try
@@ -79,7 +84,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
     End Class

@@ -105,8 +105,8 @@ Public Class LocationsDataAdapter
 		End Get
 	End Property
 	Public Overridable Function [FillSchema](ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.[FillSchema]
-		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(tables, 0)
 		Return tables
 	End Function
 
@@ -126,9 +126,9 @@ Public Class LocationsDataAdapter
 		Return ret
 	End Function
 	Public Overridable Function [Fill](ByVal dataSet As LocationsDataSet) As Integer Implements ILocationsDataAdapter.Fill
-		' Once GetFillParameters has been called, this overload loads only the one LocationID held
-		' in that parameter. Its Value must be set to something whose text parses as an Int32.
-		If (Not fillDataParameters Is Nothing) Then
+		' Once GetFillParameters has been called and its Value set, this overload loads only the one
+		' LocationID held in that parameter. The Value's text must parse as an Int32.
+		If (Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing) Then
 			[Fill](dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
@@ -229,7 +229,7 @@ Public Class LocationsDataAdapter
 	End Function
 
 	Public Overridable Function [Fill](ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ILocationsDataAdapter.Fill
-		LocationsSet = CType(dataSet, LocationsDataSet)
+		LocationsSet = TryCast(dataSet, LocationsDataSet)
 		If (Not LocationsSet Is Nothing) Then
 			Return [Fill](LocationsSet)
 		Else
@@ -318,8 +318,8 @@ Public Class LocationsDataAdapter
 						End If
 					End If
 				Next
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw ex
@@ -327,6 +327,7 @@ Public Class LocationsDataAdapter
 				Me.Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

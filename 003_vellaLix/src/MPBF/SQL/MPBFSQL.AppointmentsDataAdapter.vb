@@ -87,7 +87,7 @@ Partial Public Class AppointmentsDataAdapter
         cmdU.SetParameter(9, Me.rowAppointments("AppointmentCancelled"))
         cmdU.SetParameter(10, Me.rowAppointments("AppointmentTypeID"))
         cmdU.SetParameter(11, Me.rowAppointments("AppointmentInvoiced"))
-        cmdU.SetParameterDate(12, Me.rowAppointments("AppointmentLastUpdated"))
+        cmdU.SetParameterDateTimeObject(12, Me.rowAppointments("AppointmentLastUpdated"))
         cmdU.SetParameter(13, Me.rowAppointments("AppointmentNotes"))
         cmdU.SetParameterDateTimeObject(14, Me.rowAppointments("AppointmentStartTime"))
         cmdU.SetParameterDateTimeObject(15, Me.rowAppointments("AppointmentEndTime"))

@@ -82,9 +82,9 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
       ' At this time we don't have any schema other than the dataset structure provided, so exit with a no-op
-      Dim tables As DataTable() = New DataTable(dataSet.Tables.Count) {}
+      Dim tables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
 
-      dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+      dataSet.Tables.CopyTo(tables, 0)
 
       Return tables
     End Function
@@ -108,9 +108,9 @@ Namespace MPBF.SQL
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer Implements IMaintenanceItemsDataAdapter.Fill
-      ' Once GetFillParameters has been called, this loads only the row whose ID is in the first
-      ' parameter. Its Value must be set and must parse as an integer.
-      If Not Me.fillDataParameters Is Nothing Then
+      ' Once GetFillParameters has been called and its Value set, this loads only the row whose ID
+      ' is in the first parameter. The Value must parse as an integer.
+      If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
         Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString()))
       Else
         Try
@@ -158,7 +158,7 @@ Namespace MPBF.SQL
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IMaintenanceItemsDataAdapter.Fill
-      MaintenanceItemsSet = CType(dataSet, MaintenanceItemsDataSet)
+      MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
 
       If (Not MaintenanceItemsSet Is Nothing) Then
         Return Fill(MaintenanceItemsSet)
@@ -260,8 +260,8 @@ Namespace MPBF.SQL
           Next
 
 
-          dataSet.AcceptChanges()
           connDefault.Commit()
+          dataSet.AcceptChanges()
         Catch ex As Exception
           connDefault.Rollback()
           Throw ex
@@ -269,6 +269,7 @@ Namespace MPBF.SQL
           Cleanup()
         End Try
       Else
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

@@ -21,6 +21,7 @@ Public Class MaintenanceItemsDataReader
 
 
     Private Sub init_reader()
+        Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", vellaLix.MPBF.SQL.Configuration.ConnectionString, vellaLix.MPBF.SQL.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -65,10 +66,10 @@ Public Class MaintenanceItemsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                MaintenanceItemsSelect5.Close()
+                If MaintenanceItemsSelect5 IsNot Nothing Then MaintenanceItemsSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -86,7 +87,7 @@ Public Class MaintenanceItemsDataReader
     ''' </summary>
     Protected Sub Cleanup()
         ' Release all references here
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

@@ -198,10 +198,9 @@ Public Class MaritalStatusDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As MaritalStatusDataSet) As Integer Implements IMaritalStatusDataAdapter.Fill
 
 
-        ' After GetFillParameters has been called, the parameter array exists. From then on this
-        ' overload always loads a single row by key, and the parameter Value must be a GUID or its
-        ' string form.
-        If fillDataParameters IsNot Nothing Then
+        ' Once GetFillParameters has been called and its Value set, this overload loads a single
+        ' row by key, and the Value must be a GUID or its string form.
+        If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 
@@ -232,14 +231,14 @@ Public Class MaritalStatusDataAdapter
 
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        MaritalStatusSet = dataSet
-
-        ' Create the new row
-        rowMaritalStatus = MaritalStatusSet.MaritalStatus.NewMaritalStatusRow
-        rowMaritalStatus.MaritalStatusGUID = maritalStatusGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            MaritalStatusSet = dataSet
+
+            ' Create the new row
+            rowMaritalStatus = MaritalStatusSet.MaritalStatus.NewMaritalStatusRow
+            rowMaritalStatus.MaritalStatusGUID = maritalStatusGUID
+
             LoadByMaritalStatusGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -282,9 +281,9 @@ Public Class MaritalStatusDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As MaritalStatusDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaritalStatusDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        MaritalStatusSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            MaritalStatusSet = dataSet
             LoadChildMaritalstatus(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -352,8 +351,13 @@ Public Class MaritalStatusDataAdapter
 
         ' A DataSet of another type makes this cast throw InvalidCastException. Passing Nothing
         ' leads to the ArgumentException below.
-        MaritalStatusSet = CType(dataSet, MaritalStatusDataSet)
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Try
+            MaritalStatusSet = CType(dataSet, MaritalStatusDataSet)
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Catch
+            Cleanup()
+            Throw
+        End Try
 
         Dim maritalstatusEnumerator As IEnumerator
 
@@ -387,11 +391,11 @@ Public Class MaritalStatusDataAdapter
                     If TypeOf maritalstatusEnumerator Is IDisposable Then DirectCast(maritalstatusEnumerator, IDisposable).Dispose()
                 End Try
 
-                ' Changes are accepted only after every row has been written. A failure earlier
+                ' Changes are accepted only after the transaction commits. A failure earlier
                 ' leaves the row states intact, so the same DataSet can be submitted again.
-                dataSet.AcceptChanges()
-
                 connDefault.Commit()
+
+                dataSet.AcceptChanges()
 
             Catch ex As Exception
 
@@ -406,6 +410,7 @@ Public Class MaritalStatusDataAdapter
             End Try
 
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
@@ -534,7 +539,7 @@ Public Class MaritalStatusDataAdapter
         End If
         ' The flag is combined with Or, so any error-mask bits already set on the command are
         ' kept.
-        CType(insertSql, Command).ErrorMask = CType(CType(insertSql, Command).ErrorMask Or ErrorMask.noUpdate, ErrorMask)
+        CType(insertSql, Command).ErrorMask = CType(CType(insertSql, Command).ErrorMask Or ErrorMask.noUpdate Or ErrorMask.DuplicateKey, ErrorMask)
         CType(insertSql, Command).SetParameterGuid(0, rowMaritalStatus("MaritalStatusGUID"))
         CType(insertSql, Command).SetParameter(1, rowMaritalStatus("MaritalStatus"))
 
@@ -587,7 +592,7 @@ Public Class MaritalStatusDataAdapter
         If deleteSql.IDbCommand.Parameters.Count = 0 Then
             deleteSql.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MaritalStatusGUID", DbType.Guid))
         End If
-        CType(deleteSql, Command).ErrorMask = CType(CType(deleteSql, Command).ErrorMask Or ErrorMask.noDelete, ErrorMask)
+        CType(deleteSql, Command).ErrorMask = CType(CType(deleteSql, Command).ErrorMask Or ErrorMask.noDelete Or ErrorMask.ForeignKey, ErrorMask)
         CType(deleteSql, Command).SetParameterGuid(0, rowMaritalStatus("MaritalStatusGUID"))
 
         deleteSql.ExecuteStmt()

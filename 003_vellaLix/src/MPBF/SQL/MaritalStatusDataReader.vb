@@ -22,6 +22,12 @@ Namespace MPBF.SQL
 
         Private Sub init_reader()
             
+            If dsDefault IsNot Nothing Then
+                Dispose()
+                MaritalStatusSelect5 = Nothing
+                connDefault = Nothing
+            End If
+            
             Initialize()
             
             dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -88,10 +94,10 @@ Namespace MPBF.SQL
                 ' The nested Finally blocks make the connection close and the DataStore dispose
                 ' run even if closing the reader throws.
                 Try
-                    MaritalStatusSelect5.Close()
+                    If MaritalStatusSelect5 IsNot Nothing Then MaritalStatusSelect5.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -110,7 +116,7 @@ Namespace MPBF.SQL
         ' Release all managed resources
         Protected Sub Cleanup()
             
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
             
         End Sub
 

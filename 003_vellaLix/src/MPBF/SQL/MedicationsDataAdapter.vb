@@ -58,8 +58,8 @@ Public Class MedicationsDataAdapter
 #Region " FillSchema"
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dtReturn(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dtReturn, dataSet.Tables.Count)
+        Dim dtReturn(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dtReturn, 0)
         Return dtReturn
     End Function
 
@@ -86,10 +86,10 @@ Public Class MedicationsDataAdapter
 
 
     Public Overridable Overloads Function Fill(ByVal dataSet As MedicationsDataSet) As Integer Implements IMedicationsDataAdapter.Fill
-        ' Once GetFillParameters has been called, this overload loads the single row named by that
-        ' parameter instead of the whole list. The parameter Value must then hold a GUID or its
+        ' Once GetFillParameters has been called and its Value set, this overload loads the single
+        ' row named by that parameter instead of the whole list. The Value must hold a GUID or its
         ' string form.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -128,7 +128,10 @@ Public Class MedicationsDataAdapter
 
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IMedicationsDataAdapter.Fill
-        MedicationsSet = dataSet
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+        MedicationsSet = TryCast(dataSet, MedicationsDataSet)
         If Not MedicationsSet Is Nothing Then
             Return Fill(MedicationsSet)
         Else
@@ -226,9 +229,9 @@ Public Class MedicationsDataAdapter
                         End If
                     End If
                 Next
-                ' Row states are reset before the commit.
-                dataSet.AcceptChanges()
+                ' Row states are reset after the commit.
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -236,6 +239,7 @@ Public Class MedicationsDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(rmGlobal.GetString("nulldset"))
         End If
         Return 0

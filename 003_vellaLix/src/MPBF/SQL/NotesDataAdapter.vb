@@ -310,8 +310,8 @@ Namespace MPBF.SQL
 
 #Region " FillSchema "
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-      Dim tables(dataSet.Tables.Count) As DataTable
-      dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+      Dim tables(dataSet.Tables.Count - 1) As DataTable
+      dataSet.Tables.CopyTo(tables, 0)
       Return tables
     End Function
 #End Region
@@ -345,10 +345,10 @@ Namespace MPBF.SQL
 
     Public Overridable Function Fill(ByVal dataSet As NotesDataSet) As Integer Implements INotesDataAdapter.Fill
 
-      ' Once GetFillParameters has been called, Fill loads only the note whose GUID is in
-      ' parameter 0. Its Value must then be a Guid or a GUID string, or the Guid constructor
+      ' Once GetFillParameters has been called and its Value set, Fill loads only the note whose
+      ' GUID is in parameter 0. The Value must be a Guid or a GUID string, or the Guid constructor
       ' throws.
-      If Not Me.fillDataParameters Is Nothing Then
+      If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
         Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
       Else
         Try
@@ -725,7 +725,10 @@ Namespace MPBF.SQL
     ''' set.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, INotesDataAdapter.Fill
-      NotesSet = CType(dataSet, NotesDataSet)
+      If dataSet Is Nothing Then
+        Throw New ArgumentNullException("dataSet")
+      End If
+      NotesSet = TryCast(dataSet, NotesDataSet)
       If Not NotesSet Is Nothing Then
         Return Fill(NotesSet)
       Else
@@ -843,13 +846,13 @@ Namespace MPBF.SQL
               End If
             End If
           Next
-          ' This runs only after every row has been written, turning added and modified rows into
-          ' Unchanged and removing deleted ones, so the same set can be passed to Update again.
-          dataSet.AcceptChanges()
-
           ' connDefault.Commit() may throw a DuplicateNameException.
           ' Do not catch it here, propagate it to the client
           connDefault.Commit()
+
+          ' This runs only after the commit, turning added and modified rows into Unchanged and
+          ' removing deleted ones, so the same set can be passed to Update again.
+          dataSet.AcceptChanges()
 
         Catch e As Exception
 
@@ -864,6 +867,7 @@ Namespace MPBF.SQL
 
         End Try
       Else
+        Cleanup()
         Throw New ArgumentException(ResourceManager.GetString("nulldset"))
 
       End If

@@ -2,8 +2,8 @@ Imports Deklarit.Data
 
 Namespace MPBF.SQL
     ''' <summary>
-    ''' Hands out one forward-only reader over the Notes table per Open call. Each Open overwrites
-    ''' the stored reader, connection and data store, so Dispose releases only the most recent ones.
+    ''' Hands out one forward-only reader over the Notes table per Open call. Each Open first
+    ''' releases the reader, connection and data store of the previous one.
     ''' </summary>
     Public Class NotesDataReader
         Implements IDisposable
@@ -23,6 +23,7 @@ Namespace MPBF.SQL
         ''' opened again after Dispose.
         ''' </summary>
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Call Initialize()
             dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -137,10 +138,11 @@ Namespace MPBF.SQL
         Public Sub Dispose() Implements IDisposable.Dispose
             If Not (m_Disposed) Then
                 m_Disposed = True
-                Try : NotesSelect10.Close()
+                Try
+                    If NotesSelect10 IsNot Nothing Then NotesSelect10.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -156,7 +158,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

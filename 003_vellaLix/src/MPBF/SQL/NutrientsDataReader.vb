@@ -29,6 +29,7 @@ Namespace MPBF.SQL
 		''' can be opened again.
 		''' </summary>
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			m_Disposed = False
@@ -65,10 +66,10 @@ Namespace MPBF.SQL
 				' Nested Finally blocks make the connection close and the data store disposal run
 				' even if closing the reader throws.
 				Try
-					NutrientsSelect5.Close()
+					If NutrientsSelect5 IsNot Nothing Then NutrientsSelect5.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -81,7 +82,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

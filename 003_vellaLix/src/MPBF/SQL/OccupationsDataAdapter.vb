@@ -118,8 +118,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-            Dim retval(dataSet.Tables.Count) As System.Data.DataTable
-            Call dataSet.Tables.CopyTo(retval, dataSet.Tables.Count)
+            Dim retval(dataSet.Tables.Count - 1) As System.Data.DataTable
+            Call dataSet.Tables.CopyTo(retval, 0)
             Return retval
 
         End Function
@@ -149,9 +149,9 @@ Namespace MPBF.SQL
 #Region " standard fill"
 
         Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet) As Integer Implements IOccupationsDataAdapter.Fill
-            If fillDataParameters IsNot Nothing Then
-                ' When fill parameters exist, only the row whose GUID is the first parameter's
-                ' value is loaded. That value is parsed from its string form.
+            If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+                ' When a fill parameter value is set, only the row whose GUID is that value is
+                ' loaded. That value is parsed from its string form.
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
             Else
 
@@ -180,15 +180,15 @@ Namespace MPBF.SQL
 #Region " fill by key "
         Overridable Overloads Function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid) As Boolean Implements IOccupationsDataAdapter.FillByOccupationGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            OccupationsSet = dataSet
-            ' A detached row carries the key. The scan reads it back as the query parameter and
-            ' fills the same row with the stored values before adding it.
-            rowOccupations = OccupationsSet.Occupations.NewOccupationsRow
-            rowOccupations.OccupationGUID = occupationGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                OccupationsSet = dataSet
+                ' A detached row carries the key. The scan reads it back as the query parameter and
+                ' fills the same row with the stored values before adding it.
+                rowOccupations = OccupationsSet.Occupations.NewOccupationsRow
+                rowOccupations.OccupationGUID = occupationGUID
+
                 Call LoadByOccupationGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -229,11 +229,11 @@ Namespace MPBF.SQL
         Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOccupationsDataAdapter.FillPage
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            OccupationsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                OccupationsSet = dataSet
+
                 Call LoadChildOccupations(startRow, maxRows)
                 dataSet.AcceptChanges()
 
@@ -331,10 +331,10 @@ Namespace MPBF.SQL
 
                     Next
 
-                    ' Rows are accepted before the commit. The Finally block disposes the
+                    ' Rows are accepted after the commit. The Finally block disposes the
                     ' DataStore whether or not the commit succeeds.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
                     connDefault.Rollback()
@@ -345,6 +345,7 @@ Namespace MPBF.SQL
 
 
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -35,6 +35,8 @@ Namespace MPBF.SQL
 
         Private Sub init_reader()
 
+            Dispose()
+
             Initialize()
 
             'create a datastore
@@ -107,11 +109,13 @@ Namespace MPBF.SQL
                 ' Nested Finally blocks still close the connection and dispose the data store if
                 ' an earlier close throws.
                 Try
-                    OccupationsSelect5.Close()
+                    If OccupationsSelect5 IsNot Nothing Then OccupationsSelect5.Close()
                 Finally
+                    OccupationsSelect5 = Nothing
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
+                        connDefault = Nothing
                         Cleanup()
                     End Try
                 End Try
@@ -126,7 +130,8 @@ Namespace MPBF.SQL
         Protected Sub Cleanup()
 
             'Dispose the datastore
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
+            dsDefault = Nothing
         End Sub
 #End Region
 

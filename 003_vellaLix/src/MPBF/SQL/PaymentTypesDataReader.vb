@@ -20,6 +20,7 @@ Public Class PaymentTypesDataReader
 
     Private Sub init_reader()
 
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ''--- Create DataStore object
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -85,10 +86,10 @@ Public Class PaymentTypesDataReader
             ' Nested Try/Finally blocks make the connection close and the data store dispose even
             ' when closing the reader throws.
             Try
-                PaymentTypesSelect5.Close()
+                If PaymentTypesSelect5 IsNot Nothing Then PaymentTypesSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -105,7 +106,7 @@ Public Class PaymentTypesDataReader
     End Sub
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
     Private Sub Initialize()

@@ -114,9 +114,9 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            ' In order to mantain the same signature we add an empty DataTable to the array
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            ' Returns the data set's own tables; no schema is read.
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -140,7 +140,7 @@ Namespace MPBF.SQL
         Public Overridable Function Fill(ByVal dataSet As PhoneDataSet) As Integer Implements IPhoneDataAdapter.Fill
             ' If we have not been filled before and the parameters are set to lazy load all data
             ' we do this here.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 ' The caller sets this value on the array returned by GetFillParameters. It must
                 ' hold a GUID or its string form. This path loads only that one record and throws
                 ' PhoneNotFoundException if it is absent.
@@ -325,8 +325,8 @@ Namespace MPBF.SQL
 
         'ADDED the fill and the Update functions that are needed for Web Services
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IPhoneDataAdapter.Fill
-            ' CType throws InvalidCastException for any DataSet that is not a PhoneDataSet.
-            Me.PhoneSet = CType(dataSet, PhoneDataSet)
+            ' A DataSet that is not a PhoneDataSet is filled through a new PhoneDataSet and merged.
+            Me.PhoneSet = TryCast(dataSet, PhoneDataSet)
             If Not Me.PhoneSet Is Nothing Then
                 Return Me.Fill(Me.PhoneSet)
             Else
@@ -430,8 +430,8 @@ Namespace MPBF.SQL
                     Next
                     ' Changes are accepted only after every row succeeded. If the save rolls back,
                     ' the dataset keeps its pending changes and the caller can retry.
-                    dataSet.AcceptChanges()
                     Me.connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     Me.connDefault.Rollback()
                     Throw ex
@@ -439,6 +439,7 @@ Namespace MPBF.SQL
                     Me.Cleanup()
                 End Try
             Else
+                Me.Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0
@@ -657,7 +658,7 @@ Namespace MPBF.SQL
                 cmdPhone01.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@PhoneTypeGUID", DbType.Guid))
                 cmdPhone01.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@PhoneGUID", DbType.Guid))
             End If
-            cmdPhone01.ErrorMask = cmdPhone01.ErrorMask Or Deklarit.Data.ErrorMask.DUPLICATE_KEY
+            cmdPhone01.ErrorMask = cmdPhone01.ErrorMask Or Deklarit.Data.ErrorMask.DUPLICATE_KEY Or Deklarit.Data.ErrorMask.FOREIGN_KEY_NOT_FOUND
             cmdPhone01.SetParameter(0, Me.rowPhone.Item("PrimaryPhone"))
             cmdPhone01.SetParameter(1, Me.rowPhone.Item("PhoneNo"))
             cmdPhone01.SetParameter(2, Me.rowPhone.Item("PhoneExtension"))

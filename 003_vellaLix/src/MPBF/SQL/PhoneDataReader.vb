@@ -28,6 +28,7 @@ Public Class PhoneDataReader
 
     'Initialize new instance of the reader
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' The data store is built with the SQL Server handler and the System.Data.SqlClient
         ' provider, using Configuration.ConnectionString and the DeklaritTransaction slot name.
@@ -63,9 +64,8 @@ Public Class PhoneDataReader
     ''' </c>
     ''' <br />Records are ordered in ascending order by [PhoneGUID].</remarks>
     Public Function Open() As IDataReader
-        ' Every Open call builds a new data store and connection and overwrites the fields. Only
-        ' the latest reader is tracked, so close the previous one before opening another on the
-        ' same instance.
+        ' Every Open call first releases the previous reader, connection and data store, then
+        ' builds new ones.
         init_reader()
         ' The queries read WITH (NOLOCK), so rows from uncommitted SQL Server transactions can be
         ' returned and rows can be skipped or repeated.
@@ -189,10 +189,10 @@ Public Class PhoneDataReader
             ' The nested Try/Finally blocks make the connection close and the data store dispose
             ' run even when closing the reader throws.
             Try
-              PhoneSelect7.Close()
+              If PhoneSelect7 IsNot Nothing Then PhoneSelect7.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -213,7 +213,7 @@ Public Class PhoneDataReader
     ''' </summary>
     Protected Sub Cleanup()
         'Do not call Close on the connection, dataStore or Transaction here
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -117,8 +117,8 @@ Namespace MPBF.SQL
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
             Dim tables As DataTable()
-            tables = New DataTable(dataSet.Tables.Count) {}
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            tables = New DataTable(dataSet.Tables.Count - 1) {}
+            dataSet.Tables.CopyTo(tables, 0)
             Return tables
 
         End Function
@@ -149,7 +149,7 @@ Namespace MPBF.SQL
 
         Public Overridable Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer Implements IPhoneTypeDataAdapter.Fill
 
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
                 ' The first fill parameter's Value must be a GUID or a string the Guid constructor
                 ' accepts. Anything else throws.
@@ -214,8 +214,11 @@ Namespace MPBF.SQL
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IPhoneTypeDataAdapter.Fill
 
-            ' CType throws InvalidCastException for any DataSet that is not a PhoneTypeDataSet.
-            PhoneTypeSet = CType(dataSet, PhoneTypeDataSet)
+            ' A DataSet that is not a PhoneTypeDataSet is filled through a new PhoneTypeDataSet and merged.
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
+            PhoneTypeSet = TryCast(dataSet, PhoneTypeDataSet)
 
             If Not (PhoneTypeSet Is Nothing) Then
 
@@ -306,7 +309,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IPhoneTypeDataAdapter.Update
 
             InitializeMembers()
-            PhoneTypeSet = CType(dataSet, PhoneTypeDataSet)
+            PhoneTypeSet = TryCast(dataSet, PhoneTypeDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not (PhoneTypeSet Is Nothing) Then
@@ -341,8 +344,8 @@ Namespace MPBF.SQL
 
                     ' This is reached only when every row succeeded, so a failed save leaves the
                     ' row states as they were for a retry.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
                     connDefault.Rollback()
@@ -353,6 +356,7 @@ Namespace MPBF.SQL
 
             Else
                 ' A null dataset is rejected only after the connection has been requested.
+                Cleanup()
                 Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
             End If
 

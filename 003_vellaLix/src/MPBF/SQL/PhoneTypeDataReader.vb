@@ -16,6 +16,11 @@ Namespace MPBF.SQL
     Private PhoneTypeSelect5 As IDataReader
 
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then
+        Dispose()
+        PhoneTypeSelect5 = Nothing
+        connDefault = Nothing
+      End If
       Initialize()
       dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
       m_Disposed = False
@@ -52,10 +57,10 @@ Namespace MPBF.SQL
       ' The nested Finally blocks close the connection and dispose the data store even if closing
       ' the reader throws.
       Try
-        PhoneTypeSelect5.Close()
+        If PhoneTypeSelect5 IsNot Nothing Then PhoneTypeSelect5.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -67,7 +72,7 @@ Namespace MPBF.SQL
     End Sub
 
     Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #Region "Default Auto Generated ADO.Net Initialize Code"

@@ -149,7 +149,7 @@ Public Class Phone
 
         Public ReadOnly Property fPhoneNo() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fPhoneNo"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("PhoneNo"))
             End Get
         End Property
 
@@ -161,7 +161,7 @@ Public Class Phone
 
         Public ReadOnly Property fPhoneExtension() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fPhoneExtension"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("PhoneExtension"))
             End Get
         End Property
 
@@ -173,7 +173,7 @@ Public Class Phone
 
         Public ReadOnly Property fPrimaryPhone() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fPrimaryPhone"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("PrimaryPhone"))
             End Get
         End Property
 
@@ -185,7 +185,7 @@ Public Class Phone
 
         Public ReadOnly Property fPhoneGUID() As DevExpress.Data.Filtering.OperandProperty
             Get
-                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("fPhoneGUID"))
+                Return New DevExpress.Data.Filtering.OperandProperty(GetNestedName("PhoneGUID"))
             End Get
         End Property
 

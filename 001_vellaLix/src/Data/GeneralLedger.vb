@@ -323,7 +323,7 @@ Namespace Data
 
             Public ReadOnly Property fGLGUID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLGUID"))
+                    Return New OperandProperty(GetNestedName("GLGUID"))
                 End Get
             End Property
 
@@ -343,7 +343,7 @@ Namespace Data
 
             Public ReadOnly Property fGLTransactionDateTime() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLTransactionDateTime"))
+                    Return New OperandProperty(GetNestedName("GLTransactionDateTime"))
                 End Get
             End Property
 
@@ -355,7 +355,7 @@ Namespace Data
 
             Public ReadOnly Property fGLTransactionTypeID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLTransactionTypeID"))
+                    Return New OperandProperty(GetNestedName("GLTransactionTypeID"))
                 End Get
             End Property
 
@@ -367,7 +367,7 @@ Namespace Data
 
             Public ReadOnly Property fGLAmount() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLAmount"))
+                    Return New OperandProperty(GetNestedName("GLAmount"))
                 End Get
             End Property
 
@@ -379,7 +379,7 @@ Namespace Data
 
             Public ReadOnly Property fGLLocationID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLLocationID"))
+                    Return New OperandProperty(GetNestedName("GLLocationID"))
                 End Get
             End Property
 
@@ -391,7 +391,7 @@ Namespace Data
 
             Public ReadOnly Property fGLPractitionerID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLPractitionerID"))
+                    Return New OperandProperty(GetNestedName("GLPractitionerID"))
                 End Get
             End Property
 
@@ -403,7 +403,7 @@ Namespace Data
 
             Public ReadOnly Property fGLTransactionNotes() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLTransactionNotes"))
+                    Return New OperandProperty(GetNestedName("GLTransactionNotes"))
                 End Get
             End Property
 
@@ -415,7 +415,7 @@ Namespace Data
 
             Public ReadOnly Property fGLPaymentBanked() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLPaymentBanked"))
+                    Return New OperandProperty(GetNestedName("GLPaymentBanked"))
                 End Get
             End Property
 
@@ -427,7 +427,7 @@ Namespace Data
 
             Public ReadOnly Property fGLPaymentBankedDate() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLPaymentBankedDate"))
+                    Return New OperandProperty(GetNestedName("GLPaymentBankedDate"))
                 End Get
             End Property
 
@@ -439,7 +439,7 @@ Namespace Data
 
             Public ReadOnly Property fGLID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLID"))
+                    Return New OperandProperty(GetNestedName("GLID"))
                 End Get
             End Property
 
@@ -451,7 +451,7 @@ Namespace Data
 
             Public ReadOnly Property fGLPaidByClientEntryTypeID() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fGLPaidByClientEntryTypeID"))
+                    Return New OperandProperty(GetNestedName("GLPaidByClientEntryTypeID"))
                 End Get
             End Property
 
@@ -463,7 +463,7 @@ Namespace Data
 
             Public ReadOnly Property fInvoicePrinted() As OperandProperty
                 Get
-                    Return New OperandProperty(GetNestedName("fInvoicePrinted"))
+                    Return New OperandProperty(GetNestedName("InvoicePrinted"))
                 End Get
             End Property
 

@@ -187,5 +187,65 @@ Namespace Xpo
             End Using
             Assert.Equal(1L, Run("SELECT COUNT(*) FROM CalendarVisibility WHERE UserID = 5 AND PractitionerID = 5 AND ShowCalendar = 1"))
         End Sub
+
+        <Fact>
+        Public Sub ClientSavedAgainInTheSameSessionAuditsOnlyTheNewChange()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee"}
+                uow.CommitChanges()
+                client.LastName = "Lim"
+                uow.CommitChanges()
+            End Using
+            Assert.Equal(3L, Run("SELECT COUNT(*) FROM AuditLog"))
+            Assert.Equal(1L, Run("SELECT COUNT(*) FROM AuditLog WHERE AuditAction = 'U' AND AuditFieldName = 'LastName' AND AuditCurrValue = 'Lim'"))
+        End Sub
+
+        <Fact>
+        Public Sub ClientWithoutABirthDateHasNoAge()
+            Run("INSERT INTO Client (ClientGUID, FirstName) VALUES ('5a0c8e1e-3f2b-4c6d-9e7f-0a1b2c3d4e5f', 'Ann')")
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim client As Client = uow.GetObjectByKey(Of Client)(New Guid("5a0c8e1e-3f2b-4c6d-9e7f-0a1b2c3d4e5f"))
+                Assert.Equal(New Long() {0, 0, 0, 0}, New Long() {client.ClientAge, client.DOBYear, client.DOBMonth, client.DOBDay})
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub NumberedRowsMadeTogetherBeforeACommitGetTheirOwnNumbers()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim permissions As Permissions() = {New Permissions(uow) With {.Description = "Invoices"}, New Permissions(uow) With {.Description = "Reports"}}
+                Dim regions As StateRegion() = {New StateRegion(uow) With {.StateRegion = "North"}, New StateRegion(uow) With {.StateRegion = "South"}}
+                Dim rows As UserPermissions() = {New UserPermissions(uow), New UserPermissions(uow)}
+                uow.CommitChanges()
+                Assert.Equal(permissions(0).ID + 1, permissions(1).ID)
+                Assert.Equal(regions(0).StateID + 1, regions(1).StateID)
+                Assert.Equal(rows(0).ID + 1, rows(1).ID)
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub EditsOfLoadedRowsAreSaved()
+            Dim medication As New Guid("1b2c3d4e-0000-4000-8000-000000000001"), item As New Guid("1b2c3d4e-0000-4000-8000-000000000002")
+            Dim expense As New Guid("1b2c3d4e-0000-4000-8000-000000000003"), list As New Guid("1b2c3d4e-0000-4000-8000-000000000004")
+            Run("INSERT INTO ClientMedications (ClientMedicationGUID, MedicationCurrent, MedicationPast) VALUES ('1b2c3d4e-0000-4000-8000-000000000001', 0, 0)")
+            Run("INSERT INTO CustomListItem (CustomListItemGUID, ItemName) VALUES ('1b2c3d4e-0000-4000-8000-000000000002', 'Red')")
+            Run("INSERT INTO Expenses (ExpenseGUID, TotalAmount, GSTAmount) VALUES ('1b2c3d4e-0000-4000-8000-000000000003', 11, 0)")
+            Run("INSERT INTO Layout (LayoutID, LayoutDetails) VALUES (1, 'old')")
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim taken As ClientMedications = uow.GetObjectByKey(Of ClientMedications)(medication)
+                taken.MedicationCurrent = True
+                taken.MedicationPast = True
+                taken.MedicationPastDate = #2024-02-03#
+                Dim listItem As CustomListItem = uow.GetObjectByKey(Of CustomListItem)(item)
+                listItem.ItemName = "Blue"
+                listItem.CustomListGUID = list
+                uow.GetObjectByKey(Of Expenses)(expense).GSTAmount = 1D
+                uow.GetObjectByKey(Of Layout)(1).LayoutDetails = "new"
+                uow.CommitChanges()
+            End Using
+            Assert.Equal(1L, Run("SELECT COUNT(*) FROM ClientMedications WHERE MedicationCurrent = 1 AND MedicationPast = 1 AND CAST(MedicationPastDate AS TEXT) = '2024-02-03 00:00:00'"))
+            Assert.Equal(1L, Run("SELECT COUNT(*) FROM CustomListItem WHERE ItemName = 'Blue' AND CAST(CustomListGUID AS TEXT) = '1b2c3d4e-0000-4000-8000-000000000004'"))
+            Assert.Equal(1L, Run("SELECT CAST(GSTAmount AS INTEGER) FROM Expenses"))
+            Assert.Equal("new", Run("SELECT LayoutDetails FROM Layout"))
+        End Sub
     End Class
 End Namespace

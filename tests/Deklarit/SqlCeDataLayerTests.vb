@@ -284,4 +284,17 @@ Public Class SqlCeDataLayerTests
         Assert.Equal(0, Stored().MaritalStatus.Count)
     End Sub
 
+    ' Issue 49: a save is audited under user 1 while the last user's setting is present but empty.
+    <Fact>
+    Public Sub SaveWithAnEmptyLastUserIsAuditedUnderTheFirstUser()
+        InProgramSettings(AddressOf SaveClientHistoryWithEmptyLastUser, Guid.NewGuid())
+
+        Assert.Equal(1, SoloDatabase.Query(con, "SELECT [AuditUserID] FROM [AuditLog] WHERE [AuditItem] = 'ClientHistory'").Rows(0)(0))
+    End Sub
+
+    Private Shared Sub SaveClientHistoryWithEmptyLastUser()
+        CType(System.Configuration.ConfigurationManager.GetSection("userSettings/vellaLix.UI.My.MySettings"), System.Configuration.ClientSettingsSection).Settings.Get("LastUser").Value.ValueXml.InnerText = ""
+        SaveClientHistory()
+    End Sub
+
 End Class

@@ -103,8 +103,8 @@ Public Class ClientEntryTypeDataAdapter
 	End Property
 	
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim result(dataSet.Tables.Count) As Data.DataTable
-		dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+		Dim result(dataSet.Tables.Count - 1) As Data.DataTable
+		dataSet.Tables.CopyTo(result, 0)
 		Return result			
 	End Function
 
@@ -130,8 +130,8 @@ Public Class ClientEntryTypeDataAdapter
 	''' <summary>Loads the data source with records from the database table 'ClientEntryType' passing the parameters 'as they have been declared in the historic program'.</summary>
 	''' <remarks>Use GetFillParameters() to examine the parameters.</remarks>
 	Public Overridable Overloads Function Fill(ByVal dataSet As ClientEntryTypeDataSet) As Integer Implements IClientEntryTypeDataAdapter.Fill
-		If Not (fillDataParameters Is Nothing) Then
-			' Once fill parameters exist, the first parameter's Value must hold an integer key.
+		If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
+			' Once the first fill parameter has a Value, it must hold an integer key.
 			' Only that one row is then loaded, and ClientEntryTypeNotFoundException is thrown if
 			' it is absent.
 			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
@@ -329,11 +329,11 @@ Public Class ClientEntryTypeDataAdapter
 					End If
 				Next
 
-				dataSet.AcceptChanges()
 
 
 				
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e As Exception
                 connDefault.Rollback()
 				Throw e
@@ -342,6 +342,7 @@ Public Class ClientEntryTypeDataAdapter
 			End Try
 
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 

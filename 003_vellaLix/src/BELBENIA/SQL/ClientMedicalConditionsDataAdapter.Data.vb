@@ -52,7 +52,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
 		' The parameter value's text must parse as a Guid.
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
@@ -318,8 +318,8 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 					End If
 				Next rowClientMedicalConditions
 
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e as Exception
 				connDefault.Rollback()
 				Throw e
@@ -328,6 +328,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 			End Try
 		Else
 			' Cannot update -- no dataset passed in.
+			Cleanup()
 			Throw(New ArgumentException(resourceManager.GetString("nulldset")))
 		End if
 		Return 0
@@ -533,6 +534,9 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
 		cmd.SetParameterGuid(0, rowClientMedicalConditions("ClientMedicalConditionGUID"))
 		cmd.ExecuteStmt()
+		If cmd.ForeignKeyError Then
+			Throw New ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
+		End If
 		OnClientMedicalConditionsUpdated(new ClientMedicalConditionsEventArgs(rowClientMedicalConditions, StatementType.Delete))
 		' This acts on the clone made in ReadRowClientmedicalconditions. The row in the caller's
 		' table is removed later by AcceptChanges in Update.

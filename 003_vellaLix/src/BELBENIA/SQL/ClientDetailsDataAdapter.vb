@@ -95,7 +95,7 @@ Namespace MPBF.SQL
             End If
             ' Duplicate key and foreign key failures are read back from cmd after execution
             ' instead of surfacing from ExecuteStmt.
-            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.InsDupKey Or ErrorMask.UpdNoRowAffected
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.InsDupKey Or ErrorMask.UpdNoRowAffected Or ErrorMask.ForeignKey
             cmd.SetParameterGuid(0, rowClientMedications("ClientGUID"))
             cmd.SetParameterGuid(1, rowClientMedications("ClientMedicationGUID"))
             cmd.SetParameter(2, rowClientMedications("MedicationNotes"))
@@ -122,7 +122,7 @@ Namespace MPBF.SQL
                 cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@MedicationGUID", DbType.Guid))
                 cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientMedicationGUID", DbType.Guid))
             End If
-            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.UpdNoRowAffected
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.UpdNoRowAffected Or ErrorMask.ForeignKey
             cmd.SetParameterGuid(0, rowClientMedications("ClientGUID"))
             cmd.SetParameter(1, rowClientMedications("MedicationNotes"))
             cmd.SetParameterGuid(2, rowClientMedications("MedicationGUID"))

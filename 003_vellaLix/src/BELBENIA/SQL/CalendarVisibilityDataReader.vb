@@ -8,8 +8,8 @@ Namespace MPBF.SQL
 
     ''' <summary>
     ''' Opens a forward-only reader over CalendarVisibility rows. Call one Open method per instance,
-    ''' then Dispose or Close. Dispose closes only the latest reader and store, and expects an Open
-    ''' method to have run first.
+    ''' then Dispose or Close. Dispose closes the latest reader and store; a later Open releases
+    ''' the earlier ones first.
     ''' </summary>
     Public Class CalendarVisibilityDataReader
         Implements IDisposable
@@ -26,6 +26,7 @@ Namespace MPBF.SQL
         Private CalendarVisibilitySelect7 As IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Call Initialize()
             ' Each Open builds a fresh DataStore from the configured connection string and the
             ' DeKlarit transaction slot.
@@ -103,11 +104,11 @@ Namespace MPBF.SQL
                 ' when the step before them throws.
                 Try
 
-                    CalendarVisibilitySelect7.Close()
+                    If CalendarVisibilitySelect7 IsNot Nothing Then CalendarVisibilitySelect7.Close()
                 Finally
                     Try
 
-                        DirectCast(connDefault, Deklarit.Data.Connection).Close()
+                        If connDefault IsNot Nothing Then DirectCast(connDefault, Deklarit.Data.Connection).Close()
                     Finally
                         Call Cleanup()
                     End Try
@@ -121,7 +122,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

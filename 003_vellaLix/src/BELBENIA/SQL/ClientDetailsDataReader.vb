@@ -53,10 +53,10 @@ Public Class ClientDetailsDataReader
 
     ''' <summary>
     ''' Every Open method calls this, so each call builds a new DataStore. The reader, connection
-    ''' and store fields from an earlier Open call are overwritten, and Dispose only releases the
-    ''' latest set. Call Dispose or Close before opening again on the same instance.
+    ''' and store from an earlier Open call are released first, so Dispose releases the latest set.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New DataStore(New SqlServer2005Handler(), _
@@ -1253,13 +1253,13 @@ Public Class ClientDetailsDataReader
             ' close and the store cleanup still run if closing the reader throws, and the cleanup
             ' still runs if closing the connection throws.
             Try
-                ClientSelect18.Close()
+                If ClientSelect18 IsNot Nothing Then ClientSelect18.Close()
             Finally
                 Try
                     ' The reader was opened with CommandBehavior.CloseConnection, so a successful
                     ' reader close has already closed this connection. This call still covers the
                     ' path where closing the reader failed.
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     ' Runs last, after the reader and connection are closed, because the store
                     ' they came from is disposed here.
@@ -1280,7 +1280,7 @@ Public Class ClientDetailsDataReader
     ''' Disposes the store created by the latest Open call.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>

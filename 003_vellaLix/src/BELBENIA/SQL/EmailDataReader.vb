@@ -17,14 +17,15 @@ Public Class EmailDataReader
   Private cmEmailSelect6 As ReadWriteCommand
   Private EmailSelect6 As IDataReader
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
 
     ''' <summary>
-    ''' Each open call replaces the reader, connection and data store, and Dispose closes only the
-    ''' latest ones.
+    ''' Each open call releases and then replaces the reader, connection and data store, so Dispose
+    ''' closes the latest ones.
     ''' </summary>
     Public Function Open() As IDataReader
         init_reader()
@@ -90,10 +91,10 @@ Public Class EmailDataReader
       ' Nested Finally blocks still close the connection and dispose the data store when an
       ' earlier close throws.
       Try
-          EmailSelect6.Close()
+          If EmailSelect6 IsNot Nothing Then EmailSelect6.Close()
       Finally
         Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -107,7 +108,7 @@ Public Class EmailDataReader
   End Sub
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
 

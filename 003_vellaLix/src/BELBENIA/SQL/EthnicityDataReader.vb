@@ -38,6 +38,7 @@ Public Class EthnicityDataReader
 	''' opened again after Dispose.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		'Datastores
 		dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -88,10 +89,10 @@ Public Class EthnicityDataReader
 			' The nested Finally blocks still close the connection and dispose the data store when
 			' closing the reader throws.
 			Try
-				EthnicitySelect5.Close()
+				If EthnicitySelect5 IsNot Nothing Then EthnicitySelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -105,7 +106,7 @@ Public Class EthnicityDataReader
 
 	End Sub
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -43,6 +43,7 @@ Public Class ClientDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' Initialize clears the disposed flag before the new store is built. An instance that was
         ' already disposed can therefore be opened again.
         Initialize()
@@ -58,10 +59,9 @@ Public Class ClientDataReader
     REM  iteration over the datareader and closing it. The caller must also dispose the
     REM  datareader.
     Public Function Open() As IDataReader
-        ' Each Open call builds a new data store and then overwrites connDefault, cmClientSelect18
-        ' and ClientSelect18. Dispose only reaches the latest set, so use one instance of this
-        ' class per open reader. Dispose it before opening again, or earlier readers and stores
-        ' are no longer tracked here.
+        ' Each Open call releases the earlier set, builds a new data store and then overwrites
+        ' connDefault, cmClientSelect18 and ClientSelect18, so use one instance of this class per
+        ' open reader.
         init_reader()
         Me.connDefault = dsDefault.GetReadWriteConnection()
         ' WITH (NOLOCK) reads without shared locks, so rows can include changes from transactions
@@ -378,10 +378,10 @@ Public Class ClientDataReader
         ' closes the connection, so the explicit connection Close here is a second close of the
         ' same connection.
         Try
-            Me.ClientSelect18.Close()
+            If Me.ClientSelect18 IsNot Nothing Then Me.ClientSelect18.Close()
         Finally
             Try
-                Me.connDefault.Close()
+                If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
             Finally
                 Me.Cleanup()
             End Try
@@ -401,7 +401,7 @@ Public Class ClientDataReader
     ''' after the reader and connection have been closed, even if closing either of them threw.
     ''' </summary>
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     ''' <summary>

@@ -121,8 +121,8 @@ Namespace MPBF.SQL
 #Region " IDataAdapter Interface Implementation"
 
         Public Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim tables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            Dim tables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(tables, 0)
             Return tables
         End Function
 
@@ -142,7 +142,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
-            dpAccountItemsSet = dataSet
+            dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
             If Not (dpAccountItemsSet Is Nothing) Then
                 Return Me.Fill(dpAccountItemsSet)
             Else
@@ -168,7 +168,7 @@ Namespace MPBF.SQL
 
         Public Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
 
-            dpAccountItemsSet = dataSet
+            dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
             If Not (dpAccountItemsSet Is Nothing) Then
                 Return Me.FillPage(dpAccountItemsSet, startRow, maxRows)
             Else

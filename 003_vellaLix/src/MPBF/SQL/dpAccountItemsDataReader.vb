@@ -44,6 +44,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Me.Initialize()
             orderString = GetOrderString(Me.Order, True)
             reverseOrderString = GetOrderString(Me.Order, False)
@@ -85,10 +86,10 @@ Namespace MPBF.SQL
             If Not (Me.m_Disposed) Then
                 Me.m_Disposed = True
                 Try
-                    ItemsSelect3.Close()
+                    If ItemsSelect3 IsNot Nothing Then ItemsSelect3.Close()
                 Finally
                     Try
-                        Me.connDefault.Close()
+                        If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                     Finally
                         Me.Cleanup()
                     End Try
@@ -168,7 +169,7 @@ Namespace MPBF.SQL
 
         Protected Overloads Sub Cleanup()
 
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
         End Sub
 

@@ -53,6 +53,7 @@ Public Class dpAppointmentRemindersAllDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' The order strings are rebuilt here, so Order changes made after construction still apply
         ' on Open.
@@ -95,10 +96,10 @@ Public Class dpAppointmentRemindersAllDataReader
             ' The nested Finally blocks still close the connection and dispose the store if
             ' closing the reader throws.
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -194,7 +195,7 @@ Public Class dpAppointmentRemindersAllDataReader
         GetAttributeName = attributeNames(attribute)
     End Function
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

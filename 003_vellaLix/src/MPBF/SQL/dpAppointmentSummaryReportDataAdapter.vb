@@ -437,7 +437,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
 			         IdpAppointmentSummaryReportDataAdapter.Fill
 
     ' The typed set is handed to the overload that reuses the stored date parameters.
-    dpAppointmentSummaryReportSet = dataSet
+    dpAppointmentSummaryReportSet = TryCast(dataSet, dpAppointmentSummaryReportDataSet)
      
     ' uses assignment test instead of TypeOf (a little bit faster)
     If Not dpAppointmentSummaryReportSet Is Nothing Then
@@ -460,7 +460,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
       							startRow As Integer, maxRows As Integer  _
       				) As Integer Implements IdpAppointmentSummaryReportDataAdapter.FillPage
 
-    dpAppointmentSummaryReportSet = dataSet
+    dpAppointmentSummaryReportSet = TryCast(dataSet, dpAppointmentSummaryReportDataSet)
 
     ' uses assignment test instead of TypeOf (a little bit faster)
     If Not dpAppointmentSummaryReportSet Is Nothing Then

@@ -76,6 +76,7 @@ Public Class dpAppointmentSummaryReportDataReader
     ''' construction still takes effect. A new DataStore is also created for each call.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -120,10 +121,10 @@ Public Class dpAppointmentSummaryReportDataReader
         If (Not (m_Disposed)) Then
             m_Disposed = True
             Try 
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try 
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -189,7 +190,7 @@ Public Class dpAppointmentSummaryReportDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -183,8 +183,8 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -193,7 +193,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpAppointmentsByPractitionerDateDataAdapter.Fill
-        Me.dpAppointmentsByPractitionerDateSet = CType(dataSet, dpAppointmentsByPractitionerDateDataSet)
+        Me.dpAppointmentsByPractitionerDateSet = TryCast(dataSet, dpAppointmentsByPractitionerDateDataSet)
         If (Not (Me.dpAppointmentsByPractitionerDateSet) Is Nothing) Then
             ' The argument's static type is the typed dataset, so this calls the typed overload,
             ' not this method.
@@ -207,7 +207,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         End If
     End Function
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
-        Me.dpAppointmentsByPractitionerDateSet = CType(dataSet, dpAppointmentsByPractitionerDateDataSet)
+        Me.dpAppointmentsByPractitionerDateSet = TryCast(dataSet, dpAppointmentsByPractitionerDateDataSet)
         If (Not (Me.dpAppointmentsByPractitionerDateSet) Is Nothing) Then
             Return FillPage(Me.dpAppointmentsByPractitionerDateSet, startRow, maxRows)
         Else

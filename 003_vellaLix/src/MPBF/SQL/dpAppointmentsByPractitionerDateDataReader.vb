@@ -77,6 +77,7 @@ Public Class dpAppointmentsByPractitionerDateDataReader
     
     'Initialization code when opening Reader
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Order strings are rebuilt on every Open, so changes to Order made after construction
         ' still apply.
@@ -154,10 +155,10 @@ Public Class dpAppointmentsByPractitionerDateDataReader
             ' The nested Finally blocks still close the connection and dispose the store if
             ' closing the reader throws.
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -201,7 +202,7 @@ Public Class dpAppointmentsByPractitionerDateDataReader
     Dim cmAppointmentsSelect3 As ReadWriteCommand
     Dim AppointmentsSelect3 As IDataReader
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     
     Private Sub Initialize()

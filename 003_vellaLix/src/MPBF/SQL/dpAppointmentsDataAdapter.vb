@@ -197,8 +197,8 @@ Public Class dpAppointmentsDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -239,11 +239,10 @@ Public Class dpAppointmentsDataAdapter
     Private Sub SetFillParameters(ByVal startDate As DateTime, ByVal endDate As DateTime)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-
-            fillDataParameters(0).Value = startDate
-            fillDataParameters(1).Value = endDate
-
         End If
+
+        fillDataParameters(0).Value = startDate
+        fillDataParameters(1).Value = endDate
     End Sub
 
     ''' <summary>

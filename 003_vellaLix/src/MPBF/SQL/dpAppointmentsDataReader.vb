@@ -130,6 +130,7 @@ Public Class dpAppointmentsDataReader
 
 	Private Sub init_reader()
 
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 
 		' The order strings are rebuilt on each Open, so changes made to Order after construction
@@ -269,10 +270,10 @@ Public Class dpAppointmentsDataReader
 		m_Disposed = True
 
 		Try
-			AppointmentsSelect3.Close()
+			If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				Cleanup()
 			End Try
@@ -341,7 +342,7 @@ Public Class dpAppointmentsDataReader
 
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

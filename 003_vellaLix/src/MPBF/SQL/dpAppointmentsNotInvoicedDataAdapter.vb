@@ -222,7 +222,7 @@ Implements System.Data.IDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpAppointmentsNotInvoicedDataAdapter.Fill
-        Me.dpAppointmentsNotInvoicedSet = dataSet
+        Me.dpAppointmentsNotInvoicedSet = TryCast(dataSet, dpAppointmentsNotInvoicedDataSet)
         If Not (Me.dpAppointmentsNotInvoicedSet Is Nothing) Then
             Fill = Fill(Me.dpAppointmentsNotInvoicedSet)
         Else
@@ -234,7 +234,7 @@ Implements System.Data.IDataAdapter
     End Function
 
     Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
-        Me.dpAppointmentsNotInvoicedSet = dataSet
+        Me.dpAppointmentsNotInvoicedSet = TryCast(dataSet, dpAppointmentsNotInvoicedDataSet)
         If Not (Me.dpAppointmentsNotInvoicedSet Is Nothing) Then
             FillPage = FillPage(Me.dpAppointmentsNotInvoicedSet, startRow, maxRows)
         Else

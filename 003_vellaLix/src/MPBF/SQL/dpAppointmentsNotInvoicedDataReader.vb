@@ -69,6 +69,7 @@ Namespace MPBF.SQL
 		
 		Private Sub init_reader()
 			
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			
 			' Recomputed here so Order changes made after construction take effect on Open.
@@ -116,10 +117,10 @@ Namespace MPBF.SQL
 				' Nested Finally blocks still close the connection and dispose the data store when
 				' an earlier close throws.
 				Try
-					AppointmentsSelect3.Close()
+					If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -200,7 +201,7 @@ Namespace MPBF.SQL
 		
 		Protected Sub Cleanup()
 			
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 			
 		End Sub
 		

@@ -209,8 +209,8 @@ Public Class dpClientAddressExportDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
         ' Implemented to keep the erp.net framework happy.
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update
@@ -236,9 +236,9 @@ Public Class dpClientAddressExportDataAdapter
     Private Sub SetFillParameters(ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = clientEntryTypeID
-            fillDataParameters(1).Value = addressTypeGUID
         End If
+        fillDataParameters(0).Value = clientEntryTypeID
+        fillDataParameters(1).Value = addressTypeGUID
     End Sub
     <CLSCompliantAttribute(False)> _
     Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer Implements IdpClientAddressExportDataAdapter.Fill
@@ -324,7 +324,7 @@ Public Class dpClientAddressExportDataAdapter
     End Function
     <CLSCompliantAttribute(False)> _
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IdpClientAddressExportDataAdapter.Fill
-        dpClientAddressExportSet = CType(dataSet, dpClientAddressExportDataSet)
+        dpClientAddressExportSet = TryCast(dataSet, dpClientAddressExportDataSet)
         Dim dataSetClientEntryTypeIDFound = (Not dpClientAddressExportSet Is Nothing)
 
         If dataSetClientEntryTypeIDFound Then
@@ -338,7 +338,7 @@ Public Class dpClientAddressExportDataAdapter
     End Function
     <CLSCompliantAttribute(False)> _
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
-        dpClientAddressExportSet = CType(dataSet, dpClientAddressExportDataSet)
+        dpClientAddressExportSet = TryCast(dataSet, dpClientAddressExportDataSet)
         Dim dataSetClientEntryTypeIDFound = (Not dpClientAddressExportSet Is Nothing)
 
         If dataSetClientEntryTypeIDFound Then

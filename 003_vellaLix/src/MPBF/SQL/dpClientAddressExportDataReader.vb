@@ -62,6 +62,7 @@ Public Class dpClientAddressExportDataReader
     ''' construction apply to the next Open. Each Open gets a new DataStore.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, TRUE)
         reverseOrderString = GetOrderString(Order, FALSE)
@@ -161,10 +162,10 @@ Public Class dpClientAddressExportDataReader
         If m_Disposed = False Then
             m_Disposed = True
             Try
-                AddressSelect3.Close ()
+                If AddressSelect3 IsNot Nothing Then AddressSelect3.Close ()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -239,7 +240,7 @@ Public Class dpClientAddressExportDataReader
     End Function
 
   Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   Private Sub Initialize()
     m_Disposed = False

@@ -164,8 +164,8 @@ Public Class dpClientAppointmentsDataAdapter
     'Normally you would need to be more specific if not filling all
     'tables or using more complex schema operations. There is usually
     'one table for each DAO.
-    Dim aReturnTables(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(aReturnTables, dataSet.Tables.Count)
+    Dim aReturnTables(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(aReturnTables, 0)
     Return aReturnTables
   End Function
 

@@ -38,6 +38,7 @@ Namespace MPBF.SQL
 #Region " Access methods "
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Order strings are rebuilt on each Open, so changes to Order after construction take
@@ -89,12 +90,12 @@ Namespace MPBF.SQL
         ' The flag is set first so a repeated Dispose or Close does nothing.
         m_Disposed = True
         Try
-          AppointmentsSelect3.Close()
+          If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
         Finally
           ' The nested Finally blocks still close the connection and dispose the DataStore when
           ' closing the reader throws.
           Try
-              connDefault.Close()
+              If connDefault IsNot Nothing Then connDefault.Close()
           Finally
            Cleanup()
           End Try
@@ -224,7 +225,7 @@ Namespace MPBF.SQL
 
 #Region " Cleanup other resources - generated "
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

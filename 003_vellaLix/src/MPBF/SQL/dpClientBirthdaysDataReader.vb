@@ -93,6 +93,7 @@ Namespace MPBF.SQL
     ''' after Dispose.
     ''' </summary>
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Initialize()
       orderString = GetOrderString(Order, True)
       reverseOrderString = GetOrderString(Order, False)
@@ -164,10 +165,10 @@ Namespace MPBF.SQL
         ' Nested Finally blocks close the connection and dispose the DataStore even if closing the
         ' reader throws.
         Try
-          ClientSelect3.Close()
+          If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
         Finally
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
             Cleanup()
           End Try
@@ -226,7 +227,7 @@ Namespace MPBF.SQL
     End Function
 
     Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -146,8 +146,8 @@ Public Class dpClientContactsDataAdapter
   End Property
 
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim tables(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+    Dim tables(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(tables, 0)
     FillSchema = tables
   End Function
 

@@ -68,6 +68,7 @@ Public Class dpClientContactsDataReader
 
     Private Sub init_reader()
 
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' The order is rebuilt on every Open, so changes made to Order after construction still
         ' apply.
@@ -109,12 +110,12 @@ Public Class dpClientContactsDataReader
             ' The flag is set first, so a repeated call does nothing.
             m_Disposed = True
             Try
-                ContactsSelect3.Close()
+                If ContactsSelect3 IsNot Nothing Then ContactsSelect3.Close()
             Finally
                 ' The nested Finally blocks close the connection and dispose the data store even
                 ' if the step before them throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -214,7 +215,7 @@ Public Class dpClientContactsDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

@@ -75,9 +75,9 @@ Public Class dpClientInvoicesDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataset As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim values(dataset.Tables.Count) As DataTable
+		Dim values(dataset.Tables.Count - 1) As DataTable
 
-		dataset.Tables.CopyTo(values, dataset.Tables.Count)
+		dataset.Tables.CopyTo(values, 0)
 		Return values
 	End Function
 	''' <summary>
@@ -221,19 +221,17 @@ Public Class dpClientInvoicesDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are assigned only by the call that creates the array. Once the array exists, later
-	''' calls leave the stored values as they were.
+	''' The array is created on the first call, and every call assigns its values.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32)
 
 		If (fillDataParameters Is Nothing) Then
 
 			GetFillParameters()
-
-			fillDataParameters(0).Value = clientGUID
-			fillDataParameters(1).Value = gLTransactionTypeID
-
 		End If
+
+		fillDataParameters(0).Value = clientGUID
+		fillDataParameters(1).Value = gLTransactionTypeID
 
 	End Sub
 
@@ -280,7 +278,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientInvoicesDataAdapter.Fill
 		
-		dpClientInvoicesSet = CType(dataSet, dpClientInvoicesDataSet)
+		dpClientInvoicesSet = TryCast(dataSet, dpClientInvoicesDataSet)
 
 		If Not dpClientInvoicesSet Is Nothing Then
 			Return Fill(dpClientInvoicesSet)
@@ -296,7 +294,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 		
-		dpClientInvoicesSet = CType(dataSet, dpClientInvoicesDataSet)
+		dpClientInvoicesSet = TryCast(dataSet, dpClientInvoicesDataSet)
 
 		If Not dpClientInvoicesSet Is Nothing Then
 			Return FillPage(dpClientInvoicesSet, startRow, maxRows)

@@ -313,8 +313,8 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
             Dim tmpDT As DataTable()
-            ReDim tmpDT(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(tmpDT, dataSet.Tables.Count)
+            ReDim tmpDT(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(tmpDT, 0)
             Return tmpDT
         End Function
 
@@ -357,8 +357,8 @@ Namespace MPBF.SQL
 
             If fillDataParameters Is Nothing Then
                 Me.GetFillParameters()
-                fillDataParameters(0).Value = clientGUID
             End If
+            fillDataParameters(0).Value = clientGUID
         End Sub
 
 #End Region

@@ -204,8 +204,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements  _
                 System.Data.IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             FillSchema = dataTables
         End Function
 
@@ -253,11 +253,11 @@ Namespace MPBF.SQL
 
             If Me.fillDataParameters Is Nothing Then
                 Me.GetFillParameters()
-                fillDataParameters(0).Value = clientEntryTypeID
-                fillDataParameters(1).Value = clientPractitionerID
-                fillDataParameters(2).Value = includeInactiveClients
-                fillDataParameters(3).Value = clientAndThirdParty
             End If
+            fillDataParameters(0).Value = clientEntryTypeID
+            fillDataParameters(1).Value = clientPractitionerID
+            fillDataParameters(2).Value = includeInactiveClients
+            fillDataParameters(3).Value = clientAndThirdParty
         End Sub
 
 

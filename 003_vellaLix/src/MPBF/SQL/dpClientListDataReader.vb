@@ -19,6 +19,7 @@ Public Class dpClientListDataReader
     End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		orderString = dpClientListDataReader.GetOrderString(Order, True)
 		reverseOrderString = dpClientListDataReader.GetOrderString(Order, False)
@@ -150,9 +151,9 @@ Public Class dpClientListDataReader
 			m_Disposed = True
 			Try
 				Try
-					ClientSelect3.Close()
+					If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
 				Finally
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				End Try
 			Finally
 				Cleanup()
@@ -198,7 +199,7 @@ Public Class dpClientListDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -49,6 +49,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Call Initialize()
             ' Recomputed here so changes made to Order after construction apply to the next Open.
             orderString = GetOrderString(Order, True)
@@ -92,10 +93,10 @@ Namespace MPBF.SQL
                 ' Nested Finally blocks make the connection close and the DataStore disposal run
                 ' even if an earlier close throws.
                 Try
-                    ReferralSelect3.Close()
+                    If ReferralSelect3 IsNot Nothing Then ReferralSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Call Cleanup()
                     End Try
@@ -161,7 +162,7 @@ Namespace MPBF.SQL
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -93,8 +93,8 @@ Public Class dpClientSearchDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-        Dim list(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(list, dataSet.Tables.Count)
+        Dim list(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(list, 0)
         Return list
     End Function
 

@@ -43,6 +43,7 @@ Public Class dpClientSearchDataReader
 
     Private Sub init_reader()
 
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Recomputed here so that an Order set after construction takes effect. An empty list adds
         ' no ORDER BY, and a Nothing list throws.
@@ -107,10 +108,10 @@ Public Class dpClientSearchDataReader
         ' The nested Finally blocks still close the connection and dispose the store if closing
         ' the reader throws.
         Try
-            PhoneSelect3.Close()
+            If PhoneSelect3 IsNot Nothing Then PhoneSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -204,7 +205,7 @@ Public Class dpClientSearchDataReader
     End Function
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
     Private Sub Initialize()

@@ -84,8 +84,8 @@ Public Class dpConsultationItemsDataAdapter
     ' Description: Retrieves the table schema based on the selected schemaType
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, _
                         ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 

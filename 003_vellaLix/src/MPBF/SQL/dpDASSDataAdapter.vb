@@ -79,6 +79,7 @@ Public Class dpConsultationItemsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -101,10 +102,10 @@ Public Class dpConsultationItemsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ItemsSelect3.Close()
+                If ItemsSelect3 IsNot Nothing Then ItemsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -166,7 +167,7 @@ Public Class dpConsultationItemsDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False
@@ -346,8 +347,8 @@ Public Class dpDASSDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -370,8 +371,8 @@ Public Class dpDASSDataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As Guid)
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
-            fillDataParameters(0).Value = clientGUID
         End If
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDASSDataAdapter.Fill

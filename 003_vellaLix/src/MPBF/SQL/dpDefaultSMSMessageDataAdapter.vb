@@ -134,8 +134,8 @@ Public Class dpDefaultSMSMessageDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-        Dim finalConsolidatedArray(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(finalConsolidatedArray, dataSet.Tables.Count)
+        Dim finalConsolidatedArray(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(finalConsolidatedArray, 0)
 
         Return finalConsolidatedArray ' return the array
     End Function

@@ -21,6 +21,7 @@ Public Class dpDefaultSMSMessageDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -54,11 +55,11 @@ Public Class dpDefaultSMSMessageDataReader
             m_Disposed = True
 
             Try
-                TemplatesSelect3.Close()
+                If TemplatesSelect3 IsNot Nothing Then TemplatesSelect3.Close()
             Finally
                 Try
                     ' Close database connection
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
 
@@ -138,7 +139,7 @@ Public Class dpDefaultSMSMessageDataReader
     Private m_Disposed As Boolean
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

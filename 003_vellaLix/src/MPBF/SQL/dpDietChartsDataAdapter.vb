@@ -239,8 +239,8 @@ Public Class dpDietChartsDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -271,8 +271,8 @@ Public Class dpDietChartsDataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = clientGUID
         End If
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDietChartsDataAdapter.Fill

@@ -291,10 +291,10 @@ Public Class dpGLSearchDataAdapter
         ' before either of them.
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = gLTransactionTypeID
-            fillDataParameters(1).Value = gLID
-            fillDataParameters(2).Value = gLGUID
         End If
+        fillDataParameters(0).Value = gLTransactionTypeID
+        fillDataParameters(1).Value = gLID
+        fillDataParameters(2).Value = gLGUID
     End Sub
 
 
@@ -431,9 +431,8 @@ Public Class dpGLSearchDataAdapter
     ''' load methods instead of calling this method directly.
     ''' </remarks>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpGLSearchDataAdapter.Fill
-        ' With Option Strict Off the DataSet is assigned to the typed field by an implicit cast,
-        ' so a DataSet of any other type throws InvalidCastException here.
-        dpGLSearchSet = dataSet
+        ' A DataSet of any other type is filled through a new dpGLSearchDataSet and merged.
+        dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
         If (Not dpGLSearchSet Is Nothing) Then
             Return Fill(dpGLSearchSet)
         Else
@@ -460,7 +459,7 @@ Public Class dpGLSearchDataAdapter
     ''' load menthods instead of calling this method directly.
     ''' </remarks>
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
-        dpGLSearchSet = dataSet
+        dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
         If (Not dpGLSearchSet Is Nothing) Then
             Return FillPage(dpGLSearchSet, startRow, maxRows)
         Else

@@ -27,6 +27,7 @@ Public Class dpHonosDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -60,10 +61,10 @@ Public Class dpHonosDataReader
         If m_Disposed Then Return
         m_Disposed = True
         Try
-            ConsultationSelect3.Close()
+            If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -143,7 +144,7 @@ Public Class dpHonosDataReader
         GetAttributeName = attributeNames(attribute)
     End Function
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         '' Reset the Disposed flag

@@ -112,8 +112,8 @@ Public Class dpInvoiceListDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim Tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(Tables, dataSet.Tables.Count)
+        Dim Tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(Tables, 0)
         Return Tables
     End Function
 
@@ -141,7 +141,7 @@ Public Class dpInvoiceListDataAdapter
     ''' callers must read the row count from the table.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpInvoiceListDataAdapter.Fill
-        dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
+        dpInvoiceListSet = TryCast(dataSet, dpInvoiceListDataSet)
 
         If (Not dpInvoiceListSet Is Nothing) Then
             Return Fill(dpInvoiceListSet)
@@ -153,7 +153,7 @@ Public Class dpInvoiceListDataAdapter
         End If
     End Function
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpInvoiceListDataAdapter.FillPage
-        dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
+        dpInvoiceListSet = TryCast(dataSet, dpInvoiceListDataSet)
 
         If (Not dpInvoiceListSet Is Nothing) Then
             Return FillPage(dpInvoiceListSet, startRow, maxRows)

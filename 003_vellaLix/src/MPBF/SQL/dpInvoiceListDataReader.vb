@@ -27,6 +27,7 @@ Public Class dpInvoiceListDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -53,10 +54,10 @@ Public Class dpInvoiceListDataReader
         If m_Disposed Then Return
         m_Disposed = True
         Try
-            GeneralLedgerSelect3.Close()
+            If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -134,7 +135,7 @@ Public Class dpInvoiceListDataReader
         GetAttributeName = attributeNames(attribute)
     End Function
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         '' Reset the Disposed flag

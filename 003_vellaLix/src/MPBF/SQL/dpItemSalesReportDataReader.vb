@@ -34,6 +34,7 @@ Public Sub New()
 End Sub
 
 Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     ' Reset order strings in case they have been modified
     orderString = GetOrderString(Order, True)
@@ -77,10 +78,10 @@ Public Sub Dispose() Implements IDisposable.Dispose
         ' The nested Finally blocks still close the connection and dispose the store if closing
         ' the reader throws.
         Try
-            InvoicesItemsSelect3.Close()
+            If InvoicesItemsSelect3 IsNot Nothing Then InvoicesItemsSelect3.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -151,7 +152,7 @@ Public Shared Function GetAttributeName(attribute As vellaLix.MPBF.SQL.dpItemSal
     Return attributeNames(attribute)
 End Function
 Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 
 Private Sub Initialize()

@@ -204,8 +204,8 @@ Public Class dpNotesDataAdapter
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-		Dim resultSchema As System.Data.DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(resultSchema, dataSet.Tables.Count)
+		Dim resultSchema As System.Data.DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(resultSchema, 0)
 
 		Return (resultSchema)
 
@@ -248,15 +248,14 @@ Public Class dpNotesDataAdapter
 
 	Private Sub SetFillParameters(ByVal userID As Integer, ByVal sendToUserID As Integer, ByVal noteDate As Date)
 
-		' Update the filter parameter if it has no value assigned yet
+		' Update the filter parameters
 		If (fillDataParameters Is Nothing) Then
 
 			GetFillParameters()
-			fillDataParameters(0).Value = userID
-			fillDataParameters(1).Value = sendToUserID
-			fillDataParameters(2).Value = noteDate
-
 		End If
+		fillDataParameters(0).Value = userID
+		fillDataParameters(1).Value = sendToUserID
+		fillDataParameters(2).Value = noteDate
 
 	End Sub
 
@@ -387,7 +386,7 @@ Public Class dpNotesDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpNotesDataAdapter.Fill
 
-		dpNotesSet = dataSet
+		dpNotesSet = TryCast(dataSet, NotesDataSet)
 
 		If (Not (dpNotesSet Is Nothing)) Then
 
@@ -409,7 +408,7 @@ Public Class dpNotesDataAdapter
 
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
 
-		dpNotesSet = dataSet
+		dpNotesSet = TryCast(dataSet, NotesDataSet)
 
 		If (Not (dpNotesSet Is Nothing)) Then
 

@@ -41,6 +41,7 @@ Public Class dpNotesDataReader
 
     Private Sub init_reader()
 
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Recomputed on each Open so that changes to Order made after construction take effect.
@@ -103,10 +104,10 @@ Public Class dpNotesDataReader
         If Not Me.m_Disposed Then
             Me.m_Disposed = True
             Try
-                Me.NotesSelect3.Close()
+                If Me.NotesSelect3 IsNot Nothing Then Me.NotesSelect3.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -234,7 +235,7 @@ Public Class dpNotesDataReader
 
     Protected Sub Cleanup()
 
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
 
     End Sub
 

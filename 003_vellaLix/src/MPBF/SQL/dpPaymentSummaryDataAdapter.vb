@@ -271,8 +271,8 @@ Namespace MPBF.SQL
 
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim retValue(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(retValue, dataSet.Tables.Count)
+            Dim retValue(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(retValue, 0)
             Return retValue
         End Function
 
@@ -317,11 +317,11 @@ Namespace MPBF.SQL
         Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean)
             If (Me.fillDataParameters Is Nothing) Then
                 Me.GetFillParameters()
-                Me.fillDataParameters(0).Value = startDate
-                Me.fillDataParameters(1).Value = endDate
-                Me.fillDataParameters(2).Value = bankedPayments
-                Me.fillDataParameters(3).Value = allPayments
             End If
+            Me.fillDataParameters(0).Value = startDate
+            Me.fillDataParameters(1).Value = endDate
+            Me.fillDataParameters(2).Value = bankedPayments
+            Me.fillDataParameters(3).Value = allPayments
         End Sub
 
         Public Overridable Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
@@ -413,7 +413,7 @@ Namespace MPBF.SQL
 
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpPaymentSummaryDataAdapter.Fill
-            Me.dpPaymentSummarySet = DirectCast(dataSet, GeneralLedgerDataSet)
+            Me.dpPaymentSummarySet = TryCast(dataSet, GeneralLedgerDataSet)
             If (Not (Me.dpPaymentSummarySet) Is Nothing) Then
                 Return Me.Fill(Me.dpPaymentSummarySet)
             Else
@@ -426,7 +426,7 @@ Namespace MPBF.SQL
 
 
         Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
-            Me.dpPaymentSummarySet = DirectCast(dataSet, GeneralLedgerDataSet)
+            Me.dpPaymentSummarySet = TryCast(dataSet, GeneralLedgerDataSet)
             If (Not (Me.dpPaymentSummarySet) Is Nothing) Then
                 Return Me.FillPage(Me.dpPaymentSummarySet, startRow, maxRows)
             Else

@@ -45,6 +45,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' The order strings are rebuilt here, so changes to Order made before Open take
             ' effect.
@@ -107,10 +108,10 @@ Namespace MPBF.SQL
             If Not (m_Disposed) Then
                 m_Disposed = True
                 Try
-                    GeneralLedgerSelect3.Close()
+                    If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -208,7 +209,7 @@ Namespace MPBF.SQL
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -160,8 +160,8 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -184,12 +184,10 @@ Namespace MPBF.SQL
         End Function
 
         Private Sub SetFillParameters(ByVal enabledUsersOnly As Boolean)
-            ' The flag is stored only when the array is first created here. Once it exists, later
-            ' calls leave the stored value unchanged.
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = enabledUsersOnly
             End If
+            fillDataParameters(0).Value = enabledUsersOnly
         End Sub
 
         Public Overridable Function Fill(ByVal dataSet As dpPractitionerListDataSet, _
@@ -293,7 +291,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IdpPractitionerListDataAdapter.Fill, System.Data.IDataAdapter.Fill
-            dpPractitionerListSet = dataSet
+            dpPractitionerListSet = TryCast(dataSet, dpPractitionerListDataSet)
             If Not dpPractitionerListSet Is Nothing Then
                 Return Fill(dpPractitionerListSet)
             Else
@@ -305,7 +303,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
-            dpPractitionerListSet = dataSet
+            dpPractitionerListSet = TryCast(dataSet, dpPractitionerListDataSet)
             If Not dpPractitionerListSet Is Nothing Then
                 Return FillPage(dpPractitionerListSet, startRow, maxRows)
             Else

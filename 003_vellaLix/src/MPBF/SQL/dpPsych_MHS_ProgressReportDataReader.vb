@@ -50,6 +50,7 @@ Implements IDisposable
         reverseOrderString = GetOrderString(Order, False)
     End Sub
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -88,10 +89,10 @@ Implements IDisposable
             ' The nested Finally blocks still close the connection and run Cleanup if closing the
             ' reader throws.
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -191,7 +192,7 @@ Implements IDisposable
     Private AppointmentsSelect3 As System.Data.IDataReader
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

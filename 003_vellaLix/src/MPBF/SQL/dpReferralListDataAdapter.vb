@@ -252,9 +252,9 @@ Namespace MPBF.SQL
         Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = startDate
-                fillDataParameters(1).Value = endDate
             End If
+            fillDataParameters(0).Value = startDate
+            fillDataParameters(1).Value = endDate
         End Sub
 
         ''' <summary>
@@ -367,11 +367,11 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Under Option Strict Off, the assignment narrows DataSet to dpReferralListDataSet at run
-        ''' time. A data set of any other type throws InvalidCastException here.
+        ''' A data set of any other type than dpReferralListDataSet is filled through a new one and
+        ''' merged.
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpReferralListDataAdapter.Fill
-            dpReferralListSet = dataSet
+            dpReferralListSet = TryCast(dataSet, dpReferralListDataSet)
             If Not dpReferralListSet Is Nothing Then
                 Return Me.Fill(dpReferralListSet)
             Else
@@ -383,7 +383,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpReferralListDataAdapter.FillPage
-            dpReferralListSet = dataSet
+            dpReferralListSet = TryCast(dataSet, dpReferralListDataSet)
             If Not dpReferralListSet Is Nothing Then
                 Return Me.FillPage(dpReferralListSet, startRow, maxRows)
             Else

@@ -33,6 +33,7 @@ Public Class dpReferralListDataReader
     Private Shared attributeNames As String() = {"TM1.[ReferralGUID]", "TM1.[ClientGUID]", "TM1.[ReferrerGUID]", "T3.[ReferrerProviderID]", "TM1.[ReferralDetails]", "TM1.[ReferralReasonGUID]", "T2.[ReferralReason]", "TM1.[ReferralDate]", "TM1.[ReferralDurationMonths]", "TM1.[ReferralDurationNoOfVisits]", "TM1.[IsCurrentReferral]", "T3.[ReferralSourceGUID]", "T4.[ReferralSource]", "TM1.[EAPReferralNumber]", "TM1.[EAPReferralQtyUsed]", "TM1.[ReferralATAPSNo]", "TM1.[ReferralOrderNo]"}
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -65,10 +66,10 @@ Public Class dpReferralListDataReader
 
             Try
 
-                ReferralSelect3.Close()
+                If ReferralSelect3 IsNot Nothing Then ReferralSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -165,7 +166,7 @@ Public Class dpReferralListDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #Region " Help Major Functions "
     Private Sub Initialize()

@@ -251,8 +251,8 @@ Public Class dpSMSResultsDataAdapter
     ' Return an empty table.
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arrDt(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(arrDt, dataSet.Tables.Count)
+        Dim arrDt(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(arrDt, 0)
         Return arrDt
     End Function
 
@@ -447,8 +447,8 @@ Public Class dpSMSResultsDataAdapter
     ''' <remarks> Only fills the parent table. Does not fill child table</remarks>
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpSMSResultsDataAdapter.Fill
-        ' CType throws InvalidCastException for a DataSet that is not a ContactsDataSet.
-        dpSMSResultsSet = CType(dataSet, ContactsDataSet)
+        ' A DataSet that is not a ContactsDataSet is filled through a new one and merged.
+        dpSMSResultsSet = TryCast(dataSet, ContactsDataSet)
         If Not dpSMSResultsSet Is Nothing Then
             ' The variable is typed ContactsDataSet, so this call binds to the ContactsDataSet
             ' overload, not back to this method.
@@ -486,7 +486,7 @@ Public Class dpSMSResultsDataAdapter
     ''' be returned in the same order across different pages. 
     ''' </remarks>
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
-        dpSMSResultsSet = CType(dataSet, ContactsDataSet)
+        dpSMSResultsSet = TryCast(dataSet, ContactsDataSet)
         If Not dpSMSResultsSet Is Nothing Then
             Return FillPage(dpSMSResultsSet, startRow, maxRows)
         Else

@@ -128,8 +128,8 @@ Public Class dpSaleableItemsDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arr(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+        Dim arr(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(arr, 0)
         Return arr
     End Function
 

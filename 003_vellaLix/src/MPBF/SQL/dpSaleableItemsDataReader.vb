@@ -46,6 +46,7 @@ Public Class dpSaleableItemsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         Me.orderString = dpSaleableItemsDataReader.GetOrderString(Me.Order, True)
         Me.reverseOrderString = dpSaleableItemsDataReader.GetOrderString(Me.Order, False)
@@ -76,11 +77,11 @@ Public Class dpSaleableItemsDataReader
             Me.m_Disposed = True
             ' Release data reader object.
             Try
-                Me.ItemsSelect3.Close()
+                If Me.ItemsSelect3 IsNot Nothing Then Me.ItemsSelect3.Close()
             Finally
                 ' Release the connection object.
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -160,7 +161,7 @@ Public Class dpSaleableItemsDataReader
 #Region "Private Members"
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

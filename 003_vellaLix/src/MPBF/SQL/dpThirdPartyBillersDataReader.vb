@@ -41,6 +41,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' This is recomputed at each Open, so changes to Order made after construction still
             ' apply.
@@ -92,12 +93,12 @@ Namespace MPBF.SQL
                 m_Disposed = True
 
                 Try
-                    ClientSelect3.Close()
+                    If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
                 Finally
                     ' The nested Finally blocks still close the connection and dispose the store
                     ' if closing the reader throws.
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                         'objects with connection:
                     Finally
                         Cleanup()
@@ -217,7 +218,7 @@ Namespace MPBF.SQL
 
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
 

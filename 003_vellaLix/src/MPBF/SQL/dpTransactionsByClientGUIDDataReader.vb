@@ -33,6 +33,7 @@ Partial Public Class dpTransactionsByClientGUIDDataReader
 
         ' Prepare the dataReader
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Me.Initialize()
             Me.orderString  = GetOrderString(Order, True)
             Me.reverseOrderString  = GetOrderString(Order, False)
@@ -156,7 +157,7 @@ Partial Public Class dpTransactionsByClientGUIDDataReader
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()
@@ -172,10 +173,10 @@ Partial Public Class dpTransactionsByClientGUIDDataReader
             End If
             m_Disposed = True
             Try
-            GeneralLedgerSelect3.Close()
+            If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
             Finally
             Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
             Finally
             Cleanup()
             End Try

@@ -180,8 +180,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
             Dim tables As DataTable()
-            tables = New DataTable(dataSet.Tables.Count) {}
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            tables = New DataTable(dataSet.Tables.Count - 1) {}
+            dataSet.Tables.CopyTo(tables, 0)
             Return tables
         End Function
 
@@ -215,11 +215,11 @@ Namespace MPBF.SQL
         Private Sub SetFillParameters(ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType)
             If (fillDataParameters Is Nothing) Then
                 GetFillParameters()
-
-                fillDataParameters(0).Value = startDate
-                fillDataParameters(1).Value = endDate
-                fillDataParameters(2).Value = transactionTypeID
             End If
+
+            fillDataParameters(0).Value = startDate
+            fillDataParameters(1).Value = endDate
+            fillDataParameters(2).Value = transactionTypeID
         End Sub
 
         ''' <summary>

@@ -68,6 +68,7 @@ Public Class dpUserListDataReader
     ''' Each Open builds a new DataStore, which Cleanup later disposes.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = Me.GetOrderString(Me.Order, True)
         reverseOrderString = Me.GetOrderString(Me.Order, False)
@@ -137,10 +138,10 @@ Public Class dpUserListDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                UsersSelect3.Close()
+                If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -232,7 +233,7 @@ Public Class dpUserListDataReader
 
 #Region "declaration of Cleanup"
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

@@ -160,8 +160,8 @@ Public Class dpUserPasswordDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim newTables As System.Data.DataTable()
-        ReDim newTables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(newTables, dataSet.Tables.Count)
+        ReDim newTables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(newTables, 0)
         Return newTables
     End Function
 
@@ -196,9 +196,9 @@ Public Class dpUserPasswordDataAdapter
         If fillDataParameters Is Nothing Then
 
             Me.GetFillParameters()
-
-            fillDataParameters(0).Value = userID
         End If
+
+        fillDataParameters(0).Value = userID
 
     End Sub
 
@@ -295,11 +295,11 @@ Public Class dpUserPasswordDataAdapter
 
 
     ''' <summary>
-    ''' The DataSet must be a dpUserPasswordDataSet, or CType throws. The user ID comes from the
-    ''' stored fill parameter.
+    ''' A DataSet of another type is filled through a new dpUserPasswordDataSet and merged. The
+    ''' user ID comes from the stored fill parameter.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IdpUserPasswordDataAdapter.Fill
-        Me.dpUserPasswordSet = CType(dataSet, dpUserPasswordDataSet)
+        Me.dpUserPasswordSet = TryCast(dataSet, dpUserPasswordDataSet)
         If Not (Me.dpUserPasswordSet Is Nothing) Then
             Return Fill(Me.dpUserPasswordSet)
         Else
@@ -311,7 +311,7 @@ Public Class dpUserPasswordDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
-        Me.dpUserPasswordSet = CType(dataSet, dpUserPasswordDataSet)
+        Me.dpUserPasswordSet = TryCast(dataSet, dpUserPasswordDataSet)
         If Not (Me.dpUserPasswordSet Is Nothing) Then
             Return FillPage(Me.dpUserPasswordSet, startRow, maxRows)
         Else

@@ -40,6 +40,7 @@ Namespace MPBF.SQL
 #End Region
 #Region " Textual loop in template Common\SQL\DAL\dpDataReader.vm "
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' The order strings are rebuilt here so that an Order assigned after construction
             ' takes effect on the next Open.
@@ -82,10 +83,10 @@ Namespace MPBF.SQL
                 ' The nested Finally blocks still close the connection and dispose the data store
                 ' if closing the reader throws.
                 Try
-                    UsersSelect3.Close()
+                    If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -155,7 +156,7 @@ Namespace MPBF.SQL
             Return attributeNames(attribute)
         End Function
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
             'no connection
             'no callCount
         End Sub

@@ -22,6 +22,7 @@ Namespace MPBF.SQL
 		''' </summary>
 		Private Sub init_reader()
 
+			If dsDefault IsNot Nothing Then Dispose()
 			Me.Initialize()
 
             dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -73,11 +74,11 @@ Namespace MPBF.SQL
 				' The nested Finally blocks close the connection and dispose the store even if
 				' closing the reader throws.
 				Try
-                    AccessLevelsSelect5.Close()
+                    If AccessLevelsSelect5 IsNot Nothing Then AccessLevelsSelect5.Close()
 
 				Finally
 					Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
 
 					Finally
 						Cleanup()
@@ -94,7 +95,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 #End Region

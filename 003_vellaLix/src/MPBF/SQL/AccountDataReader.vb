@@ -28,6 +28,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			' This flag is cleared on every open, so each new reader can be disposed again.
@@ -71,10 +72,10 @@ Namespace MPBF.SQL
 				' The nested Finally blocks make the connection close and the data store dispose
 				' run even when closing the reader throws.
 				Try
-					AccountSelect5.Close()
+					If AccountSelect5 IsNot Nothing Then AccountSelect5.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -90,7 +91,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

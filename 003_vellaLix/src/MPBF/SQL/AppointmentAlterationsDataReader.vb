@@ -9,8 +9,7 @@ Imports Deklarit.Data.Sql
 Namespace MPBF.SQL
 ''' <summary>
 ''' Opens forward-only readers over the appointment change log, one query per filter. Each Open
-''' method replaces the fields that Dispose later closes, so dispose the current reader before
-''' opening another on the same instance.
+''' method first disposes the reader an earlier Open left on the same instance.
 ''' </summary>
 Public Class AppointmentAlterationsDataReader
     Implements IDisposable
@@ -38,6 +37,7 @@ Public Class AppointmentAlterationsDataReader
 		''' </summary>
 		Private Sub init_reader()
 
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 	                  
@@ -110,10 +110,10 @@ Public Class AppointmentAlterationsDataReader
 			If m_Disposed = False Then
 				m_Disposed = True
 				Try
-					AppointmentAlterationsSelect6.Close()
+					If AppointmentAlterationsSelect6 IsNot Nothing Then AppointmentAlterationsSelect6.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -128,7 +128,7 @@ Public Class AppointmentAlterationsDataReader
 
 		Protected Sub Cleanup()
 
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
 		End Sub
 

@@ -9,8 +9,8 @@ Imports Deklarit.Data.Sql
 Namespace MPBF.SQL
 ''' <summary>
 ''' Opens forward-only readers over appointments, joined to client, practitioner and item details,
-''' with one query per filter. Each Open method replaces the fields that Dispose later closes, so
-''' dispose the current reader before opening another on the same instance.
+''' with one query per filter. Each Open method first disposes the reader an earlier Open left on
+''' the same instance.
 ''' </summary>
 Public Class AppointmentsDataReader
     Implements IDisposable
@@ -41,6 +41,7 @@ Public Class AppointmentsDataReader
 		''' </summary>
 		Private Sub init_reader()
 
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 	                  
@@ -232,8 +233,8 @@ Public Class AppointmentsDataReader
 
 
 		''' <summary>
-		''' Expects an Open method to have run first, because it closes the reader and connection
-		''' set there. Calling it a second time does nothing until the next Open. The nested Finally
+		''' Closes the reader and connection an Open method set, if any. Calling it a second time
+		''' does nothing until the next Open. The nested Finally
 		''' blocks ensure the connection is closed and the store disposed even if closing the reader
 		''' throws.
 		''' </summary>
@@ -242,10 +243,10 @@ Public Class AppointmentsDataReader
 			If m_Disposed = False Then
 				m_Disposed = True
 				Try
-					AppointmentsSelect11.Close()
+					If AppointmentsSelect11 IsNot Nothing Then AppointmentsSelect11.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -263,7 +264,7 @@ Public Class AppointmentsDataReader
 
 		Protected Sub Cleanup()
 
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
 		End Sub
 

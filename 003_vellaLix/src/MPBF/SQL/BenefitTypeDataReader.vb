@@ -12,6 +12,7 @@ Public Class BenefitTypeDataReader
     Private BenefitTypeSelect5 As System.Data.IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -54,10 +55,10 @@ Public Class BenefitTypeDataReader
             ' still close the connection and dispose the store if an earlier close throws.
             m_Disposed = True
             Try
-                Me.BenefitTypeSelect5.Close()
+                If Me.BenefitTypeSelect5 IsNot Nothing Then Me.BenefitTypeSelect5.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -70,7 +71,7 @@ Public Class BenefitTypeDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -255,6 +255,7 @@ Partial Public Class AppointmentsDataAdapter
 
         ' This check runs before any transaction starts, so a null dataset never opens one.
         If AppointmentsSet Is Nothing Then
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 
@@ -283,9 +284,9 @@ Partial Public Class AppointmentsDataAdapter
                 End If
             Next
 
-            dataSet.AcceptChanges()
-
             connDefault.Commit()
+
+            dataSet.AcceptChanges()
         Catch ex As Exception
             connDefault.Rollback()
             Throw ex

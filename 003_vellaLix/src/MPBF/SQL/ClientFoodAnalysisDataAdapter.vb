@@ -135,8 +135,8 @@ Namespace MPBF.SQL
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim val As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count) {}
-			dataSet.Tables.CopyTo(val, dataSet.Tables.Count)
+			Dim val As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count - 1) {}
+			dataSet.Tables.CopyTo(val, 0)
 			Return val
 		End Function
 
@@ -163,9 +163,9 @@ Namespace MPBF.SQL
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As ClientFoodAnalysisDataSet) As Integer Implements IClientFoodAnalysisDataAdapter.Fill
 			' Once GetFillParameters has created the parameter array, this overload loads the
-			' single record whose GUID is in the first parameter's Value. Otherwise it loads the
-			' whole table.
-			If Not (Me.fillDataParameters Is Nothing) Then
+			' single record whose GUID is in the first parameter's Value. Otherwise, or with no Value
+			' set, it loads the whole table.
+			If Not (Me.fillDataParameters Is Nothing) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
 				Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString))
 			Else
 				Try
@@ -445,7 +445,7 @@ Namespace MPBF.SQL
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer
-			Me.ClientFoodAnalysisSet = CType(dataSet, ClientFoodAnalysisDataSet)
+			Me.ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
 			If Not (Me.ClientFoodAnalysisSet Is Nothing) Then
 				Return Me.Fill(Me.ClientFoodAnalysisSet)
 			Else
@@ -570,11 +570,11 @@ Namespace MPBF.SQL
 						End If
 					Next
 
-					' Runs before Commit. Rows become Unchanged only once every write has
+					Me.connDefault.Commit()
+
+					' Runs after Commit. Rows become Unchanged only once every write has
 					' succeeded.
 					dataSet.AcceptChanges()
-
-					Me.connDefault.Commit()
 				Catch ex As System.Exception
 
 					' Undoes all writes made by this call before the exception propagates.
@@ -588,6 +588,7 @@ Namespace MPBF.SQL
 			Else
 				' A Nothing dataset is rejected with no database work beyond opening the
 				' connection.
+				Me.Cleanup()
 				Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
 			End If
 			Return 0

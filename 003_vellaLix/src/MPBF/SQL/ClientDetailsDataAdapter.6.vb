@@ -65,6 +65,8 @@ Namespace MPBF.SQL
             End If
 
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNontConstrained
+            command.ErrorMask = command.ErrorMask Or ErrorMask.ForeignKey
+            command.ErrorMask = command.ErrorMask Or ErrorMask.DuplicateKey
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNulls
 
             command.SetParameterGuid(0, rowPhone("ClientGUID"))
@@ -118,6 +120,7 @@ Namespace MPBF.SQL
             End If
 
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNontConstrained
+            command.ErrorMask = command.ErrorMask Or ErrorMask.ForeignKey
 
             command.SetParameterGuid(0, rowPhone("ClientGUID"))
             command.SetParameter(1, rowPhone("PrimaryPhone"))
@@ -437,6 +440,8 @@ Namespace MPBF.SQL
             End If
 
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNontConstrained
+            command.ErrorMask = command.ErrorMask Or ErrorMask.ForeignKey
+            command.ErrorMask = command.ErrorMask Or ErrorMask.DuplicateKey
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNulls
 
             command.SetParameterGuid(0, rowAddress("ClientGUID"))
@@ -489,6 +494,7 @@ Namespace MPBF.SQL
             End If
 
             command.ErrorMask = command.ErrorMask Or ErrorMask.IgnoreNontConstrained
+            command.ErrorMask = command.ErrorMask Or ErrorMask.ForeignKey
 
             command.SetParameterGuid(0, rowAddress("ClientGUID"))
             command.SetParameter(1, rowAddress("AddressLine1"))

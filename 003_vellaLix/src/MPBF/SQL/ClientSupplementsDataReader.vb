@@ -8,9 +8,9 @@ Imports Deklarit.Data
 Namespace MPBF.SQL
 
 ''' <summary>
-''' Each Open method builds a new DataStore and connection and returns a reader over them. Only the
-''' most recent reader, connection and DataStore are released by Dispose, so open one reader per
-''' instance and call Close or Dispose before opening another.
+''' Each Open method builds a new DataStore and connection and returns a reader over them. It
+''' first releases the reader, connection and DataStore of an earlier Open, so one reader per
+''' instance is open at a time.
 ''' </summary>
 Public Class ClientSupplementsDataReader
 	Implements IDisposable
@@ -74,6 +74,7 @@ Public Class ClientSupplementsDataReader
 	#End Region
 	
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		' The connection string is read from Configuration on every Open, so a provider change
 		' applies to the next reader opened.
@@ -89,10 +90,10 @@ Public Class ClientSupplementsDataReader
 			' The nested Finally blocks make each later step run even if an earlier close throws.
 			' The DataStore is always disposed last.
 			Try
-				ClientSupplementsSelect7.Close()
+				If ClientSupplementsSelect7 IsNot Nothing Then ClientSupplementsSelect7.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -107,7 +108,7 @@ Public Class ClientSupplementsDataReader
 
 	'-- Dispose datastore
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

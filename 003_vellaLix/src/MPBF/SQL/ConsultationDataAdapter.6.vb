@@ -327,6 +327,7 @@ Namespace MPBF.SQL
             ' The Or adds NonExisting to the flags the command already carries instead of
             ' replacing them.
             cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.NonExisting
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
             ' The setters address parameters by position, not by name, so index n fills whatever
             ' the (n+1)th Add call created. The 277 slots run 0 to 14 for CNumeric1 to CNumeric15,
             ' 15 to 34 for CText1 to CText20, 35 to 44 for CBool1 to CBool10, 45 to 89 for CText21

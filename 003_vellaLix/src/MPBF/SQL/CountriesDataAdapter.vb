@@ -301,9 +301,9 @@ Public Class CountriesDataAdapter
     '*******************************************************************************
     Public Overridable Overloads Function Fill(ByVal dataSet As CountriesDataSet) As Integer Implements ICountriesDataAdapter.Fill
         'Check to see if we are doing a "Fill by primary key"
-        If Not fillDataParameters Is Nothing Then
-            ' The caller must set the parameter Value first. It is turned into text and parsed
-            ' back, so a Value of 7 becomes "7" and then 7.
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            ' A Value the caller set is turned into text and parsed back, so a Value of 7
+            ' becomes "7" and then 7. An unset Value loads every row.
             Fill(dataSet, System.Int32.Parse(fillDataParameters(0).Value.ToString()))
             Return 0
         End If
@@ -502,8 +502,8 @@ Public Class CountriesDataAdapter
                 ' AcceptChanges runs only after every row has been written. It removes deleted
                 ' rows and marks the rest unchanged. If any row fails, this line is not reached
                 ' and the changes stay pending.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 ' An exception occurred - rollback all the changes
                 connDefault.Rollback()
@@ -512,6 +512,7 @@ Public Class CountriesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(m_ResourceManager.GetString("nulldset"))
         End If
         Return 0

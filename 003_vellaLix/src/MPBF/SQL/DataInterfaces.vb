@@ -180,6 +180,7 @@ Public Class ConsultationDataReader
 
     ' Methods for selecting data 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' Force to call the Initialize method
         Initialize()
         ' Create DataStore 
@@ -193,8 +194,8 @@ Public Class ConsultationDataReader
 
     ''' <summary>
     ''' Returns every consultation row. Each Open call rebuilds the DataStore and resets the
-    ''' disposed flag, so an instance can be opened again after Dispose. It also replaces the
-    ''' reader, connection and DataStore fields, so Dispose acts only on those of the latest call.
+    ''' disposed flag, so an instance can be opened again after Dispose. It first releases the
+    ''' reader, connection and DataStore of an earlier call.
     ''' The query reads WITH (NOLOCK), so rows being written by open transactions can appear,
     ''' including changes that are later rolled back. The order is SQL Server's uniqueidentifier
     ''' order on ConsultationGUID, not the order of insertion.
@@ -291,8 +292,7 @@ Public Class ConsultationDataReader
     ' IDisposable
     Public Sub Dispose() Implements System.IDisposable.Dispose
         ' Dispose and Close may both be called, and the flag makes every call after the first do
-        ' nothing. It expects one of the Open methods to have run first, because that is where the
-        ' reader, connection and DataStore fields are set.
+        ' nothing. A reader, connection or DataStore field that no Open has set is skipped.
         If Not Me.m_Disposed Then
             ' The flag is set before anything is closed, so if one of the closes below throws, a
             ' later Dispose will not try them again.
@@ -302,14 +302,14 @@ Public Class ConsultationDataReader
             ' caller after the later steps have run.
             Try
                 ' Close the datareader.
-                ConsultationSelect6.Close()
+                If ConsultationSelect6 IsNot Nothing Then ConsultationSelect6.Close()
             Finally
                 ' The reader was opened with CommandBehavior.CloseConnection, so closing it
                 ' normally closes the connection as well. This close still runs when the reader
                 ' close failed.
                 Try
                     ' Close the connection. This will be returned to the pool
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     ' The DataStore is disposed last, after the reader and connection made from it
                     ' have been closed.
@@ -327,7 +327,7 @@ Public Class ConsultationDataReader
     ' Cleanup code is in separate sub, called by IDisposable
     Protected Sub Cleanup()
         ' DataStore is disposed 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ' Initialize the reader

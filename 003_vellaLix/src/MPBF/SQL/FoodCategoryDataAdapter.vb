@@ -129,8 +129,8 @@ Namespace MPBF.SQL
     Public Overridable Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer Implements IFoodCategoryDataAdapter.Fill
       ' Once GetFillParameters has been called, this overload loads only the row whose key is in
       ' the first parameter's Value. It throws FoodCategoryNotFoundException when there is no such
-      ' row, and the Value must be set before calling.
-      If Not fillDataParameters Is Nothing Then
+      ' row. An unset Value loads every row.
+      If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
         'users override the SelectCommand of this adapter
         Me.Fill(dataSet, fillDataParameters(0).Value.ToString)
       Else
@@ -388,8 +388,8 @@ Namespace MPBF.SQL
           Next
 
           'Clear the index recently made up by BO to fix the new object's index
-          dataSet.AcceptChanges()
           connDefault.Commit()
+          dataSet.AcceptChanges()
         Catch ex As Exception
           connDefault.Rollback()
           Throw ex
@@ -397,6 +397,7 @@ Namespace MPBF.SQL
           Me.Cleanup()
         End Try
       Else
+        Me.Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

@@ -316,8 +316,8 @@ Namespace MPBF.SQL
 #Region " Fill Methods "
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim tables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            Dim tables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(tables, 0)
             Return tables
         End Function
 
@@ -340,9 +340,9 @@ Namespace MPBF.SQL
 
         Public Overridable Function Fill(ByVal dataSet As FoodDataSet) As Integer Implements IFoodDataAdapter.Fill
             ' Once GetFillParameters has been called, Fill loads only the row whose FoodID is in
-            ' the first parameter's Value. That Value must be set first, because ToString is
-            ' called on it. An unknown FoodID throws FoodNotFoundException.
-            If Not (fillDataParameters Is Nothing) Then
+            ' the first parameter's Value; an unset Value loads every row. An unknown FoodID
+            ' throws FoodNotFoundException.
+            If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, fillDataParameters(0).Value.ToString())
             Else
                 Try
@@ -459,7 +459,7 @@ Namespace MPBF.SQL
 #Region " IDataAdapter implementation "
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IFoodDataAdapter.Fill
-            FoodSet = CType(dataSet, FoodDataSet)
+            FoodSet = TryCast(dataSet, FoodDataSet)
             If Not (FoodSet Is Nothing) Then
                 Return Fill(FoodSet)
             Else
@@ -569,8 +569,8 @@ Namespace MPBF.SQL
 
                     ' AcceptChanges runs only after every row has succeeded. On failure the
                     ' DataSet keeps its pending changes, so the same call can be repeated.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch e As Exception
                     connDefault.Rollback()
                     Throw e
@@ -578,6 +578,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resManager.GetString("nulldset"))
             End If
             Return 0

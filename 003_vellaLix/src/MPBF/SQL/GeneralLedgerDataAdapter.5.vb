@@ -70,6 +70,8 @@ Namespace MPBF.SQL
             ' throws on an optimistic concurrency error.
             cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ThrowOnNoRecordsAffected
             cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ThrowOnOptimisticConcurrencyError
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.DuplicateKey
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
             ' Indexes are positional, not by name. Each index has to match the order of the Add
             ' calls above, and the Add calls have to match the column order in the statement.
             cmd.SetParameterGuid(0, rowGeneralLedger("GLGUID"))
@@ -153,6 +155,7 @@ Namespace MPBF.SQL
             ' Update throws when no row has this GLGUID. Unlike insert, it does not add the
             ' concurrency flag to the mask.
             cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ThrowOnNoRecordsAffected
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
             cmd.SetParameter(0, rowGeneralLedger("InvoicePrinted"))
             cmd.SetParameter(1, rowGeneralLedger("InvoiceStatus"))
             cmd.SetParameterDate(2, rowGeneralLedger("GLTransactionDateTime"))
@@ -207,6 +210,7 @@ Namespace MPBF.SQL
             ' Deleting a GLGUID that is already gone throws instead of logging a delete that never
             ' happened.
             cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ThrowOnNoRecordsAffected
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
             cmd.SetParameterGuid(0, rowGeneralLedger("GLGUID"))
             cmd.ExecuteStmt()
 			' A foreign key failure on delete is turned into a specific exception naming the table

@@ -9,8 +9,8 @@ Imports System.Data.SqlTypes
 Namespace MPBF.SQL
 ''' <summary>
 ''' Opens general ledger rows, either all of them or filtered by one key, always ordered by GLGUID.
-''' Only the most recently opened reader and connection are held, so call Close before opening again
-''' on the same instance.
+''' Only the most recently opened reader and connection are held; opening again on the same
+''' instance closes the earlier ones first.
 ''' </summary>
 Public Class GeneralLedgerDataReader
 
@@ -31,6 +31,7 @@ Public Class GeneralLedgerDataReader
    Dim GeneralLedgerSelect11 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         ' Clears the disposed flag, so an instance that was closed can be disposed again after it
         ' is reopened.
@@ -214,10 +215,10 @@ Public Class GeneralLedgerDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                GeneralLedgerSelect11.Close()
+                If GeneralLedgerSelect11 IsNot Nothing Then GeneralLedgerSelect11.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -233,7 +234,7 @@ Public Class GeneralLedgerDataReader
     End Sub
     Protected Sub Cleanup()
         'release references
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     ''' <summary>
     ''' Called from init_reader on every open, so the flag reflects only the latest open.

@@ -10,8 +10,8 @@ Imports vxUserID=System.String
 Namespace MPBF.SQL
 
     ''' <summary>
-    ''' Use one instance per result set. Each Open call replaces the reader, connection and data
-    ''' store fields, so Dispose releases only those from the most recent call.
+    ''' Use one instance per result set. Each Open call first releases the reader, connection and
+    ''' data store of the previous call, so Dispose releases those of the most recent call.
     ''' </summary>
     Public Class GeneralLedgerPaymentDataReader
         Implements IDisposable
@@ -24,6 +24,7 @@ Namespace MPBF.SQL
         Private GeneralLedgerPaymentSelect8 As System.Data.IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' The connection string is read from configuration each time a reader is opened.
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler,
@@ -132,10 +133,10 @@ Namespace MPBF.SQL
             ' The nested Finally blocks make sure the connection close and the data store disposal
             ' still run if closing the reader throws.
             Try
-                GeneralLedgerPaymentSelect8.Close()
+                If GeneralLedgerPaymentSelect8 IsNot Nothing Then GeneralLedgerPaymentSelect8.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -147,7 +148,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -40,9 +40,11 @@ Namespace MPBF.SQL
             End If
 
             ' The insert masks both the ambiguous-columns and the invalid-column-value exceptions;
-            ' the update and delete mask only the first.
+            ' the update and delete mask only the first. Insert and update also flag foreign-key
+            ' errors, and insert duplicate keys, which are tested after the statement.
             cmInsert.ErrorMask = cmInsert.ErrorMask Or Deklarit.Data.ErrorMask.DisableDataToAmbiguousColumnsException
             cmInsert.ErrorMask = cmInsert.ErrorMask Or Deklarit.Data.ErrorMask.DisableInvalidColumnValueException
+            cmInsert.ErrorMask = cmInsert.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKeyError Or Deklarit.Data.ErrorMask.DuplicateKey
 
             ' Index n is the n-th parameter added above. A column added or moved has to change in
             ' both lists together.
@@ -112,6 +114,7 @@ Namespace MPBF.SQL
             End If
 
             cmUpdate.ErrorMask = cmUpdate.ErrorMask Or Deklarit.Data.ErrorMask.DisableDataToAmbiguousColumnsException
+            cmUpdate.ErrorMask = cmUpdate.ErrorMask Or Deklarit.Data.ErrorMask.ForeignKeyError
             ' Each index is the position of a parameter added above, so adding, removing or
             ' reordering a column means changing both lists together.
             cmUpdate.SetParameterGuid(0, Me.rowInvoicesItems.Item("GLGUID"))
@@ -275,9 +278,9 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Overloads Function Fill(ByVal dataSet As vellaLix.MPBF.InvoiceDetailsDataSet) As Integer Implements IInvoiceDetailsDataAdapter1.Fill
-            ' When fill parameters are set, the first one's value is parsed with New Guid(String),
+            ' When a fill parameter value is set, it is parsed with New Guid(String),
             ' so its text must be in a GUID format or a FormatException is raised.
-            If (Not Me.fillDataParameters Is Nothing) Then
+            If (Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing) Then
                 Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value.ToString()))
             Else
                 Try

@@ -35,6 +35,7 @@ Public Class InvoiceDetailsDataReader
 
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 
 		' Every open call builds its own datastore from Configuration.ConnectionString.
@@ -259,10 +260,10 @@ Public Class InvoiceDetailsDataReader
 			' Each release sits in its own Finally, so a failure closing the reader still closes
 			' the connection and disposes the datastore.
 			Try
-				GeneralLedgerSelect10.Close()
+				If GeneralLedgerSelect10 IsNot Nothing Then GeneralLedgerSelect10.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -279,7 +280,7 @@ Public Class InvoiceDetailsDataReader
 
 	' This method cleans up unmanaged resources.
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 #End Region

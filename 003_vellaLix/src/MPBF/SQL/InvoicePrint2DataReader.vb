@@ -65,6 +65,7 @@ Public Class InvoicePrint2DataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Rebuilt on every Open so changes made to Order after construction reach the query.
@@ -119,10 +120,10 @@ Public Class InvoicePrint2DataReader
             ' Nested Finally blocks make the connection close and DataStore disposal run even when
             ' closing the reader throws.
             Try
-                UsersSelect3.Close()
+                If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -235,7 +236,7 @@ Public Class InvoicePrint2DataReader
 
 #Region "Cleanup and initialize"
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub 'Cleanup
 
 

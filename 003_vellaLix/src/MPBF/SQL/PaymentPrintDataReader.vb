@@ -30,6 +30,7 @@ Public Class PaymentPrintDataReader
         reverseOrderString = GetOrderString(Me.Order, False)
     End Sub
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Sort strings are rebuilt on every Open, so an Order assigned after construction takes
         ' effect on the next Open.
@@ -90,12 +91,12 @@ Public Class PaymentPrintDataReader
             ' run if an earlier step throws.
             Try
                 '-- Close current select
-                GeneralLedgerSelect3.Close()
+                If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
             Finally
 
                 ' Close the connection
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -251,7 +252,7 @@ Public Class PaymentPrintDataReader
 #Region "Cleanup"
 
     Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 #Region "Initialize"

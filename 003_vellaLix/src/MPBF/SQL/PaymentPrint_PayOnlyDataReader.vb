@@ -50,6 +50,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' This is recomputed on every Open, so a change to Order made after construction takes
             ' effect.
@@ -98,12 +99,12 @@ Namespace MPBF.SQL
                 m_Disposed = True
                 ' Dispose of managed resources
                 Try
-                    GeneralLedgerSelect3.Close()
+                    If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
                 Finally
                     ' The nested Finally blocks still close the connection and dispose the
                     ' DataStore if the reader's Close throws.
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -178,7 +179,7 @@ Namespace MPBF.SQL
 
         Protected Sub Cleanup()
 
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
         Private Sub Initialize()
             'SelectCommands

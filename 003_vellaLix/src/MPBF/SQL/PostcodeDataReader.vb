@@ -20,6 +20,7 @@ Public Class PostcodeDataReader
     ''' the instance can be opened again after Dispose.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Call Initialize()
 
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -85,13 +86,13 @@ Public Class PostcodeDataReader
             m_Disposed = True
 
             Try
-                PostcodeSelect6.Close()
+                If PostcodeSelect6 IsNot Nothing Then PostcodeSelect6.Close()
 
             Finally
                 ' The nested Finally blocks still close the connection and dispose the data store
                 ' if closing the reader throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
 
                 Finally
                     Call Cleanup()
@@ -109,7 +110,7 @@ Public Class PostcodeDataReader
 
 #Region "Protected Methods"
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

@@ -15,6 +15,7 @@ Implements IDisposable
     Dim PractitionerTypesSelect5 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New DataStore(
@@ -59,8 +60,7 @@ Implements IDisposable
         Return PractitionerTypesSelect5
     End Function
     ''' <summary>
-    ''' Expects Open or OpenByPractitionerTypeID to have run first. The flag makes repeat calls do
-    ''' nothing.
+    ''' The flag makes repeat calls do nothing.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not m_Disposed Then
@@ -68,10 +68,10 @@ Implements IDisposable
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' closing the reader throws.
             Try
-                PractitionerTypesSelect5.Close()
+                If PractitionerTypesSelect5 IsNot Nothing Then PractitionerTypesSelect5.Close()
             Finally
                 Try
-                   connDefault.Close()
+                   If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                    Cleanup()
                 End Try
@@ -82,7 +82,7 @@ Implements IDisposable
         Dispose()
     End Sub
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False

@@ -28,10 +28,11 @@ Namespace MPBF.SQL
         #End Region
 
 		''' <summary>
-		''' Every Open method calls this first, so each call gets a new DataStore and a reset
-		''' m_Disposed flag. Dispose then releases only the objects from the latest Open.
+		''' Every Open method calls this first, so each call releases the objects of the previous
+		''' Open and gets a new DataStore and a reset m_Disposed flag.
 		''' </summary>
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			m_Disposed = False
@@ -118,10 +119,10 @@ Namespace MPBF.SQL
                 ' The nested Finally blocks make the connection close and the DataStore dispose
                 ' run even if closing the reader throws.
                 Try
-					ProviderDetailsSelect8.Close()
+					If ProviderDetailsSelect8 IsNot Nothing Then ProviderDetailsSelect8.Close()
                 Finally
                     Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -141,7 +142,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         #End Region

@@ -19,6 +19,7 @@ Namespace MPBF.SQL
 		Private ReferralSelect9 As IDataReader
 
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			' A new DataStore is created on every Open call and is disposed only in Cleanup.
 			dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -122,10 +123,10 @@ Namespace MPBF.SQL
 				' Nested Finally blocks ensure a failure closing the reader still closes the
 				' connection, and both still dispose the data store.
 				Try
-					ReferralSelect9.Close()
+					If ReferralSelect9 IsNot Nothing Then ReferralSelect9.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -143,7 +144,7 @@ Namespace MPBF.SQL
 
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 

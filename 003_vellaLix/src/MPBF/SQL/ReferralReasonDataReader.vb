@@ -19,6 +19,7 @@ Public Class ReferralReasonDataReader
     Dim ReferralReasonSelect5 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -38,8 +39,8 @@ Public Class ReferralReasonDataReader
     ''' Close method.
     ''' </remarks>
     Public Function Open() As IDataReader
-        ' Each open builds a new data store, and only the latest reader and connection are kept
-        ' for Dispose.
+        ' Each open releases the previous reader, connection and data store and builds a new data
+        ' store.
         init_reader()
         connDefault = dsDefault.GetReadWriteConnection()
         ' NOLOCK lets this read run without waiting on locks, so it can return rows from
@@ -90,12 +91,12 @@ Public Class ReferralReasonDataReader
             ' nothing, even if an earlier close threw.
             m_Disposed = True
             Try
-                ReferralReasonSelect5.Close()
+                If ReferralReasonSelect5 IsNot Nothing Then ReferralReasonSelect5.Close()
             Finally
                 ' The nested Finally blocks close the connection and dispose the data store even
                 ' when closing the reader throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -114,7 +115,7 @@ Public Class ReferralReasonDataReader
     ''' Disposes the resources held by this DataReader
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

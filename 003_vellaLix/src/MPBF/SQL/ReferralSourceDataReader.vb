@@ -18,6 +18,7 @@ Namespace MPBF.SQL
 
 
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Me.Initialize()
 
 			dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -76,10 +77,10 @@ Namespace MPBF.SQL
 				' Nested Finally blocks close the connection and dispose the store even if an
 				' earlier close throws.
 				Try
-                    Me.ReferralSourceSelect5.Close()
+                    If Me.ReferralSourceSelect5 IsNot Nothing Then Me.ReferralSourceSelect5.Close()
 				Finally
 					Try
-						Me.connDefault.Close()
+						If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
 					Finally
                         Me.Cleanup()
 					End Try
@@ -93,7 +94,7 @@ Namespace MPBF.SQL
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

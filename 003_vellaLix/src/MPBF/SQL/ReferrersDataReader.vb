@@ -21,11 +21,11 @@ Public Class ReferrersDataReader
     End Sub
 
     ''' <summary>
-    ''' Each Open calls this, so every call builds a new data store and clears m_Disposed. An
-    ''' instance can therefore be opened again after Dispose. Use one Open per Dispose, because each
-    ''' call replaces the store, connection and reader that Dispose later closes.
+    ''' Each Open calls this, so every call releases the previous store, connection and reader,
+    ''' builds a new data store and clears m_Disposed. An instance can therefore be opened again.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 	    dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", vellaLix.MPBF.SQL.Configuration.ConnectionString, vellaLix.MPBF.SQL.DeklaritTransaction.TransactionSlotName)
 	    m_Disposed = False
@@ -114,10 +114,10 @@ Public Class ReferrersDataReader
 	        ' The nested Finally blocks make sure the connection close and the store dispose still
 	        ' run when an earlier close throws.
 	        Try
-	            ReferrersSelect8.Close()
+	            If ReferrersSelect8 IsNot Nothing Then ReferrersSelect8.Close()
 	        Finally
 	            Try
-	                connDefault.Close()
+	                If connDefault IsNot Nothing Then connDefault.Close()
 	            Finally
 	                Me.Cleanup()
 	            End Try
@@ -133,7 +133,7 @@ Public Class ReferrersDataReader
 	End Sub
 
     Protected Sub Cleanup()
-	    dsDefault.Dispose()
+	    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
     Private Sub Initialize()

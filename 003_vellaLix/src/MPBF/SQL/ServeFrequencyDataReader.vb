@@ -17,6 +17,7 @@ Public Class ServeFrequencyDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -70,10 +71,10 @@ Public Class ServeFrequencyDataReader
             ' The nested Finally blocks still close the connection and dispose the data store when
             ' an earlier close throws.
             Try
-                ServeFrequencySelect5.Close()
+                If ServeFrequencySelect5 IsNot Nothing Then ServeFrequencySelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -86,7 +87,7 @@ Public Class ServeFrequencyDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -20,6 +20,7 @@ Namespace MPBF.SQL
         ''' </summary>
         Private Sub init_reader()
 
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -97,10 +98,10 @@ Namespace MPBF.SQL
                 m_Disposed = True
 
                 Try
-                    ServeSizeSelect6.Close()
+                    If ServeSizeSelect6 IsNot Nothing Then ServeSizeSelect6.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -114,7 +115,7 @@ Namespace MPBF.SQL
 
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
 

@@ -28,6 +28,7 @@ Namespace MPBF.SQL
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -68,13 +69,13 @@ Namespace MPBF.SQL
                 ' even when a close below throws.
                 m_Disposed = True
                 Try
-                    SnippetsSelect5.Close()
+                    If SnippetsSelect5 IsNot Nothing Then SnippetsSelect5.Close()
 
                 Finally
                     ' Nested Finally blocks make the connection close and the data store disposal
                     ' run even if the previous step throws.
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
 
                     Finally
                         Cleanup()
@@ -88,7 +89,7 @@ Namespace MPBF.SQL
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -37,6 +37,7 @@ Public Class StateRegionDataReader
     ''' Auto generated init_reader routine.  Copy this to inherited class and call before Open().
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' Initialize clears m_Disposed, so an object that was closed can be opened again.
         Me.Initialize()
         dsDefault = New DataStore(New SqlServer2005Handler(), "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -99,14 +100,13 @@ Public Class StateRegionDataReader
           
             ' Close each command object
             Try
-                ' This expects Open or OpenByStateID to have run first.
-                StateRegionSelect5.Close()
+                If StateRegionSelect5 IsNot Nothing Then StateRegionSelect5.Close()
 
             Finally
                 ' The nested Finally blocks make the connection close and the DataStore disposal
                 ' run even when closing the reader throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -130,7 +130,7 @@ Public Class StateRegionDataReader
     Protected Sub Cleanup()
 
         ' Close each DataStore object   
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
        ' End DataStore cleanup
 
     End Sub

@@ -22,6 +22,7 @@ Public Class SupplementsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -63,17 +64,17 @@ Public Class SupplementsDataReader
 
     Public Sub Dispose() Implements IDisposable.Dispose
 
-        ' Open must have run first. The flag makes repeated calls do nothing, and init_reader
-        ' clears it, so Open can be called again after Dispose.
+        ' The flag makes repeated calls do nothing, and init_reader clears it, so Open can be
+        ' called again after Dispose.
         If m_Disposed = False Then
             m_Disposed = True
             ' Nested Finally blocks still close the connection and dispose the data store if an
             ' earlier close throws.
             Try
-                SupplementsSelect5.Close()
+                If SupplementsSelect5 IsNot Nothing Then SupplementsSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -90,7 +91,7 @@ Public Class SupplementsDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

@@ -20,6 +20,7 @@ Namespace MPBF.SQL
  
         Private Sub init_reader()
 
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             'Instantiate Connection and Command object
@@ -116,11 +117,11 @@ Namespace MPBF.SQL
                 ' The nested Finally blocks close the reader, then the connection, then dispose
                 ' the data store, and each later step still runs if an earlier one throws.
                 Try
-                    SyncGroupSelect5.Close()
+                    If SyncGroupSelect5 IsNot Nothing Then SyncGroupSelect5.Close()
 
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
 
@@ -152,7 +153,7 @@ Namespace MPBF.SQL
         '* <<mpModifier>>
         '***************************************************************************/
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
 

@@ -45,9 +45,9 @@ Public Class SyncTableDataReader
 #Region " Private Methods "
 
     Private Sub init_reader()
+        ' Every Open call first releases the store, connection and reader of the previous one.
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
-        ' Every Open call replaces the store, connection and reader fields, so Dispose closes only
-        ' the latest ones.
         dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
@@ -114,10 +114,10 @@ Public Class SyncTableDataReader
             ' The nested Finally blocks still close the connection and dispose the store when
             ' closing the reader throws.
             Try
-                SyncTableSelect6.Close()
+                If SyncTableSelect6 IsNot Nothing Then SyncTableSelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -136,7 +136,7 @@ Public Class SyncTableDataReader
     ''' do not make cleanup static because you might want to override it
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

@@ -29,6 +29,7 @@ Namespace MPBF.SQL
 
 		Private Sub init_reader()
 
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString,
 DeklaritTransaction.TransactionSlotName)
@@ -104,10 +105,10 @@ DeklaritTransaction.TransactionSlotName)
 			' The nested Finally blocks still close the connection and dispose the DataStore when
 			' an earlier close throws.
 			Try
-				TemplateVariablesSelect5.Close()
+				If TemplateVariablesSelect5 IsNot Nothing Then TemplateVariablesSelect5.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -121,7 +122,7 @@ DeklaritTransaction.TransactionSlotName)
 
 		Protected Sub Cleanup()
 			' Free resources
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 #End Region
 

@@ -38,6 +38,7 @@ Implements IDisposable
   ''' Resets the disposed flag, so a reader disposed earlier can be opened again.
   ''' </summary>
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New Deklarit.Data.DataStore( _
               New SqlServer2005Handler(), _
@@ -131,10 +132,10 @@ Implements IDisposable
     ' The nested Finally blocks close the connection and dispose the store even when an earlier
     ' close throws.
     Try
-      TemplatesSelect6.Close()
+      If TemplatesSelect6 IsNot Nothing Then TemplatesSelect6.Close()
     Finally
       Try
-        connDefault.Close()
+        If connDefault IsNot Nothing Then connDefault.Close()
       Finally
         Cleanup()
       End Try
@@ -146,7 +147,7 @@ Implements IDisposable
   End Sub
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
   Private Sub Initialize()

@@ -17,6 +17,7 @@ Public Class TitlesDataReader
 
   Private Sub init_reader()
 
+    If dsDefault IsNot Nothing Then Dispose()
     Me.Initialize()
     dsDefault = New DataStore(New SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
@@ -66,10 +67,10 @@ Public Class TitlesDataReader
       ' Nested Finally blocks make the connection close and data store disposal run even if an
       ' earlier close throws.
       Try
-        TitlesSelect5.Close()
+        If TitlesSelect5 IsNot Nothing Then TitlesSelect5.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Me.Cleanup()
         End Try
@@ -89,7 +90,7 @@ Public Class TitlesDataReader
   'Disposes the data store used by the data reader class.
   Protected Sub Cleanup()
 
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
   End Sub
 

@@ -137,6 +137,7 @@ Namespace MPBF.SQL
         End Sub
         Private Sub init_reader()
 
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Recomputed on every Open, so an Order list assigned after construction is used in
@@ -210,10 +211,10 @@ Namespace MPBF.SQL
             If Not m_Disposed Then
                 m_Disposed = True
                 Try
-                    GeneralLedgerSelect3.Close()
+                    If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -227,7 +228,7 @@ Namespace MPBF.SQL
         End Sub
         Protected Sub Cleanup()
             ' Release the Data Store Handler
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
         Public Property Order() As ArrayList
             Get
@@ -453,17 +454,17 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' The overloads without an enabled flag read the stored parameter value. That value is
-        ''' written only by the call that first creates the parameter array.
+        ''' The overloads without an enabled flag read the stored parameter value, which each call
+        ''' with a flag sets.
         ''' </summary>
         Private Sub SetFillParameters(ByVal enabledUsersOnly As Boolean)
             If (fillDataParameters Is Nothing) Then
 
                 GetFillParameters()
 
-                fillDataParameters(0).Value = enabledUsersOnly
-
             End If
+
+            fillDataParameters(0).Value = enabledUsersOnly
 
         End Sub
 

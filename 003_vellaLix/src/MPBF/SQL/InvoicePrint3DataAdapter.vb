@@ -139,10 +139,9 @@ Public Class InvoicePrint3DataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-
-            fillDataParameters(0).Value = clientGUID
-
         End If
+
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     ''' <summary>

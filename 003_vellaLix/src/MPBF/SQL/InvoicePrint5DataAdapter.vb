@@ -122,9 +122,9 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-            Dim dt(dataSet.Tables.Count()) As DataTable
+            Dim dt(dataSet.Tables.Count - 1) As DataTable
 
-            dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+            dataSet.Tables.CopyTo(dt, 0)
 
             Return dt
 
@@ -157,8 +157,8 @@ Namespace MPBF.SQL
         Private Sub SetFillParameters(ByVal referralGUID As Guid)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = referralGUID
             End If
+            fillDataParameters(0).Value = referralGUID
         End Sub
 
         ''' <summary>
@@ -279,7 +279,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePrint5DataAdapter.Fill
-            InvoicePrint5Set = CType(dataSet, InvoicePrint5DataSet)
+            InvoicePrint5Set = TryCast(dataSet, InvoicePrint5DataSet)
 
             If Not InvoicePrint5Set Is Nothing Then
                 Return Fill(InvoicePrint5Set)
@@ -294,7 +294,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
-            InvoicePrint5Set = CType(dataSet, InvoicePrint5DataSet)
+            InvoicePrint5Set = TryCast(dataSet, InvoicePrint5DataSet)
 
             If Not InvoicePrint5Set Is Nothing Then
                 Return FillPage(InvoicePrint5Set, startRow, maxRows)

@@ -159,8 +159,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
             Dim FillSchemaReturn As DataTable()
-            ReDim FillSchemaReturn(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(FillSchemaReturn, dataSet.Tables.Count)
+            ReDim FillSchemaReturn(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(FillSchemaReturn, 0)
             Return FillSchemaReturn
         End Function
 
@@ -192,9 +192,9 @@ Namespace MPBF.SQL
             ' Get Parameters for Fill methods
             If fillDataParameters Is Nothing Then
                 Call GetFillParameters()
-                ' set the parameter's value
-                fillDataParameters(0).Value = appointmentGUID
             End If
+            ' set the parameter's value
+            fillDataParameters(0).Value = appointmentGUID
         End Sub
 
         ' Fills a DataSet from a database
@@ -302,9 +302,8 @@ Namespace MPBF.SQL
 
         ' Fills a DataSet from a database
         Public Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IInvoicePrint8DataAdapter.Fill
-            ' CType throws InvalidCastException for any DataSet that is not an
-            ' InvoicePrint8DataSet.
-            InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
+            ' A DataSet that is not an InvoicePrint8DataSet is filled through a new one and merged.
+            InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 
             If Not InvoicePrint8Set Is Nothing Then
                 Return Fill(InvoicePrint8Set)
@@ -318,7 +317,7 @@ Namespace MPBF.SQL
 
         ' Fills a page of a DataSet from a database
         Public Overloads Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
-            InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
+            InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 
             If Not InvoicePrint8Set Is Nothing Then
                 Return FillPage(InvoicePrint8Set, startRow, maxRows)

@@ -82,8 +82,8 @@ Public Class ItemsDataAdapter
 
     	''' Needed to implement IDataAdapter.FillSchema
 	Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim tables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+		Dim tables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(tables, 0)
 		Return tables
 	End Function
     
@@ -123,11 +123,10 @@ Public Class ItemsDataAdapter
 	''' <param name="dataSet">The dataset to fill</param>
 	''' <exception cref="ItemsDataAdapter+ItemsNotFoundException">Thrown when no rows in the data source correspond to the primary key.</exception>
     Public Overridable Overloads Function Fill(dataSet As ItemsDataSet) As Integer Implements IItemsDataAdapter.Fill
-         ' fillDataParameters exists only after GetFillParameters has been called. From then on,
-         ' this overload loads the single item whose key is that parameter's value. The value must
-         ' be set, and its text must parse as a Guid, or the conversion throws; an unknown key
-         ' throws ItemsNotFoundException.
-         If fillDataParameters IsNot Nothing Then
+         ' Once GetFillParameters has been called and its Value set, this overload loads the single
+         ' item whose key is that value. Its text must parse as a Guid, or the conversion throws;
+         ' an unknown key throws ItemsNotFoundException.
+         If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, CType(New System.Guid(fillDataParameters(0).Value.ToString()), System.Guid))
         Else
             ' Without fill parameters, every row in Items is loaded; LoadChildItems with maxRows
@@ -270,7 +269,7 @@ Public Class ItemsDataAdapter
 	''' Needed to implement IDataAdapter.Fill
 	''' <param name="dataSet">The dataset to fill</param>
 	Public Overridable Overloads Function Fill(dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IItemsDataAdapter.Fill
-		itemsSet = CType(dataSet, ItemsDataSet)
+		itemsSet = TryCast(dataSet, ItemsDataSet)
 		
 		If Not itemsSet Is Nothing Then
 			Return Me.Fill(itemsSet)
@@ -397,9 +396,9 @@ Public Class ItemsDataAdapter
                 
                 ' update the original dataset here since its been confirmed 
                 ' that the changes made to all rows are ok...
-                DataSet.AcceptChanges()
-
                 connDefault.Commit()
+
+                DataSet.AcceptChanges()
                 
             Catch e As Exception
                 connDefault.Rollback()
@@ -409,8 +408,9 @@ Public Class ItemsDataAdapter
                 Cleanup()
             End Try
         Else
-            ' A null dataset is rejected here, but only after InitializeMembers has opened a
-            ' DataStore that is not cleaned up on this path.
+            ' A null dataset is rejected here, after the DataStore that InitializeMembers opened is
+            ' cleaned up.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If        
 

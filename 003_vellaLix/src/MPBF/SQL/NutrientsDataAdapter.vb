@@ -95,8 +95,8 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim dataTable As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(dataTable, dataSet.Tables.Count)
+        Dim dataTable As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(dataTable, 0)
         Return dataTable
     End Function
 
@@ -121,11 +121,11 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
         Return 0
     End Function
     ''' <summary>
-    ''' With fill parameters created, the first one's value is parsed as the NutrientID to load;
+    ''' With a fill parameter value set, it is parsed as the NutrientID to load;
     ''' otherwise all rows are loaded.
     ''' </summary>
     Public Overloads Overridable Function Fill(ByVal dataSet As NutrientsDataSet) As Integer Implements INutrientsDataAdapter.Fill
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' The parameter value must hold text that parses as an Integer, or Integer.Parse
             ' throws.
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
@@ -264,9 +264,9 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
                         End If
                     End If
                 Next
-                ' Changes are accepted only after every row has been written without an exception.
-                dataSet.AcceptChanges()
+                ' Changes are accepted only after every row has been written and committed.
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch t As Exception
                 connDefault.Rollback()
                 Throw t
@@ -274,6 +274,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -95,8 +95,8 @@ Public Class PostcodeDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim fillSchemaResults As DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(fillSchemaResults, dataSet.Tables.Count)
+		Dim fillSchemaResults As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(fillSchemaResults, 0)
 		Return fillSchemaResults
 	End Function
 
@@ -123,9 +123,9 @@ Public Class PostcodeDataAdapter
 	End Function
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer Implements IPostcodeDataAdapter.Fill
-		' Once GetFillParameters has been called, Fill loads by key instead of loading every row.
-		' Parameter 0 must then hold a value whose text parses as a GUID.
-		If Not fillDataParameters Is Nothing Then
+		' Once GetFillParameters has been called and its Value set, Fill loads by key instead of
+		' loading every row. The Value's text must parse as a GUID.
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 
 		Else
@@ -332,9 +332,9 @@ Public Class PostcodeDataAdapter
 						End If
 					End If
 				Next rowPostcode
-				' The dataset's changes are accepted before the commit.
-				dataSet.AcceptChanges()
+				' The dataset's changes are accepted after the commit.
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e As Exception
 				' The rollback runs before the exception is rethrown, and Cleanup disposes the
 				' DataStore in both cases.
@@ -346,6 +346,7 @@ Public Class PostcodeDataAdapter
 
 		Else
 
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return (0)

@@ -84,8 +84,8 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
             Dim dt As DataTable()
-            ReDim dt(dataSet.Tables.Count)
-            dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+            ReDim dt(dataSet.Tables.Count - 1)
+            dataSet.Tables.CopyTo(dt, 0)
             Return dt
         End Function 'FillSchema
 
@@ -110,10 +110,10 @@ Namespace MPBF.SQL
         End Function 'Fill
 
         Public Overridable Function Fill(ByVal dataSet As ProviderDetailsDataSet) As Integer Implements IProviderDetailsDataAdapter.Fill
-            ' Once GetFillParameters has been called, this overload loads only the record whose
-            ' GUID is in parameter 0. The parameter's Value must then hold a GUID or its string
+            ' Once GetFillParameters has been called and its Value set, this overload loads only
+            ' the record whose GUID is in parameter 0. The Value must hold a GUID or its string
             ' form. Otherwise the whole table is loaded.
-            If fillDataParameters IsNot Nothing Then
+            If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -554,8 +554,8 @@ Namespace MPBF.SQL
 
                     ' Changes are accepted only after every row has succeeded. If any row fails,
                     ' the rows keep their pending changes and the whole set can be saved again.
-                    dataSet.AcceptChanges()
                     connDefault.Complete()
+                    dataSet.AcceptChanges()
 
                 Catch e As Deklarit.UserRollbackException
                     connDefault.Rollback()
@@ -567,6 +567,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

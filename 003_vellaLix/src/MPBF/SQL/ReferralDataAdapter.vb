@@ -127,13 +127,13 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Once GetFillParameters has been called, Fill loads only the referral whose ReferralGUID
-        ''' is in that parameter's Value. The Value must be a Guid or its string form, and
+        ''' Once GetFillParameters has been called and its Value set, Fill loads only the referral
+        ''' whose ReferralGUID is in that Value. The Value must be a Guid or its string form, and
         ''' ReferralNotFoundException is thrown if no such referral exists. Otherwise every referral
         ''' is loaded. The return value is always 0.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As ReferralDataSet) As Integer Implements IReferralDataAdapter.Fill
-            If Not Me.fillDataParameters Is Nothing Then
+            If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
                 Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
                 Return 0
             End If
@@ -500,11 +500,11 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Only a ReferralDataSet or Nothing gets past the cast. A ReferralDataSet is filled in
-        ''' place.
+        ''' A ReferralDataSet is filled in place; any other DataSet is filled through a new
+        ''' ReferralDataSet and merged.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
-            Me.ReferralSet = CType(dataSet, ReferralDataSet)
+            Me.ReferralSet = TryCast(dataSet, ReferralDataSet)
             If Not Me.ReferralSet Is Nothing Then
                 Return Me.Fill(Me.ReferralSet)
             Else
@@ -631,8 +631,8 @@ Namespace MPBF.SQL
                         End If
                     Next
 
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch exception As Exception
                     connDefault.Rollback()
                     Throw exception
@@ -640,6 +640,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -157,10 +157,10 @@ Public Class ReferralSourceDataAdapter
     ''' <param name="dataSet">DataSet to fill.</param>
     ''' <returns>The number 0.</returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As ReferralSourceDataSet) As Integer Implements IReferralSourceDataAdapter.Fill
-        ' After GetFillParameters has been called, this overload loads only the row whose key is
-        ' in the first parameter. That value must be a GUID or its string form. A key that does
-        ' not match raises ReferralSourceNotFoundException.
-        If fillDataParameters IsNot Nothing Then
+        ' After GetFillParameters has been called and its Value set, this overload loads only the
+        ' row whose key is in the first parameter. That value must be a GUID or its string form.
+        ' A key that does not match raises ReferralSourceNotFoundException.
+        If fillDataParameters IsNot Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
             Return 0
         End If
@@ -351,8 +351,8 @@ Public Class ReferralSourceDataAdapter
 
                 ' AcceptChanges clears the row states, so saving the same set again does not
                 ' repeat these statements.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
                 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -361,6 +361,7 @@ Public Class ReferralSourceDataAdapter
               Me.CleanUp()
             End Try
         Else
+            Me.CleanUp()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -153,10 +153,10 @@ Namespace MPBF.SQL
         '''   corrupt the data.</remarks>
         Public Overloads Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer Implements IReferrersDataAdapter.Fill
 
-            ' Once GetFillParameters has been called, this overload loads only the referrer whose
-            ' GUID is in the first parameter's Value, converted through its string form, and
-            ' throws if none matches.
-            If (Not fillDataParameters Is Nothing) Then
+            ' Once GetFillParameters has been called and its Value set, this overload loads only the
+            ' referrer whose GUID is in the first parameter's Value, converted through its string
+            ' form, and throws if none matches.
+            If (Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing) Then
                 'Use provided parameters 
                 Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
             Else
@@ -454,7 +454,7 @@ Namespace MPBF.SQL
         End Function
 
         Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IReferrersDataAdapter.Fill
-            ReferrersSet = CType(dataSet, ReferrersDataSet)
+            ReferrersSet = TryCast(dataSet, ReferrersDataSet)
             If Not ReferrersSet Is Nothing Then
                 Return Fill(ReferrersSet)
             Else
@@ -573,13 +573,13 @@ Namespace MPBF.SQL
                             End If
                         End If
                     Next
-                    ' AcceptChanges runs only after every changed row has been written. If any row
-                    ' fails, the exception skips this line and the data set keeps its pending
-                    ' changes while the transaction is rolled back.
-                    dataSet.AcceptChanges()
-
                     'Commit transaction
                     connDefault.Commit()
+
+                    ' AcceptChanges runs only after every changed row has been written and
+                    ' committed. If any row or the commit fails, the exception skips this line and
+                    ' the data set keeps its pending changes while the transaction is rolled back.
+                    dataSet.AcceptChanges()
 
                 Catch e As System.Exception
                     'On error make sure that the transaction is rolled back.
@@ -592,6 +592,7 @@ Namespace MPBF.SQL
 
             Else
                 'Supplied data set is Nothing
+                Me.Cleanup()
                 Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -95,8 +95,8 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -121,12 +121,11 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Once GetFillParameters has been called, the first parameter's Value must hold a
-        ''' ServeSizeID before Fill runs, because the parameter starts with no value. Without that
-        ''' parameter, every row is loaded.
+        ''' When the first fill parameter's Value holds a ServeSizeID, only that row is loaded.
+        ''' Without such a value, every row is loaded.
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As ServeSizeDataSet) As Integer Implements IServeSizeDataAdapter.Fill
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -344,8 +343,8 @@ Namespace MPBF.SQL
                             End If
                         End If
 				    Next rowServeSize
-				    dataSet.AcceptChanges()
 				    connDefault.Commit()
+				    dataSet.AcceptChanges()
 			    Catch ex As Exception
 				    connDefault.Rollback()
 				    Throw ex
@@ -355,6 +354,7 @@ Namespace MPBF.SQL
 		    Else
 			    ' A DataSet that is not a ServeSizeDataSet makes the CType above throw
 			    ' InvalidCastException, so only Nothing reaches this line.
+			    Cleanup()
 			    Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		    End If
 		    Update = 0

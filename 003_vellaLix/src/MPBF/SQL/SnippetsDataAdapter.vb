@@ -386,7 +386,7 @@ Namespace MPBF.SQL
 		''' <param name="schemaType">A SchemaType value.</param>
 		''' <returns>DataTable[]: A DataTable object array.</returns>
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim DeklaritTables(dataSet.Tables.Count) As DataTable
+			Dim DeklaritTables(dataSet.Tables.Count - 1) As DataTable
 			dataSet.Tables.CopyTo(DeklaritTables, 0)
 			Return DeklaritTables
 		End Function
@@ -414,7 +414,7 @@ Namespace MPBF.SQL
 
 		Public Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer Implements ISnippetsDataAdapter.Fill
 			'Use command object if set
-			If (Not Me.fillDataParameters Is Nothing) Then
+			If (Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing) Then
 				' GetFillParameters must have been called and the first parameter's Value set to
 				' something that parses as a GUID. A missing record raises
 				' SnippetsNotFoundException, and the count returned here is always 0.
@@ -467,7 +467,7 @@ Namespace MPBF.SQL
 
 		Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISnippetsDataAdapter.Fill
 
-			SnippetsSet = CType(dataSet, SnippetsDataSet)
+			SnippetsSet = TryCast(dataSet, SnippetsDataSet)
 			If (Not SnippetsSet Is Nothing) Then
 				Return Fill(SnippetsSet)
 			Else
@@ -576,8 +576,8 @@ Namespace MPBF.SQL
 						End If
 					Next
 
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 
 
 				Catch ex As Exception
@@ -588,6 +588,7 @@ Namespace MPBF.SQL
 				End Try
 			Else
 				' A null data set raises ArgumentException, and nothing is written.
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -109,9 +109,9 @@ Namespace MPBF.SQL
 
 		Public Overridable Function Fill(ByVal dataSet As StateRegionDataSet) As Integer Implements IStateRegionDataAdapter.Fill
             Dim workingDs As StateRegionDataSet
-            ' The cached parameter's Value must be set to an integer before Fill is called,
-            ' otherwise ToString or Parse throws.
-            If Not (fillDataParameters Is Nothing) Then
+            ' When the cached parameter's Value is set, it must be an integer, otherwise Parse
+            ' throws.
+            If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -274,11 +274,11 @@ Namespace MPBF.SQL
                         End If
                     End Try
 
-                    ' AcceptChanges runs only after every row succeeded. It removes rows in
-                    ' Deleted state and marks added and modified rows Unchanged. A failure inside
-                    ' the loop leaves the rows pending.
-                    dataSet.AcceptChanges()
+                    ' AcceptChanges runs only after every row and the commit succeeded. It removes
+                    ' rows in Deleted state and marks added and modified rows Unchanged. A failure
+                    ' inside the loop or in the commit leaves the rows pending.
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch e As System.Exception
                     connDefault.Rollback()
                     Throw e
@@ -286,6 +286,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New System.ArgumentException(resourceManagerMessages.GetString("nulldset"))
             End If
 
@@ -446,7 +447,7 @@ Namespace MPBF.SQL
             If cmd.IDbCommand.Parameters.Count = 0 Then
                 cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@StateID", DbType.Int32))
             End If
-            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ErrNoRecord
+            cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ErrNoRecord Or ErrorMask.ForeignKey
 
             cmd.SetParameter(0, rowStateRegion("StateID"))
             cmd.ExecuteStmt()

@@ -92,8 +92,8 @@ Namespace MPBF.SQL
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-      Dim tables(dataSet.Tables.Count) As DataTable
-      dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+      Dim tables(dataSet.Tables.Count - 1) As DataTable
+      dataSet.Tables.CopyTo(tables, 0)
       Return tables
     End Function
     
@@ -165,10 +165,10 @@ Namespace MPBF.SQL
     End Function
     
     Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet) As Integer Implements ISupplementsDataAdapter.Fill
-      If Not Me.fillDataParameters Is Nothing Then
-      	' Once GetFillParameters has been called, Fill loads only the supplement whose GUID is in
-      	' parameter 0. It throws SupplementsNotFoundException if that supplement is absent.
-      	' Parameter 0 must hold a GUID or its string form before Fill is called.
+      If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
+      	' Once GetFillParameters has been called and its Value set, Fill loads only the supplement
+      	' whose GUID is in parameter 0. It throws SupplementsNotFoundException if that supplement
+      	' is absent. Parameter 0 must hold a GUID or its string form.
       	Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 			Else
 			
@@ -260,8 +260,8 @@ Namespace MPBF.SQL
 							End If
     				End If																					 
 					Next rowSupplements
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch E As Exception
 					connDefault.Rollback()
 					Throw E
@@ -269,6 +269,7 @@ Namespace MPBF.SQL
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -86,8 +86,8 @@ Public Class SyncGroupDataAdapter
 
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dr(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(dr, dataSet.Tables.Count)
+        Dim dr(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(dr, 0)
         Return dr
 
     End Function
@@ -151,10 +151,9 @@ Public Class SyncGroupDataAdapter
     Public Overridable Function Fill(ByVal dataSet As SyncGroupDataSet) As Integer Implements ISyncGroupDataAdapter.Fill
       
 
-        ' When GetFillParameters has been called, this overload loads a single record by the first
-        ' parameter's value. A Value of Nothing throws NullReferenceException, and a non-integer
-        ' value throws FormatException.
-        If Not fillDataParameters Is Nothing Then
+        ' When GetFillParameters has been called and its Value set, this overload loads a single
+        ' record by that value. A non-integer value throws FormatException.
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString))
             Return 0
         End If
@@ -202,8 +201,8 @@ Public Class SyncGroupDataAdapter
 
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISyncGroupDataAdapter.Fill
-        ' CType throws InvalidCastException when dataSet is some other DataSet type.
-        Me.SyncGroupSet = CType(dataSet, SyncGroupDataSet)
+        ' Another DataSet type is filled through a new SyncGroupDataSet and merged.
+        Me.SyncGroupSet = TryCast(dataSet, SyncGroupDataSet)
 
         If Not Me.SyncGroupSet Is Nothing Then
             Return Fill(Me.SyncGroupSet)
@@ -310,8 +309,8 @@ Public Class SyncGroupDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -320,6 +319,7 @@ Public Class SyncGroupDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
@@ -479,7 +479,7 @@ Public Class SyncGroupDataAdapter
             cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@SyncGroupID", DbType.Int32))
 
         End If
-        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.DeleteError
+        cmd.ErrorMask = cmd.ErrorMask Or Deklarit.Data.ErrorMask.DeleteError Or Deklarit.Data.ErrorMask.ForeignKey
         cmd.SetParameter(0, rowSyncgroup.Item("SyncGroupID"))
         cmd.ExecuteStmt()
 

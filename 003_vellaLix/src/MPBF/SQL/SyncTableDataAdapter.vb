@@ -134,10 +134,10 @@ Namespace MPBF.SQL
         ''' <returns>Invariably zero. </returns>
         ''' <remarks>Auto generated key(s) is not supported; this method always returns zero.</remarks>
         Public Overridable Function Fill(ByVal dataSet As SyncTableDataSet) As Integer Implements ISyncTableDataAdapter.Fill
-            ' Once GetFillParameters has been called, this overload loads only the row whose key
-            ' is in that parameter's Value. Value must then hold an integer, because Nothing or
-            ' non-numeric text throws here. A missing row raises SyncTableNotFoundException.
-            If Not fillDataParameters Is Nothing Then
+            ' Once GetFillParameters has been called and its Value set, this overload loads only
+            ' the row whose key is in that Value. Value must hold an integer, because non-numeric
+            ' text throws here. A missing row raises SyncTableNotFoundException.
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Return Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
             End If
             Try
@@ -277,9 +277,8 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ISyncTableDataAdapter.Fill
-            ' CType throws InvalidCastException for a DataSet of any other type, so only a
-            ' SyncTableDataSet or Nothing gets past this line.
-            SyncTableSet = CType(dataSet, SyncTableDataSet)
+            ' A DataSet of any other type is filled through a new SyncTableDataSet and merged.
+            SyncTableSet = TryCast(dataSet, SyncTableDataSet)
             If Not SyncTableSet Is Nothing Then
                 Return Fill(SyncTableSet)
             Else
@@ -387,8 +386,8 @@ Namespace MPBF.SQL
                             End If
                         End If
                     Next
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch e As Exception
                     connDefault.Rollback()
                     Throw e
@@ -398,6 +397,7 @@ Namespace MPBF.SQL
             Else
                 ' Reached only when dataSet is Nothing; any other DataSet type has already failed
                 ' in DirectCast.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -142,8 +142,8 @@ Namespace MPBF.SQL
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
       ' Temporary implementation
-      Dim allTables As System.Data.DataTable() = New DataTable(dataSet.Tables.Count) {}
-      dataSet.Tables.CopyTo(allTables, dataSet.Tables.Count)
+      Dim allTables As System.Data.DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+      dataSet.Tables.CopyTo(allTables, 0)
       Return allTables
 
     End Function ' FillSchema
@@ -173,9 +173,9 @@ Namespace MPBF.SQL
 
     Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements ITemplatesDataAdapter.Fill
 
-      ' Once GetFillParameters has been called, this overload loads only the TemplateID held in
-      ' parameter 0. Its Value must be set first, and a missing ID throws.
-      If Not fillDataParameters Is Nothing Then
+      ' Once GetFillParameters has been called and its Value set, this overload loads only the
+      ' TemplateID held in parameter 0, and a missing ID throws.
+      If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
         Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
       Else
         Try	' Connect to database
@@ -396,9 +396,9 @@ Namespace MPBF.SQL
               End If
             End If
           Next
-          ' Changes are accepted only after every row was written without an exception.
-          dataSet.AcceptChanges()
+          ' Changes are accepted only after every row was written and committed.
           connDefault.Commit()
+          dataSet.AcceptChanges()
         Catch ex As Exception
           ' Make sure all updates are rolled back
           ' in case of an error
@@ -408,6 +408,7 @@ Namespace MPBF.SQL
           Cleanup()
         End Try
       Else
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0
@@ -571,6 +572,7 @@ Namespace MPBF.SQL
       ' ExecuteStmt has transaction to avoid overhead for CHECK_ABORT and ROWCOUNT statements
       cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.RowCountErr
       cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.DupKeyErr
+      cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKeyError
 
       ' Set commands parameters
       ' INSERT
@@ -622,6 +624,7 @@ Namespace MPBF.SQL
 
       ' ExecuteStmt has transaction to avoid overhead for CHECK_ABORT and ROWCOUNT statements
       cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.RowCountErr
+      cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKeyError
 
       ' Set commands parameters
       ' UPDATE

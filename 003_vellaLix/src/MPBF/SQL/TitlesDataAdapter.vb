@@ -181,10 +181,10 @@ Namespace MPBF.SQL
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As TitlesDataSet) As Integer Implements ITitlesDataAdapter.Fill
-			' Once GetFillParameters has been called, every later Fill loads only the title whose
-			' GUID is in the first parameter's Value. It throws TitlesNotFoundException when no
+			' Once GetFillParameters has been called and its Value set, every later Fill loads only
+			' the title whose GUID is in that Value. It throws TitlesNotFoundException when no
 			' such title exists.
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' We have to fill this dataset based on the parameters used in the most recent call
 				Fill (dataSet, New System.Guid (fillDataParameters (0).Value.ToString ()))
 			Else
@@ -340,8 +340,8 @@ Namespace MPBF.SQL
 						End If
 					Next
 
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 
 				Catch ex As Exception
 					connDefault.Rollback()
@@ -351,6 +351,7 @@ Namespace MPBF.SQL
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException (resourceManager.GetString ("nulldset"))
 			End If
 
@@ -486,7 +487,7 @@ Namespace MPBF.SQL
 			If cmDelete114.IDbCommand.Parameters.Count = 0 Then
 				cmDelete114.IDbCommand.Parameters.Add (New SqlParameter ("@TitleGUID", SqlDbType.UniqueIdentifier))
 			End If
-			cmDelete114.ErrorMask = cmDelete114.ErrorMask Or ErrorMask.NotFoundKeyMask
+			cmDelete114.ErrorMask = cmDelete114.ErrorMask Or ErrorMask.NotFoundKeyMask Or ErrorMask.ForeignKey
 
 			cmDelete114.SetParameterGuid(0, rowTitles.Item ("TitleGUID"))
 			cmDelete114.ExecuteStmt ()

@@ -195,9 +195,9 @@ Public Class UsersDataAdapter
     ''' <param name="schemaType">The schema type.</param>
     ''' <returns>An array of data tables.</returns>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(tables, 0)
 
         Return tables
     End Function
@@ -278,11 +278,11 @@ Public Class UsersDataAdapter
     ''' <returns>Always returns zero.</returns>
     Public Overridable Function Fill(ByVal dataSet As UsersDataSet) As Integer Implements IUsersDataAdapter.Fill
 
-        ' Once GetFillParameters has been called, fillDataParameters is never Nothing again. From
-        ' then on this overload always fills a single user by key instead of loading every row.
-        If Not fillDataParameters Is Nothing Then
-            ' The key is taken from the first parameter's Value as text. The Value must be set
-            ' before calling Fill, because a Nothing Value or non-numeric text throws here.
+        ' Once GetFillParameters has been called and its Value set, this overload fills a single
+        ' user by key instead of loading every row.
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            ' The key is taken from the first parameter's Value as text; non-numeric text throws
+            ' here.
             Me.Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -633,9 +633,8 @@ Public Class UsersDataAdapter
     ''' <returns>A value of 0 indicating success.</returns>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IUsersDataAdapter.Fill
 
-        ' DirectCast accepts only a UsersDataSet or Nothing. Any other DataSet type throws
-        ' InvalidCastException here.
-        UsersSet = DirectCast(dataSet, UsersDataSet)
+        ' Any other DataSet type is filled through a new UsersDataSet and merged.
+        UsersSet = TryCast(dataSet, UsersDataSet)
 
         If Not UsersSet Is Nothing Then
             Return Fill(UsersSet)
@@ -822,10 +821,10 @@ Public Class UsersDataAdapter
 
                 Next rowUsers
 
-                ' AcceptChanges runs before the commit. After it, the data set no longer carries
+                ' AcceptChanges runs after the commit. After it, the data set no longer carries
                 ' the pending changes or their original values.
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
 
             Catch e As Exception
@@ -844,6 +843,7 @@ Public Class UsersDataAdapter
         Else
             ' Reached only when the argument is Nothing, since any other non-UsersDataSet argument
             ' has already failed in the DirectCast.
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
 
         End If

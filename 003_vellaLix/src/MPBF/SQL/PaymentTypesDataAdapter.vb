@@ -121,7 +121,7 @@ Public Class PaymentTypesDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim schema(dataSet.Tables.Count) As DataTable
+		Dim schema(dataSet.Tables.Count - 1) As DataTable
 		dataSet.Tables.CopyTo(schema, 0)
 		Return schema
 	End Function
@@ -154,9 +154,9 @@ Public Class PaymentTypesDataAdapter
 	End Function
 
 	Public Overridable Function Fill(ByVal dataSet As PaymentTypesDataSet) As Integer Implements IPaymentTypesDataAdapter.Fill
-		If Not fillDataParameters Is Nothing Then
-			' When fill parameters exist, the caller is expected to have set the GUID value on the
-			' single parameter, and only that row is loaded.
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
+			' When the caller has set the GUID value on the single fill parameter, only that row is
+			' loaded.
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
 		Else
 			Try
@@ -206,9 +206,8 @@ Public Class PaymentTypesDataAdapter
 
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IPaymentTypesDataAdapter.Fill
 
-		' Under Option Strict Off this is a runtime cast. A DataSet that is not a
-		' PaymentTypesDataSet throws InvalidCastException here.
-		PaymentTypesSet = dataSet
+		' A DataSet that is not a PaymentTypesDataSet is filled through a new one and merged.
+		PaymentTypesSet = TryCast(dataSet, PaymentTypesDataSet)
 
 		If Not PaymentTypesSet Is Nothing Then
 			Return Fill(PaymentTypesSet)
@@ -317,11 +316,11 @@ Public Class PaymentTypesDataAdapter
 					End If
 				Next
 
-				' Reached only when every changed row was written. Any exception rolls back all
-				' writes made in this call and is rethrown, and the dataset keeps its pending
-				' changes.
-				dataSet.AcceptChanges()
+				' Reached only when every changed row was written and committed. Any exception
+				' rolls back all writes made in this call and is rethrown, and the dataset keeps
+				' its pending changes.
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw ex
@@ -330,6 +329,7 @@ Public Class PaymentTypesDataAdapter
 			End Try
 		Else
 			' A null dataset is refused before any transaction is started.
+			Cleanup()
 			Throw New ArgumentException(messageResources.GetString("nulldset"))
 		End If
 

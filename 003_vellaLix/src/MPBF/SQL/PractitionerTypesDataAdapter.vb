@@ -77,8 +77,8 @@ Namespace MPBF.SQL
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-            Dim _dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(_dataTables, dataSet.Tables.Count)
+            Dim _dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(_dataTables, 0)
             Return _dataTables
         End Function
 
@@ -103,10 +103,10 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer Implements IPractitionerTypesDataAdapter.Fill
 
-            ' Once GetFillParameters has been called, this adapter instance only ever loads the
+            ' Once GetFillParameters has been called and its Value set, this overload loads only the
             ' single type whose ID is in parameter 0. The Value must parse as Int32, and a missing
             ' ID throws PractitionerTypesNotFoundException.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Int32.Parse(fillDataParameters(0).Value.ToString()))
             Else
                 Try
@@ -160,7 +160,7 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, vellaLix.MPBF.IPractitionerTypesDataAdapter.Fill
 
-            PractitionerTypesSet = dataSet
+            PractitionerTypesSet = TryCast(dataSet, PractitionerTypesDataSet)
 
             If (Not (PractitionerTypesSet Is Nothing)) Then
                 Return Fill(PractitionerTypesSet)
@@ -288,8 +288,8 @@ Namespace MPBF.SQL
                         End If
                     Next
 
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
 
                 Catch e As Exception
                     connDefault.Rollback()
@@ -298,6 +298,7 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0
@@ -468,7 +469,7 @@ Namespace MPBF.SQL
                 stmt.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@PractitionerTypeID", DbType.Int32))
             End If
 
-            stmt.ErrorMask = stmt.ErrorMask Or deklarit.Data.ErrorMask.DeleteSetDBMissingForSBR
+            stmt.ErrorMask = stmt.ErrorMask Or deklarit.Data.ErrorMask.DeleteSetDBMissingForSBR Or deklarit.Data.ErrorMask.ForeignKey
 
             stmt.SetParameter(0, rowPractitionerTypes("PractitionerTypeID"))
 

@@ -80,8 +80,8 @@ Public Class ReferralReasonDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim ar(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(ar, dataSet.Tables.Count)
+        Dim ar(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(ar, 0)
         Return ar
     End Function
 
@@ -104,9 +104,9 @@ Public Class ReferralReasonDataAdapter
     End Function
 
     Public Overloads Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer Implements IReferralReasonDataAdapter.Fill
-        ' Once GetFillParameters has been called, this overload loads only the row whose key is in
-        ' that parameter. The parameter's value must then be a GUID or its string form.
-        If Not fillDataParameters Is Nothing Then
+        ' Once GetFillParameters has been called and its Value set, this overload loads only the
+        ' row whose key is in that parameter. The value must be a GUID or its string form.
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -146,7 +146,7 @@ Public Class ReferralReasonDataAdapter
     End Function
 
     Public Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IReferralReasonDataAdapter.Fill
-        ReferralReasonSet = dataSet
+        ReferralReasonSet = TryCast(dataSet, ReferralReasonDataSet)
         If Not ReferralReasonSet Is Nothing Then
             Return Fill(ReferralReasonSet)
         Else
@@ -241,8 +241,8 @@ Public Class ReferralReasonDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -250,6 +250,7 @@ Public Class ReferralReasonDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0
@@ -349,7 +350,7 @@ Public Class ReferralReasonDataAdapter
             cm.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralReason", System.Data.DbType.AnsiString, 100))
 
         End If
-        cm.ErrorMask = cm.ErrorMask Or ErrorMask.setdModified
+        cm.ErrorMask = cm.ErrorMask Or ErrorMask.setdModified Or ErrorMask.DuplicateKey
         cm.SetParameterGuid(0, rowReferralReason("ReferralReasonGUID"))
         cm.SetParameter(1, rowReferralReason("ReferralReasonAbbreviation"))
         cm.SetParameter(2, rowReferralReason("ReferralReason"))
@@ -396,7 +397,7 @@ Public Class ReferralReasonDataAdapter
         If cm.IDbCommand.Parameters.Count = 0 Then
             cm.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralReasonGUID", System.Data.DbType.Guid))
         End If
-        cm.ErrorMask = cm.ErrorMask Or ErrorMask.setdDeleted
+        cm.ErrorMask = cm.ErrorMask Or ErrorMask.setdDeleted Or ErrorMask.ForeignKey
         cm.SetParameterGuid(0, rowReferralReason("ReferralReasonGUID"))
         cm.ExecuteStmt()
         ' A foreign-key failure triggers a check of the Referral table. If a referral still uses

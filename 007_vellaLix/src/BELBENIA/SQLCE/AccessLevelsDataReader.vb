@@ -39,6 +39,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
 
@@ -111,11 +112,11 @@ Namespace MPBF.SQLCE
                 ' The nested Finally blocks still close the connection and dispose the store if an
                 ' earlier close throws.
                 Try
-                    AccessLevelsSelect5.Close()
+                    If AccessLevelsSelect5 IsNot Nothing Then AccessLevelsSelect5.Close()
 
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
 
                     Finally
                         Cleanup()
@@ -139,7 +140,7 @@ Namespace MPBF.SQLCE
 #Region " Protected Methods "
 
         Protected Sub Cleanup()
-            Me.dsDefault.Dispose()
+            If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
         End Sub
 
 #End Region

@@ -30,6 +30,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Call Initialize()
       dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
       m_Disposed = False
@@ -87,10 +88,10 @@ Namespace MPBF.SQLCE
         ' The nested Finally blocks release the reader, then the connection, then the data store,
         ' and each later step still runs if an earlier one throws.
         Try
-          AppointmentAlterationsSelect6.Close()
+          If AppointmentAlterationsSelect6 IsNot Nothing Then AppointmentAlterationsSelect6.Close()
         Finally
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
             Cleanup()
           End Try
@@ -103,7 +104,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Protected Sub Cleanup()
-      Call dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then Call dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

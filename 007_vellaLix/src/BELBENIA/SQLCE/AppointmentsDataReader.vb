@@ -12,8 +12,8 @@ Namespace MPBF.SQLCE
 
   ''' <summary>
   ''' Opens forward-only readers over Appointments with the client name, practitioner name and
-  ''' title, and item description joined in. Each Open call builds a new data store and replaces the
-  ''' reader, connection and store held here, so one instance tracks only its most recent reader.
+  ''' title, and item description joined in. Each Open call first releases the reader, connection
+  ''' and store of a previous Open still live, then builds a new data store and replaces them.
   ''' </summary>
   Public Class AppointmentsDataReader
     Implements IDisposable
@@ -33,6 +33,7 @@ Namespace MPBF.SQLCE
     ''' Clears the disposed flag, so the same instance can be opened again after Dispose.
     ''' </summary>
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Call Initialize()
       dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
       m_Disposed = False
@@ -180,10 +181,10 @@ Namespace MPBF.SQLCE
         ' since each one comes from the next. The nested Finally blocks make every step run even
         ' if an earlier one throws.
         Try
-          AppointmentsSelect10.Close()
+          If AppointmentsSelect10 IsNot Nothing Then AppointmentsSelect10.Close()
         Finally
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
             Cleanup()
           End Try
@@ -202,7 +203,7 @@ Namespace MPBF.SQLCE
     ''' This runs last, after the reader and connection obtained from this data store are closed.
     ''' </summary>
     Protected Sub Cleanup()
-      Call dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then Call dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -30,11 +30,12 @@ End Sub
 
 #Region "Reader class"
 Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
 
     Me.Initialize()
     dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
-    ' Clearing the flag lets this instance be opened again after Dispose. Each Open call replaces
-    ' the store, connection, command and reader.
+    ' Clearing the flag lets this instance be opened again after Dispose. Each Open call releases
+    ' and then replaces the store, connection, command and reader.
     m_Disposed = False
 
 End Sub
@@ -111,10 +112,10 @@ Public Sub Dispose() Implements IDisposable.Dispose
     If Not m_Disposed Then
         m_Disposed = True
         Try
-            ClientMedicationsSelect6.Close()
+            If ClientMedicationsSelect6 IsNot Nothing Then ClientMedicationsSelect6.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -130,7 +131,7 @@ Public Sub Close()
 End Sub
 
 Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 
 Private Sub Initialize()

@@ -43,6 +43,7 @@ Public Class CreditCardTypesDataReader
     Private CreditCardTypesSelect5 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         'Reset the instance state before opening a reader
         Me.Initialize()
 
@@ -120,11 +121,11 @@ Public Class CreditCardTypesDataReader
             ' disposed even if closing the reader throws.
             Try
                 'Dispose all managed resources here using specific type.
-                CreditCardTypesSelect5.Close()
+                If CreditCardTypesSelect5 IsNot Nothing Then CreditCardTypesSelect5.Close()
             Finally
                 Try
                     'connDefault may not exactly represent what is being used to service the reader.
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     'Allow object to clean up unmanaged resources
                     Cleanup()
@@ -144,7 +145,7 @@ Public Class CreditCardTypesDataReader
 
     Protected Sub Cleanup()
         ' This runs last in Dispose, even when closing the reader or the connection failed.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     '<method>

@@ -39,14 +39,14 @@ Public Class dpAppointmentClientsDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Recomputed on every Open, so changes to Order made after construction apply.
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
 
-        ' A new data store is created on every Open, and Cleanup disposes it. Each Open replaces
-        ' these fields, so Dispose reaches only the most recently opened reader, connection and
-        ' store.
+        ' A new data store is created on every Open, and Cleanup disposes it. Each Open first
+        ' releases the reader, connection and store of a previous Open, then replaces these fields.
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub
@@ -77,15 +77,14 @@ Public Class dpAppointmentClientsDataReader
     Public Sub Dispose() Implements IDisposable.Dispose
         ' m_Disposed is set before anything is closed, so a second call, such as Close followed by
         ' Dispose, does nothing. The nested Finally blocks make the connection close and Cleanup
-        ' run even if closing the reader throws. It is valid only after Open, since the fields are
-        ' Nothing until then.
+        ' run even if closing the reader throws. Fields still Nothing, before any Open, are skipped.
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -180,7 +179,7 @@ Public Class dpAppointmentClientsDataReader
 
     '''  Cleanup the data store object.
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     '''  Initialize the variables.
@@ -232,6 +231,7 @@ Public Class dpAccountItemsDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Recomputed on every Open, so changes to Order made after construction apply.
         orderString = GetOrderString(Me.Order, True)
@@ -269,10 +269,10 @@ Public Class dpAccountItemsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ItemsSelect3.Close()
+                If ItemsSelect3 IsNot Nothing Then ItemsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -380,7 +380,7 @@ Public Class dpAccountItemsDataReader
 
     '''  Cleanup the data store object.
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     '''  Initialize the variables.

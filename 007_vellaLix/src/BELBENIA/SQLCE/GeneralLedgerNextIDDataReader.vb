@@ -33,6 +33,7 @@ Public Class GeneralLedgerNextIDDataReader
 	''' with a fresh data store.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 
 		Initialize()
 
@@ -108,10 +109,10 @@ Public Class GeneralLedgerNextIDDataReader
 			' The nested Finally blocks still close the connection and dispose the data store when
 			' an earlier close throws.
 			Try
-				GeneralLedgerNextIDSelect6.Close()
+				If GeneralLedgerNextIDSelect6 IsNot Nothing Then GeneralLedgerNextIDSelect6.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -124,7 +125,7 @@ Public Class GeneralLedgerNextIDDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

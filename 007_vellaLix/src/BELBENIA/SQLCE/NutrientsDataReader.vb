@@ -25,6 +25,7 @@ Public Class NutrientsDataReader
 #Region " IDataReader "
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New SqlCeHandler, Configuration.ConnectionString,
         DeklaritTransaction.TransactionSlotName)
@@ -66,8 +67,8 @@ Public Class NutrientsDataReader
     End Function
 
     ''' <summary>
-    ''' Expects Open or OpenByNutrientID to have run first, since they set the reader, connection
-    ''' and store closed here.
+    ''' Closes the reader, connection and store that Open or OpenByNutrientID set; those still
+    ''' Nothing are skipped.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not m_Disposed Then
@@ -75,12 +76,12 @@ Public Class NutrientsDataReader
             m_Disposed = True
             Try
                 ' Close the DataReader
-                NutrientsSelect4.Close()
+                If NutrientsSelect4 IsNot Nothing Then NutrientsSelect4.Close()
             Finally
                 ' Nested Finally blocks still close the connection and data store if an earlier
                 ' close throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -94,7 +95,7 @@ Public Class NutrientsDataReader
 
     Protected Sub Cleanup()
         'Clean up after ourselves	
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

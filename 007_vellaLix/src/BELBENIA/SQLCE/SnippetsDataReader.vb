@@ -14,6 +14,7 @@ Public Class SnippetsDataReader
   Private m_Disposed As Boolean
   Private dsDefault As DataStore
   Private Sub init_reader()
+     If dsDefault IsNot Nothing Then Dispose()
      Initialize()
     Me.dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -52,10 +53,10 @@ Public Class SnippetsDataReader
     If (Not Me.m_Disposed) Then
       m_Disposed = True
       Try
-        Me.SnippetsSelect4.Close()
+        If Me.SnippetsSelect4 IsNot Nothing Then Me.SnippetsSelect4.Close()
       Finally
         Try
-          Me.connDefault.Close()
+          If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -66,7 +67,7 @@ Public Class SnippetsDataReader
     Dispose()
   End Sub
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   Private Sub Initialize()
     m_Disposed = False

@@ -40,6 +40,7 @@ Implements IDisposable
 
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Call Initialize()
 	
 		' Rebuilt here so changes made to Order after construction take effect on the next Open.
@@ -79,12 +80,12 @@ Implements IDisposable
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				EmailSelect3.Close()
+				If EmailSelect3 IsNot Nothing Then EmailSelect3.Close()
 			
 			Finally
 	
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Call Cleanup()
 				
@@ -172,7 +173,7 @@ Implements IDisposable
 	'/ that has not been dispose by the Initialize() method.
 	Protected Overloads Sub Cleanup()
 	
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	
 	End Sub
 	

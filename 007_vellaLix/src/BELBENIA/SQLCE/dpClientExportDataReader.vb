@@ -42,6 +42,7 @@ Implements IDisposable
 
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Call Initialize()
 	
 		' Rebuilt here so changes made to Order after construction take effect on the next Open.
@@ -98,12 +99,12 @@ Implements IDisposable
 			' connection and dispose the data store even if closing the reader throws.
 			m_Disposed = True
 			Try
-				AppointmentsSelect7.Close()
+				If AppointmentsSelect7 IsNot Nothing Then AppointmentsSelect7.Close()
 			
 			Finally
 	
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Call Cleanup()
 				
@@ -173,7 +174,7 @@ Implements IDisposable
 	'/ that has not been dispose by the Initialize() method.
 	Protected Overloads Sub Cleanup()
 	
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	
 	End Sub
 	

@@ -75,6 +75,7 @@ Namespace MPBF.SQLCE
         ''' and lets the object be opened again after Dispose.
         ''' </summary>
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             Me.orderString = GetOrderString(Order, True)
             Me.reverseOrderString = GetOrderString(Order, False)
@@ -119,17 +120,17 @@ Namespace MPBF.SQLCE
         ''' <remarks></remarks>
         Public Sub Dispose() Implements IDisposable.Dispose
             ' The flag turns repeated Dispose or Close calls into no-ops until the next Open
-            ' resets it. Open must have run first, because the reader and connection fields are
-            ' only assigned there. Dispose only reaches the reader from the most recent Open.
+            ' resets it. The reader and connection fields are only assigned by Open, so those still
+            ' Nothing are skipped. Open releases the reader of a previous Open first.
             If Not m_Disposed Then
                 m_Disposed = True
                 ' The nested Finally blocks keep the chain going: a throw while closing the reader
                 ' still closes the connection, and a throw there still disposes the data store.
                 Try
-                    ConsultationSelect3.Close()
+                    If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -277,7 +278,7 @@ Namespace MPBF.SQLCE
 #Region " General Select Data Adapter Code "
         Protected Sub Cleanup()
             ' Disposes the DataStore that init_reader created for the current Open.
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

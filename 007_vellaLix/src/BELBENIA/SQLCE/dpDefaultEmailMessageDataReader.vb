@@ -66,6 +66,7 @@ Namespace MPBF.SQLCE
         ''' new DataStore, which allows reopening after Dispose.
         ''' </summary>
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             Me.orderString = GetOrderString(Order, True)
             Me.reverseOrderString = GetOrderString(Order, False)
@@ -97,17 +98,17 @@ Namespace MPBF.SQLCE
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Dispose() Implements IDisposable.Dispose
-            ' Repeated Dispose or Close calls are no-ops until the next Open. Open must have run
-            ' first, because the reader and connection fields are only assigned there.
+            ' Repeated Dispose or Close calls are no-ops until the next Open. The reader and
+            ' connection fields are only assigned by Open, so those still Nothing are skipped.
             If Not m_Disposed Then
                 m_Disposed = True
                 ' The nested Finally blocks make sure a failure while closing the reader or the
                 ' connection still lets the later steps run.
                 Try
-                    TemplatesSelect3.Close()
+                    If TemplatesSelect3 IsNot Nothing Then TemplatesSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -253,7 +254,7 @@ Namespace MPBF.SQLCE
 #Region " General Select Data Adapter Code "
         Protected Sub Cleanup()
             ' Disposes the DataStore created by init_reader for the current Open.
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -71,6 +71,7 @@ Public Class dpSMSResultsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Order is read again here, so changes to Order made after construction take effect on the
         ' next Open.
@@ -142,17 +143,17 @@ Public Class dpSMSResultsDataReader
     'This section contains the explicited Dispose method
     Public Overloads Sub Dispose() Implements IDisposable.Dispose
         ' The flag is set before anything is closed, so a second Dispose does nothing even if the
-        ' first one threw. Open must have run first, since the reader and connection fields are
-        ' Nothing until then.
+        ' first one threw. The reader and connection fields are Nothing until Open, and are then
+        ' skipped.
         If (m_Disposed = False) Then
             m_Disposed = True
             ' The nested Finally blocks close the connection and dispose the data store even when
             ' an earlier close throws.
             Try
-                ContactsSelect3.Close()
+                If ContactsSelect3 IsNot Nothing Then ContactsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -211,7 +212,7 @@ Public Class dpSMSResultsDataReader
 
     Protected Sub Cleanup()
         ' Release the Database Connection and implicit Deklarit.Data.DataStore
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ' Initialise some member variables

@@ -61,6 +61,7 @@ Public Class dpThirdPartyBillersDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Filter and Order are read when Open runs, so set them before calling it. Later changes
         ' do not affect a reader already returned.
@@ -91,17 +92,17 @@ Public Class dpThirdPartyBillersDataReader
 
     ' This section contains the explicited Dispose method
     Public Overloads Sub Dispose() Implements IDisposable.Dispose
-        ' The flag is set first, so a repeated Dispose does nothing. Open must have run, since the
-        ' reader and connection are Nothing until then.
+        ' The flag is set first, so a repeated Dispose does nothing. The reader and connection are
+        ' Nothing until Open, and are then skipped.
         If (m_Disposed = False) Then
             m_Disposed = True
             ' The nested Finally blocks release the data store even if closing the reader or
             ' connection throws.
             Try
-                ClientSelect3.Close()
+                If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -181,7 +182,7 @@ Public Class dpThirdPartyBillersDataReader
 
     Protected Sub Cleanup()
         ' Release the Database Connection and implicit Deklarit.Data.DataStore
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

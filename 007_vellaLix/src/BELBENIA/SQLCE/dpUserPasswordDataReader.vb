@@ -44,6 +44,7 @@ Implements IDisposable
 	
 	
 	Private Sub init_reader
+		If dsDefault IsNot Nothing Then Dispose()
 
 		Initialize()
 		orderString = GetOrderString(Order, True)
@@ -85,10 +86,10 @@ Implements IDisposable
 			' The nested Finally blocks make the connection close and the DataStore dispose run
 			' even if an earlier close throws.
 			Try
-				UsersSelect3.Close()
+				If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
 			finally
 				try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				finally
 					Cleanup()
 				end try
@@ -181,7 +182,7 @@ Implements IDisposable
     End Enum
 	
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 	
 	Private Sub Initialize()

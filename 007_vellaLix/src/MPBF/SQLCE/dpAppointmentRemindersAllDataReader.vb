@@ -51,6 +51,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' Recomputed on every Open, so an Order list replaced or filled after construction
             ' still takes effect. A Nothing Order throws here.
@@ -99,10 +100,10 @@ Namespace MPBF.SQLCE
                 ' The nested Finally blocks close the connection and dispose the store even if an
                 ' earlier close throws.
                 Try
-                    AppointmentsSelect3.Close()
+                    If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -184,7 +185,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
 

@@ -66,6 +66,7 @@ End Sub
 Private scmdbuf As String
 
 Private Sub init_reader()
+	If dsDefault IsNot Nothing Then Dispose()
 	initialize()
 	' This is recomputed on each Open, so changes to Order after construction take effect.
 	orderString = GetOrderString(Order, true)
@@ -143,10 +144,10 @@ Public Sub Dispose() Implements IDisposable.Dispose
 		' The nested Finally blocks still close the connection and dispose the store if closing
 		' the reader throws.
 		Try
-			AppointmentsSelect3.Close()
+			If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				cleanup()
 			End Try
@@ -234,7 +235,7 @@ Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String
 End Function
 
 Protected Sub cleanup( )
-	dsDefault.Dispose()
+	If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 
 private sub initialize()

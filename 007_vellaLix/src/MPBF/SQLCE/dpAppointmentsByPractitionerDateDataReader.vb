@@ -95,6 +95,7 @@ Public Class dpAppointmentsByPractitionerDateDataReader
 
 #Region "Init reader"
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' The order strings are rebuilt here, so any change to Order made before Open takes
         ' effect.
@@ -142,10 +143,10 @@ Public Class dpAppointmentsByPractitionerDateDataReader
             ' The nested Try/Finally blocks make the connection close and the data store cleanup
             ' run even if the step before throws.
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -213,7 +214,7 @@ Public Class dpAppointmentsByPractitionerDateDataReader
 
     Protected Sub Cleanup()
         '-- Free all resources of the generated data store.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

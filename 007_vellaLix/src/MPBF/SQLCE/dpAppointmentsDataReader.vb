@@ -89,6 +89,7 @@ Public Class dpAppointmentsDataReader
 	End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Me.Initialize()
 
@@ -139,10 +140,10 @@ Public Class dpAppointmentsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -227,7 +228,7 @@ Public Class dpAppointmentsDataReader
 #End Region
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -72,6 +72,7 @@ Public Class dpAppointmentsNotInvoicedDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Order strings are rebuilt here because Order may have been replaced after construction.
@@ -125,11 +126,11 @@ Public Class dpAppointmentsNotInvoicedDataReader
             ' even if an earlier close throws.
             Try
                 ' Close simple select Data Reader
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
             Finally
                 Try
                     ' Close Connection
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -196,7 +197,7 @@ Public Class dpAppointmentsNotInvoicedDataReader
 
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -73,10 +73,10 @@ Public Class dpClientAddressDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                AddressSelect3.Close()
+                If AddressSelect3 IsNot Nothing Then AddressSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -174,6 +174,7 @@ Public Class dpClientAddressDataReader
     End Function
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Recomputed here so changes made to Order after construction apply to each Open.
@@ -190,7 +191,7 @@ Public Class dpClientAddressDataReader
     Private m_Disposed As Boolean
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -80,6 +80,7 @@ Namespace MPBF.SQLCE
                 } ' end attributeNames
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             ' Order is read again on every Open, so a list assigned after construction still takes
             ' effect.
@@ -132,10 +133,10 @@ Namespace MPBF.SQLCE
                 ' The nested Finally blocks let the connection close and data store disposal run
                 ' even if an earlier close throws; m_Disposed makes a second call do nothing.
                 try
-                    AddressSelect3.Close()
+                    If AddressSelect3 IsNot Nothing Then AddressSelect3.Close()
                 finally
                     try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     finally
                         Cleanup
                     end try
@@ -217,7 +218,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize

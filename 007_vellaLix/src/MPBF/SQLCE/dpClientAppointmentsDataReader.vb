@@ -68,6 +68,7 @@ Implements IDisposable
 	End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		' The order strings are rebuilt on each Open so that changes to Order made after
 		' construction are used.
@@ -103,10 +104,10 @@ Implements IDisposable
 		' The nested Finally blocks make the connection close and the data store dispose even when
 		' an earlier close throws.
 		Try
-			AppointmentsSelect3.Close()
+			If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				Cleanup()
 			End Try
@@ -174,7 +175,7 @@ Implements IDisposable
 	''' Releases all the resources taken
 	''' </summary>
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -42,6 +42,7 @@ Public Class dpClientBirthdaysDataReader
 	End Sub
 	
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
         ' The sort text is rebuilt here because Order can be changed after construction; the
         ' version built in the constructor is replaced on every Open.
@@ -124,10 +125,10 @@ Public Class dpClientBirthdaysDataReader
 			' The nested Finally blocks close the connection and dispose the data store even if
 			' closing the reader throws.
 			Try
-				ClientSelect3.Close()
+				If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
 			Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
 				End Try
@@ -227,7 +228,7 @@ Public Class dpClientBirthdaysDataReader
 
         'Dispose of Data Stores
         
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub	
 	
 	Private Sub Initialize()

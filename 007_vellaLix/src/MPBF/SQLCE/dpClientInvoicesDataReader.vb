@@ -79,6 +79,7 @@ Public Class dpClientInvoicesDataReader
 	''' Each Open gets its own DataStore, and Dispose releases that store.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		orderString = GetOrderString(Order, True)
 		reverseOrderString = GetOrderString(Order, False)
@@ -119,10 +120,10 @@ Public Class dpClientInvoicesDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				GeneralLedgerSelect3.Close()
+				If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -192,7 +193,7 @@ Public Class dpClientInvoicesDataReader
 
     End Function
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 	Private Sub Initialize()
 		m_Disposed = False

@@ -87,6 +87,7 @@ Public Class dpClientListDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Me.Initialize()
         ' Rebuilt on every Open so that a new Order list set after construction takes effect.
         orderString = GetOrderString(Order, True)
@@ -183,12 +184,12 @@ Public Class dpClientListDataReader
             ' The flag is set first so that repeated Dispose or Close calls do nothing.
             m_Disposed = True
             Try
-                ClientSelect3.Close()
+                If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
             Finally
                 ' Nested Finally blocks make sure the connection is closed and the data store
                 ' disposed even if an earlier close throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -246,7 +247,7 @@ Public Class dpClientListDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -14,6 +14,7 @@ Namespace MPBF.SQLCE
 		End Sub
 
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			' These are rebuilt on every Open so that changes to Order after construction take
 			' effect.
@@ -54,10 +55,10 @@ Namespace MPBF.SQLCE
 			If Not m_Disposed Then
 				m_Disposed = True
 				Try
-					ReferralSelect3.Close()
+					If ReferralSelect3 IsNot Nothing Then ReferralSelect3.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -180,7 +181,7 @@ Namespace MPBF.SQLCE
 		Private ReferralSelect3 As IDataReader
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 		Private Sub Initialize()
 			m_Disposed = False

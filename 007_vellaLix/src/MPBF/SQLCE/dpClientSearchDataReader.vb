@@ -69,6 +69,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             orderString = GetOrderString(Order, True)
@@ -176,7 +177,7 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' Expects Open to have run, since it closes what Open created. A second call returns
+        ''' Closes what Open created; what is still Nothing is skipped. A second call returns
         ''' early.
         ''' </summary>
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -189,10 +190,10 @@ Namespace MPBF.SQLCE
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' closing the reader throws.
             Try
-                PhoneSelect3.Close()
+                If PhoneSelect3 IsNot Nothing Then PhoneSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -206,7 +207,7 @@ Namespace MPBF.SQLCE
 
         'Cleans up the state of this reader
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         ' Initializes local variables

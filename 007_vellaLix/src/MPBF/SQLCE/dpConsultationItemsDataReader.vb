@@ -32,6 +32,7 @@ Public Class dpConsultationItemsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -68,12 +69,12 @@ Public Class dpConsultationItemsDataReader
             ' threw.
             m_Disposed = True
             Try
-                ItemsSelect3.Close()
+                If ItemsSelect3 IsNot Nothing Then ItemsSelect3.Close()
             Finally
                 ' The nested Finally blocks close the connection and dispose the data store even
                 ' when an earlier close throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -165,7 +166,7 @@ Public Class dpConsultationItemsDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False

@@ -65,6 +65,7 @@ Public Class dpDietChartsDataReader
 
     ' Reader Initialization
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
 
@@ -123,10 +124,10 @@ Public Class dpDietChartsDataReader
             m_Disposed = True
 
             Try
-                ConsultationSelect3.Close()
+                If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -250,7 +251,7 @@ Public Class dpDietChartsDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -40,6 +40,7 @@ Public Class dpGLSearchDataReader
 
 #Region "Initialize"
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -88,10 +89,10 @@ Public Class dpGLSearchDataReader
             m_Disposed = True
 
             Try
-                GeneralLedgerSelect3.Close()
+                If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -180,7 +181,7 @@ Public Class dpGLSearchDataReader
 
 #Region "Cleanup"
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region 'Cleanup
 

@@ -27,6 +27,7 @@ Public Class dpGeneralLedgerPaymentsDataReader
   End Sub
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
 
     ' Resetting m_Disposed here lets the instance be opened again after Dispose.
     Initialize()
@@ -67,10 +68,10 @@ Public Class dpGeneralLedgerPaymentsDataReader
       ' Nested Finally blocks close the connection and dispose the store even if an earlier step
       ' throws.
       Try
-        GeneralLedgerPaymentSelect3.Close()
+        If GeneralLedgerPaymentSelect3 IsNot Nothing Then GeneralLedgerPaymentSelect3.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -180,7 +181,7 @@ Public Class dpGeneralLedgerPaymentsDataReader
 
 #Region " Cleanup "
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
   End Sub
 

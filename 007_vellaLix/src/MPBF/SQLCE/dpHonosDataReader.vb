@@ -38,6 +38,7 @@ Public Class dpHonosDataReader
 
 #Region "Initialize"
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Me.Order, True)
         reverseOrderString = GetOrderString(Me.Order, False)
@@ -73,10 +74,10 @@ Public Class dpHonosDataReader
             m_Disposed = True
 
             Try
-                ConsultationSelect3.Close()
+                If ConsultationSelect3 IsNot Nothing Then ConsultationSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -178,7 +179,7 @@ Public Class dpHonosDataReader
 
 #Region "Cleanup"
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region 'Cleanup
 

@@ -95,6 +95,7 @@ Namespace MPBF.SQLCE
 		''' Open, the Datareader
 		''' </remarks>
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			' A new DataStore is created on every Open, and Dispose releases it again through
 			' Cleanup.
 			Initialize()
@@ -143,10 +144,10 @@ Namespace MPBF.SQLCE
 			If Not m_Disposed Then
 				m_Disposed = True
 				Try
-					GeneralLedgerSelect3.Close()
+					If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -226,7 +227,7 @@ Namespace MPBF.SQLCE
 		''' Deallocate resources (do not use the Object anymore after calling Dispose)
 		''' </summary>
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

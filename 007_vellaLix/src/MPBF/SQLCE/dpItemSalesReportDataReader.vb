@@ -88,6 +88,7 @@ Public Class dpItemSalesReportDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' The order strings are rebuilt on each Open, so changes to Order made after construction
@@ -150,14 +151,14 @@ Public Class dpItemSalesReportDataReader
             m_Disposed = True
             Try
 
-                InvoicesItemsSelect3.Close()
+                If InvoicesItemsSelect3 IsNot Nothing Then InvoicesItemsSelect3.Close()
 
             Finally
                 ' The nested Finally blocks still close the connection and dispose the datastore
                 ' when closing the reader throws.
                 Try
 
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
 
                 Finally
 
@@ -238,7 +239,7 @@ Public Class dpItemSalesReportDataReader
     ' Performs clean-up of the resources used by the DataReader
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

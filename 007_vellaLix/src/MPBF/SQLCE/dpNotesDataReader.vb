@@ -77,6 +77,7 @@ Namespace MPBF.SQLCE
         ''' current Order and clears m_Disposed, so the instance can be opened again after Dispose.
         ''' </summary>
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
 
             Me.Initialize()
             Me.orderString = GetOrderString(Me.Order, True)
@@ -120,10 +121,10 @@ Namespace MPBF.SQLCE
             If Not (m_Disposed) Then
                 m_Disposed = True
                 Try
-                    NotesSelect3.Close()
+                    If NotesSelect3 IsNot Nothing Then NotesSelect3.Close()
                 Finally
                     Try
-                        Me.connDefault.Close()
+                        If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -194,7 +195,7 @@ Namespace MPBF.SQLCE
         End Function
 
        protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
 

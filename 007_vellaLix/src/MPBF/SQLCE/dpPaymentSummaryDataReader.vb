@@ -75,6 +75,7 @@ Public Class dpPaymentSummaryDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' This method initializes the class but is shared as well
         ' with Open method that create a specific connection.
         Me.Initialize()
@@ -147,10 +148,10 @@ Public Class dpPaymentSummaryDataReader
         If Not Me.m_Disposed Then
             Me.m_Disposed = True
             Try
-                Me.GeneralLedgerSelect3.Close()
+                If Me.GeneralLedgerSelect3 IsNot Nothing Then Me.GeneralLedgerSelect3.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -246,7 +247,7 @@ Public Class dpPaymentSummaryDataReader
     End Function
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

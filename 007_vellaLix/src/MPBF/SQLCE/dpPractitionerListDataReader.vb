@@ -59,6 +59,7 @@ Public Class dpPractitionerListDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' This method initializes the class but is shared as well
         ' with Open method that create a specific connection.
         Me.Initialize()
@@ -113,10 +114,10 @@ Public Class dpPractitionerListDataReader
         If Not Me.m_Disposed Then
             Me.m_Disposed = True
             Try
-                Me.UsersSelect3.Close()
+                If Me.UsersSelect3 IsNot Nothing Then Me.UsersSelect3.Close()
             Finally
                 Try
-                    Me.connDefault.Close()
+                    If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -205,7 +206,7 @@ Public Class dpPractitionerListDataReader
     End Function
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -88,6 +88,7 @@ Public Class dpPsych_MHS_ProgressReportDataReader
   End Sub
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Me.Initialize()
     ' The sort strings are rebuilt here so that an Order set after construction takes effect on
     ' the next Open.
@@ -162,14 +163,14 @@ Public Class dpPsych_MHS_ProgressReportDataReader
 
       Try
         ' Close the db objects 
-        AppointmentsSelect3.Close()
+        If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 
       Finally
         ' Nested Finally blocks make the connection close and the data store cleanup run even if
         ' closing the reader throws.
         Try
           ' Close the connection, commiting the Transaction. 
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -251,7 +252,7 @@ Public Class dpPsych_MHS_ProgressReportDataReader
   End Function
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub 'Cleanup 
 
 

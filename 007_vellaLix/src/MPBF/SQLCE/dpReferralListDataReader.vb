@@ -72,6 +72,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
 
             Initialize()
             ' Recomputed on every Open so that changes to Order after construction take effect.
@@ -119,10 +120,10 @@ Namespace MPBF.SQLCE
                 ' The nested Finally blocks still close the connection and dispose the store if
                 ' closing the reader throws.
                 Try
-                    ReferralSelect3.Close()
+                    If ReferralSelect3 IsNot Nothing Then ReferralSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -199,7 +200,7 @@ Namespace MPBF.SQLCE
         End Function
         Protected Sub Cleanup()
 
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

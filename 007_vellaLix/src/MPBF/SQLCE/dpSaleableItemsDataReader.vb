@@ -86,6 +86,7 @@ Public Class dpSaleableItemsDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Recomputed on every Open, so changes made to Order after construction still reach the
         ' query.
@@ -119,10 +120,10 @@ Public Class dpSaleableItemsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ItemsSelect3.Close()
+                If ItemsSelect3 IsNot Nothing Then ItemsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -189,7 +190,7 @@ Public Class dpSaleableItemsDataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

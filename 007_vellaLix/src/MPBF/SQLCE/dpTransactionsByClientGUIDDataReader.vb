@@ -32,6 +32,7 @@ Public Class dpTransactionsByClientGUIDDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' Reusable ORDER BY strings.
@@ -103,10 +104,10 @@ Public Class dpTransactionsByClientGUIDDataReader
         ' The nested Finally blocks make the connection close and Cleanup still run if an earlier
         ' close throws.
         Try
-            Me.GeneralLedgerSelect3.Close()
+            If Me.GeneralLedgerSelect3 IsNot Nothing Then Me.GeneralLedgerSelect3.Close()
         Finally
             Try
-                Me.connDefault.Close()
+                If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
             Finally
                 Me.Cleanup()
             End Try
@@ -237,7 +238,7 @@ Public Class dpTransactionsByClientGUIDDataReader
     Private GeneralLedgerSelect3 As System.Data.IDataReader
 
     Protected Sub Cleanup()
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False

@@ -118,6 +118,7 @@ Public Class dpTransactionsByStartDateEndDateDataReader
 
 #Region "Private Methods"
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
 
     Initialize()
 
@@ -173,10 +174,10 @@ Public Class dpTransactionsByStartDateEndDateDataReader
     ' The nested Finally blocks make sure the connection close and Cleanup still run if closing
     ' the reader throws.
     Try
-      GeneralLedgerSelect3.Close()
+      If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
     Finally
       Try
-        connDefault.Close()
+        If connDefault IsNot Nothing Then connDefault.Close()
       Finally
         Cleanup()
       End Try
@@ -240,7 +241,7 @@ Public Class dpTransactionsByStartDateEndDateDataReader
 
 #End Region
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
   Private Sub Initialize()

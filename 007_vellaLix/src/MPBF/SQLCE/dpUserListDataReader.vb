@@ -98,6 +98,7 @@ Public Class dpUserListDataReader
 
 #Region "Private Methods"
 	Private sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 
 		Initialize
 
@@ -158,10 +159,10 @@ Public Class dpUserListDataReader
 		' The nested Finally blocks make sure the connection close and Cleanup still run if
 		' closing the reader throws.
 		Try
-			UsersSelect3.Close ()
+			If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
 		Finally
 			Try
-				connDefault.Close ()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				Cleanup ()
 			End Try
@@ -224,7 +225,7 @@ Public Class dpUserListDataReader
 
 #End Region
 	Protected Sub Cleanup ()
-		dsDefault.Dispose ()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

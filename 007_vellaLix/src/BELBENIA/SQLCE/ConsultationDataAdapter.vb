@@ -395,9 +395,9 @@ Partial Public Class ConsultationDataAdapter
       #Region " Table Level "
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
-        Dim tables As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count) {}
+        Dim tables As System.Data.DataTable() = New System.Data.DataTable(dataSet.Tables.Count - 1) {}
 
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(tables, 0)
 
         Return tables
 
@@ -442,11 +442,11 @@ Partial Public Class ConsultationDataAdapter
     Public Overridable Function Fill(ByVal dataSet As ConsultationDataSet) As Integer Implements IConsultationDataAdapter.Fill
 
         ' If a fill by parameter override if defined
-        If Me.fillDataParameters IsNot Nothing Then
+        If Me.fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
 
             ' A caller that has called GetFillParameters and set parameter 0 turns this into a
-            ' single-key load. The Value must be a GUID string or Guid. Nothing throws
-            ' NullReferenceException, and other text throws FormatException. This path throws
+            ' single-key load. The Value must be a GUID string or Guid; an unset Value loads the
+            ' whole table, and other text throws FormatException. This path throws
             ' ConsultationNotFoundException when no row matches, while the whole-table path
             ' returns an empty table.
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
@@ -650,9 +650,8 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IConsultationDataAdapter.Fill
 
-        ' CType throws InvalidCastException when dataSet is a DataSet of another type. Only a
-        ' Nothing argument gives Nothing here.
-        ConsultationSet = CType(dataSet,ConsultationDataSet)
+        ' TryCast gives Nothing when dataSet is Nothing or a DataSet of another type.
+        ConsultationSet = TryCast(dataSet, ConsultationDataSet)
 
         If Not (ConsultationSet Is Nothing) Then
             ' ConsultationSet is typed ConsultationDataSet, so this binds to the
@@ -820,12 +819,12 @@ Partial Public Class ConsultationDataAdapter
 
                 Next
 
-                ' This is reached only when every row has been written. If any row throws, the
-                ' dataset keeps its pending changes and row states, and the same dataset can be
-                ' passed to Update again.
-                dataSet.AcceptChanges()
-
+                ' This is reached only when every row has been written. If any row or the commit
+                ' throws, the dataset keeps its pending changes and row states, and the same
+                ' dataset can be passed to Update again.
                 Me.connDefault.Commit()
+
+                dataSet.AcceptChanges()
 
             Catch ex As System.Exception
 
@@ -842,6 +841,7 @@ Partial Public Class ConsultationDataAdapter
 
         Else
             ' A Nothing dataset is rejected before any transaction is begun.
+            Me.Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
 

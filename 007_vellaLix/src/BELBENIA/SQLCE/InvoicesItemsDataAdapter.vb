@@ -139,9 +139,9 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function Fill(ByVal dataSet As InvoicesItemsDataSet) As Integer _
             Implements IInvoicesItemsDataAdapter.Fill
-            ' After GetFillParameters, this overload loads one row by key and throws if that row
-            ' is absent, instead of loading the whole table.
-            If Not fillDataParameters Is Nothing Then
+            ' After GetFillParameters and a key set on it, this overload loads one row by key and
+            ' throws if that row is absent, instead of loading the whole table.
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Call Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 
             Else
@@ -506,10 +506,10 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next
-                    ' Pending changes are accepted only after every row has been written without
-                    ' an exception.
-                    dataSet.AcceptChanges()
+                    ' Pending changes are accepted only after every row has been written and
+                    ' committed without an exception.
                     Me.connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception ' Terminate if an error occurs
                     ' The rollback covers exceptions thrown by event handlers and by the key
                     ' checks as well as database errors.
@@ -519,6 +519,7 @@ Namespace MPBF.SQLCE
                     Me.Cleanup()
                 End Try
             Else
+                Me.Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -79,8 +79,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -102,10 +102,10 @@ Namespace MPBF.SQLCE
             Return 0
         End Function
         Public Overridable Overloads Function Fill(ByVal dataSet As NutrientsDataSet) As Integer Implements INutrientsDataAdapter.Fill
-            ' Once GetFillParameters has been called, Fill loads only the single nutrient whose
-            ' NutrientID is in the parameter's Value, and throws NutrientsNotFoundException if
-            ' none exists.
-            If Not (fillDataParameters Is Nothing) Then
+            ' Once GetFillParameters has been called and its Value set, Fill loads only the single
+            ' nutrient whose NutrientID is in the parameter's Value, and throws
+            ' NutrientsNotFoundException if none exists.
+            If Not (fillDataParameters Is Nothing) AndAlso Not (fillDataParameters(0).Value Is Nothing) Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
             Else
                 Try
@@ -241,8 +241,8 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next row
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -250,6 +250,7 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -108,8 +108,8 @@ Public Class PhoneTypeDataAdapter
 	End Property
 
 	Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim res(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(res, dataSet.Tables.Count)
+		Dim res(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(res, 0)
 		Return res
 	End Function
 
@@ -134,11 +134,12 @@ Public Class PhoneTypeDataAdapter
 
 
 	''' <summary>
-	''' After GetFillParameters has been called, this loads only the row whose GUID is in parameter
-	''' 0. Its Value must hold the text form of a GUID. Otherwise every row is loaded.
+	''' After GetFillParameters has been called and its Value set, this loads only the row whose
+	''' GUID is in parameter 0. Its Value must hold the text form of a GUID. Otherwise every row is
+	''' loaded.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As PhoneTypeDataSet) As Integer Implements IPhoneTypeDataAdapter.Fill
-		If fillDataParameters IsNot Nothing Then
+		If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
 		  Call Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
@@ -279,9 +280,9 @@ Public Class PhoneTypeDataAdapter
 						End If
 					End If
 				Next currentRow
-				' Changes are accepted only after every row has been written.
-				dataSet.AcceptChanges()
+				' Changes are accepted only after every row has been written and committed.
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch sqlEx As Exception
 				connDefault.Rollback()
 				Throw sqlEx
@@ -289,6 +290,7 @@ Public Class PhoneTypeDataAdapter
 				Call Cleanup()
 			End Try
 		Else
+			Call Cleanup()
 			Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

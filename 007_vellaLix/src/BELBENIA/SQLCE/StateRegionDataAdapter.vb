@@ -95,9 +95,9 @@ Public Class StateRegionDataAdapter
     Fill = 0
   End Function
 	Public Overridable Overloads Function Fill(ByVal dataSet As StateRegionDataSet) As Integer Implements IStateRegionDataAdapter.Fill
-    ' Once GetFillParameters has been called, this overload loads only the StateID held in
-    ' parameter 0. Its Value must then be set to something that parses as an integer.
-    If Not Me.fillDataParameters Is Nothing Then
+    ' Once GetFillParameters has been called and a Value set, this overload loads only the
+    ' StateID held in parameter 0. That Value must parse as an integer.
+    If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
       Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString()))
     Else
       Try
@@ -217,10 +217,10 @@ Public Class StateRegionDataAdapter
             End If
           End If
         Next
-        ' Changes are accepted only after every row has been written, and before the commit. If
-        ' writing fails, the dataset keeps its pending changes.
-        dataSet.AcceptChanges()
+        ' Changes are accepted only after every row has been written, and after the commit. If
+        ' writing or the commit fails, the dataset keeps its pending changes.
         connDefault.Commit()
+        dataSet.AcceptChanges()
       Catch ex As Exception
         connDefault.Rollback()
         Throw ex
@@ -228,6 +228,7 @@ Public Class StateRegionDataAdapter
         Cleanup()
       End Try
     Else
+      Cleanup()
       Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
     End If
     Update = 0

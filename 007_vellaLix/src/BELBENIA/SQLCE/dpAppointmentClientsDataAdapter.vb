@@ -131,8 +131,8 @@ Public Class dpAppointmentClientsDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         ' unsupported
-        Dim dt(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+        Dim dt(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dt, 0)
         Return dt
     End Function
 
@@ -157,8 +157,8 @@ Public Class dpAppointmentClientsDataAdapter
     Private Sub SetFillParameters(ByVal appointmentGUID As System.Guid)
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
-            fillDataParameters(0).Value = appointmentGUID
         End If
+        fillDataParameters(0).Value = appointmentGUID
     End Sub
 
     '''  Fill the DataSet using default values for DataParameters in the SELECT statement.
@@ -233,9 +233,8 @@ Public Class dpAppointmentClientsDataAdapter
         ' set the connection using the transaction (can change during process)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		' The count ignores Filter and Order, so with a filter set it can exceed the rows Fill
-		' loads.
-		Dim m_WhereString As String = " WHERE [AppointmentGUID] = ?"
+		' The count applies Filter as Fill does, and ignores Order.
+		Dim m_WhereString As String = " WHERE " + filterString + "  [AppointmentGUID] = ?"
 		scmdbuf = "SELECT COUNT(*) FROM [Appointments]" + m_WhereString + "  "
 
         cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)

@@ -229,8 +229,8 @@ Public Class dpClientBirthdaysDataAdapter
     End Property
     
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim currentFillSchema(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(currentFillSchema, dataSet.Tables.Count)
+        Dim currentFillSchema(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(currentFillSchema, 0)
         Return currentFillSchema
     End Function
     
@@ -253,11 +253,11 @@ Public Class dpClientBirthdaysDataAdapter
     Private Sub SetFillParameters(ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = startMonth
-            fillDataParameters(1).Value = startDay
-            fillDataParameters(2).Value = endMonth
-            fillDataParameters(3).Value = endDay
         End If
+        fillDataParameters(0).Value = startMonth
+        fillDataParameters(1).Value = startDay
+        fillDataParameters(2).Value = endMonth
+        fillDataParameters(3).Value = endDay
     End Sub
     
     Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
@@ -362,8 +362,8 @@ Public Class dpClientBirthdaysDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientBirthdaysDataAdapter.Fill
-        ' A DataSet of another type fails this cast with InvalidCastException.
-        Me.dpClientBirthdaysSet = CType(dataSet, dpClientBirthdaysDataSet)
+        ' A DataSet of another type is filled through a new typed set and merged.
+        Me.dpClientBirthdaysSet = TryCast(dataSet, dpClientBirthdaysDataSet)
         If Not dpClientBirthdaysSet Is Nothing Then
             Return Fill(Me.dpClientBirthdaysSet)
         Else
@@ -377,7 +377,7 @@ Public Class dpClientBirthdaysDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
 
-        Me.dpClientBirthdaysSet = CType(dataSet, dpClientBirthdaysDataSet)
+        Me.dpClientBirthdaysSet = TryCast(dataSet, dpClientBirthdaysDataSet)
         If Not dpClientBirthdaysSet Is Nothing Then
             Return FillPage(Me.dpClientBirthdaysSet, startRow, maxRows)
         Else

@@ -430,10 +430,10 @@ Public Class dpClientExportDataAdapter
 
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = clientEntryTypeID
-			fillDataParameters(1).Value = startDate
-			fillDataParameters(2).Value = endDate
 		End If
+		fillDataParameters(0).Value = clientEntryTypeID
+		fillDataParameters(1).Value = startDate
+		fillDataParameters(2).Value = endDate
 	End Sub
 
 #End Region
@@ -511,12 +511,12 @@ Public Class dpClientExportDataAdapter
 	End Function
 
 	''' <summary>
-	''' With Option Strict Off this assignment is a runtime cast, so a DataSet of another type
-	''' raises InvalidCastException here. Because the field is typed dpClientExportDataSet, the call
-	''' below binds to the typed Fill overload and does not recurse into this one.
+	''' A DataSet of another type gives Nothing here and is filled through a new typed set. Because
+	''' the field is typed dpClientExportDataSet, the call below binds to the typed Fill overload
+	''' and does not recurse into this one.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientExportDataAdapter.Fill
-		dpClientExportSet = dataSet
+		dpClientExportSet = TryCast(dataSet, dpClientExportDataSet)
 
 		If dpClientExportSet IsNot Nothing Then
 			Return (Fill(dpClientExportSet))
@@ -532,10 +532,10 @@ Public Class dpClientExportDataAdapter
 	End Function
 
 	''' <summary>
-	''' The same runtime cast and overload binding apply here, reaching the typed FillPage.
+	''' The same cast and overload binding apply here, reaching the typed FillPage.
 	''' </summary>
 	Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientExportDataAdapter.FillPage
-		dpClientExportSet = dataSet
+		dpClientExportSet = TryCast(dataSet, dpClientExportDataSet)
 
 		If dpClientExportSet IsNot Nothing Then
 			Return (FillPage(dpClientExportSet, startRow, maxRows))

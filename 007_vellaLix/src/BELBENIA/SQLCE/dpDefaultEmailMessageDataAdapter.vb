@@ -225,8 +225,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim ListTable(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(ListTable, dataSet.Tables.Count)
+            Dim ListTable(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(ListTable, 0)
             Return ListTable
         End Function
 

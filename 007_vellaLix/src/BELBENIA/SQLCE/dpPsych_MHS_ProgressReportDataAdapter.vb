@@ -149,8 +149,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function [FillSchema](ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
         End Function
 
@@ -186,9 +186,9 @@ Namespace MPBF.SQLCE
         Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
             If (fillDataParameters Is Nothing) Then
                 GetFillParameters()
-                fillDataParameters(0).Value = startDate
-                fillDataParameters(1).Value = endDate
             End If
+            fillDataParameters(0).Value = startDate
+            fillDataParameters(1).Value = endDate
         End Sub
 
         Public Overridable Function Fill(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.Fill
@@ -288,7 +288,7 @@ Namespace MPBF.SQLCE
         ''' filled and merged into the one passed in.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpPsych_MHS_ProgressReportDataAdapter.Fill
-            Me.dpPsych_MHS_ProgressReportSet = CType(dataSet, dpPsych_MHS_ProgressReportDataSet)
+            Me.dpPsych_MHS_ProgressReportSet = TryCast(dataSet, dpPsych_MHS_ProgressReportDataSet)
             If Not (Me.dpPsych_MHS_ProgressReportSet Is Nothing) Then
                 Return Fill(Me.dpPsych_MHS_ProgressReportSet)
             End If
@@ -303,7 +303,7 @@ Namespace MPBF.SQLCE
         ''' paged and merged into the one passed in.
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.FillPage
-            Me.dpPsych_MHS_ProgressReportSet = CType(dataSet, dpPsych_MHS_ProgressReportDataSet)
+            Me.dpPsych_MHS_ProgressReportSet = TryCast(dataSet, dpPsych_MHS_ProgressReportDataSet)
             If Not (Me.dpPsych_MHS_ProgressReportSet Is Nothing) Then
                 Return FillPage(Me.dpPsych_MHS_ProgressReportSet, startRow, maxRows)
             End If

@@ -173,8 +173,8 @@ Public Class dpThirdPartyBillersDataAdapter
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         ' dont support FillSchema
         ' instead, make a dummy relation with the given column names
-        Dim newtables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(newtables, dataSet.Tables.Count)
+        Dim newtables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(newtables, 0)
         Return newtables
     End Function
 

@@ -162,8 +162,8 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	End Property
 	
 	Public Overridable Function FillSchema(dataSet AS System.Data.DataSet, schemaType AS System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim tableList(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(tableList,dataSet.Tables.Count)
+		Dim tableList(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(tableList,0)
 		Return tableList
 	End Function
 	
@@ -184,8 +184,8 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
     Private Sub SetFillParameters(userID AS Integer)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = userID
 		End If
+		fillDataParameters(0).Value = userID
 	End Sub
 	
 	''' <summary>

@@ -198,9 +198,9 @@ Namespace MPBF.SQLCE
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IdpAppointmentRemindersAllDataAdapter.FillSchema
-			Dim tableList(dataSet.Tables.Count) As DataTable
+			Dim tableList(dataSet.Tables.Count - 1) As DataTable
 
-			dataSet.Tables.CopyTo(tableList, dataSet.Tables.Count)
+			dataSet.Tables.CopyTo(tableList, 0)
 
 			FillSchema = tableList
 		End Function
@@ -320,8 +320,8 @@ Namespace MPBF.SQLCE
 			If Me.fillDataParameters Is Nothing Then
 				Me.GetFillParameters()
 
-				Me.fillDataParameters(0).Value = appointmentDate
 			End If
+			Me.fillDataParameters(0).Value = appointmentDate
 		End Sub
 
 		' Retrieve data from the database.
@@ -418,7 +418,7 @@ Namespace MPBF.SQLCE
 		''' overload below.
 		''' </summary>
 		Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IdpAppointmentRemindersAllDataAdapter.Fill
-			dpAppointmentRemindersAllSet = CType(dataSet, AppointmentsDataSet)
+			dpAppointmentRemindersAllSet = TryCast(dataSet, AppointmentsDataSet)
 			If dpAppointmentRemindersAllSet IsNot Nothing Then
 				Fill = Fill(dpAppointmentRemindersAllSet)
 			Else
@@ -431,7 +431,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentRemindersAllDataAdapter.FillPage
-			dpAppointmentRemindersAllSet = CType(dataSet, AppointmentsDataSet)
+			dpAppointmentRemindersAllSet = TryCast(dataSet, AppointmentsDataSet)
 			If dpAppointmentRemindersAllSet IsNot Nothing Then
 				FillPage = FillPage(dpAppointmentRemindersAllSet, startRow, maxRows)
 			Else

@@ -270,9 +270,9 @@ Public Class dpAppointmentSummaryReportDataAdapter
   Private Sub SetFillParameters(startDate As DateTime, endDate As DateTime)			
   If fillDataParameters Is Nothing
     GetFillParameters()
-    fillDataParameters(0).Value = startDate
-    fillDataParameters(1).Value = endDate
   End If
+  fillDataParameters(0).Value = startDate
+  fillDataParameters(1).Value = endDate
       
   
   End Sub 
@@ -439,7 +439,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
 			         IdpAppointmentSummaryReportDataAdapter.Fill
 
     ' The typed set is handed to the overload that reuses the stored date parameters.
-    dpAppointmentSummaryReportSet = dataSet
+    dpAppointmentSummaryReportSet = TryCast(dataSet, dpAppointmentSummaryReportDataSet)
      
     ' uses assignment test instead of TypeOf (a little bit faster)
     If Not dpAppointmentSummaryReportSet Is Nothing Then
@@ -462,7 +462,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
       							startRow As Integer, maxRows As Integer  _
       				) As Integer Implements IdpAppointmentSummaryReportDataAdapter.FillPage
 
-    dpAppointmentSummaryReportSet = dataSet
+    dpAppointmentSummaryReportSet = TryCast(dataSet, dpAppointmentSummaryReportDataSet)
 
     ' uses assignment test instead of TypeOf (a little bit faster)
     If Not dpAppointmentSummaryReportSet Is Nothing Then

@@ -160,7 +160,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     ''' <param name="schemaType">Schema type.</param>
     ''' <returns>Array of DataTable objects.</returns>
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim oReturns(dataSet.Tables.Count) As DataTable
+        Dim oReturns(dataSet.Tables.Count - 1) As DataTable
 
         dataSet.Tables.CopyTo(oReturns, 0)
         Return oReturns

@@ -305,9 +305,9 @@ Public Class dpAppointmentsDataAdapter
     Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = startDate
-            fillDataParameters(1).Value = endDate
         End If
+        fillDataParameters(0).Value = startDate
+        fillDataParameters(1).Value = endDate
     End Sub
 
     Public Overloads Overridable Function Fill(ByVal dataSet As AppointmentsDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpAppointmentsDataAdapter.Fill
@@ -410,9 +410,9 @@ Public Class dpAppointmentsDataAdapter
     End Function
 
     Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill
-        ' A typed set is filled in place. CType throws InvalidCastException for any other DataSet
-        ' type.
-        Me.dpAppointmentsSet = CType(dataSet, AppointmentsDataSet)
+        ' A typed set is filled in place. Any other DataSet is filled through a new typed set and
+        ' merged.
+        Me.dpAppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 
         If Not Me.dpAppointmentsSet Is Nothing Then
             Return Fill(Me.dpAppointmentsSet)
@@ -429,7 +429,7 @@ Public Class dpAppointmentsDataAdapter
     End Function
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsDataAdapter.FillPage
-        Me.dpAppointmentsSet = CType(dataSet, AppointmentsDataSet)
+        Me.dpAppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 
         If Not Me.dpAppointmentsSet Is Nothing Then
             ' Resolves to the typed overload, which reuses the stored dates.

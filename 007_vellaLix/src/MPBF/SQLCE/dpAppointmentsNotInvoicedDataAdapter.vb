@@ -215,8 +215,8 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 #Region " Data Adapter Interface Methods "
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim st(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(st, dataSet.Tables.Count)
+        Dim st(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(st, 0)
         Return st
     End Function
 
@@ -239,7 +239,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpAppointmentsNotInvoicedDataAdapter.Fill
 
-        dpAppointmentsNotInvoicedSet = CType(dataSet, dpAppointmentsNotInvoicedDataSet)
+        dpAppointmentsNotInvoicedSet = TryCast(dataSet, dpAppointmentsNotInvoicedDataSet)
         If Not dpAppointmentsNotInvoicedSet Is Nothing Then
             Return Fill(dpAppointmentsNotInvoicedSet)
         Else
@@ -251,7 +251,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
-        dpAppointmentsNotInvoicedSet = CType(dataSet, dpAppointmentsNotInvoicedDataSet)
+        dpAppointmentsNotInvoicedSet = TryCast(dataSet, dpAppointmentsNotInvoicedDataSet)
         If Not dpAppointmentsNotInvoicedSet Is Nothing Then
             Return FillPage(dpAppointmentsNotInvoicedSet, startRow, maxRows)
         Else

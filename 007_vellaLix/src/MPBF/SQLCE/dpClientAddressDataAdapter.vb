@@ -172,8 +172,8 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 	Public Overridable Overloads Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 		Dim dataTables() as DataTable
-		dataTables = New DataTable(dataSet.Tables.Count){}
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		dataTables = New DataTable(dataSet.Tables.Count - 1){}
+		dataSet.Tables.CopyTo(dataTables, 0)
 		return dataTables
 	End Function
 
@@ -198,8 +198,8 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	Private Sub SetFillParameters(clientGUID As Guid)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = clientGUID
 		End If
+		fillDataParameters(0).Value = clientGUID
 	End Sub
 
 	' The Fill method for each pagination sheet.

@@ -161,9 +161,9 @@ End Sub
 	Private Sub SetFillParameters(ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As System.Guid)
 		If fillDataParameters Is Nothing Then
 			Me.GetFillParameters()
-			fillDataParameters(0).Value = clientEntryTypeID
-				fillDataParameters(1).Value = addressTypeGUID
 		End If
+		fillDataParameters(0).Value = clientEntryTypeID
+		fillDataParameters(1).Value = addressTypeGUID
 	End Sub
 
 

@@ -186,8 +186,8 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
             Dim res() As DataTable
-            Dim tables(dataSet.Tables.Count) As DataTable 
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            Dim tables(dataSet.Tables.Count - 1) As DataTable 
+            dataSet.Tables.CopyTo(tables, 0)
             res = tables
             Return res
         End Function
@@ -214,12 +214,12 @@ Namespace MPBF.SQLCE
         End Function
 
         Private Sub SetFillParameters(ByVal clientGUID As Guid)
-            ' The GUID is stored only when the parameter array is first built; the Fill and
-            ' FillPage overloads without a GUID read it back from here.
+            ' The GUID is stored on every call; the Fill and FillPage overloads without a GUID
+            ' read it back from here.
             If fillDataParameters Is Nothing Then
                 GetFillParameters
-                fillDataParameters(0).Value = clientGUID
             End If
+            fillDataParameters(0).Value = clientGUID
         End Sub
 
         Public Overridable Function Fill(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpClientAppointmentsDataAdapter.Fill
@@ -309,7 +309,7 @@ Namespace MPBF.SQLCE
         ''' earlier call.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpClientAppointmentsDataAdapter.Fill
-            dpClientAppointmentsSet = dataSet
+            dpClientAppointmentsSet = TryCast(dataSet, dpClientAppointmentsDataSet)
             If dpClientAppointmentsSet IsNot Nothing Then
                 Return Fill(dpClientAppointmentsSet)
             Else
@@ -321,7 +321,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Function FillPage(ByVal dataSet As DataSet, startRow as Integer, maxRows as Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
-            dpClientAppointmentsSet = dataSet
+            dpClientAppointmentsSet = TryCast(dataSet, dpClientAppointmentsDataSet)
             If dpClientAppointmentsSet IsNot Nothing Then
                 Return FillPage(dpClientAppointmentsSet, startRow, maxRows)
             Else

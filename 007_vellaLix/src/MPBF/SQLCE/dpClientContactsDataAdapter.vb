@@ -148,8 +148,8 @@ Public Class dpClientContactsDataAdapter
   End Property
 
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim tables(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+    Dim tables(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(tables, 0)
     FillSchema = tables
   End Function
 
@@ -172,15 +172,13 @@ Public Class dpClientContactsDataAdapter
 
   Private Sub SetFillParameters(ByVal clientGUID As Guid)
 
-    ' Only the first clientGUID ever passed is stored. Later calls return here and leave
-    ' fillDataParameters(0).Value unchanged.
-    If fillDataParameters Is Nothing = False Then
-      Exit Sub
+    ' The array is built on the first call; every call stores its clientGUID.
+    If fillDataParameters Is Nothing Then
+      Me.GetFillParameters()
     End If
 
     'Actually, we should set the value,
     'So that this becomes a partial defined query
-    Me.GetFillParameters()
     Me.fillDataParameters(0).Value = clientGUID
   End Sub
 
@@ -793,6 +791,7 @@ Public Class dpClientContactsDataReader
 #Region " Initialise Data Reader "
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Me.Initialize()
     Me.orderString = Me.GetOrderString(Me.Order, True)
     Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
@@ -856,10 +855,10 @@ Public Class dpClientContactsDataReader
       ' Each step sits in a Finally block, so the connection and DataStore are still released when
       ' an earlier close throws.
       Try
-        ContactsSelect3.Close()
+        If ContactsSelect3 IsNot Nothing Then ContactsSelect3.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -931,7 +930,7 @@ Public Class dpClientContactsDataReader
     GetAttributeName = attributeNames(attribute)
   End Function ' GetAttributeName
   Protected Sub Cleanup()
-      Me.dsDefault.Dispose()
+      If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
   End Sub
 
 #End Region

@@ -151,8 +151,8 @@ Public Class dpClientEmailsDataAdapter
    Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
       Dim resultTable As DataTable()
 
-      ReDim Preserve resultTable(dataSet.Tables.Count)
-      dataSet.Tables.CopyTo(resultTable, dataSet.Tables.Count)
+      ReDim Preserve resultTable(dataSet.Tables.Count - 1)
+      dataSet.Tables.CopyTo(resultTable, 0)
 
       Return resultTable
    End Function
@@ -178,13 +178,12 @@ Public Class dpClientEmailsDataAdapter
    ' Private function used to set the SQL parameters
    Private Overloads Sub SetFillParameters(ByVal lastApptDate As DateTime)
 
-      ' The date is stored only when the parameter array is first created. Later calls with
-      ' another date leave the stored value alone. AV8LastApp is reassigned on every Fill, so the
-      ' filtering uses the new date, but Fill(dataSet) without a date rereads the first one.
+      ' The date is stored on every call, as AV8LastApp is reassigned on every Fill, so
+      ' Fill(dataSet) without a date rereads the last one.
       If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = lastApptDate
       End If
+      fillDataParameters(0).Value = lastApptDate
    End Sub
 #End Region
 

@@ -76,9 +76,9 @@ Public Class dpClientInvoicesDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataset As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim values(dataset.Tables.Count) As DataTable
+		Dim values(dataset.Tables.Count - 1) As DataTable
 
-		dataset.Tables.CopyTo(values, dataset.Tables.Count)
+		dataset.Tables.CopyTo(values, 0)
 		Return values
 	End Function
 	''' <summary>
@@ -231,10 +231,10 @@ Public Class dpClientInvoicesDataAdapter
 
 			GetFillParameters()
 
-			fillDataParameters(0).Value = clientGUID
-			fillDataParameters(1).Value = gLTransactionTypeID
-
 		End If
+
+		fillDataParameters(0).Value = clientGUID
+		fillDataParameters(1).Value = gLTransactionTypeID
 
 	End Sub
 
@@ -281,7 +281,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientInvoicesDataAdapter.Fill
 		
-		dpClientInvoicesSet = CType(dataSet, dpClientInvoicesDataSet)
+		dpClientInvoicesSet = TryCast(dataSet, dpClientInvoicesDataSet)
 
 		If Not dpClientInvoicesSet Is Nothing Then
 			Return Fill(dpClientInvoicesSet)
@@ -297,7 +297,7 @@ Public Class dpClientInvoicesDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 		
-		dpClientInvoicesSet = CType(dataSet, dpClientInvoicesDataSet)
+		dpClientInvoicesSet = TryCast(dataSet, dpClientInvoicesDataSet)
 
 		If Not dpClientInvoicesSet Is Nothing Then
 			Return FillPage(dpClientInvoicesSet, startRow, maxRows)

@@ -346,8 +346,8 @@ Public Class dpClientLetterDataDataAdapter
 
     Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim dataTables() As DataTable
-        ReDim dataTables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        ReDim dataTables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -373,8 +373,8 @@ Public Class dpClientLetterDataDataAdapter
     Private Overloads Sub SetFillParameters(ByVal clientGUID As Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = clientGUID
         End If
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     ''' <summary>

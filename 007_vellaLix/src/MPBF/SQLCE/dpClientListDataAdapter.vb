@@ -160,8 +160,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim listReturn(dataSet.Tables.Count) As System.Data.DataTable
-            dataSet.Tables.CopyTo(listReturn, dataSet.Tables.Count)
+            Dim listReturn(dataSet.Tables.Count - 1) As System.Data.DataTable
+            dataSet.Tables.CopyTo(listReturn, 0)
             Return listReturn
         End Function
 
@@ -198,11 +198,11 @@ Namespace MPBF.SQLCE
             )
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = clientEntryTypeID
-                fillDataParameters(1).Value = clientPractitionerID
-                fillDataParameters(2).Value = includeInactiveClients
-                fillDataParameters(3).Value = clientAndThirdParty
             End If
+            fillDataParameters(0).Value = clientEntryTypeID
+            fillDataParameters(1).Value = clientPractitionerID
+            fillDataParameters(2).Value = includeInactiveClients
+            fillDataParameters(3).Value = clientAndThirdParty
         End Sub
 
         Public Overridable Function Fill( _

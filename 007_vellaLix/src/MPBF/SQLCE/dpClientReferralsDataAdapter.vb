@@ -176,8 +176,8 @@ Public Class dpClientReferralsDataAdapter
     End Property
 
     Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim additionalSchemaTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(additionalSchemaTables, dataSet.Tables.Count)
+        Dim additionalSchemaTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(additionalSchemaTables, 0)
         Return additionalSchemaTables
     End Function
 
@@ -199,8 +199,8 @@ Public Class dpClientReferralsDataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = clientGUID
         End If
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     Overridable Overloads Function Fill(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IdpClientReferralsDataAdapter.Fill

@@ -330,7 +330,7 @@ Namespace MPBF.SQLCE
 		''' Create the schema in the dataSet
 		''' </summary>
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-			Dim tables(dataSet.Tables.Count) As DataTable
+			Dim tables(dataSet.Tables.Count - 1) As DataTable
 			dataSet.Tables.CopyTo(tables, 0)
 			Return tables
 		End Function
@@ -366,7 +366,7 @@ Namespace MPBF.SQLCE
 		''' for that purpose
 		''' </remarks>
 		Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientReportsDataAdapter.Fill
-			Me.dpClientReportsSet = CType(dataSet, dpClientReportsDataSet)
+			Me.dpClientReportsSet = TryCast(dataSet, dpClientReportsDataSet)
 			If Not Me.dpClientReportsSet Is Nothing Then
 				Return Fill(Me.dpClientReportsSet)
 			Else
@@ -381,7 +381,7 @@ Namespace MPBF.SQLCE
 		''' Paged Fill of the given dataset
 		''' </summary>
 		Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReportsDataAdapter.FillPage
-			Me.dpClientReportsSet = CType(dataSet, dpClientReportsDataSet)
+			Me.dpClientReportsSet = TryCast(dataSet, dpClientReportsDataSet)
 			If Not Me.dpClientReportsSet Is Nothing Then
 				Return FillPage(Me.dpClientReportsSet, startRow, maxRows)
 			Else

@@ -283,13 +283,13 @@ Public Class dpClientSearchDataAdapter
 	Private Sub SetFillParameters(clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String)
 		If Me.fillDataParameters Is Nothing Then
 			Me.GetFillParameters()
-			fillDataParameters(0).Value = clientFirstLastName
-			fillDataParameters(1).Value = firstName
-			fillDataParameters(2).Value = lastName
-			fillDataParameters(3).Value = phoneNo
-			fillDataParameters(4).Value = clientGUID
-			fillDataParameters(5).Value = friendlyClientID
 		End If
+		fillDataParameters(0).Value = clientFirstLastName
+		fillDataParameters(1).Value = firstName
+		fillDataParameters(2).Value = lastName
+		fillDataParameters(3).Value = phoneNo
+		fillDataParameters(4).Value = clientGUID
+		fillDataParameters(5).Value = friendlyClientID
 	End Sub
 	''' <summary>
 	''' Reads every matching row: startRow 0, maxRows -1.

@@ -192,11 +192,11 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' dataSet must be a dpConsultationItemsDataSet, because CType throws InvalidCastException
-        ''' for any other DataSet type.
+        ''' A dpConsultationItemsDataSet is filled in place; any other DataSet is filled through a
+        ''' new typed set and merged.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpConsultationItemsDataAdapter.Fill
-            dpConsultationItemsSet = CType(dataSet, dpConsultationItemsDataSet)
+            dpConsultationItemsSet = TryCast(dataSet, dpConsultationItemsDataSet)
             If Not (dpConsultationItemsSet Is Nothing) Then
                 Return Fill(dpConsultationItemsSet)
             Else
@@ -208,7 +208,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage
-            dpConsultationItemsSet = CType(dataSet, dpConsultationItemsDataSet)
+            dpConsultationItemsSet = TryCast(dataSet, dpConsultationItemsDataSet)
             If Not (dpConsultationItemsSet Is Nothing) Then
                 Return FillPage(dpConsultationItemsSet, startRow, maxRows)
             Else

@@ -130,8 +130,8 @@ Public Class dpDASSDataAdapter
     ''
     Public Overridable Function [FillSchema](ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         ' Create a temporary array for tables
-        Dim tableSchemas(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tableSchemas, dataSet.Tables.Count)
+        Dim tableSchemas(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tableSchemas, 0)
 
         Return tableSchemas
     End Function
@@ -157,8 +157,8 @@ Public Class dpDASSDataAdapter
 
         If Me.fillDataParameters Is Nothing Then
             Me.GetFillParameters()
-            fillDataParameters(0).Value = clientGUID
         End If
+        fillDataParameters(0).Value = clientGUID
 
     End Sub
 
@@ -275,7 +275,7 @@ Public Class dpDASSDataAdapter
 
     Public Overridable Function [Fill](ByVal dataSet As System.Data.DataSet) As System.Int32 Implements System.Data.IDataAdapter.Fill, IdpDASSDataAdapter.Fill
 
-        Me.dpDASSSet = CType(dataSet, dpDASSDataSet)
+        Me.dpDASSSet = TryCast(dataSet, dpDASSDataSet)
         If Not Me.dpDASSSet Is Nothing Then
             Return Fill(Me.dpDASSSet)
         End If
@@ -299,7 +299,7 @@ Public Class dpDASSDataAdapter
     ''->
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IdpDASSDataAdapter.FillPage
 
-        Me.dpDASSSet = CType(dataSet, dpDASSDataSet)
+        Me.dpDASSSet = TryCast(dataSet, dpDASSDataSet)
 
         If Not Me.dpDASSSet Is Nothing Then
             Return FillPage(Me.dpDASSSet, startRow, maxRows)

@@ -174,8 +174,8 @@ Namespace MPBF.SQLCE
 		End Property
 		
 		Overridable Shadows Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim tmpDataTables(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(tmpDataTables, dataSet.Tables.Count)
+			Dim tmpDataTables(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(tmpDataTables, 0)
 			Return tmpDataTables
 		End Function
 		
@@ -200,11 +200,11 @@ Namespace MPBF.SQLCE
 		End Function
 
 		''' <summary>
-		''' The argument must be a TemplatesDataSet, because CType throws for any other DataSet
-		''' type.
+		''' A TemplatesDataSet is filled in place; any other DataSet is filled through a new
+		''' TemplatesDataSet and merged.
 		''' </summary>
 		Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpDefaultSMSMessageDataAdapter.Fill
-			dpDefaultSMSMessageSet = CType(dataSet, TemplatesDataSet)
+			dpDefaultSMSMessageSet = TryCast(dataSet, TemplatesDataSet)
 			If Not dpDefaultSMSMessageSet Is Nothing Then
 				Return Fill(dpDefaultSMSMessageSet)
 			End If
@@ -217,7 +217,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
-			dpDefaultSMSMessageSet = CType(dataSet, TemplatesDataSet)
+			dpDefaultSMSMessageSet = TryCast(dataSet, TemplatesDataSet)
 			If Not dpDefaultSMSMessageSet Is Nothing Then
 				Return FillPage(dpDefaultSMSMessageSet, startRow, maxRows)
 			End If
@@ -463,6 +463,7 @@ Namespace MPBF.SQLCE
 		End Sub
 		
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			Me.orderString = GetOrderString(Me.Order, True)
 			Me.reverseOrderString = GetOrderString(Me.Order, False)
@@ -492,12 +493,12 @@ Namespace MPBF.SQLCE
 			If Not m_Disposed Then
 				m_Disposed = True
 				Try
-					TemplatesSelect3.Close()
+					If TemplatesSelect3 IsNot Nothing Then TemplatesSelect3.Close()
 				Finally
 					' The nested Finally blocks make the connection close and Cleanup run even
 					' when closing the reader throws.
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Me.Cleanup()
 					End Try
@@ -557,7 +558,7 @@ Namespace MPBF.SQLCE
 		End Function
 		
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 		
 		Private Sub Initialize()

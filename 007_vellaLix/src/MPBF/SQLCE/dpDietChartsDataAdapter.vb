@@ -196,10 +196,9 @@ Public Class dpDietChartsDataAdapter
         If (Me.fillDataParameters Is Nothing) Then
             GetFillParameters()
 
-            ' set parameters
-            Me.fillDataParameters(0).Value = clientGUID
-
         End If
+        ' set parameters
+        Me.fillDataParameters(0).Value = clientGUID
     End Sub
     Public Overridable Function Fill(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDietChartsDataAdapter.Fill
 

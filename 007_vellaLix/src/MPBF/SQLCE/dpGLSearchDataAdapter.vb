@@ -121,15 +121,14 @@ Public Class dpGLSearchDataAdapter
   End Function
 
   Private Sub SetFillParameters(ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid)
-    ' Values are written only when the array is first built. Later calls keep those first values,
-    ' which the argument-less Fill and FillPage reuse. The query text itself uses the arguments
-    ' passed to each call.
+    ' Values are written on every call; the argument-less Fill and FillPage reuse the last ones.
+    ' The query text itself uses the arguments passed to each call.
     If IsNothing(fillDataParameters) Then
       GetFillParameters()
-      fillDataParameters(0).Value = gLTransactionTypeID
-      fillDataParameters(1).Value = gLID
-      fillDataParameters(2).Value = gLGUID
     End If
+    fillDataParameters(0).Value = gLTransactionTypeID
+    fillDataParameters(1).Value = gLID
+    fillDataParameters(2).Value = gLGUID
   End Sub
 
 
@@ -240,7 +239,7 @@ Public Class dpGLSearchDataAdapter
   ''' by an earlier call; without them the typed Fill throws ArgumentException.
   ''' </summary>
   Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpGLSearchDataAdapter.Fill
-    dpGLSearchSet = dataSet
+    dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
     If Not IsNothing(dpGLSearchSet) Then
 
       Return Fill(dpGLSearchSet)
@@ -254,7 +253,7 @@ Public Class dpGLSearchDataAdapter
     Return 0
   End Function
   Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
-    dpGLSearchSet = dataSet
+    dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
     If Not IsNothing(dpGLSearchSet) Then
 
       Return FillPage(dpGLSearchSet, startRow, maxRows)

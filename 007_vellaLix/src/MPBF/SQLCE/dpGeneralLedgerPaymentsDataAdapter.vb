@@ -224,9 +224,9 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     ' Public methods
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim _dataTable(dataSet.Tables.Count) As DataTable
+        Dim _dataTable(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(_dataTable, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(_dataTable, 0)
 
         Return _dataTable
 
@@ -259,9 +259,8 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         If fillDataParameters Is Nothing Then
             GetFillParameters()
 
-            fillDataParameters(0).Value = invoiceGUID
-
         End If
+        fillDataParameters(0).Value = invoiceGUID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As Guid) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.Fill
@@ -589,10 +588,10 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
     Private Sub Init_order_Generalledgerpayment()
         Order = New ArrayList
-        ' The WHERE clause fixes GLGUID to one value, so this default order does not rank the
-        ' returned rows among themselves. Rows fall on the same page between calls only if Order
-        ' holds a column that differs between rows.
+        ' The WHERE clause fixes GLGUID to one value, so GeneralLedgerPaymentGUID follows it to
+        ' rank the returned rows among themselves, and rows fall on the same page between calls.
         Order.Add(New OrderAttribute(Attribute.GLGUID, True))
+        Order.Add(New OrderAttribute(Attribute.GeneralLedgerPaymentGUID, True))
 
     End Sub
 

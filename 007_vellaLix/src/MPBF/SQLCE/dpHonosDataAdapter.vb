@@ -157,8 +157,8 @@ Public Class dpHonosDataAdapter
 	Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = clientGUID
 		End If
+		fillDataParameters(0).Value = clientGUID
 
 	End Sub
 #End Region 'SetFillParameters
@@ -267,7 +267,7 @@ Public Class dpHonosDataAdapter
 #Region "Fill (3)"
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpHonosDataAdapter.Fill
 
-		dpHonosSet = CType(dataSet, dpHonosDataSet)
+		dpHonosSet = TryCast(dataSet, dpHonosDataSet)
 
 		If Not dpHonosSet Is Nothing Then
 			Return Fill(dpHonosSet)
@@ -283,7 +283,7 @@ Public Class dpHonosDataAdapter
 #Region "FillPage (3)"
 	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpHonosDataAdapter.FillPage
 
-		dpHonosSet = CType(dataSet, dpHonosDataSet)
+		dpHonosSet = TryCast(dataSet, dpHonosDataSet)
 
 		If Not dpHonosSet Is Nothing Then
 			Return FillPage(dpHonosSet, startRow, maxRows)

@@ -205,9 +205,9 @@ Namespace MPBF.SQLCE
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim a(dataSet.Tables.Count + 1 - 1) As DataTable
+			Dim a(dataSet.Tables.Count - 1) As DataTable
 
-			dataSet.Tables.CopyTo(a, dataSet.Tables.Count)
+			dataSet.Tables.CopyTo(a, 0)
 			FillSchema = a
 
 		End Function

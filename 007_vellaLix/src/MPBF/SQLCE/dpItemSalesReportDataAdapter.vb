@@ -98,8 +98,8 @@ Namespace MPBF.SQLCE
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -122,9 +122,9 @@ Namespace MPBF.SQLCE
 		If fillDataParameters Is Nothing Then
 	    Me.GetFillParameters()
 		
-		fillDataParameters(0).Value = startDate
-    		fillDataParameters(1).Value = endDate
         End If
+		fillDataParameters(0).Value = startDate
+		fillDataParameters(1).Value = endDate
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill

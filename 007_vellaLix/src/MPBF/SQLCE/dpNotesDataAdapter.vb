@@ -240,10 +240,10 @@ Namespace MPBF.SQLCE
         Private Sub SetFillParameters(ByVal userID As Integer, ByVal sendToUserID As Integer, ByVal noteDate As DateTime)
             If fillDataParameters Is Nothing Then
                 Me.GetFillParameters()
-              fillDataParameters(0).Value = userID
-              fillDataParameters(1).Value = sendToUserID
-              fillDataParameters(2).Value = noteDate
             End If
+            fillDataParameters(0).Value = userID
+            fillDataParameters(1).Value = sendToUserID
+            fillDataParameters(2).Value = noteDate
         End Sub
 
         ''' <summary>
@@ -348,9 +348,8 @@ Namespace MPBF.SQLCE
  
         ' ----------- Implementation of interfaces ----------- 
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpNotesDataAdapter.Fill
-            ' This assignment casts at run time, so a DataSet of any other type throws
-            ' InvalidCastException here.
-            Me.dpNotesSet = dataSet
+            ' A DataSet of any other type gives Nothing here and is filled through a merge.
+            Me.dpNotesSet = TryCast(dataSet, NotesDataSet)
             If Not (Me.dpNotesSet Is Nothing) Then
                 Return Fill(Me.dpNotesSet)
             Else
@@ -362,7 +361,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
-            Me.dpNotesSet = dataSet
+            Me.dpNotesSet = TryCast(dataSet, NotesDataSet)
             If Not (Me.dpNotesSet Is Nothing) Then
                 Return FillPage(Me.dpNotesSet, startRow, maxRows)
             Else

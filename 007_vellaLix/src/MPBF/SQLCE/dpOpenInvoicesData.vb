@@ -147,8 +147,8 @@ Public Class dpOpenInvoicesDataAdapter
     End Property
 
     Public Overridable Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dataTables(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        Dim dataTables(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -446,6 +446,7 @@ Public Class dpOpenInvoicesDataReader
 
     'public methods
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -474,10 +475,10 @@ Public Class dpOpenInvoicesDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                GeneralLedgerSelect3.Close()
+                If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -561,7 +562,7 @@ Public Class dpOpenInvoicesDataReader
 
     'used for cleanup, needed to immediately close any connections
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -200,8 +200,8 @@ Public Class dpPaymentSummaryDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim tmpTable(dataSet.Tables.Count) As DataTable
-	    dataSet.Tables.CopyTo(tmpTable, dataSet.Tables.Count)
+		Dim tmpTable(dataSet.Tables.Count - 1) As DataTable
+	    dataSet.Tables.CopyTo(tmpTable, 0)
 	    Return tmpTable
     End Function
 
@@ -249,11 +249,11 @@ Public Class dpPaymentSummaryDataAdapter
  ByVal allPayments As Boolean)
     	If fillDataParameters Is Nothing Then
         	GetFillParameters()
-     		fillDataParameters(0).Value = startDate
-    		fillDataParameters(1).Value = endDate
-    		fillDataParameters(2).Value = bankedPayments
-    		fillDataParameters(3).Value = allPayments
     	End If
+    	fillDataParameters(0).Value = startDate
+    	fillDataParameters(1).Value = endDate
+    	fillDataParameters(2).Value = bankedPayments
+    	fillDataParameters(3).Value = allPayments
 	End Sub
 
     ''' <summary>
@@ -385,12 +385,12 @@ cmGeneralLedgerSelect1.FetchData()
     End Function
 
     ''' <summary>
-    ''' The dataset is cast to GeneralLedgerDataSet, so another DataSet type fails here rather than
-    ''' being filled.
+    ''' A GeneralLedgerDataSet is filled in place; another DataSet type is filled through a new
+    ''' GeneralLedgerDataSet and merged.
     ''' </summary>
     Public Overridable Overloads Function Fill( _
        ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpPaymentSummaryDataAdapter.Fill
-        dpPaymentSummarySet = CType(dataSet, GeneralLedgerDataSet)
+        dpPaymentSummarySet = TryCast(dataSet, GeneralLedgerDataSet)
         If Not dpPaymentSummarySet Is Nothing Then
             Return Fill(dpPaymentSummarySet)
         Else
@@ -405,7 +405,7 @@ cmGeneralLedgerSelect1.FetchData()
         ByVal dataSet As DataSet, _
         ByVal startRow As Integer, _
         ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
-        dpPaymentSummarySet = CType(dataSet, GeneralLedgerDataSet)
+        dpPaymentSummarySet = TryCast(dataSet, GeneralLedgerDataSet)
         If Not dpPaymentSummarySet Is Nothing Then
             Return FillPage(dpPaymentSummarySet, startRow, maxRows)
         Else

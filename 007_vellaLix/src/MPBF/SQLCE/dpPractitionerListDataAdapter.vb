@@ -213,8 +213,8 @@ Public Class dpPractitionerListDataAdapter
 
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim newList(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(newList, dataSet.Tables.Count)
+        Dim newList(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(newList, 0)
         Return newList
     End Function
 
@@ -238,8 +238,8 @@ Public Class dpPractitionerListDataAdapter
              ByVal enabledUsersOnly As Boolean)
         If Me.fillDataParameters Is Nothing Then
             Me.GetFillParameters()
-            Me.fillDataParameters(0).Value = CType(enabledUsersOnly, Boolean)
         End If
+        Me.fillDataParameters(0).Value = CType(enabledUsersOnly, Boolean)
     End Sub
 
 
@@ -373,7 +373,7 @@ Public Class dpPractitionerListDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IdpPractitionerListDataAdapter.Fill
 
-        Me.dpPractitionerListSet = CType(dataSet, dpPractitionerListDataSet)
+        Me.dpPractitionerListSet = TryCast(dataSet, dpPractitionerListDataSet)
 
         If Not Me.dpPractitionerListSet Is Nothing Then
             Return Me.Fill(Me.dpPractitionerListSet)
@@ -388,7 +388,7 @@ Public Class dpPractitionerListDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPractitionerListDataAdapter.FillPage
     
-        Me.dpPractitionerListSet = CType(dataSet, dpPractitionerListDataSet)
+        Me.dpPractitionerListSet = TryCast(dataSet, dpPractitionerListDataSet)
 
         If Not Me.dpPractitionerListSet Is Nothing Then
             Return Me.FillPage(Me.dpPractitionerListSet, startRow, maxRows)

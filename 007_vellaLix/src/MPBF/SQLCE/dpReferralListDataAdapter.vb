@@ -253,9 +253,9 @@ Namespace MPBF.SQLCE
         Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = startDate
-                fillDataParameters(1).Value = endDate
             End If
+            fillDataParameters(0).Value = startDate
+            fillDataParameters(1).Value = endDate
         End Sub
 
         ''' <summary>
@@ -368,11 +368,11 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' Under Option Strict Off, the assignment narrows DataSet to dpReferralListDataSet at run
-        ''' time. A data set of any other type throws InvalidCastException here.
+        ''' A dpReferralListDataSet is filled in place. A data set of any other type is filled
+        ''' through a new dpReferralListDataSet and merged.
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpReferralListDataAdapter.Fill
-            dpReferralListSet = dataSet
+            dpReferralListSet = TryCast(dataSet, dpReferralListDataSet)
             If Not dpReferralListSet Is Nothing Then
                 Return Me.Fill(dpReferralListSet)
             Else
@@ -384,7 +384,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpReferralListDataAdapter.FillPage
-            dpReferralListSet = dataSet
+            dpReferralListSet = TryCast(dataSet, dpReferralListDataSet)
             If Not dpReferralListSet Is Nothing Then
                 Return Me.FillPage(dpReferralListSet, startRow, maxRows)
             Else

@@ -218,10 +218,10 @@ Public Class dpSMSResultsDataAdapter
     Private Overloads Sub SetFillParameters(ByVal contactDate As System.DateTime, ByVal reminderAppointmentDate As System.DateTime)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            'set values of fill parameters
-            fillDataParameters(0).Value = contactDate
-            fillDataParameters(1).Value = reminderAppointmentDate
         End If
+        'set values of fill parameters
+        fillDataParameters(0).Value = contactDate
+        fillDataParameters(1).Value = reminderAppointmentDate
     End Sub
     Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet, ByVal contactDate As System.DateTime, ByVal reminderAppointmentDate As System.DateTime) As Integer Implements IdpSMSResultsDataAdapter.Fill
         'set initial values

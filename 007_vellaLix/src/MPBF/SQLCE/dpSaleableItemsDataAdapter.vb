@@ -152,8 +152,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim arrDT(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(arrDT, dataSet.Tables.Count)
+            Dim arrDT(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(arrDT, 0)
             Return arrDT
         End Function
 

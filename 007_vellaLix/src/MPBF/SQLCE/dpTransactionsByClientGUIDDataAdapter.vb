@@ -295,8 +295,8 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
         If Me.fillDataParameters Is Nothing Then
             GetFillParameters()
-            Me.fillDataParameters(0).Value = clientGUID
         End If
+        Me.fillDataParameters(0).Value = clientGUID
     End Sub
 
 #End Region
@@ -397,7 +397,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.Fill, System.Data.IDataAdapter.Fill
         ' The dataset is cast to the typed dataset before the call is passed on to the typed
         ' overload.
-        dpTransactionsByClientGUIDSet = CType(dataSet, dpTransactionsByClientGUIDDataSet)
+        dpTransactionsByClientGUIDSet = TryCast(dataSet, dpTransactionsByClientGUIDDataSet)
         If Not dpTransactionsByClientGUIDSet Is Nothing Then
             Return Fill(dpTransactionsByClientGUIDSet)
         Else
@@ -409,7 +409,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     End Function
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.FillPage
-        dpTransactionsByClientGUIDSet = CType(dataSet, dpTransactionsByClientGUIDDataSet)
+        dpTransactionsByClientGUIDSet = TryCast(dataSet, dpTransactionsByClientGUIDDataSet)
         If Not dpTransactionsByClientGUIDSet Is Nothing Then
             Return FillPage(dpTransactionsByClientGUIDSet, startRow, maxRows)
         Else

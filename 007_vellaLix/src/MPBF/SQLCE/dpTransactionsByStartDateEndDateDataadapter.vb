@@ -253,9 +253,9 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim tables As DataTable()
-        ReDim tables(dataSet.Tables.Count)
+        ReDim tables(dataSet.Tables.Count - 1)
 
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(tables, 0)
 
         Return tables
     End Function
@@ -285,10 +285,10 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
     Private Sub SetFillParameters(ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = startDate
-            fillDataParameters(1).Value = endDate
-            fillDataParameters(2).Value = transactionTypeID
         End If
+        fillDataParameters(0).Value = startDate
+        fillDataParameters(1).Value = endDate
+        fillDataParameters(2).Value = transactionTypeID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill

@@ -233,12 +233,12 @@ Public Class dpUserListDataAdapter
   End Function
 
   Private Sub SetFillParameters(ByVal enabledUsersOnly As Boolean)
-    ' The parameter value is written only when the array is first created here. The query itself
-    ' filters on the enabledUsersOnly argument through AV8Enabled, not on this parameter.
+    ' The parameter value is written on every call. The query itself filters on the
+    ' enabledUsersOnly argument through AV8Enabled, not on this parameter.
     If (fillDataParameters Is Nothing) Then
       GetFillParameters()
-      fillDataParameters(0).Value = (enabledUsersOnly)
     End If
+    fillDataParameters(0).Value = (enabledUsersOnly)
   End Sub
 
   Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.Fill

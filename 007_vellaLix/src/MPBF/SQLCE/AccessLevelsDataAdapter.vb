@@ -66,9 +66,9 @@ Public Class AccessLevelsDataAdapter
         End Get
     End Property
     Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-        Dim aryReturned(dataSet.Tables.Count) As DataTable
+        Dim aryReturned(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(aryReturned, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(aryReturned, 0)
         Return aryReturned
     End Function
     Public Overridable Overloads Function Fill(dataSet As AccessLevelsDataSet, dataRecord As IDataRecord) As Integer
@@ -94,7 +94,7 @@ Public Class AccessLevelsDataAdapter
         ' Once GetFillParameters has been called, this overload loads only the record whose ID is
         ' in parameter 0. That value must parse as an integer, and a missing record throws
         ' AccessLevelsNotFoundException.
-        If fillDataParameters IsNot Nothing Then            
+        If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then            
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
 
@@ -275,12 +275,11 @@ Public Class AccessLevelsDataAdapter
                         End If
                     Next rowAccessLevels
 
-                    ' Accept changes before committing, otherwise 
-                    ' all RowStates will be reset
-                    dataSet.AcceptChanges()
-
                     ' Commit changes
                     connDefault.Commit()
+                    ' Accept changes after committing, otherwise a failed commit
+                    ' leaves all RowStates reset
+                    dataSet.AcceptChanges()
 
                 Catch ex As Exception
 
@@ -297,6 +296,7 @@ Public Class AccessLevelsDataAdapter
 
             Else
                 ' Handle invalid data set argument
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

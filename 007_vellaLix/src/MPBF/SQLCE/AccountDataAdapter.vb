@@ -67,8 +67,8 @@ Public Class AccountDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dt(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+        Dim dt(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(dt, 0)
         Return dt
     End Function
 
@@ -102,7 +102,7 @@ Public Class AccountDataAdapter
 
         ' After GetFillParameters has been called, this overload loads only the account whose GUID
         ' is in the first parameter's Value, parsed from its string form.
-        If fillDataParameters IsNot Nothing Then
+        If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
 
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
 
@@ -162,7 +162,7 @@ Public Class AccountDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer _
             Implements System.Data.IDataAdapter.Fill, IAccountDataAdapter.Fill
-        AccountSet = dataSet
+        AccountSet = TryCast(dataSet, AccountDataSet)
 
         Dim tb As AccountDataSet = AccountSet
         If tb IsNot Nothing Then
@@ -293,11 +293,10 @@ Public Class AccountDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
                 ' The dataset's changes are accepted only after every row has been written. An
                 ' exception inside the loop leaves the row states pending.
                 dataSet.AcceptChanges()
-
-                connDefault.Commit()
 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -307,6 +306,7 @@ Public Class AccountDataAdapter
             End Try
 
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

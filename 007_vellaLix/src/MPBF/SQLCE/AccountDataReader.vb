@@ -21,6 +21,7 @@ Public Sub New()
 End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = new DataStore(new SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -86,10 +87,10 @@ End Sub
 			' The nested Finally blocks still close the connection and data store when closing the
 			' reader throws.
 			Try
-				AccountSelect4.Close()
+				If AccountSelect4 IsNot Nothing Then AccountSelect4.Close()
 			Finally
 				Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -102,7 +103,7 @@ End Sub
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -78,8 +78,8 @@ Public Class AddressDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
         Dim values() As DataTable
-        ReDim values(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(values, dataSet.Tables.Count)
+        ReDim values(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(values, 0)
         Return values
     End Function
 
@@ -108,7 +108,7 @@ Public Class AddressDataAdapter
         ' After GetFillParameters has been called, this overload loads only the record whose
         ' AddressGUID is in that parameter's Value. That Value must be set to a Guid or its string
         ' form first.
-        If Me.fillDataParameters IsNot Nothing Then
+        If Me.fillDataParameters IsNot Nothing AndAlso Me.fillDataParameters(0).Value IsNot Nothing Then
             Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -364,7 +364,7 @@ Public Class AddressDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IAddressDataAdapter.Fill
 
-        AddressSet = CType(dataSet, AddressDataSet)
+        AddressSet = TryCast(dataSet, AddressDataSet)
         If AddressSet IsNot Nothing Then
             Return Fill(AddressSet)
         Else
@@ -471,12 +471,12 @@ Public Class AddressDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
                 ' This is reached only when every changed row was written. On any failure the
                 ' rollback below undoes all rows and the dataset keeps its pending changes, so the
                 ' same call can be repeated.
                 dataSet.AcceptChanges()
 
-                connDefault.Commit()
             Catch ex As Exception
                 ' One exception from any row, including one thrown by an AddressUpdating or
                 ' AddressUpdated handler, undoes every row written in this call.
@@ -486,6 +486,7 @@ Public Class AddressDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -19,6 +19,7 @@ Public Class AddressDataReader
     Private cmAddressSelect7 As ReadWriteCommand
     Private AddressSelect7 As System.Data.IDataReader
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Each Open builds a new store and clears the disposed flag, so an instance can be
         ' reopened after Dispose.
@@ -97,10 +98,10 @@ Public Class AddressDataReader
             ' The nested Finally blocks still close the connection and dispose the store if
             ' closing the reader throws.
             Try
-                AddressSelect7.Close()
+                If AddressSelect7 IsNot Nothing Then AddressSelect7.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -112,7 +113,7 @@ Public Class AddressDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

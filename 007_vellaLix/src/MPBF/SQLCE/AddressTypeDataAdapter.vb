@@ -146,7 +146,7 @@ IAddressTypeDataAdapter
 
         Public Overridable Overloads Function Fill(ByVal dataSet As AddressTypeDataSet) As Integer Implements IAddressTypeDataAdapter.Fill
 
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
                 ' Once GetFillParameters has been called, Fill loads only the row whose key is in
                 ' the first parameter. Value must then hold a GUID or its text form, or the
@@ -323,10 +323,10 @@ IAddressTypeDataAdapter
                         End If
                     Next
 
+                    connDefault.Commit()
                     ' AcceptChanges runs only after every statement has succeeded. The rows then
                     ' end Unchanged and are not written again by the next Update.
                     dataSet.AcceptChanges()
-                    connDefault.Commit()
                 Catch ex As Exception
 
                     connDefault.Rollback()
@@ -335,6 +335,7 @@ IAddressTypeDataAdapter
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
             End If
             Return 0

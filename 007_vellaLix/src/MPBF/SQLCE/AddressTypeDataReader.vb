@@ -37,6 +37,7 @@ Namespace MPBF.SQLCE
       ''' after Close and disposed again.
       ''' </summary>
       Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler(),
                                   Configuration.ConnectionString,
@@ -81,10 +82,10 @@ Namespace MPBF.SQLCE
         If Not m_Disposed Then
           m_Disposed = True
           Try
-            AddressTypeSelect4.Close()
+            If AddressTypeSelect4 IsNot Nothing Then AddressTypeSelect4.Close()
           Finally
             Try
-              connDefault.Close()
+              If connDefault IsNot Nothing Then connDefault.Close()
             Finally
               Cleanup()
             End Try
@@ -97,7 +98,7 @@ Namespace MPBF.SQLCE
       End Sub
 
       Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
       End Sub
 
       Private Sub Initialize()

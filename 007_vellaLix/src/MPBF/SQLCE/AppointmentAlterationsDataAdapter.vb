@@ -141,8 +141,8 @@ Public Class AppointmentAlterationsDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 #End Region
@@ -171,7 +171,7 @@ Public Class AppointmentAlterationsDataAdapter
     End Function
 
     Public Overridable Function Fill(ByVal dataSet As AppointmentAlterationsDataSet) As Integer Implements IAppointmentAlterationsDataAdapter.Fill
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Once GetFillParameters has been called, this overload loads only the record whose
             ' key is in that parameter. The parameter's Value must then hold an integer, and a
             ' missing key throws AppointmentAlterationsNotFoundException.
@@ -310,7 +310,7 @@ Public Class AppointmentAlterationsDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, _
         IAppointmentAlterationsDataAdapter.Fill
-        AppointmentAlterationsSet = CType(dataSet, AppointmentAlterationsDataSet)
+        AppointmentAlterationsSet = TryCast(dataSet, AppointmentAlterationsDataSet)
         If Not (AppointmentAlterationsSet Is Nothing) Then
             Return Fill(AppointmentAlterationsSet)
         Else
@@ -422,10 +422,10 @@ Public Class AppointmentAlterationsDataAdapter
 
                 Next rowAppointmentAlterations
 
+                connDefault.Commit()
                 ' If any row fails, the rollback undoes every statement of this call and the
                 ' dataset keeps its pending changes, because this line is not reached.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch exc As Exception
                 connDefault.Rollback()
                 Throw exc
@@ -434,6 +434,7 @@ Public Class AppointmentAlterationsDataAdapter
             End Try
 
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -135,11 +135,11 @@ Public Class AppointmentsDataAdapter
 						End If
 					End If
 				Next
+				connDefault.Commit()
 				' AcceptChanges runs only after every row is written. On failure, the data set
 				' keeps its pending row states, along with values this pass already changed, such
 				' as trimmed dates and filled-in names.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch e As Exception
 				' Rollback undoes every row of this call, then the same exception object is thrown
 				' on to the caller.
@@ -152,6 +152,7 @@ Public Class AppointmentsDataAdapter
 			End Try
 		Else
 			' A null data set is rejected with ArgumentException.
+			Cleanup()
 			Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
 		End If
 		' Always returns 0, not the number of rows written.
@@ -720,7 +721,7 @@ Public Class AppointmentsDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim tables(dataSet.Tables.Count) As DataTable
+		Dim tables(dataSet.Tables.Count - 1) As DataTable
 		dataSet.Tables.CopyTo(tables, 0)
 		Return tables
 	End Function
@@ -758,7 +759,7 @@ Public Class AppointmentsDataAdapter
 	''' every appointment.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As AppointmentsDataSet) As Integer Implements IAppointmentsDataAdapter.Fill
-		If Not Me.fillDataParameters Is Nothing Then
+		If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString()))
 		Else
 			Try
@@ -1151,12 +1152,12 @@ Public Class AppointmentsDataAdapter
 #Region "Shadows methods"
 
 	''' <summary>
-	''' The argument must be an AppointmentsDataSet, since the assignment converts it. Because
+	''' Another DataSet is filled through a new AppointmentsDataSet and merged. Because
 	''' AppointmentsSet is typed, the call below binds to Fill(AppointmentsDataSet), not back to
 	''' this method.
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
-		AppointmentsSet = dataSet
+		AppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 		If Not AppointmentsSet Is Nothing Then
 			Return Fill(AppointmentsSet)
 		Else
@@ -1250,8 +1251,8 @@ Public Class AppointmentsDataAdapter
 						End If
 					End If
 				Next
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch e As Exception
 				connDefault.Rollback()
 				Throw e
@@ -1259,6 +1260,7 @@ Public Class AppointmentsDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
 		End If
 		Return 0
@@ -1700,7 +1702,7 @@ Public Class AppointmentsDataAdapter
 		stmt.SetParameter(10, rowAppointments.Item("AppointmentCancelled"))
 		stmt.SetParameter(11, rowAppointments.Item("AppointmentTypeID"))
 		stmt.SetParameter(12, rowAppointments.Item("AppointmentInvoiced"))
-		stmt.SetParameterDate(13, rowAppointments.Item("AppointmentLastUpdated"))
+		stmt.SetParameterDateTimeObject(13, rowAppointments.Item("AppointmentLastUpdated"))
 		stmt.SetParameter(14, rowAppointments.Item("AppointmentNotes"))
 		stmt.SetParameterDateTimeObject(15, rowAppointments.Item("AppointmentStartTime"))
 		stmt.SetParameterDateTimeObject(16, rowAppointments.Item("AppointmentEndTime"))
@@ -1734,7 +1736,7 @@ Public Class AppointmentsDataAdapter
 	''' <summary>
 	''' Follows the same order as UpdateAppointments_Override: checks, AppointmentsUpdating,
 	''' timestamp, then the UPDATE. Here client names are trimmed and the timestamp is bound with
-	''' SetParameterDate.
+	''' SetParameterDateTimeObject.
 	''' </summary>
 	Private Sub UpdateAppointments()
 		CheckExtendedTableAppointments()
@@ -1794,7 +1796,7 @@ Public Class AppointmentsDataAdapter
 		stmt.SetParameter(9, rowAppointments.Item("AppointmentCancelled"))
 		stmt.SetParameter(10, rowAppointments.Item("AppointmentTypeID"))
 		stmt.SetParameter(11, rowAppointments.Item("AppointmentInvoiced"))
-		stmt.SetParameterDate(12, rowAppointments.Item("AppointmentLastUpdated"))
+		stmt.SetParameterDateTimeObject(12, rowAppointments.Item("AppointmentLastUpdated"))
 		stmt.SetParameter(13, rowAppointments.Item("AppointmentNotes"))
 		stmt.SetParameterDateTimeObject(14, rowAppointments.Item("AppointmentStartTime"))
 		stmt.SetParameterDateTimeObject(15, rowAppointments.Item("AppointmentEndTime"))

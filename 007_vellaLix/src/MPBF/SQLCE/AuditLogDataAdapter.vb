@@ -94,8 +94,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim array(dataSet.Tables.Count) As System.Data.DataTable
-            dataSet.Tables.CopyTo(array, dataSet.Tables.Count)
+            Dim array(dataSet.Tables.Count - 1) As System.Data.DataTable
+            dataSet.Tables.CopyTo(array, 0)
             Return array
         End Function
 
@@ -125,7 +125,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, only the record whose AuditID is the first
             ' parameter's value is loaded. That value must be set and its text must parse as a
             ' Guid, and a missing record throws.
-            If Not (fillDataParameters Is Nothing) Then
+            If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -348,7 +348,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IAuditLogDataAdapter.Fill
-            Me.AuditLogSet = CType(dataSet, AuditLogDataSet)
+            Me.AuditLogSet = TryCast(dataSet, AuditLogDataSet)
             If Not (Me.AuditLogSet Is Nothing) Then
                 Return Me.Fill(Me.AuditLogSet)
             Else
@@ -475,10 +475,10 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next rowAuditLog2
-                    ' AcceptChanges runs inside the Try and before Commit, so an exception from it
-                    ' still rolls the database back.
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    ' AcceptChanges runs only after Commit, so a failed commit leaves the rows pending
+                    ' for another try.
+                    dataSet.AcceptChanges()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -486,6 +486,7 @@ Namespace MPBF.SQLCE
                     cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -31,6 +31,7 @@ Public Class AuditLogDataReader
 	''' Dispose does its work again after a reopen.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -147,11 +148,11 @@ AuditLogSelect6 = _
 			' The nested Finally blocks let the connection close and the store be disposed even if
 			' an earlier step throws.
 			Try
-				AuditLogSelect6.Close()
+				If AuditLogSelect6 IsNot Nothing Then AuditLogSelect6.Close()
 
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 
 				Finally
 					Cleanup()
@@ -165,7 +166,7 @@ AuditLogSelect6 = _
 	End Sub
 
 	Protected Sub Cleanup()
-	dsDefault.Dispose()
+	If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 #End Region

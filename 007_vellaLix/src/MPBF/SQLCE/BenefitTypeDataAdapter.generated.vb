@@ -193,8 +193,8 @@ Public Class BenefitTypeDataAdapter
     ByVal schemaType As SchemaType) As DataTable() _
     Implements IDataAdapter.FillSchema
 
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         Return tables
     End Function
 
@@ -238,7 +238,7 @@ Public Class BenefitTypeDataAdapter
 
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in parameter 0, and throws if it is absent.
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -405,10 +405,10 @@ Public Class BenefitTypeDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
                 ' Clears row states so deleted rows leave the set and the same changes are not
                 ' sent again.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As Exception
                 ' Any failure, including an exception thrown by an event handler, rolls back every
                 ' row already written in this call.
@@ -418,6 +418,7 @@ Public Class BenefitTypeDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

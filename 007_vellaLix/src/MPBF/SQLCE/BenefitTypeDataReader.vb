@@ -28,6 +28,7 @@ Namespace MPBF.SQLCE
         'main code
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Each open builds a fresh data store from the configured connection string; Cleanup
@@ -90,13 +91,13 @@ Namespace MPBF.SQLCE
             If (Not (m_Disposed)) Then
                 m_Disposed = True
                 Try
-                    BenefitTypeSelect4.Close()
+                    If BenefitTypeSelect4 IsNot Nothing Then BenefitTypeSelect4.Close()
                 Finally
                     ' Nested Finally blocks keep the connection close and store disposal running
                     ' even if closing the reader throws.
                     Try
 
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
 
                     Finally
 
@@ -116,7 +117,7 @@ Namespace MPBF.SQLCE
 
         Protected Sub Cleanup()
 
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
         End Sub
 

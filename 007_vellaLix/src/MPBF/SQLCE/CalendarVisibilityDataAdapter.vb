@@ -88,8 +88,8 @@ Namespace MPBF.SQLCE
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ICalendarVisibilityDataAdapter.FillSchema
       ' Used to satisfy an abstract property coming from an Interface
-      Dim tables(dataSet.Tables.Count) As DataTable
-      dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+      Dim tables(dataSet.Tables.Count - 1) As DataTable
+      dataSet.Tables.CopyTo(tables, 0)
       Return tables
     End Function
 
@@ -117,7 +117,7 @@ Namespace MPBF.SQLCE
       ' ** For a Fill All command that used a filter, pass the first Where Parameter as
       ' ** PrimaryKey to fill the "guard" record of the list
 
-      If Not (fillDataParameters Is Nothing) Then
+      If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
         ' After GetFillParameters, the Value of the first parameter must be a Guid or its string
         ' form; New Guid throws otherwise. Only that one record is loaded, through the keyed Fill.
         Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
@@ -352,7 +352,7 @@ Namespace MPBF.SQLCE
 
     ' Needed by the Properties Browser for a correct use on a DataGrid
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, ICalendarVisibilityDataAdapter.Fill
-      CalendarVisibilitySet = DirectCast(dataSet, CalendarVisibilityDataSet)
+      CalendarVisibilitySet = TryCast(dataSet, CalendarVisibilityDataSet)
       If Not CalendarVisibilitySet Is Nothing Then
         Return Fill(CalendarVisibilitySet)
       End If
@@ -474,9 +474,9 @@ Namespace MPBF.SQLCE
             End If
           Next 'RowCalendarvisibility 
 
+          connDefault.Commit()
           ' ** Commit database operations
           dataSet.AcceptChanges()
-          connDefault.Commit()
 
         Catch e As Exception
           ' ** Undo database operations
@@ -489,6 +489,7 @@ Namespace MPBF.SQLCE
       Else
         ' Reached only when dataSet is Nothing. A dataset of another type already fails in the
         ' DirectCast.
+        Cleanup()
         Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
       End If
 

@@ -23,6 +23,7 @@ Implements System.IDisposable
 	''' flag. That lets Dispose run again after a later Open.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 
 		Initialize()
 
@@ -178,10 +179,10 @@ Implements System.IDisposable
 			' The nested Finally blocks make the connection close and the data store dispose run
 			' even when closing the reader throws.
 			Try
-				CalendarVisibilitySelect6.Close()
+				If CalendarVisibilitySelect6 IsNot Nothing Then CalendarVisibilitySelect6.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -199,7 +200,7 @@ Implements System.IDisposable
 
 	Protected Sub Cleanup()
 
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
 	End Sub
 	#End Region

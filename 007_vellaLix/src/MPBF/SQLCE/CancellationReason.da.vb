@@ -66,8 +66,8 @@ Public Class CancellationReasonDataAdapter
     End Property
     '
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As SchemaType) As System.Data.DataTable() Implements ICancellationReasonDataAdapter.FillSchema
-        Dim tables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+        Dim tables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(tables, 0)
         FillSchema = tables
     End Function
 
@@ -95,7 +95,7 @@ Public Class CancellationReasonDataAdapter
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in the first parameter's Value, and that Value must be text in GUID form. Otherwise
         ' every row is loaded.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -145,11 +145,11 @@ Public Class CancellationReasonDataAdapter
     End Function
 
     ''' <summary>
-    ''' CType throws InvalidCastException when dataSet is not a CancellationReasonDataSet.
+    ''' Any other DataSet is filled through a new CancellationReasonDataSet and merged.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements ICancellationReasonDataAdapter.Fill, System.Data.IDataAdapter.Fill
         '
-        CancellationReasonSet = CType(dataSet, CancellationReasonDataSet)
+        CancellationReasonSet = TryCast(dataSet, CancellationReasonDataSet)
         If Not CancellationReasonSet Is Nothing Then
             Return Fill(CancellationReasonSet)
         Else
@@ -260,9 +260,9 @@ Public Class CancellationReasonDataAdapter
                         TryCast(cancellationReasonRowEnumerator, IDisposable).Dispose()
                     End If
                 End Try
+                connDefault.Commit()
                 '
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch ex As Exception
                 connDefault.Rollback()
                 Throw ex
@@ -270,6 +270,7 @@ Public Class CancellationReasonDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         '

@@ -26,6 +26,7 @@ Public Class CancellationReasonDataReader
 	End Sub
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = false
@@ -69,10 +70,10 @@ Public Class CancellationReasonDataReader
 		If Not Me.m_Disposed Then
 			m_Disposed = true
 			Try
-				CancellationReasonSelect4.Close()
+				If CancellationReasonSelect4 IsNot Nothing Then CancellationReasonSelect4.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -85,7 +86,7 @@ Public Class CancellationReasonDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

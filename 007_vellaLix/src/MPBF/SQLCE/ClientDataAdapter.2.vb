@@ -612,11 +612,11 @@ Namespace MPBF.SQLCE
                     End If
 				End If
 			Next
+					connDefault.Commit()
 					' AcceptChanges is reached only after every changed row was written. Any
 					' exception skips it, rolls back all rows written so far, and leaves the row
 					' states as they were.
 					dataSet.AcceptChanges()
-					connDefault.Commit()
 			Catch ex As Exception
 				' Undoes every insert, update and delete made in this call before the exception is
 				' passed on.
@@ -628,6 +628,7 @@ Namespace MPBF.SQLCE
 			End Try
 		Else
 			' The message text comes from the resource key "nulldset".
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

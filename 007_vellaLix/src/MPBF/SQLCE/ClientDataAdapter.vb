@@ -250,8 +250,8 @@ Namespace MPBF.SQLCE
         ''' only from tables already in dataSet.
         ''' </summary>
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim dt(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dt, dataSet.Tables.Count)
+            Dim dt(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dt, 0)
             Return dt
         End Function
 #End Region
@@ -289,7 +289,7 @@ Namespace MPBF.SQLCE
         ''' This fill adapter command is intended to be invoked at the front-end and not to be used in the code except transient procedures.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As ClientDataSet) As Integer Implements IClientDataAdapter.Fill
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 ' When fill parameters are present, only the first one is used, read as text and
                 ' parsed as a client key. Text that is not a GUID makes the Guid constructor throw
                 ' FormatException, and a key with no row throws ClientNotFoundException instead of

@@ -1104,10 +1104,10 @@ Namespace MPBF.SQLCE
         ' closing the reader throws. They release the objects in reverse order of creation: first
         ' the reader, then the connection, then the data store the connection came from.
         Try
-          ClientSelect17.Close() 'Call the default, parameterless close method.
+          If ClientSelect17 IsNot Nothing Then ClientSelect17.Close() 'Call the default, parameterless close method.
         Finally
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
 
             Cleanup()   'Cleanup can perform extra cleanup
@@ -1129,7 +1129,7 @@ Namespace MPBF.SQLCE
     Protected Sub Cleanup()
       ' This runs last in Dispose, after the connection taken from dsDefault has been closed, so
       ' the store is not disposed while that connection is still open.
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region
@@ -1145,6 +1145,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Initialize()
       ' Every Open method calls this, so each call builds a new DataStore from
       ' Configuration.ConnectionString. The fields then point only at the newest store,

@@ -627,9 +627,9 @@ Partial Public Class ClientDetailsDataAdapter
 	#Region " IDataAdapter Fill "
 		' Some changes here because IDataAdapter interface works only with DataSet
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IClientDetailsDataAdapter.Fill
-			' DirectCast throws InvalidCastException for a DataSet that is not a
-			' ClientDetailsDataSet, instead of giving Nothing.
-			ClientDetailsSet = DirectCast(dataSet, ClientDetailsDataSet)
+			' A DataSet that is not a ClientDetailsDataSet is filled through a new typed set and
+			' merged.
+			ClientDetailsSet = TryCast(dataSet, ClientDetailsDataSet)
 
 			If Not ClientDetailsSet Is Nothing Then
 				' A typed dataset is filled in place and the result of that call is returned.
@@ -747,10 +747,10 @@ Partial Public Class ClientDetailsDataAdapter
 						End If
 					Next
 
+					connDefault.Commit()
 					' Row states are accepted only after every row has been written. An exception
 					' in the loop skips this line, so the rows keep their pending states.
 					dataSet.AcceptChanges()
-					connDefault.Commit()
 				Catch ex As Exception
 					connDefault.Rollback()
 					' The transaction is already rolled back here, before the exception leaves the
@@ -763,6 +763,7 @@ Partial Public Class ClientDetailsDataAdapter
 				End Try
 			Else
 				' Reached when dataSet is Nothing.
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

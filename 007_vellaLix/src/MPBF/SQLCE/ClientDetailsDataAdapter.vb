@@ -265,7 +265,7 @@ Partial Public Class ClientDetailsDataAdapter
 		' When fill parameters have been set, the first parameter's value is read back as text and
 		' parsed as the client GUID. This path goes through the throwing overload, so a missing
 		' client raises ClientNotFoundException, and the other parameters are ignored.
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
 			Return 0
 		End If

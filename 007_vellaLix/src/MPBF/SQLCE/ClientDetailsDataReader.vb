@@ -31,6 +31,7 @@ Public Class ClientDetailsDataReader
 	''' string each time.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -293,14 +294,14 @@ Public Class ClientDetailsDataReader
 			m_Disposed = True
 			' Explicit cleanup goes here.
 			Try
-				ClientSelect17.Close()
+				If ClientSelect17 IsNot Nothing Then ClientSelect17.Close()
 			Finally
 				' The nested Try/Finally blocks keep the release steps independent. The connection
 				' close still runs if closing the reader throws, and the data store is still
 				' disposed if closing the connection throws. Keep the order reader, then
 				' connection, then data store.
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Me.Cleanup()
 				End Try
@@ -321,7 +322,7 @@ Public Class ClientDetailsDataReader
 	''' been closed.
 	''' </summary>
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	''' <summary>

@@ -80,8 +80,8 @@ Public Class ClientEntryTypeDataAdapter
     Public Overridable Function FillSchema _
         (ByVal dataSet As DataSet, ByVal schemaType As SchemaType) _
         As DataTable() Implements IDataAdapter.FillSchema
-        Dim arr(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+        Dim arr(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(arr, 0)
         Return arr
     End Function
     Public Overridable Function Fill(ByVal dataSet As ClientEntryTypeDataSet, ByVal dataRecord As IDataRecord) As Integer
@@ -103,7 +103,7 @@ Public Class ClientEntryTypeDataAdapter
         ' Once GetFillParameters has been called, this overload no longer loads all rows. It loads
         ' only the row whose ID is in parameter 0, which must hold a value that parses as an
         ' integer. A missing row throws ClientEntryTypeNotFoundException.
-        If Not Me.fillDataParameters Is Nothing Then
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Call Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -146,7 +146,7 @@ Public Class ClientEntryTypeDataAdapter
     ''' A set that is already a ClientEntryTypeDataSet is filled in place with all rows.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IClientEntryTypeDataAdapter.Fill
-        ClientEntryTypeSet = CType(dataSet, ClientEntryTypeDataSet)
+        ClientEntryTypeSet = TryCast(dataSet, ClientEntryTypeDataSet)
         If Not ClientEntryTypeSet Is Nothing Then
             Return Fill(ClientEntryTypeSet)
         Else
@@ -236,10 +236,10 @@ Public Class ClientEntryTypeDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' AcceptChanges runs after the loop. Running it inside the loop would remove
                 ' deleted rows from the collection being enumerated.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -248,6 +248,7 @@ Public Class ClientEntryTypeDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -12,6 +12,7 @@ Namespace MPBF.SQLCE
 		Sub New()
 		End Sub
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			m_Disposed = False
@@ -46,10 +47,10 @@ Namespace MPBF.SQLCE
 				' Nested Finally blocks close reader, connection, then store, each running even if
 				' an earlier step throws.
 				Try
-					ClientEntryTypeSelect4.Close()
+					If ClientEntryTypeSelect4 IsNot Nothing Then ClientEntryTypeSelect4.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -60,7 +61,7 @@ Namespace MPBF.SQLCE
 			Me.Dispose()
 		End Sub
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 		Private Sub Initialize()
 			m_Disposed = False

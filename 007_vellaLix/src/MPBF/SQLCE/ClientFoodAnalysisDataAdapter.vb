@@ -152,7 +152,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
         ' After GetFillParameters has been called, this overload loads only the record whose GUID
         ' the caller put in the first parameter, and throws ClientFoodAnalysisNotFoundException if
         ' that record does not exist. Otherwise it loads every row.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataset, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -395,7 +395,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer _
         Implements System.Data.IDataAdapter.Fill, IClientFoodAnalysisDataAdapter.Fill
-        ClientFoodAnalysisSet = dataSet
+        ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
         If Not ClientFoodAnalysisSet Is Nothing Then
             ' The dataset passed here is handed to the typed Fill overload, so it has to be a
             ' ClientFoodAnalysisDataSet.
@@ -506,11 +506,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
                         CType(enumerator, IDisposable).Dispose()
                     End If
                 End Try
+                connDefault.Commit()
                 ' Changes are accepted only after every changed row was written. A failure on any
                 ' row therefore leaves all row states as they were, and the whole batch is rolled
                 ' back.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As Exception
                 connDefault.Rollback()
                 Throw e
@@ -518,6 +518,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -31,6 +31,7 @@ Public Class ClientFoodAnalysisDataReader
     ''' disposed flag.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, TransactionSlotName)
         m_Disposed = False
@@ -201,10 +202,10 @@ Public Class ClientFoodAnalysisDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ClientFoodAnalysisSelect7.Close()
+                If ClientFoodAnalysisSelect7 IsNot Nothing Then ClientFoodAnalysisSelect7.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -222,7 +223,7 @@ Public Class ClientFoodAnalysisDataReader
     ''' Runs last in Dispose, after the reader and connection are closed.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -44,9 +44,9 @@ Namespace MPBF.SQLCE
 							End If
 						End If
 					Next
+					Me.connDefault.Commit()
 					' Row states are accepted only after every changed row has been written.
 					dataSet.AcceptChanges()
-					Me.connDefault.Commit()
 				Catch ex As System.Exception
 					Me.connDefault.Rollback()
 					Throw ex
@@ -54,6 +54,7 @@ Namespace MPBF.SQLCE
 					Me.Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
 			End If
 			' Always returns 0, not the number of rows saved.

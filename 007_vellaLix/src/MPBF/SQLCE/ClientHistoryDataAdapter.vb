@@ -463,8 +463,8 @@ Namespace MPBF.SQLCE
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim dtReturn As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(dtReturn, dataSet.Tables.Count)
+        Dim dtReturn As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(dtReturn, 0)
         Return dtReturn
     End Function
 
@@ -522,10 +522,10 @@ Namespace MPBF.SQLCE
     Public Overridable Overloads Function Fill(ByVal dataSet As ClientHistoryDataSet) As Integer Implements IClientHistoryDataAdapter.Fill
         ' Once GetFillParameters has been called, this branch is taken on every later call,
         ' because fillDataParameters is never set back to Nothing. The first parameter's Value
-        ' must then hold the history id. It is turned into text and parsed as a Guid, so a Nothing
-        ' value, or text that is not a Guid, fails here. An id with no record raises the not-found
+        ' must then hold the history id; a Nothing value loads all rows. It is turned into text and
+        ' parsed as a Guid, so text that is not a Guid fails here. An id with no record raises the not-found
         ' error instead of loading all rows.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
         Else
             ' Unlike the by-id and by-client fills, InitializeMembers and the connection request

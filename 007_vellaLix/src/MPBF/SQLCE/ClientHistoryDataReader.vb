@@ -34,6 +34,7 @@ Public Class ClientHistoryDataReader
     ''' Dispose does its work.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
       
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New  Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -266,10 +267,10 @@ Public Class ClientHistoryDataReader
             ' The nested Finally blocks make the connection close and the store disposal run even
             ' if closing the reader throws. The first exception still reaches the caller.
             Try
-                ClientHistorySelect5.Close()
+                If ClientHistorySelect5 IsNot Nothing Then ClientHistorySelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -289,7 +290,7 @@ Public Class ClientHistoryDataReader
     ''' this instance are no longer referenced here.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>

@@ -128,7 +128,7 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function Fill(ByVal dataSet As ClientMedicalConditionsDataSet) As Integer Implements IClientMedicalConditionsDataAdapter.Fill
         ' Once GetFillParameters has been called, Fill loads by key from the first parameter. Its
         ' Value must then hold a GUID or its string form. Without that array, every row is loaded.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Call Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -315,11 +315,11 @@ Public Class ClientMedicalConditionsDataAdapter
 
 #Region " IDataAdapter and IClientMedicalConditionsDataAdapter implementation "
     ''' <summary>
-    ''' Under Option Strict Off the DataSet is converted implicitly, so it must be a
-    ''' ClientMedicalConditionsDataSet or the conversion throws.
+    ''' A DataSet that is not a ClientMedicalConditionsDataSet is filled through a new typed set
+    ''' and merged.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IClientMedicalConditionsDataAdapter.Fill
-        ClientMedicalConditionsSet = dataSet
+        ClientMedicalConditionsSet = TryCast(dataSet, ClientMedicalConditionsDataSet)
         If Not ClientMedicalConditionsSet Is Nothing Then
             Return Fill(ClientMedicalConditionsSet)
         Else
@@ -400,9 +400,9 @@ Public Class ClientMedicalConditionsDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' Rows are marked unchanged only after every statement has run without error.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As System.Exception
                 connDefault.Rollback()
                 Throw e
@@ -410,6 +410,7 @@ Public Class ClientMedicalConditionsDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -15,6 +15,7 @@ Public Class ClientMedicalConditionsDataReader
     Private ClientMedicalConditionsSelect6 As System.Data.IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Clears m_Disposed so an instance that was closed can open again. The data store made
         ' here is the one Cleanup disposes.
@@ -87,12 +88,12 @@ Public Class ClientMedicalConditionsDataReader
             ' The nested Finally blocks make the connection close and the data store dispose even
             ' when closing the reader throws.
             Try
-                ClientMedicalConditionsSelect6.Close()
+                If ClientMedicalConditionsSelect6 IsNot Nothing Then ClientMedicalConditionsSelect6.Close()
 
 
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
 
@@ -107,7 +108,7 @@ Public Class ClientMedicalConditionsDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     'base all Initialization tasks at this point

@@ -73,8 +73,8 @@ Public Class ClientMedicationsDataAdapter
   End Property
 
   Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim dataTables(dataSet.Tables.Count) As DataTable
-    dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+    Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+    dataSet.Tables.CopyTo(dataTables, 0)
     Return dataTables
   End Function
 
@@ -99,10 +99,10 @@ Public Class ClientMedicationsDataAdapter
   End Function
 
   Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet) As Integer Implements IClientMedicationsDataAdapter.Fill
-    ' When GetFillParameters has created the parameter, its Value must already hold a GUID or its
-    ' text form. A Nothing value fails at ToString, and text that is not a GUID fails in the Guid
+    ' When GetFillParameters has created the parameter and its Value is set, it must hold a GUID
+    ' or its text form; text that is not a GUID fails in the Guid
     ' constructor.
-    If Not (fillDataParameters Is Nothing) Then
+    If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
       Fill(dataset, New System.Guid(fillDataParameters(0).Value.ToString()))
     Else
       Try
@@ -354,8 +354,8 @@ Public Class ClientMedicationsDataAdapter
             End If
           End If
         Next
-        dataset.AcceptChanges()
         connDefault.Commit()
+        dataset.AcceptChanges()
       Catch e As Exception
         connDefault.Rollback()
         Throw e
@@ -364,6 +364,7 @@ Public Class ClientMedicationsDataAdapter
       End Try
     Else
       ' A null or untyped set is rejected here, after the connection has been opened.
+      Cleanup()
       Throw New ArgumentException(resourceManager.GetString("nulldset"))
     End If
     Return 0

@@ -124,8 +124,8 @@ Namespace MPBF.SQLCE
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-			Dim retValue(dataSet.Tables.Count) As System.Data.DataTable
-			dataSet.Tables.CopyTo(retValue, dataSet.Tables.Count)
+			Dim retValue(dataSet.Tables.Count - 1) As System.Data.DataTable
+			dataSet.Tables.CopyTo(retValue, 0)
 			Return retValue
 		End Function
 
@@ -154,7 +154,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function Fill(ByVal dataSet As ClientSupplementsDataSet) As Integer Implements IClientSupplementsDataAdapter.Fill
 			' Once GetFillParameters has been called, this overload loads only the single record
 			' whose GUID is in the first parameter's Value. It throws if that record is not found.
-			If Not (fillDataParameters Is Nothing) Then
+			If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Me.Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
 			Else
 				Try
@@ -315,7 +315,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IClientSupplementsDataAdapter.Fill
-			ClientSupplementsSet = dataSet
+			ClientSupplementsSet = TryCast(dataSet, ClientSupplementsDataSet)
 			If Not (ClientSupplementsSet Is Nothing) Then
 				Return Me.Fill(ClientSupplementsSet)
 			Else
@@ -409,10 +409,10 @@ Namespace MPBF.SQLCE
 							End If
 						End If
 					Next
-					' Deleted rows are removed from the data set and all others are marked
-					' Unchanged before the commit.
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					' Deleted rows are removed from the data set and all others are marked
+					' Unchanged after the commit.
+					dataSet.AcceptChanges()
 				Catch ex As Exception
 					connDefault.Rollback()
 					Throw ex
@@ -420,6 +420,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
             Return 0

@@ -22,6 +22,7 @@ Public Class ClientSupplementsDataReader
     Private ClientSupplementsSelect6 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
 
@@ -98,10 +99,10 @@ Public Class ClientSupplementsDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ClientSupplementsSelect6.Close()
+                If ClientSupplementsSelect6 IsNot Nothing Then ClientSupplementsSelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -114,7 +115,7 @@ Public Class ClientSupplementsDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

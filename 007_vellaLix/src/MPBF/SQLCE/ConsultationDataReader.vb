@@ -37,6 +37,7 @@ Public Class ConsultationDataReader
     ''' opened again after Close.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         ' The data store is created with the shared transaction slot name. Cleanup disposes it
@@ -132,10 +133,10 @@ Public Class ConsultationDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ConsultationSelect5.Close()
+                If ConsultationSelect5 IsNot Nothing Then ConsultationSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -156,7 +157,7 @@ Public Class ConsultationDataReader
     ''' Runs only from the last Finally in Dispose, after the reader and connection are closed.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

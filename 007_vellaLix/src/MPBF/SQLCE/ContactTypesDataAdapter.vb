@@ -81,8 +81,8 @@ Public Class ContactTypesDataAdapter
     Public Overridable Function FillSchema _
         (ByVal dataSet As DataSet, ByVal schemaType As SchemaType) _
         As DataTable() Implements IDataAdapter.FillSchema
-        Dim arr(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+        Dim arr(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(arr, 0)
         Return arr
     End Function
     Public Overridable Function Fill(ByVal dataSet As ContactTypesDataSet, ByVal dataRecord As IDataRecord) As Integer
@@ -104,7 +104,7 @@ Public Class ContactTypesDataAdapter
         ' Once GetFillParameters has been called, this overload no longer loads all rows. It loads
         ' only the row whose ID is in parameter 0, which must hold a value that parses as an
         ' integer. A missing row throws ContactTypesNotFoundException.
-        If Not Me.fillDataParameters Is Nothing Then
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Call Me.Fill(dataSet, Integer.Parse(Me.fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -147,7 +147,7 @@ Public Class ContactTypesDataAdapter
     ''' A set that is already a ContactTypesDataSet is filled in place with all rows.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IContactTypesDataAdapter.Fill
-        ContactTypesSet = CType(dataSet, ContactTypesDataSet)
+        ContactTypesSet = TryCast(dataSet, ContactTypesDataSet)
         If Not ContactTypesSet Is Nothing Then
             Return Fill(ContactTypesSet)
         Else
@@ -237,10 +237,10 @@ Public Class ContactTypesDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' AcceptChanges runs after the loop. Running it inside the loop would remove
                 ' deleted rows from the collection being enumerated.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -249,6 +249,7 @@ Public Class ContactTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

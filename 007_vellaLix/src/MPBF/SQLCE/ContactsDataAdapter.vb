@@ -138,8 +138,8 @@ Namespace MPBF.SQLCE
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-			Dim alTables(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(alTables, dataSet.Tables.Count)
+			Dim alTables(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(alTables, 0)
 			Return alTables
 		End Function
 		''' <summary>
@@ -169,7 +169,7 @@ Namespace MPBF.SQLCE
 		''' first parameter's Value, so that Value must be set first. Otherwise every row is loaded.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As ContactsDataSet) As Integer Implements IContactsDataAdapter.Fill
-			If Not (Me.fillDataParameters Is Nothing) Then
+			If Not (Me.fillDataParameters Is Nothing) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 			Else
 				Try
@@ -514,8 +514,8 @@ Namespace MPBF.SQLCE
 						End If
 					Loop
 
-					dataSet.AcceptChanges()
 					Me.connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch exception As Exception
 					Me.connDefault.Rollback()
 					Throw exception
@@ -523,6 +523,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 

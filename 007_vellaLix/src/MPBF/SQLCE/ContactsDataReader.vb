@@ -60,6 +60,7 @@ Public Class ContactsDataReader
     '/// <remarks> Use it for read only access to the underlying
     '/// table.</remarks>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         ' Resets m_Disposed, so an instance that was closed can be opened again.
         Initialize()    ' ReInitialize 
         ' Each Open call builds a new data store; Cleanup disposes it when the reader is closed.
@@ -208,11 +209,11 @@ Public Class ContactsDataReader
             ' store, and each later step still runs if an earlier one throws.
             Try
                 ' Any Table Specific Idisposables
-                ContactsSelect7.Close()
+                If ContactsSelect7 IsNot Nothing Then ContactsSelect7.Close()
             Finally
                 Try
                     ' Always close and dispose the tables connection last
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -244,7 +245,7 @@ Public Class ContactsDataReader
     Protected Sub Cleanup()
         ' Releases the store that init_reader created; it runs last in Dispose, after the reader
         ' and connection are closed.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     '/// <summary>

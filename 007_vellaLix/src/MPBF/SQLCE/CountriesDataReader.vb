@@ -37,6 +37,7 @@ Public Class CountriesDataReader
     End Function
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -78,11 +79,11 @@ Public Class CountriesDataReader
         ' Reader, connection and store close in nested Finally blocks, so each step still runs
         ' when an earlier one throws.
         Try
-            CountriesSelect5.Close()
+            If CountriesSelect5 IsNot Nothing Then CountriesSelect5.Close()
         Finally
 
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -96,7 +97,7 @@ Public Class CountriesDataReader
 
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

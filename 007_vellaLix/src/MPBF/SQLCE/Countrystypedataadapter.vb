@@ -145,7 +145,7 @@ Public Class CountriesDataAdapter
     Overridable Function Fill(ByVal dataSet As CountriesDataSet) As Integer Implements ICountriesDataAdapter.Fill
 	   ' Once GetFillParameters has been called, Fill loads only the record whose ID is in
 	   ' parameter 0. Its Value must then hold an integer, or the parse throws.
-	   If Not fillDataParameters Is Nothing Then
+	   If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
       Else
          Try
@@ -278,8 +278,8 @@ Public Class CountriesDataAdapter
                End If
             Next
 
-            dataSet.AcceptChanges()
             connDefault.Commit()
+            dataSet.AcceptChanges()
          Catch ex As Exception
             connDefault.Rollback()
             Throw ex
@@ -287,6 +287,7 @@ Public Class CountriesDataAdapter
             Cleanup()
          End Try
       Else
+       	Cleanup()
        	Throw New ArgumentException(resourceManager.GetString("nulldset"))
    End If
       Return 0

@@ -112,8 +112,8 @@ Public Partial Class CreditCardTypesDataAdapter
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, _
                         ByVal schemaType As System.Data.SchemaType) _
                         As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim allTables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(allTables, dataSet.Tables.Count)
+        Dim allTables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(allTables, 0)
         Return allTables
     End Function
 
@@ -144,7 +144,7 @@ Public Partial Class CreditCardTypesDataAdapter
     Public Overloads Overridable Function Fill(ByVal dataSet As CreditCardTypesDataSet) As Integer Implements ICreditCardTypesDataAdapter.Fill
         ' The parameter's Value must parse as an integer. The inner Fill's result is discarded and
         ' 0 is returned.
-        If (Not (Me.fillDataParameters Is Nothing)) Then
+        If (Not (Me.fillDataParameters Is Nothing)) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -320,10 +320,10 @@ Public Partial Class CreditCardTypesDataAdapter
                     End If
                 Next
 
-                ' Clears the row states so the same changes are not sent twice. This runs before
+                connDefault.Commit()
+                ' Clears the row states so the same changes are not sent twice. This runs after
                 ' Commit.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
 
             Catch ex As Exception
                 ' Undoes every statement this call has sent.
@@ -333,6 +333,7 @@ Public Partial Class CreditCardTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

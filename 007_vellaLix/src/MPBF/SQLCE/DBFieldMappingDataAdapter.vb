@@ -211,8 +211,8 @@ Public Class DBFieldMappingDataAdapter
    ''' Returns the data set's existing tables; no schema is read from the database.
    ''' </summary>
    Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDBFieldMappingDataAdapter.FillSchema
-		Dim oTables() as DataTable = New DataTable(dataSet.Tables.Count){}
-		dataSet.Tables.CopyTo(oTables, dataSet.Tables.Count)
+		Dim oTables() as DataTable = New DataTable(dataSet.Tables.Count - 1){}
+		dataSet.Tables.CopyTo(oTables, 0)
 		return oTables
 	End Function
 	
@@ -235,7 +235,7 @@ Public Class DBFieldMappingDataAdapter
    Public Overridable Function Fill(ByVal dataSet As DBFieldMappingDataSet) As Integer Implements IDBFieldMappingDataAdapter.Fill
       ' Once GetFillParameters has been called, this overload loads only the row whose key is held
       ' in the first parameter, instead of the whole table.
-      If (Not (fillDataParameters) Is Nothing) Then
+      If (Not (fillDataParameters) Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
          Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
       Else
          Try
@@ -338,10 +338,10 @@ Public Class DBFieldMappingDataAdapter
    End Function
 
    ''' <summary>
-   ''' The data set must be a DBFieldMappingDataSet; any other type fails the cast.
+   ''' Any other DataSet is filled through a new typed set, which is then merged into it.
    ''' </summary>
    Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IDBFieldMappingDataAdapter.Fill
-       DBFieldMappingSet = CType(dataSet, DBFieldMappingDataSet)
+       DBFieldMappingSet = TryCast(dataSet, DBFieldMappingDataSet)
        Dim  intRet As Integer
        If Not DBFieldMappingSet Is Nothing Then
            intRet = Fill(DBFieldMappingSet)
@@ -432,8 +432,8 @@ Public Class DBFieldMappingDataAdapter
                End If
             Next
 
-				dataSet.AcceptChanges()
 				connDefault.Commit() 
+				dataSet.AcceptChanges()
 			Catch e As Exception			
 				connDefault.Rollback()
 				Throw e
@@ -442,6 +442,7 @@ Public Class DBFieldMappingDataAdapter
 			End Try	
 
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))	   
 		End If
 		Return 0

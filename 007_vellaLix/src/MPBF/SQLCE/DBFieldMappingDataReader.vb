@@ -23,6 +23,7 @@ Public Class DBFieldMappingDataReader
 #End Region
 #Region "Methods"
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = false
@@ -63,10 +64,10 @@ Public Class DBFieldMappingDataReader
 			' Nested Finally blocks still close the connection and dispose the data store when an
 			' earlier close throws.
 			Try
-				DBFieldMappingSelect6.Close()
+				If DBFieldMappingSelect6 IsNot Nothing Then DBFieldMappingSelect6.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -79,7 +80,7 @@ Public Class DBFieldMappingDataReader
 #End Region
 #Region "Methods: Private"
 	protected Sub Cleanup()
-		dsDefault.Dispose
+		If dsDefault IsNot Nothing Then dsDefault.Dispose
 	End Sub
 	Private Sub Initialize()
 		m_Disposed = false

@@ -124,8 +124,8 @@ Namespace MPBF.SQLCE
 		''' <param name="dataSet"></param>
 		''' <param name="schemaType"></param>
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IDataAdapter.FillSchema
-			Dim list(dataSet.Tables.Count) As System.Data.DataTable
-			dataSet.Tables.CopyTo(list, dataSet.Tables.Count)
+			Dim list(dataSet.Tables.Count - 1) As System.Data.DataTable
+			dataSet.Tables.CopyTo(list, 0)
 			Return list
 		End Function
 
@@ -178,7 +178,7 @@ Namespace MPBF.SQLCE
 			' Once GetFillParameters has created the parameter, Fill loads the single row whose
 			' key is in it. It throws DBOptionsNotFoundException when that row is absent, and
 			' Integer.Parse throws when the value is not numeric.
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' Perform a fill on the specified dataset
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 			Else
@@ -508,8 +508,8 @@ Namespace MPBF.SQLCE
 						End If ' IsRowChanged()
 					Next
 
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch ex As Exception
 					connDefault.Rollback()
 					Throw ex
@@ -520,6 +520,7 @@ Namespace MPBF.SQLCE
 				'
 				' Throw an exception "DataSet cannot be null"
 				'
+				Cleanup()
 				Throw New ArgumentException(m_resourceManager.GetString("nulldset"))
 			End If
 

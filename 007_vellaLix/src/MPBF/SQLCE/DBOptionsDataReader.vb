@@ -20,6 +20,7 @@ Namespace MPBF.SQLCE
       Private DBOptionsSelect6 As IDataReader
 
       Private Sub init_reader()
+         If dsDefault IsNot Nothing Then Dispose()
          Initialize()
          dsDefault = New DataStore(New SqlCeHandler(), ConnectionString, _
                                    DeklaritTransaction.TransactionSlotName)
@@ -75,10 +76,10 @@ ByVal dBOption As String) As IDataReader
          If Not m_Disposed Then
             m_Disposed = True
             Try
-               DBOptionsSelect6.Close()
+               If DBOptionsSelect6 IsNot Nothing Then DBOptionsSelect6.Close()
             Finally
                Try
-                  connDefault.Close()
+                  If connDefault IsNot Nothing Then connDefault.Close()
                Finally
                   Cleanup()
                End Try
@@ -91,7 +92,7 @@ ByVal dBOption As String) As IDataReader
       End Sub
 
       Protected Sub Cleanup()
-         dsDefault.Dispose()
+         If dsDefault IsNot Nothing Then dsDefault.Dispose()
       End Sub
 
       Private Sub Initialize()

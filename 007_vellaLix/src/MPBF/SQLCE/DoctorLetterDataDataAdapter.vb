@@ -191,8 +191,8 @@ Namespace MPBF.SQLCE
         ''' Fill schema
         ''' </summary>
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim ret(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(ret, dataSet.Tables.Count)
+            Dim ret(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(ret, 0)
             Return ret
         End Function
 
@@ -322,7 +322,7 @@ Namespace MPBF.SQLCE
         ''' Fill data set
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Fill, IDoctorLetterDataDataAdapter.Fill
-            Me.DoctorLetterDataSet = dataSet
+            Me.DoctorLetterDataSet = TryCast(dataSet, DoctorLetterDataDataSet)
             If Not DoctorLetterDataSet Is Nothing Then
                 Return Me.Fill(Me.DoctorLetterDataSet)
             Else
@@ -338,7 +338,7 @@ Namespace MPBF.SQLCE
         ''' Fill data set page
         ''' </summary>
         Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
-            Me.DoctorLetterDataSet = dataSet
+            Me.DoctorLetterDataSet = TryCast(dataSet, DoctorLetterDataDataSet)
             If Not DoctorLetterDataSet Is Nothing Then
                 Return Me.FillPage(Me.DoctorLetterDataSet, startRow, maxRows)
             Else

@@ -42,6 +42,7 @@ Public Class DoctorLetterDataDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Call Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -99,11 +100,11 @@ Public Class DoctorLetterDataDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                AppointmentsSelect3.Close()
+                If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Call Cleanup()
                 End Try
@@ -237,7 +238,7 @@ Public Class DoctorLetterDataDataReader
     ''' </summary>
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -85,8 +85,8 @@ Public Class EmailDataAdapter
 		End Get
 	End Property
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-			Dim dataTables(dataSet.Tables.Count) As DataTable
-			dataSet.Tables().CopyTo(dataTables, dataSet.Tables.Count)
+			Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables().CopyTo(dataTables, 0)
 			Return dataTables
 		End Function
 #End Region
@@ -111,7 +111,7 @@ Public Class EmailDataAdapter
         ' Once GetFillParameters has been called, this overload no longer loads every row. It
         ' loads only the row whose key is in the first parameter's Value, and throws
         ' EmailNotFoundException if that row is absent.
-        If Not Me.fillDataParameters Is Nothing Then
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, New Guid(Me.fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -314,8 +314,8 @@ Public Class EmailDataAdapter
                         End If
                     End If
                 Next
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch ex As Exception
 
                 connDefault.Rollback()
@@ -325,6 +325,7 @@ Public Class EmailDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
         Return (0)

@@ -27,6 +27,7 @@ Public Class EmailDataReader : Implements IDisposable
   ''' reader, connection and store.
   ''' </summary>
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -112,10 +113,10 @@ Public Class EmailDataReader : Implements IDisposable
       m_Disposed = True
 
       Try
-        EmailSelect5.Close()
+        If EmailSelect5 IsNot Nothing Then EmailSelect5.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -131,7 +132,7 @@ Public Class EmailDataReader : Implements IDisposable
   End Sub
           
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   
   Private Sub Initialize()

@@ -141,7 +141,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, this overload loads only the record whose
             ' GUID is in the first parameter's Value. A missing record throws
             ' EthnicityNotFoundException.
-            If (Not fillDataParameters Is Nothing) Then
+            If (Not fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -283,10 +283,10 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next
+                    connDefault.Commit()
                     ' Changes are accepted only after every row has been written, so a failed
                     ' update leaves the dataset's row states as they were for a retry.
                     dataSet.AcceptChanges()
-                    connDefault.Commit()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -296,6 +296,7 @@ Namespace MPBF.SQLCE
             Else
                 ' Nothing gets this error. A DataSet of another type fails at the cast above
                 ' instead.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

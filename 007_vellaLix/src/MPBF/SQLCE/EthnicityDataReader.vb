@@ -23,6 +23,7 @@ Public Class EthnicityDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -56,10 +57,10 @@ Public Class EthnicityDataReader
             ' The nested Finally blocks still close the connection and dispose the data store when
             ' closing the reader throws.
             Try
-                EthnicitySelect4.Close()
+                If EthnicitySelect4 IsNot Nothing Then EthnicitySelect4.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -72,7 +73,7 @@ Public Class EthnicityDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

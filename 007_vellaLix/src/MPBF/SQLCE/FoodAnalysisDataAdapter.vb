@@ -112,7 +112,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' only the group named by the first parameter's value is loaded.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As FoodAnalysisDataSet) As Integer Implements IFoodAnalysisDataAdapter.Fill
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Me.Fill(dataSet, fillDataParameters(0).Value.ToString())
 			Else
 				Try
@@ -160,7 +160,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' The argument is cast to FoodAnalysisDataSet before loading.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IFoodAnalysisDataAdapter.Fill
-			FoodAnalysisSet = CType(dataSet, FoodAnalysisDataSet)
+			FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)
 			If Not FoodAnalysisSet Is Nothing Then
 				Return Me.Fill(FoodAnalysisSet)
 			Else
@@ -270,10 +270,10 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 						End If
                     Next
 
+                    Me.connDefault.Commit()
                     ' Changes are accepted and the transaction committed only after every group
                     ' and its children have been written.
                     CType(dataSet, DataSet).AcceptChanges()
-                    Me.connDefault.Commit()
                 Catch e As Exception
                     Me.connDefault.Rollback()
                     Throw e
@@ -281,6 +281,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
                     Me.Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

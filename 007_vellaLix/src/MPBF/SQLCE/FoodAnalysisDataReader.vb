@@ -43,6 +43,7 @@ Public Class FoodAnalysisDataReader
 	End Function
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		'DeklaritLibrary - initialize objects for Connection String 
 		Initialize()
 		dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -56,10 +57,10 @@ Public Class FoodAnalysisDataReader
 			' The nested Finally blocks still close the connection and dispose the store if an
 			' earlier close throws.
 			Try
-				Me.FoodGroupsSelect4.Close()
+				If Me.FoodGroupsSelect4 IsNot Nothing Then Me.FoodGroupsSelect4.Close()
 			Finally
 				Try
-					Me.connDefault.Close()
+					If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -73,7 +74,7 @@ Public Class FoodAnalysisDataReader
 
 	Protected Sub Cleanup()
 		' For DeklaritLibrary
-		Me.dsDefault.Dispose()
+		If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
 	End Sub
 
 

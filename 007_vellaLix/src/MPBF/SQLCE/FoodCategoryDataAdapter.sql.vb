@@ -69,8 +69,8 @@ Namespace MPBF.SQLCE
 		End Property
 		
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-			Dim returnedTables(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(returnedTables, dataSet.Tables.Count)
+			Dim returnedTables(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(returnedTables, 0)
 			Return returnedTables
 		End Function 
 		
@@ -101,7 +101,7 @@ Namespace MPBF.SQLCE
 		''' Otherwise loads the whole table unpaged, since maxRows -1 never limits the load.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As FoodCategoryDataSet) As Integer Implements IFoodCategoryDataAdapter.Fill
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, fillDataParameters(0).Value.ToString)
             Else
                 Try
@@ -215,7 +215,7 @@ Namespace MPBF.SQLCE
 		End Function
 		
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IFoodCategoryDataAdapter.Fill
-			FoodCategorySet = CType(dataSet, FoodCategoryDataSet)
+			FoodCategorySet = TryCast(dataSet, FoodCategoryDataSet)
 			if not FoodCategorySet Is Nothing Then
 				Return Fill(FoodCategorySet)
 			Else
@@ -306,8 +306,8 @@ Namespace MPBF.SQLCE
 						End If
 					End If
 				Next
-				dataSet.AcceptChanges
 				connDefault.Commit()
+				dataSet.AcceptChanges
 				
 			Catch ex As Exception
 				connDefault.Rollback()
@@ -316,6 +316,7 @@ Namespace MPBF.SQLCE
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

@@ -28,6 +28,7 @@ Public Class FoodCategoryDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -82,10 +83,10 @@ Public Class FoodCategoryDataReader
         ' Nested Finally blocks ensure the connection closes and the data store is disposed even
         ' if an earlier close throws.
         Try
-            FoodCategorySelect5.Close()
+            If FoodCategorySelect5 IsNot Nothing Then FoodCategorySelect5.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -98,7 +99,7 @@ Public Class FoodCategoryDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -64,8 +64,8 @@ Public Class FoodDataAdapter
 	End Property
 
 	Public Overloads Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim tmpTable(dataSet.Tables.Count) As System.Data.DataTable
-		dataSet.Tables.CopyTo(tmpTable, dataSet.Tables.Count)
+		Dim tmpTable(dataSet.Tables.Count - 1) As System.Data.DataTable
+		dataSet.Tables.CopyTo(tmpTable, 0)
 		Return tmpTable
 	End Function
 
@@ -90,7 +90,7 @@ Public Class FoodDataAdapter
 		' Once GetFillParameters has been called, this overload no longer loads the whole table.
 		' It loads only the food whose FoodID is in the first parameter's Value, and throws
 		' FoodNotFoundException when that key is absent.
-		If fillDataParameters Is Nothing = False Then
+		If fillDataParameters Is Nothing = False AndAlso fillDataParameters(0).Value Is Nothing = False Then
 			Me.Fill(dataSet, fillDataParameters(0).Value.ToString())
 		Else
 			Try
@@ -308,10 +308,10 @@ Public Class FoodDataAdapter
 						End If
 					End If
 				Next
+				connDefault.Commit()
 				' AcceptChanges is reached only after every row was written. When a row fails, the
 				' dataset keeps all its pending changes.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch ex As System.Exception
 				connDefault.Rollback()
 				Throw ex
@@ -319,6 +319,7 @@ Public Class FoodDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New System.ArgumentException( _
 				resourceManager.GetString("nulldset") _
 			)

@@ -23,6 +23,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -88,10 +89,10 @@ Namespace MPBF.SQLCE
             ' The nested Finally blocks still close the connection and dispose the DataStore if
             ' closing the reader throws.
             Try
-                FoodSelect5.Close()
+                If FoodSelect5 IsNot Nothing Then FoodSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -104,7 +105,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

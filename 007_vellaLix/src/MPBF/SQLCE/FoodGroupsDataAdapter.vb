@@ -133,7 +133,7 @@ Public Class FoodGroupsDataAdapter
       Return 0
    End Function
    Public Overridable Function Fill(ByVal dataSet As FoodGroupsDataSet) As Integer Implements IFoodGroupsDataAdapter.Fill
-      If fillDataParameters IsNot Nothing Then
+      If fillDataParameters IsNot Nothing AndAlso fillDataParameters(0).Value IsNot Nothing Then
          ' Once GetFillParameters has been called, this overload loads only the group whose ID is
          ' in the first parameter. That Value must be set first, and an unknown ID throws
          ' FoodGroupsNotFoundException.
@@ -264,9 +264,9 @@ Public Class FoodGroupsDataAdapter
                   UpdateFoodgroups()
                End If
             Next
+            connDefault.Commit()
             ' Changes are accepted only after every row has been written without an exception.
             dataSet.AcceptChanges()
-            connDefault.Commit()
          Catch ex As Exception
             connDefault.Rollback()
             Throw ex
@@ -275,6 +275,7 @@ Public Class FoodGroupsDataAdapter
          End Try
       Else
          ' Only a FoodGroupsDataSet can be saved, and any other DataSet is rejected.
+         Cleanup()
          Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

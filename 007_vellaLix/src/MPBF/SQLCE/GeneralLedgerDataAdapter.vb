@@ -122,6 +122,7 @@ Public Class GeneralLedgerDataAdapter
     End Function
 
     Private m_invoiceNumberingPerLocation As Boolean
+    Private m_AllowInvoicePriceEditing As Boolean
     Public Function GetInvoiceNumberingPerLocation() As Boolean Implements IGeneralLedgerDataAdapter1.GetInvoiceNumberingPerLocation
         Dim cmd2 As IDbCommand = Config.getDBCommand
         Try
@@ -134,13 +135,13 @@ Public Class GeneralLedgerDataAdapter
                     ' When the option row is missing, CStr returns Nothing and ToLower throws. The
                     ' Catch turns that into False.
                     retVal = CStr(.ExecuteScalar())
-                    ' Only "true" and "false", in any case, change the field. Any other text
+                    ' Only "true", "false" (any case) and the older "1", "0" change the field. Any other text
                     ' leaves the value from the last read.
                     Select Case retVal.ToLower
 
-                        Case "false"
+                        Case "false", "0"
                             m_invoiceNumberingPerLocation = False
-                        Case "true"
+                        Case "true", "1"
                             m_invoiceNumberingPerLocation = True
                     End Select
                 End With
@@ -185,10 +186,10 @@ Public Class GeneralLedgerDataAdapter
                     retVal = CStr(.ExecuteScalar())
                     Select Case retVal.ToLower
 
-                        Case "false"
-                            m_invoiceNumberingPerLocation = False
-                        Case "true"
-                            m_invoiceNumberingPerLocation = True
+                        Case "false", "0"
+                            m_AllowInvoicePriceEditing = False
+                        Case "true", "1"
+                            m_AllowInvoicePriceEditing = True
                     End Select
                 End With
             Catch e As Exception
@@ -198,14 +199,14 @@ Public Class GeneralLedgerDataAdapter
                 cmd2.CommandText = "INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES " & _
                                                               " (3, 'AllowInvoicePriceEditing', 'False')"
                 cmd2.ExecuteNonQuery()
-                m_invoiceNumberingPerLocation = False
+                m_AllowInvoicePriceEditing = False
 
             End Try
         Finally
             cmd2.Connection.Close()
         End Try
 
-        Return (m_invoiceNumberingPerLocation)
+        Return (m_AllowInvoicePriceEditing)
     End Function
     Public Function GetConfirmInvoicePrintedOK() As Boolean Implements IGeneralLedgerDataAdapter1.GetConfirmInvoicePrintedOK
         Dim cmd2 As IDbCommand = Config.getDBCommand
@@ -222,9 +223,9 @@ Public Class GeneralLedgerDataAdapter
                     retVal = CStr(.ExecuteScalar())
                     Select Case retVal.ToLower
 
-                        Case "false"
+                        Case "false", "0"
                             m_ConfirmInvoicePrintedOK = False
-                        Case "true"
+                        Case "true", "1"
                             m_ConfirmInvoicePrintedOK = True
                     End Select
                 End With
@@ -680,9 +681,9 @@ Public Class GeneralLedgerDataAdapter
     ''' <returns>An array of DataTable objects describing the schema of the target table.</returns>
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IGeneralLedgerDataAdapter.FillSchema
         ' Create a target DataTable array with room for any existing DataTable instances.
-        Dim schemaTables() As DataTable = New DataTable((dataSet.Tables.Count + 1) - 1) {}
+        Dim schemaTables() As DataTable = New DataTable(dataSet.Tables.Count - 1) {}
         ' Copy the current collection of DataTable instances to the target array.
-        dataSet.Tables.CopyTo(schemaTables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(schemaTables, 0)
         Return schemaTables
     End Function
     ''' <summary>
@@ -741,8 +742,8 @@ Public Class GeneralLedgerDataAdapter
     ''' <returns>Number of rows affected.</returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer Implements IGeneralLedgerDataAdapter.Fill
         ' After GetFillParameters, the Value of its one parameter must hold a GUID or its text,
-        ' and Fill then loads only that entry. An unset Value fails before anything is loaded.
-        If Not (Me.fillDataParameters Is Nothing) Then
+        ' and Fill then loads only that entry. An unset Value loads all entries.
+        If Not (Me.fillDataParameters Is Nothing) AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
         Else
 
@@ -1287,9 +1288,9 @@ Public Class GeneralLedgerDataAdapter
 
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerDataAdapter.Fill
-        ' With Option Strict off this is a narrowing cast. Any DataSet that is not a
-        ' GeneralLedgerDataSet throws InvalidCastException here.
-        GeneralLedgerSet = dataSet
+        ' A DataSet that is not a GeneralLedgerDataSet is filled through a new typed set and
+        ' merged.
+        GeneralLedgerSet = TryCast(dataSet, GeneralLedgerDataSet)
 
         If Not GeneralLedgerSet Is Nothing Then
             Return Me.Fill(GeneralLedgerSet)
@@ -1401,8 +1402,8 @@ Public Class GeneralLedgerDataAdapter
                     End If
                 Next
 
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
 
             Catch e As Exception
                 ' AcceptChanges has not run on this path, so a failed batch leaves each RowState
@@ -1416,6 +1417,7 @@ Public Class GeneralLedgerDataAdapter
             End Try
         Else
             ' A null dataset raises ArgumentException and nothing is written.
+            Cleanup()
             Throw New ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
 

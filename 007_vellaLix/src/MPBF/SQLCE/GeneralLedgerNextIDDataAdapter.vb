@@ -87,8 +87,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements IGeneralLedgerNextIDDataAdapter.FillSchema
-            Dim table(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(table, dataSet.Tables.Count)
+            Dim table(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(table, 0)
             Return table
         End Function
 
@@ -116,7 +116,7 @@ Namespace MPBF.SQLCE
             ' After GetFillParameters has been called, this overload loads a single record by
             ' PKGLNextID. The parameter's Value must hold a Guid or its string form; if no record
             ' matches, GeneralLedgerNextIDNotFoundException is thrown.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
                 Return 0
             End If
@@ -321,7 +321,7 @@ Namespace MPBF.SQLCE
         ''' A typed GeneralLedgerNextIDDataSet is filled directly through the typed overload.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerNextIDDataAdapter.Fill
-            GeneralLedgerNextIDSet = CType(dataSet, GeneralLedgerNextIDDataSet)
+            GeneralLedgerNextIDSet = TryCast(dataSet, GeneralLedgerNextIDDataSet)
             If Not GeneralLedgerNextIDSet Is Nothing Then
                 Return Fill(GeneralLedgerNextIDSet)
             End If
@@ -424,10 +424,10 @@ Namespace MPBF.SQLCE
                         End If
                     Next
                     
+                    connDefault.Commit
                     ' This line is reached only after every row was written, so a failed save
                     ' leaves the row states as they were for another attempt.
                     dataSet.AcceptChanges
-                    connDefault.Commit
                    
                 Catch
                     connDefault.Rollback
@@ -437,6 +437,7 @@ Namespace MPBF.SQLCE
                 End Try
             Else
                 ' A null data set is rejected before anything is written.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -110,8 +110,8 @@ Public Class GeneralLedgerPaymentDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim arrayDataTable(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(arrayDataTable, dataSet.Tables.Count)
+		Dim arrayDataTable(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(arrayDataTable, 0)
 		Return arrayDataTable
 	End Function
 
@@ -137,7 +137,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 	Overloads Public Overridable Function Fill(ByVal dataSet As GeneralLedgerPaymentDataSet) As Integer Implements IGeneralLedgerPaymentDataAdapter.Fill
 		' Once GetFillParameters has been called, a plain Fill loads the single record whose GUID
 		' is in parameter 0's value. Otherwise it loads the whole table.
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
 		Else
 			Try
@@ -361,9 +361,8 @@ Public Class GeneralLedgerPaymentDataAdapter
 	End Function
 
 	Overloads Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerPaymentDataAdapter.Fill
-		' CType throws for a DataSet of any other type, so the branch below runs only when dataSet
-		' is Nothing.
-		GeneralLedgerPaymentSet = CType(dataSet, GeneralLedgerPaymentDataSet)
+		' A DataSet of any other type is filled through a new typed set and merged.
+		GeneralLedgerPaymentSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
 		If Not GeneralLedgerPaymentSet Is Nothing Then
 			Fill = Fill(GeneralLedgerPaymentSet)
 		Else
@@ -446,10 +445,10 @@ Public Class GeneralLedgerPaymentDataAdapter
 						End If
 					End If
 				Next rowGeneralLedgerPayment
+				connDefault.Commit()
 				' Changes are accepted only after every row has been written without an exception,
 				' so a failed batch leaves the rows still marked as changed.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch e As Exception
 				connDefault.Rollback()
 				Throw e
@@ -457,6 +456,7 @@ Public Class GeneralLedgerPaymentDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

@@ -19,6 +19,7 @@ Public Class GeneralLedgerPaymentDataReader
 	Private GeneralLedgerPaymentSelect7 As IDataReader
 
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -114,11 +115,11 @@ Public Class GeneralLedgerPaymentDataReader
 		' The nested Finally blocks still close the connection and dispose the store if closing
 		' the reader throws.
 		Try
-			GeneralLedgerPaymentSelect7.Close()
+			If GeneralLedgerPaymentSelect7 IsNot Nothing Then GeneralLedgerPaymentSelect7.Close()
 
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				Cleanup()
 			End Try
@@ -133,7 +134,7 @@ Public Class GeneralLedgerPaymentDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
     Private Sub Initialize()

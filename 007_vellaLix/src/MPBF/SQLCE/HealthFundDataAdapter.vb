@@ -98,8 +98,8 @@ Public Class HealthFundDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim copyTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(copyTables, dataSet.Tables.Count)
+		Dim copyTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(copyTables, 0)
 		Return copyTables
 	End Function
 
@@ -134,7 +134,7 @@ Public Class HealthFundDataAdapter
         ' After GetFillParameters has been called, this Fill loads only the fund whose key is in
         ' the first parameter's Value. That value must be set, in a form Guid accepts, and a
         ' missing fund throws HealthFundNotFoundException.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -173,7 +173,7 @@ Public Class HealthFundDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IHealthFundDataAdapter.Fill
-        HealthFundSet = CType(dataSet, HealthFundDataSet)
+        HealthFundSet = TryCast(dataSet, HealthFundDataSet)
         If Not HealthFundSet Is Nothing Then
             Return Fill(HealthFundSet)
         Else
@@ -277,8 +277,8 @@ Public Class HealthFundDataAdapter
                         End If
                     End If
                 Next rowHealthfund2
-                dataSet.AcceptChanges()
                 connDefault.Commit()
+                dataSet.AcceptChanges()
             Catch e As Exception
                 connDefault.Rollback()
                 Throw e
@@ -286,6 +286,7 @@ Public Class HealthFundDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resManager.GetString("nulldset"))
         End If
         Return 0

@@ -20,6 +20,7 @@ Public Class HealthFundDataReader
   End Sub
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Call Initialize()
     dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, vellaLix.MPBF.SQLCE.Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -71,10 +72,10 @@ Public Class HealthFundDataReader
       ' The nested Finally blocks let the connection close and Cleanup run even if closing the
       ' reader throws.
       Try
-        HealthFundSelect4.Close()
+        If HealthFundSelect4 IsNot Nothing Then HealthFundSelect4.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Call Cleanup()
         End Try
@@ -86,7 +87,7 @@ Public Class HealthFundDataReader
     Dispose()
   End Sub
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
   Private Sub Initialize()

@@ -112,7 +112,7 @@ Public Class InsuranceTypeDataAdapter
         ' After GetFillParameters has been called, this overload loads only the row whose key is
         ' in the first parameter. Its value must print as an integer, and a missing key throws
         ' InsuranceTypeNotFoundException.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
             Return 0
         End If
@@ -248,10 +248,10 @@ Public Class InsuranceTypeDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' Clears row states, removing deleted rows from the DataSet and marking added and
                 ' modified rows unchanged.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
 
             Catch ex As Exception
                 connDefault.Rollback()
@@ -260,6 +260,7 @@ Public Class InsuranceTypeDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

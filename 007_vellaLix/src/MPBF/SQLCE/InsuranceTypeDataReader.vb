@@ -19,6 +19,7 @@ Public Class InsuranceTypeDataReader
 #End Region
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
         dsDefault = New Deklarit.Data.DataStore _
@@ -70,10 +71,10 @@ Public Class InsuranceTypeDataReader
             ' Nested Finally blocks still close the connection and dispose the data store when
             ' closing the reader throws.
             Try
-                InsuranceTypeSelect5.Close()
+                If InsuranceTypeSelect5 IsNot Nothing Then InsuranceTypeSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Me.Cleanup()
                 End Try
@@ -88,7 +89,7 @@ Public Class InsuranceTypeDataReader
 #End Region
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

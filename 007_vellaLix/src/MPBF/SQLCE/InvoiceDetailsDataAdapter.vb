@@ -194,7 +194,7 @@ Namespace MPBF.SQLCE
             ' overload loads just that record and throws GeneralLedgerNotFoundException when it
             ' does not exist. The value's text must parse as a Guid. Without parameters, every
             ' GeneralLedger row is loaded together with all its items.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
             Else
                 Try
@@ -643,9 +643,9 @@ Namespace MPBF.SQLCE
         Public Overridable Function Fill( _
             ByVal dataSet As System.Data.DataSet _
         ) As Integer Implements System.Data.IDataAdapter.Fill, IInvoiceDetailsDataAdapter.Fill
-            ' A dataset of any type other than InvoiceDetailsDataSet makes this CType throw
-            ' InvalidCastException. A typed dataset is filled directly by the overload below.
-            Me.InvoiceDetailsSet = CType(dataSet, InvoiceDetailsDataSet)
+            ' A dataset of any type other than InvoiceDetailsDataSet is filled through a new typed
+            ' set and merged. A typed dataset is filled directly by the overload below.
+            Me.InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
             If Not Me.InvoiceDetailsSet Is Nothing Then
                 Return Fill(Me.InvoiceDetailsSet)
             Else
@@ -747,11 +747,11 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next
+                    connDefault.Commit()
                     ' Row states are reset only after every row has been written. On failure the
                     ' rows keep their Added, Modified or Deleted state, so the same dataset can be
                     ' saved again.
                     dataSet.AcceptChanges()
-                    connDefault.Commit()
                 Catch e As Exception
                     connDefault.Rollback()
                     Throw e
@@ -761,6 +761,7 @@ Namespace MPBF.SQLCE
             Else
                 ' Only a Nothing dataset reaches this branch. A dataset of another type already
                 ' makes the CType above throw InvalidCastException.
+                Cleanup()
                 Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

@@ -24,6 +24,7 @@ Public Class InvoiceDetailsDataReader
     ''' an instance can be opened again after Dispose.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
         dsDefault = New Deklarit.Data.DataStore _
@@ -163,10 +164,10 @@ Public Class InvoiceDetailsDataReader
 				' Release order is reader, then connection, then data store. The nested Finally
 				' blocks keep the later steps running when an earlier one throws.
 				Try
-					GeneralLedgerSelect9.Close()
+					If GeneralLedgerSelect9 IsNot Nothing Then GeneralLedgerSelect9.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Me.Cleanup()
 					End Try
@@ -188,7 +189,7 @@ Public Class InvoiceDetailsDataReader
     ''' once nothing still uses it.
     ''' </summary>
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #Region " Other Methods "

@@ -201,8 +201,8 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim datatables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(datatables, dataSet.Tables.Count)
+        Dim datatables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(datatables, 0)
         Return datatables
     End Function
 
@@ -228,8 +228,8 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     Private Sub SetFillParameters(ByVal locationID As Int32)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = locationID
         End If
+        fillDataParameters(0).Value = locationID
     End Sub
 
 #End Region
@@ -316,7 +316,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' Routes to the overload that reuses the LocationID held in fillDataParameters.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePaymentPrintLocationDataAdapter.Fill
-        Me.InvoicePaymentPrintLocationSet = dataSet
+        Me.InvoicePaymentPrintLocationSet = TryCast(dataSet, InvoicePaymentPrintLocationDataSet)
         If Not (Me.InvoicePaymentPrintLocationSet Is Nothing) Then
             Return Fill(Me.InvoicePaymentPrintLocationSet)
         Else
@@ -329,7 +329,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
 
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
-        Me.InvoicePaymentPrintLocationSet = dataSet
+        Me.InvoicePaymentPrintLocationSet = TryCast(dataSet, InvoicePaymentPrintLocationDataSet)
         If Not (Me.InvoicePaymentPrintLocationSet Is Nothing) Then
             Return FillPage(Me.InvoicePaymentPrintLocationSet, startRow, maxRows)
         Else

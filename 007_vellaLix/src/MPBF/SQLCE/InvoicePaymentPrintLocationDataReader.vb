@@ -56,6 +56,7 @@ Public Class InvoicePaymentPrintLocationDataReader
     ''' never reused. Resetting m_Disposed lets Dispose run again for this Open.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         Me.orderString = GetOrderString(Me.Order, True)
         Me.reverseOrderString = GetOrderString(Me.Order, False)
@@ -95,10 +96,10 @@ Public Class InvoicePaymentPrintLocationDataReader
         If Not Me.m_Disposed Then
             Me.m_Disposed = True
             Try
-				LocationsSelect3.Close()
+				If LocationsSelect3 IsNot Nothing Then LocationsSelect3.Close()
             Finally
                 Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -235,7 +236,7 @@ Public Class InvoicePaymentPrintLocationDataReader
         "T3.[StateRegion]"}
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <summary>

@@ -449,8 +449,8 @@ Partial Public Class InvoicePrint1DataAdapter
 	Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			Me.fillDataParameters(0).Value = clientGUID
 		End If
+		Me.fillDataParameters(0).Value = clientGUID
 	End Sub
 	
 	''' <include file="AdapterDoc.xml" path="Adapter/Fill/*"/>

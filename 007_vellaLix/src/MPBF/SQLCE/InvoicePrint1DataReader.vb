@@ -33,6 +33,7 @@ Public Class InvoicePrint1DataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         orderString = GetOrderString(Order, True)
@@ -105,10 +106,10 @@ Public Class InvoicePrint1DataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                ReferralSelect3.Close()
+                If ReferralSelect3 IsNot Nothing Then ReferralSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -290,7 +291,7 @@ Public Class InvoicePrint1DataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

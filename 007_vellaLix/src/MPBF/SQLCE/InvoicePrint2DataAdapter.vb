@@ -120,8 +120,8 @@ Public Class InvoicePrint2DataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim all(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(all, dataSet.Tables.Count)
+        Dim all(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(all, 0)
         Return all
     End Function
 
@@ -146,14 +146,14 @@ Public Class InvoicePrint2DataAdapter
     End Function
 
     ''' <summary>
-    ''' userID is stored only by the call that creates the array; later calls keep the first value.
+    ''' Every call stores its userID, so a later parameterless Fill uses the latest one.
     ''' The typed Fill and FillPage query with AV8UserID instead, so their own userID still applies.
     ''' </summary>
     Private Sub SetFillParameters(ByVal userID As Integer)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = userID
         End If
+        fillDataParameters(0).Value = userID
     End Sub
 
     ''' <summary>
@@ -252,7 +252,7 @@ Public Class InvoicePrint2DataAdapter
     ''' ArgumentException is thrown.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePrint2DataAdapter.Fill
-        InvoicePrint2Set = CType(dataSet, InvoicePrint2DataSet)
+        InvoicePrint2Set = TryCast(dataSet, InvoicePrint2DataSet)
         If (Not InvoicePrint2Set Is Nothing) Then
             Return Fill(InvoicePrint2Set)
         Else
@@ -265,7 +265,7 @@ Public Class InvoicePrint2DataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
 
-        InvoicePrint2Set = CType(dataSet, InvoicePrint2DataSet)
+        InvoicePrint2Set = TryCast(dataSet, InvoicePrint2DataSet)
         If (Not InvoicePrint2Set Is Nothing) Then
             Return FillPage(InvoicePrint2Set, startRow, maxRows)
         Else

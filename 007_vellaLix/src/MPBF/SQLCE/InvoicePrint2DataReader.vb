@@ -41,6 +41,7 @@ Public Class InvoicePrint2DataReader
     ''' Open.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -86,10 +87,10 @@ Public Class InvoicePrint2DataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                UsersSelect3.Close()
+                If UsersSelect3 IsNot Nothing Then UsersSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -177,7 +178,7 @@ Public Class InvoicePrint2DataReader
     End Function
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

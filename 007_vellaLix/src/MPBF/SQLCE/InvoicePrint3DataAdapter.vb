@@ -140,9 +140,8 @@ Public Class InvoicePrint3DataAdapter
         If fillDataParameters Is Nothing Then
             GetFillParameters()
 
-            fillDataParameters(0).Value = clientGUID
-
         End If
+        fillDataParameters(0).Value = clientGUID
     End Sub
 
     ''' <summary>

@@ -91,6 +91,7 @@ Public Class InvoicePrint3DataReader
     Dim AddressSelect3 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
@@ -134,10 +135,10 @@ Public Class InvoicePrint3DataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                AddressSelect3.Close()
+                If AddressSelect3 IsNot Nothing Then AddressSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -229,7 +230,7 @@ Public Class InvoicePrint3DataReader
 
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

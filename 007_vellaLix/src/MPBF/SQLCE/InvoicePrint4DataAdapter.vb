@@ -221,8 +221,8 @@ Public Class InvoicePrint4DataAdapter
 #Region " FillSchema "
 
     Public Overridable Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim mySchema(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(mySchema, dataSet.Tables.Count)
+        Dim mySchema(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(mySchema, 0)
         Return mySchema
     End Function
 
@@ -253,9 +253,9 @@ Public Class InvoicePrint4DataAdapter
     Private Sub SetFillParameters(ByVal locationID As Int32, ByVal userID As Int32)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-            fillDataParameters(0).Value = locationID
-            fillDataParameters(1).Value = userID
         End If
+        fillDataParameters(0).Value = locationID
+        fillDataParameters(1).Value = userID
     End Sub
 
     ''' <summary>
@@ -379,7 +379,7 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As System.Int32 Implements System.Data.IDataAdapter.Fill, IInvoicePrint4DataAdapter.Fill
 
-        Me.InvoicePrint4Set = dataSet
+        Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then
             Return Fill(Me.InvoicePrint4Set)
@@ -399,7 +399,7 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
-        Me.InvoicePrint4Set = dataSet
+        Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then
             Return FillPage(Me.InvoicePrint4Set, startRow, maxRows)

@@ -124,6 +124,7 @@ Public Class InvoicePrint4DataReader : Implements IDisposable
 
 #Region "Unique Methods"
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Call Initialize()
 
 		' Recomputed on each Open so that changes made to Order after construction take effect.
@@ -173,10 +174,10 @@ Public Class InvoicePrint4DataReader : Implements IDisposable
 			Try
 						' The nested Finally blocks still close the connection and run Cleanup if
 						' closing the reader throws.
-						ProviderDetailsSelect3.Close()
+						If ProviderDetailsSelect3 IsNot Nothing Then ProviderDetailsSelect3.Close()
 		Finally
 			Try
-				connDefault.Close()
+				If connDefault IsNot Nothing Then connDefault.Close()
 			Finally
 				' we need to do this last (or later rather) in case closing the Reader requires the connection to execute that
 				Call Me.Cleanup()
@@ -233,7 +234,7 @@ Public Class InvoicePrint4DataReader : Implements IDisposable
   End Function
 
 	Protected Sub Cleanup()
-				  dsDefault.Dispose()
+				  If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	Private Sub Initialize()

@@ -190,7 +190,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim MyDataTableArray(dataSet.Tables.Count) As System.Data.DataTable
+		Dim MyDataTableArray(dataSet.Tables.Count - 1) As System.Data.DataTable
 
 		dataSet.Tables.CopyTo(MyDataTableArray, 0)
 
@@ -220,8 +220,8 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 		If (fillDataParameters Is Nothing) Then
 				GetFillParameters()
 
-			fillDataParameters(0).Value = referralGUID
 		End If
+		fillDataParameters(0).Value = referralGUID
 	End Sub
 
 	''' <summary>

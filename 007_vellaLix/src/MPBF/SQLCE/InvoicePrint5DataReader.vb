@@ -49,6 +49,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Order strings are rebuilt on every Open, so changes made to Order after construction
@@ -97,10 +98,10 @@ Namespace MPBF.SQLCE
             If (Not (m_Disposed)) Then
                 m_Disposed = True
                 Try
-                    AppointmentsSelect4.Close()
+                    If AppointmentsSelect4 IsNot Nothing Then AppointmentsSelect4.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -178,7 +179,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -158,8 +158,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Overloads Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim arrayResults(dataSet.Tables.Count) As System.Data.DataTable
-            dataSet.Tables.CopyTo(arrayResults, dataSet.Tables.Count)
+            Dim arrayResults(dataSet.Tables.Count - 1) As System.Data.DataTable
+            dataSet.Tables.CopyTo(arrayResults, 0)
             Return arrayResults
         End Function
 
@@ -183,15 +183,14 @@ Namespace MPBF.SQLCE
 
 
         ''' <summary>
-        ''' The GUID is stored only when this call creates the array. Once the array exists, its
-        ''' Value is left unchanged.
+        ''' Every call stores its GUID in the array, creating the array first when needed.
         ''' </summary>
         Private Sub SetFillParameters(ByVal gLReferencedClientGUID As System.Guid)
 
             If (fillDataParameters Is Nothing) Then
                 GetFillParameters()
-                fillDataParameters(0).Value = gLReferencedClientGUID
             End If
+            fillDataParameters(0).Value = gLReferencedClientGUID
         End Sub
 
 
@@ -305,7 +304,7 @@ Namespace MPBF.SQLCE
                 ByVal dataSet As System.Data.DataSet _
         ) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePrint6DataAdapter.Fill
             ' The typed data set is filled directly, using the GUID held in the fill parameters.
-            InvoicePrint6Set = CType(dataSet, InvoicePrint6DataSet )
+            InvoicePrint6Set = TryCast(dataSet, InvoicePrint6DataSet )
             If Not InvoicePrint6Set Is Nothing Then
                 Return Fill(InvoicePrint6Set)
             Else
@@ -321,7 +320,7 @@ Namespace MPBF.SQLCE
                  ByVal startRow As Integer, _
                  ByVal maxRows As Integer _
          ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
-            InvoicePrint6Set = CType(dataSet, InvoicePrint6DataSet )
+            InvoicePrint6Set = TryCast(dataSet, InvoicePrint6DataSet )
             If Not InvoicePrint6Set Is Nothing Then
                 Return FillPage( InvoicePrint6Set, startRow, maxRows)
             Else

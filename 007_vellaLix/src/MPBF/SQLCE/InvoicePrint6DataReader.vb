@@ -55,6 +55,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Recomputed on each Open, so an Order list changed after construction is honoured.
@@ -107,10 +108,10 @@ Namespace MPBF.SQLCE
             If (Not (m_Disposed)) Then
                 m_Disposed = True
                 Try
-                    ClientSelect3.Close()
+                    If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -186,7 +187,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -146,8 +146,8 @@ End Function
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
       Dim dataTable As DataTable()
-      ReDim dataTable(dataSet.Tables.Count)
-      dataSet.Tables.CopyTo(dataTable, dataSet.Tables.Count)
+      ReDim dataTable(dataSet.Tables.Count - 1)
+      dataSet.Tables.CopyTo(dataTable, 0)
       Return dataTable
     End Function
 
@@ -179,9 +179,9 @@ End Function
     Private Sub SetFillParameters(ByVal gLThirdPartyBillableGUID As System.Guid)
       If (fillDataParameters Is Nothing) Then
         GetFillParameters()
-        fillDataParameters(0).Value = gLThirdPartyBillableGUID
 
       End If
+      fillDataParameters(0).Value = gLThirdPartyBillableGUID
     End Sub
 
     ''' <summary>
@@ -317,9 +317,9 @@ End Function
 
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IInvoicePrint7DataAdapter.Fill
 
-      ' With Option Strict Off this is a run-time conversion, which throws InvalidCastException
-      ' when dataSet is not an InvoicePrint7DataSet.
-      Me.InvoicePrint7Set = dataSet
+      ' A DataSet that is not an InvoicePrint7DataSet is filled through a new typed set and
+      ' merged.
+      Me.InvoicePrint7Set = TryCast(dataSet, InvoicePrint7DataSet)
 
       If (Not Me.InvoicePrint7Set Is Nothing) Then
         Return Fill(Me.InvoicePrint7Set)
@@ -334,7 +334,7 @@ End Function
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
-      Me.InvoicePrint7Set = dataSet
+      Me.InvoicePrint7Set = TryCast(dataSet, InvoicePrint7DataSet)
 
       If (Not Me.InvoicePrint7Set Is Nothing) Then
         Return FillPage(Me.InvoicePrint7Set, startRow, maxRows)

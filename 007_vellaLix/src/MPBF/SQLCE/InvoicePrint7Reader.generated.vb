@@ -48,6 +48,7 @@ Namespace MPBF.SQLCE
 #Region " Implements IDisposable, Close "
 
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
 
       Initialize()
       orderString = InvoicePrint7DataReader.GetOrderString(Me.Order, True)
@@ -98,10 +99,10 @@ Namespace MPBF.SQLCE
 
         'Client
         Try
-          ClientSelect3.Close()
+          If ClientSelect3 IsNot Nothing Then ClientSelect3.Close()
         Finally
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
             Cleanup()
           End Try
@@ -216,7 +217,7 @@ End Function
 
 #Region " Initialize "
     Protected Sub Cleanup()
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -90,8 +90,8 @@ Public Class InvoicePrint8DataAdapter
 	Private fillDataParameters() As SqlCeParameter
 
 	Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim dataTables(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+		Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(dataTables, 0)
 		Return dataTables
 	End Function 'FillSchema
 
@@ -137,12 +137,11 @@ Public Class InvoicePrint8DataAdapter
 	End Function 'GetFillParameters
 
 	Private Sub SetFillParameters(ByVal appointmentGUID As System.Guid)
-		' The GUID is stored only by the call that creates the array; later calls leave the first
-		' stored value in place.
+		' Every call stores its GUID, creating the array first when needed.
 		If fillDataParameters Is Nothing Then
 			GetFillParameters()
-			fillDataParameters(0).Value = appointmentGUID
 		End If
+		fillDataParameters(0).Value = appointmentGUID
 	End Sub 'SetFillParameters
 
 	' List of dictionary names
@@ -287,9 +286,8 @@ Public Class InvoicePrint8DataAdapter
   End Function 'GetInternalRecordCount
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, Global.vellaLix.MPBF.IInvoicePrint8DataAdapter.Fill
-		' CType throws for any other DataSet type, so only a typed set or Nothing gets past this
-		' line.
-		InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
+		' A DataSet of any other type is filled through a new typed set and merged.
+		InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 		If Not (InvoicePrint8Set Is Nothing) Then
 			Return Fill(InvoicePrint8Set)
 		End If
@@ -303,7 +301,7 @@ Public Class InvoicePrint8DataAdapter
 	'   FillPage for DataSet
 	' ------------------------------------------------------------------------
 	Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
-		InvoicePrint8Set = CType(dataSet, InvoicePrint8DataSet)
+		InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 		If Not (InvoicePrint8Set Is Nothing) Then
 			Return FillPage(InvoicePrint8Set, startRow, maxRows)
 		End If

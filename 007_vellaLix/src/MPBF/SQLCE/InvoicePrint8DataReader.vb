@@ -90,6 +90,7 @@ Public Class InvoicePrint8DataReader
 
 	' Open the cursor to retrieve a row
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		orderString = GetOrderString(Order, True)
 		reverseOrderString = GetOrderString(Order, False)
@@ -144,7 +145,7 @@ Public Class InvoicePrint8DataReader
 			Try
 	 			' Close object under the Reader object
 
-				AppointmentsSelect3.Close()
+				If AppointmentsSelect3 IsNot Nothing Then AppointmentsSelect3.Close()
 
 			Finally
 
@@ -152,7 +153,7 @@ Public Class InvoicePrint8DataReader
 
 					' Close the connection
 
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 
 				Finally
 
@@ -223,7 +224,7 @@ Public Class InvoicePrint8DataReader
 
 	'	 Cleanup
 	Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub 'Cleanup
 
 	Private Sub Initialize()

@@ -167,8 +167,8 @@ Namespace MPBF.SQLCE
 
         'Used to Create the Table Schema
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-            Dim newDataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(newDataTables, dataSet.Tables.Count)
+            Dim newDataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(newDataTables, 0)
             Return newDataTables
         End Function
 
@@ -195,8 +195,8 @@ Namespace MPBF.SQLCE
         Private Sub SetFillParameters(ByVal clientGUID As Guid)
             If fillDataParameters Is Nothing Then
                 GetFillParameters()
-                fillDataParameters(0).Value = clientGUID
             End If
+            fillDataParameters(0).Value = clientGUID
         End Sub
 
         'Called by the Business Facade
@@ -292,7 +292,7 @@ Namespace MPBF.SQLCE
 
         'Called by the .NET Framework
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IInvoicePrint9DataAdapter.Fill
-            InvoicePrint9Set = CType(dataSet, InvoicePrint9DataSet)
+            InvoicePrint9Set = TryCast(dataSet, InvoicePrint9DataSet)
 
             If Not (InvoicePrint9Set Is Nothing) Then
                 Return Fill(InvoicePrint9Set)
@@ -309,7 +309,7 @@ Namespace MPBF.SQLCE
 
         '.NET Framework Calls This
         Public Overridable Overloads Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
-            InvoicePrint9Set = CType(dataSet, InvoicePrint9DataSet)
+            InvoicePrint9Set = TryCast(dataSet, InvoicePrint9DataSet)
 
             If Not (InvoicePrint9Set Is Nothing) Then
                 Return FillPage(InvoicePrint9Set, startRow, maxRows)

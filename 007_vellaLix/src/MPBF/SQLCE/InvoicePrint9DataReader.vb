@@ -54,6 +54,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             orderString = GetOrderString(Order, True)
@@ -107,10 +108,10 @@ Namespace MPBF.SQLCE
 
                 m_Disposed = True
                 Try
-                    AddressSelect3.Close()
+                    If AddressSelect3 IsNot Nothing Then AddressSelect3.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Me.Cleanup()
                     End Try
@@ -183,7 +184,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

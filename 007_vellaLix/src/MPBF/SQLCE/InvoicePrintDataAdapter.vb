@@ -212,8 +212,8 @@ Public Class InvoicePrintDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim newtables As DataTable()
-        ReDim newtables(dataSet.Tables.Count)
-        dataSet.Tables.CopyTo(newtables, dataSet.Tables.Count)
+        ReDim newtables(dataSet.Tables.Count - 1)
+        dataSet.Tables.CopyTo(newtables, 0)
         Return newtables
     End Function
 
@@ -427,7 +427,7 @@ Public Class InvoicePrintDataAdapter
     Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePrintDataAdapter.Fill
         ' Delegates to the typed overload, which reads the GUID from parameter 0 of the fill
         ' parameters.
-        Me.InvoicePrintSet = CType(dataSet, InvoicePrintDataSet)
+        Me.InvoicePrintSet = TryCast(dataSet, InvoicePrintDataSet)
 
         ' Fill the existing dataset.
         If (Not Me.InvoicePrintSet Is Nothing) Then
@@ -453,7 +453,7 @@ Public Class InvoicePrintDataAdapter
     ''' parameters.
     ''' </summary>
     Public Overloads Overridable Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
-        InvoicePrintSet = CType(dataSet, InvoicePrintDataSet)
+        InvoicePrintSet = TryCast(dataSet, InvoicePrintDataSet)
 
         If Not InvoicePrintSet Is Nothing Then
             Return Me.FillPage(InvoicePrintSet, startRow, maxRows)

@@ -138,6 +138,7 @@ Shared attributeNames() As String = New String() _
     ''' Reinitialise the reader.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Me.Initialize()
         Me.orderString = GetOrderString(Me.Order, True)
         ' Order is read again at every Open, so sort changes made before Open take effect. Changes
@@ -192,10 +193,10 @@ Shared attributeNames() As String = New String() _
             ' still close the connection and dispose the DataStore if an earlier step throws.
             m_Disposed = True
             Try
-                InvoicesItemsSelect3.Close()
+                If InvoicesItemsSelect3 IsNot Nothing Then InvoicesItemsSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -311,7 +312,7 @@ Shared attributeNames() As String = New String() _
     ''' </summary>
     Protected Sub Cleanup()
 
-        Me.dsDefault.Dispose()
+        If Me.dsDefault IsNot Nothing Then Me.dsDefault.Dispose()
 
     End Sub
 

@@ -29,6 +29,7 @@ Public Class InvoicesItemsDataReader
 	' Private Sub init_reader
 	'-----------------------------------------------------------------------------
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		' Each Open builds a new store, and init_reader clears the disposed flag, so Dispose
 		' releases again after a fresh Open.
@@ -141,10 +142,10 @@ Public Class InvoicesItemsDataReader
 		If Not m_Disposed Then
 			m_Disposed = True
 			Try
-				InvoicesItemsSelect7.Close
+				If InvoicesItemsSelect7 IsNot Nothing Then InvoicesItemsSelect7.Close
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -160,7 +161,7 @@ Public Class InvoicesItemsDataReader
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose
+		If dsDefault IsNot Nothing Then dsDefault.Dispose
 	End Sub
 #End Region
 

@@ -291,8 +291,8 @@ Public Class ItemsDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-		Dim result(dataSet.Tables.Count) As DataTable
-		dataSet.Tables.CopyTo(result, dataSet.Tables.Count)
+		Dim result(dataSet.Tables.Count - 1) As DataTable
+		dataSet.Tables.CopyTo(result, 0)
 		Return result
 	End Function
 
@@ -325,7 +325,7 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As ItemsDataSet) As Integer Implements IItemsDataAdapter.Fill
 
-		If Not Me.fillDataParameters Is Nothing Then
+		If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
 		Else
 			Try
@@ -436,7 +436,7 @@ Public Class ItemsDataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, vellaLix.MPBF.IItemsDataAdapter.Fill
 
-		Me.ItemsSet = dataSet
+		Me.ItemsSet = TryCast(dataSet, ItemsDataSet)
 
 		If Not (Me.ItemsSet Is Nothing) Then
 			Return Fill(Me.ItemsSet)
@@ -535,8 +535,8 @@ Public Class ItemsDataAdapter
 					End If
 
 				Next
-				dataSet.AcceptChanges
 				Me.connDefault.Commit
+				dataSet.AcceptChanges
 			Catch e As Exception
 				Dim ee As Exception = e
 				Me.connDefault.Rollback()
@@ -545,6 +545,7 @@ Public Class ItemsDataAdapter
 				Cleanup
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

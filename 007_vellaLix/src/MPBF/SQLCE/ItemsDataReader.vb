@@ -18,6 +18,7 @@ Namespace MPBF.SQLCE
         Private ItemsSelect5 As IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
@@ -99,12 +100,12 @@ Namespace MPBF.SQLCE
                 Me.m_Disposed = True
                 'Perform the real Dispose work here
                 Try
-                    ItemsSelect5.Close()
+                    If ItemsSelect5 IsNot Nothing Then ItemsSelect5.Close()
                 Finally
                     Try
                         ' Runs even if closing the reader throws, so the connection and then the
                         ' data store are still released.
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -120,7 +121,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -142,7 +142,7 @@ Namespace MPBF.SQLCE
 		''' whose ID is that parameter's value. The value is read through its string form.
 		''' </summary>
 		Public Overridable Function Fill(ByVal dataSet As LettersDataSet) As Integer Implements ILettersDataAdapter.Fill
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 				Exit Function
 			End If
@@ -183,11 +183,11 @@ Namespace MPBF.SQLCE
 
 #Region " IDataAdapter "
 		''' <summary>
-		''' A dataset that is not a LettersDataSet fails in the cast rather than taking the Else
-		''' branch.
+		''' A dataset that is not a LettersDataSet takes the Else branch: it is filled through a
+		''' new typed set and merged.
 		''' </summary>
 		Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ILettersDataAdapter.Fill
-			LettersSet = CType( dataSet, LettersDataSet)
+			LettersSet = TryCast(dataSet, LettersDataSet)
 			If Not LettersSet Is Nothing Then
 				Return Fill(LettersSet)
 			Else
@@ -283,10 +283,10 @@ Namespace MPBF.SQLCE
 							CType(ienumVarLetters, IDisposable).Dispose()
 						End If
 					End Try
-					' Marks the rows accepted before committing, so a failing commit still rolls
-					' back the database but leaves the rows marked accepted.
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					' Marks the rows accepted after committing, so a failing commit rolls
+					' back the database and leaves the rows pending.
+					dataSet.AcceptChanges()
 				Catch ex As Exception
 					connDefault.Rollback()
 					Throw ex
@@ -294,6 +294,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw new System.ArgumentException( resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -21,6 +21,7 @@ Namespace MPBF.SQLCE
 
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -79,11 +80,11 @@ Namespace MPBF.SQLCE
                 ' when an earlier close throws.
                 Try
 
-                    LettersSelect5.Close()
+                    If LettersSelect5 IsNot Nothing Then LettersSelect5.Close()
                 Finally
                     Try
 
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -100,7 +101,7 @@ Namespace MPBF.SQLCE
 
         Protected Sub Cleanup()
 
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
         End Sub
 

@@ -139,7 +139,7 @@ Namespace MPBF.SQLCE
 				' Once GetFillParameters has been called, this overload loads only the location
 				' whose ID is in the first parameter. It throws LocationsNotFoundException when no
 				' row matches. Otherwise it loads every location.
-				If Not (fillDataParameters Is Nothing) Then
+				If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 					Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
                 Else
                     Try
@@ -263,8 +263,8 @@ Namespace MPBF.SQLCE
 
 		' Populates any type of DataSet.
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ILocationsDataAdapter.Fill
-            ' CType throws InvalidCastException for any DataSet that is not a LocationsDataSet.
-            Me.LocationsSet = CType(dataSet, LocationsDataSet)
+            ' A DataSet that is not a LocationsDataSet is filled through a new typed set and merged.
+            Me.LocationsSet = TryCast(dataSet, LocationsDataSet)
             If Not Me.LocationsSet Is Nothing Then
                 Return Me.Fill(Me.LocationsSet)
             Else
@@ -360,10 +360,10 @@ Namespace MPBF.SQLCE
                         End If
                     End If
                 Next
+                connDefault.Commit
                 ' AcceptChanges runs only after every row has been written. When any row fails,
                 ' the exception skips this line and the dataset keeps its pending changes.
                 dataSet.AcceptChanges
-                connDefault.Commit
             Catch exp as Exception
                 connDefault.Rollback
                 Throw exp
@@ -371,6 +371,7 @@ Namespace MPBF.SQLCE
                 Me.Cleanup
             End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return (0)

@@ -23,6 +23,7 @@ Public Class LocationsDataReader
 #Region " Data Reader Methods "
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), Configuration.ConnectionString, vellaLix.MPBF.SQLCE.DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -74,10 +75,10 @@ Public Class LocationsDataReader
             ' The flag is set before closing, so a second Dispose or Close does nothing.
             m_Disposed = True
             Try
-                LocationsSelect5.Close()
+                If LocationsSelect5 IsNot Nothing Then LocationsSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -93,7 +94,7 @@ Public Class LocationsDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

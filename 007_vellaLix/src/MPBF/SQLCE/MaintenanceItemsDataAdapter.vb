@@ -223,7 +223,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function Fill(ByVal dataSet As MaintenanceItemsDataSet) As Integer Implements IMaintenanceItemsDataAdapter.Fill
 
             ' If we are processing using parameters, start with primary key
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 ' Reached only after GetFillParameters has built the parameter array. If the
                 ' caller leaves Value as Nothing, ToString throws. A value that is not an integer
                 ' makes Parse throw, and a missing record throws
@@ -292,7 +292,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IMaintenanceItemsDataAdapter.Fill
 
             'If the user used a descendant class of <objectset> then let's cast the set
-            MaintenanceItemsSet = DirectCast(dataSet, MaintenanceItemsDataSet)
+            MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
             ' Standard Fill behavior
             If Not MaintenanceItemsSet Is Nothing Then
                 Return (Me.Fill(MaintenanceItemsSet))
@@ -430,11 +430,10 @@ Namespace MPBF.SQLCE
                         End If
                     Next rowI
 
-                    ' Get new rows to dataset
-                    dataSet.AcceptChanges()
-
                     ' Commit transaction if all of the updates succeed
                     connDefault.Commit()
+                    ' Get new rows to dataset
+                    dataSet.AcceptChanges()
 
                 Catch exp As Exception
 
@@ -451,6 +450,7 @@ Namespace MPBF.SQLCE
 
             Else
                 ' Throw an error is the dataset was null
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             ' Always 0, not the number of rows written.

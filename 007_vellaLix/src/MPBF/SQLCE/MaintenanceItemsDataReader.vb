@@ -22,6 +22,7 @@ Public Class MaintenanceItemsDataReader : Implements IDisposable
     ''' again after Dispose.
     ''' </summary>
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -71,11 +72,11 @@ Public Class MaintenanceItemsDataReader : Implements IDisposable
             ' The nested Finally blocks make sure the connection close and the data store disposal
             ' still run if closing the reader throws.
             Try
-                MaintenanceItemsSelect5.Close()
+                If MaintenanceItemsSelect5 IsNot Nothing Then MaintenanceItemsSelect5.Close()
 
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
 
                 Finally
                     Cleanup()
@@ -95,7 +96,7 @@ Public Class MaintenanceItemsDataReader : Implements IDisposable
     Protected Sub Cleanup()
         ' reader classes do not have a Save() and thus do not need a Sync()
         ' but user may still reference this method
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     ''' <exclude>

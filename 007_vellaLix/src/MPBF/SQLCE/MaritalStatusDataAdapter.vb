@@ -156,7 +156,7 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 #Region "Fill with DataSet"
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-		Dim result(dataSet.Tables.Count) As DataTable
+		Dim result(dataSet.Tables.Count - 1) As DataTable
         dataSet.Tables.CopyTo(result, 0)
 		Return result
 
@@ -197,7 +197,7 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As MaritalStatusDataSet) As Integer Implements IMaritalStatusDataAdapter.Fill
 
-		If Not (fillDataParameters Is Nothing) Then
+		If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
 
 		Else
@@ -421,8 +421,8 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 					End If
 
 				Next
-				dataSet.AcceptChanges()
 				connDefault.Commit()
+				dataSet.AcceptChanges()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw ex
@@ -430,6 +430,7 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 

@@ -14,6 +14,7 @@ Public Class MaritalStatusDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -54,10 +55,10 @@ Public Class MaritalStatusDataReader
             Try
                 ' Each close sits in its own Finally, so the connection and the data store are
                 ' still released if closing the reader throws.
-                MaritalStatusSelect4.Close()
+                If MaritalStatusSelect4 IsNot Nothing Then MaritalStatusSelect4.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -70,7 +71,7 @@ Public Class MaritalStatusDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

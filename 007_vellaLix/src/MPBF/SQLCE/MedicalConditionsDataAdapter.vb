@@ -149,7 +149,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, every Fill through this path becomes a
             ' single-key lookup. The parameter's Value must then hold a GUID or its string form,
             ' or the Guid constructor throws.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 
                 '	Filter based on parameter(s) passed
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
@@ -345,11 +345,10 @@ Namespace MPBF.SQLCE
 
                     Next
 
+                    connDefault.Commit()
                     ' Reached only when every changed row was written. AcceptChanges clears the
                     ' Added and Modified states and removes the rows marked Deleted.
                     dataSet.AcceptChanges()
-
-                    connDefault.Commit()
 
                 Catch ex As Exception
                     ' Any failure, including one thrown by an event handler, undoes every
@@ -361,6 +360,7 @@ Namespace MPBF.SQLCE
                 End Try
 
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -28,6 +28,7 @@ Public Class MedicalConditionsDataReader
 
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, TransactionSlotName)
 
@@ -73,12 +74,12 @@ Public Class MedicalConditionsDataReader
 
             Try
 
-                MedicalConditionsSelect4.Close()
+                If MedicalConditionsSelect4 IsNot Nothing Then MedicalConditionsSelect4.Close()
             Finally
                 ' The nested Finally blocks still close the connection and dispose the data store
                 ' when an earlier step throws.
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -91,7 +92,7 @@ Public Class MedicalConditionsDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -85,8 +85,8 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet,
                                                ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-			Dim arr(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+			Dim arr(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(arr, 0)
 			Return (arr)
 		End Function
 
@@ -114,7 +114,7 @@ Namespace MPBF.SQLCE
 			' Once GetFillParameters has been called, this overload loads only the medication
 			' whose GUID is in parameter 0. Its value must then be set to a GUID or its text, or
 			' the Guid constructor throws. A missing row raises MedicationsNotFoundException.
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString))
 			Else
 				Try
@@ -514,7 +514,7 @@ Namespace MPBF.SQLCE
 		End Sub
 
 		Public Overloads Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IMedicationsDataAdapter.Fill
-			MedicationsSet = CType(dataSet, MedicationsDataSet)
+			MedicationsSet = TryCast(dataSet, MedicationsDataSet)
 			If Not MedicationsSet Is Nothing Then
 				Return Fill(MedicationsSet)
 			Else
@@ -621,8 +621,8 @@ Namespace MPBF.SQLCE
 							End If
 						End If
 					Next
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch E As Exception
 					connDefault.Rollback()
 					Throw E
@@ -630,6 +630,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

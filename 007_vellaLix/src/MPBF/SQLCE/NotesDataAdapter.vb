@@ -88,8 +88,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim dtReturn(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dtReturn, dataSet.Tables.Count)
+            Dim dtReturn(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dtReturn, 0)
 
             Return dtReturn
         End Function
@@ -121,7 +121,7 @@ Namespace MPBF.SQLCE
             ' a GUID from the string form of the first parameter's Value, so that Value must hold
             ' a GUID before Fill runs. A missing note then raises NotesNotFoundException. Without
             ' fill parameters, every note is loaded.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Dim noteGUID As System.Guid = New Guid(fillDataParameters(0).Value.ToString)
                 Fill(dataSet, noteGUID)
             Else
@@ -549,7 +549,7 @@ Namespace MPBF.SQLCE
 
         ' Fill a NotesDataSet with values from the data source
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, INotesDataAdapter.Fill
-            NotesSet = CType(dataSet, NotesDataSet)
+            NotesSet = TryCast(dataSet, NotesDataSet)
 
             If Not NotesSet Is Nothing Then
                 Return Fill(NotesSet)
@@ -640,10 +640,10 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next
+                    connDefault.Commit()
                     ' AcceptChanges runs only after every row has been written. If a row fails
                     ' partway through, the dataset keeps all rows marked as changed.
                     dataSet.AcceptChanges()
-                    connDefault.Commit()
                 Catch ex As Exception
                     connDefault.Rollback()
                     Throw ex
@@ -652,6 +652,7 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -22,6 +22,7 @@ Public Class NotesDataReader
 	''' releases only those of the latest call.
 	''' </summary>
 	Private Sub init_reader()
+		If dsDefault IsNot Nothing Then Dispose()
 		Initialize()
 		dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 		m_Disposed = False
@@ -173,10 +174,10 @@ Public Class NotesDataReader
 			' Each step runs in its own Finally, so the connection and datastore are still
 			' released if closing the reader throws.
 			Try
-				NotesSelect9.Close()
+				If NotesSelect9 IsNot Nothing Then NotesSelect9.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If connDefault IsNot Nothing Then connDefault.Close()
 				Finally
 					Cleanup()
 				End Try
@@ -191,7 +192,7 @@ Public Class NotesDataReader
 	'	Despite its name, the Cleanup method is called inside a Finally block
 	'	to ensure that the object's resources are always disposed of.
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If dsDefault IsNot Nothing Then dsDefault.Dispose()
 	End Sub
 
 	''' <summary>

@@ -163,7 +163,7 @@ Public Class OccupationsDataAdapter
 	''' GUID and throws OccupationsNotFoundException if it is absent.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As OccupationsDataSet) As Integer Implements IOccupationsDataAdapter.Fill
-		If (Not (fillDataParameters) Is Nothing) Then
+		If (Not (fillDataParameters) Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Return 0
 		End If
@@ -291,9 +291,9 @@ Public Class OccupationsDataAdapter
 						End If
 					End If
 				Next chldRowOccupations
+				connDefault.Commit()
 				' Changes are accepted only after every row has been written without error.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch e As System.Exception
 				connDefault.Rollback()
 				Throw e
@@ -301,6 +301,7 @@ Public Class OccupationsDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

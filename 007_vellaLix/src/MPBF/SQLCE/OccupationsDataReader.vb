@@ -21,6 +21,7 @@ Public Sub New()
 End Sub
 
 Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -55,12 +56,12 @@ Sub Dispose() Implements IDisposable.Dispose
         ' even if the first attempt threw.
         Me.m_Disposed = True
         Try
-            OccupationsSelect4.Close()
+            If OccupationsSelect4 IsNot Nothing Then OccupationsSelect4.Close()
         Finally
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' an earlier close throws.
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Me.Cleanup()
             End Try
@@ -73,7 +74,7 @@ Sub Close()
 End Sub
 
 Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
 End Sub
 
 Private Sub Initialize()

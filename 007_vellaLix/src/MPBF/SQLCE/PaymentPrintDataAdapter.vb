@@ -188,8 +188,8 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim arr(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(arr, dataSet.Tables.Count)
+        Dim arr(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(arr, 0)
 
 
         Return arr
@@ -217,8 +217,8 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
     Private Sub SetFillParameters(ByVal gLGUID As System.Guid)
         If (fillDataParameters Is Nothing) Then
             GetFillParameters()
-            fillDataParameters(0).Value = gLGUID
         End If
+        fillDataParameters(0).Value = gLGUID
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrintDataAdapter.Fill

@@ -283,14 +283,14 @@ Namespace MPBF.SQLCE
     End Function
 
     ''' <summary>
-    ''' The GUID is stored only on the call that first creates the parameter array, and later calls
-    ''' keep the earlier value. Fill(dataSet) without a GUID reads that stored value back.
+    ''' Every call stores its GUID, creating the parameter array first when needed. Fill(dataSet)
+    ''' without a GUID reads the latest stored value back.
     ''' </summary>
     Private Sub SetFillParameters(ByVal gLGUID As Guid)
       If (Me.fillDataParameters Is Nothing) Then
         GetFillParameters()
-        Me.fillDataParameters(0).Value = gLGUID
       End If
+      Me.fillDataParameters(0).Value = gLGUID
     End Sub
 
 #Region "Standard Fill Functions"
@@ -405,11 +405,11 @@ Namespace MPBF.SQLCE
     End Function
 
     ''' <summary>
-    ''' The DataSet must be a PaymentPrint_PayOnlyDataSet for the CType to succeed. The GUID comes
+    ''' Another DataSet is filled through a new PaymentPrint_PayOnlyDataSet and merged. The GUID comes
     ''' from earlier stored fill parameters.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IPaymentPrint_PayOnlyDataAdapter.Fill
-      Me.PaymentPrint_PayOnlySet = CType(dataSet, PaymentPrint_PayOnlyDataSet)
+      Me.PaymentPrint_PayOnlySet = TryCast(dataSet, PaymentPrint_PayOnlyDataSet)
       If Not Me.PaymentPrint_PayOnlySet Is Nothing Then
         Return Fill(Me.PaymentPrint_PayOnlySet)
       Else
@@ -421,7 +421,7 @@ Namespace MPBF.SQLCE
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
-      Me.PaymentPrint_PayOnlySet = CType(dataSet, PaymentPrint_PayOnlyDataSet)
+      Me.PaymentPrint_PayOnlySet = TryCast(dataSet, PaymentPrint_PayOnlyDataSet)
       If Not Me.PaymentPrint_PayOnlySet Is Nothing Then
         Return FillPage(Me.PaymentPrint_PayOnlySet, startRow, maxRows)
       Else

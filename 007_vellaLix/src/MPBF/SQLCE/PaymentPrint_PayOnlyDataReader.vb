@@ -28,6 +28,7 @@ Public Class PaymentPrint_PayOnlyDataReader
     End Enum
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' Recomputed here so that an Order assigned after construction is used by this query.
         orderString = GetOrderString(Order, True)
@@ -73,10 +74,10 @@ Public Class PaymentPrint_PayOnlyDataReader
         If (Not m_Disposed) Then
             m_Disposed = True
             Try
-                GeneralLedgerSelect3.Close()
+                If GeneralLedgerSelect3 IsNot Nothing Then GeneralLedgerSelect3.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -183,7 +184,7 @@ Public Class PaymentPrint_PayOnlyDataReader
         Return attributeNames(attribute)
     End Function
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     Private Sub Initialize()
         m_Disposed = False

@@ -78,8 +78,8 @@ Public Class PaymentTypesDataAdapter
 #End Region
 #Region "Adapter Methods"
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As System.Data.SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim loDataTables(dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(loDataTables, dataSet.Tables.Count)
+        Dim loDataTables(dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(loDataTables, 0)
         Return loDataTables
     End Function
 
@@ -102,7 +102,7 @@ Public Class PaymentTypesDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As PaymentTypesDataSet) As Int32 Implements IPaymentTypesDataAdapter.Fill
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Once GetFillParameters has created the parameter array, this overload no longer
             ' loads the whole table. It loads only the key held in the first parameter, and throws
             ' PaymentTypesNotFoundException if that key is absent.
@@ -143,10 +143,10 @@ Public Class PaymentTypesDataAdapter
         Return True
     End Function
     ''' <summary>
-    ''' The argument must be a PaymentTypesDataSet; the cast fails for any other DataSet type.
+    ''' Any other DataSet is filled through a new typed set, which is then merged into it.
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IPaymentTypesDataAdapter.Fill
-        Me.PaymentTypesSet = CType(dataSet, PaymentTypesDataSet)
+        Me.PaymentTypesSet = TryCast(dataSet, PaymentTypesDataSet)
         If (Not Me.PaymentTypesSet Is Nothing) = True Then
             Return Fill(Me.PaymentTypesSet)
         Else
@@ -241,11 +241,11 @@ Public Class PaymentTypesDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                     ' AcceptChanges runs only after every row succeeded. On any failure the
                     ' transaction is rolled back and the DataSet keeps its pending changes, so the
                     ' same Update can be retried.
                     dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch errorException As Exception
                 connDefault.Rollback()
                 Throw errorException
@@ -253,6 +253,7 @@ Public Class PaymentTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New System.ArgumentException(Me.resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -24,6 +24,7 @@ Public Class PaymentTypesDataReader
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 
@@ -81,10 +82,10 @@ Public Class PaymentTypesDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                PaymentTypesSelect4.Close()
+                If PaymentTypesSelect4 IsNot Nothing Then PaymentTypesSelect4.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -97,7 +98,7 @@ Public Class PaymentTypesDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

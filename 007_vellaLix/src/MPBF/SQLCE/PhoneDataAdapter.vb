@@ -156,7 +156,7 @@ Public Class PhoneDataAdapter
         ' After GetFillParameters has been called, Fill loads only the single record whose
         ' PhoneGUID is in parameter 0, and throws PhoneNotFoundException if that record is absent.
         ' Otherwise it loads every phone.
-        If (fillDataParameters IsNot Nothing) Then
+        If (fillDataParameters IsNot Nothing) AndAlso fillDataParameters(0).Value IsNot Nothing Then
             Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -458,9 +458,9 @@ Public Class PhoneDataAdapter
                         End If
                     End If
                 Next rowPhone
+                connDefault.Commit()
                 ' The changes in the data set are accepted before the transaction is committed.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch e As Exception
                 connDefault.Rollback()
                 Throw e
@@ -469,6 +469,7 @@ Public Class PhoneDataAdapter
 
             End Try
         Else
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
        

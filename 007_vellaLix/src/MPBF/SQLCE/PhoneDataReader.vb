@@ -33,6 +33,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             dsDefault = New Deklarit.Data.DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -99,10 +100,10 @@ Namespace MPBF.SQLCE
                 ' The nested Try/Finally blocks close the connection and dispose the data store
                 ' even when closing the reader throws.
                 Try
-                    PhoneSelect6.Close()
+                    If PhoneSelect6 IsNot Nothing Then PhoneSelect6.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -116,7 +117,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

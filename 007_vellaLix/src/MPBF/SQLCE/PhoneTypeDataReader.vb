@@ -21,6 +21,7 @@ Public Class PhoneTypeDataReader
 	End Sub
     
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = false
@@ -63,10 +64,10 @@ Public Class PhoneTypeDataReader
         If Not (m_Disposed) Then
             m_Disposed = True
             Try 
-                PhoneTypeSelect4.Close()
+                If PhoneTypeSelect4 IsNot Nothing Then PhoneTypeSelect4.Close()
             Finally
                 Try 
-                    connDefault.Close
+                    If connDefault IsNot Nothing Then connDefault.Close
                 Finally
                     Cleanup
                 End Try
@@ -79,7 +80,7 @@ Public Class PhoneTypeDataReader
     End Sub
     
     Protected Sub Cleanup()
-        dsDefault.Dispose
+        If dsDefault IsNot Nothing Then dsDefault.Dispose
     End Sub
     
     Private Sub Initialize()

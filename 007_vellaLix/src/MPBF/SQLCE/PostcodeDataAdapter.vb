@@ -102,8 +102,8 @@ Public Class PostcodeDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim tempArray(dataSet.Tables.Count) As System.Data.DataTable
-        dataSet.Tables.CopyTo(tempArray, dataSet.Tables.Count)
+        Dim tempArray(dataSet.Tables.Count - 1) As System.Data.DataTable
+        dataSet.Tables.CopyTo(tempArray, 0)
         Return tempArray
     End Function
 
@@ -180,8 +180,8 @@ Public Class PostcodeDataAdapter
     ''' <returns>0</returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As PostcodeDataSet) As Integer Implements IPostcodeDataAdapter.Fill
         ' The first fill parameter must hold a Guid string. New Guid throws a FormatException for
-        ' any other text, and an unset value fails before that.
-        If (Not (fillDataParameters Is Nothing)) Then
+        ' any other text; an unset value loads all rows.
+        If (Not (fillDataParameters Is Nothing)) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             ' Fill parameters
             Me.Fill(dataSet, New System.Guid(fillDataParameters(0).Value.ToString()))
         Else
@@ -294,9 +294,8 @@ Public Class PostcodeDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IPostcodeDataAdapter.Fill
-        ' CType throws InvalidCastException for a DataSet of another type; it yields Nothing only
-        ' when dataSet is Nothing.
-        PostcodeSet = CType(dataSet, PostcodeDataSet)
+        ' A DataSet of another type is filled through a new typed set and merged.
+        PostcodeSet = TryCast(dataSet, PostcodeDataSet)
         If Not PostcodeSet Is Nothing Then
             Return Me.Fill(PostcodeSet)
         Else
@@ -386,10 +385,10 @@ Public Class PostcodeDataAdapter
                         End If
                     End If
                 Next
+                connDefault.Commit()
                 ' Runs only when every row succeeded. On any exception the rows keep their changed
                 ' states, so the same dataset can be passed to Update again.
                 dataSet.AcceptChanges()
-                connDefault.Commit()
             Catch ex As System.Exception
                 connDefault.Rollback()
                 Throw ex
@@ -398,6 +397,7 @@ Public Class PostcodeDataAdapter
             End Try
         Else
             ' Update needs a PostcodeDataSet; a Nothing dataset is rejected here.
+            Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

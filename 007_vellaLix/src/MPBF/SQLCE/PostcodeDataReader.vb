@@ -22,6 +22,7 @@ Public Class PostcodeDataReader
     Private m_Disposed As Boolean
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New DeKlarit.Data.SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         ' Resetting the flag here lets an instance be disposed again after it is reopened.
@@ -73,12 +74,12 @@ Public Class PostcodeDataReader
             ' Set before closing so that a repeated call does nothing.
             m_Disposed = True
             Try
-                PostcodeSelect5.Close()
+                If PostcodeSelect5 IsNot Nothing Then PostcodeSelect5.Close()
             Finally
                 ' The nested Finally blocks still close the connection and dispose the data store
                 ' if an earlier close throws.
                 Try
-                    CType(connDefault, DeKlarit.Data.Connection).Close()
+                    If connDefault IsNot Nothing Then CType(connDefault, DeKlarit.Data.Connection).Close()
                 Finally
                     Cleanup()
                 End Try
@@ -92,7 +93,7 @@ Public Class PostcodeDataReader
 
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 

@@ -109,8 +109,8 @@ Public Class PractitionerTypesDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
 
-        Dim retDataTables(0 To dataSet.Tables.Count) As DataTable
-        dataSet.Tables.CopyTo(retDataTables, dataSet.Tables.Count)
+        Dim retDataTables(0 To dataSet.Tables.Count - 1) As DataTable
+        dataSet.Tables.CopyTo(retDataTables, 0)
         Return retDataTables
 
     End Function
@@ -120,7 +120,7 @@ Public Class PractitionerTypesDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, _
                                                                                                 IPractitionerTypesDataAdapter.Fill
-        PractitionerTypesSet = dataSet
+        PractitionerTypesSet = TryCast(dataSet, PractitionerTypesDataSet)
         If Not PractitionerTypesSet Is Nothing Then
             Return Fill(PractitionerTypesSet)
         Else
@@ -155,7 +155,7 @@ Public Class PractitionerTypesDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As PractitionerTypesDataSet) As Integer Implements IPractitionerTypesDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads only the row whose key is
         ' the first parameter's value, parsed as an integer, instead of all rows.
-        If Not fillDataParameters Is Nothing Then
+        If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
         Else
             Try
@@ -284,11 +284,11 @@ Public Class PractitionerTypesDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
                 ' Reached only when every row was written; any exception skips it, so the dataset
                 ' keeps its pending changes.
                 dataSet.AcceptChanges()
 
-                connDefault.Commit()
             Catch ex As Exception
                 ' One failing row undoes every row written earlier in the same call.
                 connDefault.Rollback()
@@ -297,6 +297,7 @@ Public Class PractitionerTypesDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -25,6 +25,7 @@ Namespace MPBF.SQLCE
     End Sub
 
     Private Sub init_reader()
+      If dsDefault IsNot Nothing Then Dispose()
       Initialize()
       ' Each open builds a new data store and clears the disposed flag, so a later Dispose
       ' releases this reader's resources.
@@ -75,12 +76,12 @@ Namespace MPBF.SQLCE
         ' The flag is set before closing, so repeated calls skip the work.
         m_Disposed = True
         Try
-          PractitionerTypesSelect5.Close()
+          If PractitionerTypesSelect5 IsNot Nothing Then PractitionerTypesSelect5.Close()
         Finally
           ' Nested Finally blocks still close the connection and dispose the data store if closing
           ' the reader throws.
           Try
-            connDefault.Close()
+            If connDefault IsNot Nothing Then connDefault.Close()
           Finally
             Cleanup()
 
@@ -98,7 +99,7 @@ Namespace MPBF.SQLCE
 
     Protected Sub Cleanup()
 
-      dsDefault.Dispose()
+      If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

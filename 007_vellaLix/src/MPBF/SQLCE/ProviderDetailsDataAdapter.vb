@@ -178,7 +178,7 @@ Namespace MPBF.SQLCE
       ' fillDataParameters is set only by GetFillParameters. Before that call, Fill loads the
       ' whole table. Afterwards it loads only the record whose GUID is in the first parameter's
       ' Value, and throws ProviderDetailsNotFoundException when none matches.
-      If fillDataParameters Is Nothing Then
+      If fillDataParameters Is Nothing OrElse fillDataParameters(0).Value Is Nothing Then
         Try
           InitializeMembers()
 
@@ -190,8 +190,8 @@ Namespace MPBF.SQLCE
           Cleanup()
         End Try
       Else
-        ' Value must be a Guid or a GUID string. A Nothing Value throws NullReferenceException on
-        ' ToString, and any other text throws FormatException.
+        ' Value must be a Guid or a GUID string (a Nothing Value loads the whole table above), and
+        ' any other text throws FormatException.
         Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
       End If
       Return 0
@@ -539,10 +539,10 @@ Namespace MPBF.SQLCE
               End If
             End If
           Next rowProviderDetails
+          connDefault.Commit()
           ' Row states are accepted only after every row succeeded. A failure leaves the caller's
           ' changes pending.
           dataSet.AcceptChanges()
-          connDefault.Commit()
         Catch e As Exception
           connDefault.Rollback()
           Throw e
@@ -550,6 +550,7 @@ Namespace MPBF.SQLCE
           Cleanup()
         End Try
       Else
+        Cleanup()
         Throw New ArgumentException(resourceManager.GetString("nulldset"))
       End If
       Return 0

@@ -34,6 +34,7 @@ Public Class ProviderDetailsDataReader
   ''' Used by the Open methods to initialize the DataReader object
   '''</summary>
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Me.Initialize()
 
     ' Each Open call builds a new DataStore, and Cleanup disposes it. It reads the connection
@@ -134,10 +135,10 @@ Public Class ProviderDetailsDataReader
       ' The nested Try/Finally blocks make the connection close and the data store dispose even
       ' when closing the reader throws.
       Try
-        ProviderDetailsSelect7.Close()
+        If ProviderDetailsSelect7 IsNot Nothing Then ProviderDetailsSelect7.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -158,7 +159,7 @@ Public Class ProviderDetailsDataReader
   '''Used to ensure that the object has been properly disposed of
   '''</summary>
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
   '''<summary>

@@ -111,8 +111,8 @@ Public Class ReferralDataAdapter
 	End Property
 
 	Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable()  Implements IReferralDataAdapter.FillSchema
-		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count) {}
-		dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+		Dim tables As DataTable() = New DataTable(dataSet.Tables.Count - 1) {}
+		dataSet.Tables.CopyTo(tables, 0)
 		Return tables
 	End Function
 
@@ -144,7 +144,7 @@ Public Class ReferralDataAdapter
 		' Once GetFillParameters has been called, this overload fills a single referral by the
 		' Guid in parameter 0 instead of loading the whole table. It then throws
 		' ReferralNotFoundException when no row matches.
-		If Not (fillDataParameters Is Nothing) Then
+		If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, New Guid(CType(fillDataParameters(0).Value, Object).ToString()))
 		Else
 			Try
@@ -594,10 +594,10 @@ Public Class ReferralDataAdapter
 					End If
 				Next
 
-				' Accepting changes before the commit leaves every row Unchanged, so a second
+				connDefault.Commit()
+				' Accepting changes after the commit leaves every row Unchanged, so a second
 				' Update call sends nothing again.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 
 			Catch ex As Exception
 				connDefault.Rollback()
@@ -606,6 +606,7 @@ Public Class ReferralDataAdapter
 				Cleanup()
 			End Try
 		Else
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset") )
 		End If
 

@@ -19,6 +19,7 @@ Public Class ReferralDataReader
   ''' reopened after Dispose is released again by the next Dispose.
   ''' </summary>
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
     dsDefault = New DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
     m_Disposed = False
@@ -126,10 +127,10 @@ Public Class ReferralDataReader
     If Not Me.m_Disposed Then
       Me.m_Disposed = True
       Try
-        ReferralSelect8.Close()
+        If ReferralSelect8 IsNot Nothing Then ReferralSelect8.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -143,7 +144,7 @@ Public Class ReferralDataReader
     Dispose()
   End Sub
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
   Private Sub Initialize()
     Me.m_Disposed = False

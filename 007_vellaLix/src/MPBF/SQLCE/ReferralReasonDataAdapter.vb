@@ -117,8 +117,8 @@ Public Class ReferralReasonDataAdapter
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
         Dim dataTables As DataTable()
-        dataTables = New DataTable(dataSet.Tables.Count) {}
-        dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+        dataTables = New DataTable(dataSet.Tables.Count - 1) {}
+        dataSet.Tables.CopyTo(dataTables, 0)
         Return dataTables
     End Function
 
@@ -143,7 +143,7 @@ Public Class ReferralReasonDataAdapter
     Public Overridable Function Fill(ByVal dataSet As ReferralReasonDataSet) As Integer Implements IReferralReasonDataAdapter.Fill
         ' Once GetFillParameters has been called, this overload loads only the row whose GUID is
         ' in parameter 0, so the string form of that value must parse as a Guid.
-        If Not Me.fillDataParameters Is Nothing Then
+        If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
             Fill(dataSet, New System.Guid(Me.fillDataParameters(0).Value().ToString))
             Return 0
         End If
@@ -290,9 +290,9 @@ Public Class ReferralReasonDataAdapter
                         End If
                     End If
                 Next
+                Me.connDefault.Commit()
                 ' Rows are marked unchanged only after every statement has run without error.
                 dataSet.AcceptChanges()
-                Me.connDefault.Commit()
 
             Catch e As System.Exception
                 ' Any failure rolls back every statement already run in this call, including
@@ -304,6 +304,7 @@ Public Class ReferralReasonDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -14,6 +14,7 @@ Namespace MPBF.SQLCE
         Private ReferralReasonSelect4 As IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -47,7 +48,7 @@ Namespace MPBF.SQLCE
 #Region "       Dispose and Clean up"
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -57,10 +58,10 @@ Namespace MPBF.SQLCE
                 ' Nested Finally blocks still close the connection and dispose the store if an
                 ' earlier step throws.
                 Try
-                    Me.ReferralReasonSelect4.Close()
+                    If Me.ReferralReasonSelect4 IsNot Nothing Then Me.ReferralReasonSelect4.Close()
                 Finally
                     Try
-                        Me.connDefault.Close()
+                        If Me.connDefault IsNot Nothing Then Me.connDefault.Close()
                     Finally
                         Me.Cleanup()
                     End Try

@@ -106,8 +106,8 @@ Namespace MPBF.SQLCE
         End Property
 
         Public Overridable Function FillSchema(dataSet As System.Data.DataSet, schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
-            Dim tables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+            Dim tables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(tables, 0)
 
             FillSchema = tables
         End Function
@@ -132,9 +132,9 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function Fill(dataSet As ReferralSourceDataSet) As Integer Implements IReferralSourceDataAdapter.Fill
 
             ' When GetFillParameters has been called, Fill loads only the row whose key is in the
-            ' first parameter's Value. A Value of Nothing fails on ToString, and text that is not
+            ' first parameter's Value. A Value of Nothing loads all rows, and text that is not
             ' a GUID makes the Guid constructor throw FormatException.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -271,8 +271,8 @@ Namespace MPBF.SQLCE
                             End If
                         End If
                     Next
-                    dataSet.AcceptChanges()
                     connDefault.Commit()
+                    dataSet.AcceptChanges()
                 Catch ex As System.Exception
                     connDefault.Rollback()
                     Throw ex
@@ -280,6 +280,7 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
+                Cleanup()
                 Throw New ArgumentException(resManager.GetString("nulldset"))
             End If
 

@@ -15,6 +15,7 @@ Namespace MPBF.SQLCE
         Private ReferralSourceSelect4 As IDataReader
 
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
             dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False
@@ -66,10 +67,10 @@ Namespace MPBF.SQLCE
 				' Nested Finally blocks still close the connection and dispose the data store if
 				' an earlier close throws.
 				Try
-					ReferralSourceSelect4.Close()	
+					If ReferralSourceSelect4 IsNot Nothing Then ReferralSourceSelect4.Close()
 				Finally
 					Try		
-                        connDefault.Close()	
+                        If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -82,7 +83,7 @@ Namespace MPBF.SQLCE
 		End Sub
 
 		Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
 		End Sub
 
 		Private Sub Initialize()

@@ -146,9 +146,9 @@ Public Class ReferrersDataAdapter
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements System.Data.IDataAdapter.FillSchema
-        Dim copyTables(dataSet.Tables.Count) As DataTable
+        Dim copyTables(dataSet.Tables.Count - 1) As DataTable
 
-        dataSet.Tables.CopyTo(copyTables, dataSet.Tables.Count)
+        dataSet.Tables.CopyTo(copyTables, 0)
         Return copyTables
     End Function
 
@@ -181,7 +181,7 @@ Public Class ReferrersDataAdapter
     ''' That Value must then hold a GUID or its text form.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As ReferrersDataSet) As Integer Implements IReferrersDataAdapter.Fill
-        If Not (fillDataParameters Is Nothing) Then
+        If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
             Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
         Else
             Try
@@ -480,7 +480,7 @@ Public Class ReferrersDataAdapter
 
 
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IReferrersDataAdapter.Fill
-        ReferrersSet = dataSet
+        ReferrersSet = TryCast(dataSet, ReferrersDataSet)
 
         If (Not ReferrersSet Is Nothing) Then
             Return Fill(ReferrersSet)
@@ -595,9 +595,9 @@ Public Class ReferrersDataAdapter
                 End If
             Next rowReferrers
 
+            connDefault.Commit()
             dataSet.AcceptChanges()
 
-            connDefault.Commit()
             Catch e As System.Exception
                 connDefault.Rollback()
                 Throw e
@@ -605,6 +605,7 @@ Public Class ReferrersDataAdapter
                 Cleanup()
             End Try
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
 

@@ -33,6 +33,7 @@ Namespace MPBF.SQLCE
         ''' disposed once more.
         ''' </summary>
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' A new data store is built on every open, from the configured connection string.
@@ -110,10 +111,10 @@ Namespace MPBF.SQLCE
                 ' The nested Finally blocks make the steps run in order, reader then connection
                 ' then data store. Each step still runs if an earlier one throws.
                 Try
-                    ReferrersSelect7.Close()
+                    If ReferrersSelect7 IsNot Nothing Then ReferrersSelect7.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -129,7 +130,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

@@ -127,7 +127,7 @@ Public Class ServeFrequencyDataAdapter
 		' After GetFillParameters has been called, Fill loads only the single record whose ID is
 		' held in the first parameter. That parameter's Value must then be set to text that parses
 		' as an Integer.
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
 			Return 0
 		End If
@@ -174,8 +174,8 @@ Public Class ServeFrequencyDataAdapter
 	''' GXGEN - @Link(Fill all records)
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IServeFrequencyDataAdapter.Fill
-		' CType throws InvalidCastException when the data set is of another type.
-		ServeFrequencySet = CType(dataSet, ServeFrequencyDataSet)
+		' A data set of another type is filled through a new typed set and merged.
+		ServeFrequencySet = TryCast(dataSet, ServeFrequencyDataSet)
 		If Not ServeFrequencySet Is Nothing Then
 			Return Fill(ServeFrequencySet)
 		Else
@@ -277,11 +277,11 @@ Public Class ServeFrequencyDataAdapter
 					End If
 
 				Next
+				connDefault.Commit()
 				' AcceptChanges is reached only after every changed row has been written. If any
 				' row throws, the transaction is rolled back and the data set keeps its Added,
 				' Modified and Deleted states, so the same data set can be passed to Update again.
 				dataSet.AcceptChanges()
-				connDefault.Commit()
 			Catch ex As Exception
 				connDefault.Rollback()
 				Throw ex
@@ -290,6 +290,7 @@ Public Class ServeFrequencyDataAdapter
 			End Try
 		Else
 			' A Nothing data set is rejected before any transaction is started.
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

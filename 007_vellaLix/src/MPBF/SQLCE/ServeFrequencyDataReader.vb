@@ -20,6 +20,7 @@ Private ServeFrequencySelect5 As IDataReader
 
 
     Private Sub init_reader()
+         If dsDefault IsNot Nothing Then Dispose()
          Initialize()
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False 
@@ -80,10 +81,10 @@ init_reader()
             ' The nested Finally blocks still close the connection and dispose the DataStore if
             ' closing the reader throws.
             Try
-                ServeFrequencySelect5.Close()
+                If ServeFrequencySelect5 IsNot Nothing Then ServeFrequencySelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup
                 End Try
@@ -98,7 +99,7 @@ init_reader()
 
     '-- This method releases resources held by the DataStore object.
     Protected Sub Cleanup()
-        dsDefault.Dispose
+        If dsDefault IsNot Nothing Then dsDefault.Dispose
     End Sub
 
     Private Sub Initialize()

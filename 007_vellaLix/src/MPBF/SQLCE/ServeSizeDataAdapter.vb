@@ -151,8 +151,8 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillSchema(ByVal dataSet As System.Data.DataSet, ByVal schemaType As System.Data.SchemaType) As System.Data.DataTable() Implements System.Data.IDataAdapter.FillSchema
 
             ' Just copy incoming DataTables, don't expect any info back that's needed.
-            Dim dataTables(dataSet.Tables.Count) As DataTable
-            dataSet.Tables.CopyTo(dataTables, dataSet.Tables.Count)
+            Dim dataTables(dataSet.Tables.Count - 1) As DataTable
+            dataSet.Tables.CopyTo(dataTables, 0)
             Return dataTables
 
         End Function
@@ -182,7 +182,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, Fill loads only the row whose ServeSizeID is
             ' in the first parameter. Its value is parsed from text, so it must hold an integer
             ' before Fill runs.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
             Else
                 Try
@@ -311,7 +311,7 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IServeSizeDataAdapter.Fill
-            ServeSizeSet = dataSet   ' may fail with InvalidCast if wrong type
+            ServeSizeSet = TryCast(dataSet, ServeSizeDataSet)
             If ServeSizeSet IsNot Nothing Then
                 Return Fill(ServeSizeSet)
             Else
@@ -411,10 +411,10 @@ Namespace MPBF.SQLCE
                         End If
                     Next
 
+                    connDefault.Commit()
                     ' Accepting clears the Added, Modified and Deleted states, so a second Update
                     ' sends nothing for these rows.
                     dataSet.AcceptChanges()
-                    connDefault.Commit()
                 Catch ex As Exception
                     ' Any failing row rolls back every statement of this call, then the exception
                     ' is rethrown.
@@ -426,6 +426,7 @@ Namespace MPBF.SQLCE
             Else
                 ' Only reached for Nothing. A DataSet of another type fails earlier with
                 ' InvalidCastException on the assignment above.
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
             Return 0

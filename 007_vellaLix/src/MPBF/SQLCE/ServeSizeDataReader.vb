@@ -24,6 +24,7 @@ Namespace MPBF.SQLCE
 
         ' Methods
         Private Sub init_reader()
+            If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
             ' Each Open call builds a new store and overwrites the connection and reader fields,
@@ -88,10 +89,10 @@ Namespace MPBF.SQLCE
             If Not m_Disposed Then
                 m_Disposed = True
                 Try
-                    ServeSizeSelect6.Close()
+                    If ServeSizeSelect6 IsNot Nothing Then ServeSizeSelect6.Close()
                 Finally
                     Try
-                        connDefault.Close()
+                        If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
                         Cleanup()
                     End Try
@@ -104,7 +105,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Protected Sub Cleanup()
-            dsDefault.Dispose()
+            If dsDefault IsNot Nothing Then dsDefault.Dispose()
         End Sub
 
         Private Sub Initialize()

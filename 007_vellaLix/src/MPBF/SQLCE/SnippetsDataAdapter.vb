@@ -131,7 +131,7 @@ Public Class SnippetsDataAdapter
 	End Function
 	
 	Overridable Function Fill(ByVal dataSet As SnippetsDataSet) As Integer Implements ISnippetsDataAdapter.Fill
-		If ((Not fillDataParameters Is Nothing))  Then
+		If ((Not fillDataParameters Is Nothing)) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			' Once GetFillParameters has created the array, this overload loads one snippet by
 			' that parameter's value. Its text must parse as a Guid, or the Guid constructor
 			' throws.
@@ -172,8 +172,8 @@ Public Class SnippetsDataAdapter
 	End Function
 	
 	Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISnippetsDataAdapter.Fill
-		' DirectCast throws InvalidCastException for any DataSet that is not a SnippetsDataSet.
-		SnippetsSet = DirectCast(dataSet, SnippetsDataSet)
+		' A DataSet that is not a SnippetsDataSet is filled through a new typed set and merged.
+		SnippetsSet = TryCast(dataSet, SnippetsDataSet)
 		If (Not SnippetsSet Is Nothing)  Then
 			Return Fill(SnippetsSet)
 		Else
@@ -254,10 +254,10 @@ Public Class SnippetsDataAdapter
 						End If
 					End If
 				Next
+				connDefault.Commit
 				' Resets every row to Unchanged so a later Update does not resend the same
 				' changes.
 				dataSet.AcceptChanges
-				connDefault.Commit
 			Catch ex as Exception
 				connDefault.Rollback
 				Throw ex
@@ -266,6 +266,7 @@ Public Class SnippetsDataAdapter
 			End Try
 		Else
 			' A Nothing DataSet is rejected before any row is read.
+			Cleanup()
 			Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		End If
 		Return 0

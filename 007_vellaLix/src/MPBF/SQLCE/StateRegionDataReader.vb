@@ -23,6 +23,7 @@ Public Class StateRegionDataReader
 
 #Region " Initialization "
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Call Initialize()
         dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -91,11 +92,11 @@ Public Class StateRegionDataReader
             Try
                 ' Assumes Open or OpenByStateID has run. The nested Finally blocks still close the
                 ' connection and dispose the store if this Close throws.
-                StateRegionSelect5.Close()
+                If StateRegionSelect5 IsNot Nothing Then StateRegionSelect5.Close()
             Finally
                 'close the Connection
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     'final cleanup
                     Cleanup()
@@ -123,7 +124,7 @@ Public Class StateRegionDataReader
     '------------------------------------------------------------------------------------------------------------
     Protected Sub Cleanup()
         ' Runs last, after the reader and connection are closed.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
     '------------------------------------------------------------------------------------------------------------
     '   Method      -   Initialize

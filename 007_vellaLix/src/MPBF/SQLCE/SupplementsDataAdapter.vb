@@ -93,8 +93,8 @@ Namespace MPBF.SQLCE
     End Property
 
     Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-      Dim tables(dataSet.Tables.Count) As DataTable
-      dataSet.Tables.CopyTo(tables, dataSet.Tables.Count)
+      Dim tables(dataSet.Tables.Count - 1) As DataTable
+      dataSet.Tables.CopyTo(tables, 0)
       Return tables
     End Function
     
@@ -166,7 +166,7 @@ Namespace MPBF.SQLCE
     End Function
     
     Public Overridable Function Fill(ByVal dataSet As SupplementsDataSet) As Integer Implements ISupplementsDataAdapter.Fill
-      If Not Me.fillDataParameters Is Nothing Then
+      If Not Me.fillDataParameters Is Nothing AndAlso Not Me.fillDataParameters(0).Value Is Nothing Then
       	' Once GetFillParameters has been called, Fill loads only the supplement whose GUID is in
       	' parameter 0. It throws SupplementsNotFoundException if that supplement is absent.
       	' Parameter 0 must hold a GUID or its string form before Fill is called.
@@ -261,8 +261,8 @@ Namespace MPBF.SQLCE
 							End If
     				End If																					 
 					Next rowSupplements
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 				Catch E As Exception
 					connDefault.Rollback()
 					Throw E
@@ -270,6 +270,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 			Return 0

@@ -27,6 +27,7 @@ Namespace MPBF.SQLCE
 		End Sub 'New
 
 		Private Sub init_reader()
+			If dsDefault IsNot Nothing Then Dispose()
 			Initialize()
 			dsDefault = New DataStore(New SqlCeHandler(), vellaLix.MPBF.SQLCE.Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
 			m_Disposed = False
@@ -73,10 +74,10 @@ Namespace MPBF.SQLCE
 				' Nested Finally blocks still close the connection and dispose the store if
 				' closing the reader throws.
 				Try
-					SupplementsSelect4.Close()
+					If SupplementsSelect4 IsNot Nothing Then SupplementsSelect4.Close()
 				Finally
 					Try
-						connDefault.Close()
+						If connDefault IsNot Nothing Then connDefault.Close()
 					Finally
 						Cleanup()
 					End Try
@@ -89,7 +90,7 @@ Namespace MPBF.SQLCE
 		End Sub
 
 		Protected Sub Cleanup()
-			dsDefault.Dispose()
+			If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
 		End Sub
 

@@ -130,7 +130,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, this overload loads only the group whose ID
             ' is in parameter 0. It throws SyncGroupNotFoundException if that ID is absent. The
             ' value's text must parse as an Integer.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
             Else
 
@@ -180,11 +180,10 @@ Namespace MPBF.SQLCE
 
 
         ''' <summary>
-        ''' Only a SyncGroupDataSet or Nothing gets past DirectCast. Any other DataSet type throws
-        ''' InvalidCastException.
+        ''' Any other DataSet is filled through a new typed set, which is then merged into it.
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ISyncGroupDataAdapter.Fill
-            SyncGroupSet = DirectCast(dataSet, SyncGroupDataSet)
+            SyncGroupSet = TryCast(dataSet, SyncGroupDataSet)
             If Not SyncGroupSet Is Nothing Then
                 Return Fill(SyncGroupSet)
             Else
@@ -296,10 +295,10 @@ Namespace MPBF.SQLCE
 
                     Next
 
+                    connDefault.Commit()
                     ' Runs inside the try, so a failure here also rolls back the database changes.
                     dataSet.AcceptChanges()
 
-                    connDefault.Commit()
                 Catch e As Exception
 
                     connDefault.Rollback()
@@ -309,6 +308,7 @@ Namespace MPBF.SQLCE
                 End Try
 
             Else
+                Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

@@ -20,6 +20,7 @@ Public Class SyncGroupDataReader : Implements IDisposable
 #Region "  Methods  "
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -58,10 +59,10 @@ Public Class SyncGroupDataReader : Implements IDisposable
             m_Disposed = True
 
             Try
-                SyncGroupSelect5.Close()
+                If SyncGroupSelect5 IsNot Nothing Then SyncGroupSelect5.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
 
                 Finally
                     Cleanup()
@@ -76,7 +77,7 @@ Public Class SyncGroupDataReader : Implements IDisposable
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

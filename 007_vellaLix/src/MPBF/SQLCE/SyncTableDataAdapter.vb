@@ -77,8 +77,8 @@ Namespace MPBF.SQLCE
 		End Property
 
 		Public Overridable Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements ISyncTableDataAdapter.FillSchema
-			Dim additionalTable(dataSet.Tables.Count) As DataTable
-			dataSet.Tables.CopyTo(additionalTable, dataSet.Tables.Count)
+			Dim additionalTable(dataSet.Tables.Count - 1) As DataTable
+			dataSet.Tables.CopyTo(additionalTable, 0)
 			Return additionalTable
 		End Function
 
@@ -104,7 +104,7 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As SyncTableDataSet) As Integer Implements ISyncTableDataAdapter.Fill
-			If Not (fillDataParameters Is Nothing) Then
+			If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' GetFillParameters must have been called and its first parameter's Value set to
 				' the SyncTableID. The value is parsed from its string form, so an unset Value
 				' fails before any query runs.
@@ -329,12 +329,12 @@ Namespace MPBF.SQLCE
 						End If
 					Next
 
+					connDefault.Commit()
 					' Row states are accepted only after every statement has succeeded. An
 					' exception from any row leaves the DataSet changes pending and rolls the
 					' database back.
 					dataSet.AcceptChanges()
 
-					connDefault.Commit()
 				Catch ex As Exception
 					connDefault.Rollback()
 					Throw ex
@@ -344,6 +344,7 @@ Namespace MPBF.SQLCE
 			Else
 				' A DataSet that is not a SyncTableDataSet fails in the DirectCast above with
 				' InvalidCastException; this is reached only for Nothing.
+				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If
 

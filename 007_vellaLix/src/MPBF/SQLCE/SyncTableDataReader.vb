@@ -19,6 +19,7 @@ Public Class SyncTableDataReader : Implements IDisposable
     End Sub
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         dsDefault = New Deklarit.Data.DataStore(New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
@@ -69,10 +70,10 @@ Public Class SyncTableDataReader : Implements IDisposable
             ' The nested Finally blocks still close the connection and dispose the data store if
             ' an earlier step throws.
             Try
-                SyncTableSelect6.Close()
+                If SyncTableSelect6 IsNot Nothing Then SyncTableSelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -85,7 +86,7 @@ Public Class SyncTableDataReader : Implements IDisposable
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 #End Region
 

@@ -75,8 +75,8 @@ Namespace MPBF.SQLCE
 
 
 		Public Overridable Function FillSchema(DataSet As DataSet, SchemaType As SchemaType ) As DataTable() Implements ITemplateVariablesDataAdapter.FillSchema 
-			Dim t(DataSet.Tables.Count) as DataTable
-			DataSet.Tables.CopyTo( t, DataSet.Tables.Count )
+			Dim t(DataSet.Tables.Count - 1) as DataTable
+			DataSet.Tables.CopyTo( t, 0 )
 			FillSchema = t
 		End Function
 
@@ -127,7 +127,7 @@ Namespace MPBF.SQLCE
             ' Once GetFillParameters has been called, Fill loads only the row whose key is in that
             ' parameter's Value, so it must hold an integer first. A key with no row throws
             ' TemplateVariablesNotFoundException.
-            If Not fillDataParameters Is Nothing Then
+            If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Me.Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
             Else
     			Try
@@ -280,11 +280,11 @@ Namespace MPBF.SQLCE
 						End If
 					Next
 
+					connDefault.Commit()
 					' Row states are cleared only after every statement has run. A failing
 					' statement skips this, so the data set keeps its pending changes while the
 					' transaction is rolled back and the exception rethrown.
 					dataSet.AcceptChanges()
-					connDefault.Commit()
 
 				Catch e As Exception
 					connDefault.Rollback()
@@ -294,6 +294,7 @@ Namespace MPBF.SQLCE
 				End Try
 
 				Else
+                    Cleanup()
                     Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If
 

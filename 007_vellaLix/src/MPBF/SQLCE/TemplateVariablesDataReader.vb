@@ -24,6 +24,7 @@ Public Class TemplateVariablesDataReader
     Private TemplateVariablesSelect5 As IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
 
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -69,10 +70,10 @@ Public Class TemplateVariablesDataReader
         ' The nested Finally blocks still close the connection and dispose the store if closing
         ' the reader throws.
         Try
-            TemplateVariablesSelect5.Close()
+            If TemplateVariablesSelect5 IsNot Nothing Then TemplateVariablesSelect5.Close()
         Finally
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -84,7 +85,7 @@ Public Class TemplateVariablesDataReader
     End Sub
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
     Private Sub Initialize()

@@ -121,9 +121,9 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
  
   Public Overridable Overloads Function FillSchema(ByVal dataSet As DataSet, ByVal schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema
-    Dim _tables(dataSet.Tables.Count) As DataTable
+    Dim _tables(dataSet.Tables.Count - 1) As DataTable
    
-    dataSet.Tables.CopyTo(_tables, dataSet.Tables.Count)
+    dataSet.Tables.CopyTo(_tables, 0)
     Return _tables
   End Function
 
@@ -157,7 +157,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''' TemplatesNotFoundException.
   ''' </summary>
   Public Overridable Overloads Function Fill(ByVal dataSet as TemplatesDataSet) As Integer Implements ITemplatesDataAdapter.Fill
-    If Not fillDataParameters Is Nothing Then
+    If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
        Me.Fill(dataSet, Int32.Parse(ctype(fillDataParameters(0).Value, Object).ToString()))
     Else
     Try
@@ -315,12 +315,12 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
 
   ''' <summary>
-  ''' A TemplatesDataSet is filled in place. Any other non-null DataSet type makes CType throw
-  ''' InvalidCastException.
+  ''' A TemplatesDataSet is filled in place. Any other DataSet is filled through a new typed
+  ''' set and merged.
   ''' </summary>
   Public Overridable Overloads Function Fill(ByVal dataSet as DataSet) As Integer Implements IDataAdapter.Fill, ITemplatesDataAdapter.Fill
 
-    TemplatesSet = CType(dataSet, TemplatesDataSet)
+    TemplatesSet = TryCast(dataSet, TemplatesDataSet)
     If Not (TemplatesSet Is Nothing) Then
       Return Fill(TemplatesSet)
     Else
@@ -419,9 +419,9 @@ Private Function GetInternalRecordCount() As Integer
           End If
         Next
 
+            connDefault.Commit()
         dataSet.AcceptChanges()
 
-            connDefault.Commit()
       Catch e As Exception
         connDefault.Rollback()
         Throw e
@@ -430,6 +430,7 @@ Private Function GetInternalRecordCount() As Integer
       End Try
     Else
       ' A null dataset raises ArgumentException with the nulldset message.
+      Cleanup()
       Throw New ArgumentException(resourceManager.GetString("nulldset"))
     End If
 

@@ -24,6 +24,7 @@ Public Class TemplatesDataReader
     Private TemplatesSelect6 As System.Data.IDataReader
 
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
 
         Initialize()
 
@@ -79,10 +80,10 @@ Public Class TemplatesDataReader
         If Not m_Disposed Then
             m_Disposed = True
             Try
-                TemplatesSelect6.Close()
+                If TemplatesSelect6 IsNot Nothing Then TemplatesSelect6.Close()
             Finally
                 Try
-                    connDefault.Close()
+                    If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
                     Cleanup()
                 End Try
@@ -99,7 +100,7 @@ Public Class TemplatesDataReader
 
     Protected Sub Cleanup()
 
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

@@ -184,7 +184,7 @@ Namespace MPBF.SQLCE
 			' Once GetFillParameters has been called, every later Fill loads only the title whose
 			' GUID is in the first parameter's Value. It throws TitlesNotFoundException when no
 			' such title exists.
-			If Not fillDataParameters Is Nothing Then
+			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' We have to fill this dataset based on the parameters used in the most recent call
 				Fill (dataSet, New System.Guid (fillDataParameters (0).Value.ToString ()))
 			Else
@@ -340,8 +340,8 @@ Namespace MPBF.SQLCE
 						End If
 					Next
 
-					dataSet.AcceptChanges()
 					connDefault.Commit()
+					dataSet.AcceptChanges()
 
 				Catch ex As Exception
 					connDefault.Rollback()
@@ -351,6 +351,7 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
+				Cleanup()
 				Throw New ArgumentException (resourceManager.GetString ("nulldset"))
 			End If
 

@@ -20,6 +20,7 @@ Public Class TitlesDataReader
   End Sub
 
   Private Sub init_reader()
+    If dsDefault IsNot Nothing Then Dispose()
     Initialize()
 
     dsDefault = New Deklarit.Data.DataStore( _
@@ -77,10 +78,10 @@ Public Class TitlesDataReader
     If m_Disposed = False Then
       m_Disposed = True
       Try
-        TitlesSelect4.Close()
+        If TitlesSelect4 IsNot Nothing Then TitlesSelect4.Close()
       Finally
         Try
-          connDefault.Close()
+          If connDefault IsNot Nothing Then connDefault.Close()
         Finally
           Cleanup()
         End Try
@@ -93,7 +94,7 @@ Public Class TitlesDataReader
   End Sub
 
   Protected Sub Cleanup()
-    dsDefault.Dispose()
+    If dsDefault IsNot Nothing Then dsDefault.Dispose()
   End Sub
 
   Private Sub Initialize()

@@ -141,7 +141,7 @@ Public Class UsersDataAdapter
 		' in the first parameter's Value. For example, setting that Value to 7 loads only user 7
 		' and throws UsersNotFoundException if no such user exists. Otherwise every user is
 		' loaded.
-		If Not fillDataParameters Is Nothing Then
+		If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 			Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))
 		Else
 			Try
@@ -553,11 +553,10 @@ Public Class UsersDataAdapter
                     End If
                 Next
 
+                connDefault.Commit()
                 ' AcceptChanges is reached only if every row succeeded. When any row throws, the
                 ' dataset keeps its pending changes and the transaction is rolled back.
                 dataSet.AcceptChanges()
-
-                connDefault.Commit()
 
             Catch e As Exception
                 connDefault.Rollback()
@@ -569,6 +568,7 @@ Public Class UsersDataAdapter
             End Try
 
         Else
+            Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
         End If
         Return 0

@@ -25,6 +25,7 @@ Public Class UsersDataReader
 
     ' ** Data Reader Methods - Modify to your liking **
     Private Sub init_reader()
+        If dsDefault IsNot Nothing Then Dispose()
         Initialize()
         ' A fresh data store is built on every Open call. A second Open on the same instance
         ' replaces these fields, so Dispose reaches only the latest reader, connection and data
@@ -104,11 +105,11 @@ Public Class UsersDataReader
         ' The nested Finally blocks make the connection close and the data store disposal run even
         ' when closing the reader throws.
         Try
-            UsersSelect6.Close()
+            If UsersSelect6 IsNot Nothing Then UsersSelect6.Close()
         Finally
 
             Try
-                connDefault.Close()
+                If connDefault IsNot Nothing Then connDefault.Close()
             Finally
                 Cleanup()
             End Try
@@ -123,7 +124,7 @@ Public Class UsersDataReader
 
     'Cleanup files
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
     End Sub
 
 #End Region

@@ -141,6 +141,7 @@ Namespace Deklarit.Data
         ' A duplicate primary or unique key (16).
         DuplicateKey = 16
         DupKey = 16
+        DK_DK = 16
         DuplicateKeyError = 16
         DUPLICATE_KEY = 16
         Duplicate = 16
@@ -223,7 +224,6 @@ Namespace Deklarit.Data
         Ignore1 = 32
         FailOnError = 32
         LostUpdate = 32
-        DK_DK = 32
         IgnoreRowAlreadyDeleted = 32
         ServerGenerated = 32
         DataTruncation = 32

@@ -713,7 +713,6 @@ Namespace MPBF.SQL
             ' These flags go with the DupKey and ForeignKeyError tests made after ExecuteStmt.
             cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_FK
             cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DK_DK
-            cmClientMedicationsInsert.ErrorMask = cmClientMedicationsInsert.ErrorMask Or Deklarit.Data.ErrorMask.DuplicateKey
             cmClientMedicationsInsert.SetParameterGuid(0, rowClientMedications("ClientMedicationGUID"))
             cmClientMedicationsInsert.SetParameter(1, rowClientMedications("MedicationNotes"))
             cmClientMedicationsInsert.SetParameterGuid(2, rowClientMedications("ClientGUID"))

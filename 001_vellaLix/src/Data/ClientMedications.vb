@@ -67,7 +67,6 @@ Namespace Data
                 Return _medicationCurrent
             End Get
             Set(value As Boolean)
-                ' The field is assigned through SetPropertyValue.
                 SetPropertyValue("MedicationCurrent", _medicationCurrent, value)
             End Set
         End Property

@@ -18,8 +18,7 @@ Public Class AutoReminderHistory
     ''' <summary>
     ''' This runs only when a new object is created, not when one is loaded. It picks the next key:
     ''' one more than the highest ARHID already stored or already given out in this process, or 1
-    ''' when there is none. For example,
-    ''' if the highest saved ARHID is 41, the new record gets 42.
+    ''' when there is none. For example, if the highest saved ARHID is 41, the new record gets 42.
     ''' </summary>
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()

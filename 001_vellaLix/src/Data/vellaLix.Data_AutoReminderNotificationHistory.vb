@@ -15,15 +15,15 @@ Public Class AutoReminderNotificationHistory
     Public Sub New()
         MyBase.New(Session.DefaultSession)
     End Sub
+    Private Shared ReadOnly _arnhidLock As New Object()
+    Private Shared _lastIssuedARNHID As Integer
+
     ''' <summary>
     ''' Numbering works as in AutoReminderHistory: the new ARNHID is one more than the highest
     ''' stored ARNHID, or 1 if none exist. With 7 as the highest, the next is 8. A number already
     ''' handed out in this process but not yet stored is never handed out again. This runs only for
     ''' newly created objects.
     ''' </summary>
-    Private Shared ReadOnly _arnhidLock As New Object()
-    Private Shared _lastIssuedARNHID As Integer
-
     Public Overrides Sub AfterConstruction()
         MyBase.AfterConstruction()
         SyncLock _arnhidLock

@@ -18,9 +18,9 @@ Public Class Logger
     Dim Shared _clientGUID As Guid
 
     ''' <summary>
-    ''' Falls back to user 1 when the LastUser setting is missing. Otherwise the text must convert
-    ''' to Integer, or CType throws InvalidCastException. Also caches the result in _userID, which
-    ''' logField and the three-argument logRow read.
+    ''' Falls back to user 1 when the LastUser setting is missing or empty. Otherwise the text must
+    ''' convert to Integer, or CType throws InvalidCastException. Also caches the result in _userID,
+    ''' which logField and the three-argument logRow read.
     ''' </summary>
     Public Shared Function GetUserID() As Integer
         Dim settings As ClientSettingsSection = ConfigurationManager.GetSection("userSettings/vellaLix.UI.My.MySettings")

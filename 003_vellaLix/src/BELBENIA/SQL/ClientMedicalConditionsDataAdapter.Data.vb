@@ -534,9 +534,6 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		cmd.ErrorMask = cmd.ErrorMask Or ErrorMask.ForeignKey
 		cmd.SetParameterGuid(0, rowClientMedicalConditions("ClientMedicalConditionGUID"))
 		cmd.ExecuteStmt()
-		If cmd.ForeignKeyError Then
-			Throw New ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
-		End If
 		OnClientMedicalConditionsUpdated(new ClientMedicalConditionsEventArgs(rowClientMedicalConditions, StatementType.Delete))
 		' This acts on the clone made in ReadRowClientmedicalconditions. The row in the caller's
 		' table is removed later by AcceptChanges in Update.

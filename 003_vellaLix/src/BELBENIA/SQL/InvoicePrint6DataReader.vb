@@ -80,7 +80,7 @@ Namespace MPBF.SQL
             Me.m_Disposed = False
         End Sub
         Public Function Open(ByVal gLReferencedClientGUID As System.Guid) As IDataReader
-            If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+            If dsDefault IsNot Nothing Then
                 Me.Dispose()
             End If
             Me.init_reader()

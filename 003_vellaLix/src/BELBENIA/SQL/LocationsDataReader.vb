@@ -24,7 +24,7 @@ Namespace MPBF.SQL
         '!+
         '!!LocationsReaderInit
         Private Sub init_reader()
-            If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+            If dsDefault IsNot Nothing Then
                 Dispose()
             End If
             Initialize()

@@ -428,9 +428,6 @@ Public Class TemplateVariablesDataAdapter
         cmDeleteTemplateVariables.ErrorMask = cmDeleteTemplateVariables.ErrorMask Or ErrorMask.ErrForeignKey
         cmDeleteTemplateVariables.SetParameter(0, rowTemplateVariables("TemplateVariableID"))
         cmDeleteTemplateVariables.ExecuteStmt()
-        If cmDeleteTemplateVariables.ForeignKeyError Then
-            Throw New Deklarit.ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
-        End If
 
 
         OnTemplateVariablesUpdated(New TemplateVariablesEventArgs(rowTemplateVariables, System.Data.StatementType.Delete))

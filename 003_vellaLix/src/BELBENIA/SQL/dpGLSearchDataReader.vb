@@ -58,7 +58,7 @@ Imports System.Resources
 		End Sub
 
 		Private Sub init_reader()
-			If Not m_Disposed AndAlso GeneralLedgerSelect3 IsNot Nothing Then
+			If GeneralLedgerSelect3 IsNot Nothing Then
 				Dispose()
 			End If
 			Initialize()

@@ -234,9 +234,8 @@ Public Class AppointmentsDataReader
 
 		''' <summary>
 		''' Closes the reader and connection an Open method set, if any. Calling it a second time
-		''' does nothing until the next Open. The nested Finally
-		''' blocks ensure the connection is closed and the store disposed even if closing the reader
-		''' throws.
+		''' does nothing until the next Open. The nested Finally blocks ensure the connection is
+		''' closed and the store disposed even if closing the reader throws.
 		''' </summary>
 		Public Sub Dispose() Implements IDisposable.Dispose
 

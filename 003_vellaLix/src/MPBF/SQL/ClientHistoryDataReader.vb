@@ -44,7 +44,7 @@ Public Class ClientHistoryDataReader
     ''' instance that was already disposed becomes live again when any open method is called on it.
     ''' </summary>
     Private Sub init_reader()
-        If Not m_Disposed AndAlso ClientHistorySelect6 IsNot Nothing Then
+        If ClientHistorySelect6 IsNot Nothing Then
             Me.Dispose()
         End If
         Initialize()

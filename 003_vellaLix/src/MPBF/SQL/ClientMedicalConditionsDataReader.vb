@@ -19,7 +19,7 @@ Public Class ClientMedicalConditionsDataReader
     Private cmClientMedicalConditionsSelect7 As Data.ReadWriteCommand
     Private ClientMedicalConditionsSelect7 As System.Data.IDataReader
     Private Sub init_reader()
-        If Not m_Disposed AndAlso ClientMedicalConditionsSelect7 IsNot Nothing Then Me.Dispose()
+        If ClientMedicalConditionsSelect7 IsNot Nothing Then Me.Dispose()
         Me.Initialize()
         ' Every Open builds a new data store from the configured connection string.
         dsDefault = New Data.DataStore(New Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)

@@ -29,9 +29,7 @@ Namespace MPBF.SQL
 
 
         Private Sub init_reader()
-            If Not m_Disposed Then
-                Dispose()
-            End If
+            Dispose()
             Initialize()
             dsDefault = New DataStore(New Deklarit.Data.SqlServer2005Handler, "System.Data.SqlClient", Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
             m_Disposed = False

@@ -16,7 +16,7 @@ Namespace MPBF.SQL
 		Private Sub init_reader()
 			' A reader opened again without Dispose releases the previous store, connection and
 			' reader first.
-			If Not m_Disposed AndAlso dsDefault IsNot Nothing Then
+			If dsDefault IsNot Nothing Then
 				Dispose()
 			End If
 			Initialize()

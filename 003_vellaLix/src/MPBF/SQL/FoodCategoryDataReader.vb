@@ -95,7 +95,7 @@ Public Class FoodCategoryDataReader
                 Try
                     If connDefault IsNot Nothing Then connDefault.Close()
                 Finally
-                    If dsDefault IsNot Nothing Then Cleanup()
+                    Cleanup()
                 End Try
             End Try
         End If
@@ -111,7 +111,7 @@ Public Class FoodCategoryDataReader
 #End Region
 
     Protected Sub Cleanup()
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 

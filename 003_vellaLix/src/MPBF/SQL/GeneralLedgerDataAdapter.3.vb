@@ -300,7 +300,7 @@ Partial Public Class GeneralLedgerDataAdapter
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Fill, IGeneralLedgerDataAdapter.Fill
-        ' A DataSet that is not a GeneralLedgerDataSet leaves GeneralLedgerSet empty here, and is
+        ' A DataSet that is not a GeneralLedgerDataSet leaves GeneralLedgerSet Nothing here, and is
         ' filled through a typed set merged into it below.
         If (dataSet Is Nothing) Then
             Throw New ArgumentNullException("dataSet")

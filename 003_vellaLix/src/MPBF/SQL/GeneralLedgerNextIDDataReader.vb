@@ -164,7 +164,7 @@ cmGeneralLedgerNextIDSelect7.SetParameter(1, gLNextIDLocationID)
                     Try
                         If connDefault IsNot Nothing Then connDefault.Close()
                     Finally
-                        If dsDefault IsNot Nothing Then Cleanup()
+                        Cleanup()
                     End Try
                 End Try
 
@@ -184,7 +184,7 @@ cmGeneralLedgerNextIDSelect7.SetParameter(1, gLNextIDLocationID)
 
 
         ' Dispose of the data store.
-        dsDefault.Dispose()
+        If dsDefault IsNot Nothing Then dsDefault.Dispose()
 
     End Sub
 ' Cleanup()

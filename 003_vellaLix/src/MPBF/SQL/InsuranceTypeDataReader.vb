@@ -49,18 +49,18 @@ Public Class InsuranceTypeDataReader
 
 
 		Try
-		connDefault = dsDefault.GetReadWriteConnection()
+			connDefault = dsDefault.GetReadWriteConnection()
 
-		' NOLOCK reads without shared locks, so rows from uncommitted transactions can appear.
-		cmInsuranceTypeSelect5 = connDefault.GetCommand( _
-			"SELECT " & _
-				"TM1.[InsuranceTypeID], TM1.[InsuranceType] " & _
-				"FROM [InsuranceType] TM1 WITH (NOLOCK) " & _
-				"ORDER BY TM1.[InsuranceTypeID] " _
-			, False)
+			' NOLOCK reads without shared locks, so rows from uncommitted transactions can appear.
+			cmInsuranceTypeSelect5 = connDefault.GetCommand( _
+				"SELECT " & _
+					"TM1.[InsuranceTypeID], TM1.[InsuranceType] " & _
+					"FROM [InsuranceType] TM1 WITH (NOLOCK) " & _
+					"ORDER BY TM1.[InsuranceTypeID] " _
+				, False)
 
-		' Open main reader
-		InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
+			' Open main reader
+			InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
 		Catch
 			Dispose()
 			Throw
@@ -78,24 +78,24 @@ Public Class InsuranceTypeDataReader
 
 
 		Try
-		connDefault = dsDefault.GetReadWriteConnection()
+			connDefault = dsDefault.GetReadWriteConnection()
 
-		cmInsuranceTypeSelect5 = connDefault.GetCommand( _
-			"SELECT " & _
-				"TM1.[InsuranceTypeID], TM1.[InsuranceType] " & _
-				"FROM [InsuranceType] TM1 WITH (NOLOCK) " & _
-				"WHERE TM1.[InsuranceTypeID] = @InsuranceTypeID " & _
-				"ORDER BY TM1.[InsuranceTypeID] " _
-			, False)
+			cmInsuranceTypeSelect5 = connDefault.GetCommand( _
+				"SELECT " & _
+					"TM1.[InsuranceTypeID], TM1.[InsuranceType] " & _
+					"FROM [InsuranceType] TM1 WITH (NOLOCK) " & _
+					"WHERE TM1.[InsuranceTypeID] = @InsuranceTypeID " & _
+					"ORDER BY TM1.[InsuranceTypeID] " _
+				, False)
 
-			' SetParameter binds by position 0, so @InsuranceTypeID must stay the only parameter
-			' in the statement.
-			If cmInsuranceTypeSelect5.IDbCommand.Parameters.Count = 0 Then _
-				cmInsuranceTypeSelect5.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InsuranceTypeID", DbType.Int32))
-			cmInsuranceTypeSelect5.SetParameter(0, insuranceTypeID)
+				' SetParameter binds by position 0, so @InsuranceTypeID must stay the only parameter
+				' in the statement.
+				If cmInsuranceTypeSelect5.IDbCommand.Parameters.Count = 0 Then _
+					cmInsuranceTypeSelect5.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InsuranceTypeID", DbType.Int32))
+				cmInsuranceTypeSelect5.SetParameter(0, insuranceTypeID)
 
-		' Open main reader
-		InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
+			' Open main reader
+			InsuranceTypeSelect5 = cmInsuranceTypeSelect5.ExecuteReader(CommandBehavior.CloseConnection)
 		Catch
 			Dispose()
 			Throw

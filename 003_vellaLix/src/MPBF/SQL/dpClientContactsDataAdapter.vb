@@ -170,12 +170,7 @@ Public Class dpClientContactsDataAdapter
 
   Private Sub SetFillParameters(ByVal clientGUID As Guid)
 
-    ' Only the first clientGUID ever passed is stored. Later calls return here and leave
-    ' fillDataParameters(0).Value unchanged.
-    If fillDataParameters Is Nothing = False Then
-      Exit Sub
-    End If
-
+    ' GetFillParameters builds the array only when it is Nothing; every call stores its clientGUID.
     'Actually, we should set the value,
     'So that this becomes a partial defined query
     Me.GetFillParameters()
@@ -314,7 +309,7 @@ Public Class dpClientContactsDataAdapter
 
 
   ''' <summary>
-  ''' Reuses the GUID stored by the first Fill, FillPage or GetRecordCount call on this instance.
+  ''' Reuses the GUID stored by the latest Fill, FillPage or GetRecordCount call on this instance.
   ''' Before any such call, fillDataParameters is Nothing and this throws ArgumentException.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet) As Integer Implements IdpClientContactsDataAdapter.Fill

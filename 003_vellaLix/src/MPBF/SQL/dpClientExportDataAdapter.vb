@@ -421,8 +421,7 @@ Public Class dpClientExportDataAdapter
 
 	''' <summary>
 	''' The parameter array is created on the first call, and every call stores its values. The
-	''' query builders read
-	''' fillDataParameters(1) and (2), so this must run before any query is built.
+	''' query builders read fillDataParameters(1) and (2), so this must run before any query is built.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal clientEntryTypeID As Integer, _
 	ByVal startDate As DateTime, _

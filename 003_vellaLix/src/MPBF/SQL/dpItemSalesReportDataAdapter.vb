@@ -124,7 +124,7 @@ Namespace MPBF.SQL
         End If
 		
 		fillDataParameters(0).Value = startDate
-		fillDataParameters(1).Value = endDate
+    		fillDataParameters(1).Value = endDate
     End Sub
 
     Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill

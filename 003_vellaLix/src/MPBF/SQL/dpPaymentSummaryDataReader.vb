@@ -100,7 +100,7 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Open must have run first, because the reader and connection are only set there. The flag
+        ''' The reader and connection are only set by Open, so those still Nothing are skipped. The flag
         ''' is set before closing, so a second call does nothing. The nested Finally blocks make the
         ''' connection close and Cleanup run even when an earlier Close throws.
         ''' </summary>

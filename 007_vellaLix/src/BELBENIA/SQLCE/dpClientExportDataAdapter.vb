@@ -420,9 +420,8 @@ Public Class dpClientExportDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are stored only when the parameter array does not exist yet, so only the first call
-	''' on an instance records them; later calls keep the earlier values. The query builders read
-	''' fillDataParameters(1) and (2), so this must run before any query is built.
+	''' The parameter array is created on the first call, and every call stores its values. The
+	''' query builders read fillDataParameters(1) and (2), so this must run before any query is built.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal clientEntryTypeID As Integer, _
 	ByVal startDate As DateTime, _

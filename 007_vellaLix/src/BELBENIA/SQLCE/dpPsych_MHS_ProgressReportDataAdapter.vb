@@ -181,7 +181,7 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' Parameter values are assigned only on the call that creates the array.
+        ''' Parameter values are assigned on every call; the array is created on the first.
         ''' </summary>
         Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
             If (fillDataParameters Is Nothing) Then

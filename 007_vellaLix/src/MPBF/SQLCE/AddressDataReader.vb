@@ -5,9 +5,8 @@ Imports Microsoft.Practices.EnterpriseLibrary.PolicyInjection
 
 Namespace MPBF.SQLCE
 ''' <summary>
-''' Opens one forward-only reader over the Address table. Call Dispose before calling another Open,
-''' because each Open overwrites the reader, connection and store fields, and Dispose releases only
-''' the latest set.
+''' Opens one forward-only reader over the Address table. Each Open first releases the reader,
+''' connection and store of a previous Open, then overwrites those fields.
 ''' </summary>
 Public Class AddressDataReader
     Implements IDisposable

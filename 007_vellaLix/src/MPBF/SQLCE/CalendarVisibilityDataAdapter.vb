@@ -474,8 +474,8 @@ Namespace MPBF.SQLCE
             End If
           Next 'RowCalendarvisibility 
 
-          connDefault.Commit()
           ' ** Commit database operations
+          connDefault.Commit()
           dataSet.AcceptChanges()
 
         Catch e As Exception

@@ -1149,8 +1149,7 @@ Namespace MPBF.SQLCE
       Initialize()
       ' Every Open method calls this, so each call builds a new DataStore from
       ' Configuration.ConnectionString. The fields then point only at the newest store,
-      ' connection, command and reader. Dispose this object between Open calls, because Dispose
-      ' releases just the latest set.
+      ' connection, command and reader; the previous set was disposed above.
       dsDefault = New DataStore(New SqlCeHandler, Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
       ' Resetting the flag lets the same instance be opened again after Dispose or Close, so that
       ' the next Dispose releases the new objects.

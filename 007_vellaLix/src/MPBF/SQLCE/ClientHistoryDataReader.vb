@@ -1,8 +1,7 @@
 Namespace MPBF.SQLCE
 ''' <summary>
 ''' Reads rows of the ClientHistory table through a SQL Server Compact connection. Each Open method
-''' replaces the stored data store, connection, command and reader, so Dispose releases only the
-''' ones created by the most recent Open call.
+''' first disposes the previous Open's reader, connection and data store, then replaces them.
 ''' </summary>
 Public Class ClientHistoryDataReader
     Implements IDisposable
@@ -286,8 +285,8 @@ Public Class ClientHistoryDataReader
     End Sub
 
     ''' <summary>
-    ''' Disposes the data store built by the latest init_reader. Stores from earlier Open calls on
-    ''' this instance are no longer referenced here.
+    ''' Disposes the data store built by the latest init_reader. init_reader disposes the store of
+    ''' the previous Open call before it builds a new one.
     ''' </summary>
     Protected Sub Cleanup()
         If dsDefault IsNot Nothing Then dsDefault.Dispose()

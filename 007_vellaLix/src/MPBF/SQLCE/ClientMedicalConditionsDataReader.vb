@@ -1,7 +1,7 @@
 Namespace MPBF.SQLCE
 ''' <summary>
-''' Opens one reader over ClientMedicalConditions at a time. Each Open call replaces the stored data
-''' store, connection, command and reader, so close the previous reader before opening another.
+''' Opens one reader over ClientMedicalConditions at a time. Each Open call first disposes the
+''' previous Open's reader, connection and data store, then replaces them.
 ''' </summary>
 Public Class ClientMedicalConditionsDataReader
     Implements System.IDisposable

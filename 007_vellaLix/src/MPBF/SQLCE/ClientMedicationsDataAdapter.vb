@@ -100,8 +100,7 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Overloads Function Fill(ByVal dataset As ClientMedicationsDataSet) As Integer Implements IClientMedicationsDataAdapter.Fill
     ' When GetFillParameters has created the parameter and its Value is set, it must hold a GUID
-    ' or its text form; text that is not a GUID fails in the Guid
-    ' constructor.
+    ' or its text form; text that is not a GUID fails in the Guid constructor.
     If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
       Fill(dataset, New System.Guid(fillDataParameters(0).Value.ToString()))
     Else

@@ -23,8 +23,8 @@ Public Class EmailDataReader : Implements IDisposable
   End Sub
   
   ''' <summary>
-  ''' Each Open call builds a new store and clears m_Disposed. Dispose releases only the most recent
-  ''' reader, connection and store.
+  ''' Each Open call first disposes the previous Open's reader, connection and store, then builds a
+  ''' new store and clears m_Disposed.
   ''' </summary>
   Private Sub init_reader()
     If dsDefault IsNot Nothing Then Dispose()

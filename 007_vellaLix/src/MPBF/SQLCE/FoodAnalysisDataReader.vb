@@ -5,8 +5,8 @@ Imports Deklarit.Data
 
 Namespace MPBF.SQLCE
 ''' <summary>
-''' Reads food group codes and names; call Close before opening again, because each Open replaces
-''' the reader, connection and store fields.
+''' Reads food group codes and names. Each Open first disposes the previous Open's reader,
+''' connection and store, then replaces them.
 ''' </summary>
 Public Class FoodAnalysisDataReader
 	Implements IDisposable

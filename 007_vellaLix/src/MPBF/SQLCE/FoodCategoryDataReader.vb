@@ -35,8 +35,8 @@ Public Class FoodCategoryDataReader
     End Sub
 
     ''' <summary>
-    ''' Each Open call builds a new data store and overwrites the reader fields, so Dispose releases
-    ''' only the most recent reader.
+    ''' Each Open call first disposes the previous Open's reader, connection and data store, then
+    ''' builds a new data store and overwrites the reader fields.
     ''' </summary>
     Public Function Open() As IDataReader
         init_reader()

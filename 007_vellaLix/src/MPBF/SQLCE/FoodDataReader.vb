@@ -30,8 +30,8 @@ Namespace MPBF.SQLCE
     End Sub
 
     ''' <summary>
-    ''' Each Open call replaces the stored reader, connection and DataStore, so Dispose releases
-    ''' only those from the latest call.
+    ''' Each Open call first disposes the previous call's reader, connection and DataStore, then
+    ''' replaces them.
     ''' </summary>
     Public Function Open() As IDataReader
 

@@ -26,8 +26,8 @@ Public Class GeneralLedgerPaymentDataReader
 	End Sub
 
 	Public Function Open() As IDataReader
-		' Each Open call builds a new data store and replaces the fields, so Dispose releases only
-		' the most recently opened reader, connection and store.
+		' Each Open call first disposes the previous Open's reader, connection and store, then builds
+		' a new data store and replaces the fields.
 		init_reader()
 		connDefault = dsDefault.GetReadWriteConnection()
 		cmGeneralLedgerPaymentSelect7 = connDefault.GetNewCommand("SELECT TM1.[GeneralLedgerPaymentGUID], TM1.[AmountPaid], TM1.[GeneralLedgerPaymentGST], TM1.[GLGUID], TM1.[GLPaymentForGLGUID] AS GLPaymentForGLGUID FROM [GeneralLedgerPayment] TM1 ORDER BY TM1.[GeneralLedgerPaymentGUID] ", False)

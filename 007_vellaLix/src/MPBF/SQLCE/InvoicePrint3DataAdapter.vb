@@ -139,7 +139,6 @@ Public Class InvoicePrint3DataAdapter
     Private Sub SetFillParameters(ByVal clientGUID As System.Guid)
         If fillDataParameters Is Nothing Then
             GetFillParameters()
-
         End If
         fillDataParameters(0).Value = clientGUID
     End Sub

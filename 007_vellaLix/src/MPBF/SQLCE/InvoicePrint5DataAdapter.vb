@@ -219,7 +219,6 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	Private Sub SetFillParameters(ByVal referralGUID As System.Guid)
 		If (fillDataParameters Is Nothing) Then
 				GetFillParameters()
-
 		End If
 		fillDataParameters(0).Value = referralGUID
 	End Sub

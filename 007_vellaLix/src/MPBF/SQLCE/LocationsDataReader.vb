@@ -8,8 +8,8 @@ Imports System.Data.SqlServerCe
 Imports Deklarit.Data
 Namespace MPBF.SQLCE
 ''' <summary>
-''' Each Open call rebuilds the store and replaces the stored reader, connection and command, so
-''' Dispose closes only the most recent one.
+''' Each Open call first disposes the previous Open's reader, connection and store, then rebuilds
+''' the store and replaces the stored reader, connection and command.
 ''' </summary>
 Public Class LocationsDataReader
     Implements IDisposable

@@ -224,8 +224,8 @@ Namespace MPBF.SQLCE
 
             ' If we are processing using parameters, start with primary key
             If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
-                ' Reached only after GetFillParameters has built the parameter array. If the
-                ' caller leaves Value as Nothing, ToString throws. A value that is not an integer
+                ' Reached only after GetFillParameters has built the parameter array and Value is set.
+                ' A value that is not an integer
                 ' makes Parse throw, and a missing record throws
                 ' MaintenanceItemsNotFoundException.
                 Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString))

@@ -18,8 +18,8 @@ Public Class NotesDataReader
 	Dim NotesSelect9 As System.Data.IDataReader
 
 	''' <summary>
-	''' Each Open call replaces the stored datastore, connection, command and reader, so Dispose
-	''' releases only those of the latest call.
+	''' Each Open call first releases the datastore, connection, command and reader of the previous
+	''' call, then replaces them.
 	''' </summary>
 	Private Sub init_reader()
 		If dsDefault IsNot Nothing Then Dispose()

@@ -459,7 +459,7 @@ Public Class PhoneDataAdapter
                     End If
                 Next rowPhone
                 connDefault.Commit()
-                ' The changes in the data set are accepted before the transaction is committed.
+                ' The changes in the data set are accepted after the transaction is committed.
                 dataSet.AcceptChanges()
             Catch e As Exception
                 connDefault.Rollback()

@@ -12,8 +12,8 @@ Imports vellaLix.MPLicense
 Namespace MPBF.SQLCE
 
     ''' <summary>
-    ''' Each Open call builds a fresh data store, connection and reader and keeps only the latest in
-    ''' its fields, so Dispose releases only the objects from the last Open.
+    ''' Each Open call first disposes the previous Open's data store, connection and reader, then
+    ''' builds fresh ones.
     ''' </summary>
     Public Class PhoneDataReader
         Implements IDisposable

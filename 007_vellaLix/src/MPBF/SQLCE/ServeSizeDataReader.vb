@@ -27,8 +27,7 @@ Namespace MPBF.SQLCE
             If dsDefault IsNot Nothing Then Dispose()
             Initialize()
 
-            ' Each Open call builds a new store and overwrites the connection and reader fields,
-            ' so Dispose releases only the latest set.
+            ' Each Open call builds a new store; a reader still open is disposed first.
             dsDefault = New Deklarit.Data.DataStore( _
                 New Deklarit.Data.SqlCeHandler, Configuration.ConnectionString, _
                 DeklaritTransaction.TransactionSlotName)

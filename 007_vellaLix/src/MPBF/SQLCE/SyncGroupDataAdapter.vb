@@ -296,7 +296,7 @@ Namespace MPBF.SQLCE
                     Next
 
                     connDefault.Commit()
-                    ' Runs inside the try, so a failure here also rolls back the database changes.
+                    ' Runs after the commit, so rows are accepted only once the transaction is saved.
                     dataSet.AcceptChanges()
 
                 Catch e As Exception

@@ -106,8 +106,8 @@ Namespace MPBF.SQLCE
 		Public Overridable Overloads Function Fill(ByVal dataSet As SyncTableDataSet) As Integer Implements ISyncTableDataAdapter.Fill
 			If Not (fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' GetFillParameters must have been called and its first parameter's Value set to
-				' the SyncTableID. The value is parsed from its string form, so an unset Value
-				' fails before any query runs.
+				' the SyncTableID. The value is parsed from its string form; an unset Value loads
+				' all rows.
 				Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
 			Else
 				Try

@@ -419,7 +419,7 @@ Private Function GetInternalRecordCount() As Integer
           End If
         Next
 
-            connDefault.Commit()
+        connDefault.Commit()
         dataSet.AcceptChanges()
 
       Catch e As Exception

@@ -27,9 +27,8 @@ Public Class UsersDataReader
     Private Sub init_reader()
         If dsDefault IsNot Nothing Then Dispose()
         Initialize()
-        ' A fresh data store is built on every Open call. A second Open on the same instance
-        ' replaces these fields, so Dispose reaches only the latest reader, connection and data
-        ' store.
+        ' A fresh data store is built on every Open call; a second Open disposes the earlier
+        ' reader, connection and data store first.
         dsDefault = New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
         m_Disposed = False
     End Sub

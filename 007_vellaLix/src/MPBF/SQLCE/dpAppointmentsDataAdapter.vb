@@ -287,8 +287,8 @@ Public Class dpAppointmentsDataAdapter
     End Function
 
     Public Overridable Function GetFillParameters() As System.Data.IDataParameter() Implements System.Data.IDataAdapter.GetFillParameters
-        ' Created once, and the same array is returned afterwards. Its values stay unset unless
-        ' SetFillParameters is the caller that creates it.
+        ' Created once, and the same array is returned afterwards. SetFillParameters stores its
+        ' values on every call.
         If fillDataParameters Is Nothing Then
             Dim startDate As New SqlCeParameter("StartDate", System.Data.SqlDbType.DateTime)
             Dim endDate As New SqlCeParameter("EndDate", System.Data.SqlDbType.DateTime)
@@ -298,9 +298,9 @@ Public Class dpAppointmentsDataAdapter
     End Function
 
     ''' <summary>
-    ''' Values are written only when the array is first created. Once it exists, later calls leave
-    ''' the earlier dates in it. The dated fills still query with their own arguments; only the
-    ''' parameterless overloads read these stored values.
+    ''' The parameter array is built on the first call; every call stores its dates, which the
+    ''' parameterless Fill and FillPage overloads reuse. The dated fills still query with their own
+    ''' arguments.
     ''' </summary>
     Private Sub SetFillParameters(ByVal startDate As Date, ByVal endDate As Date)
         If fillDataParameters Is Nothing Then

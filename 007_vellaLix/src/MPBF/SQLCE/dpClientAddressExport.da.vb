@@ -155,8 +155,8 @@ End Sub
 
 	End Function
 	''' <summary>
-	''' Values are written only when the array is first created here; once it exists, later calls
-	''' leave the stored values as they were.
+	''' The parameter array is built on the first call; every call stores its values, which the
+	''' parameterless Fill and FillPage overloads reuse.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As System.Guid)
 		If fillDataParameters Is Nothing Then

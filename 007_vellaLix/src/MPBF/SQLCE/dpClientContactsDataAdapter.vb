@@ -172,13 +172,10 @@ Public Class dpClientContactsDataAdapter
 
   Private Sub SetFillParameters(ByVal clientGUID As Guid)
 
-    ' The array is built on the first call; every call stores its clientGUID.
-    If fillDataParameters Is Nothing Then
-      Me.GetFillParameters()
-    End If
-
+    ' GetFillParameters builds the array only when it is Nothing; every call stores its clientGUID.
     'Actually, we should set the value,
     'So that this becomes a partial defined query
+    Me.GetFillParameters()
     Me.fillDataParameters(0).Value = clientGUID
   End Sub
 
@@ -314,7 +311,7 @@ Public Class dpClientContactsDataAdapter
 
 
   ''' <summary>
-  ''' Reuses the GUID stored by the first Fill, FillPage or GetRecordCount call on this instance.
+  ''' Reuses the GUID stored by the latest Fill, FillPage or GetRecordCount call on this instance.
   ''' Before any such call, fillDataParameters is Nothing and this throws ArgumentException.
   ''' </summary>
   Public Overridable Function Fill(ByVal dataSet As dpClientContactsDataSet) As Integer Implements IdpClientContactsDataAdapter.Fill

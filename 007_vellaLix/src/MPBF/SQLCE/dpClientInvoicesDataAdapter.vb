@@ -222,8 +222,8 @@ Public Class dpClientInvoicesDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are assigned only by the call that creates the array. Once the array exists, later
-	''' calls leave the stored values as they were.
+	''' The parameter array is built on the first call; every call stores its values, which the
+	''' parameterless Fill and FillPage overloads reuse.
 	''' </summary>
 	Private Sub SetFillParameters(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32)
 

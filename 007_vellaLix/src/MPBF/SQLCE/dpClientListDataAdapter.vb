@@ -188,7 +188,8 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' The values are written only when the array is first created.
+        ''' The parameter array is built on the first call; every call stores its values, which the
+        ''' parameterless Fill and FillPage overloads reuse.
         ''' </summary>
         Private Sub SetFillParameters( _
                 clientEntryTypeID As Int32 _

@@ -276,9 +276,9 @@ Public Class dpClientSearchDataAdapter
 	End Function
 
 	''' <summary>
-	''' Values are stored only when the parameter array does not exist yet. If it was already
-	''' created, its values stay as they were. The filters check these values only for Nothing and
-	''' take the filter text from the arguments.
+	''' The parameter array is built on the first call; every call stores its values, which the
+	''' parameterless Fill and FillPage overloads reuse.
+	''' The filters check these values only for Nothing and take the filter text from the arguments.
 	''' </summary>
 	Private Sub SetFillParameters(clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String)
 		If Me.fillDataParameters Is Nothing Then

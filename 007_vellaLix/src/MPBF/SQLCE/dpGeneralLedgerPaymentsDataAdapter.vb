@@ -251,9 +251,8 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     End Function
 
     ''' <summary>
-    ''' The parameter array is built, and given this GUID, only on the first call, while it is still
-    ''' Nothing. Later calls leave the stored value as it was, and the parameterless Fill and
-    ''' FillPage overloads reuse that first value.
+    ''' The parameter array is built on the first call; every call stores its GUID, which the
+    ''' parameterless Fill and FillPage overloads reuse.
     ''' </summary>
     Private Sub SetFillParameters(ByVal invoiceGUID As Guid)
         If fillDataParameters Is Nothing Then
@@ -454,7 +453,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 
         If Not (fillDataParameters Is Nothing) Then
-            ' Reuses the GUID stored by the first Fill, FillPage or GetRecordCount call. With no
+            ' Reuses the GUID stored by the latest Fill, FillPage or GetRecordCount call. With no
             ' parameter array built, this throws ArgumentException.
             FillPage(dataSet, New Guid(fillDataParameters(0).Value.ToString), startRow, maxRows)
 

@@ -279,8 +279,8 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
     End Function
 
     ''' <summary>
-    ''' Values are written only when the parameter array is first created. When it already exists,
-    ''' the values stored earlier are left in place.
+    ''' The parameter array is built on the first call; every call stores its values, which the
+    ''' parameterless Fill and FillPage overloads reuse.
     ''' </summary>
     Private Sub SetFillParameters(ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType)
         If fillDataParameters Is Nothing Then

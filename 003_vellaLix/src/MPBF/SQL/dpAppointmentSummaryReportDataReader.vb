@@ -87,10 +87,10 @@ Public Class dpAppointmentSummaryReportDataReader
     Public Function Open(ByVal startDate As DateTime, ByVal endDate As DateTime) As IDataReader
         init_reader()
         connDefault = dsDefault.GetReadWriteConnection
-        ' AND binds tighter than OR, so rows with TypeID 1 are returned whatever their
+        ' The Filter applies to both tests, and rows with TypeID 1 are returned whatever their
         ' AppointmentDate. Both date bounds are inclusive. A Filter that was never set is Nothing,
         ' which & joins as an empty string.
-        m_WhereString = " WHERE " & filterString & " " & " ( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1"
+        m_WhereString = " WHERE " & filterString & " " & " (( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1)"
         scmdbuf = "SELECT TM1.[AppointmentGUID], TM1.[ClientGUID], TM1.[AppointmentStartTime], TM1.[AppointmentEndTime], TM1.[AppointmentItemGUID] AS AppointmentItemGUID, T5.[ItemDescription], TM1.[AppointmentCancelled], T7.[Ethnicity], " & _
             "T6.[EthnicityGUID], TM1.[PractitionerID] AS PractitionerID, TM1.[LabelID] AS LabelID, T3.[Location], TM1.[TypeID], TM1.[AppointmentDate], T2.[CancellationReason], T6.[FriendlyClientID], " & _
             "T6.[PreferredName], TM1.[CancellationReasonGUID], T6.[LastName], T6.[FirstName], T4.[UserLastName] AS PractitionerLastName, T4.[UserFirstname] AS PractitionerFirstName " & _

@@ -359,10 +359,10 @@ Public Class dpClientReportsDataAdapter
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
     Dim sWhereString As String
-    sWhereString = " WHERE (T1.[ClientEntryTypeID] = 1) AND (T1.[Deceased] = 0)"
+    sWhereString = " WHERE " & filterString & "  (TM1.[ClientEntryTypeID] = 1) AND (TM1.[Deceased] = 0)"
 
-    scmdbuf = "SELECT COUNT(*) FROM ([Client] T1 LEFT JOIN [Ethnicity] T2 " &
-              "ON T2.[EthnicityGUID] = T1.[EthnicityGUID])" & sWhereString & "  "
+    scmdbuf = "SELECT COUNT(*) FROM ([Client] TM1 LEFT JOIN [Ethnicity] T2 " &
+              "ON T2.[EthnicityGUID] = TM1.[EthnicityGUID])" & sWhereString & "  "
 
     cmClientSelect1 = connDefault.GetCommand(scmdbuf, False)
 
@@ -438,6 +438,8 @@ Public Class dpClientReportsDataAdapter
       ' Calculation of the Virtual Attribute
       If Not m__DateOfBirthIsNull Then
         m_ClientAge = DateTimeUtil.Age(m_DateOfBirth, DateTime.Now)
+      Else
+        m_ClientAge = Nothing
       End If
 
       rowClient = dpClientReportsSet.Client.NewClientRow()
@@ -487,7 +489,7 @@ Public Class dpClientReportsDataAdapter
       End If
       m_SubSelTopString123 = "[Client]"
       scmdbuf = "SELECT [ReferralReasonGUID], [ReferralReason]" &
-                " FROM [ReferralReason]" & m_WhereString & " " & sWhereSep & " " & m_WhereString6 & " "
+                " FROM [ReferralReason]" & m_WhereString6 & " "
     End If
 
     cmReferralReasonSelect1 = connDefault.GetCommand(scmdbuf, False)
@@ -537,7 +539,7 @@ Public Class dpClientReportsDataAdapter
       End If
       m_SubSelTopString124 = "[Client]"
       scmdbuf = "SELECT [SupplementGUID], [SupplementDescription]" &
-                " FROM [Supplements]" & m_WhereString & " " & sWhereSep & " " & m_WhereString5 & " "
+                " FROM [Supplements]" & m_WhereString5 & " "
     End If
 
     cmSupplementsSelect1 = connDefault.GetCommand(scmdbuf, False)
@@ -587,7 +589,7 @@ Public Class dpClientReportsDataAdapter
       End If
       m_SubSelTopString122 = "[Client]"
       scmdbuf = "SELECT [MedicalConditionGUID], [MedicalConditionDescription]" &
-                " FROM [MedicalConditions]" & m_WhereString & " " & sWhereSep & " " & m_WhereString4 & " "
+                " FROM [MedicalConditions]" & m_WhereString4 & " "
     End If
 
     cmMedicalConditionsSelect1 = connDefault.GetCommand(scmdbuf, False)
@@ -637,7 +639,7 @@ Public Class dpClientReportsDataAdapter
       End If
       m_SubSelTopString110 = "[Client]"
       scmdbuf = "SELECT [MedicationGUID], [Medication]" &
-                " FROM [Medications]" & m_WhereString & " " & sWhereSep & " " & m_WhereString3 & " "
+                " FROM [Medications]" & m_WhereString3 & " "
     End If
 
     cmMedicationsSelect1 = connDefault.GetCommand(scmdbuf, False)

@@ -92,10 +92,15 @@ Namespace MPBF.SQL
                 scmdbuf = scmdbuf + orderString
             End If
 
-            cmGeneralLedgerSelect3 = connDefault.GetCommand(scmdbuf, False)
-            cmGeneralLedgerSelect3.ErrorMask = cmGeneralLedgerSelect3.ErrorMask Or ErrorMask.SuppressNoRecordFound
-            ' With CloseConnection, closing the reader also closes its connection.
-            GeneralLedgerSelect3 = cmGeneralLedgerSelect3.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
+            Try
+                cmGeneralLedgerSelect3 = connDefault.GetCommand(scmdbuf, False)
+                cmGeneralLedgerSelect3.ErrorMask = cmGeneralLedgerSelect3.ErrorMask Or ErrorMask.SuppressNoRecordFound
+                ' With CloseConnection, closing the reader also closes its connection.
+                GeneralLedgerSelect3 = cmGeneralLedgerSelect3.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
+            Catch
+                Dispose()
+                Throw
+            End Try
             Return GeneralLedgerSelect3
         End Function
 

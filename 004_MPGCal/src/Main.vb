@@ -273,6 +273,7 @@ Public Class Main
                     Try
                         ' Overwrites any local file. After this, AuthorizeAsync finds a stored
                         ' token for this login in the local FileDataStore.
+                        System.IO.Directory.CreateDirectory(FileStore)
                         System.IO.File.Copy(TokenFileNetwork, TokenFile, True)
                     Catch ex As Exception
                         Throw New System.Exception("Error trying to copy Token from Network to Local computer")
@@ -573,7 +574,7 @@ Public Class Main
         Dim Desc As String = ""
 
         If WantNotes Then
-            If appt.AppointmentNotes.Length > 0 Then
+            If Not String.IsNullOrEmpty(appt.AppointmentNotes) Then
                 Desc &= "Notes: " & appt.AppointmentNotes & vbCrLf
             Else
                 ' When notes are wanted but empty, the section still shows, so the reader can
@@ -736,8 +737,8 @@ Public Class Main
 
         Dim Action As Object
 
-        ' Every exception ends here, so RunWorkerCompleted still reports completion. ErrorMsg
-        ' is the only record of a failure.
+        ' Every exception ends here. RunWorkerCompleted still runs, and reports a failure when
+        ' ErrorMsg is set.
         Try
 
             Action = e.Argument(0)
@@ -761,6 +762,8 @@ Public Class Main
             End If
 
         Catch ex As Exception
+
+            ErrorMsg = ex.Message
 
         End Try
 
@@ -876,7 +879,11 @@ Public Class Main
     Private Sub bgw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgw.RunWorkerCompleted
         ' The WinForms BackgroundWorker raises this on the thread that started it. It always
         ' clears the in-progress flag, success or not.
-        _mainView.UpdateUI(String.Format("Google update completed {0}", Now.ToString))
+        If Not String.IsNullOrEmpty(ErrorMsg) Then
+            _mainView.UpdateUI(String.Format("Google update failed {0}: {1}", Now.ToString, ErrorMsg))
+        Else
+            _mainView.UpdateUI(String.Format("Google update completed {0}", Now.ToString))
+        End If
         _mainView.SetGoogleSyncInProgress(False)
     End Sub
 

@@ -77,7 +77,7 @@ Module mplStart
                     Select Case remoteSys.ToUpper
                         Case "LMIR"
                             ' connect to LMIR directly or GoToAssist
-                            Dim LMIRpathandfilename As String = My.Computer.Registry.LocalMachine.GetValue("HKEY_LOCAL_MACHINE\Software\symeLin\vellaLix\Support", "")
+                            Dim LMIRpathandfilename As String = Convert.ToString(My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\symeLin\vellaLix\Support", "", ""))
                             ' The applet is looked up in this order: the registry path, then
                             ' Program Files, then the Support folder under the start-up path.
                             If String.Empty.Equals(LMIRpathandfilename) OrElse Not My.Computer.FileSystem.FileExists(LMIRpathandfilename) Then

@@ -304,6 +304,7 @@ Public Class ApplicationEnums
         Dim xpoAppointments As XPView
 
         ' With no session given, a new UnitOfWork on XpoDefault.DataLayer is used.
+        Dim ownsSession As Boolean = session Is Nothing
         If session Is Nothing Then
             session = New UnitOfWork(XpoDefault.DataLayer)
         End If
@@ -313,6 +314,7 @@ Public Class ApplicationEnums
         ' Only one column is fetched; Count returns the number of matching rows.
         xpoAppointments.Properties.Add(New ViewProperty("AppointmentsThisYear", SortDirection.None, "AppointmentGUID", False, True))
         appointmentsThisYear = xpoAppointments.Count
+        If ownsSession Then session.Dispose()
 
         Return appointmentsThisYear
     End Function

@@ -53,7 +53,7 @@ Public Class AppointmentBookPresenter
     Private _phoneTypes As New MPBF.PhoneTypeDataSet
     Private _clientRedFlags As Dictionary(Of System.Guid, Boolean)
     Private _clientRedFlagNotess As Dictionary(Of System.Guid, String)
-    Private _outstandingBalance As Dictionary(Of System.Guid, Decimal)
+    Private _outstandingBalance As New Dictionary(Of System.Guid, Decimal)
     Private _overdueTasks As Dictionary(Of System.Guid, Integer)
     Private GetAppointmentsIsRunning As Boolean
     Private _debug As Boolean
@@ -180,7 +180,10 @@ Public Class AppointmentBookPresenter
         ' The list is empty when the only practitioner involved is the user making the change.
         ' In that case nothing is sent and the caller gets an empty string, as it does for
         ' solo installs or practitioners who opted out.
-        If _toEmailList.Count = 0 Then Return ""
+        If _toEmailList.Count = 0 Then
+            If UOW IsNot Nothing Then UOW.Dispose()
+            Return ""
+        End If
         _emailBody.Append(String.Format("{0}", vbNewLine))
         Select Case Type
             Case AppointmentChangeType.Inserted
@@ -255,6 +258,7 @@ Public Class AppointmentBookPresenter
         End If
 
         ' return if e-mail was or was not sent successfully
+        If UOW IsNot Nothing Then UOW.Dispose()
         Return ret
     End Function
 
@@ -325,9 +329,11 @@ Public Class AppointmentBookPresenter
     End Sub
 
     Private Sub GetPhones()
+        Dim oldUow As UnitOfWork = _uowPhone
         _uowPhone = New UnitOfWork(XpoDefault.DataLayer)
 
         _phoneList = New XPCollection(Of Phone)(_uowPhone)
+        If oldUow IsNot Nothing Then oldUow.Dispose()
 
     End Sub
 
@@ -575,20 +581,24 @@ Public Class AppointmentBookPresenter
         ' -----------------------------------------------------------------------------------------------
         ' Tasks
         ' -----------------------------------------------------------------------------------------------
+        Dim oldUow As UnitOfWork = _uowTasks
         _uowTasks = New UnitOfWork(XpoDefault.DataLayer)
 
         ' Only tasks with Completed = 0 are loaded; NULL is not matched.
         _taskList = New XPCollection(Of Task)(_uowTasks, New BinaryOperator("Completed", 0, BinaryOperatorType.Equal))
 
         _view.TaskList = _taskList
+        If oldUow IsNot Nothing Then oldUow.Dispose()
     End Sub
 
     Public Sub GetIncomingSMS()
+        Dim oldUow As UnitOfWork = _uowIncomingSMS
         _uowIncomingSMS = New UnitOfWork(XpoDefault.DataLayer)
 
         ' Newest replies come first.
         _incomingSMSList = New XPCollection(Of Task)(_uowIncomingSMS, CriteriaOperator.Parse("Completed = 0 AND IsSMSReply = 1"), New SortProperty("DateCreated", DevExpress.Xpo.DB.SortingDirection.Descending))
         _view.IncomingSMSList = _incomingSMSList
+        If oldUow IsNot Nothing Then oldUow.Dispose()
 
     End Sub
 
@@ -671,8 +681,8 @@ Public Class AppointmentBookPresenter
 
     ''' <summary>
     ''' bgw is never set back to Nothing, so balances load once per presenter and later calls
-    ''' return at once. The dictionary is created inside bgw_DoWork on the worker thread, so it
-    ''' exists only once that work has started.
+    ''' return at once. The filled dictionary is built inside bgw_DoWork on the worker thread and
+    ''' is published only once that work has finished; until then it is empty.
     ''' </summary>
     Public Sub LoadOutstandingBalance()
         If Not IsNothing(bgw) Then Return
@@ -969,7 +979,7 @@ Public Class AppointmentBookPresenter
     Private Sub bgw_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles bgw.DoWork
         ' Runs on the background worker thread. The dictionary is replaced rather than
         ' cleared.
-        _outstandingBalance = New Dictionary(Of System.Guid, Decimal)
+        Dim balances As New Dictionary(Of System.Guid, Decimal)
         ' this is seting not available in registry earlier version, but is in current version
         Dim ShowOutstandingBalance As String = Config.GetRegistryValue("ShowOutstandingBalance")
         ' A missing or empty registry value means balances are shown. Any other value must
@@ -981,10 +991,11 @@ Public Class AppointmentBookPresenter
             table = dtb.GetDataTable(STR_OutstandingBalanceQuery)
             If Not IsNothing(table) Then
                 For Each row As DataRow In table.Rows
-                    _outstandingBalance.Add(row("ClientGUID"), row("Outstanding"))
+                    balances.Add(row("ClientGUID"), row("Outstanding"))
                 Next
             End If
         End If
+        _outstandingBalance = balances
     End Sub
 
     ' ------------------------------------------------------
@@ -1002,6 +1013,7 @@ Public Class AppointmentBookPresenter
         remind.AppointmentPhoneReminder = Phone
         remind.AppointmentSMSReminder = SMS
         uow.CommitChanges()
+        uow.Dispose()
 
     End Sub
 

@@ -9,7 +9,7 @@ Public Class AppointmentRefreshRequiredNotifier
         Dim LastAppointmentUpdateTime As String = MPLicense.Config.GetRegistryValue("LastAppointmentUpdateTime")
         Dim CS_LastAppointmentUpdateTime As DateTime = ClientState.getLastAppointmentUpdateTime()
 
-        retVal = CS_LastAppointmentUpdateTime
+        retVal = CS_LastAppointmentUpdateTime.ToString
         If CS_LastAppointmentUpdateTime = DateTime.MinValue Then
             retVal = "NA"
         End If

@@ -57,9 +57,9 @@ Public Class AppointmentEditPresenter
     ''' </summary>
     Public Overrides Function IsAppointmentChanged() As Boolean
         If MyBase.IsAppointmentChanged Then Return True
-        ' Recurrence is compared by reference, so a distinct RecurrenceInfo object counts as a
-        ' change even when its pattern is the same.
-        Return SourceRecurrenceInfo IsNot RecurrenceInfo _
+        ' Recurrence is compared by its serialized pattern, so a distinct RecurrenceInfo object
+        ' with the same pattern does not count as a change.
+        Return Not IsSameRecurrence(SourceRecurrenceInfo, RecurrenceInfo) _
         Or SourceClientGUID <> ClientGUID _
         Or SourceReminderSent <> ReminderSent _
         Or SourceClientHasArrived <> ClientHasArrived _
@@ -76,6 +76,11 @@ Public Class AppointmentEditPresenter
         Or SourceAppointmentReferralGUID <> AppointmentReferralGUID _
         Or SourceAppointmentInvoiced <> AppointmentInvoiced _
         Or SourceAppointmentGLGUID <> AppointmentGLGUID
+    End Function
+
+    Private Shared Function IsSameRecurrence(a As RecurrenceInfo, b As RecurrenceInfo) As Boolean
+        If a Is Nothing OrElse b Is Nothing Then Return a Is b
+        Return a.ToXml() = b.ToXml()
     End Function
 
     ''' <summary>
@@ -140,6 +145,7 @@ Public Class AppointmentEditPresenter
         ' one row per column with the name in Values(0) and the type name in Values(2). The
         ' second holds the data.
         Dim results As DevExpress.Xpo.DB.SelectedData = uow.ExecuteQueryWithMetadata(String.Format(sSql, ClientGUID.ToString))
+        uow.Dispose()
         For Each row As DevExpress.Xpo.DB.SelectStatementResultRow In results.ResultSet(0).Rows
             ' Properties are added in column order because LoadData maps the values by
             ' position. Enum.Parse throws if a type name is not a DBColumnType member.

@@ -29,7 +29,7 @@ Namespace DevExpress.XtraScheduler
         Public Property WeekDays As WeekDays
 
         ' The text a storage keeps it as (its RecurrenceInfo mapping).
-        Friend Function ToText() As String
+        Public Function ToXml() As String
             Return New System.Xml.Linq.XElement("RecurrenceInfo", New System.Xml.Linq.XAttribute("Type", Type), New System.Xml.Linq.XAttribute("Start", Start),
                 New System.Xml.Linq.XAttribute("End", [End]), New System.Xml.Linq.XAttribute("Periodicity", Periodicity),
                 New System.Xml.Linq.XAttribute("OccurrenceCount", OccurrenceCount), New System.Xml.Linq.XAttribute("WeekDays", CInt(WeekDays))).ToString()
@@ -392,7 +392,7 @@ Namespace DevExpress.XtraScheduler
                     Return
                 End If
                 _recurrence = value
-                _recurrenceText = If(value Is Nothing, Nothing, value.ToText())
+                _recurrenceText = If(value Is Nothing, Nothing, value.ToXml())
                 SetValue("RecurrenceInfo", _recurrenceText)
             End Set
         End Property

@@ -38,11 +38,12 @@ Public Class CalendarManagementPresenter
     ''' matches PractitionerId, Practitioner stays Nothing and the row is still committed.
     ''' </summary>
     Public Sub AddCV(Userid1 As Integer, PractitionerId As Integer)
-        Dim uow1 = New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+        Using uow1 = New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
         Dim conf As New Data.CalendarVisibility(uow1)
         conf.Practitioner = uow1.FindObject(Of Data.Users)(DevExpress.Data.Filtering.CriteriaOperator.Parse("UserID = " & PractitionerId))
         conf.UserID = Userid1
         uow1.CommitChanges()
+        End Using
     End Sub
 
     Public Sub DeleteRecord(RecordID As Guid)

@@ -62,8 +62,6 @@ Public Class ClientChartsPresenter
                         If Convert.ToInt32(theRow(theDC.ColumnName)) = 0 Or theRow(theDC.ColumnName) Is Nothing Then
                             theRow(theDC.ColumnName) = System.DBNull.Value
                         End If
-                    Else
-                        theRow(theDC.ColumnName) = 0
                     End If
                 End If
             Next

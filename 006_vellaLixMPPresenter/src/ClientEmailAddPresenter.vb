@@ -186,7 +186,6 @@ Public Class ClientEmailAddPresenter
 
         ' Required namespaces
         Dim objApp As Microsoft.Office.Interop.Outlook.Application
-        Dim objSel As Microsoft.Office.Interop.Outlook.Selection
         Dim strDetails As String
         strDetails = ""
 
@@ -199,13 +198,13 @@ Public Class ClientEmailAddPresenter
 
         ' CLSID_OutlookApplication = {0006F03A-0000-0000-C000-000000000046}
         objApp = New Microsoft.Office.Interop.Outlook.Application()
-        ' Gets the currently selected objects
-        objSel = objApp.ActiveExplorer.Selection
+        ' Opens the message file passed in by the caller
+        objObject = objApp.Session.OpenSharedItem(msgFile)
 
-        ' Gets all the properties of the selected objects 
+        ' Gets all the properties of the opened item
         ' in the Outlook application
 
-        For Each objObject In objSel
+        For Each objObject In New Object() {objObject}
             ' We will use mailitem as we are doing Email
             objItem = CType(objObject, Microsoft.Office.Interop.Outlook.MailItem)
 

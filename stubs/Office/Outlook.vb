@@ -5,6 +5,14 @@ Namespace Microsoft.Office.Interop.Outlook
 
     Public Class Application
         Public ReadOnly Property ActiveExplorer As New Explorer
+        Public ReadOnly Property Session As New [NameSpace]
+    End Class
+
+    ''' <summary>Outlook's session: with no Outlook here, it opens no message file.</summary>
+    Public Class [NameSpace]
+        Public Function OpenSharedItem(ByVal path As String) As Object
+            Throw New System.Runtime.InteropServices.COMException("Outlook is not installed")
+        End Function
     End Class
 
     ''' <summary>Outlook's main window.</summary>

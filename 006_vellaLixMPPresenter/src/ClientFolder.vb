@@ -80,7 +80,9 @@ Public Class ClientFolder
                                     My.Computer.FileSystem.CopyFile(networkImageFilePath, System.IO.Path.Combine(LocalSaveLocation, "ClientImage"), True)
                                     ' The caller receives its own cloned Image to own and
                                     ' dispose.
-                                    Return CType(Image.FromFile(filePath).Clone, Image)
+                                    Using sourceImage As Image = Image.FromFile(filePath)
+                                        Return CType(sourceImage.Clone, Image)
+                                    End Using
                                 Catch ex As Exception
                                     MessageBox.Show("Error loading image" + ControlChars.NewLine + ex.Message, "vellaLix Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Return CType(My.Resources.anonymous.Clone, Image)
@@ -91,7 +93,9 @@ Public Class ClientFolder
                 End If
             Else
                 Try
-                    Return CType(Image.FromFile(filePath).Clone, Image)
+                    Using sourceImage As Image = Image.FromFile(filePath)
+                        Return CType(sourceImage.Clone, Image)
+                    End Using
                 Catch ex As Exception
                     MessageBox.Show("Error loading image" + ControlChars.NewLine + ex.Message, "vellaLix Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
@@ -147,7 +151,9 @@ Public Class ClientFolder
         End If
 
         Try
-            Return CType(Image.FromFile(imagePath).Clone, Image)
+            Using sourceImage As Image = Image.FromFile(imagePath)
+                Return CType(sourceImage.Clone, Image)
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error loading image" + ControlChars.NewLine + ex.Message, "vellaLix Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return CType(My.Resources.anonymous.Clone, Image)
@@ -163,7 +169,9 @@ Public Class ClientFolder
         Dim ImagePath As String = System.IO.Path.Combine(LocalSaveLocation, strFileName)
         Try
             'delete the local copy of the image
-            My.Computer.FileSystem.DeleteFile(ImagePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+            If My.Computer.FileSystem.FileExists(ImagePath) Then
+                My.Computer.FileSystem.DeleteFile(ImagePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+            End If
 
             If MPLicense.Config.getIsNetworkVersion AndAlso Not IsDBNull(NetworkSaveLocation) AndAlso Not NetworkSaveLocation = String.Empty Then
                 Dim networkFilePath = String.Empty

@@ -188,7 +188,7 @@ Public Class ClientPresenter
 
         _clientDetailsDA.FillByClientGUID(_clientDetails, _clientGUID)
         _view.ClientDataset = _clientDetails
-        _view.Client = IIf(_clientDetails.Client.Rows.Count > 0, _clientDetails.Client(0), Nothing)
+        _view.Client = If(_clientDetails.Client.Rows.Count > 0, _clientDetails.Client(0), Nothing)
         _view.CancellationQty = GetCancellationQty()
         GetTasks()
 
@@ -302,6 +302,7 @@ Line100:
     ' The client appts are sorted from last to first; the appt after the current one is the previous appt
     Private Sub LoadMostRecentAppt()
 
+        If _ClientAppointments_Past Is Nothing Then Exit Sub
         Dim recordQuantity As Integer = _ClientAppointments_Past.Count
 
         ' With only one appointment there is no earlier one, so the previous-consultation view is
@@ -438,8 +439,8 @@ Line100:
     End Function
 
     ''' <summary>
-    ''' The result is 0 only when the history update reports no changed rows and the extended tables
-    ''' commit without error. In every other case it is -1, including any exception.
+    ''' The result is 0 only when the history update and the extended tables commit without
+    ''' error. In every other case it is -1, including any exception.
     ''' </summary>
     Public Function SaveClientHistory() As Integer
 
@@ -454,7 +455,7 @@ Line100:
             GoTo ExitFunctionSaveClientHistory
         End Try
 
-        If ClientHistoryUpdateResult = 0 AndAlso IsWhatUpdateResult = 0 Then theResult = 0 Else theResult = -1
+        If ClientHistoryUpdateResult >= 0 AndAlso IsWhatUpdateResult = 0 Then theResult = 0 Else theResult = -1
 
 ExitFunctionSaveClientHistory:
         Return theResult
@@ -777,7 +778,7 @@ ExitFunctionSaveClientHistory:
             ' The null check comes first because reading a null typed-dataset column throws.
             ' Matching appointments have their referral link cleared.
             If Not appt.IsAppointmentReferralGUIDNull AndAlso appt.AppointmentReferralGUID = ReferralGUID Then
-                appt.AppointmentReferralGUID = Nothing
+                appt.SetAppointmentReferralGUIDNull()
             End If
         Next
         ' The write happens only when at least one link was cleared.

@@ -61,7 +61,7 @@ Public Class ClientReportsPresenter
 
     Public Sub GetReportData()
         Dim cmd As System.Data.IDbCommand = MPLicense.Config.getDBCommand()
-        Dim rdr As System.Data.IDataReader
+        Dim rdr As System.Data.IDataReader = Nothing
         Dim dts As New DataSet
         With cmd
             .CommandType = CommandType.Text
@@ -85,6 +85,7 @@ Public Class ClientReportsPresenter
             End Select
 
             .Connection.Open()
+            Try
             rdr = .ExecuteReader()
             Dim dt As DataTable = Nothing
             ' The table is created from the schema on the first row read, so a query that returns
@@ -113,7 +114,10 @@ Public Class ClientReportsPresenter
             Else
                 _view.reportdata = Nothing
             End If
-            .Connection.Close()
+            Finally
+                If rdr IsNot Nothing Then rdr.Close()
+                .Connection.Close()
+            End Try
         End With
     End Sub
 

@@ -137,7 +137,7 @@ Public Class ClientSearchPresenterNew
         Dim sql As New System.Text.StringBuilder
         sql.Length = 0
         sql.Append("SELECT DISTINCT A.ClientGUID, A.FriendlyClientID, A.LastName, A.FirstName, '' AS PhoneNo, C.ReferralOrderNo, C.ReferralATAPSNo, C.EAPReferralNumber FROM Client A RIGHT OUTER JOIN Referral C ON A.ClientGUID = C.ClientGUID")
-        sql.Append(String.Format(" WHERE (A.[ClientEntryTypeID] = 1) AND ReferralOrderNo LIKE '%{0}%' OR ReferralATAPSNo LIKE '%{0}%' OR EAPReferralNumber LIKE '%{0}%'", Replace(searchText, "'", "''")))
+        sql.Append(String.Format(" WHERE (A.[ClientEntryTypeID] = 1) AND (ReferralOrderNo LIKE '%{0}%' OR ReferralATAPSNo LIKE '%{0}%' OR EAPReferralNumber LIKE '%{0}%')", Replace(searchText, "'", "''")))
         Dim dt As DataTable = dtb.GetDataTable(sql.ToString)
         Return dt
     End Function

@@ -20,9 +20,11 @@ Public Class ClientState
         idb.CommandText = sql
         idb.Connection.Open()
         lastTime = idb.ExecuteScalar
-        idb.Connection.Close()
      Catch ex As Exception
         lastTime = DateTime.MinValue
+     Finally
+        idb.Connection.Close()
+        idb.Dispose()
      End Try
      Return lastTime
   End Function
@@ -40,9 +42,10 @@ Public Class ClientState
         idb.CommandText = sql
         idb.Connection.Open()
         lastTime = idb.ExecuteScalar
-        idb.Connection.Close()
      Catch ex As Exception
         lastTime = DateTime.MinValue
+     Finally
+        idb.Connection.Close()
      End Try
      Return lastTime
   End Function

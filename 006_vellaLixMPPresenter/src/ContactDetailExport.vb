@@ -257,7 +257,11 @@ Public Class ContactDetailExport
                      If String.Compare(dc.ColumnName, "ClientGUID") <> 0 Then
 
                         If String.Compare(PhoneType, "") = 0 Then
-                           drClient.Item(dc.ColumnName) = dr.Item(dc.ColumnName)
+                           If String.Compare(dc.ColumnName, "EmailAddress") = 0 AndAlso Not IsDBNull(drClient.Item(dc.ColumnName)) Then
+                              drClient.Item(dc.ColumnName) = drClient.Item(dc.ColumnName).ToString & "; " & dr.Item(dc.ColumnName).ToString
+                           Else
+                              drClient.Item(dc.ColumnName) = dr.Item(dc.ColumnName)
+                           End If
                         Else
                            drClient.Item(PhoneType & dc.ColumnName) = dr.Item(dc.ColumnName)
                         End If

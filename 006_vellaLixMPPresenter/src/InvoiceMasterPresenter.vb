@@ -77,7 +77,7 @@ Public Class InvoiceMasterPresenter
                            "GeneralLedger.InvoicePrinted, GeneralLedger.InvoiceStatus " & _
                            "FROM (SELECT t.GLGUID, COUNT(InvoiceItemReferencedClientGUID) AS ClientQty FROM (SELECT DISTINCT GLGUID, InvoiceItemReferencedClientGUID FROM InvoicesItems) t GROUP BY t.GLGUID HAVING (COUNT(InvoiceItemReferencedClientGUID) > 0)) b " & _
                            "RIGHT OUTER JOIN GeneralLedger ON b.GLGUID = GeneralLedger.GLGUID " & _
-                           "LEFT OUTER JOIN InvoicesItems ON InvoicesItems.GLGUID = GeneralLedger.GLGUID " & _
+                           "LEFT OUTER JOIN InvoicesItems ON InvoicesItems.GLGUID = GeneralLedger.GLGUID AND InvoicesItems.InvoiceItemReferencedClientGUID IS NOT NULL " & _
                            "WHERE ( b.ClientQty = 1 ) AND GeneralLedger.ClientGUID = '{0}' " & _
                            "ORDER BY GeneralLedger.GLTransactionDateTime DESC", _clientGUID)
     dt = da.GetDataTable(strSQL)

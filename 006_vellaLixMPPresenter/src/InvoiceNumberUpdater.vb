@@ -11,12 +11,13 @@ Public Class InvoiceNumberUpdater
   End Sub
 
   ''' <summary>
-  ''' Asks for the next number and saves it only after the user answers Yes. Empty or non-numeric
-  ''' input exits without a message. LocationID defaults to -1.
+  ''' Asks for the next number and saves it only after the user answers Yes. Empty input, or input
+  ''' that is not a whole number in Integer range, exits without a message. LocationID defaults to -1.
   ''' </summary>
   Public Sub ProcessNewID(ByVal TransactionTypeID As TransactionType, Optional ByVal LocationID As Integer = -1)
 
     Dim strInvoiceNumber As String
+    Dim intInvoiceNumber As Integer
     Dim strTransactionType As String = String.Empty
 
     ' Any other transaction type leaves the label empty in the prompt and the warning.
@@ -30,13 +31,13 @@ Public Class InvoiceNumberUpdater
     strInvoiceNumber = InputBox(String.Format("Enter the next {0} Number", strTransactionType), String.Format("{0} number update", strTransactionType))
     If strInvoiceNumber = String.Empty Then
       Exit Sub
-    ElseIf Not IsNumeric(strInvoiceNumber) Then
+    ElseIf Not Integer.TryParse(strInvoiceNumber, Globalization.NumberStyles.Number, Nothing, intInvoiceNumber) Then
       Exit Sub
     End If
 
     Dim mResult As DialogResult = XtraMessageBox.Show(String.Format("Important! - This process will change the Next {0} Number in your database to {1}." & vbNewLine & "Click 'Yes' to proceed with the change or 'No' to cancel the operation.", strTransactionType, strInvoiceNumber), "Confirm Invoice ID Change", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
     If mResult = DialogResult.Yes Then
-      ProcessNewID(TransactionTypeID, LocationID, CInt(strInvoiceNumber))
+      ProcessNewID(TransactionTypeID, LocationID, intInvoiceNumber)
       Logger.Log("GeneralLedgerNextID", "U", Nothing, String.Format("NextID for LocationID {0} set to {1}", LocationID, strInvoiceNumber))
     End If
   End Sub

@@ -125,9 +125,9 @@ Imports DevExpress.Data.Filtering
             End If
             .ClientGUID = clientGUID
             .MessageBody = MessageBody
-            .SMTPServer = Me._smtpServer
-            .SMTPSendFromName = Me._smtpSendFromName
-            .SMTPSendFromAddress = Me._smtpSendFromAddress
+            If Not String.IsNullOrEmpty(Me._smtpServer) Then .SMTPServer = Me._smtpServer
+            If Not String.IsNullOrEmpty(Me._smtpSendFromName) Then .SMTPSendFromName = Me._smtpSendFromName
+            If Not String.IsNullOrEmpty(Me._smtpSendFromAddress) Then .SMTPSendFromAddress = Me._smtpSendFromAddress
             .AdhocEmailSubjectLine = Me._view.EmailSubject
             Dim Attachments As New List(Of String)
             If Not String.IsNullOrEmpty(_view.FileAttachment) Then
@@ -391,7 +391,7 @@ Imports DevExpress.Data.Filtering
                 With NewPaymentRow
                     If Not _view.Invoice.IsInvoiceGrandTotalNull Then
                         .AmountPaid = _view.Invoice.GLAutoGeneratePaymentAmount
-                        .GeneralLedgerPaymentGST = InvoiceDetails.GeneralLedger(0).InvoiceGSTTotal * (.AmountPaid / InvoiceDetails.GeneralLedger(0).GLAmount)
+                        .GeneralLedgerPaymentGST = If(InvoiceDetails.GeneralLedger(0).GLAmount = 0, 0D, InvoiceDetails.GeneralLedger(0).InvoiceGSTTotal * (.AmountPaid / InvoiceDetails.GeneralLedger(0).GLAmount))
                     Else
                         .AmountPaid = 0
                         .GeneralLedgerPaymentGST = 0
@@ -406,7 +406,7 @@ Imports DevExpress.Data.Filtering
                 With PaymentRow
                     If Not _view.Invoice.IsInvoiceGrandTotalNull Then
                         .AmountPaid = _view.Invoice.GLAutoGeneratePaymentAmount
-                        .GeneralLedgerPaymentGST = InvoiceDetails.GeneralLedger(0).InvoiceGSTTotal * (.AmountPaid / InvoiceDetails.GeneralLedger(0).GLAmount)
+                        .GeneralLedgerPaymentGST = If(InvoiceDetails.GeneralLedger(0).GLAmount = 0, 0D, InvoiceDetails.GeneralLedger(0).InvoiceGSTTotal * (.AmountPaid / InvoiceDetails.GeneralLedger(0).GLAmount))
                     Else
                         .AmountPaid = 0
                         .GeneralLedgerPaymentGST = 0
@@ -421,7 +421,7 @@ Imports DevExpress.Data.Filtering
         GLDA = DataReaderFactory.GetInvoicesDataAdapter
         GLDS = New GeneralLedgerDataSet
         GLDA.FillByGLGUID(GLDS, GLPaymentGUID)
-        If GLDS.GeneralLedger.Rows.Count > 0 Then
+        If GLDS.GeneralLedger.Rows.Count > 0 AndAlso GLPaymentDS.GeneralLedgerPayment.Rows.Count <= 1 Then
             Dim GLRow As GeneralLedgerDataSet.GeneralLedgerRow
             GLRow = GLDS.GeneralLedger.Item(0)
             With GLRow
@@ -512,6 +512,8 @@ Imports DevExpress.Data.Filtering
         ' dataset.
         If Appointment.IsAppointmentItemGUIDNull Then
             DevExpress.XtraEditors.XtraMessageBox.Show("No Consultation Type found for this Appointment. Aborting Invoice creation", "Invoice Creation Issue", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            _invoiceDetails.GeneralLedger.RemoveGeneralLedgerRow(InvoiceRow)
+            ResetNextIDNumberOnDeletion(MPBF.TransactionType.Invoice, _invoiceID)
             Return -1
         End If
         _itemGUID = Appointment.AppointmentItemGUID
@@ -627,7 +629,7 @@ Imports DevExpress.Data.Filtering
                 GetAppointments()
             End If
             If Not System.Guid.Empty.Equals(lAppointmentGUID) AndAlso lAppointmentGUID <> Nothing Then
-                RecordAppointmentGLGUID(lAppointmentGUID, InvoiceGUID)
+                RecordAppointmentGLGUID(lAppointmentGUID, InvoiceRow.GLGUID)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "AddInvoiceItem")
@@ -729,7 +731,7 @@ Imports DevExpress.Data.Filtering
     ''' <summary>
     ''' Order matters: third-party links pointing at this invoice are cleared, then payments are
     ''' removed or credited, then the invoice row is deleted. An invoice that itself links to
-    ''' another invoice is refused. The invoice number is rewound in Finally.
+    ''' another invoice is refused. The invoice number is rewound once the row is deleted.
     ''' </summary>
     Public Function DeleteInvoice(ByVal PromptToRemovePayment As Boolean) As Boolean
         Try
@@ -747,8 +749,8 @@ Imports DevExpress.Data.Filtering
             CheckAndRemoveAnyExistingPaymentRecords(PromptToRemovePayment)
             InvoiceDetails.GeneralLedger(0).Delete()
             Update()
-        Finally
             ResetNextIDNumberOnDeletion(MPBF.TransactionType.Invoice, InvoiceID)
+        Finally
         End Try
         Return True
 
@@ -974,6 +976,7 @@ Imports DevExpress.Data.Filtering
             ProcessOK = cmdAppointmentUpdate.ExecuteNonQuery()
             If UpdateDB Then Update()
         Catch
+        Finally
             cmdAppointmentUpdate.Connection.Close()
         End Try
         Return ProcessOK > 0
@@ -1264,6 +1267,8 @@ Imports DevExpress.Data.Filtering
                 _locationID = _invoiceDetails.GeneralLedger(0).GLLocationID
                 _view.LocationID = _locationID
             End If
+        Else
+            InvoiceRow = Nothing
         End If
         ' Leaves when no invoice row has been set.
         If InvoiceRow Is Nothing Then Exit Sub

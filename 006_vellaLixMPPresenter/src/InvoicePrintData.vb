@@ -95,13 +95,7 @@ Public Class InvoicePrintData
             End If
 
             Dim r As Object
-            ' The referral comes from the first row's appointment only.
-            r = dt.Rows(0).Item("AppointmentReferralGUID")
-            ' With no referral the table is returned without any referral columns. Consumers
-            ' on this path must cope with those columns being absent, not just null.
-            If IsDBNull(r) OrElse System.Guid.Empty.Equals(r) Then
-                Return dt
-            End If
+            ' Each row takes the referral of its own appointment; rows without one keep DBNull.
 
             'this bit is rather naff but will have to do for the moment. to be tidied up to something more elegant soon.
             With dt.Columns
@@ -129,13 +123,17 @@ Public Class InvoicePrintData
 
 
             'now execute sql 2 condition 
+            For Each row As DataRow In dt.Rows
+                r = row.Item("AppointmentReferralGUID")
+                If IsDBNull(r) OrElse System.Guid.Empty.Equals(r) Then
+                    Continue For
+                End If
             Dim dt2 As DataTable = daData.GetDataTable(String.Format(Me.ceSQL2, r.ToString))
 
             ' If the referral row is not found, the added columns stay DBNull.
             If dt2.Rows.Count > 0 Then
-                ' Only the first row receives referral values. Any further item rows keep
-                ' DBNull in these columns.
-                With dt.Rows(0)
+                ' Each row receives the values of its own appointment's referral.
+                With row
                     .Item("ReferralGUID") = dt2.Rows(0).Item("ReferralGUID")
                     .Item("ReferralDate") = dt2.Rows(0).Item("ReferralDate")
                     .Item("ReferralDetails") = dt2.Rows(0).Item("ReferralDetails")
@@ -161,6 +159,7 @@ Public Class InvoicePrintData
                 dt.AcceptChanges()
 
             End If
+            Next
 
             Return dt
         End If

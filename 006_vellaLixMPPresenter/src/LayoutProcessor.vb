@@ -229,7 +229,7 @@ Public Class LayoutProcessor
         Dim dr3 As DataRow = dt.NewRow
         dr3(dcID) = 2
         dr3(dcField) = "Medications Current"
-        dr3(dcFieldName) = "MedicationsAll"
+        dr3(dcFieldName) = "MedicationsCurrent"
         dt.Rows.Add(dr3)
 
         Dim dr4 As DataRow = dt.NewRow

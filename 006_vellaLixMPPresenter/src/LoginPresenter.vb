@@ -16,7 +16,7 @@ Public Class LoginPresenter
     Private Function IsAuthenticated(UserID As Integer, Password As String) As Boolean
 
         Dim Adapter As MPBF.IdpUserPasswordDataReader = MPBF.DataReaderFactory.GetdpUserPasswordDataReader
-        Dim User As IDataReader = Adapter.Open(UserID)
+        Using User As IDataReader = Adapter.Open(UserID)
         User.Read()
 
 
@@ -37,6 +37,7 @@ Public Class LoginPresenter
         Else
             Return False
         End If
+        End Using
 
     End Function
 

@@ -23,11 +23,12 @@ Public Class OptionsAdminAuthorisePresenter
 
   Public Function Authenticate(ByVal userID As Integer, ByVal password As String) As Boolean
     Dim UserPasswordReader As MPBF.IdpUserPasswordDataReader = MPBF.DataReaderFactory.GetdpUserPasswordDataReader
-    Dim DataReader As IDataReader = UserPasswordReader.Open(userID)
+    Using DataReader As IDataReader = UserPasswordReader.Open(userID)
     DataReader.Read()
     ' The typed password is encrypted and compared with the stored value, so Encrypt must give the
     ' same output for the same input. The result of Read is not checked.
     Return (DataReader("UserPassword").ToString = MPLicense.Config.Encrypt(password, True))
+    End Using
 
   End Function
 End Class

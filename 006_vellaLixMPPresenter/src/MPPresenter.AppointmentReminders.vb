@@ -306,7 +306,7 @@ Public Class AppointmentRemindersPresenter
       UpdateAppointmentReminderInfo(ReminderType.SMS)
       Return True
     Else
-      Throw New ApplicationException(String.Format("Error sending Reminder to {0}. Error Message Details follow." & vbCrLf & vbCrLf & msgID, Appointment.ClientFirstLastName))
+      Throw New ApplicationException(String.Format("Error sending Reminder to {0}. Error Message Details follow." & vbCrLf & vbCrLf & "{1}", Appointment.ClientFirstLastName, msgID))
     End If
   End Function
 
@@ -384,6 +384,7 @@ Public Class AppointmentRemindersPresenter
     Dim _messageTemplateF As DevExpress.Data.Filtering.CriteriaOperator
     Dim _messageTemplate As Templates = Nothing
     Dim _tempUow As New UnitOfWork
+    Try
     ' ReminderType values double as ContactTypeID, so EMail looks up type 2 and SMS type 3.
     ' Renumbering the enum changes which templates match.
     _messageTemplateF = CriteriaOperator.Parse(String.Format("ContactTypeID = {0} AND DefaultTemplate = 1", Convert.ToInt32(MessageType)))
@@ -440,6 +441,10 @@ Public Class AppointmentRemindersPresenter
     If MessageType = ReminderType.EMail Then MessageSubject = _messageTemplate.MessageSubjectLine
 
     Return True
+    Finally
+      _tempUow.Dispose()
+      _messagesUoW.Dispose()
+    End Try
   End Function
 
   Public Function CheckSMSResultCode(ByVal SMSMsgID As String) As SMSResultCode

@@ -49,6 +49,9 @@ Public Class MainPresenter
         Try
             _uowNotes.CommitChanges()
         Catch ex As Exception
+            _uowNotes.Dispose()
+            _uowNotes = Nothing
+            MsgBox(String.Format("Error saving notification{0}{1}", vbNewLine, ex.Message))
         End Try
 
 
@@ -74,6 +77,7 @@ Public Class MainPresenter
 
             uow.CommitChanges()
         Catch ex As Exception
+            MsgBox(String.Format("Error saving notifications{0}{1}", vbNewLine, ex.Message))
         End Try
 
 
@@ -95,7 +99,7 @@ Public Class MainPresenter
 
     Public Function ClientExists(ClientGUID As String) As Boolean
 
-        Dim rdr As IDataReader = MPBF.DataReaderFactory.GetClientDataReader.OpenByClientGUID(New Guid(ClientGUID))
+        Using rdr As IDataReader = MPBF.DataReaderFactory.GetClientDataReader.OpenByClientGUID(New Guid(ClientGUID))
         If rdr.Read() Then
 
             Return True
@@ -105,6 +109,7 @@ Public Class MainPresenter
             Return False
 
         End If
+        End Using
 
     End Function
 

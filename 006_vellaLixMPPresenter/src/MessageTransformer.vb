@@ -9,7 +9,7 @@ Public Class MessageTransformer
     Public Function ProcessReminderMessage(ByVal Message As String, ByVal AppointmentGUID As Guid, ByVal UserFullName As String) As String
 
         Dim returnmessage As String = String.Empty
-        Dim uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+        Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
         Dim appt As Data.Appointments = uow.GetObjectByKey(Of Data.Appointments)(AppointmentGUID)
         Dim locationset As MPBF.LocationsDataSet = New MPBF.LocationsDataSet
         Dim locationdataadapter As MPBF.ILocationsDataAdapter = MPBF.DataAdapterFactory.GetLocationsDataAdapter
@@ -80,7 +80,9 @@ Public Class MessageTransformer
                     Dim udaptr As MPBF.IUsersDataAdapter = MPBF.DataAdapterFactory.GetUsersDataAdapter
                     ' Takes the first user row returned for the practitioner ID.
                     udaptr.Fill(uds, appt.PractitionerID)
-                    TemplateVariableResult = uds.Users(0).UserFullName
+                    If uds.Users.Rows.Count > 0 Then
+                        TemplateVariableResult = uds.Users(0).UserFullName
+                    End If
             End Select
             ' Replace matches the placeholder text exactly, case-sensitively, and replaces every
             ' occurrence.
@@ -89,6 +91,7 @@ Public Class MessageTransformer
         Next
 
         Return returnmessage
+        End Using
 
   End Function
 

@@ -76,10 +76,11 @@ Public Class OutstandingBalancePresenter
         Dim dtRemainder As New DataTable
         With cmd
             .Connection.Open()
+            Try
             ' Bands are counted in days back from _baseDate, not in months. For example, 0-30
-            ' covers base minus 30 days up to the base date, and 31-60 covers base minus 60 up
+            ' covers base minus 30 days up to and including the base date, and 31-60 covers base minus 60 up
             ' to base minus 30.
-            .CommandText = String.Format(STR_SQLTAB, Format(DateMinus30, "yyyy-MM-dd"), Format(_baseDate, "yyyy-MM-dd"))
+            .CommandText = String.Format(STR_SQLTAB, Format(DateMinus30, "yyyy-MM-dd"), Format(DateAdd(DateInterval.Day, 1, _baseDate), "yyyy-MM-dd"))
             dtLast30.Load(.ExecuteReader)
 
             .CommandText = String.Format(STR_SQLTAB, Format(DateMinus60, "yyyy-MM-dd"), Format(DateMinus30, "yyyy-MM-dd"))
@@ -91,7 +92,9 @@ Public Class OutstandingBalancePresenter
             ' Everything dated before base minus 90 days.
             .CommandText = String.Format(STR_SQLRemainder, Format(DateMinus90, "yyyy-MM-dd"))
             dtRemainder.Load(.ExecuteReader)
+            Finally
             .Connection.Close()
+            End Try
         End With
         dt.Columns.Add("0_30", Type.GetType("System.Double"))
         dt.Columns.Add("31_60", Type.GetType("System.Double"))
@@ -141,6 +144,7 @@ Public Class OutstandingBalancePresenter
         Dim d As Date
         With cmd
             .Connection.Open()
+            Try
             ' The upper bound is tomorrow, so invoices dated today fall in Current.
             .CommandText = String.Format(STR_SQLTAB, Format(New Date(Today.Year, Today.Month, 1), "yyyy-MM-dd"), Format(DateAdd(DateInterval.Day, 1, Today), "yyyy-MM-dd"))
             dtCurrent.Load(.ExecuteReader)
@@ -164,7 +168,9 @@ Public Class OutstandingBalancePresenter
             .CommandText = String.Format(STR_SQLRemainder, Format(New Date(d.Year, d.Month, 1), "yyyy-MM-dd"))
             dtOver3Ago.Load(.ExecuteReader)
 
+            Finally
             .Connection.Close()
+            End Try
         End With
         dt.Columns.Add("Current", Type.GetType("System.Double"))
         dt.Columns.Add("LastMonth", Type.GetType("System.Double"))

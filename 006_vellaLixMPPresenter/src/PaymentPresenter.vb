@@ -119,11 +119,12 @@ Public Class PaymentPresenter
         'get the preferred payment type for the client and use it when adding a new payment
         Dim cdr As IClientDetailsDataReader = DataReaderFactory.GetClientDetailsDataReader
         Dim dr As IDataReader = cdr.OpenByClientGUID(_view.ClientGUID)
-        If dr.NextResult AndAlso Not dr.IsDBNull(dr.GetOrdinal("PreferredPaymentTypeGUID")) Then
+        If dr.Read AndAlso Not dr.IsDBNull(dr.GetOrdinal("PreferredPaymentTypeGUID")) Then
             Me.PreferredPaymentTypeGUID = dr.Item("PreferredPaymentTypeGUID")
         Else
             Me.PreferredPaymentTypeGUID = Nothing
         End If
+        dr.Close()
 
     End Sub
 
@@ -132,7 +133,7 @@ Public Class PaymentPresenter
     ''' DataRow can no longer be read. The counter check runs after the delete has been saved.
     ''' </summary>
     Public Sub DeletePayment()
-        If _paymentList.GeneralLedger.Count > 0 Then
+        If _paymentList IsNot Nothing AndAlso _paymentList.GeneralLedger.Count > 0 Then
             Dim PaymentID As Integer = _paymentList.GeneralLedger(0).GLID
             _paymentList.GeneralLedger(0).Delete()
             SavePayment()
@@ -149,6 +150,10 @@ Public Class PaymentPresenter
     Private Sub ResetNextIDNumberOnDeletion(ByVal TransactionType As TransactionType, ByVal ID As Integer)
         Dim da As vellaLix.MPBF.IGeneralLedgerDataAdapter1 = DataReaderFactory.GetInvoicesDataAdapter
         Dim NextID As Integer
+        If Not _invoiceNumberingPerLocationLoaded Then
+            _invoiceNumberingPerLocation = da.GetInvoiceNumberingPerLocation()
+            _invoiceNumberingPerLocationLoaded = True
+        End If
         Select Case _invoiceNumberingPerLocation
             Case False
                 NextID = getNextPaymentID(da)

@@ -37,6 +37,7 @@ Public Class PaymentRecord1Presenter
     _userList = UserList
     _paymentTypesList = PaymentTypesList
     _daPayment = DataReaderFactory.GetInvoicesDataAdapter
+    _invoiceNumberingPerLocation = _daPayment.GetInvoiceNumberingPerLocation
     Init()
   End Sub
 
@@ -260,11 +261,12 @@ Public Class PaymentRecord1Presenter
   Private Sub GetPreferredPaymentType()
     Dim daCD As IClientDetailsDataReader = DataReaderFactory.GetClientDetailsDataReader
     Dim dr As IDataReader = daCD.OpenByClientGUID(Me._view.ClientGUID)
-    ' Reads the second result set. PreferredPaymentTypeGUID keeps its previous value when that set
-    ' is missing or the column is null.
-    If dr.NextResult AndAlso Not dr.IsDBNull(dr.GetOrdinal("PreferredPaymentTypeGUID")) Then
+    ' PreferredPaymentTypeGUID keeps its previous value when the client is not found or the column
+    ' is null.
+    If dr.Read AndAlso Not dr.IsDBNull(dr.GetOrdinal("PreferredPaymentTypeGUID")) Then
       Me.PreferredPaymentTypeGUID = CType(dr("PreferredPaymentTypeGUID"), Guid)
     End If
+    dr.Close()
 
   End Sub
   Public Sub DeletePayment()
@@ -448,9 +450,8 @@ Public Class PaymentRecord1Presenter
 
   ReadOnly Property InvoiceNumberingPerLocation() As Boolean
     Get
-      ' This is the only place _invoiceNumberingPerLocation is set. Until this property is read
-      ' the field is False, so GetPaymentID, IncrementNextGLID and ResetNextIDNumberOnDeletion
-      ' number globally with location -1.
+      ' The constructor reads the flag as well, so GetPaymentID, IncrementNextGLID and
+      ' ResetNextIDNumberOnDeletion number per location whenever it is on.
       _invoiceNumberingPerLocation = Me._daPayment.GetInvoiceNumberingPerLocation
       Return _invoiceNumberingPerLocation
     End Get
@@ -566,7 +567,11 @@ Public Class PaymentRecord1Presenter
         For Each invoice As DataRow In invoicesToBePaid.Tables(0).Rows
           If row.GLPaymentForGLGUID = CType(invoice("InvoiceGUID"), Guid) Then
             row.AmountPaid = invoice("PaidAmount")
-            row.GeneralLedgerPaymentGST = invoice("PaidGSTAmount")
+            If IsDBNull(invoice("PaidGSTAmount")) Then
+              row.GeneralLedgerPaymentGST = 0
+            Else
+              row.GeneralLedgerPaymentGST = invoice("PaidGSTAmount")
+            End If
             rowFound = True
             Exit For
           End If

@@ -255,8 +255,11 @@ Public Class PaymentSummaryPresenter
                         ' no transaction, so updates already run stay written if a later one
                         ' fails.
                         cmd.Connection.Open()
-                        cmd.ExecuteNonQuery()
-                        cmd.Connection.Close()
+                        Try
+                            cmd.ExecuteNonQuery()
+                        Finally
+                            cmd.Connection.Close()
+                        End Try
 
                     End If
                 Next
@@ -276,10 +279,12 @@ Public Class PaymentSummaryPresenter
 
             End If
         Catch ex As Exception
-            ' Only this message is shown to the user. Any other exception ends the save
-            ' silently, possibly after some rows were already updated.
+            ' A concurrency error gets its own message. Any other exception is reported with
+            ' its message, possibly after some rows were already updated.
             If ex.Message = "GeneralLedger was modified by another user." Then
                 XtraMessageBox.Show("Payment Records have been altered since this screen was displayed.  Click ""GO"" again to refresh your data.", "Records updated by another user", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                XtraMessageBox.Show("Payment Records could not be saved.  " & ex.Message, "Save failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End Try
 

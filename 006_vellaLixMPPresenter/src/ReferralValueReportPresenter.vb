@@ -58,7 +58,7 @@ Public Class ReferralValueReportPresenter
         str_ReferralValueReport_Medical.Append("       'Medical' AS ReferrerType,")
         str_ReferralValueReport_Medical.Append("       Sum(generalledger.glamount)  AS Income")
         str_ReferralValueReport_Medical.Append(" FROM   client")
-        str_ReferralValueReport_Medical.Append("       INNER JOIN referral")
+        str_ReferralValueReport_Medical.Append("       INNER JOIN (SELECT DISTINCT clientguid, referrerguid FROM referral) AS referral")
         str_ReferralValueReport_Medical.Append("               ON client.clientguid = referral.clientguid")
         str_ReferralValueReport_Medical.Append("       INNER JOIN generalledger")
         str_ReferralValueReport_Medical.Append("               ON client.clientguid = generalledger.clientguid")

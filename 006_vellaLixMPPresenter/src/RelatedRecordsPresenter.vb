@@ -271,7 +271,7 @@ Public Class RelatedRecordsPresenter
         Dim strFault As String = String.Empty
 
         Dim cmdRemote As IDbCommand
-        Dim drObject As IDataReader
+        Dim drObject As IDataReader = Nothing
 
         ' The returned command must already carry a Connection, which is opened below.
         cmdRemote = MPLicense.Config.getDBCommand()
@@ -280,6 +280,7 @@ Public Class RelatedRecordsPresenter
             .CommandText = _strSQL
 
             .Connection.Open()
+            Try
             drObject = .ExecuteReader()
 
             Dim dr As DataRow
@@ -313,10 +314,13 @@ Public Class RelatedRecordsPresenter
             Else
                 _view.RelatedRecords = Nothing
             End If
+            Finally
+            If drObject IsNot Nothing Then drObject.Close()
             ' The connection is closed here only when it is still open.
             If .Connection.State <> ConnectionState.Closed Then
                 .Connection.Close()
             End If
+            End Try
         End With
     End Sub
 #End Region

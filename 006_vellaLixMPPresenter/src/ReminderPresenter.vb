@@ -311,7 +311,7 @@ Public Class ReminderPresenter
             Me.UpdateAppointmentReminderInfo(ReminderType.SMS)
             Return True ' Reminder successfully Sent
         Else
-            Throw New ApplicationException(String.Format("Error sending Reminder to {0}. Error Message Details follow." & vbCrLf & vbCrLf & MSGHash, Me._view.SelectedRow("ClientFirstLastName")))
+            Throw New ApplicationException(String.Format("Error sending Reminder to {0}. Error Message Details follow." & vbCrLf & vbCrLf & "{1}", Me._view.SelectedRow("ClientFirstLastName"), MSGHash))
         End If
     End Function
     Public Function SendAppointmentEmail(ByVal LANNEVEL As QuadaLia) As Boolean
@@ -391,6 +391,7 @@ Public Class ReminderPresenter
         Dim _userDefault As Data.Users = _uowUsers.GetObjectByKey(Of Data.Users)(Me.PractitionerID)
         Dim _currentTemplate As Data.Templates = Nothing
         Dim uow_settings As New UnitOfWork(XpoDefault.DataLayer)
+        Try
 
         Dim _criteria1 As CriteriaOperator = CriteriaOperator.Parse(String.Format("ContactTypeID = {0} AND DefaultTemplate = 1", CInt(MessageType)))
         Select Case MessageType
@@ -432,6 +433,10 @@ Public Class ReminderPresenter
             Me.MessageSubject = _currentTemplate.MessageSubjectLine
         End If
         Return True
+        Finally
+            _uowUsers.Dispose()
+            uow_settings.Dispose()
+        End Try
     End Function
 
     Public Function CheckSMSResultCode(ByVal SMSMsgID As String) As SMSResultCode

@@ -82,9 +82,9 @@ Public Class SMSInfoSMSGlobal
     Private Function RequestForResponse(ByVal url As Uri) As String
         Dim request As WebRequest = WebRequest.Create(url)
         Try
-            Dim response As WebResponse = request.GetResponse()
+            Using response As WebResponse = request.GetResponse()
             request = Nothing
-            Dim sResponse As New StreamReader(response.GetResponseStream)
+            Using sResponse As New StreamReader(response.GetResponseStream)
             Dim tmpStr As String = sResponse.ReadLine()
             ' Closed once read, or the connection stays taken and later requests wait for it.
             response.Close()
@@ -112,6 +112,8 @@ Public Class SMSInfoSMSGlobal
             End If
 
             Return tmpStr
+            End Using
+            End Using
 
         Catch ex As Exception
             request = Nothing

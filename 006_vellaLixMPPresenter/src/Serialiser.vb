@@ -3,18 +3,18 @@ Imports System.IO
 Public Class Serialiser
 
     Public Sub SerializeObject(ByVal filename As String, objectToSerialize As QuadaLia)
-        Dim stream As Stream = File.Open(filename, FileMode.Create)
-        Dim bFormatter As New BinaryFormatter()
-        bFormatter.Serialize(stream, objectToSerialize)
-        stream.Close()
+        Using stream As Stream = File.Open(filename, FileMode.Create)
+            Dim bFormatter As New BinaryFormatter()
+            bFormatter.Serialize(stream, objectToSerialize)
+        End Using
     End Sub
 
     Public Function DeSerializeObject(ByVal filename As String) As QuadaLia
         Dim objectToSerialize As QuadaLia
-        Dim stream As Stream = File.Open(filename, FileMode.Open)
-        Dim bFormatter As New BinaryFormatter()
-        objectToSerialize = CType(bFormatter.Deserialize(stream), QuadaLia)
-        stream.Close()
+        Using stream As Stream = File.Open(filename, FileMode.Open)
+            Dim bFormatter As New BinaryFormatter()
+            objectToSerialize = CType(bFormatter.Deserialize(stream), QuadaLia)
+        End Using
         Return objectToSerialize
     End Function
 

@@ -89,7 +89,7 @@ Public Class TemplatePresenter
         If _view.Template.DefaultTemplate() Then
 
             For Each dr In _templateList.Templates
-                If (dr IsNot _view.Template) AndAlso (dr.ContactTypeID = _view.Template.ContactTypeID) Then
+                If (dr.RowState <> System.Data.DataRowState.Deleted) AndAlso (dr IsNot _view.Template) AndAlso (dr.ContactTypeID = _view.Template.ContactTypeID) Then
                     dr.DefaultTemplate() = False
                 End If
             Next

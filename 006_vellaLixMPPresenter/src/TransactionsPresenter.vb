@@ -449,6 +449,7 @@ Imports MPLicense
             .CommandType = CommandType.Text
             .CommandText = String.Format(sqlString, _view.FromDate, _view.ToDate)
             .Connection.Open()
+            Try
             Dim reader As IDataReader = .ExecuteReader(CommandBehavior.CloseConnection)
             Dim ds As New DataSet
 
@@ -531,7 +532,7 @@ Imports MPLicense
                                 drInvoicesRow("ClientQtyOnInvoice") = 1
                             Else
                                 If Not Object.Equals(drInvoicesRow("Client"), drGLRef("InvoiceItemReferencedClientGUID")) Then
-                                    drInvoicesRow("Client") = "*Multiple*"
+                                    drInvoicesRow("Client") = System.DBNull.Value
                                     drInvoicesRow("ClientQtyOnInvoice") = CInt(drInvoicesRow("ClientQtyOnInvoice")) + 1
                                 End If
                             End If
@@ -541,9 +542,11 @@ Imports MPLicense
 
             End If
 
+            Finally
             If .Connection.State <> ConnectionState.Closed Then
                 .Connection.Close()
             End If
+            End Try
         End With
         dbCommand = Nothing
 

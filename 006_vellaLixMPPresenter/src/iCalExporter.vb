@@ -69,7 +69,7 @@ Public Class iCalExporter
 
     Public Function GetPractitionerFileName(ByVal i As Integer) As String
 
-        Dim uow As New UnitOfWork(XpoDefault.DataLayer)
+        Using uow As New UnitOfWork(XpoDefault.DataLayer)
 
         Dim usr As Users = uow.GetObjectByKey(Of Users)(i)
 
@@ -81,6 +81,7 @@ Public Class iCalExporter
         End If
 
         Return usr.iCalID.ToString
+        End Using
 
     End Function
 

@@ -80,13 +80,14 @@ Public Class toDataTable(Of T As {Class, New})
                 Dim TypeOfItem As Type = item.GetType
                 Dim tableInfo As PropertyInfo() = TypeOfItem.GetProperties
                 Dim vals As Object()
-                ReDim vals(TypeOfItem.GetProperties.Length - 1)
+                ReDim vals(TypeOfItem.GetProperties.Length)
 
+                vals(0) = PractitionerID
                 ' In the placeholder row, string properties read "No results found". Other
                 ' properties get a new instance of their type, such as 0 for Integer.
-                For c As Integer = 0 To vals.Length - 1
+                For c As Integer = 1 To vals.Length - 1
                     Dim PropType As Type
-                    PropType = tableInfo(c).PropertyType
+                    PropType = tableInfo(c - 1).PropertyType
                     If PropType Is GetType(String) Then
                         vals(c) = "No results found"
                     Else

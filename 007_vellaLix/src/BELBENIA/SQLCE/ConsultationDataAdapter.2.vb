@@ -53,8 +53,8 @@ Partial Public Class ConsultationDataAdapter
         Dim r As Integer = 0
         If (Me.RcdFound25 <> 0) Then
             Me.ScanLoadConsultation()
-            ' A maxRows of zero or less never equals r after its first increment, so every
-            ' remaining record is loaded. Example: startRow 2, maxRows 3 loads the third to fifth
+            ' A negative maxRows never equals r, so every remaining record is loaded, and a
+            ' maxRows of 0 loads none. Example: startRow 2, maxRows 3 loads the third to fifth
             ' records.
             While (Me.RcdFound25 <> 0 AndAlso r <> maxRows)
                 r = (r + 1)

@@ -175,7 +175,10 @@ Namespace MPBF.SQLCE
             Dim orderAttributesString As String = ""
             Dim orderByString As String = ""
 
-            ' ListOrder must not be Nothing. An empty list produces no ORDER BY.
+            ' Nothing or an empty list produces no ORDER BY.
+            If ListOrder Is Nothing Then
+                Return orderAttributesString
+            End If
             If ListOrder.Count > 0 Then
                 orderByString = " ORDER BY "
             End If

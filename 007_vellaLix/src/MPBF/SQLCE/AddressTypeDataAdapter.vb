@@ -181,16 +181,16 @@ IAddressTypeDataAdapter
         Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean Implements IAddressTypeDataAdapter.FillByAddressTypeGUID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressTypeSet = dataSet
-            ' This row is never added as it stands. It only carries the key that
-            ' ScanByAddressTypeGUID binds, and is then overwritten with the stored values and
-            ' added by LoadDataAddresstype.
-            Me.rowAddressType = Me.AddressTypeSet.AddressType.NewAddressTypeRow()
-
-            Me.rowAddressType.AddressTypeGUID = addressTypeGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressTypeSet = dataSet
+                ' This row is never added as it stands. It only carries the key that
+                ' ScanByAddressTypeGUID binds, and is then overwritten with the stored values and
+                ' added by LoadDataAddresstype.
+                Me.rowAddressType = Me.AddressTypeSet.AddressType.NewAddressTypeRow()
+
+                Me.rowAddressType.AddressTypeGUID = addressTypeGUID
                 LoadByAddressTypeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -232,10 +232,10 @@ IAddressTypeDataAdapter
         Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressTypeDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressTypeSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressTypeSet = dataSet
                 LoadChildAddresstype(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -160,6 +160,10 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, vellaLix.MPBF.IPractitionerTypesDataAdapter.Fill
 
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
+
             PractitionerTypesSet = TryCast(dataSet, PractitionerTypesDataSet)
 
             If (Not (PractitionerTypesSet Is Nothing)) Then
@@ -242,9 +246,11 @@ Namespace MPBF.SQL
 
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, vellaLix.MPBF.IPractitionerTypesDataAdapter.Update
 
+            Dim typedSet As PractitionerTypesDataSet = dataSet
+
             InitializeMembers()
 
-            PractitionerTypesSet = dataSet
+            PractitionerTypesSet = typedSet
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If (Not (PractitionerTypesSet Is Nothing)) Then

@@ -517,11 +517,12 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IProviderDetailsDataAdapter.Update
-            InitializeMembers()
-
             ' DirectCast throws for any dataset that is not a ProviderDetailsDataSet. Only Nothing
             ' reaches the ArgumentException below.
-            ProviderDetailsSet = (DirectCast(dataSet, ProviderDetailsDataSet))
+            Dim typedSet As ProviderDetailsDataSet = DirectCast(dataSet, ProviderDetailsDataSet)
+            InitializeMembers()
+
+            ProviderDetailsSet = typedSet
 
             'BEGIN ASSIGN 'DEFAULT_CONNECTION'
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -507,6 +507,8 @@ Namespace MPBF.SQL
             Me.ReferralSet = TryCast(dataSet, ReferralDataSet)
             If Not Me.ReferralSet Is Nothing Then
                 Return Me.Fill(Me.ReferralSet)
+            ElseIf dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
             Else
                 Me.ReferralSet = New ReferralDataSet
                 Me.Fill(Me.ReferralSet)

@@ -512,6 +512,8 @@ Namespace MPBF.SQL
                 ' narrowed to Integer. The new key is written back into the row so the caller sees
                 ' the ServeSizeID assigned by the database.
                 rowServeSize.ServeSizeID = CInt(serveSizeDataReaderInsert1.GetDecimal(0))
+            End If
+            If serveSizeDataReaderInsert1 IsNot Nothing Then
                 serveSizeDataReaderInsert1.Close()
             End If
 
@@ -520,6 +522,9 @@ Namespace MPBF.SQL
             ' ForeignKeyNotFoundException otherwise.
             If cmServeSizeInsert1.ForeignKeyError Then
                 CheckIntegrityErrorsServesize()
+            End If
+            If cmServeSizeInsert1.DupKey Then
+                Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
             End If
             ' ServeSizeUpdated fires after the INSERT while the transaction is still open, so a
             ' later failure can still roll the insert back.

@@ -548,9 +548,10 @@ Namespace MPBF.SQL
 		Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, ISnippetsDataAdapter.Update
 
 
+			Dim typedSet As SnippetsDataSet = CType(dataSet, SnippetsDataSet)
 			InitializeMembers()
 
-			SnippetsSet = CType(dataSet, SnippetsDataSet)
+			SnippetsSet = typedSet
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 			If Not (SnippetsSet Is Nothing) Then

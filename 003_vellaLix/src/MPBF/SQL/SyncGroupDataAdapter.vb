@@ -283,8 +283,9 @@ Public Class SyncGroupDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements ISyncGroupDataAdapter.Update, IDataAdapter.Update
 
+        Dim typedSet As SyncGroupDataSet = CType(dataSet, SyncGroupDataSet)
         Me.InitializeMembers()
-        SyncGroupSet = CType(dataSet, SyncGroupDataSet)
+        SyncGroupSet = typedSet
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If (Not SyncGroupSet Is Nothing) Then

@@ -540,10 +540,15 @@ Namespace MPBF.SQL
                 ' SCOPE_IDENTITY is numeric, so the reader returns it as a Decimal. The new key is
                 ' written into the row, so the Updated event and the dataset both see it.
                 Me.rowSyncTable.SyncTableID = Convert.ToInt32(ds.GetDecimal(0))
+            End If
+            If ds IsNot Nothing Then
                 ds.Close()
             End If
             If cm.ForeignKeyError Then
                 CheckIntegrityErrorsSynctable()
+            End If
+            If cm.DupKey Then
+                Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
             End If
             OnSyncTableUpdated(New SyncTableEventArgs(Me.rowSyncTable, StatementType.Insert))
             EndLevelSynctable()

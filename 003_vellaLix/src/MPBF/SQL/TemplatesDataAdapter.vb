@@ -585,19 +585,23 @@ Namespace MPBF.SQL
       ' Execute INSERT
       Dim reader As IDataReader = cmd.FetchData()
 
-      ' The reader is read and closed only when the insert reported neither a foreign key nor a
-      ' duplicate key error.
+      ' The reader is read only when the insert reported neither a foreign key nor a duplicate
+      ' key error; either error then ends the insert in an exception.
       If Not cmd.ForeignKeyError AndAlso Not cmd.DupKey Then
         ' SCOPE_IDENTITY() returns a numeric(38,0) value, so it is read as Decimal and narrowed to
         ' Int32. The new key is written back into the row before AcceptChanges, so the dataset row
         ' matches the database.
         rowTemplates.TemplateID = Convert.ToInt32(reader.GetDecimal(0))
-
+      End If
+      If reader IsNot Nothing Then
         reader.Close()
       End If
 
       If cmd.ForeignKeyError Then
         CheckIntegrityErrorsTemplates()
+      End If
+      If cmd.DupKey Then
+        Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
       End If
 
       ' TemplatesUpdated is raised only after the statement has run. TemplatesUpdating was raised

@@ -1206,9 +1206,16 @@ Public Class UsersDataAdapter
 
             End If
 
-            ' Ordinals 26 to 30 (the two external passwords, the two template IDs and
-            ' AccessLevelID) are not compared. A concurrent change to only those columns passes
-            ' this check.
+            If Me._Condition OrElse
+                Not StringUtil.ObjectStringEquals(Me.m__UserReferralNetAccountPasswordOriginal, dsDefault.Db.GetString(rdrOCUsers, 26)) OrElse
+                Not StringUtil.ObjectStringEquals(Me.m__UserArgusPasswordOriginal, dsDefault.Db.GetString(rdrOCUsers, 27)) OrElse
+                Not Me.m__UserSMSTemplateOriginal.Equals(dsDefault.Db.GetInt32(rdrOCUsers, 28)) OrElse
+                Not Me.m__UserEmailTemplateOriginal.Equals(dsDefault.Db.GetInt32(rdrOCUsers, 29)) OrElse
+                Not Me.m__AccessLevelIDOriginal.Equals(dsDefault.Db.GetInt32(rdrOCUsers, 30)) Then
+                Me._Condition = True
+
+            End If
+
             If Me._Condition OrElse Not Me.m__UserTitleGUIDOriginal.Equals(dsDefault.Db.GetGuid(rdrOCUsers, 31)) Then
                 rdrOCUsers.Close()
                 Throw (New UsersDataChangedException(String.Format(CultureInfo.InvariantCulture, resourceManager.GetString("waschg"), resourceManagerTables.GetString("Users"))))

@@ -142,6 +142,9 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
             If Not (dpAccountItemsSet Is Nothing) Then
                 Return Me.Fill(dpAccountItemsSet)
@@ -168,6 +171,9 @@ Namespace MPBF.SQL
 
         Public Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
 
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
             If Not (dpAccountItemsSet Is Nothing) Then
                 Return Me.FillPage(dpAccountItemsSet, startRow, maxRows)
@@ -241,8 +247,8 @@ Namespace MPBF.SQL
 
         Private Function GetInternalRecordCount() As Integer
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Dim sFilter As String = " WHERE T1.[IsSaleable] = 1"
-            scmdbuf = "SELECT COUNT(*) FROM ([Items] T1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = T1.[AccountGUID])" + _
+            Dim sFilter As String = " WHERE " + filterString + "  TM1.[IsSaleable] = 1"
+            scmdbuf = "SELECT COUNT(*) FROM ([Items] TM1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = TM1.[AccountGUID])" + _
                       sFilter + "  "
             Me.cmItemsSelect1 = Me.connDefault.GetCommand(scmdbuf, False)
             Me.cmItemsSelect1.ErrorMask = Me.cmItemsSelect1.ErrorMask Or ErrorMask.DS_CMD_TOLERATE_ERR_CANNOT_MAP_DBNULL_TO_TARGET

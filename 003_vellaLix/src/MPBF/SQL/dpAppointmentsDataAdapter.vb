@@ -314,8 +314,8 @@ Public Class dpAppointmentsDataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts rows for the date range and TypeID test only. It does not call Initialize, so it uses
-    ''' whatever Transaction is set at the time.
+    ''' Counts rows for the Filter and the date range and TypeID test. It does not call Initialize,
+    ''' so it uses whatever Transaction is set at the time.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpAppointmentsDataAdapter.GetRecordCount
 
@@ -332,14 +332,14 @@ Public Class dpAppointmentsDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        ' This WHERE has only the date and TypeID test; the Filter text is not part of it.
-        Dim whereString As String = String.Concat(" WHERE ", _
-            "( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1")
+        ' This WHERE is the fill query's: the Filter text, then the date and TypeID test.
+        Dim whereString As String = String.Concat(" WHERE ", filterString, _
+            "  (( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1)")
 
-        ' Uses the same joins as the fill query so the count covers the same rows. The INNER JOINs
-        ' drop appointments with no matching Users or Client row; the LEFT JOIN keeps appointments
-        ' with no item. The aliases are T1 to T4, so orderString (TM1) is not appended here.
-        scmdbuf = "SELECT COUNT(*) FROM ((([Appointments] T1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Users] T3 ON T3.[UserID] = T1.[PractitionerID]) INNER JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" + whereString + "  "
+        ' Uses the same joins and aliases as the fill query so the count covers the same rows. The
+        ' INNER JOINs drop appointments with no matching Users or Client row; the LEFT JOIN keeps
+        ' appointments with no item. orderString is not appended here.
+        scmdbuf = "SELECT COUNT(*) FROM ((([Appointments] TM1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = TM1.[AppointmentItemGUID]) INNER JOIN [Users] T3 ON T3.[UserID] = TM1.[PractitionerID]) INNER JOIN [Client] T4 ON T4.[ClientGUID] = TM1.[ClientGUID])" + whereString + "  "
         cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
 
         ' Parameters are added only when the command has none, so they are not duplicated if
@@ -582,10 +582,11 @@ Public Class dpAppointmentsDataAdapter
 
     Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
-        ' AND binds tighter than OR, so the parentheses keep the date range as one test. Rows with
-        ' TypeID = 1 are included whatever their date. The range is inclusive at both ends.
+        ' The outer parentheses keep the date test and the TypeID test as one, so the Filter and the
+        ' paging test apply to both. Rows with TypeID = 1 are included whatever their date. The
+        ' range is inclusive at both ends.
         m_WhereString = String.Concat(" WHERE ", filterString, _
-            "  ( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1")
+            "  (( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1)")
 
         ' A negative maxRows (Fill passes -1) loads every matching row. maxRows 0 with startRow 0
         ' yields TOP 0 and no rows.
@@ -695,6 +696,8 @@ Public Class dpAppointmentsDataAdapter
             ' A preferred name is shown only when all three parts are non-null and the preferred
             ' name is non-empty. With FirstName "A", PreferredName "B" and LastName "C" this gives
             ' "A (B) C"; without a preferred name it gives "A C".
+            m_ClientFirstLastName = ""
+            m_PractitionerFullName = ""
             If Not (m__FirstNameIsNull) AndAlso Not (m__LastNameIsNull) AndAlso Not (m__PreferredNameIsNull) AndAlso Not (String.IsNullOrEmpty(m_PreferredName)) Then
                 m_ClientFirstLastName = String.Format("{0} ({1}) {2}", m_FirstName, m_PreferredName, m_LastName)
             ElseIf Not (m__FirstNameIsNull) AndAlso Not (m__LastNameIsNull) Then

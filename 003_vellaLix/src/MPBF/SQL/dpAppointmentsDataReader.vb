@@ -187,7 +187,7 @@ Public Class dpAppointmentsDataReader
 		' Rows of TypeID 1 come back whatever their date, and both date bounds are inclusive.
 		' filterString stays empty until Filter is set, which leaves only the date range and the
 		' type 1 clause.
-		m_WhereString = " WHERE " & filterString & "  ( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1"
+		m_WhereString = " WHERE " & filterString & "  (( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1)"
 
 		scmdbuf = "SELECT TM1.[AppointmentGUID]" & _
 		", TM1.[ClientGUID]" & _

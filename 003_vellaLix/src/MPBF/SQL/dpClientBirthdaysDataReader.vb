@@ -129,15 +129,17 @@ Namespace MPBF.SQL
           sWhereString = sWhereString & " (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DAY(TM1.[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & "))"
         End If
       End If
-      ' Month span: AND binds tighter than OR, so this matches start-month days from startDay
-      ' onward, or later-month days up to endDay. For June 14 to July 2 that is June 14..31 or
-      ' July 1..2.
-      If startMonth < endMonth Then
+      ' Month span: matches start-month days from startDay onward, months strictly between, or
+      ' end-month days up to endDay. For June 14 to July 2 that is June 14..31 or July 1..2; a
+      ' range past year end (December to January) wraps around.
+      If startMonth <> endMonth Then
         'if orders between june 14 and july 2
+        Dim monthJoin As String = " and "
+        If startMonth > endMonth Then monthJoin = " or "
         If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
-          sWhereString = sWhereString & " and (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
+          sWhereString = sWhereString & " and (TM1.[Deceased] = 0 and ( ( MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DAY(TM1.[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & monthJoin & "MONTH(TM1.[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
         Else
-          sWhereString = sWhereString & " (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
+          sWhereString = sWhereString & " (TM1.[Deceased] = 0 and ( ( MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DAY(TM1.[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & monthJoin & "MONTH(TM1.[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
         End If
       End If
       ' With no WHERE, every client row is returned, including deceased ones.

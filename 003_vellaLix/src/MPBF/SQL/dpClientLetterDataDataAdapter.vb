@@ -401,17 +401,17 @@ Namespace MPBF.SQL
         End Function
         ''' <summary>
         ''' Counts with the same LEFT JOINs as the client query. LEFT JOINs keep every Client row,
-        ''' so the count is the number of Client rows with this ClientGUID. Filter is not applied
-        ''' here.
+        ''' so the count is the number of Client rows with this ClientGUID that pass the Filter, as
+        ''' in the client query.
         ''' </summary>
         Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim WhereString As String = " WHERE T1.[ClientGUID] = @ClientGUID"
+            Dim WhereString As String = " WHERE " & filterString & "  TM1.[ClientGUID] = @ClientGUID"
 
             scmdbuf = "SELECT COUNT("
-            scmdbuf = scmdbuf & "*) FROM (((([Client] T1 LEFT JOIN [PaymentTypes] T2 ON T2.[PaymentTypeGUID] = T1.[PreferredPaymentTypeGUID]) LEFT JOIN [Titles] T3 ON T3.[TitleGUID] = T1.[ClientTitleGUID]) LEFT JOIN [HealthFund] T4 ON T4.[HealthFundGUID] = T1.[HealthFundGUID]) LEFT JOIN [Occupations] T5 ON T5.[OccupationGUID] = T1.[OccupationGUID])" & WhereString & "  "
+            scmdbuf = scmdbuf & "*) FROM (((([Client] TM1 LEFT JOIN [PaymentTypes] T2 ON T2.[PaymentTypeGUID] = TM1.[PreferredPaymentTypeGUID]) LEFT JOIN [Titles] T3 ON T3.[TitleGUID] = TM1.[ClientTitleGUID]) LEFT JOIN [HealthFund] T4 ON T4.[HealthFundGUID] = TM1.[HealthFundGUID]) LEFT JOIN [Occupations] T5 ON T5.[OccupationGUID] = TM1.[OccupationGUID])" & WhereString & "  "
             cmClientSelect1 = connDefault.GetCommand(scmdbuf, False)
 
             ' The parameter is added only when the command has none, so a command with parameters

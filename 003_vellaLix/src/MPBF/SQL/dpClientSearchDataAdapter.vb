@@ -306,7 +306,7 @@ Public Class dpClientSearchDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As dpClientSearchDataSet) As Integer Implements IdpClientSearchDataAdapter.Fill
         If Not fillDataParameters Is Nothing Then
-            Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New System.Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString())
+            Fill(dataSet, System.Convert.ToString(fillDataParameters(0).Value), System.Convert.ToString(fillDataParameters(1).Value), System.Convert.ToString(fillDataParameters(2).Value), System.Convert.ToString(fillDataParameters(3).Value), GetParameterGuid(fillDataParameters(4).Value), System.Convert.ToString(fillDataParameters(5).Value))
         Else
             Throw New ArgumentException
         End If
@@ -315,7 +315,7 @@ Public Class dpClientSearchDataAdapter
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
         If Not fillDataParameters Is Nothing Then
-            FillPage(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New System.Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString(), startRow, maxRows)
+            FillPage(dataSet, System.Convert.ToString(fillDataParameters(0).Value), System.Convert.ToString(fillDataParameters(1).Value), System.Convert.ToString(fillDataParameters(2).Value), System.Convert.ToString(fillDataParameters(3).Value), GetParameterGuid(fillDataParameters(4).Value), System.Convert.ToString(fillDataParameters(5).Value), startRow, maxRows)
         Else
             Throw New ArgumentException
         End If
@@ -404,6 +404,8 @@ Public Class dpClientSearchDataAdapter
             ' Initialize derived members.
             If Not m__FirstNameIsNull AndAlso Not m__LastNameIsNull Then
                 m_ClientFirstLastName = m_FirstName & " " & m_LastName
+            Else
+                m_ClientFirstLastName = ""
             End If
 
             ' Create dataset row.
@@ -454,6 +456,13 @@ Public Class dpClientSearchDataAdapter
     Protected Sub Cleanup()
         dsDefault.Dispose()
     End Sub
+
+    Private Shared Function GetParameterGuid(ByVal value As Object) As System.Guid
+        If value Is Nothing Then
+            Return System.Guid.Empty
+        End If
+        Return New System.Guid(value.ToString())
+    End Function
 
     Private Sub AddRowPhone()
         dpClientSearchSet.Phone.AddPhoneRow(rowPhone)

@@ -212,9 +212,9 @@ Public Class dpConsultationItemsDataAdapter
     Private Function GetInternalRecordCount() As Integer
         ' Description: Returns the total number of records in the Items table
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ' The count applies only the fixed consultation and saleable conditions, not Filter.
-        Dim whereString As String = " WHERE T1.[IsConsultationType] = 1 and T1.[IsSaleable] = 1"
-        scmdbuf = "SELECT COUNT(*) FROM ([Items] T1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = T1.[AccountGUID])" & whereString & "  "
+        ' The count applies Filter and the fixed consultation and saleable conditions, as Fill does.
+        Dim whereString As String = " WHERE " & filterString & "  TM1.[IsConsultationType] = 1 and TM1.[IsSaleable] = 1"
+        scmdbuf = "SELECT COUNT(*) FROM ([Items] TM1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = TM1.[AccountGUID])" & whereString & "  "
         cmItemsSelect1 = connDefault.GetCommand(scmdbuf, False)
         ' Masks the no-rows error so that an empty result does not raise.
         cmItemsSelect1.ErrorMask = cmItemsSelect1.ErrorMask Or Deklarit.Data.ErrorMask.NoRowsError

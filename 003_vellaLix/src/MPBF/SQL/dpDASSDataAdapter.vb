@@ -431,8 +431,8 @@ Public Class dpDASSDataAdapter
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         Dim sWhere As String
-        sWhere = " WHERE T2.[ClientGUID] = @ClientGUID"
-        scmdbuf = "SELECT COUNT(*) FROM ([Consultation] T1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" + sWhere & "  "
+        sWhere = " WHERE " + filterString + "  T2.[ClientGUID] = @ClientGUID"
+        scmdbuf = "SELECT COUNT(*) FROM ([Consultation] TM1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = TM1.[AppointmentGUID])" + sWhere & "  "
         cmConsultationSelect1 = connDefault.GetCommand(scmdbuf, False)
         If (cmConsultationSelect1.IDbCommand.Parameters.Count = 0) Then
             cmConsultationSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))

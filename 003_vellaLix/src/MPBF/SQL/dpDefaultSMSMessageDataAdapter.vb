@@ -243,9 +243,9 @@ Public Class dpDefaultSMSMessageDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        Dim whereStringDefaultSMSMessage_1 As String = " WHERE ([ContactTypeID] = 3) AND ([DefaultTemplate] = 1)"
+        Dim whereStringDefaultSMSMessage_1 As String = " WHERE " & filterString & "  (TM1.[ContactTypeID] = 3) AND (TM1.[DefaultTemplate] = 1)"
 
-        scmdbuf = "SELECT COUNT(*) FROM [Templates]" & whereStringDefaultSMSMessage_1 & "  "
+        scmdbuf = "SELECT COUNT(*) FROM [Templates] TM1" & whereStringDefaultSMSMessage_1 & "  "
         cmTemplatesSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmTemplatesSelect1.ErrorMask = cmTemplatesSelect1.ErrorMask Or CType(1, Deklarit.Data.ErrorMask)
 

@@ -432,6 +432,9 @@ Public Class dpGLSearchDataAdapter
     ''' </remarks>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpGLSearchDataAdapter.Fill
         ' A DataSet of any other type is filled through a new dpGLSearchDataSet and merged.
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
         If (Not dpGLSearchSet Is Nothing) Then
             Return Fill(dpGLSearchSet)
@@ -622,13 +625,17 @@ Public Class dpGLSearchDataAdapter
             ' Set result variables
             m_FirstName = dsDefault.Db.GetString(GeneralLedgerSelect2, 2, m__FirstNameIsNull).TrimEnd(" ")
             m_LastName = dsDefault.Db.GetString(GeneralLedgerSelect2, 3, m__LastNameIsNull).TrimEnd(" ")
-            ' The combined names take the forms "Last, First" and "First Last", and are built only
-            ' when both parts are non-null.
+            ' The combined names take the forms "Last, First" and "First Last" when both parts are
+            ' non-null, and are empty otherwise.
             If (Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull) Then
                 m_ClientLastFirstName = m_LastName & ", " & m_FirstName
+            Else
+                m_ClientLastFirstName = ""
             End If
             If (Not m__FirstNameIsNull AndAlso Not m__LastNameIsNull) Then
                 m_ClientFirstLastName = m_FirstName & " " & m_LastName
+            Else
+                m_ClientFirstLastName = ""
             End If
 
 

@@ -348,10 +348,10 @@ Public Class dpNotesDataAdapter
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		' The count uses the base condition from executePrivate without filterString, so a Filter
-		' does not change the count used for paging.
-		Dim p_WhereString As String = " WHERE ( ( [UserID] = @UserID or [IsPublic] = 1) and [NoteDate] = @NoteDate) or ( [SendToUserID] = @SendToUserID and [SendAsPopup] = 1)"
-		scmdbuf = "SELECT COUNT(*) FROM [Notes]" & p_WhereString & "  "
+		' The count uses the condition from executePrivate, filterString included, so it matches
+		' the rows a fill loads.
+		Dim p_WhereString As String = " WHERE " & filterString & "  ( ( ( TM1.[UserID] = @UserID or TM1.[IsPublic] = 1) and TM1.[NoteDate] = @NoteDate) or ( TM1.[SendToUserID] = @SendToUserID and TM1.[SendAsPopup] = 1) )"
+		scmdbuf = "SELECT COUNT(*) FROM [Notes] TM1" & p_WhereString & "  "
 		cmNotesSelect1 = connDefault.GetCommand(scmdbuf, False)
 
 		' Parameters are added only when the command has none. Their order must match the indexes
@@ -470,10 +470,10 @@ Public Class dpNotesDataAdapter
 
 	Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
-		' Operator precedence makes the popup branch match any NoteDate: popup notes sent to the
-		' user are returned whatever day is asked for. filterString is placed directly in front of
-		' the base condition.
-		m_WhereString = " WHERE " & filterString & " " & " ( ( TM1.[UserID] = @UserID or TM1.[IsPublic] = 1) and TM1.[NoteDate] = @NoteDate) or ( TM1.[SendToUserID] = @SendToUserID and TM1.[SendAsPopup] = 1)"
+		' The popup branch has no NoteDate test: popup notes sent to the user are returned
+		' whatever day is asked for. filterString is placed directly in front of the base
+		' condition, whose outer parentheses make the filter apply to both branches.
+		m_WhereString = " WHERE " & filterString & " " & " ( ( ( TM1.[UserID] = @UserID or TM1.[IsPublic] = 1) and TM1.[NoteDate] = @NoteDate) or ( TM1.[SendToUserID] = @SendToUserID and TM1.[SendAsPopup] = 1) )"
 
 
 		If (maxRows >= 0) Then

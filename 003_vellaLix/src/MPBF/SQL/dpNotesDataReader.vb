@@ -64,7 +64,7 @@ Public Class dpNotesDataReader
         ' Matches notes the user owns or that are public on noteDate, plus pop-ups sent to
         ' sendToUserID on any date. filterString is empty until Filter is set.
         m_WhereString = " WHERE " & filterString & _
-        "  ( ( TM1.[UserID] = @UserID or TM1.[IsPublic] = 1) and TM1.[NoteDate] = @NoteDate) or ( TM1.[SendToUserID] = @SendToUserID and TM1.[SendAsPopup] = 1)"
+        "  ( ( ( TM1.[UserID] = @UserID or TM1.[IsPublic] = 1) and TM1.[NoteDate] = @NoteDate) or ( TM1.[SendToUserID] = @SendToUserID and TM1.[SendAsPopup] = 1) )"
 
         scmdbuf = "SELECT TM1.[NoteGUID], TM1.[UserID], TM1.[NoteText], TM1.[NoteCreated], TM1.[IsPublic], TM1.[NoteDate], TM1.[SendToUserID], TM1.[SendAsPopup], TM1.[UserAcknowledged], TM1.[UserAcknowledgedTime] FROM [Notes] TM1" & m_WhereString & " " & orderString & "  "
 

@@ -246,8 +246,8 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Counts with the same filter the fill uses. The flag is also stored as a fill parameter
-        ''' if none exists yet.
+        ''' Counts with the same filter the fill uses. The flag is also stored as the fill
+        ''' parameter.
         ''' </summary>
         Public Overridable Function GetRecordCount(ByVal enabledUsersOnly As Boolean) As Integer Implements IdpPractitionerListDataAdapter.GetRecordCount
             Try
@@ -350,9 +350,9 @@ Namespace MPBF.SQL
             m_WhereString = m_WhereString + sWhereString
             sDynOrderString = ""
             sDynRevOrderString = ""
-            ' With the default Order this holds AccessLevelID ascending. If Order is emptied, the
-            ' paged queries below fall back to ORDER BY UserID, which ROW_NUMBER needs, while the
-            ' unpaged query adds no ORDER BY.
+            ' With the default Order this holds AccessLevelID then UserID ascending. If Order is
+            ' emptied, the paged queries below fall back to ORDER BY UserID, which ROW_NUMBER needs,
+            ' while the unpaged query adds no ORDER BY.
             If orderString.TrimEnd(" ".ToCharArray()) <> "".TrimEnd(" ".ToCharArray()) Then
                 sDynOrderString = sDynOrderString + orderString
                 sDynRevOrderString = sDynRevOrderString + reverseOrderString
@@ -431,8 +431,9 @@ Namespace MPBF.SQL
 
         Private Sub Init_order_Users()
             Order = New ArrayList()
-            ' The default sort is AccessLevelID ascending.
+            ' The default sort is AccessLevelID ascending, then UserID ascending.
             Order.Add(New OrderAttribute(Attribute.AccessLevelID, True))
+            Order.Add(New OrderAttribute(Attribute.UserID, True))
         End Sub
 
         Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String

@@ -63,7 +63,7 @@ Implements IDisposable
         init_reader()
         connDefault = dsDefault.GetReadWriteConnection
         ' Both date bounds are inclusive, and rows with TypeID 1 are returned whatever their date.
-        m_WhereString = " WHERE " + filterString + "  ( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1"
+        m_WhereString = " WHERE " + filterString + "  ( ( TM1.[AppointmentDate] >= @StartDate and TM1.[AppointmentDate] <= @EndDate) or TM1.[TypeID] = 1 )"
 
         scmdbuf = "SELECT TM1.[AppointmentGUID], TM1.[ClientGUID], T3.[Gender], T4.[Ethnicity], T2.[Location], T3.[EthnicityGUID], TM1.[LabelID] AS LabelID, TM1.[TypeID], TM1.[AppointmentDate], T3.[DateOfBirth], T3.[LastName], T3.[FirstName] FROM ((([Appointments] TM1 INNER JOIN [Locations] T2 ON T2.[LocationID] = TM1.[LabelID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = TM1.[ClientGUID]) LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])" & m_WhereString & " " & orderString & "  "
 

@@ -223,8 +223,8 @@ Public Class dpSaleableItemsDataAdapter
 
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim whereString As String = " WHERE [IsSaleable] = 1"
-        scmdbuf = "SELECT COUNT(*) FROM [Items]" & whereString & "  "
+        Dim whereString As String = " WHERE " & filterString & "  TM1.[IsSaleable] = 1"
+        scmdbuf = "SELECT COUNT(*) FROM [Items] TM1" & whereString & "  "
 
         cmItemsSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmItemsSelect1.ErrorMask = cmItemsSelect1.ErrorMask Or ErrorMask.NoMoreRows

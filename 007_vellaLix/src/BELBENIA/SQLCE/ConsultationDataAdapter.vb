@@ -650,7 +650,12 @@ Partial Public Class ConsultationDataAdapter
     ''' <throws><exception cref="Deklarit.Data.OptimisticLockException">Deklarit.Data.OptimisticLockException</exception>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IConsultationDataAdapter.Fill
 
-        ' TryCast gives Nothing when dataSet is Nothing or a DataSet of another type.
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
+
+        ' TryCast gives Nothing when dataSet is a DataSet of another type, which is then filled
+        ' by merging.
         ConsultationSet = TryCast(dataSet, ConsultationDataSet)
 
         If Not (ConsultationSet Is Nothing) Then

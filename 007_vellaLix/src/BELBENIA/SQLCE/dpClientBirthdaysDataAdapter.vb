@@ -335,14 +335,17 @@ Public Class dpClientBirthdaysDataAdapter
         
         If (startMonth < endMonth) Then
             If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
-                sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
+                sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
             Else
                 ' Same filter text as the list query in executePrivate; keep the two identical or
                 ' the count will not match the rows a fill returns.
-                sWhereString = sWhereString & " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
+                sWhereString = sWhereString & " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
             End If
         End If
         
+        If (startMonth > endMonth) Then
+            sWhereString = sWhereString & " ([Deceased] = 0 and ( ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & ") or DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
+        End If
 
         If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf & " WHERE " & sWhereString
@@ -433,15 +436,20 @@ Public Class dpClientBirthdaysDataAdapter
         
         If (AV8StartMo < AV10EndMon) Then
             If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
-                sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & ")))"
+                sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & ")))"
             Else
                 ' SQL binds AND tighter than OR, so this reads as (first month from startDay
-                ' onward) or (later months up to endDay, together with the month bounds). For 3/15
-                ' to 4/10 the first group keeps March 15-31 and the second keeps April 1-10.
-                sWhereString = sWhereString & " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & ")))"
+                ' onward) or (whole months in between) or (later months up to endDay, together with
+                ' the month bounds). For 3/15 to 4/10 the first group keeps March 15-31 and the
+                ' last keeps April 1-10.
+                sWhereString = sWhereString & " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & ")))"
             End If
         End If
         
+        If (AV8StartMo > AV10EndMon) Then
+            sWhereString = sWhereString & " ([Deceased] = 0 and ( ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & ") or DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV10EndMon, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ")))"
+        End If
+
         If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf & " WHERE " & sWhereString
         End If
@@ -479,6 +487,7 @@ Public Class dpClientBirthdaysDataAdapter
             '	as the appointment qty will depend a great deal on time(and the number of appointments that were created with the new date as they
             '	did in the past)
             m_AppointmentsAttended = GetAppointmentsAttended0(m_ClientGUID)
+            m_AppointmentQty = 0
             If Not m__AppointmentsAttendedIsNull AndAlso Not m__AppointmentQtyOnLoadIsNull Then
                 ' Example: 3 attended appointments plus 5 on load gives 8.
                 m_AppointmentQty = m_AppointmentsAttended + m_AppointmentQtyOnLoad

@@ -141,8 +141,10 @@ Namespace MPBF.SQLCE
             Dim orderAttributesString As String = ""
             Dim orderByString As String = ""
 
-            ' ListOrder must not be Nothing. An empty list yields an empty string and therefore no
-            ' ORDER BY.
+            ' A Nothing or empty list yields an empty string and therefore no ORDER BY.
+            If ListOrder Is Nothing Then
+                Return orderAttributesString
+            End If
             If ListOrder.Count > 0 Then
                 orderByString = " ORDER BY "
             End If
@@ -429,9 +431,9 @@ Namespace MPBF.SQLCE
 
         Private Function GetInternalRecordCount() As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' Only the fixed conditions are applied and Filter is ignored here. With a Filter set,
-            ' the count can therefore exceed the number of rows Fill adds.
-            Dim filterStringCond As String = " WHERE ([ContactTypeID] = 2) AND ([DefaultTemplate] = 1)"
+            ' Filter and the fixed conditions are applied the same way as in executePrivate, so the
+            ' count matches the number of rows Fill adds.
+            Dim filterStringCond As String = " WHERE " & filterString & "  ([ContactTypeID] = 2) AND ([DefaultTemplate] = 1)"
             scmdbuf = "SELECT COUNT(*) FROM [Templates]" & filterStringCond & "  "
             cmTemplatesSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             cmTemplatesSelect1.ErrorMask = cmTemplatesSelect1.ErrorMask Or ErrorMask.NoInteraction
@@ -573,9 +575,10 @@ Namespace MPBF.SQLCE
 
         Private Sub Init_order_Templates()
             Order = New System.Collections.ArrayList
-            ' Every selected row has ContactTypeID = 2, so this key alone does not fix the rows'
+            ' Every selected row has ContactTypeID = 2, so TemplateID is added to fix the rows'
             ' relative order. FillPage's skip count depends on that order being stable.
             Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+            Order.Add(New OrderAttribute(Attribute.TemplateID, True))
         End Sub
 
 #End Region '  " 'private init_order functions' "

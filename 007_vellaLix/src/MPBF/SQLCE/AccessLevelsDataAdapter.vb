@@ -395,6 +395,9 @@ Public Class AccessLevelsDataAdapter
             cmInsert.SetParameter(0, rowAccessLevels("AccessLevelID"))
             cmInsert.SetParameter(1, rowAccessLevels("AccessLevel"))
             cmInsert.ExecuteStmt()
+            If cmInsert.DupKey Then
+                Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+            End If
 
            
             ' Raise event so that the user can override insert error behavior, 

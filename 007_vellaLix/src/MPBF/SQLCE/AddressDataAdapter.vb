@@ -676,6 +676,7 @@ Public Class AddressDataAdapter
 
         cmAddress.ErrorMask = cmAddress.ErrorMask Or ErrorMask.NoRowsAffected
         cmAddress.ErrorMask = cmAddress.ErrorMask Or ErrorMask.ForeignKey
+        cmAddress.ErrorMask = cmAddress.ErrorMask Or ErrorMask.DuplicateKey
         cmAddress.SetParameterGuid(0, rowAddress("AddressGUID"))
         cmAddress.SetParameter(1, rowAddress("AddressLine1"))
         cmAddress.SetParameter(2, rowAddress("AddressLine2"))
@@ -721,6 +722,7 @@ Public Class AddressDataAdapter
         End If
 
         cmAddress.ErrorMask = cmAddress.ErrorMask Or ErrorMask.NoRowsAffected
+        cmAddress.ErrorMask = cmAddress.ErrorMask Or ErrorMask.ForeignKey
         cmAddress.SetParameter(0, rowAddress("AddressLine1"))
         cmAddress.SetParameter(1, rowAddress("AddressLine2"))
         cmAddress.SetParameterGuid(2, rowAddress("ClientGUID"))

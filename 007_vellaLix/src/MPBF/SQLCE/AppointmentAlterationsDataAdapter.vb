@@ -601,6 +601,9 @@ Public Class AppointmentAlterationsDataAdapter
         cmAppointmentAlterationsInsert.SetParameter(5, rowAppointmentAlterations.Item("AppointmentAlterationReason"))
         cmAppointmentAlterationsInsert.SetParameterGuid(6, rowAppointmentAlterations.Item("ClientGUID"))
         cmAppointmentAlterationsInsert.ExecuteStmt()
+        If (cmAppointmentAlterationsInsert.DupKey) Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+        End If
         ' CheckIntegrityErrorsAppointmentalterations always throws, so on a foreign-key error the
         ' Updated event is not raised and Update rolls back.
         If (cmAppointmentAlterationsInsert.ForeignKeyError) Then

@@ -579,10 +579,15 @@ Public Class AppointmentAlterationsDataAdapter
             ' to the Int32 key. It returns the identity made by this INSERT in this scope, so
             ' identities created elsewhere by triggers are not picked up.
             rowAppointmentAlterations.AppointmentAlterationID = Convert.ToInt32(rdInsert.GetDecimal(0))
+        End If
+        If rdInsert IsNot Nothing Then
             rdInsert.Close()
         End If
         If cmInsert.ForeignKeyError Then
             CheckIntegrityErrorsAppointmentalterations()
+        End If
+        If cmInsert.DupKey Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
         End If
 
         ' Raised after the INSERT, when the row already carries its new identity value.

@@ -421,6 +421,9 @@ Namespace MPBF.SQL
 		''' Returns 0 rather than the number of rows filled, like the other Fill overloads.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IConsultationDataAdapter.Fill
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             ConsultationSet = TryCast(dataSet, ConsultationDataSet)
             ' A ConsultationDataSet is filled in place; any other DataSet gets a fresh
             ' ConsultationDataSet whose rows are merged into it.

@@ -206,11 +206,11 @@ Public Class dpClientBirthdaysDataAdapter
         If Not (fillDataParameters Is Nothing) Then
         Else
             GetFillParameters()
-            fillDataParameters(0).Value = startMonth
-            fillDataParameters(1).Value = startDay
-            fillDataParameters(2).Value = endMonth
-            fillDataParameters(3).Value = endDay
         End If
+        fillDataParameters(0).Value = startMonth
+        fillDataParameters(1).Value = startDay
+        fillDataParameters(2).Value = endMonth
+        fillDataParameters(3).Value = endDay
     End Sub
 
     ''' <summary>
@@ -299,10 +299,13 @@ Public Class dpClientBirthdaysDataAdapter
         End If
         If startMonth < endMonth Then
             If String.Compare("".TrimEnd(" "c), Me.sWhereString.TrimEnd(" "c), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
-                Me.sWhereString = Me.sWhereString & " and ([Deceased] = 0 and ( MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startDay, 5, 0) & " and DAY([DateOfBirth]) <= 31 and MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( DAY([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endDay, 5, 0) & ") and DAY([DateOfBirth]) >= 1 and MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ")))"
+                Me.sWhereString = Me.sWhereString & " and ([Deceased] = 0 and ( MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startDay, 5, 0) & " and DAY([DateOfBirth]) <= 31 and MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( DAY([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endDay, 5, 0) & ") and DAY([DateOfBirth]) >= 1 and MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ")))"
             Else
-                Me.sWhereString = Me.sWhereString & " ([Deceased] = 0 and ( MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startDay, 5, 0) & " and DAY([DateOfBirth]) <= 31 and MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( DAY([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endDay, 5, 0) & ") and DAY([DateOfBirth]) >= 1 and MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ")))"
+                Me.sWhereString = Me.sWhereString & " ([Deceased] = 0 and ( MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " and ( ( DAY([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startDay, 5, 0) & " and DAY([DateOfBirth]) <= 31 and MONTH([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ") or ( DAY([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endDay, 5, 0) & ") and DAY([DateOfBirth]) >= 1 and MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and MONTH([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & ")))"
             End If
+        End If
+        If startMonth > endMonth Then
+            Me.sWhereString = Me.sWhereString & " ([Deceased] = 0 and ( ( MONTH([DateOfBirth]) = " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " and DAY([DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(startDay, 5, 0) & ") or MONTH([DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(startMonth, 5, 0) & " or MONTH([DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " or ( MONTH([DateOfBirth]) = " & Deklarit.Utils.StringUtil.Str(endMonth, 5, 0) & " and DAY([DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(endDay, 5, 0) & ")))"
         End If
         If String.Compare("".TrimEnd(" "c), Me.sWhereString.TrimEnd(" "c), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf + " WHERE " + Me.sWhereString
@@ -387,10 +390,13 @@ Public Class dpClientBirthdaysDataAdapter
 	End If
 	If Me.AV8StartMo < Me.AV10EndMon Then
 		If String.Compare("".TrimEnd(" "c), Me.sWhereString.TrimEnd(" "c), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
-			Me.sWhereString = Me.sWhereString & " and (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV9StartDa, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV11EndDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ")))"
+			Me.sWhereString = Me.sWhereString & " and (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV9StartDa, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV11EndDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ")))"
 		Else
-			Me.sWhereString = Me.sWhereString & " (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV9StartDa, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV11EndDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ")))"
+			Me.sWhereString = Me.sWhereString & " (TM1.[Deceased] = 0 and ( MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " and ( ( DAY(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV9StartDa, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= 31 and MONTH(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ") or ( DAY(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV11EndDay, 5, 0) & ") and DAY(TM1.[DateOfBirth]) >= 1 and MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and MONTH(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & ")))"
 		End If
+	End If
+	If Me.AV8StartMo > Me.AV10EndMon Then
+		Me.sWhereString = Me.sWhereString & " (TM1.[Deceased] = 0 and ( ( MONTH(TM1.[DateOfBirth]) = " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " and DAY(TM1.[DateOfBirth]) >= " & Deklarit.Utils.StringUtil.Str(Me.AV9StartDa, 5, 0) & ") or MONTH(TM1.[DateOfBirth]) > " & Deklarit.Utils.StringUtil.Str(Me.AV8StartMo, 5, 0) & " or MONTH(TM1.[DateOfBirth]) < " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " or ( MONTH(TM1.[DateOfBirth]) = " & Deklarit.Utils.StringUtil.Str(Me.AV10EndMon, 5, 0) & " and DAY(TM1.[DateOfBirth]) <= " & Deklarit.Utils.StringUtil.Str(Me.AV11EndDay, 5, 0) & ")))"
 	End If
 	' m_WhereString is either empty or " WHERE ..." and is spliced into every query form below.
 	If String.Compare("".TrimEnd(" "c), Me.sWhereString.TrimEnd(" "c), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
@@ -446,6 +452,7 @@ Public Class dpClientBirthdaysDataAdapter
 		Me.m_FirstName = dsDefault.Db.GetString(ClientSelect2, 8, Me.m__FirstNameIsNull).TrimEnd(" "c)
 		' Each row runs two more queries on the same connection, so n rows cost 2n+1 commands.
 		Me.m_AppointmentsAttended = GetAppointmentsAttended0(Me.m_ClientGUID)
+		Me.m_AppointmentQty = 0
 		If Not Me.m__AppointmentsAttendedIsNull AndAlso Not Me.m__AppointmentQtyOnLoadIsNull Then
 			Me.m_AppointmentQty = Me.m_AppointmentsAttended + Me.m_AppointmentQtyOnLoad
 		End If

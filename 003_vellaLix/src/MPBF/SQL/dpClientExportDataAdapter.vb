@@ -217,7 +217,7 @@ Public Class dpClientExportDataAdapter
 		scmdbuf = "SELECT DISTINCT   " & "T1.ClientGUID, T3.FirstName, T3.LastName, T3.DateOfBirth, " & _
 							"T3.Gender, T3.MailingList, T3.ClientEntryTypeID, T3.ThirdPartyBillableGUID, " & _
 							"T3.Deceased, T4.Ethnicity, " & _
-							" T2.UserFirstname + ' ' + T2.UserLastName AS PractitionerFullName " & _
+							" T2.UserFirstname + ' ' + T2.UserLastName AS PractitionerFullName, T3.AppointmentQtyOnLoad " & _
 							"FROM  Appointments AS T1 " & _
 							"INNER JOIN Client AS T3 ON T3.ClientGUID = T1.ClientGUID " & _
 							"INNER JOIN Users AS T2 ON T3.ClientPractitionerID = T2.UserID " & _
@@ -286,6 +286,7 @@ Public Class dpClientExportDataAdapter
 			' page of 50 clients issues 200 extra queries.
 			Me.m_AppointmentsCancelled = GetAppointmentsCancelled0(m_ClientGUID)
 			Me.m_AppointmentsAttended = GetAppointmentsAttended0(m_ClientGUID)
+			Me.m_AppointmentQtyOnLoad = dsDefault.Db.GetInt32(AppointmentsSelect2, 11)
 			' Set only when both null flags are clear. Example: 7 attended plus 3 on load gives
 			' AppointmentQty 10.
 			If Not Me.m__AppointmentsAttendedIsNull AndAlso Not Me.m__AppointmentQtyOnLoadIsNull Then
@@ -297,6 +298,8 @@ Public Class dpClientExportDataAdapter
 			' different days.
 			If Not Me.m__DateOfBirthIsNull Then
 				Me.m_ClientAge = DateTimeUtil.Age(Me.m_DateOfBirth, Date.Now)
+			Else
+				Me.m_ClientAge = Nothing
 			End If
 			Me.m_PractitionerFullName = dsDefault.Db.GetString(AppointmentsSelect2, 10, Me.m__PractitionerFirstNameIsNull)
 			' Add a row to the class level DataSet
@@ -465,14 +468,12 @@ Public Class dpClientExportDataAdapter
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		' The distinct list here also holds T1.[PractitionerID] and T1.[AppointmentDate], so each
-		' distinct practitioner and date of a client is counted separately. Example: one client
-		' with appointments on 3 different dates counts as 3.
+		' The distinct list here holds only client columns, so each client is counted once, as in
+		' the rows a fill returns.
 		scmdbuf = "SELECT COUNT(*) FROM (SELECT DISTINCT " & "T1.[ClientGUID], T3.[FirstName], T3.[LastName], T3.[DateOfBirth], " & _
 		"T3.[Gender], T3.[MailingList], T3.[ClientEntryTypeID], T3.[ThirdPartyBillableGUID], " & _
 		"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName], " & _
-		"T3.[EthnicityGUID], T1.[PractitionerID], T1.[AppointmentDate], " & _
-		"T2.[UserLastName], T2.[UserFirstname], T3.[AppointmentQtyOnLoad]" & _
+		"T3.[EthnicityGUID], T3.[AppointmentQtyOnLoad]" & _
 		" FROM ((([Appointments] T1 INNER JOIN [Users] T2 ON T2.[UserID] = T1.[PractitionerID])" & _
 		" INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN" & _
 		" [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])"
@@ -515,6 +516,9 @@ Public Class dpClientExportDataAdapter
 	''' below binds to the typed Fill overload and does not recurse into this one.
 	''' </summary>
 	Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpClientExportDataAdapter.Fill
+		If dataSet Is Nothing Then
+			Throw New System.ArgumentNullException("dataSet")
+		End If
 		dpClientExportSet = TryCast(dataSet, dpClientExportDataSet)
 
 		If dpClientExportSet IsNot Nothing Then
@@ -671,7 +675,7 @@ End Function
 
 		scmdbuf = "SELECT DISTINCT " & "T1.[ClientGUID], T3.[FirstName], T3.[LastName], T3.[DateOfBirth], " & _
 							"T3.[Gender], T3.[MailingList], T3.[ClientEntryTypeID], T3.[ThirdPartyBillableGUID], " & _
-							"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName] " & _
+							"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName], T3.[AppointmentQtyOnLoad] " & _
 							"FROM ((([Appointments] T1 INNER JOIN [Users] T2 ON T2.[UserID] = T1.[PractitionerID]) " & _
 							"INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) " & _
 							"LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])"
@@ -728,6 +732,7 @@ End Function
 			Me.m_Ethnicity = dsDefault.Db.GetString(AppointmentsSelect2, 9, Me.m__EthnicityIsNull)
 			Me.m_AppointmentsCancelled = GetAppointmentsCancelled0(m_ClientGUID)
 			Me.m_AppointmentsAttended = GetAppointmentsAttended0(m_ClientGUID)
+			Me.m_AppointmentQtyOnLoad = dsDefault.Db.GetInt32(AppointmentsSelect2, 12)
 			If Not Me.m__AppointmentsAttendedIsNull AndAlso Not Me.m__AppointmentQtyOnLoadIsNull Then
 				Me.m_AppointmentQty = Me.m_AppointmentsAttended + Me.m_AppointmentQtyOnLoad
 			End If
@@ -735,6 +740,8 @@ End Function
 			Me.m_FirstAppointmentDate = GetFirstAppointmentDate0(m_ClientGUID)
 			If Not Me.m__DateOfBirthIsNull Then
 				Me.m_ClientAge = DateTimeUtil.Age(Me.m_DateOfBirth, Date.Now)
+			Else
+				Me.m_ClientAge = Nothing
 			End If
 			If Not Me.m__PractitionerFirstNameIsNull AndAlso Not Me.m__PractitionerLastNameIsNull Then
 				Me.m_PractitionerFullName = m_PractitionerFirstName & " " & m_PractitionerLastName

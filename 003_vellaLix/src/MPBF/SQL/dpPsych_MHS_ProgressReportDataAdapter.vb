@@ -348,7 +348,7 @@ Namespace MPBF.SQL
             ' The TypeID = 1 branch selects appointments of that type whatever their date.
             ' filterString is placed directly before the date test, so the query joins to it
             ' exactly as Filter produced it.
-            m_WhereString = " WHERE " & filterString & "  ( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1"
+            m_WhereString = " WHERE " & filterString & "  (( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1)"
             scmdbuf = "SELECT T1.[AppointmentGUID], T1.[ClientGUID], T3.[Gender], T4.[Ethnicity], T2.[Location], T3.[EthnicityGUID], T1.[LabelID] AS LabelID, T1.[TypeID], T1.[AppointmentDate], T3.[DateOfBirth], T3.[LastName], T3.[FirstName] FROM ((([Appointments] T1 INNER JOIN [Locations] T2 ON T2.[LocationID] = T1.[LabelID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])" & m_WhereString & " " & orderString & "  "
 
             ' SQL Statement

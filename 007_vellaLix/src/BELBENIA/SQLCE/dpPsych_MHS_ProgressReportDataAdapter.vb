@@ -247,9 +247,9 @@ Namespace MPBF.SQLCE
         Private Function GetInternalRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            ' Uses the same date and TypeID conditions as executePrivate, but neither the Filter
-            ' string nor the order clause.
-            Dim scmwhere As String = " WHERE ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+            ' Uses the same Filter string and date and TypeID conditions as executePrivate, but not
+            ' the order clause.
+            Dim scmwhere As String = " WHERE " & filterString & "  ( ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1 )"
             scmdbuf = "SELECT COUNT(*) FROM ((([Appointments] T1 INNER JOIN [Locations] T2 ON T2.[LocationID] = T1.[LabelID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])" & scmwhere & "  "
 
             Me.cmAppointmentsSelect1 = Me.connDefault.GetNewCommand(scmdbuf, False)
@@ -349,7 +349,7 @@ Namespace MPBF.SQLCE
             ' The TypeID = 1 branch selects appointments of that type whatever their date.
             ' filterString is placed directly before the date test, so the query joins to it
             ' exactly as Filter produced it.
-            m_WhereString = " WHERE " & filterString & "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+            m_WhereString = " WHERE " & filterString & "  ( ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1 )"
             scmdbuf = "SELECT T1.[AppointmentGUID], T1.[ClientGUID], T3.[Gender], T4.[Ethnicity], T2.[Location], T3.[EthnicityGUID], T1.[LabelID] AS LabelID, T1.[TypeID], T1.[AppointmentDate], T3.[DateOfBirth], T3.[LastName], T3.[FirstName] FROM ((([Appointments] T1 INNER JOIN [Locations] T2 ON T2.[LocationID] = T1.[LabelID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])" & m_WhereString & " " & orderString & "  "
 
             ' SQL Statement
@@ -401,8 +401,12 @@ Namespace MPBF.SQLCE
                 m_LastName = dsDefault.Db.GetString(Me.AppointmentsSelect2, 10, m__LastNameIsNull).TrimEnd(" "c)
                 m_FirstName = dsDefault.Db.GetString(Me.AppointmentsSelect2, 11, m__FirstNameIsNull).TrimEnd(" "c)
                 m_Ethnicity = dsDefault.Db.GetString(Me.AppointmentsSelect2, 3, m__EthnicityIsNull)
-                ' The combined names are built only when both parts are non-null. For example,
-                ' "Last" and "First" give "Last, First" here and "First Last" below.
+                ' The combined names are built only when both parts are non-null, and are empty
+                ' otherwise. For example, "Last" and "First" give "Last, First" here and "First
+                ' Last" below. The age is 0 without a date of birth.
+                m_ClientLastFirstName = ""
+                m_ClientFirstLastName = ""
+                m_ClientAge = 0
                 If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull Then
                     m_ClientLastFirstName = m_LastName & ", " & m_FirstName
                 End If

@@ -120,6 +120,9 @@ Public Class PractitionerTypesDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, _
                                                                                                 IPractitionerTypesDataAdapter.Fill
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         PractitionerTypesSet = TryCast(dataSet, PractitionerTypesDataSet)
         If Not PractitionerTypesSet Is Nothing Then
             Return Fill(PractitionerTypesSet)

@@ -490,6 +490,8 @@ Public Class ReferralDataAdapter
 		ReferralSet = TryCast(dataSet, ReferralDataSet)
 		If (Not ReferralSet Is Nothing) Then
 			Return Fill(ReferralSet)
+		ElseIf dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
 		Else
 			ReferralSet = New ReferralDataSet()
 			Fill(ReferralSet)

@@ -466,6 +466,9 @@ Namespace MPBF.SQLCE
 			cmInsert.SetParameter(3, rowSyncTable("SyncGroupID"))
 
 			cmInsert.ExecuteStmt()
+			If cmInsert.DupKey Then
+				Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+			End If
 
 			If cmInsert.ForeignKeyError Then
 				CheckIntegrityErrorsSynctable()

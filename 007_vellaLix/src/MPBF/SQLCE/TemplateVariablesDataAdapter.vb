@@ -419,6 +419,9 @@ Namespace MPBF.SQLCE
 			cmTemplateVariablesInsert.SetParameter(2, rowTemplateVariables("DatabaseField"))
 
 			cmTemplateVariablesInsert.ExecuteStmt()
+			If cmTemplateVariablesInsert.DupKey Then
+				Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+			End If
 
 			' Raised only after the statement has run. TemplateVariablesUpdating was raised before
 			' it through AfterConfirmTemplatevariables.

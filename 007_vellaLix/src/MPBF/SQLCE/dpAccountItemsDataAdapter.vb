@@ -216,6 +216,9 @@ Public Class dpAccountItemsDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IdpAccountItemsDataAdapter.Fill,
                 System.Data.IDataAdapter.Fill
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
         If Not (dpAccountItemsSet Is Nothing) Then
             Return Me.Fill(dpAccountItemsSet)
@@ -228,6 +231,9 @@ Public Class dpAccountItemsDataAdapter
     End Function
 
     Public Overridable Function FillPage(ByVal dataSet As DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         dpAccountItemsSet = TryCast(dataSet, dpAccountItemsDataSet)
         If Not (dpAccountItemsSet Is Nothing) Then
             Return Me.FillPage(dpAccountItemsSet, startRow, maxRows)
@@ -281,8 +287,7 @@ Public Class dpAccountItemsDataAdapter
     End Function
 
     ''' <summary>
-    ''' The count uses only IsSaleable = 1 and ignores Filter. With a filter set, it can exceed the
-    ''' rows Fill adds.
+    ''' The count uses Filter and IsSaleable = 1, as Fill does.
     ''' </summary>
     Public Overridable Function GetRecordCount() As Integer Implements IdpAccountItemsDataAdapter.GetRecordCount
         Try
@@ -295,7 +300,7 @@ Public Class dpAccountItemsDataAdapter
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Dim myWhereString As String
-        myWhereString = " WHERE T1.[IsSaleable] = 1"
+        myWhereString = " WHERE " & filterString & "  T1.[IsSaleable] = 1"
         scmdbuf = _
                 "SELECT COUNT(*) FROM ([Items] T1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = T1.[AccountGUID])" & myWhereString & "  "
         cmItemsSelect1 = connDefault.GetNewCommand(scmdbuf, False)

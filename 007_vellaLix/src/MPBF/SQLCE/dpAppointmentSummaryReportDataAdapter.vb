@@ -396,7 +396,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
     connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
     
     ' WhereString used in GetRecordCount 
-    Dim whereString As String = " WHERE ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+    Dim whereString As String = " WHERE " + filterString + "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
 
     ' GetRecordCount SQL statement to fetch data
     scmdbuf = "SELECT COUNT(*) FROM (((((([Appointments] T1 LEFT JOIN [CancellationReason] T2 ON T2.[CancellationReasonGUID] = T1.[CancellationReasonGUID]) INNER JOIN [Locations] T3 ON T3.[LocationID] = T1.[LabelID]) INNER JOIN [Users] T4 ON T4.[UserID] = T1.[PractitionerID]) LEFT JOIN [Items] T5 ON T5.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T6 ON T6.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T7 ON T7.[EthnicityGUID] = T6.[EthnicityGUID])" & whereString & "  "
@@ -522,7 +522,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
   Public Sub executePrivate(startRow As Integer, maxRows As Integer)
 
     ' WhereString used in fill
-    m_WhereString = " WHERE " + filterString + "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+    m_WhereString = " WHERE " + filterString + "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
     
     ' Select SQL statement to fetch data
     scmdbuf = "SELECT T1.[AppointmentGUID], T1.[ClientGUID], T1.[AppointmentStartTime], T1.[AppointmentEndTime], T1.[AppointmentItemGUID] AS AppointmentItemGUID, T5.[ItemDescription], T1.[AppointmentCancelled], T7.[Ethnicity], T6.[EthnicityGUID], T1.[PractitionerID] AS PractitionerID, T1.[LabelID] AS LabelID, T3.[Location], T1.[TypeID], T1.[AppointmentDate], T2.[CancellationReason], T6.[FriendlyClientID], T6.[PreferredName], T1.[CancellationReasonGUID], T6.[LastName], T6.[FirstName], T4.[UserLastName] AS PractitionerLastName, T4.[UserFirstname] AS PractitionerFirstName FROM (((((([Appointments] T1 LEFT JOIN [CancellationReason] T2 ON T2.[CancellationReasonGUID] = T1.[CancellationReasonGUID]) INNER JOIN [Locations] T3 ON T3.[LocationID] = T1.[LabelID]) INNER JOIN [Users] T4 ON T4.[UserID] = T1.[PractitionerID]) LEFT JOIN [Items] T5 ON T5.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T6 ON T6.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T7 ON T7.[EthnicityGUID] = T6.[EthnicityGUID])" & m_WhereString & " " & orderString & "  "
@@ -599,6 +599,9 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
       m_Ethnicity = dsDefault.Db.GetString(AppointmentsSelect2, 7, m__EthnicityIsNull)
   
       ' set the client_LastFirstName and the client_FirstLastName       
+      m_ClientLastFirstName = ""
+      m_ClientFirstLastName = ""
+      m_PractitionerFullName = ""
       If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull
         m_ClientLastFirstName = m_LastName + ", " + m_FirstName
       End If

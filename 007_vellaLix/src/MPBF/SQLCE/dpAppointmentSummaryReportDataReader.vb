@@ -80,8 +80,8 @@ Private m_WhereString as String
 Public Function Open ( startDate As Date, endDate As Date ) As System.Data.IDataReader
 init_reader() 
 	connDefault = dsDefault.GetReadWriteConnection() 
-	' AND binds tighter than OR, so rows with TypeID = 1 are returned whatever the date range.
-	m_WhereString = " WHERE " +  filterString  + "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+	' The Filter applies to both tests, and rows with TypeID = 1 are returned whatever the date range.
+	m_WhereString = " WHERE " +  filterString  + "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
   ' Inner joins drop appointments with no matching location, user or client. Left joins keep
   ' appointments with no cancellation reason, item or ethnicity, with those columns null.
   scmdbuf = "SELECT T1.[AppointmentGUID], " & _

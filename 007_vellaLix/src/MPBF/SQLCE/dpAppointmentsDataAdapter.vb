@@ -377,12 +377,12 @@ Public Class dpAppointmentsDataAdapter
 
     Private Function GetInternalRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ' Uses the same joins as executePrivate but not the Filter condition, and binds the dates
-        ' as passed rather than after ResetTime, so the count can differ from what Fill loads.
+        ' Uses the same joins and Filter condition as executePrivate, but binds the dates as passed
+        ' rather than after ResetTime, so the count can differ from what Fill loads.
         ' Both bounds are inclusive, and rows with TypeID 1 are counted whatever their date. The
         ' INNER JOINs leave out appointments with no matching practitioner or client. The LEFT
         ' JOIN keeps those with no item.
-        Dim m_WhereString As String = " WHERE ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+        Dim m_WhereString As String = " WHERE " & filterString & "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
         scmdbuf = "SELECT COUNT(*) FROM ((([Appointments] T1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Users] T3 ON T3.[UserID] = T1.[PractitionerID]) INNER JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & m_WhereString & "  "
         cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
         ' Parameters are added only when the command has none, so a command that already carries
@@ -477,7 +477,7 @@ Public Class dpAppointmentsDataAdapter
         'selecting a bigger set
 
 
-        m_WhereString = " WHERE " & filterString & "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+        m_WhereString = " WHERE " & filterString & "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
         ' The Filter text is placed straight after WHERE and before the date test, and orderString
         ' is appended as built, with the same "or T1.[TypeID] = 1" term as the count query. The
         ' two ? markers are positional and bound to index 0 and 1 below, so a filter holding its
@@ -546,8 +546,9 @@ Public Class dpAppointmentsDataAdapter
 
             m_FirstName = dsDefault.Db.GetString(AppointmentsSelect2, 33, m__FirstNameIsNull).TrimEnd(CType(" ", Char))
 
-            ' Rebuilt only when both parts are present. These name fields are cleared only in
-            ' Initialize, not for each row.
+            ' Built only when both parts are present, and empty otherwise.
+            m_ClientFirstLastName = ""
+            m_PractitionerFullName = ""
             If Not m__FirstNameIsNull AndAlso Not m__LastNameIsNull Then
 
                 m_ClientFirstLastName = m_FirstName & " " & m_LastName
@@ -656,8 +657,8 @@ Public Class dpAppointmentsDataAdapter
         End Get
         Set(ByVal Value As String)
             ' The raw text is kept for the getter. The SQL uses the QueryHelper result, which
-            ' executePrivate inserts into the WHERE clause as text, not as a parameter.
-            ' GetRecordCount does not use it.
+            ' executePrivate and GetRecordCount insert into the WHERE clause as text, not as a
+            ' parameter.
             filterCondition = Value
             filterString = QueryHelper.AddFilterString(filterCondition)
         End Set

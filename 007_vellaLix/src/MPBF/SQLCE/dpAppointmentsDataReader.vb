@@ -109,9 +109,9 @@ Public Class dpAppointmentsDataReader
         
         connDefault = dsDefault.GetReadWriteConnection
 			
-        ' AND binds tighter than OR, so any row with TypeID 1 matches whatever its dates. A Filter
-        ' that was never set is Nothing, which concatenates as an empty string.
-        m_WhereString = " WHERE " & filterString & "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+        ' The Filter applies to both tests, and any row with TypeID 1 matches whatever its dates. A
+        ' Filter that was never set is Nothing, which concatenates as an empty string.
+        m_WhereString = " WHERE " & filterString & "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"
         ' The INNER JOINs drop appointments with no matching user or client, while the LEFT JOIN
         ' keeps those with no item. The last two columns (client LastName, FirstName) fall at
         ' ordinals 32 and 33, past the Attribute enum.

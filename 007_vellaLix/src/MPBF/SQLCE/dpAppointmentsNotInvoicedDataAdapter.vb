@@ -424,6 +424,8 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
                 ClientSelect1.Close()
 
 
+                m_ClientLastFirstName = ""
+                m_ClientFirstLastName = ""
                 If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull Then
                     m_ClientLastFirstName = m_LastName & ", " & m_FirstName
                 End If
@@ -505,9 +507,11 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
             ' and advance i.
             If m_AppointmentDate < System.DateTime.Today Then
 
-                ' Client names are composed only when both parts are non-null. Trailing spaces
-                ' have already been trimmed, so "Smith   " and "Ann" give "Smith, Ann" and "Ann
-                ' Smith".
+                ' Client names are composed only when both parts are non-null, and are empty
+                ' otherwise. Trailing spaces have already been trimmed, so "Smith   " and "Ann" give
+                ' "Smith, Ann" and "Ann Smith".
+                m_ClientLastFirstName = ""
+                m_ClientFirstLastName = ""
                 If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull Then
                     m_ClientLastFirstName = m_LastName & ", " & m_FirstName
                 End If

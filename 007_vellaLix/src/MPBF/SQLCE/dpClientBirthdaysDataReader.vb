@@ -82,24 +82,34 @@ Public Class dpClientBirthdaysDataReader
             End If
         End If
 
-        ' The first branch matches days from startDay onward in months before endMonth, and the
-        ' second matches days up to endDay in months after startMonth. For 3/15 to 5/10, 20 March
-        ' matches the first, 5 May matches the second, and 12 May matches neither.
+        ' The first branch matches days from startDay onward in months before endMonth, the
+        ' second every day of the months between, and the third days up to endDay in months after
+        ' startMonth. For 3/15 to 5/10, 20 March matches the first, 12 April the second, 5 May the
+        ' third, and 12 May none.
         If (startMonth < endMonth) Then
             If CStr("").TrimEnd(" ") <> CStr( _
                                    sWhereString).TrimEnd(" ") Then
                 sWhereString = sWhereString + " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & _
                     " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
+                ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
                 ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1" & _
                         " and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & _
                         StringUtil.Str(endMonth, 5, 0) & ")))"
             Else
                 sWhereString = sWhereString + " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & _
                     " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
+                ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
                 ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1" & _
                         " and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & _
                         StringUtil.Str(endMonth, 5, 0) & ")))"
             End If
+        End If
+
+        ' Across the year end: days from startDay onward in startMonth, the months after it and
+        ' before endMonth, and days up to endDay in endMonth.
+        If (startMonth > endMonth) Then
+            sWhereString = sWhereString + " ([Deceased] = 0 and ( ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & ") or DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & _
+                " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
         End If
 
         If CStr("").TrimEnd(" ") <> CStr( _

@@ -452,9 +452,9 @@ Public Class dpClientLetterDataDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
 
-        ' The WHERE clause holds only the ClientGUID condition. The Filter text used by
-        ' executePrivate is not part of it.
-        Dim strWhere As String = " WHERE " & "T1.[ClientGUID]" & " = " & "?"
+        ' The WHERE clause holds the Filter text and the ClientGUID condition, as in
+        ' executePrivate.
+        Dim strWhere As String = " WHERE " & filterString & "  T1.[ClientGUID]" & " = " & "?"
 
         ' The LEFT JOINs keep clients that have no payment type, title, health fund or occupation.
         ' The count therefore equals the number of client rows matched, and the joins are the same

@@ -460,10 +460,9 @@ Namespace MPBF.SQLCE
 		Private Function GetInternalRecordCount() As Integer 
 			Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
 			
-			' These are the same fixed conditions executePrivate uses: entry type 1 and not
-			' deceased. Only they appear here, without the Filter text and without ORDER BY, since
-			' ordering does not change a count.
-			Dim WhereString As String = " WHERE (T1.[ClientEntryTypeID] = 1) AND (T1.[Deceased] = 0)"
+			' These are the same Filter text and fixed conditions executePrivate uses: entry type 1
+			' and not deceased. ORDER BY is left out, since ordering does not change a count.
+			Dim WhereString As String = " WHERE " & filterString & "  (T1.[ClientEntryTypeID] = 1) AND (T1.[Deceased] = 0)"
 			Me.scmdbuf = "SELECT COUNT(*) FROM ([Client] T1 LEFT JOIN [Ethnicity] T2 ON T2.[EthnicityGUID] = T1.[EthnicityGUID])" +  WhereString + "  " 
 			Me.cmClientSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, false)
 			Me.cmClientSelect1.ErrorMask = Me.cmClientSelect1.ErrorMask Or ErrorMask.ReadingData
@@ -534,6 +533,8 @@ Namespace MPBF.SQLCE
 				' ages on different days.
 				If not m__DateOfBirthIsNull Then
 					Me.m_ClientAge = DateTimeUtil.Age(Me.m_DateOfBirth, System.DateTime.Now)
+				Else
+					Me.m_ClientAge = 0
 				End If
 
 

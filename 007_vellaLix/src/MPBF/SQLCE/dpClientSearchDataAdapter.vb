@@ -254,12 +254,12 @@ Public Class dpClientSearchDataAdapter
 	End Function
 
 	''' <summary>
-	''' Uses the stored fill parameters, so GetFillParameters must have been called and all six
-	''' values set. A missing value fails in ToString or in New Guid.
+	''' Uses the stored fill parameters, so GetFillParameters must have been called. A value left
+	''' unset counts as an empty filter.
 	''' </summary>
 	Public Overridable Function Fill(dataSet As dpClientSearchDataSet) As Integer Implements IdpClientSearchDataAdapter.Fill
 		If Me.fillDataParameters IsNot Nothing Then
-			Me.Fill(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString())
+			Me.Fill(dataSet, System.Convert.ToString(fillDataParameters(0).Value), System.Convert.ToString(fillDataParameters(1).Value), System.Convert.ToString(fillDataParameters(2).Value), System.Convert.ToString(fillDataParameters(3).Value), GetParameterGuid(fillDataParameters(4).Value), System.Convert.ToString(fillDataParameters(5).Value))
 		Else
 			Throw New ArgumentException
 		End If
@@ -268,7 +268,7 @@ Public Class dpClientSearchDataAdapter
 
 	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
 		If Me.fillDataParameters IsNot Nothing Then
-			Me.FillPage(dataSet, fillDataParameters(0).Value.ToString(), fillDataParameters(1).Value.ToString(), fillDataParameters(2).Value.ToString(), fillDataParameters(3).Value.ToString(), New Guid(fillDataParameters(4).Value.ToString()), fillDataParameters(5).Value.ToString(), startRow, maxRows)
+			Me.FillPage(dataSet, System.Convert.ToString(fillDataParameters(0).Value), System.Convert.ToString(fillDataParameters(1).Value), System.Convert.ToString(fillDataParameters(2).Value), System.Convert.ToString(fillDataParameters(3).Value), GetParameterGuid(fillDataParameters(4).Value), System.Convert.ToString(fillDataParameters(5).Value), startRow, maxRows)
 		Else
 			Throw New ArgumentException
 		End If
@@ -470,10 +470,11 @@ Public Class dpClientSearchDataAdapter
 			m_FriendlyClientID = dsDefault.Db.GetString(PhoneSelect2, 5, m__FriendlyClientIDIsNull)
 			m_PreferredName = dsDefault.Db.GetString(PhoneSelect2, 6, m__PreferredNameIsNull)
 
-			' If either name is NULL, the full name from the previous row is kept, or "" on the
-			' first row.
+			' If either name is NULL, the full name is "".
 			If Not m__FirstNameIsNull AndAlso Not m__LastNameIsNull Then
 				m_ClientFirstLastName = m_FirstName & " " & m_LastName
+			Else
+				m_ClientFirstLastName = ""
 			End If
 
 			rowPhone = dpClientSearchSet.Phone.NewPhoneRow()
@@ -499,6 +500,13 @@ Public Class dpClientSearchDataAdapter
 	Protected Sub Cleanup()
 		dsDefault.Dispose()
 	End Sub
+
+	Private Shared Function GetParameterGuid(value As Object) As Guid
+		If value Is Nothing Then
+			Return Guid.Empty
+		End If
+		Return New Guid(value.ToString())
+	End Function
 
 	Private Sub AddRowPhone()
 		dpClientSearchSet.Phone.AddPhoneRow(Me.rowPhone)

@@ -272,9 +272,9 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' The count applies only the fixed IsConsultationType and IsSaleable conditions, not
-        ''' Filter. With a filter set it can differ from what Fill adds. Initialize is not called
-        ''' here, so the current Transaction property is used as is.
+        ''' The count applies Filter and the fixed IsConsultationType and IsSaleable conditions, as
+        ''' Fill does. Initialize is not called here, so the current Transaction property is used
+        ''' as is.
         ''' </summary>
         Public Overridable Function GetRecordCount() As Integer Implements IdpConsultationItemsDataAdapter.GetRecordCount
             Try
@@ -287,7 +287,7 @@ Namespace MPBF.SQLCE
         Private Function GetInternalRecordCount() As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim sWhereString As String = " WHERE T1.[IsConsultationType] = 1 and T1.[IsSaleable] = 1"
+            Dim sWhereString As String = " WHERE " & filterString & "  T1.[IsConsultationType] = 1 and T1.[IsSaleable] = 1"
             scmdbuf = "SELECT COUNT(*) FROM ([Items] T1 LEFT JOIN [Account] T2 ON T2.[AccountGUID] = T1.[AccountGUID])" & sWhereString & "  "
             cmItemsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             cmItemsSelect1.ErrorMask = cmItemsSelect1.ErrorMask Or ErrorMask.RecordNotFound

@@ -244,9 +244,8 @@ Public Class dpDASSDataAdapter
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 
-        ' Only the client condition applies here. Filter does not narrow the count, so with a
-        ' filter set the count can exceed the rows a fill adds.
-        Dim m_WhereString As String = " WHERE T2.[ClientGUID] = ?"
+        ' Filter and the client condition apply here, as in a fill.
+        Dim m_WhereString As String = " WHERE " & Me.filterString & "  T2.[ClientGUID] = ?"
         scmdbuf = "SELECT COUNT(*)" & _
             " FROM ([Consultation] T1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" & m_WhereString & "  "
 

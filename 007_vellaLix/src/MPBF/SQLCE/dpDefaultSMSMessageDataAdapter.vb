@@ -279,9 +279,8 @@ Namespace MPBF.SQLCE
 			' Initialize does not run on this path, so the transaction from the thread data slot
 			' is picked up only if Transaction was already set.
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			' The count applies only the fixed condition. Filter is not used, so with a filter set
-			' this can exceed the number of rows Fill loads.
-			Dim strWhere as String = " WHERE ([ContactTypeID] = 3) AND ([DefaultTemplate] = 1)"
+			' The count applies Filter and the fixed condition, as Fill does.
+			Dim strWhere as String = " WHERE " & filterString & "  ([ContactTypeID] = 3) AND ([DefaultTemplate] = 1)"
 			scmdbuf = "SELECT COUNT(*) FROM [Templates]" & strWhere & "  " 
 			cmTemplatesSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 			cmTemplatesSelect1.ErrorMask = cmTemplatesSelect1.ErrorMask Or ErrorMask.ODBC_SQLEXCEPTION_RAISED

@@ -239,6 +239,9 @@ Public Class dpGLSearchDataAdapter
   ''' by an earlier call; without them the typed Fill throws ArgumentException.
   ''' </summary>
   Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IdpGLSearchDataAdapter.Fill
+    If dataSet Is Nothing Then
+      Throw New ArgumentNullException("dataSet")
+    End If
     dpGLSearchSet = TryCast(dataSet, dpGLSearchDataSet)
     If Not IsNothing(dpGLSearchSet) Then
 
@@ -330,13 +333,17 @@ Public Class dpGLSearchDataAdapter
       m_GLTransactionTypeID = dsDefault.Db.GetInt32NE(GeneralLedgerSelect2, 7, m__GLTransactionTypeIDIsNull)
       m_FirstName = dsDefault.Db.GetString(GeneralLedgerSelect2, 2, m__FirstNameIsNull).TrimEnd(" "c)
       m_LastName = dsDefault.Db.GetString(GeneralLedgerSelect2, 3, m__LastNameIsNull).TrimEnd(" "c)
-      ' The combined forms "LastName, FirstName" and "FirstName LastName" are built only when both
-      ' parts are present.
+      ' The combined forms "LastName, FirstName" and "FirstName LastName" are built when both
+      ' parts are present, and are empty otherwise.
       If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull Then
         m_ClientLastFirstName = m_LastName & ", " & m_FirstName
+      Else
+        m_ClientLastFirstName = ""
       End If
       If Not m__FirstNameIsNull AndAlso Not m__LastNameIsNull Then
         m_ClientFirstLastName = m_FirstName & " " & m_LastName
+      Else
+        m_ClientFirstLastName = ""
       End If
       rowGeneralLedger = dpGLSearchSet.GeneralLedger.NewGeneralLedgerRow
       ' A null column is stored as DBNull rather than the default value held in the field.

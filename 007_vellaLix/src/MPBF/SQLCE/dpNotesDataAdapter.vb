@@ -311,13 +311,13 @@ Namespace MPBF.SQLCE
         End Function
 
       ''' <summary>
-      ''' Filter is not applied to this count.
+      ''' Filter is applied to this count as to the fill.
       ''' </summary>
       Private Function GetInternalRecordCount(ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             '   Declarations for this routine
             
-            Dim whereClause as String = " WHERE ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0)"
+            Dim whereClause as String = " WHERE " + filterString + "  ( ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0) )"
             
             scmdbuf = String.Concat( "SELECT COUNT(*) FROM [Notes]" , whereClause , "  ")
             cmNotesSelect1 = connDefault.GetNewCommand(scmdbuf, false)
@@ -411,7 +411,7 @@ Namespace MPBF.SQLCE
 
         '
         '  Declarations for this routine
-          m_WhereString =  " WHERE " + filterString + "  ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0)"
+          m_WhereString =  " WHERE " + filterString + "  ( ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0) )"
         ' filterString goes between WHERE and the fixed condition, and the order string is
         ' appended last.
         scmdbuf = "SELECT [NoteGUID], [UserID], [NoteText], [NoteCreated], [IsPublic], [NoteDate], [SendToUserID], [SendAsPopup], [UserAcknowledged], [UserAcknowledgedTime] FROM [Notes]" + m_WhereString + " " + Me.orderString + "  "

@@ -93,7 +93,7 @@ Namespace MPBF.SQLCE
             Me.init_reader()
             ' No transaction is passed here, unlike the adapter.
             connDefault = dsDefault.GetReadWriteConnection
-            m_WhereString =  " WHERE " + filterString + "  ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0)"
+            m_WhereString =  " WHERE " + filterString + "  ( ( ( [UserID] = ? or [IsPublic] = 1) and [NoteDate] = ?) or ( [SendToUserID] = ? and [SendAsPopup] = 1 and [UserAcknowledged] = 0) )"
             Dim whereClause as String = m_WhereString
             Me.scmdbuf = "SELECT [NoteGUID], [UserID], [NoteText], [NoteCreated], [IsPublic], [NoteDate], [SendToUserID], [SendAsPopup], [UserAcknowledged], [UserAcknowledgedTime] FROM [Notes]" + whereClause + " " + Me.orderString + "  "
             cmNotesSelect3 = connDefault.GetNewCommand(scmdbuf,False)

@@ -134,10 +134,15 @@ Public Class dpPaymentSummaryDataReader
             Me.scmdbuf = Me.scmdbuf & Me.orderString
         End If
 
-        Me.cmGeneralLedgerSelect3 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
-        Me.cmGeneralLedgerSelect3.ErrorMask = Me.cmGeneralLedgerSelect3.ErrorMask Or ErrorMask.NoErrors
-        ' With CloseConnection, closing the returned reader also closes the connection.
-        Me.GeneralLedgerSelect3 = Me.cmGeneralLedgerSelect3.ExecuteReader(CommandBehavior.CloseConnection)
+        Try
+            Me.cmGeneralLedgerSelect3 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
+            Me.cmGeneralLedgerSelect3.ErrorMask = Me.cmGeneralLedgerSelect3.ErrorMask Or ErrorMask.NoErrors
+            ' With CloseConnection, closing the returned reader also closes the connection.
+            Me.GeneralLedgerSelect3 = Me.cmGeneralLedgerSelect3.ExecuteReader(CommandBehavior.CloseConnection)
+        Catch
+            Me.Dispose()
+            Throw
+        End Try
 
         Return GeneralLedgerSelect3
     End Function

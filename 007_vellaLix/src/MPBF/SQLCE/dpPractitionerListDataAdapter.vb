@@ -525,8 +525,9 @@ Public Class dpPractitionerListDataAdapter
 
     Private Sub Init_order_Users()
         Me.Order = New ArrayList()
-        ' The default sort is AccessLevelID ascending.
+        ' The default sort is AccessLevelID ascending, then UserID ascending.
         Me.Order.Add(New OrderAttribute(dpPractitionerListDataAdapter.Attribute.AccessLevelID, True))
+        Me.Order.Add(New OrderAttribute(dpPractitionerListDataAdapter.Attribute.UserID, True))
     End Sub
 
 

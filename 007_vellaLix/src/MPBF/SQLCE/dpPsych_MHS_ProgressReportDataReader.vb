@@ -112,7 +112,7 @@ Public Class dpPsych_MHS_ProgressReportDataReader
 
     ' Begin SQLSELECTREADER_SUBSTITUTION 
 
-    m_WhereString = " WHERE " & Me.filterString & "  ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1"
+    m_WhereString = " WHERE " & Me.filterString & "  ( ( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1 )"
 
 
     scmdbuf = _

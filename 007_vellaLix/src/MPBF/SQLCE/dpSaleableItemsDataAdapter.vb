@@ -273,9 +273,8 @@ Namespace MPBF.SQLCE
         End Function
 
         ''' <summary>
-        ''' Counts every saleable item and ignores Filter, so with a filter set it can exceed the
-        ''' number of rows Fill returns. Initialize is not called here, so Transaction is only what
-        ''' a caller or an earlier Fill set.
+        ''' Counts the saleable items that pass Filter, as Fill does. Initialize is not called
+        ''' here, so Transaction is only what a caller or an earlier Fill set.
         ''' </summary>
         Public Overridable Function GetRecordCount() As Integer Implements IdpSaleableItemsDataAdapter.GetRecordCount
             Dim result As Integer = 0
@@ -299,7 +298,7 @@ Namespace MPBF.SQLCE
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             Dim fullWhere As String
-            fullWhere = " WHERE [IsSaleable] = 1"
+            fullWhere = " WHERE " & filterString & "  [IsSaleable] = 1"
             scmdbuf = "SELECT COUNT(*) FROM [Items]" & fullWhere & "  "
             cmItemsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             cmItemsSelect1.ErrorMask = cmItemsSelect1.ErrorMask Or ErrorMask.IgnoreEOF

@@ -394,7 +394,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
     connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
     
     ' WhereString used in GetRecordCount 
-    Dim whereString As String = " WHERE ( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1"
+    Dim whereString As String = " WHERE " + filterString + "  (( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1)"
 
     ' GetRecordCount SQL statement to fetch data
     scmdbuf = "SELECT COUNT(*) FROM (((((([Appointments] T1 LEFT JOIN [CancellationReason] T2 ON T2.[CancellationReasonGUID] = T1.[CancellationReasonGUID]) INNER JOIN [Locations] T3 ON T3.[LocationID] = T1.[LabelID]) INNER JOIN [Users] T4 ON T4.[UserID] = T1.[PractitionerID]) LEFT JOIN [Items] T5 ON T5.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T6 ON T6.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T7 ON T7.[EthnicityGUID] = T6.[EthnicityGUID])" & whereString & "  "
@@ -597,6 +597,9 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
       m_Ethnicity = dsDefault.Db.GetString(AppointmentsSelect2, 7, m__EthnicityIsNull)
   
       ' set the client_LastFirstName and the client_FirstLastName       
+      m_ClientLastFirstName = ""
+      m_ClientFirstLastName = ""
+      m_PractitionerFullName = ""
       If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull
         m_ClientLastFirstName = m_LastName + ", " + m_FirstName
       End If

@@ -391,6 +391,8 @@ Implements System.Data.IDataAdapter
 
             If m_AppointmentDate < System.DateTime.Today Then
 
+                Me.m_ClientLastFirstName = ""
+                Me.m_ClientFirstLastName = ""
                 If Not Me.m__LastNameIsNull AndAlso Not Me.m__FirstNameIsNull Then
                     Me.m_ClientLastFirstName = Me.m_LastName + ", " + Me.m_FirstName
                 End If

@@ -393,8 +393,11 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
             m_FirstName = dsDefault.Db.GetString(AddressSelect2, 2, m__FirstNameIsNull).TrimEnd(New Char() {" "c})
             m_LastName = dsDefault.Db.GetString(AddressSelect2, 3, m__LastNameIsNull).TrimEnd(New Char() {" "c})
             m_PreferredName = dsDefault.Db.GetString(AddressSelect2, 12, m__PreferredNameIsNull)
-            ' The combined names are set only when both first and last name are present. Trailing
-            ' spaces were already trimmed, so the result reads as "Smith, Anne" with no padding.
+            ' The combined names are set only when both first and last name are present, and are
+            ' empty otherwise. Trailing spaces were already trimmed, so the result reads as
+            ' "Smith, Anne" with no padding.
+            m_ClientLastFirstName = ""
+            m_ClientFirstLastName = ""
             If (Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull) Then
                 m_ClientLastFirstName = m_LastName & ", " & m_FirstName
             End If

@@ -246,9 +246,9 @@ Namespace MPBF.SQL
         Private Function GetInternalRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            ' Uses the same date and TypeID conditions as executePrivate, but neither the Filter
-            ' string nor the order clause.
-            Dim scmwhere As String = " WHERE ( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1"
+            ' Uses the same Filter string and date and TypeID conditions as executePrivate, but not
+            ' the order clause.
+            Dim scmwhere As String = " WHERE " & filterString & "  (( T1.[AppointmentDate] >= @StartDate and T1.[AppointmentDate] <= @EndDate) or T1.[TypeID] = 1)"
             scmdbuf = "SELECT COUNT(*) FROM ((([Appointments] T1 INNER JOIN [Locations] T2 ON T2.[LocationID] = T1.[LabelID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])" & scmwhere & "  "
 
             Me.cmAppointmentsSelect1 = Me.connDefault.GetNewCommand(scmdbuf, False)
@@ -400,8 +400,12 @@ Namespace MPBF.SQL
                 m_LastName = dsDefault.Db.GetString(Me.AppointmentsSelect2, 10, m__LastNameIsNull).TrimEnd(" "c)
                 m_FirstName = dsDefault.Db.GetString(Me.AppointmentsSelect2, 11, m__FirstNameIsNull).TrimEnd(" "c)
                 m_Ethnicity = dsDefault.Db.GetString(Me.AppointmentsSelect2, 3, m__EthnicityIsNull)
-                ' The combined names are built only when both parts are non-null. For example,
-                ' "Last" and "First" give "Last, First" here and "First Last" below.
+                ' The combined names are built only when both parts are non-null, and are empty
+                ' otherwise. For example, "Last" and "First" give "Last, First" here and "First
+                ' Last" below. The age is 0 without a date of birth.
+                m_ClientLastFirstName = ""
+                m_ClientFirstLastName = ""
+                m_ClientAge = 0
                 If Not m__LastNameIsNull AndAlso Not m__FirstNameIsNull Then
                     m_ClientLastFirstName = m_LastName & ", " & m_FirstName
                 End If

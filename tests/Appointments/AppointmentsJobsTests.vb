@@ -29,6 +29,25 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
     End Sub
 
+    ' J16: an appointment whose client has no first name shows no other client's name in the book.
+    <Fact>
+    Public Sub AppointmentBook_ClientWithoutAFirstNameShowsNoOtherClientsName()
+        Assert.Equal(New Object() {"Jo Bloggs||Jo Bloggs"}, ProgramDomain.Run(AddressOf BookWithAClientWithoutAFirstName))
+    End Sub
+
+    Private Shared Sub BookWithAClientWithoutAFirstName()
+        AddAppointment(Today.AddHours(9))
+        AddAppointment(Today.AddHours(10))
+        AddAppointment(Today.AddHours(11))
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            ' The middle appointment's client has only a last name.
+            SoloDatabase.Execute(con, "UPDATE [Client] SET [FirstName] = NULL WHERE [ClientGUID] = (SELECT [ClientGUID] FROM [Appointments] WHERE [AppointmentStartTime] = ?)", Today.AddHours(10).ToString("yyyy-MM-dd HH:mm:ss"))
+        End Using
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        ProgramDomain.SetResult(String.Join("|", view.schAppointments.GetVisibleAppointments().Select(Function(a) a.Subject)))
+    End Sub
+
     ' A client's hour-long appointment with the first user, as New Appointment stores one (a reminder: its minutes before
     ' the start, and the appointment's reminder settings).
     Private Shared Sub AddAppointment(ByVal start As Date, Optional ByVal reminder As String = Nothing)

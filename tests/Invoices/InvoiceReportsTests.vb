@@ -17,6 +17,12 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, Owing.ToString(), 70D, 100D}, RunInDomain(AddressOf OutstandingBalance))
     End Sub
 
+    ' On the 30/60/90-day report, today's unpaid invoice stands in the 0-30 band.
+    <Fact>
+    Public Sub OutstandingBalance_306090_CountsTodaysInvoiceInTheFirstBand()
+        Assert.Equal(New Object() {1, 100D}, RunInDomain(AddressOf OutstandingBalance306090))
+    End Sub
+
     ' Only the invoice with a balance still owing is listed, with that balance.
     <Fact>
     Public Sub OutstandingInvoices_ListsTheInvoicesStillOwing()
@@ -150,6 +156,17 @@ Public Class InvoiceReportsTests
             Dim balances As DataTable = Rows(view)
             AppDomain.CurrentDomain.SetData("result", New Object() {balances.Rows.Count, balances.Rows(0)("ClientGUID").ToString(),
                                                                   CDec(balances.Rows(0)("Outstanding")), CDec(balances.Rows(0)("Current"))})
+        End Using
+    End Sub
+
+    Private Shared Sub OutstandingBalance306090()
+        Using view As New vellaLix.UI.OutstandingBalance
+            ' The user picks "30/60/90 days" on the report's bar.
+            Dim reportType As DevExpress.XtraEditors.RadioGroup = view.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)()).OfType(Of DevExpress.XtraEditors.RadioGroup)().Single()
+            reportType.EditValue = 1
+            Dim balances As DataTable = Rows(view)
+            Dim firstBand As Object = balances.Rows(0)("0_30")
+            AppDomain.CurrentDomain.SetData("result", New Object() {balances.Rows.Count, If(IsDBNull(firstBand), -1D, CDec(firstBand))})
         End Using
     End Sub
 

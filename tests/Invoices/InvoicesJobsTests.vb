@@ -114,6 +114,33 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
+    Private Shared ReadOnly PreferredType As New Guid("77777777-7777-7777-7777-777777777777")
+
+    ' J69: a new payment takes the client's preferred payment type.
+    <Fact>
+    Public Sub NewPayment_TakesTheClientsPreferredPaymentType()
+        Assert.Equal(New Object() {PreferredType.ToString()}, ProgramDomain.Run(AddressOf AddClientWithPreferredType, AddressOf NewPaymentType))
+    End Sub
+
+    Private Shared Sub AddClientWithPreferredType()
+        AddClient()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [PaymentTypes] ([PaymentTypeGUID], [PaymentType]) VALUES (?, 'Card')", PreferredType.ToString())
+            SoloDatabase.Execute(con, "UPDATE [Client] SET [PreferredPaymentTypeGUID] = ? WHERE [ClientGUID] = ?", PreferredType.ToString(), Client.ToString())
+        End Using
+    End Sub
+
+    Private Shared Sub NewPaymentType()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        invoicing.barbtnitmNewPayment.PerformClick() ' the new payment is saved at once
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            Dim types As DataTable = SoloDatabase.Query(con, "SELECT [GLPaymentTypeGUID] FROM [GeneralLedger] WHERE [GLTransactionTypeID] = 1")
+            ProgramDomain.SetResult(types.Rows(0)(0).ToString())
+        End Using
+    End Sub
+
     ' J67: Preview shows the invoice through the template the program falls back to: its item with its GST, and its total.
     <Fact>
     Public Sub Preview_ShowsTheInvoicesItemsGSTAndTotal()
@@ -263,6 +290,41 @@ Public Class InvoicesJobsTests
         invoicing.InvMasterView.gvTransactions.FocusedRowHandle = invoicing.InvMasterView.TransactionList.Rows.IndexOf(invoicing.InvMasterView.TransactionList.Select("GLGUID = '" & Invoice.ToString() & "'")(0))
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(invoicing.InvMasterView.grdTransactions, {EventArgs.Empty})
         ProgramDomain.SetResult(CountRows("GeneralLedger", deleted), CountRows("InvoicesItems", deleted), editor.Invoice.GLGUID)
+    End Sub
+
+    ' J66: Delete refuses an invoice linked to a third party's invoice, and the next invoice number stays as it was.
+    <Fact>
+    Public Sub DeleteInvoice_ARefusedDeleteKeepsTheNextInvoiceNumber()
+        Assert.Equal(New Object() {1L, 3L}, ProgramDomain.Run(AddressOf AddClientWithLinkedInvoice, AddressOf DeleteLinkedInvoice))
+    End Sub
+
+    ' The client's invoice, number 2 and the latest issued (the next is 3), split with a third party's invoice number 1.
+    Private Shared Sub AddClientWithLinkedInvoice()
+        AddClient()
+        Dim fund As Guid = Guid.NewGuid(), linked As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [Deceased]) VALUES (?, 'Health', 'Fund', 3, 0)", fund.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus], [GLID], [GLAutoGeneratePayment]) VALUES (?, ?, 2, 50, ?, 0, 1, 0)", linked.ToString(), fund.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+            SoloDatabase.Execute(con, "UPDATE [GeneralLedger] SET [GLID] = 2, [GLLinkToInvoice] = ?, [GLPractitionerID] = 1, [GLLocationID] = 0 WHERE [GLGUID] = ?", linked.ToString(), Invoice.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [GeneralLedgerNextID] ([PKGLNextID], [GLNextIDTransactionTypeID], [GLNextIDLocationID], [GLNextID]) VALUES (?, 2, -1, 3)", Guid.NewGuid().ToString())
+        End Using
+    End Sub
+
+    Private Shared Sub DeleteLinkedInvoice()
+        Dim invoicing As vellaLix.UI.InvoiceMasterForm = OpenClient()
+        ' A click on the invoice's row, then Edit and Delete, answered Yes.
+        invoicing.InvMasterView.gvTransactions.FocusedRowHandle = 0
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(invoicing.InvMasterView.grdTransactions, {EventArgs.Empty})
+        Dim editor As vellaLix.UI.InvoiceView = invoicing.InvMasterView.ctlInvoice
+        ProgramDomain.Answer = DialogResult.Yes
+        editor.btnEdit.PerformClick()
+        editor.btnDelete.PerformClick()
+        ProgramDomain.Answer = DialogResult.OK
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            ProgramDomain.SetResult(CountRows("GeneralLedger", Invoice), CLng(SoloDatabase.Query(con, "SELECT [GLNextID] FROM [GeneralLedgerNextID] WHERE [GLNextIDTransactionTypeID] = 2").Rows(0)(0)))
+        End Using
     End Sub
 
     ' J66: Cancel on a new invoice leaves neither the invoice nor its item.

@@ -51,6 +51,23 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(view.ClientBindingSource.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J81: birthdays asked for across the year end list only the client born then.
+    <Fact>
+    Public Sub Birthdays_AcrossTheYearEndListOnlyTheClientsBornInTheDates()
+        Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf ListYearEndBirthdays))
+    End Sub
+
+    Private Shared Sub ListYearEndBirthdays()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [DateOfBirth], [Deceased]) VALUES (?, ?, ?, ?, ?)", Guid.NewGuid(), "Eve", "December", New Date(1980, 12, 30), False)
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [DateOfBirth], [Deceased]) VALUES (?, ?, ?, ?, ?)", Guid.NewGuid(), "Jun", "Summer", New Date(1980, 6, 15), False)
+        ClickLink("Birthdays")
+        Dim view As vellaLix.UI.ClientBirthdaysView = ProgramDomain.OpenForm(Of vellaLix.UI.ClientBirthdaysView)()
+        view.dteStart.EditValue = New Date(2024, 12, 20)
+        view.dteEnd.EditValue = New Date(2025, 1, 10)
+        view.btnUpdate.PerformClick()
+        ProgramDomain.SetResult(view.ClientBindingSource.Count, String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' A client seen today, with a medical condition and a mobile phone.
     Private Shared Sub AddClientSeenToday()
         Dim client As Guid = Guid.NewGuid(), condition As Guid = Guid.NewGuid(), mobile As Guid = Guid.NewGuid()
@@ -209,6 +226,34 @@ Public Class ReportsJobsTests
         RemoveHandler Application.Idle, export
         Dim row As System.Data.DataRow = DirectCast(ProgramDomain.OpenForm(Of vellaLix.UI.ContactDetailsExportGrid)().GridControl1.DataSource, System.Data.DataTable).Rows(0)
         ProgramDomain.SetResult(String.Join(" ", row("HomeAddressLine1"), row("HomeSuburb"), row("HomeStateRegion")), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' J85: with every e-mail chosen (the default), a client's two e-mail addresses are both exported.
+    <Fact>
+    Public Sub ContactDetailsExport_ListsEveryEmailOfAClient()
+        Assert.Equal(New Object() {True, True, ""}, ProgramDomain.Run(AddressOf ExportEveryEmail))
+    End Sub
+
+    Private Shared Sub ExportEveryEmail()
+        Dim amy As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [Deceased], [MailingList]) VALUES (?, ?, ?, ?, ?)", amy, "Amy", "Mailed", False, True)
+        Execute("INSERT INTO [Email] ([EmailGUID], [ClientGUID], [PrimaryEmail], [EmailAddress]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), amy, True, "amy@example.com")
+        Execute("INSERT INTO [Email] ([EmailGUID], [ClientGUID], [PrimaryEmail], [EmailAddress]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), amy, False, "amy@work.example.com")
+        Dim clicked As Boolean
+        Dim export As EventHandler = Sub()
+                                         For Each form As vellaLix.UI.ContactDetailExportForm In Application.OpenForms.OfType(Of vellaLix.UI.ContactDetailExportForm)().ToList()
+                                             If clicked Then Return
+                                             clicked = True
+                                             form.chkEmail.Checked = True
+                                             form.btnOK.PerformClick()
+                                             form.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, export
+        ClickLink("Contact Details Export")
+        RemoveHandler Application.Idle, export
+        Dim emails As String = CStr(DirectCast(ProgramDomain.OpenForm(Of vellaLix.UI.ContactDetailsExportGrid)().GridControl1.DataSource, System.Data.DataTable).Rows(0)("EmailAddress"))
+        ProgramDomain.SetResult(emails.Contains("amy@example.com"), emails.Contains("amy@work.example.com"), String.Join("|", ProgramDomain.Messages))
     End Sub
 
     ' J90: a custom SQL report on the reports bar runs its query.

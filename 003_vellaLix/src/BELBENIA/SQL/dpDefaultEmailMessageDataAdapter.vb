@@ -333,15 +333,14 @@ Public Class dpDefaultEmailMessageDataAdapter
   End Function
 
   ''' <summary>
-  ''' Counts using only the fixed ContactTypeID and DefaultTemplate conditions; Filter is not part
-  ''' of this query.
+  ''' Counts with Filter and the fixed ContactTypeID and DefaultTemplate conditions, as the fill does.
   ''' </summary>
   Private Function GetInternalRecordCount() As Integer
     Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-    Dim sWhere As String = " WHERE ([ContactTypeID] = 2) AND ([DefaultTemplate] = 1)"
+    Dim sWhere As String = " WHERE " & filterString & "  (TM1.[ContactTypeID] = 2) AND (TM1.[DefaultTemplate] = 1)"
 
-    scmdbuf = "SELECT COUNT(*) FROM [Templates]" & sWhere & "  "
+    scmdbuf = "SELECT COUNT(*) FROM [Templates] TM1" & sWhere & "  "
     Me.cmTemplatesSelect1 = connDefault.GetCommand(scmdbuf, False)
     cmTemplatesSelect1.ErrorMask = cmTemplatesSelect1.ErrorMask Or ErrorMask.NoMoreRows
 
@@ -452,13 +451,14 @@ Public Class dpDefaultEmailMessageDataAdapter
 
 #Region "Initialize order for Templates"
   ''' <summary>
-  ''' Default order is ContactTypeID ascending. Every loaded row has ContactTypeID 2, so this order
-  ''' alone does not fix the row sequence or the contents of a page.
+  ''' Default order is ContactTypeID, then TemplateID ascending. Every loaded row has ContactTypeID 2,
+  ''' so TemplateID fixes the row sequence and the contents of a page.
   ''' </summary>
   Private Sub Init_order_Templates()
     Me.Order = New ArrayList
 
     Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+    Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 
   End Sub
 #End Region

@@ -337,6 +337,7 @@ Public Class dpDefaultSMSMessageDataAdapter
 
         Order = New ArrayList
         Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+        Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 
     End Sub
 

@@ -363,10 +363,11 @@ Namespace MPBF.SQLCE
 
 		Private Sub Init_order_Templates()
 			Order = New ArrayList
-			' The default order is ContactTypeID ascending. Every row that passes the fixed
-			' condition has ContactTypeID 3, so this order does not fix the order among the
-			' returned rows, and FillPage boundaries follow whatever order the database returns.
+			' The default order is ContactTypeID ascending, then TemplateID. Every row that passes
+			' the fixed condition has ContactTypeID 3, so TemplateID fixes the order among the
+			' returned rows, and FillPage boundaries with it.
 			Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+			Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 		End Sub
 		
 		Shared Function GetAttributeName(ByVal attribute As Attribute) As String
@@ -551,6 +552,7 @@ Namespace MPBF.SQLCE
 		Private Sub Init_order_Templates()
 			Order = New ArrayList
 			Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+			Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 		End Sub
 		Shared Function GetAttributeName(ByVal attribute As Attribute) As String
 			return attributeNames(attribute)

@@ -279,9 +279,8 @@ Namespace MPBF.SQLCE
 			' Initialize does not run on this path, so the transaction from the thread data slot
 			' is picked up only if Transaction was already set.
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			' The count applies only the fixed condition. Filter is not used, so with a filter set
-			' this can exceed the number of rows Fill loads.
-			Dim strWhere as String = " WHERE ([ContactTypeID] = 3) AND ([DefaultTemplate] = 1)"
+			' The count applies Filter and the fixed condition, as Fill does.
+			Dim strWhere as String = " WHERE " & filterString & "  ([ContactTypeID] = 3) AND ([DefaultTemplate] = 1)"
 			scmdbuf = "SELECT COUNT(*) FROM [Templates]" & strWhere & "  " 
 			cmTemplatesSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 			cmTemplatesSelect1.ErrorMask = cmTemplatesSelect1.ErrorMask Or ErrorMask.ODBC_SQLEXCEPTION_RAISED
@@ -364,10 +363,11 @@ Namespace MPBF.SQLCE
 
 		Private Sub Init_order_Templates()
 			Order = New ArrayList
-			' The default order is ContactTypeID ascending. Every row that passes the fixed
-			' condition has ContactTypeID 3, so this order does not fix the order among the
-			' returned rows, and FillPage boundaries follow whatever order the database returns.
+			' The default order is ContactTypeID ascending, then TemplateID. Every row that passes
+			' the fixed condition has ContactTypeID 3, so TemplateID fixes the order among the
+			' returned rows, and FillPage boundaries with it.
 			Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+			Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 		End Sub
 		
 		Shared Function GetAttributeName(ByVal attribute As Attribute) As String
@@ -552,6 +552,7 @@ Namespace MPBF.SQLCE
 		Private Sub Init_order_Templates()
 			Order = New ArrayList
 			Order.Add(New OrderAttribute(Attribute.ContactTypeID, True))
+			Order.Add(New OrderAttribute(Attribute.TemplateID, True))
 		End Sub
 		Shared Function GetAttributeName(ByVal attribute As Attribute) As String
 			return attributeNames(attribute)

@@ -80,10 +80,10 @@ Implements IDisposable
 			' The nested Finally blocks close the connection and release the data store even when
 			' closing the reader throws.
 			Try
-				MedicationsSelect4.Close()
+				If Not MedicationsSelect4 Is Nothing Then MedicationsSelect4.Close()
 			Finally
 				Try
-					connDefault.Close()
+					If Not connDefault Is Nothing Then connDefault.Close()
 				Finally
 					Me.Cleanup()
 				End Try
@@ -96,7 +96,7 @@ Implements IDisposable
 	End Sub
 
 	Protected Sub Cleanup()
-		dsDefault.Dispose()
+		If Not dsDefault Is Nothing Then dsDefault.Dispose()
 	End Sub
 	Private Sub Initialize()
 		m_Disposed = False

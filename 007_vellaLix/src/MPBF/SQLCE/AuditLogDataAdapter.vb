@@ -457,11 +457,11 @@ Namespace MPBF.SQLCE
                             'Determine type of update required for the row
                             If (rowAuditLog.RowState = DataRowState.Added) Then
                                 'Check if the primary or unique key value exists
-                                If Not (Gx_mode = StatementType.Update) Then
+                                If Not (Gx_mode = StatementType.Insert) Then
                                     GetByPrimaryKey()
                                 End If
-                                'A row whose primary key already exists is not inserted again
-                                If (RcdFound7 = 0) AndAlso (Gx_mode = StatementType.Insert) Then
+                                'Inserting a row whose primary key already exists raises AuditLogDuplicateKeyException
+                                If (Gx_mode = StatementType.Insert) Then
                                     InsertAuditlog()
                                 ElseIf (RcdFound7 <> 0) AndAlso (Gx_mode = StatementType.Update) Then
                                     UpdateAuditlog()

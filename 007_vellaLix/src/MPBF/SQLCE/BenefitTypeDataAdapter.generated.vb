@@ -369,7 +369,7 @@ Public Class BenefitTypeDataAdapter
 
         InitializeMembers()
 
-        BenefitTypeSet = CType(dataSet, BenefitTypeDataSet)
+        BenefitTypeSet = TryCast(dataSet, BenefitTypeDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not BenefitTypeSet Is Nothing Then
 

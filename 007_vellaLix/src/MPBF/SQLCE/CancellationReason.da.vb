@@ -149,6 +149,9 @@ Public Class CancellationReasonDataAdapter
     ''' </summary>
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements ICancellationReasonDataAdapter.Fill, System.Data.IDataAdapter.Fill
         '
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         CancellationReasonSet = TryCast(dataSet, CancellationReasonDataSet)
         If Not CancellationReasonSet Is Nothing Then
             Return Fill(CancellationReasonSet)

@@ -173,14 +173,14 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillByClientFoodAnalysisGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As System.Guid) As Boolean _
         Implements IClientFoodAnalysisDataAdapter.FillByClientFoodAnalysisGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        ' This row is not added to the table. It only carries the filter value, which the Scan
-        ' method reads back as the query parameter, and it is then overwritten with the first
-        ' record found.
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.ClientFoodAnalysisGUID = clientFoodAnalysisGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            ' This row is not added to the table. It only carries the filter value, which the Scan
+            ' method reads back as the query parameter, and it is then overwritten with the first
+            ' record found.
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.ClientFoodAnalysisGUID = clientFoodAnalysisGUID
             LoadByClientFoodAnalysisGUID(0, -1)
             ' AcceptChanges covers the whole dataset. The loaded rows become Unchanged, so a later
             ' Update does not insert them again. Edits the caller already had pending in this
@@ -395,6 +395,9 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer _
         Implements System.Data.IDataAdapter.Fill, IClientFoodAnalysisDataAdapter.Fill
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
         If Not ClientFoodAnalysisSet Is Nothing Then
             ' The dataset passed here is handed to the typed Fill overload, so it has to be a

@@ -583,7 +583,8 @@ Public Class DBFieldMappingDataAdapter
       cmDBFieldMappingInsert.SetParameter(6, rowDBFieldMapping("DBFieldInUse"))
       cmDBFieldMappingInsert.SetParameter(7, rowDBFieldMapping("PractitionerTypeID"))
       cmDBFieldMappingInsert.ExecuteStmt()
-      If cmDBFieldMappingInsert.ForeignKeyError OrElse cmDBFieldMappingInsert.DupKey Then
+      If cmDBFieldMappingInsert.DupKey Then
+         Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
       End If
       If cmDBFieldMappingInsert.ForeignKeyError Then
          Me.CheckIntegrityErrorsDbfieldmapping()

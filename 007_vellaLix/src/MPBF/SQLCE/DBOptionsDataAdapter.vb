@@ -480,7 +480,7 @@ Namespace MPBF.SQLCE
 
 			InitializeMembers()
 			' Update requires a non-null dataset, and a null one raises ArgumentException.
-			Me.DBOptionsSet = dataSet
+			Me.DBOptionsSet = TryCast(dataSet, DBOptionsDataSet)
 			'load current transaction
 			connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
 

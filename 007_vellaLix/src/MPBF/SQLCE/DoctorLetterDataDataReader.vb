@@ -211,7 +211,7 @@ Public Class DoctorLetterDataDataReader
         "T6.[LocationPhone]", _
         "T6.[LocationEmail]", _
         "T6.[LocationFax]", _
-        "T7.[Suburb] AS LocationSuburb" _
+        "T7.[Suburb]" _
     }
 
     Public Property Filter() As String

@@ -157,7 +157,8 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		End Function
 
 		''' <summary>
-		''' The argument is cast to FoodAnalysisDataSet before loading.
+		''' A FoodAnalysisDataSet is loaded directly; any other data set receives the loaded rows
+		''' through Merge.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IFoodAnalysisDataAdapter.Fill
 			FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)

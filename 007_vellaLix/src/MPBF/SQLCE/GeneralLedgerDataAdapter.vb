@@ -193,11 +193,11 @@ Public Class GeneralLedgerDataAdapter
                     End Select
                 End With
             Catch e As Exception
-                ' A missing or unreadable option is created with DBOptionID 3 and the value
+                ' A missing or unreadable option is created past the highest ID with the value
                 ' 'False', and False is returned. If that insert also fails, its exception leaves
                 ' this method.
-                cmd2.CommandText = "INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES " & _
-                                                              " (3, 'AllowInvoicePriceEditing', 'False')"
+                cmd2.CommandText = "INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) " & _
+                                                              " SELECT MAX(DBOptionID) + 1, 'AllowInvoicePriceEditing', 'False' FROM DBOptions"
                 cmd2.ExecuteNonQuery()
                 m_AllowInvoicePriceEditing = False
 
@@ -215,10 +215,9 @@ Public Class GeneralLedgerDataAdapter
             Try
 
                 With cmd2
-                    ' This option is read and written by DBOptionID 4, not by name. The row
-                    ' created below uses that ID, so later reads and SetConfirmInvoicePrintedOK
-                    ' find it.
-                    .CommandText = "SELECT DBOptionValue FROM DBOptions WHERE DBOptionID = 4"
+                    ' This option is read and written by name. The row created below uses
+                    ' that name, so later reads and SetConfirmInvoicePrintedOK find it.
+                    .CommandText = "SELECT DBOptionValue FROM DBOptions WHERE DBOption = 'ConfirmInvoicePrintedOK'"
                     .Connection.Open()
                     retVal = CStr(.ExecuteScalar())
                     Select Case retVal.ToLower
@@ -230,10 +229,10 @@ Public Class GeneralLedgerDataAdapter
                     End Select
                 End With
             Catch e As Exception
-                ' A missing or unreadable option is created as ID 4 with 'False'. If that insert
-                ' fails, its exception leaves this method.
-                cmd2.CommandText = "INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES " & _
-                                                              " (4, 'ConfirmInvoicePrintedOK', 'False')"
+                ' A missing or unreadable option is created past the highest ID with 'False'. If
+                ' that insert fails, its exception leaves this method.
+                cmd2.CommandText = "INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) " & _
+                                                              " SELECT MAX(DBOptionID) + 1, 'ConfirmInvoicePrintedOK', 'False' FROM DBOptions"
                 cmd2.ExecuteNonQuery()
                 m_ConfirmInvoicePrintedOK = False
 
@@ -268,7 +267,7 @@ Public Class GeneralLedgerDataAdapter
         Try
             Try
                 With cmd2
-                    .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOptionID = 4", value.ToString)
+                    .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOption = 'ConfirmInvoicePrintedOK'", value.ToString)
                     .Connection.Open()
                     Dim i As Integer = .ExecuteNonQuery()
                 End With
@@ -1294,6 +1293,8 @@ Public Class GeneralLedgerDataAdapter
 
         If Not GeneralLedgerSet Is Nothing Then
             Return Me.Fill(GeneralLedgerSet)
+        ElseIf dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
         Else
             GeneralLedgerSet = New GeneralLedgerDataSet()
             Me.Fill(GeneralLedgerSet)

@@ -113,9 +113,9 @@ Namespace MPBF.SQLCE
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As GeneralLedgerNextIDDataSet) As Integer Implements IGeneralLedgerNextIDDataAdapter.Fill
-            ' After GetFillParameters has been called, this overload loads a single record by
-            ' PKGLNextID. The parameter's Value must hold a Guid or its string form; if no record
-            ' matches, GeneralLedgerNextIDNotFoundException is thrown.
+            ' After GetFillParameters has been called and its Value set, this overload loads a
+            ' single record by PKGLNextID. The Value must hold a Guid or its string form; if no
+            ' record matches, GeneralLedgerNextIDNotFoundException is thrown.
             If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
                 Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString()))
                 Return 0

@@ -362,6 +362,9 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerPaymentDataAdapter.Fill
 		' A DataSet of any other type is filled through a new typed set and merged.
+		If dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
+		End If
 		GeneralLedgerPaymentSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
 		If Not GeneralLedgerPaymentSet Is Nothing Then
 			Fill = Fill(GeneralLedgerPaymentSet)

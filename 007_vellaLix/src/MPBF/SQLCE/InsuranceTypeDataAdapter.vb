@@ -358,6 +358,9 @@ Public Class InsuranceTypeDataAdapter
         cmInsuranceType.SetParameter(0, rowInsuranceType.Item("InsuranceTypeID"))
         cmInsuranceType.SetParameter(1, rowInsuranceType.Item("InsuranceType"))
         cmInsuranceType.ExecuteStmt()
+        If (cmInsuranceType.DupKey) Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+        End If
 
 
         OnInsuranceTypeUpdated(New InsuranceTypeEventArgs(rowInsuranceType, System.Data.StatementType.Insert))

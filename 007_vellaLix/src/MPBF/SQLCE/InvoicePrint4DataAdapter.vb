@@ -379,6 +379,9 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As System.Int32 Implements System.Data.IDataAdapter.Fill, IInvoicePrint4DataAdapter.Fill
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then
@@ -399,6 +402,9 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then

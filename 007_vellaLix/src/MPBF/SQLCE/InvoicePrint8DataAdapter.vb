@@ -287,6 +287,9 @@ Public Class InvoicePrint8DataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, Global.vellaLix.MPBF.IInvoicePrint8DataAdapter.Fill
 		' A DataSet of any other type is filled through a new typed set and merged.
+		If dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
+		End If
 		InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 		If Not (InvoicePrint8Set Is Nothing) Then
 			Return Fill(InvoicePrint8Set)

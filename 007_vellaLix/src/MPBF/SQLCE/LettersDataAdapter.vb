@@ -413,7 +413,7 @@ Namespace MPBF.SQLCE
 			If cmDelete.IDbCommand.Parameters.Count = 0 Then
 				cmDelete.IDbCommand.Parameters.Add(new SqlCeParameter("LetterID", SqlDbType.Int))
 			End If
-			cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.Concurrency
+			cmDelete.ErrorMask = cmDelete.ErrorMask Or ErrorMask.Concurrency Or ErrorMask.ForeignKeyError
 			cmDelete.SetParameter(0, rowLetters("LetterID"))
 			cmDelete.ExecuteStmt()
 			If cmDelete.ForeignKeyError Then

@@ -291,6 +291,9 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IMaintenanceItemsDataAdapter.Fill
 
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             'If the user used a descendant class of <objectset> then let's cast the set
             MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
             ' Standard Fill behavior

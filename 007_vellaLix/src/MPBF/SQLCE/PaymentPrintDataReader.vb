@@ -187,8 +187,8 @@ Public Class PaymentPrintDataReader
         ' The filter text goes before the GLGUID condition. If Filter was never set, filterString
         ' is Nothing, which & treats as an empty string.
         m_WhereString = " WHERE " & filterString & " " & " T1.[GLGUID] = ?"
-        ' Users and PaymentTypes are joined through the client's row (ClientLastUpdatedBy,
-        ' PreferredPaymentTypeGUID). The LEFT JOINs keep the row when either match is missing. The
+        ' Users and PaymentTypes are joined through the ledger entry's own row (GLEntryCreatedBy,
+        ' GLPaymentTypeGUID). The LEFT JOINs keep the row when either match is missing. The
         ' INNER JOIN on Client returns nothing for an entry whose client row does not exist.
         scmdbuf = "SELECT T1.[GLGUID], T1.[ClientGUID], T1.[GLAmount], " & _
             "T1.[GLTransactionDateTime], T1.[GLPaymentTypeGUID], " & _
@@ -203,8 +203,8 @@ Public Class PaymentPrintDataReader
             "T2.[FirstName] " & _
             "FROM ((([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = " & _
             "T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = " & _
-            "T2.[ClientLastUpdatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] " & _
-            "= T2.[PreferredPaymentTypeGUID])" & _
+            "T1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] " & _
+            "= T1.[GLPaymentTypeGUID])" & _
             m_WhereString & " " & orderString & "  "
 
         cmGeneralLedgerSelect3 = connDefault.GetNewCommand(scmdbuf, False)

@@ -175,6 +175,9 @@ Public Class ServeFrequencyDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IServeFrequencyDataAdapter.Fill
 		' A data set of another type is filled through a new typed set and merged.
+		If dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
+		End If
 		ServeFrequencySet = TryCast(dataSet, ServeFrequencyDataSet)
 		If Not ServeFrequencySet Is Nothing Then
 			Return Fill(ServeFrequencySet)

@@ -90,7 +90,7 @@ Public Class StateRegionDataReader
             m_Disposed = True
             'close the DataReader
             Try
-                ' Assumes Open or OpenByStateID has run. The nested Finally blocks still close the
+                ' Fields that were never set are skipped. The nested Finally blocks still close the
                 ' connection and dispose the store if this Close throws.
                 If StateRegionSelect5 IsNot Nothing Then StateRegionSelect5.Close()
             Finally

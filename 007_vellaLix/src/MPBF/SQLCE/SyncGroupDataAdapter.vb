@@ -413,6 +413,9 @@ Namespace MPBF.SQLCE
             End With
 
             cmSyncGroupInsert.ExecuteStmt()
+            If cmSyncGroupInsert.DupKey Then
+                Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+            End If
 
             ' Raised after the insert, with the row carrying the ID that was actually stored.
             OnSyncGroupUpdated(New SyncGroupEventArgs(rowSyncGroup, StatementType.Insert))

@@ -493,6 +493,7 @@ Namespace MPBF.SQLCE
 				cmUpdate.IDbCommand.Parameters.Add(New SqlCeParameter("SyncTableID", SqlDbType.Int))
 			End If
 			cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.Dups
+			cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.ForeignKey
 
 			cmUpdate.SetParameter(0, rowSyncTable("SyncTable"))
 			cmUpdate.SetParameter(1, rowSyncTable("SyncOrder"))

@@ -181,9 +181,9 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As TitlesDataSet) As Integer Implements ITitlesDataAdapter.Fill
-			' Once GetFillParameters has been called, every later Fill loads only the title whose
-			' GUID is in the first parameter's Value. It throws TitlesNotFoundException when no
-			' such title exists.
+			' Once GetFillParameters has been called and a value set, every later Fill loads only
+			' the title whose GUID is in the first parameter's Value. It throws
+			' TitlesNotFoundException when no such title exists.
 			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' We have to fill this dataset based on the parameters used in the most recent call
 				Fill (dataSet, New System.Guid (fillDataParameters (0).Value.ToString ()))

@@ -1385,7 +1385,7 @@ Public Class UsersDataAdapter
 
         If (cmUsersDelete.ForeignKeyError) Then
             ' Dependent tables are checked in a fixed order and the first match throws its typed
-            ' exception. If none match, the method returns without throwing.
+            ' exception. If none match, a general delete exception is thrown.
             CheckDeleteErrorsUsers()
         End If
         
@@ -1539,6 +1539,7 @@ Public Class UsersDataAdapter
             Throw New AppointmentsInvalidDeleteException(String.Format(resourceManager.GetString("del"), "Appointments"))
         End If
         AppointmentsSelect2.Close()
+        Throw New Deklarit.InvalidDeleteException(resourceManager.GetString("refinterror"))
 
  	End Sub
 

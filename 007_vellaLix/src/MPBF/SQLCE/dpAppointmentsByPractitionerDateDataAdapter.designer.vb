@@ -434,6 +434,8 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
                 m_FirstName = dsDefault.Db.GetString(AppointmentsSelect2, 8, m__FirstNameIsNull).TrimEnd(Chr(32))
                 If ((Not m__FirstNameIsNull) AndAlso (Not m__LastNameIsNull)) Then
                     m_ClientFirstLastName = (m_FirstName + (" " + m_LastName))
+                Else
+                    m_ClientFirstLastName = ""
                 End If
                 rowAppointments = dpAppointmentsByPractitionerDateSet.Appointments.NewAppointmentsRow
                 rowAppointments("AppointmentGUID") = IIf(m__AppointmentGUIDIsNull, CType(System.Convert.DBNull, Object), m_AppointmentGUID)

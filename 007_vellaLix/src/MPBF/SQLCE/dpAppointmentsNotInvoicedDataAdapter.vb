@@ -398,7 +398,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
                 '''''''''''''
                 ' The built statement will retrieve the column values from the client object
                 '''''''''''''
-                scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [LastName], [FirstName] FROM [Client] WHERE " & filterString & "  [ClientGUID] = ?" & orderString & "  "
+                scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [LastName], [FirstName] FROM [Client] WHERE [ClientGUID] = ?  "
 
                 cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 
@@ -443,7 +443,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
                     '''''''''''''
                     ' The built statement will retrieve the column values from the items object
                     '''''''''''''
-                    scmdbuf = "SELECT [ItemDescription] FROM [Items] WHERE " & filterString & "  [ItemGUID] = ?" & orderString & "  "
+                    scmdbuf = "SELECT [ItemDescription] FROM [Items] WHERE [ItemGUID] = ?  "
 
                     cmItemsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 

@@ -555,6 +555,7 @@ Namespace MPBF.SQLCE
 				
 				i = i + 1
 
+				If i = 1 Then
 				Me.cmMedicationsSelect1 = Me.connDefault.GetNewCommand("SELECT [MedicationGUID], [Medication] FROM [Medications] ", false)
 				Me.cmMedicationsSelect1.ErrorMask = Me.cmMedicationsSelect1.ErrorMask Or ErrorMask.ReadingData
 				Me.MedicationsSelect1 = Me.cmMedicationsSelect1.FetchData() 
@@ -618,6 +619,7 @@ Namespace MPBF.SQLCE
 					Me.cmReferralReasonSelect1.HasMoreRows = Me.ReferralReasonSelect1.Read()
 				End While
 				ReferralReasonSelect1.Close()
+				End If
 				' The client reader is advanced only after the child lists for the current row
 				' have been read, so the loop test sees the next client.
 				Me.cmClientSelect2.HasMoreRows = Me.ClientSelect2.Read()	

@@ -491,17 +491,17 @@ Partial Public Class ConsultationDataAdapter
 
         Me.InitializeMembers()
 
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ' Assigned after InitializeMembers, which would otherwise leave an empty set in its place.
-        Me.ConsultationSet = dataSet
-
-        ' This row is never added to the table. It only carries the key for
-        ' LoadByConsultationGUID.
-        Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
-        Me.rowConsultation.ConsultationGUID = consultationGUID
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ' Assigned after InitializeMembers, which would otherwise leave an empty set in its place.
+            Me.ConsultationSet = dataSet
+
+            ' This row is never added to the table. It only carries the key for
+            ' LoadByConsultationGUID.
+            Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
+            Me.rowConsultation.ConsultationGUID = consultationGUID
+
 
             LoadByConsultationGUID(0,-1)
 
@@ -532,15 +532,15 @@ Partial Public Class ConsultationDataAdapter
 
         Me.InitializeMembers()
 
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ConsultationSet = dataSet
-
-        ' This row is detached and only carries the appointment key for LoadByAppointmentGUID.
-        Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
-        Me.rowConsultation.AppointmentGUID = appointmentGUID
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ConsultationSet = dataSet
+
+            ' This row is detached and only carries the appointment key for LoadByAppointmentGUID.
+            Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
+            Me.rowConsultation.AppointmentGUID = appointmentGUID
+
 
             LoadByAppointmentGUID(0,-1)
 
@@ -566,14 +566,14 @@ Partial Public Class ConsultationDataAdapter
 
         Me.InitializeMembers()
 
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ConsultationSet = dataSet
-
-        Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
-        Me.rowConsultation.AppointmentGUID = appointmentGUID
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ConsultationSet = dataSet
+
+            Me.rowConsultation = Me.ConsultationSet.Consultation.NewConsultationRow
+            Me.rowConsultation.AppointmentGUID = appointmentGUID
+
 
             ' startRow is the first row to take and maxRows the page size. For example, 20 and 10
             ' ask for the third page of ten. A maxRows of -1 is the whole-set form used elsewhere.
@@ -680,11 +680,11 @@ Partial Public Class ConsultationDataAdapter
 
         Me.InitializeMembers()
 
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ConsultationSet = dataSet
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ConsultationSet = dataSet
+
 
             ' The page is taken from the whole table, with the same startRow and maxRows meaning
             ' as FillPageByAppointmentGUID.

@@ -171,16 +171,16 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean Implements IInvoicesItemsDataAdapter.FillByInvoiceItemGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            ' This new row only carries the key into the scan, which reads its parameter from
-            ' rowInvoicesItems. If the key is found, the same row is filled with the loaded values
-            ' and added to the table.
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.InvoiceItemGUID = invoiceItemGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                ' This new row only carries the key into the scan, which reads its parameter from
+                ' rowInvoicesItems. If the key is found, the same row is filled with the loaded values
+                ' and added to the table.
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.InvoiceItemGUID = invoiceItemGUID
+
                 Me.LoadByInvoiceItemGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -198,13 +198,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByInvoiceItemAppointmentGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
+
                 Me.LoadByInvoiceItemAppointmentGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -220,13 +220,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByInvoiceItemAppointmentGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
+
                 Me.LoadByInvoiceItemAppointmentGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -273,13 +273,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByItemGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.ItemGUID = itemGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.ItemGUID = itemGUID
+
                 Me.LoadByItemGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -291,13 +291,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByItemGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.ItemGUID = itemGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.ItemGUID = itemGUID
+
                 Me.LoadByItemGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -340,13 +340,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByGLGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.GLGUID = gLGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.GLGUID = gLGUID
+
                 Me.LoadByGLGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -358,13 +358,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByGLGUID
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
-            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
-            rowInvoicesItems.GLGUID = gLGUID
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
+                rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow
+                rowInvoicesItems.GLGUID = gLGUID
+
                 Me.LoadByGLGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -422,10 +422,10 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPage
             Me.InitializeMembers()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicesItemsSet = dataSet
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicesItemsSet = dataSet
                 Me.LoadChildInvoicesitems(startRow, maxRows)
 
                 dataSet.AcceptChanges()

@@ -127,13 +127,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean Implements INutrientsDataAdapter.FillByNutrientID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NutrientsSet = dataSet
-            ' ScanByNutrientID reads the key from rowNutrients, so the detached row must carry the
-            ' requested NutrientID before loading.
-            rowNutrients = NutrientsSet.Nutrients.NewNutrientsRow()
-            rowNutrients.NutrientID = nutrientID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NutrientsSet = dataSet
+                ' ScanByNutrientID reads the key from rowNutrients, so the detached row must carry the
+                ' requested NutrientID before loading.
+                rowNutrients = NutrientsSet.Nutrients.NewNutrientsRow()
+                rowNutrients.NutrientID = nutrientID
                 LoadByNutrientID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -164,9 +164,9 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INutrientsDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NutrientsSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NutrientsSet = dataSet
                 LoadChildNutrients(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

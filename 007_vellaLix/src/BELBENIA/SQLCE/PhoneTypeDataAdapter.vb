@@ -164,11 +164,11 @@ Public Class PhoneTypeDataAdapter
 	Public Overridable Overloads Function FillByPhoneTypeGUID(ByVal dataSet As PhoneTypeDataSet, ByVal phoneTypeGUID as Guid) As Boolean Implements IPhoneTypeDataAdapter.FillByPhoneTypeGUID
 		Call InitializeMembers()
 		' Obtain read/write connection
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PhoneTypeSet = dataSet
-		rowPhoneType = PhoneTypeSet.PhoneType.NewPhoneTypeRow
-		rowPhoneType.PhoneTypeGUID = phoneTypeGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PhoneTypeSet = dataSet
+			rowPhoneType = PhoneTypeSet.PhoneType.NewPhoneTypeRow
+			rowPhoneType.PhoneTypeGUID = phoneTypeGUID
 			Call LoadByPhoneTypeGUID(0,-1)
 			dataSet.AcceptChanges()
 		Finally
@@ -202,9 +202,9 @@ Public Class PhoneTypeDataAdapter
 	Public Overridable Overloads Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneTypeDataAdapter.FillPage
 		Call InitializeMembers()
 		' Obtain read/write connection
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PhoneTypeSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PhoneTypeSet = dataSet
 			Call LoadChildPhonetype(startRow,maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -114,11 +114,11 @@ Public Class StateRegionDataAdapter
   End Function
 	Public Overridable Function FillByStateID(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As Boolean Implements IStateRegionDataAdapter.FillByStateID
     InitializeMembers()
-		Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.StateRegionSet = dataSet
-		Me.rowStateRegion = Me.StateRegionSet.StateRegion.NewStateRegionRow
-		rowStateRegion.StateID = stateID
 		Try
+			Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			Me.StateRegionSet = dataSet
+			Me.rowStateRegion = Me.StateRegionSet.StateRegion.NewStateRegionRow
+			rowStateRegion.StateID = stateID
 			LoadByStateID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -149,9 +149,9 @@ Public Class StateRegionDataAdapter
   End Function
 	Public Overridable Function FillPage(ByVal dataSet As StateRegionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IStateRegionDataAdapter.FillPage
 		InitializeMembers()
-		Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.StateRegionSet = dataSet
     Try
+      Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.StateRegionSet = dataSet
       LoadChildStateregion(startRow, maxRows)
       dataSet.AcceptChanges()
     Finally

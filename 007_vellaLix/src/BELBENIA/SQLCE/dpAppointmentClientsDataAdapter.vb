@@ -168,19 +168,19 @@ Public Class dpAppointmentClientsDataAdapter
         Initialize()
 
         ' set the connection using the transaction (can change during process)
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentClientsSet = dataSet
-        ' Set the values for DataParameters
-        SetFillParameters(appointmentGUID)
-
-        AV8Appoint = appointmentGUID
-
-        ' set the sort and open the main loop
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-        ' main loop - and capture if there is an error
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentClientsSet = dataSet
+            ' Set the values for DataParameters
+            SetFillParameters(appointmentGUID)
+
+            AV8Appoint = appointmentGUID
+
+            ' set the sort and open the main loop
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+            ' main loop - and capture if there is an error
             ' Start 0 and max -1: count never equals -1, so the loop condition sets no row limit.
             Me.executePrivate(0, -1)
 
@@ -195,19 +195,19 @@ Public Class dpAppointmentClientsDataAdapter
 		Initialize()
 
 		' set the connection using the transaction (can change during process)
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentClientsSet = dataSet
-		' Set the values for DataParameters
-		SetFillParameters(appointmentGUID)
-
-		AV8Appoint = appointmentGUID
-
-		' set the sort and open the main loop
-		orderString = GetOrderString(Me.Order, True)
-		reverseOrderString = GetOrderString(Me.Order, False)
-		' main loop - and capture if there is an error
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpAppointmentClientsSet = dataSet
+			' Set the values for DataParameters
+			SetFillParameters(appointmentGUID)
+
+			AV8Appoint = appointmentGUID
+
+			' set the sort and open the main loop
+			orderString = GetOrderString(Me.Order, True)
+			reverseOrderString = GetOrderString(Me.Order, False)
+			' main loop - and capture if there is an error
 			Me.executePrivate(startRow, maxRows)
 
 		Finally

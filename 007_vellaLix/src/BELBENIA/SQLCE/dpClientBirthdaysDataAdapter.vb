@@ -262,19 +262,19 @@ Public Class dpClientBirthdaysDataAdapter
     
     Public Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpClientBirthdaysSet = dataSet
-        SetFillParameters(startMonth, startDay, endMonth, endDay)
-        ' Copied after Initialize, which zeroes these fields; assigning them first would query
-        ' month 0 and return no rows.
-        AV8StartMo = startMonth
-        AV9StartDa = startDay
-        AV10EndMon = endMonth
-        AV11EndDay = endDay
-        ' Load order where needed
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpClientBirthdaysSet = dataSet
+            SetFillParameters(startMonth, startDay, endMonth, endDay)
+            ' Copied after Initialize, which zeroes these fields; assigning them first would query
+            ' month 0 and return no rows.
+            AV8StartMo = startMonth
+            AV9StartDa = startDay
+            AV10EndMon = endMonth
+            AV11EndDay = endDay
+            ' Load order where needed
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' -1 as maxRows means no limit, because RecordsRead counts up from 0 and never equals
             ' -1.
             executePrivate(0, -1)
@@ -290,17 +290,17 @@ Public Class dpClientBirthdaysDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpClientBirthdaysSet = dataSet
-        SetFillParameters(startMonth, startDay, endMonth, endDay)
-        AV8StartMo = startMonth
-        AV9StartDa = startDay
-        AV10EndMon = endMonth
-        AV11EndDay = endDay
-        ' Load order where needed
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpClientBirthdaysSet = dataSet
+            SetFillParameters(startMonth, startDay, endMonth, endDay)
+            AV8StartMo = startMonth
+            AV9StartDa = startDay
+            AV10EndMon = endMonth
+            AV11EndDay = endDay
+            ' Load order where needed
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -336,18 +336,18 @@ Namespace MPBF.SQLCE
             ' GetReadWriteConnection receives.
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpDefaultEmailMessageSet = dataSet
-            rowTemplates = dpDefaultEmailMessageSet.Templates.NewTemplatesRow()
-
-            ' Order is read again on every fill, so changes made after construction apply to the
-            ' next call.
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
-            ' The Finally block disposes the data store even when the query throws.
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpDefaultEmailMessageSet = dataSet
+                rowTemplates = dpDefaultEmailMessageSet.Templates.NewTemplatesRow()
+
+                ' Order is read again on every fill, so changes made after construction apply to the
+                ' next call.
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
+                ' The Finally block disposes the data store even when the query throws.
                 ' A start of 0 and a maximum of -1 load every matching row.
                 executePrivate(0, -1)
             Finally
@@ -380,17 +380,17 @@ Namespace MPBF.SQLCE
             Initialize()
 
             ' Obtain database command in available slot
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpDefaultEmailMessageSet = dataSet
-            rowTemplates = dpDefaultEmailMessageSet.Templates.NewTemplatesRow()
-
-            ' Get ordering clause strings, one in the reverse order
-            ' of the other for hasPrev and HasNext function.
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpDefaultEmailMessageSet = dataSet
+                rowTemplates = dpDefaultEmailMessageSet.Templates.NewTemplatesRow()
+
+                ' Get ordering clause strings, one in the reverse order
+                ' of the other for hasPrev and HasNext function.
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

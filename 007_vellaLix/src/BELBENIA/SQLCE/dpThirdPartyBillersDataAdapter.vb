@@ -236,13 +236,13 @@ Public Class dpThirdPartyBillersDataAdapter
         ' Initialize resets the per-row fields and picks up a thread transaction before the
         ' connection is opened with it.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpThirdPartyBillersSet = dataSet
-        rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
-        ' Order is read again here, so changes made after construction apply to this fill.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpThirdPartyBillersSet = dataSet
+            rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
+            ' Order is read again here, so changes made after construction apply to this fill.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -255,12 +255,12 @@ Public Class dpThirdPartyBillersDataAdapter
     '</summary>
     Public Overridable Function FillPage(ByVal dataSet As dpThirdPartyBillersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpThirdPartyBillersDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpThirdPartyBillersSet = dataSet
-        rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpThirdPartyBillersSet = dataSet
+            rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' startRow counts rows skipped from the start of the ordered result. maxRows -1 means
             ' no limit.
             executePrivate(startRow, maxRows)

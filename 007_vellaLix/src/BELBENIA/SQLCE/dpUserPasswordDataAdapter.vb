@@ -195,16 +195,16 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpUserPasswordSet = dataSet
-	
-		SetFillParameters(userID)
-		m_UserID = userID
-		' The order strings are rebuilt here so that an Order list assigned after construction is
-		' used in the query.
-		orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpUserPasswordSet = dataSet
+	
+			SetFillParameters(userID)
+			m_UserID = userID
+			' The order strings are rebuilt here so that an Order list assigned after construction is
+			' used in the query.
+			orderString = GetOrderString(Order, True)
+	        reverseOrderString = GetOrderString(Order, False)
 			
 			' maxRows -1 means no page limit, because rowCount counts up from 0 and never equals
 			' -1.
@@ -219,14 +219,14 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	
 	Public Overridable Function FillPage(dataSet As dpUserPasswordDataSet, userID As Integer, startRow As System.Int32, maxRows As System.Int32) As System.Int32 Implements IdpUserPasswordDataAdapter.FillPage
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpUserPasswordSet = dataSet
-	
-		SetFillParameters(userID)
-		m_UserID = userID
-		orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpUserPasswordSet = dataSet
+	
+			SetFillParameters(userID)
+			m_UserID = userID
+			orderString = GetOrderString(Order, True)
+	        reverseOrderString = GetOrderString(Order, False)
 			
 			executePrivate(startRow, maxRows)
 			

@@ -123,17 +123,17 @@ Public Class AccessLevelsDataAdapter
        ' Call configuration to read initial default values from config file.
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AccessLevelsSet = dataSet
-
-        ' Create an empty AccessLevelsRow with the primary key set to the requested value.
-        rowAccessLevels = AccessLevelsSet.AccessLevels.NewAccessLevelsRow()
-        ' The key is set on a row that is not yet in the table, because ScanByAccessLevelID binds
-        ' its parameter from this row. The row is added only if a matching record is read.
-        rowAccessLevels.AccessLevelID = accessLevelID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AccessLevelsSet = dataSet
+
+            ' Create an empty AccessLevelsRow with the primary key set to the requested value.
+            rowAccessLevels = AccessLevelsSet.AccessLevels.NewAccessLevelsRow()
+            ' The key is set on a row that is not yet in the table, because ScanByAccessLevelID binds
+            ' its parameter from this row. The row is added only if a matching record is read.
+            rowAccessLevels.AccessLevelID = accessLevelID
+
 
             LoadByAccessLevelID(0, -1)
 
@@ -181,11 +181,11 @@ Public Class AccessLevelsDataAdapter
         ' Call configuration to read initial default values from config file.
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AccessLevelsSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AccessLevelsSet = dataSet
+
 
             ' Rows come back ordered by AccessLevelID. With startRow 10 and maxRows 5, the 11th to
             ' 15th records are loaded, or fewer near the end. The return value is 0 whatever was

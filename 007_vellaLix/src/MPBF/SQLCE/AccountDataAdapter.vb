@@ -135,15 +135,15 @@ Public Class AccountDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AccountSet = dataSet
-        ' This row is never added to the table. It only carries the key that ScanByAccountGUID
-        ' binds into its WHERE clause.
-        rowAccount = AccountSet.Account.NewAccountRow
-
-        rowAccount.AccountGUID = accountGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AccountSet = dataSet
+            ' This row is never added to the table. It only carries the key that ScanByAccountGUID
+            ' binds into its WHERE clause.
+            rowAccount = AccountSet.Account.NewAccountRow
+
+            rowAccount.AccountGUID = accountGUID
+
             LoadByAccountGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -190,10 +190,10 @@ Public Class AccountDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AccountSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AccountSet = dataSet
+
             LoadChildAccount(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -133,13 +133,13 @@ Public Class AddressDataAdapter
         Dim hasRows as Boolean
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        ' This detached row carries the filter value that the scan reads as its parameter, and it
-        ' then receives the first record found.
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.AddressGUID = addressGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            ' This detached row carries the filter value that the scan reads as its parameter, and it
+            ' then receives the first record found.
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.AddressGUID = addressGUID
             LoadByAddressGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -159,11 +159,11 @@ Public Class AddressDataAdapter
     Public Overloads Overridable Function FillByPostcodeGUID(ByVal dataSet As AddressDataSet, ByVal postcodeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByPostcodeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.PostcodeGUID = postcodeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.PostcodeGUID = postcodeGUID
             LoadByPostcodeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -178,11 +178,11 @@ Public Class AddressDataAdapter
                                 ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByPostcodeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.PostcodeGUID = postcodeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.PostcodeGUID = postcodeGUID
             LoadByPostcodeGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -229,11 +229,11 @@ Public Class AddressDataAdapter
     Public Overloads Overridable Function FillByAddressTypeGUID(ByVal dataSet As AddressDataSet, ByVal addressTypeGUID As Guid) As Integer Implements IAddressDataAdapter.FillByAddressTypeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.AddressTypeGUID = addressTypeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.AddressTypeGUID = addressTypeGUID
             LoadByAddressTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -248,11 +248,11 @@ Public Class AddressDataAdapter
                                 ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByAddressTypeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.AddressTypeGUID = addressTypeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.AddressTypeGUID = addressTypeGUID
             LoadByAddressTypeGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -297,11 +297,11 @@ Public Class AddressDataAdapter
     Public Overloads Overridable Function FillByClientGUID(ByVal dataSet As AddressDataSet, ByVal clientGUID As Guid) As Integer Implements IAddressDataAdapter.FillByClientGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.ClientGUID = clientGUID
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -316,11 +316,11 @@ Public Class AddressDataAdapter
                                 ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPageByClientGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
-        rowAddress = AddressSet.Address.NewAddressRow()
-        rowAddress.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
+            rowAddress = AddressSet.Address.NewAddressRow()
+            rowAddress.ClientGUID = clientGUID
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -381,9 +381,9 @@ Public Class AddressDataAdapter
                                 ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AddressSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AddressSet = dataSet
             LoadChildAddress(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -200,16 +200,16 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean Implements IAppointmentAlterationsDataAdapter.FillByAppointmentAlterationID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-
-        ' The key goes on a detached row because ScanByAppointmentAlterationID reads its parameter
-        ' from that row. The same row then receives the loaded values and is added to the table.
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.AppointmentAlterationID = appointmentAlterationID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+
+            ' The key goes on a detached row because ScanByAppointmentAlterationID reads its parameter
+            ' from that row. The same row then receives the loaded values and is added to the table.
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.AppointmentAlterationID = appointmentAlterationID
+
             LoadByAppointmentAlterationID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -229,16 +229,16 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.FillByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-
-        ' The client key is carried on a detached row that ScanByClientGUID reads as its
-        ' parameter.
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+
+            ' The client key is carried on a detached row that ScanByClientGUID reads as its
+            ' parameter.
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.ClientGUID = clientGUID
+
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -254,14 +254,14 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPageByClientGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.ClientGUID = clientGUID
+
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -333,10 +333,10 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As AppointmentAlterationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPage
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
             LoadChildAppointmentalterations(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

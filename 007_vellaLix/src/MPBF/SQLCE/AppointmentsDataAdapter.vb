@@ -784,11 +784,11 @@ Public Class AppointmentsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As System.Guid) As Boolean Implements IAppointmentsDataAdapter.FillByAppointmentGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.AppointmentGUID = appointmentGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.AppointmentGUID = appointmentGUID
 			LoadByAppointmentGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -803,11 +803,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByCancellationReasonGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.CancellationReasonGUID = cancellationReasonGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.CancellationReasonGUID = cancellationReasonGUID
 			LoadByCancellationReasonGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -822,11 +822,11 @@ Public Class AppointmentsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByCancellationReasonGUID(ByVal dataSet As AppointmentsDataSet, ByVal cancellationReasonGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByCancellationReasonGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.CancellationReasonGUID = cancellationReasonGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.CancellationReasonGUID = cancellationReasonGUID
 			LoadByCancellationReasonGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -869,11 +869,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentItemGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.AppointmentItemGUID = appointmentItemGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.AppointmentItemGUID = appointmentItemGUID
 			LoadByAppointmentItemGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -884,11 +884,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPageByAppointmentItemGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentItemGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentItemGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.AppointmentItemGUID = appointmentItemGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.AppointmentItemGUID = appointmentItemGUID
 			LoadByAppointmentItemGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -925,11 +925,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IAppointmentsDataAdapter.FillByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.ClientGUID = clientGUID
 			LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -940,11 +940,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As AppointmentsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.ClientGUID = clientGUID
 			LoadByClientGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -981,11 +981,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer) As Integer Implements IAppointmentsDataAdapter.FillByPractitionerID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.PractitionerID = practitionerID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.PractitionerID = practitionerID
 			LoadByPractitionerID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -996,11 +996,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPageByPractitionerID(ByVal dataSet As AppointmentsDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByPractitionerID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.PractitionerID = practitionerID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.PractitionerID = practitionerID
 			LoadByPractitionerID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -1037,11 +1037,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentCreatedBy
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
 			LoadByAppointmentCreatedBy(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -1052,11 +1052,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentCreatedBy
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
 			LoadByAppointmentCreatedBy(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -1093,11 +1093,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer) As Integer Implements IAppointmentsDataAdapter.FillByLabelID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.LabelID = labelID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.LabelID = labelID
 			LoadByLabelID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -1108,11 +1108,11 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByLabelID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
-		rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-		rowAppointments.LabelID = labelID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
+			rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+			rowAppointments.LabelID = labelID
 			LoadByLabelID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -1183,9 +1183,9 @@ Public Class AppointmentsDataAdapter
 
 	Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		AppointmentsSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			AppointmentsSet = dataSet
 			LoadChildAppointments(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -155,14 +155,14 @@ Namespace MPBF.SQLCE
             Initializemembers()
 
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            AuditLogSet = dataSet
-            'Create a new AuditLogRow
-            rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
-            'Set values of key fields
-            rowAuditLog.AuditID = auditID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                AuditLogSet = dataSet
+                'Create a new AuditLogRow
+                rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
+                'Set values of key fields
+                rowAuditLog.AuditID = auditID
                 'Load by primary key
                 LoadByAuditID(0, -1)
                 dataSet.AcceptChanges()
@@ -180,14 +180,14 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function FillByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid) As Integer Implements IAuditLogDataAdapter.FillByAuditClientGUID
             Initializemembers()
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            AuditLogSet = dataSet
-            'Create a new AuditLogRow
-            rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
-            'Set values to search by
-            rowAuditLog.AuditClientGUID = auditClientGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                AuditLogSet = dataSet
+                'Create a new AuditLogRow
+                rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
+                'Set values to search by
+                rowAuditLog.AuditClientGUID = auditClientGUID
                 'Fill rows based on search
                 LoadByAuditClientGUID(0, -1)
                 dataSet.AcceptChanges()
@@ -204,14 +204,14 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function FillPageByAuditClientGUID(ByVal dataSet As AuditLogDataSet, ByVal auditClientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPageByAuditClientGUID
             Initializemembers()
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            AuditLogSet = dataSet
-            'Create a new AuditLogRow
-            rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
-            'Set values to search by
-            rowAuditLog.AuditClientGUID = auditClientGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                AuditLogSet = dataSet
+                'Create a new AuditLogRow
+                rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
+                'Set values to search by
+                rowAuditLog.AuditClientGUID = auditClientGUID
                 'Fill rows based on search
                 LoadByAuditClientGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
@@ -269,14 +269,14 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function FillByAuditUserID(ByVal dataSet As AuditLogDataSet, ByVal auditUserID As Int32) As Integer Implements IAuditLogDataAdapter.FillByAuditUserID
             Initializemembers()
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            AuditLogSet = dataSet
-            'Create a new AuditLogRow
-            rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
-            'Set values to search by
-            rowAuditLog.AuditUserID = auditUserID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                AuditLogSet = dataSet
+                'Create a new AuditLogRow
+                rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
+                'Set values to search by
+                rowAuditLog.AuditUserID = auditUserID
                 'Fill rows based on search
                 LoadByAuditUserID(0, -1)
                 dataSet.AcceptChanges()
@@ -290,14 +290,14 @@ Namespace MPBF.SQLCE
             Initializemembers()
 
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            AuditLogSet = dataSet
-            'Create a new AuditLogRow
-            rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
-            'Set values to search by
-            rowAuditLog.AuditUserID = auditUserID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                AuditLogSet = dataSet
+                'Create a new AuditLogRow
+                rowAuditLog = AuditLogSet.AuditLog.NewAuditLogRow
+                'Set values to search by
+                rowAuditLog.AuditUserID = auditUserID
                 'Fill rows based on search
                 LoadByAuditUserID(startRow, maxRows)
                 dataSet.AcceptChanges()
@@ -366,10 +366,10 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function FillPage(ByVal dataSet As AuditLogDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAuditLogDataAdapter.FillPage
             Initializemembers()
             'Get read-write connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'Reference passed dataset
-            Me.AuditLogSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'Reference passed dataset
+                Me.AuditLogSet = dataSet
                 'Load child records
                 LoadChildAuditlog(startRow, maxRows)
                 dataSet.AcceptChanges()

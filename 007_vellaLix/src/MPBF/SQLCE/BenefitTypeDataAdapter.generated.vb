@@ -262,13 +262,13 @@ Public Class BenefitTypeDataAdapter
     ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        BenefitTypeSet = dataSet
-        rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow
-
-        rowBenefitType.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            BenefitTypeSet = dataSet
+            rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow
+
+            rowBenefitType.BenefitTypeGUID = benefitTypeGUID
+
             LoadByBenefitTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -308,9 +308,9 @@ Public Class BenefitTypeDataAdapter
     ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        BenefitTypeSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            BenefitTypeSet = dataSet
             LoadChildBenefittype(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

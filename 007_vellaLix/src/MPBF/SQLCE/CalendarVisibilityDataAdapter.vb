@@ -150,20 +150,20 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByUserCalendarViewGUID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userCalendarViewGUID As Guid) As Boolean Implements ICalendarVisibilityDataAdapter.FillByUserCalendarViewGUID
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
-      ' This row is never added as it stands. It only carries the key for the scan, which
-      ' overwrites it with the first matching record and then adds it. If nothing matches, the
-      ' table is left untouched.
-      rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-
-      rowCalendarVisibility.UserCalendarViewGUID = userCalendarViewGUID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
+        ' This row is never added as it stands. It only carries the key for the scan, which
+        ' overwrites it with the first matching record and then adds it. If nothing matches, the
+        ' table is left untouched.
+        rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+
+        rowCalendarVisibility.UserCalendarViewGUID = userCalendarViewGUID
+
 
         LoadByUserCalendarViewGUID(0, -1)
         dataSet.AcceptChanges()
@@ -182,17 +182,17 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillByPractitionerID
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
-
-      rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-      rowCalendarVisibility.PractitionerID = practitionerID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
+
+        rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+        rowCalendarVisibility.PractitionerID = practitionerID
+
 
         LoadByPractitionerID(0, -1)
         dataSet.AcceptChanges()
@@ -207,17 +207,17 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByPractitionerID
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
-
-      rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-      rowCalendarVisibility.PractitionerID = practitionerID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
+
+        rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+        rowCalendarVisibility.PractitionerID = practitionerID
+
 
         LoadByPractitionerID(startRow, maxRows)
         dataSet.AcceptChanges()
@@ -270,17 +270,17 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillByUserID
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
-
-      rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-      rowCalendarVisibility.UserID = userID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
+
+        rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+        rowCalendarVisibility.UserID = userID
+
 
         LoadByUserID(0, -1)
         dataSet.AcceptChanges()
@@ -295,17 +295,17 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByUserID
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
-
-      rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-      rowCalendarVisibility.UserID = userID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
+
+        rowCalendarVisibility = CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+        rowCalendarVisibility.UserID = userID
+
 
         LoadByUserID(startRow, maxRows)
         dataSet.AcceptChanges()
@@ -367,13 +367,13 @@ Namespace MPBF.SQLCE
 
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
-      ' in case of implicit datasets (DataTables contained into the main one)
-      CalendarVisibilitySet = dataSet
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        ' By Default set CalendarVisibilityTargetSet to the parameter dataset 
+        ' in case of implicit datasets (DataTables contained into the main one)
+        CalendarVisibilitySet = dataSet
+
         ' Load Child Tables
         LoadChildCalendarvisibility(startRow, maxRows)
 

@@ -124,14 +124,14 @@ Public Class CancellationReasonDataAdapter
         ' Returns true if the record has been Found, false in other case
         '
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        CancellationReasonSet = dataSet
-        ' This detached row only carries the key into the query. The scan overwrites it with the
-        ' stored values and adds it to the table.
-        rowCancellationReason = CancellationReasonSet.CancellationReason.NewCancellationReasonRow()
-        rowCancellationReason.CancellationReasonGUID = cancellationReasonGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            CancellationReasonSet = dataSet
+            ' This detached row only carries the key into the query. The scan overwrites it with the
+            ' stored values and adds it to the table.
+            rowCancellationReason = CancellationReasonSet.CancellationReason.NewCancellationReasonRow()
+            rowCancellationReason.CancellationReasonGUID = cancellationReasonGUID
             LoadByCancellationReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -170,10 +170,10 @@ Public Class CancellationReasonDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICancellationReasonDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        CancellationReasonSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            CancellationReasonSet = dataSet
             LoadChildCancellationreason(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -65,20 +65,20 @@ Namespace MPBF.SQLCE
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientSet = dataSet
-
-        ' NewClientRow gives a row that is not added to the table here. It only carries the filter
-        ' value into LoadByOccupationGUID.
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-        Me.rowClient.OccupationGUID = occupationGUID
-
-
-        ' Only the steps inside this Try are followed by Cleanup. A failure in InitializeMembers
-        ' or while getting the connection happens before it.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientSet = dataSet
+
+            ' NewClientRow gives a row that is not added to the table here. It only carries the filter
+            ' value into LoadByOccupationGUID.
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+            Me.rowClient.OccupationGUID = occupationGUID
+
+
+            ' Only the steps inside this Try are followed by Cleanup. A failure in InitializeMembers
+            ' happens before it.
             ' Start row 0 with max rows -1 is the unpaged form of the load that
             ' FillPageByOccupationGUID runs with the caller's paging values.
             LoadByOccupationGUID(0, -1)
@@ -101,16 +101,16 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
-		Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-		Me.rowClient.OccupationGUID = occupationGUID
-
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
+			Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+			Me.rowClient.OccupationGUID = occupationGUID
+
+
 			LoadByOccupationGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -165,16 +165,16 @@ Namespace MPBF.SQLCE
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientSet = dataSet
-
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-        Me.rowClient.ClientTitleGUID = clientTitleGUID
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientSet = dataSet
+
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+            Me.rowClient.ClientTitleGUID = clientTitleGUID
+
+
             LoadByClientTitleGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -187,16 +187,16 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
-		Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-		Me.rowClient.ClientTitleGUID = clientTitleGUID
-
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
+			Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+			Me.rowClient.ClientTitleGUID = clientTitleGUID
+
+
 			LoadByClientTitleGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -244,16 +244,16 @@ Namespace MPBF.SQLCE
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientSet = dataSet
-
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-        Me.rowClient.ClientEntryTypeID = clientEntryTypeID
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientSet = dataSet
+
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+            Me.rowClient.ClientEntryTypeID = clientEntryTypeID
+
+
             LoadByClientEntryTypeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -266,16 +266,16 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
-		Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-		Me.rowClient.ClientEntryTypeID = clientEntryTypeID
-
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
+			Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+			Me.rowClient.ClientEntryTypeID = clientEntryTypeID
+
+
 			LoadByClientEntryTypeID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -323,16 +323,16 @@ Namespace MPBF.SQLCE
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientSet = dataSet
-
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-        Me.rowClient.ClientCreatedBy = clientCreatedBy
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientSet = dataSet
+
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+            Me.rowClient.ClientCreatedBy = clientCreatedBy
+
+
             LoadByClientCreatedBy(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -345,16 +345,16 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
-		Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-		Me.rowClient.ClientCreatedBy = clientCreatedBy
-
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
+			Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+			Me.rowClient.ClientCreatedBy = clientCreatedBy
+
+
 			LoadByClientCreatedBy(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -402,16 +402,16 @@ Namespace MPBF.SQLCE
         InitializeMembers()
 
         ' Connect to the first Default data store in Deklarit
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientSet = dataSet
-
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-        Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientSet = dataSet
+
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+            Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
+
             LoadByClientLastUpdatedBy(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -424,16 +424,16 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
-		Me.rowClient = Me.ClientSet.Client.NewClientRow
-
-		Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
+			Me.rowClient = Me.ClientSet.Client.NewClientRow
+
+			Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
+
 			LoadByClientLastUpdatedBy(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -512,11 +512,11 @@ Namespace MPBF.SQLCE
 		InitializeMembers()
 
 		' Connect to the first Default data store in Deklarit
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientSet = dataSet
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientSet = dataSet
+
 			LoadChildClient(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -318,15 +318,15 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDataSet, ByVal clientGUID As Guid) As Boolean Implements IClientDataAdapter.FillByClientGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            ' A detached row that only carries the lookup key; NewClientRow does not add it to the
-            ' Client table.
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.ClientGUID = clientGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                ' A detached row that only carries the lookup key; NewClientRow does not add it to the
+                ' Client table.
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.ClientGUID = clientGUID
+
                 LoadByClientGUID(0, -1)
                 ' AcceptChanges marks the loaded rows Unchanged so they are not sent back as
                 ' inserts, but it also accepts any edits the caller had pending anywhere in
@@ -349,13 +349,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IClientDataAdapter.FillByMaritalStatusGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.MaritalStatusGUID = maritalStatusGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.MaritalStatusGUID = maritalStatusGUID
+
                 LoadByMaritalStatusGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -370,13 +370,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByMaritalStatusGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.MaritalStatusGUID = maritalStatusGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.MaritalStatusGUID = maritalStatusGUID
+
                 LoadByMaritalStatusGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -433,13 +433,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByBenefitTypeGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.BenefitTypeGUID = benefitTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.BenefitTypeGUID = benefitTypeGUID
+
                 LoadByBenefitTypeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -454,13 +454,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByBenefitTypeGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.BenefitTypeGUID = benefitTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.BenefitTypeGUID = benefitTypeGUID
+
                 LoadByBenefitTypeGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -513,13 +513,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDataAdapter.FillByThirdPartyBillableGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
                 LoadByThirdPartyBillableGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -535,13 +535,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByThirdPartyBillableGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
                 LoadByThirdPartyBillableGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -593,13 +593,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String) As Integer Implements IClientDataAdapter.FillByFirstName
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.FirstName = firstName
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.FirstName = firstName
+
                 LoadByFirstName(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -614,13 +614,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByFirstName
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.FirstName = firstName
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.FirstName = firstName
+
                 LoadByFirstName(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -674,13 +674,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String) As Integer Implements IClientDataAdapter.FillByLastName
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.LastName = lastName
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.LastName = lastName
+
                 LoadByLastName(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -695,13 +695,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByLastName
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.LastName = lastName
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.LastName = lastName
+
                 LoadByLastName(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -752,13 +752,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IClientDataAdapter.FillByEthnicityGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.EthnicityGUID = ethnicityGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.EthnicityGUID = ethnicityGUID
+
                 LoadByEthnicityGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -770,13 +770,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDataSet, ByVal ethnicityGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByEthnicityGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.EthnicityGUID = ethnicityGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.EthnicityGUID = ethnicityGUID
+
                 LoadByEthnicityGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -825,13 +825,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid) As Integer Implements IClientDataAdapter.FillByHealthFundGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.HealthFundGUID = healthFundGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.HealthFundGUID = healthFundGUID
+
                 LoadByHealthFundGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -843,13 +843,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByHealthFundGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.HealthFundGUID = healthFundGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.HealthFundGUID = healthFundGUID
+
                 LoadByHealthFundGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -898,13 +898,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDataAdapter.FillByPreferredPaymentTypeGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
                 LoadByPreferredPaymentTypeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -916,13 +916,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByPreferredPaymentTypeGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientSet = dataSet
-
-            rowClient = ClientSet.Client.NewClientRow()
-            rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientSet = dataSet
+
+                rowClient = ClientSet.Client.NewClientRow()
+                rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
                 LoadByPreferredPaymentTypeGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -54,14 +54,14 @@ Partial Public Class ClientDetailsDataAdapter
 
 			' The connection is taken for daCurrentTransaction, so the load uses the same
 			' transaction setting the adapter holds.
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			' NewClientRow creates a detached row that is never added to the Client table. It only
-			' carries the filter value for the loader.
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.EthnicityGUID = ethnicityGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				' NewClientRow creates a detached row that is never added to the Client table. It only
+				' carries the filter value for the loader.
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.EthnicityGUID = ethnicityGUID
+
 				LoadByEthnicityGUID(startRow, maxRows)
 				' Marks the loaded rows Unchanged, so a later Update does not treat them as added
 				' rows and insert them again.
@@ -125,12 +125,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByHealthFundGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.HealthFundGUID = healthFundGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.HealthFundGUID = healthFundGUID
+
 				' The full fill passes start 0 and maxRows -1 to the same loader that the paged
 				' overload calls with the caller's window.
 				LoadByHealthFundGUID(0, -1)
@@ -145,12 +145,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByHealthFundGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.HealthFundGUID = healthFundGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.HealthFundGUID = healthFundGUID
+
 				' startRow and maxRows are passed through unchecked. Their limits are whatever
 				' LoadByHealthFundGUID accepts.
 				LoadByHealthFundGUID(startRow, maxRows)
@@ -201,12 +201,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByPreferredPaymentTypeGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
 				LoadByPreferredPaymentTypeGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -219,12 +219,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByPreferredPaymentTypeGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
 				LoadByPreferredPaymentTypeGUID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -273,12 +273,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByOccupationGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.OccupationGUID = occupationGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.OccupationGUID = occupationGUID
+
 				LoadByOccupationGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -291,12 +291,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByOccupationGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.OccupationGUID = occupationGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.OccupationGUID = occupationGUID
+
 				LoadByOccupationGUID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -344,12 +344,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByClientTitleGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientTitleGUID = clientTitleGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientTitleGUID = clientTitleGUID
+
 				LoadByClientTitleGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -362,12 +362,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientTitleGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientTitleGUID = clientTitleGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientTitleGUID = clientTitleGUID
+
 				LoadByClientTitleGUID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -414,14 +414,14 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientEntryTypeID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			' Integer keys go into the filter row the same way as the GUID keys. The loader reads
-			' this column.
-			rowClient.ClientEntryTypeID = clientEntryTypeID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				' Integer keys go into the filter row the same way as the GUID keys. The loader reads
+				' this column.
+				rowClient.ClientEntryTypeID = clientEntryTypeID
+
 				LoadByClientEntryTypeID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -434,12 +434,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientEntryTypeID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientEntryTypeID = clientEntryTypeID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientEntryTypeID = clientEntryTypeID
+
 				LoadByClientEntryTypeID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -487,12 +487,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientCreatedBy
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientCreatedBy = clientCreatedBy
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientCreatedBy = clientCreatedBy
+
 				LoadByClientCreatedBy(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -505,12 +505,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientCreatedBy
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientCreatedBy = clientCreatedBy
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientCreatedBy = clientCreatedBy
+
 				LoadByClientCreatedBy(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -558,12 +558,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientLastUpdatedBy
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
 				LoadByClientLastUpdatedBy(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -576,12 +576,12 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientLastUpdatedBy
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-			rowClient = ClientDetailsSet.Client.NewClientRow
-			rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+				rowClient = ClientDetailsSet.Client.NewClientRow
+				rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
 				LoadByClientLastUpdatedBy(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -649,10 +649,10 @@ Partial Public Class ClientDetailsDataAdapter
 		Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPage
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientDetailsSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientDetailsSet = dataSet
+
 				' No filter row is set up here, so LoadChildClient receives only the page window.
 				LoadChildClient(startRow, maxRows)
 				dataSet.AcceptChanges()

@@ -297,15 +297,15 @@ Partial Public Class ClientDetailsDataAdapter
 #Region "FillMethods"
 	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientGUID As Guid) As Boolean Implements IClientDetailsDataAdapter.FillByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		' NewClientRow gives a detached row that is never added to the Client table. It only
-		' carries the search key into LoadByClientGUID, which takes no key argument, so the key
-		' must be set here before the load.
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			' NewClientRow gives a detached row that is never added to the Client table. It only
+			' carries the search key into LoadByClientGUID, which takes no key argument, so the key
+			' must be set here before the load.
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.ClientGUID = clientGUID
 			LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -319,13 +319,13 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByMaritalStatusGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The marital status filter reaches LoadByMaritalStatusGUID through this detached row.
-		rowClient.MaritalStatusGUID = maritalStatusGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The marital status filter reaches LoadByMaritalStatusGUID through this detached row.
+			rowClient.MaritalStatusGUID = maritalStatusGUID
 			LoadByMaritalStatusGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -337,12 +337,12 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillPageByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByMaritalStatusGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.MaritalStatusGUID = maritalStatusGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.MaritalStatusGUID = maritalStatusGUID
 			' startRow and maxRows are passed on unchecked.
 			LoadByMaritalStatusGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -389,13 +389,13 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByBenefitTypeGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The benefit type filter reaches the load through this detached row.
-		rowClient.BenefitTypeGUID = benefitTypeGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The benefit type filter reaches the load through this detached row.
+			rowClient.BenefitTypeGUID = benefitTypeGUID
 			LoadByBenefitTypeGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -407,12 +407,12 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillPageByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByBenefitTypeGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.BenefitTypeGUID = benefitTypeGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.BenefitTypeGUID = benefitTypeGUID
 			' startRow and maxRows are passed on unchecked.
 			LoadByBenefitTypeGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -456,13 +456,13 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByThirdPartyBillableGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The third-party payer filter reaches the load through this detached row.
-		rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The third-party payer filter reaches the load through this detached row.
+			rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
 			LoadByThirdPartyBillableGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -474,12 +474,12 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillPageByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByThirdPartyBillableGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
 			' startRow and maxRows are passed on unchecked.
 			LoadByThirdPartyBillableGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -521,14 +521,14 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String) As Integer Implements IClientDetailsDataAdapter.FillByFirstName
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The name is stored on the detached row as given, without the trimming that the count
-		' applies.
-		rowClient.FirstName = firstName
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The name is stored on the detached row as given, without the trimming that the count
+			' applies.
+			rowClient.FirstName = firstName
 			LoadByFirstName(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -540,12 +540,12 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillPageByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByFirstName
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.FirstName = firstName
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.FirstName = firstName
 			LoadByFirstName(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -588,14 +588,14 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String) As Integer Implements IClientDetailsDataAdapter.FillByLastName
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The name is stored on the detached row as given, without the trimming that the count
-		' applies.
-		rowClient.LastName = lastName
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The name is stored on the detached row as given, without the trimming that the count
+			' applies.
+			rowClient.LastName = lastName
 			LoadByLastName(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -607,12 +607,12 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillPageByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByLastName
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		rowClient.LastName = lastName
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			rowClient.LastName = lastName
 			LoadByLastName(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -654,14 +654,14 @@ Partial Public Class ClientDetailsDataAdapter
 
 	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As Guid) As Integer Implements IClientDetailsDataAdapter.FillByEthnicityGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ClientDetailsSet = dataSet
-		rowClient = ClientDetailsSet.Client.NewClientRow
-		' The ethnicity filter reaches LoadByEthnicityGUID through this detached row. There is no
-		' paged or count variant for ethnicity here.
-		rowClient.EthnicityGUID = ethnicityGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ClientDetailsSet = dataSet
+			rowClient = ClientDetailsSet.Client.NewClientRow
+			' The ethnicity filter reaches LoadByEthnicityGUID through this detached row. There is no
+			' paged or count variant for ethnicity here.
+			rowClient.EthnicityGUID = ethnicityGUID
 			LoadByEthnicityGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally

@@ -122,13 +122,13 @@ Public Class ClientEntryTypeDataAdapter
     Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientEntryTypeDataSet, ByVal clientEntryTypeID As Integer) As Boolean Implements IClientEntryTypeDataAdapter.FillByClientEntryTypeID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientEntryTypeSet = dataSet
-        ' This detached row only carries the key for the WHERE parameter. It is added to the table
-        ' only if the row is found.
-        rowClientEntryType = ClientEntryTypeSet.ClientEntryType.NewClientEntryTypeRow()
-        rowClientEntryType.ClientEntryTypeID = clientEntryTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientEntryTypeSet = dataSet
+            ' This detached row only carries the key for the WHERE parameter. It is added to the table
+            ' only if the row is found.
+            rowClientEntryType = ClientEntryTypeSet.ClientEntryType.NewClientEntryTypeRow()
+            rowClientEntryType.ClientEntryTypeID = clientEntryTypeID
             LoadByClientEntryTypeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -161,9 +161,9 @@ Public Class ClientEntryTypeDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ClientEntryTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientEntryTypeDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientEntryTypeSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientEntryTypeSet = dataSet
             LoadChildCliententrytype(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

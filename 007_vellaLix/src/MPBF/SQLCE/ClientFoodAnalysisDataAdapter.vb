@@ -201,11 +201,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As System.Guid) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillByAppointmentGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
             LoadByAppointmentGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -219,11 +219,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillPageByAppointmentGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
             LoadByAppointmentGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -271,11 +271,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillByServeSizeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.ServeSizeID = serveSizeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.ServeSizeID = serveSizeID
             LoadByServeSizeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -289,11 +289,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillPageByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillPageByServeSizeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.ServeSizeID = serveSizeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.ServeSizeID = serveSizeID
             LoadByServeSizeID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -334,11 +334,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillByServeFrequencyID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
             LoadByServeFrequencyID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -352,11 +352,11 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillPageByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillPageByServeFrequencyID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
-        rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-        rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
+            rowClientFoodAnalysis = ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+            rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
             LoadByServeFrequencyID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -418,9 +418,9 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer _
         Implements IClientFoodAnalysisDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientFoodAnalysisSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientFoodAnalysisSet = dataSet
             LoadChildClientfoodanalysis(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

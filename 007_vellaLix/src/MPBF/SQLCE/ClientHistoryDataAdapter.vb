@@ -569,15 +569,15 @@ Namespace MPBF.SQLCE
     ''' Returns false otherwise. </returns>
     Public Overridable Overloads Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean Implements IClientHistoryDataAdapter.FillByClientHistoryGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientHistorySet = dataSet
-        ' The row is made with NewClientHistoryRow but is never added to the table. It only
-        ' carries the history id to LoadByClientHistoryGUID.
-        rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
-        rowClientHistory.ClientHistoryGUID = clientHistoryGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientHistorySet = dataSet
+            ' The row is made with NewClientHistoryRow but is never added to the table. It only
+            ' carries the history id to LoadByClientHistoryGUID.
+            rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
+            rowClientHistory.ClientHistoryGUID = clientHistoryGUID
+
             LoadByClientHistoryGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -596,16 +596,16 @@ Namespace MPBF.SQLCE
 
     Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.FillByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientHistorySet = dataSet
-        ' Like the by-id fill, this row is never added to the table and only carries the client
-        ' id. There is no not-found check on this path, and the method returns 0 whether or not
-        ' any rows were loaded.
-        rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
-        rowClientHistory.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientHistorySet = dataSet
+            ' Like the by-id fill, this row is never added to the table and only carries the client
+            ' id. There is no not-found check on this path, and the method returns 0 whether or not
+            ' any rows were loaded.
+            rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
+            rowClientHistory.ClientGUID = clientGUID
+
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -624,13 +624,13 @@ Namespace MPBF.SQLCE
 
     Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPageByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientHistorySet = dataSet
-        rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
-        rowClientHistory.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientHistorySet = dataSet
+            rowClientHistory = CType(ClientHistorySet.ClientHistory.NewClientHistoryRow(), ClientHistoryDataSet.ClientHistoryRow)
+            rowClientHistory.ClientGUID = clientGUID
+
             ' startRow and maxRows are passed to LoadByClientGUID unchanged; no range check is
             ' made here.
             LoadByClientGUID(startRow, maxRows)
@@ -725,10 +725,10 @@ Namespace MPBF.SQLCE
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientHistorySet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientHistorySet = dataSet
             ' Same load as the unpaged Fill, but with the caller's startRow and maxRows passed
             ' through unchecked.
             LoadChildClienthistory(startRow, maxRows)

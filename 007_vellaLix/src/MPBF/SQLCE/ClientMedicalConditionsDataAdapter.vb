@@ -155,14 +155,14 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
                                                            ByVal clientMedicalConditionGUID As System.Guid) As Boolean Implements IClientMedicalConditionsDataAdapter.FillByClientMedicalConditionGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
-        ' This row is never added to the table. It only carries the key the scan reads its
-        ' parameter from, and then receives the first matching record.
-        rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-        rowClientMedicalConditions.ClientMedicalConditionGUID = clientMedicalConditionGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
+            ' This row is never added to the table. It only carries the key the scan reads its
+            ' parameter from, and then receives the first matching record.
+            rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+            rowClientMedicalConditions.ClientMedicalConditionGUID = clientMedicalConditionGUID
+
             LoadByClientMedicalConditionGUID(0, -1)
             ' AcceptChanges covers the whole DataSet. Edits already pending in it are marked
             ' unchanged too, and a later Update will not save them.
@@ -180,12 +180,12 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
                                                            ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByMedicalConditionGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
-        rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-        rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
+            rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+            rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
+
             LoadByMedicalConditionGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -200,12 +200,12 @@ Public Class ClientMedicalConditionsDataAdapter
                                                            ByVal startRow As Integer, _
                                                            ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByMedicalConditionGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
-        rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-        rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
+            rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+            rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
+
             LoadByMedicalConditionGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -250,12 +250,12 @@ Public Class ClientMedicalConditionsDataAdapter
     Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, _
                                                            ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
-        rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-        rowClientMedicalConditions.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
+            rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+            rowClientMedicalConditions.ClientGUID = clientGUID
+
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -270,12 +270,12 @@ Public Class ClientMedicalConditionsDataAdapter
                                                            ByVal startRow As Integer, _
                                                            ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
-        rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-        rowClientMedicalConditions.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
+            rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+            rowClientMedicalConditions.ClientGUID = clientGUID
+
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -332,9 +332,9 @@ Public Class ClientMedicalConditionsDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientMedicalConditionsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientMedicalConditionsSet = dataSet
             LoadChildClientmedicalconditions(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -121,12 +121,12 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As System.Guid) As Boolean Implements IClientMedicationsDataAdapter.FillByClientMedicationGUID
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataSet
-    rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow
-    rowClientMedications.ClientMedicationGUID = clientMedicationGUID
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataSet
+      rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow
+      rowClientMedications.ClientMedicationGUID = clientMedicationGUID
       LoadByClientMedicationGUID(0, -1)
       dataSet.AcceptChanges()
     Finally
@@ -139,12 +139,12 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.FillByMedicationGUID
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataSet
-    rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-    rowClientMedications.MedicationGUID = medicationGUID
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataSet
+      rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+      rowClientMedications.MedicationGUID = medicationGUID
       LoadByMedicationGUID(0, -1)
       dataSet.AcceptChanges()
     Finally
@@ -156,12 +156,12 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByMedicationGUID
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataSet
-    rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-    rowClientMedications.MedicationGUID = medicationGUID
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataSet
+      rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+      rowClientMedications.MedicationGUID = medicationGUID
       ' startRow is the number of matching rows to skip, and maxRows is the page size. A maxRows
       ' of -1 loads all remaining rows.
       LoadByMedicationGUID(startRow, maxRows)
@@ -203,12 +203,12 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientMedicationsDataAdapter.FillByClientGUID
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataSet
-    rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-    rowClientMedications.ClientGUID = clientGUID
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataSet
+      rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+      rowClientMedications.ClientGUID = clientGUID
       LoadByClientGUID(0, -1)
       dataSet.AcceptChanges()
     Finally
@@ -220,12 +220,12 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByClientGUID
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataSet
-    rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-    rowClientMedications.ClientGUID = clientGUID
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataSet
+      rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+      rowClientMedications.ClientGUID = clientGUID
       LoadByClientGUID(startRow, maxRows)
       dataSet.AcceptChanges()
     Finally
@@ -278,10 +278,10 @@ Public Class ClientMedicationsDataAdapter
 
   Public Overridable Function FillPage(ByVal dataset As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPage
     InitializeMembers()
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    ClientMedicationsSet = dataset
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      ClientMedicationsSet = dataset
       LoadChildClientmedications(startRow, maxRows)
       dataset.AcceptChanges()
     Finally

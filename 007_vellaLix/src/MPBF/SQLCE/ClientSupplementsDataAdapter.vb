@@ -175,13 +175,13 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As Guid) As Boolean Implements IClientSupplementsDataAdapter.FillByClientSupplementGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
-			' This new row carries the key used as the scan filter. The scan overwrites it with
-			' the first record's values, and it is added to the table only if a record is found.
-			rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
-			rowClientSupplements.ClientSupplementGUID = clientSupplementGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
+				' This new row carries the key used as the scan filter. The scan overwrites it with
+				' the first record's values, and it is added to the table only if a record is found.
+				rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
+				rowClientSupplements.ClientSupplementGUID = clientSupplementGUID
 				LoadByClientSupplementGUID(0, -1)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally
@@ -196,11 +196,11 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.FillBySupplementGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
-			rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
-			rowClientSupplements.SupplementGUID = supplementGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
+				rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
+				rowClientSupplements.SupplementGUID = supplementGUID
 				LoadBySupplementGUID(0, -1)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally
@@ -215,11 +215,11 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageBySupplementGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
-			rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
-			rowClientSupplements.SupplementGUID = supplementGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
+				rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
+				rowClientSupplements.SupplementGUID = supplementGUID
 				LoadBySupplementGUID(startRow, maxRows)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally
@@ -259,11 +259,11 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientSupplementsDataAdapter.FillByClientGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
-			rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
-			rowClientSupplements.ClientGUID = clientGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
+				rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
+				rowClientSupplements.ClientGUID = clientGUID
 				LoadByClientGUID(0, -1)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally
@@ -274,11 +274,11 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageByClientGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
-			rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
-			rowClientSupplements.ClientGUID = clientGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
+				rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow()
+				rowClientSupplements.ClientGUID = clientGUID
 				LoadByClientGUID(startRow, maxRows)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally
@@ -328,9 +328,9 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ClientSupplementsSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ClientSupplementsSet = dataSet
 				LoadChildClientsupplements(startRow, maxRows)
 				CType(dataSet, System.Data.DataSet).AcceptChanges()
 			Finally

@@ -123,13 +123,13 @@ Public Class ContactTypesDataAdapter
     Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactTypesDataSet, ByVal contactTypeID As Integer) As Boolean Implements IContactTypesDataAdapter.FillByContactTypeID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactTypesSet = dataSet
-        ' This detached row only carries the key for the WHERE parameter. It is added to the table
-        ' only if the row is found.
-        rowContactTypes = ContactTypesSet.ContactTypes.NewContactTypesRow()
-        rowContactTypes.ContactTypeID = contactTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactTypesSet = dataSet
+            ' This detached row only carries the key for the WHERE parameter. It is added to the table
+            ' only if the row is found.
+            rowContactTypes = ContactTypesSet.ContactTypes.NewContactTypesRow()
+            rowContactTypes.ContactTypeID = contactTypeID
             LoadByContactTypeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -162,9 +162,9 @@ Public Class ContactTypesDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ContactTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactTypesDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactTypesSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactTypesSet = dataSet
             LoadChildContacttypes(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

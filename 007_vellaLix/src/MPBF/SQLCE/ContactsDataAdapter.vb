@@ -192,16 +192,16 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillByContactGUID(ByVal dataSet As ContactsDataSet, ByVal contactGUID As System.Guid) As Boolean Implements IContactsDataAdapter.FillByContactGUID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			' The new row carries the search key into the scan. ScanLoadContacts then overwrites
-			' it with the first record and LoadRowContacts adds it to the table. If nothing
-			' matches, it stays detached.
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.ContactGUID = contactGUID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				' The new row carries the search key into the scan. ScanLoadContacts then overwrites
+				' it with the first record and LoadRowContacts adds it to the table. If nothing
+				' matches, it stays detached.
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.ContactGUID = contactGUID
+
 				LoadByContactGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -217,13 +217,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IContactsDataAdapter.FillByClientGUID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.ClientGUID = clientGUID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.ClientGUID = clientGUID
+
 				LoadByClientGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -239,13 +239,13 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillPageByClientGUID(ByVal dataSet As ContactsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByClientGUID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.ClientGUID = clientGUID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.ClientGUID = clientGUID
+
 				LoadByClientGUID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -289,13 +289,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer) As Integer Implements IContactsDataAdapter.FillByContactTypeID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.ContactTypeID = contactTypeID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.ContactTypeID = contactTypeID
+
 				LoadByContactTypeID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -307,13 +307,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPageByContactTypeID(ByVal dataSet As ContactsDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByContactTypeID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.ContactTypeID = contactTypeID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.ContactTypeID = contactTypeID
+
 				LoadByContactTypeID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -350,13 +350,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer) As Integer Implements IContactsDataAdapter.FillByLetterID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.LetterID = letterID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.LetterID = letterID
+
 				LoadByLetterID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -368,13 +368,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPageByLetterID(ByVal dataSet As ContactsDataSet, ByVal letterID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPageByLetterID
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
-
-			rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
-			rowContacts.LetterID = letterID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
+
+				rowContacts = Me.ContactsSet.Contacts.NewContactsRow()
+				rowContacts.LetterID = letterID
+
 				LoadByLetterID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -428,9 +428,9 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IContactsDataAdapter.FillPage
 			InitializeMembers()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.ContactsSet = dataSet
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.ContactsSet = dataSet
 				LoadChildContacts(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

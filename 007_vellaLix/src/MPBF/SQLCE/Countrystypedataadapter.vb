@@ -164,13 +164,13 @@ Public Class CountriesDataAdapter
 
    Overridable Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean Implements ICountriesDataAdapter.FillByCountryID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      CountriesSet = dataSet
-      rowCountries = CountriesSet.Countries.NewCountriesRow()
-      rowCountries.CountryID = countryID
-
       Try
+         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+         CountriesSet = dataSet
+         rowCountries = CountriesSet.Countries.NewCountriesRow()
+         rowCountries.CountryID = countryID
+
          LoadByCountryID(0, -1)
          dataSet.AcceptChanges()
       Finally
@@ -201,10 +201,10 @@ Public Class CountriesDataAdapter
 
    Overridable Function FillPage(ByVal dataSet As CountriesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICountriesDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      CountriesSet = dataSet
       Try
+         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+         CountriesSet = dataSet
          LoadChildCountries(startRow, maxRows)
          dataSet.AcceptChanges()
       Finally

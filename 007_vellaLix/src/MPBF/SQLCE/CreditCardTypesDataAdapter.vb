@@ -174,14 +174,14 @@ Public Partial Class CreditCardTypesDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CreditCardTypesSet = DataSet
-
-        ' Populate the key values of the row to look for
-        rowCreditCardTypes = CreditCardTypesSet.CreditCardTypes.NewCreditCardTypesRow()
-        rowCreditCardTypes.CreditCardTypeID = CreditCardTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CreditCardTypesSet = DataSet
+
+            ' Populate the key values of the row to look for
+            rowCreditCardTypes = CreditCardTypesSet.CreditCardTypes.NewCreditCardTypesRow()
+            rowCreditCardTypes.CreditCardTypeID = CreditCardTypeID
+
             LoadByCreditCardTypeID(0, -1)
             dataSet.AcceptChanges()
 
@@ -226,9 +226,9 @@ Public Partial Class CreditCardTypesDataAdapter
         ' Multiple tables.
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CreditCardTypesSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CreditCardTypesSet = dataSet
 
 
             LoadChildCreditcardtypes(startRow, maxRows)

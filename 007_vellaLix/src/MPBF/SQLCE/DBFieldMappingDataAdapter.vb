@@ -256,11 +256,11 @@ Public Class DBFieldMappingDataAdapter
    ''' </summary>
    Public Overridable Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean Implements IDBFieldMappingDataAdapter.FillByDBFieldMappingID
       InitializeMembers()
-      connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      Me.DBFieldMappingSet = dataSet
-      rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
-      rowDBFieldMapping.DBFieldMappingID = dBFieldMappingID
       Try
+         connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+         Me.DBFieldMappingSet = dataSet
+         rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
+         rowDBFieldMapping.DBFieldMappingID = dBFieldMappingID
          LoadByDBFieldMappingID(0, -1)
          dataSet.AcceptChanges()
       Finally
@@ -275,11 +275,11 @@ Public Class DBFieldMappingDataAdapter
 
    Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillByPractitionerTypeID
       InitializeMembers()
-      connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      Me.DBFieldMappingSet = dataSet
-      rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
-      rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
       Try
+         connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+         Me.DBFieldMappingSet = dataSet
+         rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
+         rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
          LoadByPractitionerTypeID(0, -1)
          dataSet.AcceptChanges()
       Finally
@@ -294,11 +294,11 @@ Public Class DBFieldMappingDataAdapter
    ''' </summary>
    Public Overridable Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPageByPractitionerTypeID
       InitializeMembers()
-      connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      Me.DBFieldMappingSet = dataSet
-      rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
-      rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
       Try
+         connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+         Me.DBFieldMappingSet = dataSet
+         rowDBFieldMapping = Me.DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow()
+         rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
          LoadByPractitionerTypeID(startRow, maxRows)
          dataSet.AcceptChanges()
       Finally
@@ -360,9 +360,9 @@ Public Class DBFieldMappingDataAdapter
    ''' </summary>
    Public Overridable Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As Integer Implements IDBFieldMappingDataAdapter.FillPage
       InitializeMembers()
-      connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      Me.DBFieldMappingSet = dataSet
       Try
+         connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+         Me.DBFieldMappingSet = dataSet
          LoadChildDbfieldmapping(startRow, maxRows)
          dataSet.AcceptChanges()
       Finally

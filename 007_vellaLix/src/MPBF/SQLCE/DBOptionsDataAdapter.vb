@@ -221,19 +221,19 @@ Namespace MPBF.SQLCE
 			InitializeMembers()
 
 			' get current transaction
-			connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
-
-			' This dataset will be used in GetByPrimaryKey etc
-			DBOptionsSet = dataSet
-
-			' Create a new row in the DBOptions dataset, set the key value then
-			' perform a load on it.
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
-			' Only the key is set on this row. It joins the table only if the scan finds a
-			' matching record.
-			rowDBOptions.DBOptionID = dBOptionID
-
 			Try
+				connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
+
+				' This dataset will be used in GetByPrimaryKey etc
+				DBOptionsSet = dataSet
+
+				' Create a new row in the DBOptions dataset, set the key value then
+				' perform a load on it.
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
+				' Only the key is set on this row. It joins the table only if the scan finds a
+				' matching record.
+				rowDBOptions.DBOptionID = dBOptionID
+
 				' Start 0 and maxRows -1 load every row matching the key.
 				LoadByDBOptionID(0, -1)
 
@@ -263,17 +263,17 @@ Namespace MPBF.SQLCE
 			InitializeMembers()
 
 			'load current transaction
-			connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
-
-			' This dataset will be used in GetByPrimaryKey etc
-			DBOptionsSet = dataSet
-
-			' Create a new row in the DBOptions dataset, set the key value then
-			' perform a load on it.
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
-			rowDBOptions.DBOption = dBOption
-
 			Try
+				connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
+
+				' This dataset will be used in GetByPrimaryKey etc
+				DBOptionsSet = dataSet
+
+				' Create a new row in the DBOptions dataset, set the key value then
+				' perform a load on it.
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
+				rowDBOptions.DBOption = dBOption
+
 				' Returns 0 whether or not a match is found. Use GetRecordCountByDBOption to test
 				' for existence.
 				LoadByDBOption(0, -1)
@@ -304,17 +304,17 @@ Namespace MPBF.SQLCE
 			InitializeMembers()
 
 			'load current transaction
-			connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
-
-			' This dataset will be used in GetByPrimaryKey etc
-			DBOptionsSet = dataSet
-
-			' Create a new row in the DBOptions dataset, set the key value then
-			' perform a load on it.
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
-			rowDBOptions.DBOption = dBOption
-
 			Try
+				connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
+
+				' This dataset will be used in GetByPrimaryKey etc
+				DBOptionsSet = dataSet
+
+				' Create a new row in the DBOptions dataset, set the key value then
+				' perform a load on it.
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow
+				rowDBOptions.DBOption = dBOption
+
 				LoadByDBOption(startRow, maxRows)
 
 				dataSet.AcceptChanges()
@@ -404,11 +404,11 @@ Namespace MPBF.SQLCE
 
 			InitializeMembers()
 			'load current transaction
-			connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
-
-			DBOptionsSet = dataSet
-
 			Try
+				connDefault = DirectCast(dsDefault.GetReadWriteConnection(Transaction), ReadWriteConnection)
+
+				DBOptionsSet = dataSet
+
 				' For each child in our dataset first create an empty row with keys filled in.
 				' Next, load the fields for this row.
 				'

@@ -237,16 +237,16 @@ Namespace MPBF.SQLCE
             ' Initialize must run first. It resets the fields and may pick up a transaction from
             ' the thread slot, and the connection below is opened with that transaction.
             Me.Initialize()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.DoctorLetterDataSet = dataSet
-            SetFillParameters(appointmentGUID)
-            ' Must follow Initialize, which sets AV8Appoint to Guid.Empty.
-            Me.AV8Appoint = appointmentGUID
-            ' Recomputed on every call, so changes made to Order after construction take effect.
-            Me.orderString = GetOrderString(Me.Order, True)
-            Me.reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.DoctorLetterDataSet = dataSet
+                SetFillParameters(appointmentGUID)
+                ' Must follow Initialize, which sets AV8Appoint to Guid.Empty.
+                Me.AV8Appoint = appointmentGUID
+                ' Recomputed on every call, so changes made to Order after construction take effect.
+                Me.orderString = GetOrderString(Me.Order, True)
+                Me.reverseOrderString = GetOrderString(Me.Order, False)
+
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -261,14 +261,14 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Overloads Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             Me.Initialize()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.DoctorLetterDataSet = dataSet
-            SetFillParameters(appointmentGUID)
-            Me.AV8Appoint = appointmentGUID
-            Me.orderString = GetOrderString(Me.Order, True)
-            Me.reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.DoctorLetterDataSet = dataSet
+                SetFillParameters(appointmentGUID)
+                Me.AV8Appoint = appointmentGUID
+                Me.orderString = GetOrderString(Me.Order, True)
+                Me.reverseOrderString = GetOrderString(Me.Order, False)
+
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

@@ -130,14 +130,14 @@ Public Class EmailDataAdapter
     Public Overridable Function FillByEmailGUID(ByVal dataSet As EmailDataSet, ByVal emailGUID As System.Guid) As Boolean Implements IEmailDataAdapter.FillByEmailGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-
-        EmailSet = dataSet
-        ' The new row is never added to the table. It only carries the key that the scan uses as
-        ' its query parameter.
-        rowEmail = EmailSet.Email.NewEmailRow
-        rowEmail.EmailGUID = emailGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(Transaction)
+
+			EmailSet = dataSet
+			' The new row is never added to the table. It only carries the key that the scan uses as
+			' its query parameter.
+			rowEmail = EmailSet.Email.NewEmailRow
+			rowEmail.EmailGUID = emailGUID
 			LoadByEmailGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -155,12 +155,12 @@ Public Class EmailDataAdapter
 	Public Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer Implements IEmailDataAdapter.FillByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-
-        EmailSet = dataSet
-		rowEmail = EmailSet.Email.NewEmailRow
-		rowEmail.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(Transaction)
+
+			EmailSet = dataSet
+			rowEmail = EmailSet.Email.NewEmailRow
+			rowEmail.ClientGUID = clientGUID
 			LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -172,12 +172,12 @@ Public Class EmailDataAdapter
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-
-        EmailSet = dataSet
-		rowEmail = EmailSet.Email.NewEmailRow
-		rowEmail.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(Transaction)
+
+			EmailSet = dataSet
+			rowEmail = EmailSet.Email.NewEmailRow
+			rowEmail.ClientGUID = clientGUID
 			LoadByClientGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -236,10 +236,10 @@ Public Class EmailDataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPage
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-
-        EmailSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(Transaction)
+
+			EmailSet = dataSet
 			LoadChildEmail(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -164,11 +164,11 @@ Namespace MPBF.SQLCE
         Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As System.Guid) As Boolean Implements IEthnicityDataAdapter.FillByEthnicityGUID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            EthnicitySet = dataSet
-            rowEthnicity = EthnicitySet.Ethnicity.NewEthnicityRow
-            rowEthnicity.EthnicityGUID = ethnicityGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                EthnicitySet = dataSet
+                rowEthnicity = EthnicitySet.Ethnicity.NewEthnicityRow
+                rowEthnicity.EthnicityGUID = ethnicityGUID
                 LoadByEthnicityGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -210,9 +210,9 @@ Namespace MPBF.SQLCE
         Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEthnicityDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            EthnicitySet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                EthnicitySet = dataSet
                 LoadChildEthnicity(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

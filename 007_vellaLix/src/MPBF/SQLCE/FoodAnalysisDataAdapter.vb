@@ -136,12 +136,12 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodAnalysisDataAdapter.FillByFoodGroupID
 			InitializeMembers()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			FoodAnalysisSet = dataSet
-			rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
-			rowFoodGroups.FoodGroupID = foodGroupID
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				FoodAnalysisSet = dataSet
+				rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
+				rowFoodGroups.FoodGroupID = foodGroupID
 				LoadByFoodGroupID(0, -1)
 				CType(dataSet, DataSet).AcceptChanges()
 			Finally
@@ -179,10 +179,10 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodAnalysisDataAdapter.FillPage
 			InitializeMembers()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			FoodAnalysisSet = dataSet
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				FoodAnalysisSet = dataSet
 				LoadChildFoodgroups(startRow, maxRows)
                 CType(dataSet, DataSet).AcceptChanges()
             Finally

@@ -123,12 +123,12 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodCategoryDataSet, ByVal foodCategoryID As String) As Boolean Implements IFoodCategoryDataAdapter.FillByFoodCategoryID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			FoodCategorySet = dataSet
-			rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-			rowFoodCategory.FoodCategoryID = foodCategoryID
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				FoodCategorySet = dataSet
+				rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+				rowFoodCategory.FoodCategoryID = foodCategoryID
+			
 				LoadByFoodCategoryID (0, -1)
 				dataSet.AcceptChanges
 			Finally
@@ -148,12 +148,12 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String) As Integer Implements IFoodCategoryDataAdapter.FillByFoodGroupID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			FoodCategorySet = dataSet
-			rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-			rowFoodCategory.FoodGroupID = foodGroupID
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				FoodCategorySet = dataSet
+				rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+				rowFoodCategory.FoodGroupID = foodGroupID
+			
 				LoadByFoodGroupID (0, -1)
 				dataSet.AcceptChanges
 			Finally
@@ -169,12 +169,12 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillPageByFoodGroupID(ByVal dataSet As FoodCategoryDataSet, ByVal foodGroupID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPageByFoodGroupID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			FoodCategorySet = dataSet
-			rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-			rowFoodCategory.FoodGroupID = foodGroupID
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				FoodCategorySet = dataSet
+				rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+				rowFoodCategory.FoodGroupID = foodGroupID
+			
 				LoadByFoodGroupID (startRow, maxRows)
 				dataSet.AcceptChanges
 			Finally
@@ -232,10 +232,10 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillPage(ByVal dataSet As FoodCategoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodCategoryDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			FoodCategorySet = dataSet
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				FoodCategorySet = dataSet
+			
 				LoadChildFoodcategory(startRow, maxRows)
 				dataSet.AcceptChanges
 			Finally

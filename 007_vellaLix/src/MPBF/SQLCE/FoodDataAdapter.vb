@@ -113,15 +113,15 @@ Public Class FoodDataAdapter
 	Public Overloads Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean Implements IFoodDataAdapter.FillByFoodID
 		'	Init level objects 
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		FoodSet = dataSet
-		' This detached row only carries the key into the scan's parameter. It gets the loaded
-		' values and is added to the table only when a match is found.
-		rowFood = FoodSet.Food.NewFoodRow()
-
-		rowFood.FoodID = CType(foodID, String)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			FoodSet = dataSet
+			' This detached row only carries the key into the scan's parameter. It gets the loaded
+			' values and is added to the table only when a match is found.
+			rowFood = FoodSet.Food.NewFoodRow()
+
+			rowFood.FoodID = CType(foodID, String)
+
 			LoadByFoodID(0, -1)
 			' AcceptChanges applies to the whole dataset. Loaded rows become Unchanged so a later
 			' Update does not insert them again, and any edits the caller had pending in the same
@@ -142,13 +142,13 @@ Public Class FoodDataAdapter
 	Public Overloads Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.FillByFoodCategoryID
 		'	Init level objects 
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		FoodSet = dataSet
-		rowFood = FoodSet.Food.NewFoodRow()
-
-		rowFood.FoodCategoryID = CType(foodCategoryID, String)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			FoodSet = dataSet
+			rowFood = FoodSet.Food.NewFoodRow()
+
+			rowFood.FoodCategoryID = CType(foodCategoryID, String)
+
 			LoadByFoodCategoryID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -162,13 +162,13 @@ Public Class FoodDataAdapter
 	Public Overloads Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPageByFoodCategoryID
 		'	Init level objects 
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		FoodSet = dataSet
-		rowFood = FoodSet.Food.NewFoodRow()
-
-		rowFood.FoodCategoryID = CType(foodCategoryID, String)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			FoodSet = dataSet
+			rowFood = FoodSet.Food.NewFoodRow()
+
+			rowFood.FoodCategoryID = CType(foodCategoryID, String)
+
 			LoadByFoodCategoryID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -229,10 +229,10 @@ Public Class FoodDataAdapter
 		'	Init level objects 
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		FoodSet = dataSet
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			FoodSet = dataSet
+
 			LoadChildFood(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -157,11 +157,11 @@ Public Class FoodGroupsDataAdapter
    End Function
    Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodGroupsDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodGroupsDataAdapter.FillByFoodGroupID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodGroupsSet = dataSet
-      rowFoodGroups = FoodGroupsSet.FoodGroups.NewFoodGroupsRow()
-      rowFoodGroups.FoodGroupID = foodGroupID
       Try
+         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+         FoodGroupsSet = dataSet
+         rowFoodGroups = FoodGroupsSet.FoodGroups.NewFoodGroupsRow()
+         rowFoodGroups.FoodGroupID = foodGroupID
          LoadByFoodGroupID(0, -1)
          dataSet.AcceptChanges()
       Finally
@@ -191,9 +191,9 @@ Public Class FoodGroupsDataAdapter
 
    Public Overridable Function FillPage(ByVal dataSet As FoodGroupsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodGroupsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodGroupsSet = dataSet
       Try
+         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+         FoodGroupsSet = dataSet
          LoadChildFoodgroups(startRow, maxRows)
          dataSet.AcceptChanges()
       Finally

@@ -141,13 +141,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean Implements IGeneralLedgerNextIDDataAdapter.FillByPKGLNextID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
-
-            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-            rowGeneralLedgerNextID.PKGLNextID = pKGLNextID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
+
+                rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+                rowGeneralLedgerNextID.PKGLNextID = pKGLNextID
+
                 LoadByPKGLNextID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -163,13 +163,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
-
-            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
+
+                rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+                rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+
                 LoadByGLNextIDTransactionTypeID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -186,12 +186,12 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
-            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
+                rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+                rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+
                 LoadByGLNextIDTransactionTypeID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -243,14 +243,14 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeIDGLNextIDLocationID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
-
-            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-            rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
+
+                rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+                rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+                rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
+
                 LoadByGLNextIDTransactionTypeIDGLNextIDLocationID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -266,13 +266,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As Integer, ByVal gLNextIDLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
-            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-            rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
+                rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+                rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+                rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
+
                 LoadByGLNextIDTransactionTypeIDGLNextIDLocationID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -337,9 +337,9 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            GeneralLedgerNextIDSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                GeneralLedgerNextIDSet = dataSet
                 LoadChildGeneralledgernextid(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

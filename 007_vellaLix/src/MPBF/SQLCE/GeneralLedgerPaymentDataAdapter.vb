@@ -157,12 +157,12 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillByGeneralLedgerPaymentGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal generalLedgerPaymentGUID As Guid) As Boolean Implements IGeneralLedgerPaymentDataAdapter.FillByGeneralLedgerPaymentGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GeneralLedgerPaymentGUID = generalLedgerPaymentGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GeneralLedgerPaymentGUID = generalLedgerPaymentGUID
+
 			LoadByGeneralLedgerPaymentGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -178,12 +178,12 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLGUID = gLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLGUID = gLGUID
+
 			LoadByGLGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -194,12 +194,12 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillPageByGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLGUID = gLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLGUID = gLGUID
+
 			LoadByGLGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -242,13 +242,13 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLGUIDGLPaymentForGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLGUID = gLGUID
-		rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLGUID = gLGUID
+			rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
+
 			LoadByGLGUIDGLPaymentForGLGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -259,13 +259,13 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillPageByGLGUIDGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLGUID As Guid, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLGUIDGLPaymentForGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLGUID = gLGUID
-		rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLGUID = gLGUID
+			rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
+
 			LoadByGLGUIDGLPaymentForGLGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -304,12 +304,12 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillByGLPaymentForGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
+
 			LoadByGLPaymentForGLGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -320,12 +320,12 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillPageByGLPaymentForGLGUID(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal gLPaymentForGLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPageByGLPaymentForGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
-		rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
-		rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
+			rowGeneralLedgerPayment = GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow
+			rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
+
 			LoadByGLPaymentForGLGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -378,9 +378,9 @@ Public Class GeneralLedgerPaymentDataAdapter
 
 	Overloads Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerPaymentDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		GeneralLedgerPaymentSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			GeneralLedgerPaymentSet = dataSet
 			LoadChildGeneralledgerpayment(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -152,13 +152,13 @@ Public Class HealthFundDataAdapter
 
     Public Overridable Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As Guid) As Boolean Implements IHealthFundDataAdapter.FillByHealthFundGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        HealthFundSet = dataSet
-        ' This detached row only carries the key into the scan. It is added to the table only when
-        ' a matching record is found.
-        rowHealthFund = HealthFundSet.HealthFund.NewHealthFundRow()
-        rowHealthFund.HealthFundGUID = healthFundGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            HealthFundSet = dataSet
+            ' This detached row only carries the key into the scan. It is added to the table only when
+            ' a matching record is found.
+            rowHealthFund = HealthFundSet.HealthFund.NewHealthFundRow()
+            rowHealthFund.HealthFundGUID = healthFundGUID
             LoadByHealthFundGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -190,9 +190,9 @@ Public Class HealthFundDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IHealthFundDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        HealthFundSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            HealthFundSet = dataSet
             LoadChildHealthfund(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -131,12 +131,12 @@ Public Class InsuranceTypeDataAdapter
 
     Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Boolean Implements IInsuranceTypeDataAdapter.FillByInsuranceTypeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InsuranceTypeSet = dataSet
-        rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
-        rowInsuranceType.InsuranceTypeID = insuranceTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InsuranceTypeSet = dataSet
+            rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
+            rowInsuranceType.InsuranceTypeID = insuranceTypeID
+
             LoadByInsuranceTypeID(0, -1)
             dataSet.AcceptChanges()
 
@@ -172,9 +172,9 @@ Public Class InsuranceTypeDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInsuranceTypeDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InsuranceTypeSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InsuranceTypeSet = dataSet
             LoadChildInsurancetype(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -242,13 +242,13 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.InvoicePaymentPrintLocationSet = dataSet
-        SetFillParameters(locationID)
-        Me.AV8Locatio = locationID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.InvoicePaymentPrintLocationSet = dataSet
+            SetFillParameters(locationID)
+            Me.AV8Locatio = locationID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' With maxRows of -1 the row limit never applies, because the counter starts at 0 and
             ' only increases. The return value is always 0, not a row count.
             executePrivate(0, -1)
@@ -262,13 +262,13 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.InvoicePaymentPrintLocationSet = dataSet
-        SetFillParameters(locationID)
-        Me.AV8Locatio = locationID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.InvoicePaymentPrintLocationSet = dataSet
+            SetFillParameters(locationID)
+            Me.AV8Locatio = locationID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -459,17 +459,17 @@ Partial Public Class InvoicePrint1DataAdapter
 		' Initialize must run before the connection is taken because it resolves the transaction
 		' passed to GetReadWriteConnection.
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		Me.InvoicePrint1Set = dataSet
-		Me.SetFillParameters(clientGUID)
-		
-		Me.AV8ClientG = clientGUID
-		' The order strings are rebuilt here so that changes made to Order since construction take
-		' effect.
-		Me.orderString = GetOrderString(Order, True)
-		Me.reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			Me.InvoicePrint1Set = dataSet
+			Me.SetFillParameters(clientGUID)
+		
+			Me.AV8ClientG = clientGUID
+			' The order strings are rebuilt here so that changes made to Order since construction take
+			' effect.
+			Me.orderString = GetOrderString(Order, True)
+			Me.reverseOrderString = GetOrderString(Order, False)
 			' A startRow of 0 skips nothing. A maxRows of -1 never equals the row counter, so
 			' every matching row is loaded.
 			Me.executePrivate(0, -1)
@@ -486,15 +486,15 @@ Partial Public Class InvoicePrint1DataAdapter
 											ByVal startRow As Integer, _
 											ByVal maxRows As Integer) As Integer Implements IInvoicePrint1DataAdapter.FillPage
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		Me.InvoicePrint1Set = dataSet
-		Me.SetFillParameters(clientGUID)
-		
-		Me.AV8ClientG = clientGUID
-		Me.orderString = GetOrderString(Order, True)
-		Me.reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			Me.InvoicePrint1Set = dataSet
+			Me.SetFillParameters(clientGUID)
+		
+			Me.AV8ClientG = clientGUID
+			Me.orderString = GetOrderString(Order, True)
+			Me.reverseOrderString = GetOrderString(Order, False)
 			Me.executePrivate(startRow, maxRows)
 		Finally
 			Me.Cleanup()

@@ -164,20 +164,20 @@ Public Class InvoicePrint2DataAdapter
 
         ' Initialize must run before this line, because it may supply daCurrentTransaction from
         ' the thread slot.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        InvoicePrint2Set = dataSet
-        SetFillParameters(userID)
-
-        AV8UserID = userID
-
-        ' The order strings are rebuilt here so changes to Order made after construction take
-        ' effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-        ' Finally disposes the store even when the query throws.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            InvoicePrint2Set = dataSet
+            SetFillParameters(userID)
+
+            AV8UserID = userID
+
+            ' The order strings are rebuilt here so changes to Order made after construction take
+            ' effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+            ' Finally disposes the store even when the query throws.
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -189,17 +189,17 @@ Public Class InvoicePrint2DataAdapter
     Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        InvoicePrint2Set = dataSet
-        SetFillParameters(userID)
-
-        AV8UserID = userID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            InvoicePrint2Set = dataSet
+            SetFillParameters(userID)
+
+            AV8UserID = userID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -150,18 +150,18 @@ Public Class InvoicePrint3DataAdapter
     Overridable Function Fill(ByVal dataSet As InvoicePrint3DataSet, ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.Fill
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint3Set = dataSet
-        SetFillParameters(clientGUID)
-        ' executePrivate binds this field, not the fill parameter.
-        AV8ClientG = clientGUID
-
-        ' Ordering of the resultset
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint3Set = dataSet
+            SetFillParameters(clientGUID)
+            ' executePrivate binds this field, not the fill parameter.
+            AV8ClientG = clientGUID
+
+            ' Ordering of the resultset
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             ' maxRows -1 never equals the row counter, so every row is read.
             executePrivate(0, -1)
         Finally
@@ -183,19 +183,19 @@ Public Class InvoicePrint3DataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-
-        Me.InvoicePrint3Set = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        'Ordering
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+
+            Me.InvoicePrint3Set = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            'Ordering
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -265,25 +265,25 @@ Public Class InvoicePrint4DataAdapter
     Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.Fill
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint4Set = dataSet
-
-        SetFillParameters(locationID, userID)
-
-
-        ' executePrivate binds these fields rather than the arguments, so they must be set before
-        ' it runs.
-        AV8Locatio = locationID
-        AV9UserID = userID
-
-        ' Recomputed on every call, so changes to Order made since construction are used.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-
-        ' Create new DataReader
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint4Set = dataSet
+
+            SetFillParameters(locationID, userID)
+
+
+            ' executePrivate binds these fields rather than the arguments, so they must be set before
+            ' it runs.
+            AV8Locatio = locationID
+            AV9UserID = userID
+
+            ' Recomputed on every call, so changes to Order made since construction are used.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+
+            ' Create new DataReader
             ' A maxRows of -1 places no limit on the rows read.
             executePrivate(0, -1)
         Finally
@@ -297,22 +297,22 @@ Public Class InvoicePrint4DataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint4Set = dataSet
-
-        SetFillParameters(locationID, userID)
-
-
-        AV8Locatio = locationID
-        AV9UserID = userID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-
-        ' Create new DataReader
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint4Set = dataSet
+
+            SetFillParameters(locationID, userID)
+
+
+            AV8Locatio = locationID
+            AV9UserID = userID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+
+            ' Create new DataReader
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

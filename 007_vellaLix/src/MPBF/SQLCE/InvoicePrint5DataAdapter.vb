@@ -242,18 +242,18 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 
         ' Uses the adapter's transaction if one was set. Otherwise Initialize has already taken
         ' one from the thread's named data slot.
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-
-	' Set our dataSet reference because private sub do not need it as an argument
-		Me.InvoicePrint5Set = dataSet
-
-		Call SetFillParameters(referralGUID)
-		Me.AV8Referra = referralGUID
-
-		orderString = GetOrderString(Me.Order, True)
-		reverseOrderString = GetOrderString(Me.Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+
+		' Set our dataSet reference because private sub do not need it as an argument
+			Me.InvoicePrint5Set = dataSet
+
+			Call SetFillParameters(referralGUID)
+			Me.AV8Referra = referralGUID
+
+			orderString = GetOrderString(Me.Order, True)
+			reverseOrderString = GetOrderString(Me.Order, False)
+
 			' startRow 0 with maxRows -1 reads every row, because rowCount never equals -1.
 			Call  Me.executePrivate(0, -1)
 
@@ -286,17 +286,17 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 
     Call Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-
-	' Set our dataSet reference because private sub do not need it as an argument
-		Me.InvoicePrint5Set = dataSet
-
-		Call SetFillParameters(referralGUID)
-		Me.AV8Referra = referralGUID
-
-		orderString = GetOrderString(Me.Order, True)
-		reverseOrderString = GetOrderString(Me.Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+
+		' Set our dataSet reference because private sub do not need it as an argument
+			Me.InvoicePrint5Set = dataSet
+
+			Call SetFillParameters(referralGUID)
+			Me.AV8Referra = referralGUID
+
+			orderString = GetOrderString(Me.Order, True)
+			reverseOrderString = GetOrderString(Me.Order, False)
 			' Rows are skipped and then taken in query order. For example, startRow 20 with
 			' maxRows 10 loads rows 21 to 30.
 			Call  Me.executePrivate(startRow, maxRows)

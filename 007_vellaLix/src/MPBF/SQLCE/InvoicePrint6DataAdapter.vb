@@ -202,15 +202,15 @@ Namespace MPBF.SQLCE
         ) As Integer Implements IInvoicePrint6DataAdapter.Fill
             Initialize()
             ' The connection joins daCurrentTransaction when one is set.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 ' maxRows -1 never equals the row counter, so no page limit applies.
                 executePrivate(0, -1)
@@ -234,15 +234,15 @@ Namespace MPBF.SQLCE
                 ByVal maxRows As Integer _
         ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 executePrivate(startRow, maxRows)
 

@@ -192,25 +192,25 @@ End Function
       Initialize()
       ' Initialize runs before the connection is taken, so a transaction from the thread's data
       ' slot is already in Transaction.
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      InvoicePrint7Set = dataSet
-
-      '
-      ' Set Parameters to Insert into Database Commands
-      '
-
-
-      SetFillParameters(gLThirdPartyBillableGUID)
-
-      ' executePrivate binds its query parameter from this field.
-      AV8GLThird = gLThirdPartyBillableGUID
-
-      ' Rebuilt here so that changes to Order made since construction are applied.
-      orderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, True)
-      reverseOrderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, False)
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        InvoicePrint7Set = dataSet
+
+        '
+        ' Set Parameters to Insert into Database Commands
+        '
+
+
+        SetFillParameters(gLThirdPartyBillableGUID)
+
+        ' executePrivate binds its query parameter from this field.
+        AV8GLThird = gLThirdPartyBillableGUID
+
+        ' Rebuilt here so that changes to Order made since construction are applied.
+        orderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, True)
+        reverseOrderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, False)
+
 
         ' counter starts at 0 and only counts up, so maxRows -1 never stops the loop.
         executePrivate(0, -1)
@@ -230,21 +230,21 @@ End Function
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As InvoicePrint7DataSet, ByVal gLThirdPartyBillableGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
       Initialize()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      InvoicePrint7Set = dataSet
-
-      '
-      ' Set Parameters to Insert into Database Commands
-      '
-      SetFillParameters(gLThirdPartyBillableGUID)
-
-      AV8GLThird = gLThirdPartyBillableGUID
-
-      orderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, True)
-      reverseOrderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, False)
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        InvoicePrint7Set = dataSet
+
+        '
+        ' Set Parameters to Insert into Database Commands
+        '
+        SetFillParameters(gLThirdPartyBillableGUID)
+
+        AV8GLThird = gLThirdPartyBillableGUID
+
+        orderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, True)
+        reverseOrderString = InvoicePrint7DataAdapter.GetOrderString(Me.Order, False)
+
 
         executePrivate(startRow, maxRows)
 

@@ -221,18 +221,18 @@ Public Class InvoicePrint8DataAdapter
     Initialize()
 
     ' Initialize connexion to the database
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
+    Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
    
 
-    InvoicePrint8Set = dataSet
-		' Initialize the parameters
-		SetFillParameters(appointmentGUID)
-		AV8Appoint = appointmentGUID 
-    ' Initialize the orders (sort)
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
+      InvoicePrint8Set = dataSet
+  		' Initialize the parameters
+  		SetFillParameters(appointmentGUID)
+  		AV8Appoint = appointmentGUID 
+      ' Initialize the orders (sort)
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
 
-    Try
       executePrivate(startRow, maxRows)
     Finally
       Cleanup()

@@ -203,23 +203,23 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid) As Integer Implements IInvoicePrint9DataAdapter.Fill
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint9Set = dataSet
-
-            'set the variables for the Fill statement
-
-            'variables for data adapter
-
-            SetFillParameters(clientGUID)
-
-            ' Stored Variables
-            AV8ClientG = clientGUID
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
-            'execute the select statement
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint9Set = dataSet
+
+                'set the variables for the Fill statement
+
+                'variables for data adapter
+
+                SetFillParameters(clientGUID)
+
+                ' Stored Variables
+                AV8ClientG = clientGUID
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
+                'execute the select statement
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -232,20 +232,20 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint9Set = dataSet
-
-            ' Set local members
-            SetFillParameters(clientGUID)
-
-            ' Stored Variables
-            AV8ClientG = clientGUID
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
-            ' Execute the Select Statement
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint9Set = dataSet
+
+                ' Set local members
+                SetFillParameters(clientGUID)
+
+                ' Stored Variables
+                AV8ClientG = clientGUID
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
+                ' Execute the Select Statement
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

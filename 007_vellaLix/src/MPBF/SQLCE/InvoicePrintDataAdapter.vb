@@ -297,22 +297,22 @@ Public Class InvoicePrintDataAdapter
         ' from the thread slot, and the connection is obtained with that transaction.
         Initialize()
 
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
-        Me.InvoicePrintSet = dataSet
-
-        Me.SetFillParameters(gLGUID)
-        ' This must come after Initialize, which resets AV8GLGUID to Guid.Empty. The select binds
-        ' AV8GLGUID, not the parameter array.
-        Me.AV8GLGUID = gLGUID
-
-        ' Both order strings are rebuilt on every fill so that an Order set after construction
-        ' takes effect. Order must not be Nothing here, since GetOrderString reads its Count.
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
-
-        ' Cleanup in Finally disposes the data store even when reading throws. On the normal path
-        ' executePrivate has already called Cleanup once.
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.InvoicePrintSet = dataSet
+
+            Me.SetFillParameters(gLGUID)
+            ' This must come after Initialize, which resets AV8GLGUID to Guid.Empty. The select binds
+            ' AV8GLGUID, not the parameter array.
+            Me.AV8GLGUID = gLGUID
+
+            ' Both order strings are rebuilt on every fill so that an Order set after construction
+            ' takes effect. Order must not be Nothing here, since GetOrderString reads its Count.
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
+
+            ' Cleanup in Finally disposes the data store even when reading throws. On the normal path
+            ' executePrivate has already called Cleanup once.
             ' Fill the DataSet table
             Me.executePrivate(0, -1)
         Finally
@@ -333,16 +333,16 @@ Public Class InvoicePrintDataAdapter
             ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
 
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
-        Me.InvoicePrintSet = dataSet
-
-        Me.SetFillParameters(gLGUID)
-        Me.AV8GLGUID = gLGUID
-
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.InvoicePrintSet = dataSet
+
+            Me.SetFillParameters(gLGUID)
+            Me.AV8GLGUID = gLGUID
+
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
+
             ' Fill the DataSet table
             Me.executePrivate(startRow, maxRows)
         Finally

@@ -348,11 +348,11 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByItemGUID(ByVal dataSet As ItemsDataSet, ByVal itemGUID As Guid) As Boolean Implements IItemsDataAdapter.FillByItemGUID
 		InitializeMembers
-		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		ItemsSet = dataSet
-		rowItems = ItemsSet.Items.NewItemsRow
-		rowItems.ItemGUID = itemGUID
 		Try
+			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			ItemsSet = dataSet
+			rowItems = ItemsSet.Items.NewItemsRow
+			rowItems.ItemGUID = itemGUID
 			LoadByItemGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally
@@ -372,11 +372,11 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid) As Integer Implements IItemsDataAdapter.FillByAccountGUID
 		InitializeMembers
-		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		ItemsSet = dataSet
-		rowItems = ItemsSet.Items.NewItemsRow
-		rowItems.AccountGUID = accountGUID
 		Try
+			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			ItemsSet = dataSet
+			rowItems = ItemsSet.Items.NewItemsRow
+			rowItems.AccountGUID = accountGUID
 			LoadByAccountGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally
@@ -391,11 +391,11 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillPageByAccountGUID(ByVal dataSet As ItemsDataSet, ByVal accountGUID As Guid, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPageByAccountGUID
 		InitializeMembers
-		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		ItemsSet = dataSet
-		rowItems = ItemsSet.Items.NewItemsRow
-		rowItems.AccountGUID = accountGUID
 		Try
+			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			ItemsSet = dataSet
+			rowItems = ItemsSet.Items.NewItemsRow
+			rowItems.AccountGUID = accountGUID
 			LoadByAccountGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally
@@ -455,9 +455,9 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As ItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPage
 		InitializeMembers
-		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		ItemsSet = dataSet
 		Try
+			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			ItemsSet = dataSet
 			LoadChildItems(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally

@@ -163,11 +163,11 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillByLetterID(ByVal dataSet As LettersDataSet, ByVal letterID As Int32) As Boolean Implements ILettersDataAdapter.FillByLetterID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			LettersSet = dataSet
-			rowLetters = LettersSet.Letters.NewLettersRow()
-			rowLetters.LetterID = letterID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				LettersSet = dataSet
+				rowLetters = LettersSet.Letters.NewLettersRow()
+				rowLetters.LetterID = letterID
 				LoadByLetterID( 0 , -1 )
 				dataSet.AcceptChanges()
 			Finally
@@ -200,9 +200,9 @@ Namespace MPBF.SQLCE
 #End Region
 		Public Overridable Function FillPage(ByVal dataSet As LettersDataSet, ByVal startRow As Int32, ByVal maxRows As Int32) As Integer Implements ILettersDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			LettersSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				LettersSet = dataSet
 				LoadChildLetters( startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

@@ -163,13 +163,13 @@ Namespace MPBF.SQLCE
             ' Each public call builds its own DataStore here, and Cleanup disposes it at the end
             ' of the call.
             Me.InitializeMembers
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.LocationsSet = dataSet                    
-            rowLocations = LocationsSet.Locations.NewLocationsRow()
-            rowLocations.LocationID = locationID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.LocationsSet = dataSet                    
+                rowLocations = LocationsSet.Locations.NewLocationsRow()
+                rowLocations.LocationID = locationID
+
                 Me.LoadByLocationID(0,-1)
                 dataSet.AcceptChanges()
             Finally
@@ -188,13 +188,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByPostcodeGUID(dataSet As LocationsDataSet, postcodeGUID As GUID) As Integer Implements ILocationsDataAdapter.FillByPostcodeGUID
             Me.InitializeMembers
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.LocationsSet = dataSet
-            rowLocations = LocationsSet.Locations.NewLocationsRow()
-            rowLocations.PostcodeGUID = postcodeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.LocationsSet = dataSet
+                rowLocations = LocationsSet.Locations.NewLocationsRow()
+                rowLocations.PostcodeGUID = postcodeGUID
+
                 Me.LoadByPostcodeGUID(0,-1)
                 dataSet.AcceptChanges()
             Finally
@@ -212,13 +212,13 @@ Namespace MPBF.SQLCE
                                                                postcodeGUID As GUID, startRow As Integer,
                                                                maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPageByPostcodeGUID
             Me.InitializeMembers
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.LocationsSet = dataSet
-            rowLocations = LocationsSet.Locations.NewLocationsRow()
-            rowLocations.PostcodeGUID = postcodeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.LocationsSet = dataSet
+                rowLocations = LocationsSet.Locations.NewLocationsRow()
+                rowLocations.PostcodeGUID = postcodeGUID
+
                 Me.LoadByPostcodeGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -282,10 +282,10 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPage(dataSet As LocationsDataSet, startRow As Integer, maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPage
             Me.InitializeMembers
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.LocationsSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.LocationsSet = dataSet
                 Me.LoadChildLocations(startRow, maxRows)
                 dataSet.AcceptChanges
             Finally

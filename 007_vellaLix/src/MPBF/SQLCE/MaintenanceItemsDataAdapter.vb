@@ -259,15 +259,15 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean Implements IMaintenanceItemsDataAdapter.FillByMaintenanceItemID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            MaintenanceItemsSet = dataSet
-            ' The detached row carries only the key for the WHERE parameter. When a record
-            ' matches, its values are loaded into this same row and it is added to the table.
-            rowMaintenanceItems = MaintenanceItemsSet.MaintenanceItems.NewMaintenanceItemsRow
-
-            rowMaintenanceItems.MaintenanceItemID = maintenanceItemID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                MaintenanceItemsSet = dataSet
+                ' The detached row carries only the key for the WHERE parameter. When a record
+                ' matches, its values are loaded into this same row and it is added to the table.
+                rowMaintenanceItems = MaintenanceItemsSet.MaintenanceItems.NewMaintenanceItemsRow
+
+                rowMaintenanceItems.MaintenanceItemID = maintenanceItemID
+
                 LoadByMaintenanceItemID(0, -1)
 
                 ' Tell dataset to cleanup its state after all rows are loaded in
@@ -317,11 +317,11 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaintenanceItemsDataAdapter.FillPage
             ' Select all Repeater ChildTable Rows based on a the input parameters 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            MaintenanceItemsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                MaintenanceItemsSet = dataSet
+
                 LoadChildMaintenanceitems(startRow, maxRows)
 
                 ' Tell dataset to cleanup its state after all rows are loaded in

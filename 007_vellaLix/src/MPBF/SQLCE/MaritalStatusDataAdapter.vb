@@ -234,18 +234,18 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		'Save the part of the Dataset 
-		MaritalStatusSet = dataSet
+			'Save the part of the Dataset 
+			MaritalStatusSet = dataSet
 		
-		rowMaritalStatus = MaritalStatusSet.MaritalStatus.NewMaritalStatusRow
+			rowMaritalStatus = MaritalStatusSet.MaritalStatus.NewMaritalStatusRow
 		
-		'Inserting Fetching the primary key in the Set  
-		rowMaritalStatus.MaritalStatusGUID = maritalStatusGUID
+			'Inserting Fetching the primary key in the Set  
+			rowMaritalStatus.MaritalStatusGUID = maritalStatusGUID
 									
 
-		Try
 
 
 			LoadByMaritalStatusGUID(0, -1)
@@ -294,12 +294,12 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		'Save the part of the Dataset 
-		MaritalStatusSet = dataSet
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			'Save the part of the Dataset 
+			MaritalStatusSet = dataSet
+
 
 			LoadChildMaritalstatus(startRow, maxRows)
 

@@ -186,16 +186,16 @@ Namespace MPBF.SQLCE
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            MedicalConditionsSet = dataSet
-
-            rowMedicalConditions = MedicalConditionsSet.MedicalConditions.NewMedicalConditionsRow()
-
-            ' The GUID on this detached row is what the scan sends as its query parameter.
-            rowMedicalConditions.MedicalConditionGUID = medicalConditionGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                MedicalConditionsSet = dataSet
+
+                rowMedicalConditions = MedicalConditionsSet.MedicalConditions.NewMedicalConditionsRow()
+
+                ' The GUID on this detached row is what the scan sends as its query parameter.
+                rowMedicalConditions.MedicalConditionGUID = medicalConditionGUID
+
 
                 LoadByMedicalConditionGUID(0, -1)
 
@@ -236,12 +236,12 @@ Namespace MPBF.SQLCE
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-
-            MedicalConditionsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+
+                MedicalConditionsSet = dataSet
+
 
                 LoadChildMedicalconditions(startRow, maxRows)
 

@@ -472,14 +472,14 @@ Namespace MPBF.SQLCE
 
 			' The connection must be obtained after InitializeMembers, which replaces dsDefault.
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			MedicationsSet = dataSet
-
-			rowMedications = MedicationsSet.Medications.NewMedicationsRow()
-			rowMedications.MedicationGUID = medicationGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				MedicationsSet = dataSet
+
+				rowMedications = MedicationsSet.Medications.NewMedicationsRow()
+				rowMedications.MedicationGUID = medicationGUID
+
 
 				LoadByMedicationGUID(0, -1)
 
@@ -528,11 +528,11 @@ Namespace MPBF.SQLCE
 		Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicationsDataAdapter.FillPage
 
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			MedicationsSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				MedicationsSet = dataSet
+
 
 				LoadChildMedications(startRow, maxRows)
 

@@ -146,14 +146,14 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByNoteGUID(ByVal dataSet As NotesDataSet, ByVal noteGUID As Guid) As Boolean Implements INotesDataAdapter.FillByNoteGUID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            ' This detached row only carries the filter value to the Scan method. ScanLoadNotes
-            ' then writes the first result into this same row, and it becomes the first row added
-            ' to the table. The other filtered Fill methods work the same way.
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.NoteGUID = noteGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                ' This detached row only carries the filter value to the Scan method. ScanLoadNotes
+                ' then writes the first result into this same row, and it becomes the first row added
+                ' to the table. The other filtered Fill methods work the same way.
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.NoteGUID = noteGUID
                 LoadByNoteGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -171,11 +171,11 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySendToUserID(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer) As Integer Implements INotesDataAdapter.FillBySendToUserID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
                 LoadBySendToUserID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -192,11 +192,11 @@ Namespace MPBF.SQLCE
                                                            ByVal startRow As Integer, _
                                                            ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
                 LoadBySendToUserID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -246,12 +246,12 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySendToUserIDUserAcknowledged(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledged
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
                 LoadBySendToUserIDUserAcknowledged(0, -1)
 
                 dataSet.AcceptChanges()
@@ -269,12 +269,12 @@ Namespace MPBF.SQLCE
                                                                            ByVal startRow As Integer, _
                                                                            ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledged
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
                 LoadBySendToUserIDUserAcknowledged(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -320,13 +320,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopup(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopup
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
-            rowNotes.SendAsPopup = sendAsPopup
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
+                rowNotes.SendAsPopup = sendAsPopup
                 LoadBySendToUserIDUserAcknowledgedSendAsPopup(0, -1)
 
                 dataSet.AcceptChanges()
@@ -345,13 +345,13 @@ Namespace MPBF.SQLCE
                                                                                       ByVal startRow As Integer, _
                                                                                       ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopup
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
-            rowNotes.SendAsPopup = sendAsPopup
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
+                rowNotes.SendAsPopup = sendAsPopup
                 LoadBySendToUserIDUserAcknowledgedSendAsPopup(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -398,16 +398,16 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal dataSet As NotesDataSet, ByVal sendToUserID As Integer, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean, ByVal noteDate As DateTime) As Integer Implements INotesDataAdapter.FillBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
-            rowNotes.SendAsPopup = sendAsPopup
-            ' noteDate is passed through ResetTime before it reaches the filter, matching how
-            ' ReadRowNotes stores NoteDate.
-            rowNotes.NoteDate = Utils.DateTimeUtil.ResetTime(noteDate)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
+                rowNotes.SendAsPopup = sendAsPopup
+                ' noteDate is passed through ResetTime before it reaches the filter, matching how
+                ' ReadRowNotes stores NoteDate.
+                rowNotes.NoteDate = Utils.DateTimeUtil.ResetTime(noteDate)
                 LoadBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(0, -1)
 
                 dataSet.AcceptChanges()
@@ -427,14 +427,14 @@ Namespace MPBF.SQLCE
                                                                                                ByVal startRow As Integer, _
                                                                                                ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageBySendToUserIDUserAcknowledgedSendAsPopupNoteDate
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.SendToUserID = sendToUserID
-            rowNotes.UserAcknowledged = userAcknowledged
-            rowNotes.SendAsPopup = sendAsPopup
-            rowNotes.NoteDate = Utils.DateTimeUtil.ResetTime(noteDate)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.SendToUserID = sendToUserID
+                rowNotes.UserAcknowledged = userAcknowledged
+                rowNotes.SendAsPopup = sendAsPopup
+                rowNotes.NoteDate = Utils.DateTimeUtil.ResetTime(noteDate)
                 LoadBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -483,11 +483,11 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByUserID(ByVal dataSet As NotesDataSet, ByVal userID As Integer) As Integer Implements INotesDataAdapter.FillByUserID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.UserID = userID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.UserID = userID
                 LoadByUserID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -504,11 +504,11 @@ Namespace MPBF.SQLCE
                                                      ByVal startRow As Integer, _
                                                      ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPageByUserID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
-            rowNotes = NotesSet.Notes.NewNotesRow
-            rowNotes.UserID = userID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
+                rowNotes = NotesSet.Notes.NewNotesRow
+                rowNotes.UserID = userID
                 LoadByUserID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -565,9 +565,9 @@ Namespace MPBF.SQLCE
         ' Fill a NotesDataSet with values from the data source
         Public Overridable Function FillPage(ByVal dataSet As NotesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INotesDataAdapter.FillPage
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            NotesSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                NotesSet = dataSet
                 LoadChildNotes(startRow, maxRows)
 
                 dataSet.AcceptChanges()

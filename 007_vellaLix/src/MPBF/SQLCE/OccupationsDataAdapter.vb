@@ -185,11 +185,11 @@ Public Class OccupationsDataAdapter
 	''' </summary>
 	Public Overridable Overloads function FillByOccupationGUID(ByVal dataSet As OccupationsDataSet, ByVal occupationGUID As System.Guid ) As Boolean Implements IOccupationsDataAdapter.FillByOccupationGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		OccupationsSet = dataSet
-		rowOccupations = OccupationsSet.Occupations.NewOccupationsRow
-		rowOccupations.OccupationGUID = occupationGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			OccupationsSet = dataSet
+			rowOccupations = OccupationsSet.Occupations.NewOccupationsRow
+			rowOccupations.OccupationGUID = occupationGUID
 			' 0 and -1 mean skip nothing and apply no limit.
 			LoadByOccupationGUID(0, -1)
 			dataSet.AcceptChanges()
@@ -215,9 +215,9 @@ Public Class OccupationsDataAdapter
 	End Function
 	Public Overridable Overloads Function FillPage(ByVal dataSet As OccupationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IOccupationsDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		OccupationsSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			OccupationsSet = dataSet
 			LoadChildOccupations(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -223,18 +223,18 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrintDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        PaymentPrintSet = dataSet
-        SetFillParameters(gLGUID)
-        AV8GLGUID = gLGUID
-
-        ' The order strings are rebuilt on every fill, so a change to Order after construction
-        ' takes effect here.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            PaymentPrintSet = dataSet
+            SetFillParameters(gLGUID)
+            AV8GLGUID = gLGUID
+
+            ' The order strings are rebuilt on every fill, so a change to Order after construction
+            ' takes effect here.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate()
         Finally
             Cleanup()
@@ -245,16 +245,16 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrintDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        PaymentPrintSet = dataSet
-        SetFillParameters(gLGUID)
-        AV8GLGUID = gLGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            PaymentPrintSet = dataSet
+            SetFillParameters(gLGUID)
+            AV8GLGUID = gLGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -301,23 +301,23 @@ Namespace MPBF.SQLCE
     Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.Fill
 
       Initialize()
-      Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-      ' Set the PaymentPrint_PayOnlySet variable
-      Me.PaymentPrint_PayOnlySet = dataSet
-
-      ' We need to regenerate the parameters in case we change the action query
-      Me.SetFillParameters(gLGUID)
-
-      ' Setting key variable values for main select 
-      Me.AV8GLGUID = gLGUID
-
-      ' Initialize strings needed for ordering data
-      orderString = GetOrderString(Me.Order, True)
-      reverseOrderString = GetOrderString(Me.Order, False)
-
-      ' Finally makes the data store get disposed even if the query throws.
       Try
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+        ' Set the PaymentPrint_PayOnlySet variable
+        Me.PaymentPrint_PayOnlySet = dataSet
+
+        ' We need to regenerate the parameters in case we change the action query
+        Me.SetFillParameters(gLGUID)
+
+        ' Setting key variable values for main select 
+        Me.AV8GLGUID = gLGUID
+
+        ' Initialize strings needed for ordering data
+        orderString = GetOrderString(Me.Order, True)
+        reverseOrderString = GetOrderString(Me.Order, False)
+
+        ' Finally makes the data store get disposed even if the query throws.
         'Execute the fill method for the datareader scenario
         executePrivate(0, -1)
       Finally
@@ -330,22 +330,22 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillPage(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
 
       Initialize()
-      Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-      ' Set the PaymentPrint_PayOnlySet variable
-      Me.PaymentPrint_PayOnlySet = dataSet
-
-      ' We need to regenerate the parameters in case we change the action query
-      Me.SetFillParameters(gLGUID)
-
-      ' Setting key variable values for main select 
-      Me.AV8GLGUID = gLGUID
-
-      ' Initialize strings needed for ordering data
-      orderString = GetOrderString(Me.Order, True)
-      reverseOrderString = GetOrderString(Me.Order, False)
-
       Try
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+        ' Set the PaymentPrint_PayOnlySet variable
+        Me.PaymentPrint_PayOnlySet = dataSet
+
+        ' We need to regenerate the parameters in case we change the action query
+        Me.SetFillParameters(gLGUID)
+
+        ' Setting key variable values for main select 
+        Me.AV8GLGUID = gLGUID
+
+        ' Initialize strings needed for ordering data
+        orderString = GetOrderString(Me.Order, True)
+        reverseOrderString = GetOrderString(Me.Order, False)
+
         'Execute the fill method for the datareader
         executePrivate(startRow, maxRows)
       Finally

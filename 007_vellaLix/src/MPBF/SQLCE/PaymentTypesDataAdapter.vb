@@ -123,13 +123,13 @@ Public Class PaymentTypesDataAdapter
 
     Public Overridable Overloads Function FillByPaymentTypeGUID(ByVal dataSet As PaymentTypesDataSet, ByVal paymentTypeGUID As System.Guid) As Boolean Implements IPaymentTypesDataAdapter.FillByPaymentTypeGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PaymentTypesSet = dataSet
-        ' This unattached row carries the key that ScanByPaymentTypeGUID binds as its parameter.
-        ' If the key is found, the row is filled from the database and added to the table.
-        rowPaymentTypes = PaymentTypesSet.PaymentTypes.NewPaymentTypesRow()
-        rowPaymentTypes.PaymentTypeGUID = paymentTypeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PaymentTypesSet = dataSet
+            ' This unattached row carries the key that ScanByPaymentTypeGUID binds as its parameter.
+            ' If the key is found, the row is filled from the database and added to the table.
+            rowPaymentTypes = PaymentTypesSet.PaymentTypes.NewPaymentTypesRow()
+            rowPaymentTypes.PaymentTypeGUID = paymentTypeGUID
             LoadByPaymentTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -163,9 +163,9 @@ Public Class PaymentTypesDataAdapter
     ''' </summary>
     Overridable Overloads Function FillPage(ByVal dataSet As PaymentTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentTypesDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            PaymentTypesSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                PaymentTypesSet = dataSet
                 LoadChildPaymenttypes(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -179,15 +179,15 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean Implements IPhoneDataAdapter.FillByPhoneGUID
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
-        ' This detached row holds the key for ScanByPhoneGUID. Because LoadByPhoneGUID creates no
-        ' row first, this same instance then receives the first matching record and is the one
-        ' added to the table.
-        rowPhone = PhoneSet.Phone.NewPhoneRow
-
-        rowPhone.PhoneGUID = phoneGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
+            ' This detached row holds the key for ScanByPhoneGUID. Because LoadByPhoneGUID creates no
+            ' row first, this same instance then receives the first matching record and is the one
+            ' added to the table.
+            rowPhone = PhoneSet.Phone.NewPhoneRow
+
+            rowPhone.PhoneGUID = phoneGUID
             Me.LoadByPhoneGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -204,12 +204,12 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByPhoneTypeGUID
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
-        rowPhone = PhoneSet.Phone.NewPhoneRow
-
-        rowPhone.PhoneTypeGUID = phoneTypeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
+            rowPhone = PhoneSet.Phone.NewPhoneRow
+
+            rowPhone.PhoneTypeGUID = phoneTypeGUID
             Me.LoadByPhoneTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -226,12 +226,12 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByPhoneTypeGUID
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
-        rowPhone = PhoneSet.Phone.NewPhoneRow
-
-        rowPhone.PhoneTypeGUID = phoneTypeGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
+            rowPhone = PhoneSet.Phone.NewPhoneRow
+
+            rowPhone.PhoneTypeGUID = phoneTypeGUID
             Me.LoadByPhoneTypeGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -284,12 +284,12 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByClientGUID
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
-        rowPhone = PhoneSet.Phone.NewPhoneRow
-
-        rowPhone.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
+            rowPhone = PhoneSet.Phone.NewPhoneRow
+
+            rowPhone.ClientGUID = clientGUID
             Me.LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -305,12 +305,12 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByClientGUID
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
-        rowPhone = PhoneSet.Phone.NewPhoneRow
-
-        rowPhone.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
+            rowPhone = PhoneSet.Phone.NewPhoneRow
+
+            rowPhone.ClientGUID = clientGUID
             Me.LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -373,9 +373,9 @@ Public Class PhoneDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPage
         Me.InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.PhoneSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.PhoneSet = dataSet
             Me.LoadChildPhone(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -205,13 +205,13 @@ Public Class PostcodeDataAdapter
 
     Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid) As Boolean Implements IPostcodeDataAdapter.FillByPostcodeGUID
         Me.InitializeMembers()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PostcodeSet = dataSet
-        ' This row only carries the key into ScanByPostcodeGUID; it is added to the table only if
-        ' a record is found.
-        rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-        rowPostcode.PostcodeGUID = postcodeGUID
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PostcodeSet = dataSet
+            ' This row only carries the key into ScanByPostcodeGUID; it is added to the table only if
+            ' a record is found.
+            rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+            rowPostcode.PostcodeGUID = postcodeGUID
             Me.LoadByPostcodeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -228,12 +228,12 @@ Public Class PostcodeDataAdapter
 
     Public Overridable Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer) As Integer Implements IPostcodeDataAdapter.FillByStateID
         Me.InitializeMembers()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PostcodeSet = dataSet
-        ' This row only carries the StateID filter into ScanByStateID.
-        rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-        rowPostcode.StateID = stateID
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PostcodeSet = dataSet
+            ' This row only carries the StateID filter into ScanByStateID.
+            rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+            rowPostcode.StateID = stateID
             Me.LoadByStateID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -248,11 +248,11 @@ Public Class PostcodeDataAdapter
     ''' </summary>
     Public Overridable Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPageByStateID
         Me.InitializeMembers()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PostcodeSet = dataSet
-        rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-        rowPostcode.StateID = stateID
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PostcodeSet = dataSet
+            rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+            rowPostcode.StateID = stateID
             Me.LoadByStateID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -311,9 +311,9 @@ Public Class PostcodeDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPage
         Me.InitializeMembers()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PostcodeSet = dataSet
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PostcodeSet = dataSet
             Me.LoadChildPostcode(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

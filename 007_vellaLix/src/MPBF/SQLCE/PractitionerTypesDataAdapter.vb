@@ -178,15 +178,15 @@ Public Class PractitionerTypesDataAdapter
 
     Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean Implements IPractitionerTypesDataAdapter.FillByPractitionerTypeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        PractitionerTypesSet = dataSet
-
-        ' The row is created first so ScanByPractitionerTypeID can read the key from it as the
-        ' query parameter.
-        rowPractitionerTypes = PractitionerTypesSet.PractitionerTypes.NewPractitionerTypesRow()
-        rowPractitionerTypes.PractitionerTypeID = practitionerTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            PractitionerTypesSet = dataSet
+
+            ' The row is created first so ScanByPractitionerTypeID can read the key from it as the
+            ' query parameter.
+            rowPractitionerTypes = PractitionerTypesSet.PractitionerTypes.NewPractitionerTypesRow()
+            rowPractitionerTypes.PractitionerTypeID = practitionerTypeID
             LoadByPractitionerTypeID(0, -1)
 
             CType(dataSet, DataSet).AcceptChanges()
@@ -210,10 +210,10 @@ Public Class PractitionerTypesDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As PractitionerTypesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPractitionerTypesDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        PractitionerTypesSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            PractitionerTypesSet = dataSet
+
             LoadChildPractitionertypes(startRow, maxRows)
             CType(dataSet, DataSet).AcceptChanges()
         Finally

@@ -205,13 +205,13 @@ Namespace MPBF.SQLCE
         ProviderDetailsDataSet, _
         ByVal providerDetailsGUID As Guid) As Boolean Implements IProviderDetailsDataAdapter.FillByProviderDetailsGUID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      ' The detached seed row carries the GUID into the query, then receives the matching record's
-      ' fields before it is added.
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.ProviderDetailsGUID = providerDetailsGUID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        ' The detached seed row carries the GUID into the query, then receives the matching record's
+        ' fields before it is added.
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.ProviderDetailsGUID = providerDetailsGUID
         LoadByProviderDetailsGUID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -232,11 +232,11 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByUserID(ByVal dataSet As ProviderDetailsDataSet, _
         ByVal userID As Integer) As Integer Implements IProviderDetailsDataAdapter.FillByUserID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.UserID = userID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.UserID = userID
         LoadByUserID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -254,11 +254,11 @@ Namespace MPBF.SQLCE
             ByVal startRow As Integer, _
             ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByUserID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.UserID = userID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.UserID = userID
         LoadByUserID(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally
@@ -305,11 +305,11 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByLocationID(ByVal dataSet As ProviderDetailsDataSet, _
         ByVal locationID As Integer) As Integer Implements IProviderDetailsDataAdapter.FillByLocationID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.LocationID = locationID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.LocationID = locationID
         LoadByLocationID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -326,11 +326,11 @@ Namespace MPBF.SQLCE
             ByVal startRow As Integer, _
             ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByLocationID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.LocationID = locationID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.LocationID = locationID
         LoadByLocationID(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally
@@ -372,11 +372,11 @@ Namespace MPBF.SQLCE
     Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, _
         ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.FillByHealthFundGUID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.HealthFundGUID = healthFundGUID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.HealthFundGUID = healthFundGUID
         LoadByHealthFundGUID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -393,11 +393,11 @@ Namespace MPBF.SQLCE
             ByVal startRow As Integer, _
             ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByHealthFundGUID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
-      rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-      rowProviderDetails.HealthFundGUID = healthFundGUID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
+        rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+        rowProviderDetails.HealthFundGUID = healthFundGUID
         LoadByHealthFundGUID(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally
@@ -457,9 +457,9 @@ Namespace MPBF.SQLCE
             ByVal startRow As Integer, _
             ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-      ProviderDetailsSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+        ProviderDetailsSet = dataSet
         LoadChildProviderdetails(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

@@ -166,15 +166,15 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean Implements IReferralDataAdapter.FillByReferralGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
-		' The new row is never added to the table. It only carries the key value that
-		' ScanByReferralGUID reads as its parameter.
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ReferralGUID = referralGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
+			' The new row is never added to the table. It only carries the key value that
+			' ScanByReferralGUID reads as its parameter.
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ReferralGUID = referralGUID
+
 			LoadByReferralGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -192,13 +192,13 @@ Public Class ReferralDataAdapter
 	
 	Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferralReasonGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ReferralReasonGUID = referralReasonGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ReferralReasonGUID = referralReasonGUID
+
 			LoadByReferralReasonGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -214,13 +214,13 @@ Public Class ReferralDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferralReasonGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ReferralReasonGUID = referralReasonGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ReferralReasonGUID = referralReasonGUID
+
 			LoadByReferralReasonGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -273,13 +273,13 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferrerGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ReferrerGUID = referrerGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ReferrerGUID = referrerGUID
+
 			LoadByReferrerGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -291,13 +291,13 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferrerGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ReferrerGUID = referrerGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ReferrerGUID = referrerGUID
+
 			LoadByReferrerGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -343,13 +343,13 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.FillByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ClientGUID = clientGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ClientGUID = clientGUID
+
 			LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -361,13 +361,13 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.ClientGUID = clientGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.ClientGUID = clientGUID
+
 			LoadByClientGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -413,15 +413,15 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.FillByInsuranceTypeID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		' The filter value travels to ScanByInsuranceTypeID through this row. The row itself is
-		' never added to the table.
-		rowReferral.InsuranceTypeID = insuranceTypeID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)		
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			' The filter value travels to ScanByInsuranceTypeID through this row. The row itself is
+			' never added to the table.
+			rowReferral.InsuranceTypeID = insuranceTypeID
+
 			LoadByInsuranceTypeID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -433,13 +433,13 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByInsuranceTypeID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
-		rowReferral = ReferralSet.Referral.NewReferralRow()
-		rowReferral.InsuranceTypeID = insuranceTypeID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
+			rowReferral = ReferralSet.Referral.NewReferralRow()
+			rowReferral.InsuranceTypeID = insuranceTypeID
+
 			LoadByInsuranceTypeID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -504,10 +504,10 @@ Public Class ReferralDataAdapter
 
 	Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		ReferralSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			ReferralSet = dataSet
 			LoadChildReferral(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

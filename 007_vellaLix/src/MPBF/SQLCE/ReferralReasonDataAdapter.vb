@@ -164,16 +164,16 @@ Public Class ReferralReasonDataAdapter
 
     Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean Implements IReferralReasonDataAdapter.FillByReferralReasonGUID
         InitializeMembers()
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ReferralReasonSet = dataSet
-        ' This row is never added to the table. It only holds the key that
-        ' ScanByReferralReasonGUID reads as the query parameter, and matching rows are loaded into
-        ' fresh rows.
-        Me.rowReferralReason = Me.ReferralReasonSet.ReferralReason.NewReferralReasonRow
-        Me.rowReferralReason.ReferralReasonGUID = referralReasonGUID
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ReferralReasonSet = dataSet
+            ' This row is never added to the table. It only holds the key that
+            ' ScanByReferralReasonGUID reads as the query parameter, and matching rows are loaded into
+            ' fresh rows.
+            Me.rowReferralReason = Me.ReferralReasonSet.ReferralReason.NewReferralReasonRow
+            Me.rowReferralReason.ReferralReasonGUID = referralReasonGUID
+
             LoadByReferralReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -212,10 +212,10 @@ Public Class ReferralReasonDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralReasonDataAdapter.FillPage
         InitializeMembers()
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ReferralReasonSet = dataSet
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ReferralReasonSet = dataSet
             LoadChildReferralreason(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

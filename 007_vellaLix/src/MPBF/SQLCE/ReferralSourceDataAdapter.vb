@@ -155,13 +155,13 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillByReferralSourceGUID(dataSet As ReferralSourceDataSet, referralSourceGUID As Guid) As Boolean Implements IReferralSourceDataAdapter.FillByReferralSourceGUID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ReferralSourceSet = dataSet
-            ' The key goes into a detached row because ScanByReferralSourceGUID takes its query
-            ' parameter from rowReferralSource. This row also receives the loaded values.
-            rowReferralSource = ReferralSourceSet.ReferralSource.NewReferralSourceRow()
-            rowReferralSource.ReferralSourceGUID = referralSourceGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ReferralSourceSet = dataSet
+                ' The key goes into a detached row because ScanByReferralSourceGUID takes its query
+                ' parameter from rowReferralSource. This row also receives the loaded values.
+                rowReferralSource = ReferralSourceSet.ReferralSource.NewReferralSourceRow()
+                rowReferralSource.ReferralSourceGUID = referralSourceGUID
                 LoadByReferralSourceGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -193,9 +193,9 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillPage(dataSet As ReferralSourceDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IReferralSourceDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ReferralSourceSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ReferralSourceSet = dataSet
                 LoadChildReferralsource(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

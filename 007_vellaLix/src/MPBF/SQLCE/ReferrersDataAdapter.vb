@@ -209,17 +209,17 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        ' The detached row carries the key into ScanByReferrerGUID. It is only added to the table
-        ' if a match is copied into it and loaded.
-        rowReferrers.ReferrerGUID = referrerGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            ' The detached row carries the key into ScanByReferrerGUID. It is only added to the table
+            ' if a match is copied into it and loaded.
+            rowReferrers.ReferrerGUID = referrerGUID
+
             LoadByReferrerGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -237,15 +237,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferralSourceGUID = referralSourceGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferralSourceGUID = referralSourceGUID
+
             LoadByReferralSourceGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -263,15 +263,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferralSourceGUID = referralSourceGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferralSourceGUID = referralSourceGUID
+
             LoadByReferralSourceGUID(startRow, maxRows)
 
             dataSet.AcceptChanges()
@@ -325,15 +325,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferrerTitleGUID = referrerTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferrerTitleGUID = referrerTitleGUID
+
             LoadByReferrerTitleGUID(0, -1)
 
             dataSet.AcceptChanges()
@@ -348,15 +348,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferrerTitleGUID = referrerTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferrerTitleGUID = referrerTitleGUID
+
             LoadByReferrerTitleGUID(startRow, maxRows)
 
             dataSet.AcceptChanges()
@@ -404,15 +404,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
+
             LoadByReferrerPostcodeGUID(0, -1)
 
             dataSet.AcceptChanges()
@@ -427,15 +427,15 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
-        rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-
-        rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
+            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+
+            rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
+
             LoadByReferrerPostcodeGUID(startRow, maxRows)
 
             dataSet.AcceptChanges()
@@ -500,11 +500,11 @@ Public Class ReferrersDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ReferrersSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ReferrersSet = dataSet
+
             Me.LoadChildReferrers(startRow, maxRows)
 
             dataSet.AcceptChanges()

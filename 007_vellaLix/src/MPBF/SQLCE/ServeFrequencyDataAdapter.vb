@@ -149,13 +149,13 @@ Public Class ServeFrequencyDataAdapter
 	''' <remarks>GXGEN - @Link(Fill the data set with any record with the criteria)</remarks>
 	Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Boolean Implements IServeFrequencyDataAdapter.FillByServeFrequencyID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		ServeFrequencySet = dataSet
-		' This new row first carries the key for the WHERE parameter. If the record is found, the
-		' same row object is filled from the database and added to the table.
-		rowServeFrequency = ServeFrequencySet.ServeFrequency.NewServeFrequencyRow
-		rowServeFrequency.ServeFrequencyID = serveFrequencyID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			ServeFrequencySet = dataSet
+			' This new row first carries the key for the WHERE parameter. If the record is found, the
+			' same row object is filled from the database and added to the table.
+			rowServeFrequency = ServeFrequencySet.ServeFrequency.NewServeFrequencyRow
+			rowServeFrequency.ServeFrequencyID = serveFrequencyID
 			LoadByServeFrequencyID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -194,9 +194,9 @@ Public Class ServeFrequencyDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As ServeFrequencyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeFrequencyDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		ServeFrequencySet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			ServeFrequencySet = dataSet
 			Me.LoadChildServefrequency(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

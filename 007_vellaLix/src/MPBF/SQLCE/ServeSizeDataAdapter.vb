@@ -210,15 +210,15 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean Implements IServeSizeDataAdapter.FillByServeSizeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ServeSizeSet = dataSet
-            ' This row only carries the key to the query. It is not added. The scan overwrites it
-            ' with the first result, which is then added.
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
-            rowServeSize.ServeSizeID = serveSizeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ServeSizeSet = dataSet
+                ' This row only carries the key to the query. It is not added. The scan overwrites it
+                ' with the first result, which is then added.
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
+                rowServeSize.ServeSizeID = serveSizeID
+
                 LoadByServeSizeID(0, -1)
                 dataSet.AcceptChanges()
 
@@ -234,13 +234,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.FillByFoodID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ServeSizeSet = dataSet
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
-            rowServeSize.FoodID = foodID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ServeSizeSet = dataSet
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
+                rowServeSize.FoodID = foodID
+
                 LoadByFoodID(0, -1)
                 dataSet.AcceptChanges()
 
@@ -256,13 +256,13 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPageByFoodID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ServeSizeSet = dataSet
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
-            rowServeSize.FoodID = foodID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ServeSizeSet = dataSet
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow()
+                rowServeSize.FoodID = foodID
+
                 LoadByFoodID(startRow, maxRows)
                 dataSet.AcceptChanges()
 
@@ -324,11 +324,11 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ServeSizeSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ServeSizeSet = dataSet
+
                 LoadChildServesize(startRow, maxRows)
                 dataSet.AcceptChanges()
 

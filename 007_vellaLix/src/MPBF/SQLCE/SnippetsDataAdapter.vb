@@ -154,13 +154,13 @@ Public Class SnippetsDataAdapter
 	
 	Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean Implements ISnippetsDataAdapter.FillBySnippetGUID
 		InitializeMembers
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		SnippetsSet = dataSet
-		' LoadBySnippetGUID does not create a row; ScanBySnippetGUID reads the key from this row
-		' to set its parameter.
-		rowSnippets = SnippetsSet.Snippets.NewSnippetsRow
-		rowSnippets.SnippetGUID = snippetGUID
-		Try 
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			SnippetsSet = dataSet
+			' LoadBySnippetGUID does not create a row; ScanBySnippetGUID reads the key from this row
+			' to set its parameter.
+			rowSnippets = SnippetsSet.Snippets.NewSnippetsRow
+			rowSnippets.SnippetGUID = snippetGUID
 			
 			LoadBySnippetGUID(0, -1)
 			dataSet.AcceptChanges
@@ -186,9 +186,9 @@ Public Class SnippetsDataAdapter
 	
 	Overridable Function FillPage(ByVal dataSet As SnippetsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISnippetsDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		SnippetsSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			SnippetsSet = dataSet
 			LoadChildSnippets(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -127,16 +127,16 @@ Namespace MPBF.SQLCE
       ' Every public entry point builds a new DataStore here and disposes it in Cleanup. Each call
       ' therefore works with its own store.
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			Me.SupplementsSet = dataSet
+			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				Me.SupplementsSet = dataSet
 			
-			' The new row carries only the key into ScanBySupplementGUID. It is filled from the
-			' database and added to the table only if a match is found; otherwise the dataset is
-			' left unchanged and False is returned.
-			Me.rowSupplements = Me.SupplementsSet.Supplements.NewSupplementsRow()
-			Me.rowSupplements.SupplementGUID = supplementGUID
+				' The new row carries only the key into ScanBySupplementGUID. It is filled from the
+				' database and added to the table only if a match is found; otherwise the dataset is
+				' left unchanged and False is returned.
+				Me.rowSupplements = Me.SupplementsSet.Supplements.NewSupplementsRow()
+				Me.rowSupplements.SupplementGUID = supplementGUID
 			
-			Try																  
 				LoadBySupplementGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally 
@@ -189,9 +189,9 @@ Namespace MPBF.SQLCE
     
     Public Overridable Function FillPage(ByVal dataSet As SupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISupplementsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      SupplementsSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        SupplementsSet = dataSet
         LoadChildSupplements(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

@@ -155,15 +155,15 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean Implements ISyncGroupDataAdapter.FillBySyncGroupID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            SyncGroupSet = dataSet
-            ' This row only carries the key for the lookup. LoadDataSyncgroup fills it from the
-            ' reader and adds it to the table when the ID exists.
-            rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow()
-            rowSyncGroup.SyncGroupID = syncGroupID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                SyncGroupSet = dataSet
+                ' This row only carries the key for the lookup. LoadDataSyncgroup fills it from the
+                ' reader and adds it to the table when the ID exists.
+                rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow()
+                rowSyncGroup.SyncGroupID = syncGroupID
+
                 LoadBySyncGroupID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -201,9 +201,9 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncGroupDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncGroupSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncGroupSet = dataSet
                 LoadChildSyncgroup(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -132,13 +132,13 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Overloads Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean Implements ISyncTableDataAdapter.FillBySyncTableID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			SyncTableSet = dataSet
-			rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
-			rowSyncTable.SyncTableID = syncTableID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				SyncTableSet = dataSet
+				rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
+				rowSyncTable.SyncTableID = syncTableID
+
 				LoadBySyncTableID(0, -1)
 				SyncTableSet.AcceptChanges()
 			Finally
@@ -155,13 +155,13 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Overloads Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.FillBySyncGroupID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			SyncTableSet = dataSet
-			rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
-			rowSyncTable.SyncGroupID = syncGroupID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				SyncTableSet = dataSet
+				rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
+				rowSyncTable.SyncGroupID = syncGroupID
+
 				LoadBySyncGroupID(0, -1)
 				SyncTableSet.AcceptChanges()
 			Finally
@@ -178,13 +178,13 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Overloads Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPageBySyncGroupID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			SyncTableSet = dataSet
-			rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
-			rowSyncTable.SyncGroupID = syncGroupID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				SyncTableSet = dataSet
+				rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow()
+				rowSyncTable.SyncGroupID = syncGroupID
+
 				LoadBySyncGroupID(startRow, maxRows)
 				SyncTableSet.AcceptChanges()
 			Finally
@@ -250,11 +250,11 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPage(ByVal dataSet As SyncTableDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			SyncTableSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				SyncTableSet = dataSet
+
 				LoadChildSynctable(startRow, maxRows)
 				SyncTableSet.AcceptChanges()
 			Finally

@@ -152,13 +152,13 @@ Namespace MPBF.SQLCE
         ) as boolean Implements ITemplateVariablesDataAdapter.FillByTemplateVariableID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.TemplateVariablesSet = dataSet
-            ' This row is not added here. It carries the key for the query parameter, and the scan
-            ' fills and adds it only when a match exists.
-            rowTemplateVariables = Me.TemplateVariablesSet.TemplateVariables.NewTemplateVariablesRow()
-            rowTemplateVariables.TemplateVariableID = templateVariableID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.TemplateVariablesSet = dataSet
+                ' This row is not added here. It carries the key for the query parameter, and the scan
+                ' fills and adds it only when a match exists.
+                rowTemplateVariables = Me.TemplateVariablesSet.TemplateVariables.NewTemplateVariablesRow()
+                rowTemplateVariables.TemplateVariableID = templateVariableID
                 LoadByTemplateVariableID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -199,9 +199,9 @@ Namespace MPBF.SQLCE
 		) As Integer Implements ITemplateVariablesDataAdapter.FillPage
 
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.TemplateVariablesSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+	            Me.TemplateVariablesSet = dataSet
 				LoadChildTemplatevariables(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

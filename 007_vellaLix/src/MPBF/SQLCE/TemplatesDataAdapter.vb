@@ -190,6 +190,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''</summary>  
   Public Overridable function FillByTemplateID (dataSet As TemplatesDataSet, templateID as Integer) As Boolean Implements ITemplatesDataAdapter.FillByTemplateID
       InitializeMembers()
+      Try
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
 
@@ -199,7 +200,6 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
 
       rowTemplates.TemplateID = templateID
-      Try
       LoadByTemplateID(0, -1)
 
       dataSet.AcceptChanges()
@@ -223,6 +223,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''</summary>  
   Public Overridable function FillByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer) As Integer Implements ITemplatesDataAdapter.FillByContactTypeID
       InitializeMembers()
+      Try
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
 
@@ -230,7 +231,6 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
 
       rowTemplates.ContactTypeID = contactTypeID
-      Try
       LoadByContactTypeID(0, -1)
 
       dataSet.AcceptChanges()
@@ -251,6 +251,7 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
   ''</summary>
   Public Overridable Function FillPageByContactTypeID (dataSet As TemplatesDataSet, contactTypeID as Integer, startRow As Integer, maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPageByContactTypeID
       InitializeMembers()
+      Try
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
 
@@ -258,7 +259,6 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
       
       rowTemplates.ContactTypeID = contactTypeID
-      Try
       LoadByContactTypeID(startRow, maxRows)
 
       dataSet.AcceptChanges()
@@ -336,9 +336,9 @@ Public Class TemplatesDataAdapter : Implements ITemplatesDataAdapter, System.Dat
 
   Public Overridable Function FillPage(dataSet As TemplatesDataSet, startRow As Integer, maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPage
       InitializeMembers()
+      Try
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       TemplatesSet = dataSet
-      Try
       LoadChildTemplates(startRow, maxRows)
 
       dataSet.AcceptChanges()

@@ -175,15 +175,15 @@ Public Class UsersDataAdapter
 		' filter value from that row.
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
-		rowUsers = UsersSet.Users.NewUsersRow()
-
-
-		rowUsers.UserID = userID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
+			rowUsers = UsersSet.Users.NewUsersRow()
+
+
+			rowUsers.UserID = userID
+
 
 			LoadByUserID(0, -1)
 
@@ -211,14 +211,14 @@ Public Class UsersDataAdapter
 		' The title filter value travels on the prepared row, as with the other filtered loads.
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
-		rowUsers = UsersSet.Users.NewUsersRow()
-
-		rowUsers.UserTitleGUID = userTitleGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
+			rowUsers = UsersSet.Users.NewUsersRow()
+
+			rowUsers.UserTitleGUID = userTitleGUID
+
 
 			LoadByUserTitleGUID(0, -1)
 			dataSet.AcceptChanges()
@@ -239,14 +239,14 @@ Public Class UsersDataAdapter
 		' maxRows of -1 loads all remaining rows.
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
-		rowUsers = UsersSet.Users.NewUsersRow()
-
-		rowUsers.UserTitleGUID = userTitleGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
+			rowUsers = UsersSet.Users.NewUsersRow()
+
+			rowUsers.UserTitleGUID = userTitleGUID
+
 
 			LoadByUserTitleGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -311,14 +311,14 @@ Public Class UsersDataAdapter
 
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
-		rowUsers = UsersSet.Users.NewUsersRow()
-
-		rowUsers.AccessLevelID = accessLevelID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
+			rowUsers = UsersSet.Users.NewUsersRow()
+
+			rowUsers.AccessLevelID = accessLevelID
+
 
 			LoadByAccessLevelID(0, -1)
 			dataSet.AcceptChanges()
@@ -338,14 +338,14 @@ Public Class UsersDataAdapter
 		' Paging works as in FillPageByUserTitleGUID, counting matching rows in UserID order.
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
-		rowUsers = UsersSet.Users.NewUsersRow()
-
-		rowUsers.AccessLevelID = accessLevelID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
+			rowUsers = UsersSet.Users.NewUsersRow()
+
+			rowUsers.AccessLevelID = accessLevelID
+
 
 			LoadByAccessLevelID(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -427,10 +427,10 @@ Public Class UsersDataAdapter
 		' maxRows of -1 means no limit.
 		InitializeMembers()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		UsersSet = dataSet
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			UsersSet = dataSet
+
 
 			LoadChildUsers(startRow, maxRows)
 			dataSet.AcceptChanges()

@@ -251,12 +251,12 @@ Public Class dpAccountItemsDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As dpAccountItemsDataSet) As Integer Implements IdpAccountItemsDataAdapter.Fill
         Call Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        dpAccountItemsSet = dataSet
-        rowItems = dpAccountItemsSet.Items.NewItemsRow()
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            dpAccountItemsSet = dataSet
+            rowItems = dpAccountItemsSet.Items.NewItemsRow()
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' Cleanup also runs in Finally, so the DataStore is disposed even when executePrivate
             ' throws.
             Call Me.executePrivate(0, -1)
@@ -273,12 +273,12 @@ Public Class dpAccountItemsDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As dpAccountItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAccountItemsDataAdapter.FillPage
         Call Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        dpAccountItemsSet = dataSet
-        rowItems = dpAccountItemsSet.Items.NewItemsRow()
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            dpAccountItemsSet = dataSet
+            rowItems = dpAccountItemsSet.Items.NewItemsRow()
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             Call Me.executePrivate(startRow, maxRows)
         Finally
             Call Cleanup()

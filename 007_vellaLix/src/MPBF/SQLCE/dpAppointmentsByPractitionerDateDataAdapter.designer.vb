@@ -205,20 +205,20 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         
             Initialize()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpAppointmentsByPractitionerDateSet = dataSet
-            Me.SetFillParameters(practitionerID, appointmentDate)
-    
-            ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
-            AV8Practit = practitionerID
-            AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
-            
-            ' Initialize order string.
-
-            orderString = GetOrderString( Order, True )
-            reverseOrderString = GetOrderString( Order, False )
-    
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpAppointmentsByPractitionerDateSet = dataSet
+                Me.SetFillParameters(practitionerID, appointmentDate)
+    
+                ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
+                AV8Practit = practitionerID
+                AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+            
+                ' Initialize order string.
+
+                orderString = GetOrderString( Order, True )
+                reverseOrderString = GetOrderString( Order, False )
+    
                 
                 executePrivate(0, -1)
     
@@ -241,20 +241,20 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         
             Initialize()
        
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpAppointmentsByPractitionerDateSet = dataSet
-            Me.SetFillParameters(practitionerID, appointmentDate)
+            Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpAppointmentsByPractitionerDateSet = dataSet
+                Me.SetFillParameters(practitionerID, appointmentDate)
     
-            ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
-            AV8Practit = practitionerID
-            AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+                ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
+                AV8Practit = practitionerID
+                AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
     
             
-            ' Initialize order string.
+                ' Initialize order string.
                     
-            orderString = GetOrderString( Order, True )
-            reverseOrderString = GetOrderString( Order, False )
-            Try
+                orderString = GetOrderString( Order, True )
+                reverseOrderString = GetOrderString( Order, False )
                 
                 executePrivate(startRow, maxRows)    
                 

@@ -314,25 +314,25 @@ Public Class dpAppointmentsDataAdapter
         Initialize()
 
         'begin generated code
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpAppointmentsSet = dataSet
-        ' Stores the dates for the parameterless overloads. The query itself binds AV8StartDa and
-        ' AV9EndDate.
-        SetFillParameters(startDate, endDate)
-
-
-        ' Both bounds go through ResetTime before binding, and the WHERE compares them inclusively
-        ' with >= and <=.
-        AV8StartDa = DateTimeUtil.ResetTime(startDate)
-
-        AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-            ' Order is read again on every fill, so changes made after construction take effect
-            ' here.
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpAppointmentsSet = dataSet
+            ' Stores the dates for the parameterless overloads. The query itself binds AV8StartDa and
+            ' AV9EndDate.
+            SetFillParameters(startDate, endDate)
+
+
+            ' Both bounds go through ResetTime before binding, and the WHERE compares them inclusively
+            ' with >= and <=.
+            AV8StartDa = DateTimeUtil.ResetTime(startDate)
+
+            AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+                ' Order is read again on every fill, so changes made after construction take effect
+                ' here.
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Cleanup()            
@@ -346,18 +346,18 @@ Public Class dpAppointmentsDataAdapter
         Initialize()
 
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpAppointmentsSet = dataSet
-        SetFillParameters(startDate, endDate)
-
-        AV8StartDa = DateTimeUtil.ResetTime(startDate)
-
-        AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpAppointmentsSet = dataSet
+            SetFillParameters(startDate, endDate)
+
+            AV8StartDa = DateTimeUtil.ResetTime(startDate)
+
+            AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

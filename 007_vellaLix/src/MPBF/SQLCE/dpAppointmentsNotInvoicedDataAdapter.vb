@@ -275,17 +275,17 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsNotInvoicedSet = dataSet
-        rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
-
-
-        ' The order strings are rebuilt on each fill, so changes made to Order after construction
-        ' take effect here.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsNotInvoicedSet = dataSet
+            rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
+
+
+            ' The order strings are rebuilt on each fill, so changes made to Order after construction
+            ' take effect here.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -300,15 +300,15 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsNotInvoicedSet = dataSet
-        rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
-
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsNotInvoicedSet = dataSet
+            rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
+
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

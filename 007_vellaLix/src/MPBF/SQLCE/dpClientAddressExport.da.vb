@@ -183,15 +183,15 @@ End Sub
 	) As Integer Implements IdpClientAddressExportDataAdapter.Fill
 		' Initialize resets AV8ClientE and AV9Address, so they must be assigned after it.
 		Me.Initialize()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		dpClientAddressExportSet = dataSet
-		Me.SetFillParameters(clientEntryTypeID, addressTypeGUID)
-		AV8ClientE = clientEntryTypeID
-		AV9Address = addressTypeGUID
-		' Rebuilt on every fill so changes made to Order after construction are used.
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			dpClientAddressExportSet = dataSet
+			Me.SetFillParameters(clientEntryTypeID, addressTypeGUID)
+			AV8ClientE = clientEntryTypeID
+			AV9Address = addressTypeGUID
+			' Rebuilt on every fill so changes made to Order after construction are used.
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
 			' maxRows of -1 means no limit, because the row counter starts at 0 and only counts
 			' up, so it never equals -1.
 			Call executePrivate(0,-1)
@@ -221,14 +221,14 @@ End Sub
 	ByVal maxRows As Integer _
 	) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
 		Me.Initialize()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		dpClientAddressExportSet = dataSet
-		Me.SetFillParameters(clientEntryTypeID, addressTypeGUID)
-		AV8ClientE = clientEntryTypeID
-		AV9Address = addressTypeGUID
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			dpClientAddressExportSet = dataSet
+			Me.SetFillParameters(clientEntryTypeID, addressTypeGUID)
+			AV8ClientE = clientEntryTypeID
+			AV9Address = addressTypeGUID
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
 			' Rows are skipped and capped while reading, e.g. startRow 20 and maxRows 10 keep rows
 			' 21 to 30 of the result.
 			Call executePrivate(startRow,maxRows)

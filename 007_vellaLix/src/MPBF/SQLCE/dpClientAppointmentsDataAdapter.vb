@@ -226,15 +226,15 @@ Namespace MPBF.SQLCE
             ' Initialize must run before the connection is taken, because it picks up the thread's
             ' transaction that GetReadWriteConnection enlists in.
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientAppointmentsSet = dataSet
-            SetFillParameters(clientGUID)
-            ' The query binds AV8ClientG, so this call's GUID is the one used, whatever value the
-            ' stored fill parameter holds.
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, false)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientAppointmentsSet = dataSet
+                SetFillParameters(clientGUID)
+                ' The query binds AV8ClientG, so this call's GUID is the one used, whatever value the
+                ' stored fill parameter holds.
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, false)
                 executePrivate(0, -1)
             Finally
                 Cleanup
@@ -245,13 +245,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientAppointmentsSet = dataSet
-            SetFillParameters(clientGUID)
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, false)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientAppointmentsSet = dataSet
+                SetFillParameters(clientGUID)
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, false)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup

@@ -183,16 +183,16 @@ Public Class dpClientContactsDataAdapter
     Me.Initialize()
 
     'Init the DataStore object
-    Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpClientContactsSet = dataSet
-
-    Me.SetFillParameters(clientGUID)
-    Me.AV8ClientG = clientGUID
-    ' Rebuilt on every fill, so changes made to Order after construction take effect.
-    orderString = Me.GetOrderString(Me.Order, True)
-    reverseOrderString = Me.GetOrderString(Me.Order, False)
-
     Try
+      Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpClientContactsSet = dataSet
+
+      Me.SetFillParameters(clientGUID)
+      Me.AV8ClientG = clientGUID
+      ' Rebuilt on every fill, so changes made to Order after construction take effect.
+      orderString = Me.GetOrderString(Me.Order, True)
+      reverseOrderString = Me.GetOrderString(Me.Order, False)
+
       executePrivate(0, -1)
     Finally
       Me.Cleanup()
@@ -207,15 +207,15 @@ Public Class dpClientContactsDataAdapter
     Me.Initialize()
 
     'Init the DataStore object
-    Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpClientContactsSet = dataSet
-
-    Me.SetFillParameters(clientGUID)
-    Me.AV8ClientG = clientGUID
-    orderString = Me.GetOrderString(Me.Order, True)
-    reverseOrderString = Me.GetOrderString(Me.Order, False)
-
     Try
+      Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpClientContactsSet = dataSet
+
+      Me.SetFillParameters(clientGUID)
+      Me.AV8ClientG = clientGUID
+      orderString = Me.GetOrderString(Me.Order, True)
+      reverseOrderString = Me.GetOrderString(Me.Order, False)
+
       executePrivate(startRow, maxRows)
     Finally
       Me.Cleanup()

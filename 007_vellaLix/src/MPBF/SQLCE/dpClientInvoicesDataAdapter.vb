@@ -338,17 +338,17 @@ Public Class dpClientInvoicesDataAdapter
 		Initialize()
 		' Must follow Initialize, because Initialize may take daCurrentTransaction from the
 		' thread's named data slot.
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpClientInvoicesSet = dataSet
-		SetFillParameters(clientGUID, gLTransactionTypeID)
-		AV8ClientG = (clientGUID)
-		AV9GLTrans = (gLTransactionTypeID)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpClientInvoicesSet = dataSet
+			SetFillParameters(clientGUID, gLTransactionTypeID)
+			AV8ClientG = (clientGUID)
+			AV9GLTrans = (gLTransactionTypeID)
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			' A maxRows of -1 never equals rowCounter, so every row is read.
 			executePrivate(0, -1)
 		Finally
@@ -364,17 +364,17 @@ Public Class dpClientInvoicesDataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpClientInvoicesSet = dataSet
-		SetFillParameters(clientGUID, gLTransactionTypeID)
-		AV8ClientG = (clientGUID)
-		AV9GLTrans = (gLTransactionTypeID)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpClientInvoicesSet = dataSet
+			SetFillParameters(clientGUID, gLTransactionTypeID)
+			AV8ClientG = (clientGUID)
+			AV9GLTrans = (gLTransactionTypeID)
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

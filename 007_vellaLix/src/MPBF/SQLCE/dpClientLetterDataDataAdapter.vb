@@ -385,20 +385,20 @@ Public Class dpClientLetterDataDataAdapter
         Initialize()
         ' Initialize must run first, because it copies the thread-slot transaction into
         ' Transaction when none was set, and the connection is taken for that transaction.
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-        dpClientLetterDataSet = dataSet
-
-        Me.SetFillParameters(clientGUID)
-        ' executePrivate binds this field, not the parameter array. Initialize resets it to
-        ' Guid.Empty, so it must be assigned after Initialize.
-        AV8ClientG = clientGUID
-
-        ' Rebuilt on each fill so that changes made to Order after construction apply.
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
-        ' Cleanup runs even when the query throws.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Transaction)
+            dpClientLetterDataSet = dataSet
+
+            Me.SetFillParameters(clientGUID)
+            ' executePrivate binds this field, not the parameter array. Initialize resets it to
+            ' Guid.Empty, so it must be assigned after Initialize.
+            AV8ClientG = clientGUID
+
+            ' Rebuilt on each fill so that changes made to Order after construction apply.
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
+            ' Cleanup runs even when the query throws.
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -416,16 +416,16 @@ Public Class dpClientLetterDataDataAdapter
                                                    ByVal startRow As Integer, _
                                                    ByVal maxRows As Integer) As Integer Implements IdpClientLetterDataDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Transaction)
-        dpClientLetterDataSet = dataSet
-
-        Me.SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Transaction)
+            dpClientLetterDataSet = dataSet
+
+            Me.SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

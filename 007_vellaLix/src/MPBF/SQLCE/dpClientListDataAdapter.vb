@@ -216,28 +216,28 @@ Namespace MPBF.SQLCE
             ' Initialize resets the values left by any earlier call before this fill's arguments
             ' are stored.
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientListSet = dataSet
-
-            SetFillParameters( _
-                clientEntryTypeID _
-                , clientPractitionerID _
-                , includeInactiveClients _
-                , clientAndThirdParty _
-            )
-
-            '-- Execute SELECT
-            AV8ClientE = clientEntryTypeID
-            AV9ClientP = clientPractitionerID
-            AV10Includ = includeInactiveClients
-            AV11Client = clientAndThirdParty
-
-
-            'rebuilds ORDERSTRING
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-            ' Cleanup runs even when the query throws.
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientListSet = dataSet
+
+                SetFillParameters( _
+                    clientEntryTypeID _
+                    , clientPractitionerID _
+                    , includeInactiveClients _
+                    , clientAndThirdParty _
+                )
+
+                '-- Execute SELECT
+                AV8ClientE = clientEntryTypeID
+                AV9ClientP = clientPractitionerID
+                AV10Includ = includeInactiveClients
+                AV11Client = clientAndThirdParty
+
+
+                'rebuilds ORDERSTRING
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+                ' Cleanup runs even when the query throws.
                 executePrivate(0, -1)
             Finally
                 Cleanup()
@@ -255,28 +255,28 @@ Namespace MPBF.SQLCE
                 , ByVal maxRows As Integer _
             ) As Integer Implements IdpClientListDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientListSet = dataSet
-
-            SetFillParameters( _
-                clientEntryTypeID _
-                , clientPractitionerID _
-                , includeInactiveClients _
-                , clientAndThirdParty _
-            )
-
-
-            '-- Execute SELECT
-            AV8ClientE = clientEntryTypeID
-            AV9ClientP = clientPractitionerID
-            AV10Includ = includeInactiveClients
-            AV11Client = clientAndThirdParty
-
-
-            'rebuilds ORDERSTRING
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientListSet = dataSet
+
+                SetFillParameters( _
+                    clientEntryTypeID _
+                    , clientPractitionerID _
+                    , includeInactiveClients _
+                    , clientAndThirdParty _
+                )
+
+
+                '-- Execute SELECT
+                AV8ClientE = clientEntryTypeID
+                AV9ClientP = clientPractitionerID
+                AV10Includ = includeInactiveClients
+                AV11Client = clientAndThirdParty
+
+
+                'rebuilds ORDERSTRING
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 ' Cleanup runs even when the query throws.
                 executePrivate(startRow, maxRows)
             Finally

@@ -207,15 +207,15 @@ Public Class dpClientReferralsDataAdapter
         Initialize()
 
         ' The current transaction is passed in so the read joins it when one exists.
-        connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        dpClientReferralsSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-        ' Both order strings are rebuilt on every fill, so a change to Order after construction
-        ' takes effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            dpClientReferralsSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+            ' Both order strings are rebuilt on every fill, so a change to Order after construction
+            ' takes effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -226,13 +226,13 @@ Public Class dpClientReferralsDataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReferralsDataAdapter.FillPage
         Initialize()
 
-        connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        dpClientReferralsSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            dpClientReferralsSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

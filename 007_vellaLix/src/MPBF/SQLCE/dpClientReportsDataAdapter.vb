@@ -402,14 +402,14 @@ Namespace MPBF.SQLCE
 			Initialize()
 			' Initialize must run before this line so that Transaction has already fallen back to
 			' the thread slot when the connection is requested.
-			Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
-			Me.dpClientReportsSet = dataSet
-			Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
-			' The order strings are rebuilt on every fill, so changes made to Order after
-			' construction take effect on the next fill.
-			Me.orderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,true)
-			Me.reverseOrderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,false)
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
+				Me.dpClientReportsSet = dataSet
+				Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
+				' The order strings are rebuilt on every fill, so changes made to Order after
+				' construction take effect on the next fill.
+				Me.orderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,true)
+				Me.reverseOrderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,false)
 				' Passing 0 and -1 means nothing is skipped and there is no row limit.
 				executePrivate(0,-1)
 			Finally
@@ -427,12 +427,12 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function FillPage(ByVal dataSet As dpClientReportsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReportsDataAdapter.FillPage
 			Initialize()
-			Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
-			Me.dpClientReportsSet = dataSet
-			Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
-			Me.orderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,true)
-			Me.reverseOrderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,false)
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
+				Me.dpClientReportsSet = dataSet
+				Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
+				Me.orderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,true)
+				Me.reverseOrderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,false)
 				executePrivate(startRow,maxRows)
 			Finally
 				Cleanup()

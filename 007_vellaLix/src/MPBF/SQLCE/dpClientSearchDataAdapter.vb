@@ -296,6 +296,7 @@ Public Class dpClientSearchDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.Fill
 		Initialize()
+		Try
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.dpClientSearchSet = dataSet
 		Me.SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
@@ -308,7 +309,6 @@ Public Class dpClientSearchDataAdapter
 	' Rebuilt on every fill, so the current Order list is used.
 	Me.orderString = Me.GetOrderString(Me.Order, True)
 	Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
-		Try
 		executePrivate(0, -1)
 		Finally
 			Me.Cleanup()
@@ -322,6 +322,7 @@ Public Class dpClientSearchDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(dataSet As dpClientSearchDataSet, clientFirstLastName As String, firstName As String, lastName As String, phoneNo As String, clientGUID As Guid, friendlyClientID As String, startRow As Integer, maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
 		Initialize()
+		Try
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Me.dpClientSearchSet = dataSet
 		Me.SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
@@ -333,7 +334,6 @@ Public Class dpClientSearchDataAdapter
 		Me.AV13Friend = friendlyClientID
 	Me.orderString = Me.GetOrderString(Me.Order, True)
 	Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
-		Try
 		executePrivate(startRow, maxRows)
 		Finally
 			Me.Cleanup()

@@ -228,15 +228,15 @@ Namespace MPBF.SQLCE
 
             ' Uses the explicit Transaction if set. Otherwise it uses the one Initialize took from
             ' the thread's data slot.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpConsultationItemsSet = dataSet
-            rowItems = dpConsultationItemsSet.Items.NewItemsRow()
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpConsultationItemsSet = dataSet
+                rowItems = dpConsultationItemsSet.Items.NewItemsRow()
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
                 executePrivate(0, -1)
             Finally
                 Cleanup()
@@ -254,15 +254,15 @@ Namespace MPBF.SQLCE
         Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpConsultationItemsDataAdapter.FillPage
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpConsultationItemsSet = dataSet
-            rowItems = dpConsultationItemsSet.Items.NewItemsRow()
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpConsultationItemsSet = dataSet
+                rowItems = dpConsultationItemsSet.Items.NewItemsRow()
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

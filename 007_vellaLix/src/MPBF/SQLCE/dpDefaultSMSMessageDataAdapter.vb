@@ -236,14 +236,14 @@ Namespace MPBF.SQLCE
 			Initialize()
 			' The connection is obtained with the current transaction, so reads run inside it when
 			' one is set.
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			dpDefaultSMSMessageSet = dataSet
-			rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow
-			' The order strings are rebuilt on every fill, so changes made to Order after
-			' construction take effect.
-			Me.orderString = GetOrderString(Me.Order, True)
-			Me.reverseOrderString = GetOrderString(Me.Order, False)
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				dpDefaultSMSMessageSet = dataSet
+				rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow
+				' The order strings are rebuilt on every fill, so changes made to Order after
+				' construction take effect.
+				Me.orderString = GetOrderString(Me.Order, True)
+				Me.reverseOrderString = GetOrderString(Me.Order, False)
 				' A start of 0 and a maxRows of -1 mean all matching rows.
 				Me.executePrivate(0, -1)
 			Finally
@@ -254,12 +254,12 @@ Namespace MPBF.SQLCE
 
 		Overridable Overloads Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultSMSMessageDataAdapter.FillPage
 			Initialize()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			dpDefaultSMSMessageSet = dataSet
-			rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow
-			Me.orderString = GetOrderString(Me.Order, True)
-			Me.reverseOrderString = GetOrderString(Me.Order, False)
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				dpDefaultSMSMessageSet = dataSet
+				rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow
+				Me.orderString = GetOrderString(Me.Order, True)
+				Me.reverseOrderString = GetOrderString(Me.Order, False)
 				Me.executePrivate(startRow, maxRows)
 			Finally
 				Me.Cleanup()

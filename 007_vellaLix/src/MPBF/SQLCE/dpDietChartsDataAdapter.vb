@@ -206,21 +206,21 @@ Public Class dpDietChartsDataAdapter
         Initialize()
         ' The connection is bound to daCurrentTransaction, which Initialize may just have taken
         ' from the thread slot.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpDietChartsSet = dataSet
-
-        ' set parameters
-        SetFillParameters(clientGUID)
-        Me.AV8ClientG = clientGUID
-
-        ' order string
-        Me.orderString = GetOrderString(Me.Order, True)
-        Me.reverseOrderString = GetOrderString(Me.Order, False)
-
-
-        ' Finally disposes the data store even if the query throws. executePrivate has already
-        ' called Cleanup on the normal path.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpDietChartsSet = dataSet
+
+            ' set parameters
+            SetFillParameters(clientGUID)
+            Me.AV8ClientG = clientGUID
+
+            ' order string
+            Me.orderString = GetOrderString(Me.Order, True)
+            Me.reverseOrderString = GetOrderString(Me.Order, False)
+
+
+            ' Finally disposes the data store even if the query throws. executePrivate has already
+            ' called Cleanup on the normal path.
             ' open the cursor
             executePrivate(0, -1)
 
@@ -236,19 +236,19 @@ Public Class dpDietChartsDataAdapter
 
         ' Init
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpDietChartsSet = dataSet
-
-        ' set parameters
-        SetFillParameters(clientGUID)
-        Me.AV8ClientG = clientGUID
-
-        ' order string
-        Me.orderString = GetOrderString(Me.Order, True)
-        Me.reverseOrderString = GetOrderString(Me.Order, False)
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpDietChartsSet = dataSet
+
+            ' set parameters
+            SetFillParameters(clientGUID)
+            Me.AV8ClientG = clientGUID
+
+            ' order string
+            Me.orderString = GetOrderString(Me.Order, True)
+            Me.reverseOrderString = GetOrderString(Me.Order, False)
+
+
             ' open the cursor
             executePrivate(startRow, maxRows)
 

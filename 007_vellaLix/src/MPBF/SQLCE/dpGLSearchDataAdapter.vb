@@ -139,17 +139,17 @@ Public Class dpGLSearchDataAdapter
   Public Overridable Function Fill(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid) As Integer Implements IdpGLSearchDataAdapter.Fill
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpGLSearchSet = dataSet
-    SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
-    AV8GLTrans = gLTransactionTypeID
-    AV9GLID = gLID
-    AV10GLGUID = gLGUID
-    ' Recomputed on each call so that a change to Order applies to the next fill.
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpGLSearchSet = dataSet
+      SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
+      AV8GLTrans = gLTransactionTypeID
+      AV9GLID = gLID
+      AV10GLGUID = gLGUID
+      ' Recomputed on each call so that a change to Order applies to the next fill.
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
 
       ' Cleanup also runs inside executePrivate. This Finally covers the case where the query
       ' throws first.
@@ -169,17 +169,17 @@ Public Class dpGLSearchDataAdapter
   Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpGLSearchSet = dataSet
-    SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
-    AV8GLTrans = gLTransactionTypeID
-    AV9GLID = gLID
-    AV10GLGUID = gLGUID
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
-
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpGLSearchSet = dataSet
+      SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
+      AV8GLTrans = gLTransactionTypeID
+      AV9GLID = gLID
+      AV10GLGUID = gLGUID
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+
       executePrivate(startRow, maxRows)
     Finally
       Cleanup()

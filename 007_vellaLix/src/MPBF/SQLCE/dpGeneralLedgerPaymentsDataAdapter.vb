@@ -266,21 +266,21 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         Initialize()
 
 
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        dpGeneralLedgerPaymentsSet = dataSet
-
-        SetFillParameters(invoiceGUID)
-
-        ' This must follow Initialize, which resets AV8Invoice to Guid.Empty. executePrivate binds
-        ' this value.
-        AV8Invoice = invoiceGUID
-
-        ' Rebuilt on every fill, so changes made to Order after construction take effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            dpGeneralLedgerPaymentsSet = dataSet
+
+            SetFillParameters(invoiceGUID)
+
+            ' This must follow Initialize, which resets AV8Invoice to Guid.Empty. executePrivate binds
+            ' this value.
+            AV8Invoice = invoiceGUID
+
+            ' Rebuilt on every fill, so changes made to Order after construction take effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
 
         Finally
@@ -299,18 +299,18 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         Initialize()
 
 
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        dpGeneralLedgerPaymentsSet = dataSet
-
-        SetFillParameters(invoiceGUID)
-
-        AV8Invoice = invoiceGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            dpGeneralLedgerPaymentsSet = dataSet
+
+            SetFillParameters(invoiceGUID)
+
+            AV8Invoice = invoiceGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
 
         Finally

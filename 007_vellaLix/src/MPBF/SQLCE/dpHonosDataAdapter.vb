@@ -171,16 +171,16 @@ Public Class dpHonosDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 #End Region 'Set Datastore stuff
 
-        dpHonosSet = dataSet
-        Me.SetFillParameters(clientGUID)
-        AV8ClientG = CType(clientGUID, System.Guid)
-        orderString = GetOrderString(Me.Order(), True)
-        reverseOrderString = GetOrderString(Me.Order(), False)
+            dpHonosSet = dataSet
+            Me.SetFillParameters(clientGUID)
+            AV8ClientG = CType(clientGUID, System.Guid)
+            orderString = GetOrderString(Me.Order(), True)
+            reverseOrderString = GetOrderString(Me.Order(), False)
 
-        Try
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -201,16 +201,16 @@ Public Class dpHonosDataAdapter
 
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 #End Region 'Set Datastore stuff
 
-		dpHonosSet = dataSet
-		Me.SetFillParameters(clientGUID)
-		AV8ClientG = CType(clientGUID, System.Guid)
-		orderString = GetOrderString(Me.Order(), True)
-		reverseOrderString = GetOrderString(Me.Order(), False)
+			dpHonosSet = dataSet
+			Me.SetFillParameters(clientGUID)
+			AV8ClientG = CType(clientGUID, System.Guid)
+			orderString = GetOrderString(Me.Order(), True)
+			reverseOrderString = GetOrderString(Me.Order(), False)
 
-		Try
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

@@ -279,15 +279,15 @@ Namespace MPBF.SQLCE
 			' connection is taken.
 			Initialize()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
-			rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow()
-
-			' The order strings are rebuilt on every fill, so changes made to Order after
-			' construction take effect.
-			orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
+				rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow()
+
+				' The order strings are rebuilt on every fill, so changes made to Order after
+				' construction take effect.
+				orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
 
 				' With startRow 0 and maxRows -1, no rows are skipped and NumRows never equals -1,
 				' so every matching row is loaded.
@@ -314,13 +314,13 @@ Namespace MPBF.SQLCE
 		Public Overridable Function FillPage(ByVal dataSet As dpInvoiceListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpInvoiceListDataAdapter.FillPage
 			Initialize()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
-			rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow()
-
-			orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				dpInvoiceListSet = CType(dataSet, dpInvoiceListDataSet)
+				rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow()
+
+				orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
 
 				' Skipped rows are still fetched, on the client. Example: startRow 20 and maxRows
 				' 10 read 30 rows and add rows 21 to 30. A negative startRow skips none, maxRows 0

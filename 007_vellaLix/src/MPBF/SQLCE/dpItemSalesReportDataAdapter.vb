@@ -129,19 +129,19 @@ Namespace MPBF.SQLCE
 
     Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill
 		Initialize()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		
-		Me.dpItemSalesReportSet = dataSet
-		SetFillParameters(startDate, endDate)
-		
-
-	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
- 	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+		
+            Me.dpItemSalesReportSet = dataSet
+            SetFillParameters(startDate, endDate)
+		
+
+    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Me.Cleanup()
@@ -152,18 +152,18 @@ Namespace MPBF.SQLCE
 
     Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
 		Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-	
-        Me.dpItemSalesReportSet = dataSet
-		SetFillParameters(startDate, endDate)
-        
-	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
- 	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+	
+            Me.dpItemSalesReportSet = dataSet
+    		SetFillParameters(startDate, endDate)
+        
+    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()

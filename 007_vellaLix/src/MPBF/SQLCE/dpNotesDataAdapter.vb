@@ -252,18 +252,18 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime) As Integer Implements IdpNotesDataAdapter.Fill
             Initialize()
-            Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.dpNotesSet = dataSet
-            Me.SetFillParameters(userID, sendToUserID, noteDate)
-            AV8UserID = userID
-            AV9SendToU = sendToUserID
-            AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
-            ' Rebuilt on every call so that changes made to Order after construction take effect.
-            Me.orderString = GetOrderString(Me.Order, True)
-            Me.reverseOrderString = GetOrderString(Me.Order, False)
-
-            ' The Finally disposes the data store even when the query throws.
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.dpNotesSet = dataSet
+                Me.SetFillParameters(userID, sendToUserID, noteDate)
+                AV8UserID = userID
+                AV9SendToU = sendToUserID
+                AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
+                ' Rebuilt on every call so that changes made to Order after construction take effect.
+                Me.orderString = GetOrderString(Me.Order, True)
+                Me.reverseOrderString = GetOrderString(Me.Order, False)
+
+                ' The Finally disposes the data store even when the query throws.
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -276,16 +276,16 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Overloads Function FillPage(ByVal dataSet As NotesDataSet, ByVal userID as Integer , ByVal sendToUserID as Integer , ByVal noteDate as DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpNotesDataAdapter.FillPage
             Initialize()
-            Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.dpNotesSet = dataSet
-            Me.SetFillParameters(userID, sendToUserID, noteDate)
-            AV8UserID = userID
-            AV9SendToU = sendToUserID
-            AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
-            Me.orderString = GetOrderString(Me.Order, True)
-            Me.reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.dpNotesSet = dataSet
+                Me.SetFillParameters(userID, sendToUserID, noteDate)
+                AV8UserID = userID
+                AV9SendToU = sendToUserID
+                AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
+                Me.orderString = GetOrderString(Me.Order, True)
+                Me.reverseOrderString = GetOrderString(Me.Order, False)
+
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

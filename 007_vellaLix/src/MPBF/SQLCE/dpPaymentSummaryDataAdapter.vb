@@ -268,6 +268,7 @@ ByVal bankedPayments As Boolean, _
         ByVal allPayments As Boolean _
   ) As Integer Implements IdpPaymentSummaryDataAdapter.Fill
     	Initialize()
+        Try
         connDefault = _
 	dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpPaymentSummarySet = dataSet
@@ -280,7 +281,6 @@ ByVal bankedPayments As Boolean, _
         ' Recomputed so changes to Order made after construction take effect.
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
-        Try
         executePrivate( _
 0, -1 _
 )
@@ -301,6 +301,7 @@ ByVal bankedPayments As Boolean, _
        ByVal maxRows As Integer _
      ) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
     	Initialize()
+        Try
 	    connDefault = _
 	dsDefault.GetReadWriteConnection(daCurrentTransaction)
         dpPaymentSummarySet = dataSet
@@ -311,7 +312,6 @@ ByVal bankedPayments As Boolean, _
         AV11AllPay = allPayments
         orderString = GetOrderString(Order, True)
         reverseOrderString = GetOrderString(Order, False)
-        Try
         executePrivate( _
 startRow, maxRows _
 )

@@ -252,23 +252,23 @@ Public Class dpPractitionerListDataAdapter
         Me.Initialize()
 
         ' Fetch a connection on the default DataStore.
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        ' Initialize the data set in the adapter.
-        Me.dpPractitionerListSet = dataSet
-
-        ' Save parameters.
-        SetFillParameters(enabledUsersOnly)
-        ' executePrivate reads the enabled filter from AV8Enabled, so it must be set before that
-        ' call.
-        Me.AV8Enabled = enabledUsersOnly
-
-        ' Recomputed on every fill, so changes to Order made since construction take effect.
-        orderString = Me.GetOrderString(Me.Order, True)
-        reverseOrderString = Me.GetOrderString(Me.Order, False)
-
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            ' Initialize the data set in the adapter.
+            Me.dpPractitionerListSet = dataSet
+
+            ' Save parameters.
+            SetFillParameters(enabledUsersOnly)
+            ' executePrivate reads the enabled filter from AV8Enabled, so it must be set before that
+            ' call.
+            Me.AV8Enabled = enabledUsersOnly
+
+            ' Recomputed on every fill, so changes to Order made since construction take effect.
+            orderString = Me.GetOrderString(Me.Order, True)
+            reverseOrderString = Me.GetOrderString(Me.Order, False)
+
+
             ' Cargamos los datos
             Me.executePrivate(0, -1)
 
@@ -291,19 +291,19 @@ Public Class dpPractitionerListDataAdapter
         Me.Initialize()
 
         ' Fetch a connection on the default DataStore.
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        ' Initialize the data set in the adapter.
-        Me.dpPractitionerListSet = dataSet
-
-        ' Save parameters.
-        SetFillParameters(enabledUsersOnly)
-        Me.AV8Enabled = enabledUsersOnly
-
-        orderString = Me.GetOrderString(Me.Order, True)
-        reverseOrderString = Me.GetOrderString(Me.Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            ' Initialize the data set in the adapter.
+            Me.dpPractitionerListSet = dataSet
+
+            ' Save parameters.
+            SetFillParameters(enabledUsersOnly)
+            Me.AV8Enabled = enabledUsersOnly
+
+            orderString = Me.GetOrderString(Me.Order, True)
+            reverseOrderString = Me.GetOrderString(Me.Order, False)
+
             ' Cargamos los datos
             Me.executePrivate(startRow, maxRows)
 

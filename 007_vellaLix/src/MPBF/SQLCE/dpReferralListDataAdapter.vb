@@ -265,24 +265,24 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpReferralListDataAdapter.Fill
 
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-            Me.dpReferralListSet = dataSet
-
-            'get the parameters
-            SetFillParameters(startDate, endDate)
-            ' The query receives these ResetTime results, not the raw startDate and endDate.
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-
-            ' Rebuilt on every fill, so changes made to Order after construction take effect here.
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
-
-            ' Cleanup runs in Finally so the data store is disposed even when the query throws.
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+                Me.dpReferralListSet = dataSet
+
+                'get the parameters
+                SetFillParameters(startDate, endDate)
+                ' The query receives these ResetTime results, not the raw startDate and endDate.
+                AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+                AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+
+                ' Rebuilt on every fill, so changes made to Order after construction take effect here.
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
+
+                ' Cleanup runs in Finally so the data store is disposed even when the query throws.
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -298,21 +298,21 @@ Namespace MPBF.SQLCE
 
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-            Me.dpReferralListSet = dataSet
-
-            'get the parameters
-            SetFillParameters(startDate, endDate)
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+                Me.dpReferralListSet = dataSet
+
+                'get the parameters
+                SetFillParameters(startDate, endDate)
+                AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+                AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
+
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

@@ -228,18 +228,18 @@ Public Class dpSMSResultsDataAdapter
         Initialize()
         ' Initialize has run just above, so a transaction from the thread slot is already set when
         ' the connection is opened.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpSMSResultsSet = dataSet
-        SetFillParameters(contactDate, reminderAppointmentDate)
-        ' Read data into non-filtered global attributes.
-        AV8Contact = DateTimeUtil.ResetTime(contactDate)
-        ' The date filters in executePrivate use these two reset values, not the raw arguments.
-        AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-        ' Start row 0 with maxRows -1 means no rows are skipped, and the row count never equals
-        ' -1, so every matching row is read.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpSMSResultsSet = dataSet
+            SetFillParameters(contactDate, reminderAppointmentDate)
+            ' Read data into non-filtered global attributes.
+            AV8Contact = DateTimeUtil.ResetTime(contactDate)
+            ' The date filters in executePrivate use these two reset values, not the raw arguments.
+            AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+            ' Start row 0 with maxRows -1 means no rows are skipped, and the row count never equals
+            ' -1, so every matching row is read.
             'Execute fill
             executePrivate(0, -1)
         Finally
@@ -253,16 +253,16 @@ Public Class dpSMSResultsDataAdapter
     Public Overridable Overloads Function FillPage(ByVal dataSet As ContactsDataSet, ByVal contactDate As System.DateTime, ByVal reminderAppointmentDate As System.DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         'set initial values
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpSMSResultsSet = dataSet
-        SetFillParameters(contactDate, reminderAppointmentDate)
-        ' Read data into non-filtered global attributes.
-        AV8Contact = DateTimeUtil.ResetTime(contactDate)
-        AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-        ' Example: startRow 20 with maxRows 10 adds rows 21 to 30 of the ordered result.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpSMSResultsSet = dataSet
+            SetFillParameters(contactDate, reminderAppointmentDate)
+            ' Read data into non-filtered global attributes.
+            AV8Contact = DateTimeUtil.ResetTime(contactDate)
+            AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+            ' Example: startRow 20 with maxRows 10 adds rows 21 to 30 of the ordered result.
             'Execute fill
             executePrivate(startRow, maxRows)
         Finally

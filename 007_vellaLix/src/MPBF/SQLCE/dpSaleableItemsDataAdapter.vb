@@ -225,12 +225,12 @@ Namespace MPBF.SQLCE
             Initialize()
 
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpSaleableItemsSet = dataSet
-            rowItems = dpSaleableItemsSet.Items.NewItemsRow
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpSaleableItemsSet = dataSet
+                rowItems = dpSaleableItemsSet.Items.NewItemsRow
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 ' maxRows -1 never equals the row count, which starts at 0 and only grows, so
                 ' every row is read.
                 executePrivate(0, -1)
@@ -258,12 +258,12 @@ Namespace MPBF.SQLCE
             Initialize()
 
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpSaleableItemsSet = dataSet
-            rowItems = dpSaleableItemsSet.Items.NewItemsRow
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpSaleableItemsSet = dataSet
+                rowItems = dpSaleableItemsSet.Items.NewItemsRow
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

@@ -306,17 +306,17 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         ' Initialize must run first. It resets the per-row fields and resolves Transaction before
         ' the connection is requested.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpTransactionsByClientGUIDSet = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        ' The order strings are rebuilt on each fill because Order may have been replaced since
-        ' construction.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpTransactionsByClientGUIDSet = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            ' The order strings are rebuilt on each fill because Order may have been replaced since
+            ' construction.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             Call executePrivate(0, -1)
         Finally
             Cleanup()
@@ -329,15 +329,15 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         ' Before executing SQL: Initialize class!
         ' After execute SQL: Cleanup class!
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpTransactionsByClientGUIDSet = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpTransactionsByClientGUIDSet = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             Call executePrivate(startRow, maxRows)
         Finally
             Cleanup()

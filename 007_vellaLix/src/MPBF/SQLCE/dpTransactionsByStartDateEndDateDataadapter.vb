@@ -296,20 +296,20 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
         ' Initialize must run before the connection is opened, because it may pick up the
         ' transaction from the thread slot that GetReadWriteConnection is given.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpTransactionsByStartDateEndDateSet = dataSet
-
-        SetFillParameters(startDate, endDate, transactionTypeID)
-
-        ' Milliseconds are dropped before the dates are written into the SQL text.
-        AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
-        AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
-        AV10Transa = CInt(transactionTypeID)
-        ' NewBofLine
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpTransactionsByStartDateEndDateSet = dataSet
+
+            SetFillParameters(startDate, endDate, transactionTypeID)
+
+            ' Milliseconds are dropped before the dates are written into the SQL text.
+            AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+            AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
+            AV10Transa = CInt(transactionTypeID)
+            ' NewBofLine
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' NewBofLine
             executePrivate(0, -1)
         Finally
@@ -324,19 +324,19 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As System.DateTime, ByVal endDate As System.DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpTransactionsByStartDateEndDateSet = dataSet
-
-        SetFillParameters(startDate, endDate, transactionTypeID)
-
-        AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
-        AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
-        AV10Transa = CInt(transactionTypeID)
-        ' NewBofLine
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpTransactionsByStartDateEndDateSet = dataSet
+
+            SetFillParameters(startDate, endDate, transactionTypeID)
+
+            AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+            AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
+            AV10Transa = CInt(transactionTypeID)
+            ' NewBofLine
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' NewBofLine
             executePrivate(startRow, maxRows)
         Finally

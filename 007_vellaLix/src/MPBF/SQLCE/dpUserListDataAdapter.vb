@@ -247,18 +247,18 @@ Public Class dpUserListDataAdapter
     ' takes the one from the thread's data slot, and the connection is then requested with it.
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpUserListSet = dataSet
-    SetFillParameters(enabledUsersOnly)
-    ' Initialize resets AV8Enabled to False, so it must be assigned after that call.
-    ' executePrivate reads the filter from it.
-    AV8Enabled = enabledUsersOnly
-
-    Me.orderString = dpUserListDataAdapter.GetOrderString(Me.Order, True)
-    Me.reverseOrderString = dpUserListDataAdapter.GetOrderString(Me.Order, False)
-
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpUserListSet = dataSet
+      SetFillParameters(enabledUsersOnly)
+      ' Initialize resets AV8Enabled to False, so it must be assigned after that call.
+      ' executePrivate reads the filter from it.
+      AV8Enabled = enabledUsersOnly
+
+      Me.orderString = dpUserListDataAdapter.GetOrderString(Me.Order, True)
+      Me.reverseOrderString = dpUserListDataAdapter.GetOrderString(Me.Order, False)
+
       ' startRow 0 and maxRows -1 load every row, because idx starts at 0 and only grows, so it
       ' never equals -1.
       executePrivate(0, -1)
@@ -274,16 +274,16 @@ Public Class dpUserListDataAdapter
 
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpUserListSet = dataSet
-    SetFillParameters(enabledUsersOnly)
-    AV8Enabled = enabledUsersOnly
-
-    Me.orderString = dpUserListDataAdapter.GetOrderString(Me.Order, True)
-    Me.reverseOrderString = dpUserListDataAdapter.GetOrderString(Me.Order, False)
-
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpUserListSet = dataSet
+      SetFillParameters(enabledUsersOnly)
+      AV8Enabled = enabledUsersOnly
+
+      Me.orderString = dpUserListDataAdapter.GetOrderString(Me.Order, True)
+      Me.reverseOrderString = dpUserListDataAdapter.GetOrderString(Me.Order, False)
+
       ' Skips startRow rows and then adds at most maxRows. For example, startRow 20 and maxRows 10
       ' load rows 21 to 30 of the ordered result. maxRows 0 loads nothing, and a negative value
       ' loads all remaining rows.

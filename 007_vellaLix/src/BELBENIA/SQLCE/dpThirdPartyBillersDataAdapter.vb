@@ -275,8 +275,7 @@ Public Class dpThirdPartyBillersDataAdapter
     '</summary>
     Public Overridable Function GetRecordCount() As Integer Implements IdpThirdPartyBillersDataAdapter.GetRecordCount
         Try
-            ' The count uses only the fixed [ClientEntryTypeID] = 3 condition and ignores Filter,
-            ' so with a filter set it can exceed the rows Fill loads.
+            ' The count uses the fixed [ClientEntryTypeID] = 3 condition and Filter, as Fill does.
             Return GetInternalRecordCount()
         Finally
             Cleanup()
@@ -286,7 +285,7 @@ Public Class dpThirdPartyBillersDataAdapter
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Dim StrWhere As String
-        StrWhere = " WHERE [ClientEntryTypeID] = 3"
+        StrWhere = " WHERE " & filterString & "  [ClientEntryTypeID] = 3"
         scmdbuf = "SELECT COUNT(*) FROM [Client]" & StrWhere & "  "
         cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
         cmClientSelect1.ErrorMask = cmClientSelect1.ErrorMask Or CType(1, ErrorMask)

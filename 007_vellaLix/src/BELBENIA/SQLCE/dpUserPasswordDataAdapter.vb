@@ -204,7 +204,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 			' The order strings are rebuilt here so that an Order list assigned after construction is
 			' used in the query.
 			orderString = GetOrderString(Order, True)
-	        reverseOrderString = GetOrderString(Order, False)
+			reverseOrderString = GetOrderString(Order, False)
 			
 			' maxRows -1 means no page limit, because rowCount counts up from 0 and never equals
 			' -1.
@@ -226,7 +226,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 			SetFillParameters(userID)
 			m_UserID = userID
 			orderString = GetOrderString(Order, True)
-	        reverseOrderString = GetOrderString(Order, False)
+			reverseOrderString = GetOrderString(Order, False)
 			
 			executePrivate(startRow, maxRows)
 			
@@ -250,8 +250,8 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 	
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		' The count uses only the UserID test. Filter and Order are not applied here.
-		Dim whereString As String = " WHERE [UserID] = ?"
+		' The count uses Filter and the UserID test, as the fill does. Order is not applied here.
+		Dim whereString As String = " WHERE " & filterString & "  [UserID] = ?"
 		scmdbuf = "SELECT COUNT(*) FROM [Users]" & whereString & "  "
 		
 		cmUsersSelect1 = connDefault.GetNewCommand(scmdbuf, False)

@@ -460,7 +460,7 @@ IAddressTypeDataAdapter
 
             ' A foreign-key failure is reported through ForeignKeyError.
             ' CheckDeleteErrorsAddresstype then looks for addresses that still use this type.
-            AddressTypeDelete.ErrorMask = AddressTypeDelete.ErrorMask Or Deklarit.Data.ErrorMask.INVALID_DELETE
+            AddressTypeDelete.ErrorMask = AddressTypeDelete.ErrorMask Or Deklarit.Data.ErrorMask.INVALID_DELETE Or Deklarit.Data.ErrorMask.ForeignKey
             AddressTypeDelete.SetParameter(0, Me.rowAddressType.Item("AddressTypeGUID"))
 
             AddressTypeDelete.ExecuteStmt()

@@ -566,7 +566,7 @@ Public Class BenefitTypeDataAdapter
 
         ' Deleting a row that is already gone is not an error, so a missing row still raises
         ' Updated.
-        cmDefault.ErrorMask = cmDefault.ErrorMask Or ErrorMask.IgnoreOnRowNotFound
+        cmDefault.ErrorMask = cmDefault.ErrorMask Or ErrorMask.IgnoreOnRowNotFound Or ErrorMask.ForeignKey
         cmDefault.SetParameter(0, rowBenefitType("BenefitTypeGUID"))
 
         cmDefault.ExecuteStmt()

@@ -67,7 +67,7 @@ Partial Public Class ClientDetailsDataAdapter
             cmUpdate.IDbCommand.Parameters.Add(New SqlCeParameter("ClientMedicalConditionGUID",SqlDbType.UniqueIdentifier))
         End If
         
-        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.DuplicateKey
+        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.DuplicateKey Or ErrorMask.ForeignKey
         
         cmUpdate.SetParameterGuid(0, rowClientMedicalConditions("ClientGUID"))
 		cmUpdate.SetParameter(1, rowClientMedicalConditions("MedicalConditionGUID"))
@@ -297,7 +297,7 @@ Partial Public Class ClientDetailsDataAdapter
             cmUpdate.IDbCommand.Parameters.Add(New SqlCeParameter("ClientSupplementGUID",SqlDbType.UniqueIdentifier))
         End If
         
-        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.DuplicateKey
+        cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.DuplicateKey Or ErrorMask.ForeignKey
         
         cmUpdate.SetParameterGuid(0, rowClientSupplements("ClientGUID"))
 		cmUpdate.SetParameter(1, rowClientSupplements("SupplementQty"))

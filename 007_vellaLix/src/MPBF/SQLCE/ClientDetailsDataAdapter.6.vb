@@ -206,7 +206,7 @@ Namespace MPBF.SQLCE
                 IDbCommandUpdateClientmedications.Parameters.Add(New SqlCeParameter("MedicationGUID", SqlDbType.UniqueIdentifier))
                 IDbCommandUpdateClientmedications.Parameters.Add(New SqlCeParameter("ClientMedicationGUID", SqlDbType.UniqueIdentifier))
             End If
-            cmUpdateClientmedications.ErrorMask = cmUpdateClientmedications.ErrorMask Or ErrorMask.BadDeleteDetection
+            cmUpdateClientmedications.ErrorMask = cmUpdateClientmedications.ErrorMask Or ErrorMask.BadDeleteDetection Or ErrorMask.ForeignKey
             cmUpdateClientmedications.SetParameterGuid(0, rowClientMedications("ClientGUID"))
             cmUpdateClientmedications.SetParameter(1, rowClientMedications("MedicationNotes"))
             cmUpdateClientmedications.SetParameterGuid(2, rowClientMedications("MedicationGUID"))

@@ -743,8 +743,8 @@ Namespace MPBF.SQLCE
 				statementConnDefault.IDbCommand.Parameters.Add(New SqlCeParameter("ContactTypeID", SqlDbType.Int))
 				statementConnDefault.IDbCommand.Parameters.Add(New SqlCeParameter("LetterID", SqlDbType.Int))
 			End If
-			' Insert is the only statement that also masks IntegrityError, and the only one that
-			' checks DupKey afterwards.
+			' Insert and update also mask the foreign-key flag. Insert is the only one that checks
+			' DupKey afterwards.
 			statementConnDefault.ErrorMask = statementConnDefault.ErrorMask Or Deklarit.Data.ErrorMask.SQLError
 			statementConnDefault.ErrorMask = statementConnDefault.ErrorMask Or Deklarit.Data.ErrorMask.IntegrityError
 
@@ -804,7 +804,7 @@ Namespace MPBF.SQLCE
 				' then ContactGUID at index 12.
 				statementConnDefault.IDbCommand.Parameters.Add(New SqlCeParameter("ContactGUID", SqlDbType.UniqueIdentifier))
 			End If
-			statementConnDefault.ErrorMask = statementConnDefault.ErrorMask Or Deklarit.Data.ErrorMask.SQLError
+			statementConnDefault.ErrorMask = statementConnDefault.ErrorMask Or Deklarit.Data.ErrorMask.SQLError Or Deklarit.Data.ErrorMask.ForeignKey
 
 			statementConnDefault.SetParameterDateObject(0, Me.rowContacts.Item("ContactDate"))
 			statementConnDefault.SetParameterDateTimeObject(1, Me.rowContacts.Item("ContactTime"))

@@ -393,6 +393,9 @@ Public Class CountriesDataAdapter
       cmdInsertOrUpdate.SetParameter(1, rowCountries.Item("Country"))
       cmdInsertOrUpdate.SetParameter(2, rowCountries.Item("CountryCode"))
       cmdInsertOrUpdate.ExecuteStmt()
+      If cmdInsertOrUpdate.DupKey Then
+         Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+      End If
 
       OnCountriesUpdated(New CountriesEventArgs(rowCountries, StatementType.Insert))
 

@@ -448,6 +448,9 @@ Public Partial Class CreditCardTypesDataAdapter
         cmd.SetParameter(2, rowCreditCardTypes("CreditCard_CardPrefix"))
         cmd.SetParameter(3, rowCreditCardTypes("MerchantID"))
         cmd.ExecuteStmt()
+        If cmd.DupKey Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+        End If
 
 
 

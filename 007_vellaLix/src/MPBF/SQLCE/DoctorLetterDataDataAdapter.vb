@@ -298,9 +298,9 @@ Namespace MPBF.SQLCE
         Private Function GetInternalRecordCount(ByVal appointmentGUID As Guid) As Integer
 
             ' The joins here must stay the same as in executePrivate, or the count will disagree
-            ' with the rows Fill returns. The Filter text is not applied to this count.
+            ' with the rows Fill returns. The Filter text is applied as in executePrivate.
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Dim m_WhereString As String = " WHERE T1.[AppointmentGUID] = ?"
+            Dim m_WhereString As String = " WHERE " & filterString & "  T1.[AppointmentGUID] = ?"
             Me.scmdbuf = "SELECT COUNT(*) FROM (((((([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT JOIN [Titles] T4 ON T4.[TitleGUID] = T3.[UserTitleGUID]) INNER JOIN [Users] T5 ON T5.[UserID] = T1.[PractitionerID]) INNER JOIN [Locations] T6 ON T6.[LocationID] = T1.[LabelID]) LEFT JOIN [Postcode] T7 ON T7.[PostcodeGUID] = T6.[PostcodeGUID])" & m_WhereString & "  "
             Me.cmAppointmentsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
             If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then cmAppointmentsSelect1.IDbCommand.Parameters.Add(New SqlCeParameter("AppointmentGUID", SqlDbType.UniqueIdentifier))
@@ -388,7 +388,7 @@ Namespace MPBF.SQLCE
         ''' String(16) sets an upper bound of 16, giving 17 slots. Adding an attribute means adding
         ''' its column at the same position and raising that bound.
         ''' </summary>
-        Private Shared attributeNames() As String = New String(16) {"T1.[AppointmentGUID]", "T1.[AppointmentStartTime]", "T1.[AppointmentDate]", "T5.[UserFirstname]", "T5.[UserLastName]", "T5.[UserTitleGUID]", "T4.[Title]", "T1.[LabelID]", "T6.[Location]", "T6.[LocationAddressLine1]", "T6.[LocationAddressLine2]", "T6.[PostcodeGUID]", "T7.[Postcode]", "T6.[LocationPhone]", "T6.[LocationEmail]", "T6.[LocationFax]", "T7.[Suburb] AS LocationSuburb"}
+        Private Shared attributeNames() As String = New String(16) {"T1.[AppointmentGUID]", "T1.[AppointmentStartTime]", "T1.[AppointmentDate]", "T5.[UserFirstname]", "T5.[UserLastName]", "T5.[UserTitleGUID]", "T4.[Title]", "T1.[LabelID]", "T6.[Location]", "T6.[LocationAddressLine1]", "T6.[LocationAddressLine2]", "T6.[PostcodeGUID]", "T7.[Postcode]", "T6.[LocationPhone]", "T6.[LocationEmail]", "T6.[LocationFax]", "T7.[Suburb]"}
 
         ''' <summary>
         ''' Executes the Select command.

@@ -347,6 +347,9 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 			cmServeSizeInsert.SetParameter(2, rowServeSize("Measure"))
 			cmServeSizeInsert.SetParameter(3, rowServeSize("GramWeight"))
 			cmServeSizeInsert.ExecuteStmt()
+			If cmServeSizeInsert.DupKey Then
+				Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+			End If
 			OnServeSizeUpdated(New ServeSizeEventArgs(rowServeSize, StatementType.Insert))
 		End Sub
 

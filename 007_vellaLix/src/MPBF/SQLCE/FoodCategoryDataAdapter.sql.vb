@@ -420,7 +420,7 @@ Namespace MPBF.SQLCE
 				cmUpdate.IDbCommand.Parameters.Add(new SqlCeParameter("FoodGroupID", SqlDbType.NChar, 2))
 				cmUpdate.IDbCommand.Parameters.Add(new SqlCeParameter("FoodCategoryID", SqlDbType.NChar, 4))
 			End If
-			cmUpdate.ErrorMask = cmUpdate.ErrorMask Or (ErrorMask.NotFound)
+			cmUpdate.ErrorMask = cmUpdate.ErrorMask Or (ErrorMask.NotFound) Or (ErrorMask.ForeignKey)
 			cmUpdate.SetParameter(0, rowFoodCategory("FoodCategory"))
 			cmUpdate.SetParameter(1, rowFoodCategory("FoodGroupID"))
 			cmUpdate.SetParameter(2, rowFoodCategory("FoodCategoryID"))
@@ -440,7 +440,7 @@ Namespace MPBF.SQLCE
 			If cmDelete.IDbCommand.Parameters.Count = 0 Then
 				cmDelete.IDbCommand.Parameters.Add(new SqlCeParameter("FoodCategoryID", SqlDbType.NChar, 4))
 				End If
-			cmDelete.ErrorMask = cmDelete.ErrorMask Or (ErrorMask.NotFound)
+			cmDelete.ErrorMask = cmDelete.ErrorMask Or (ErrorMask.NotFound) Or (ErrorMask.ForeignKey)
 			cmDelete.SetParameter(0, rowFoodCategory("FoodCategoryID"))
 			cmDelete.ExecuteStmt()
 			' When a foreign key error is reported, CheckDeleteErrorsFoodcategory checks whether

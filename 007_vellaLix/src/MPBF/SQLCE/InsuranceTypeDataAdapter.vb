@@ -395,7 +395,7 @@ Public Class InsuranceTypeDataAdapter
         If (cmInsuranceType.IDbCommand.Parameters.Count = 0) Then
             cmInsuranceType.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("InsuranceTypeID", SqlDbType.Int))
         End If
-        cmInsuranceType.ErrorMask = cmInsuranceType.ErrorMask Or ErrorMask.IgnoreOnMissingKeyErr
+        cmInsuranceType.ErrorMask = cmInsuranceType.ErrorMask Or ErrorMask.IgnoreOnMissingKeyErr Or ErrorMask.ForeignKey
         cmInsuranceType.SetParameter(0, rowInsuranceType.Item("InsuranceTypeID"))
         cmInsuranceType.ExecuteStmt()
         ' A foreign-key failure is turned into ReferralInvalidDeleteException when a Referral row

@@ -1209,7 +1209,7 @@ Namespace MPBF.SQLCE
             End If
 
             'Execute GAM update command
-            cmInvoicesItemsUpdate.ErrorMask = cmInvoicesItemsUpdate.ErrorMask Or ErrorMask.InvalidValue
+            cmInvoicesItemsUpdate.ErrorMask = cmInvoicesItemsUpdate.ErrorMask Or ErrorMask.InvalidValue Or ErrorMask.ForeignKeyError
             cmInvoicesItemsUpdate.SetParameterGuid(0, Me.rowInvoicesItems.Item("GLGUID"))
             cmInvoicesItemsUpdate.SetParameter(1, Me.rowInvoicesItems.Item("InvoiceItemSellPrice"))
             cmInvoicesItemsUpdate.SetParameter(2, Me.rowInvoicesItems.Item("ItemDiscount"))
@@ -2007,7 +2007,7 @@ Namespace MPBF.SQLCE
             End If
 
             'Execute GAM update command
-            cmGeneralLedgerUpdate.ErrorMask = cmGeneralLedgerUpdate.ErrorMask Or ErrorMask.InvalidValue
+            cmGeneralLedgerUpdate.ErrorMask = cmGeneralLedgerUpdate.ErrorMask Or ErrorMask.InvalidValue Or ErrorMask.ForeignKeyError
             cmGeneralLedgerUpdate.SetParameter(0, Me.rowGeneralLedger.Item("InvoicePrinted"))
             cmGeneralLedgerUpdate.SetParameter(1, Me.rowGeneralLedger.Item("InvoiceStatus"))
             cmGeneralLedgerUpdate.SetParameterDate(2, Me.rowGeneralLedger.Item("GLTransactionDateTime"))
@@ -2063,7 +2063,7 @@ Namespace MPBF.SQLCE
             End If
 
             'Execute GAM delete command
-            cmGeneralLedgerDelete.ErrorMask = cmGeneralLedgerDelete.ErrorMask Or ErrorMask.InvalidValue
+            cmGeneralLedgerDelete.ErrorMask = cmGeneralLedgerDelete.ErrorMask Or ErrorMask.InvalidValue Or ErrorMask.ForeignKeyError
             cmGeneralLedgerDelete.SetParameterGuid(0, Me.rowGeneralLedger.Item("GLGUID"))
             cmGeneralLedgerDelete.ExecuteStmt()
             ' When the database rejects the delete for a foreign key, the payment references are

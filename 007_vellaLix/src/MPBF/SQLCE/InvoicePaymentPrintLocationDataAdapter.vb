@@ -277,7 +277,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     End Function
 
     ''' <summary>
-    ''' Only the LocationID condition is applied here. Filter and Order play no part in the count.
+    ''' The LocationID condition and Filter are applied here. Order plays no part in the count.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal locationID As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.GetRecordCount
         Dim recCount As Int32
@@ -293,7 +293,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
 
     Private Function GetInternalRecordCount(ByVal locationID As Int32) As Int32
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim where As String = " WHERE T1.[LocationID] = ?"
+		Dim where As String = " WHERE " & Me.filterString & "  T1.[LocationID] = ?"
 		scmdbuf = "SELECT COUNT(*) FROM (([Locations] T1 LEFT JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) LEFT JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID])" + where + "  "
 		cmLocationsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		If cmLocationsSelect1.IDbCommand.Parameters.Count = 0 Then

@@ -516,10 +516,10 @@ Partial Public Class InvoicePrint1DataAdapter
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Dim parameterList As String = ""
 		' The client is bound as a parameter, not written into the SQL text.
-		parameterList = " WHERE (T1.[ClientGUID] = ?) "
+		parameterList = " WHERE " & filterString & "  (T1.[ClientGUID] = ?) "
 		
-		' The joins mirror executePrivate's query, so the count matches the rows an unfiltered
-		' Fill returns for the same client.
+		' The joins and Filter mirror executePrivate's query, so the count matches the rows Fill
+		' returns for the same client.
 		Me.scmdbuf = "SELECT COUNT(*) FROM ((((([Referral] T1 LEFT JOIN [ReferralReason] T2 ON T2.[ReferralReasonGUID] = T1.[ReferralReasonGUID]) LEFT JOIN [Referrers] T3 ON T3.[ReferrerGUID] = T1.[ReferrerGUID]) LEFT JOIN [Titles] T4 ON T4.[TitleGUID] = T3.[ReferrerTitleGUID]) LEFT JOIN [Postcode] T5 ON T5.[PostcodeGUID] = T3.[ReferrerPostcodeGUID]) LEFT JOIN [StateRegion] T6 ON T6.[StateID] = T5.[StateID])" & parameterList & "  " 
 		Me.cmReferralSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		' A command that already carries its parameter is reused as is; the parameter is added

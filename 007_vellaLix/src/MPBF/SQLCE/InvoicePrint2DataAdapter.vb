@@ -209,7 +209,7 @@ Public Class InvoicePrint2DataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts Users rows with this UserID. Filter and Order are not applied. Initialize is not
+    ''' Counts Users rows with this UserID. Filter is applied; Order is not. Initialize is not
     ''' called, so only a Transaction already set is used.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer Implements IInvoicePrint2DataAdapter.GetRecordCount
@@ -224,7 +224,7 @@ Public Class InvoicePrint2DataAdapter
     Private Function GetInternalRecordCount(ByVal userID As Integer) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        Dim whereString As String = " WHERE [UserID] = ?"
+        Dim whereString As String = " WHERE " & filterString & "  [UserID] = ?"
         scmdbuf = "SELECT COUNT(*) FROM [Users]" & whereString & "  "
 
         cmUsersSelect1 = connDefault.GetNewCommand(scmdbuf, False)

@@ -205,7 +205,7 @@ Public Class InvoicePrint3DataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts the client's rows over the same joins, but without the Filter condition.
+    ''' Counts the client's rows over the same joins and Filter condition.
     ''' </summary>
     Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.GetRecordCount
         Try
@@ -222,7 +222,7 @@ Public Class InvoicePrint3DataAdapter
 
         ' This local hides the field of the same name, so the field keeps its earlier value.
         Dim m_WhereString As String
-        m_WhereString = " WHERE T1.[ClientGUID] = ?"
+        m_WhereString = " WHERE " & filterString & "  T1.[ClientGUID] = ?"
         scmdbuf = "SELECT COUNT(*) " & _
             "FROM ((([Address] T1 " & _
             "INNER JOIN [AddressType] T2 ON T2.[AddressTypeGUID] = T1.[AddressTypeGUID]) " & _

@@ -326,8 +326,8 @@ Public Class InvoicePrint4DataAdapter
 #Region " GetRecordCount "
 
     ''' <summary>
-    ''' The count applies only the location and user conditions, not Filter. Over the same inner
-    ''' join it therefore matches an unfiltered Fill. Providers whose HealthFundGUID has no
+    ''' The count applies the location and user conditions and Filter. Over the same inner
+    ''' join it therefore matches Fill. Providers whose HealthFundGUID has no
     ''' HealthFund row are left out of both.
     ''' </summary>
     Overridable Function GetRecordCount(ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.GetRecordCount
@@ -347,7 +347,7 @@ Public Class InvoicePrint4DataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Dim m_WhereString As String
-        m_WhereString = " WHERE (T1.[LocationID] = ?) AND (T1.[UserID] = ?)"
+        m_WhereString = " WHERE " & filterString & "  (T1.[LocationID] = ?) AND (T1.[UserID] = ?)"
 
         scmdbuf = "SELECT COUNT(*) FROM ([ProviderDetails] T1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = T1.[HealthFundGUID])" & m_WhereString & "  "
         cmProviderDetailsSelect1 = connDefault.GetNewCommand(scmdbuf, False)

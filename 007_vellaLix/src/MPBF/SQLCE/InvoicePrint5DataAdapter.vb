@@ -329,9 +329,9 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 
         connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
 
-		' The count uses the same fixed conditions as the fill but leaves out Filter, so it can
-		' exceed the number of rows a filtered fill loads.
-		Dim whereString As String = " WHERE ([AppointmentCancelled] = 0) AND ([AppointmentReferralGUID] = ?)"
+		' The count uses the same Filter and fixed conditions as the fill, so it matches the
+		' number of rows a filtered fill loads.
+		Dim whereString As String = " WHERE " & filterString & "  ([AppointmentCancelled] = 0) AND ([AppointmentReferralGUID] = ?)"
 
 		scmdbuf = "SELECT COUNT(*) FROM [Appointments]" + whereString + "  " 
 		cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, false)

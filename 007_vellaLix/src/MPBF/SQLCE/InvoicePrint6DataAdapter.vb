@@ -256,8 +256,7 @@ Namespace MPBF.SQLCE
 
          
         ''' <summary>
-        ''' Counts only by ClientGUID: Filter is not applied here, so the count can differ from what
-        ''' Fill returns when a filter is set.
+        ''' Counts by ClientGUID and Filter, as Fill does.
         ''' </summary>
         Public Overridable Function GetRecordCount( _
                 ByVal gLReferencedClientGUID As System.Guid _
@@ -276,7 +275,7 @@ Namespace MPBF.SQLCE
         ) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim m_WhereString_1 As String = " WHERE [ClientGUID] = ?"
+            Dim m_WhereString_1 As String = " WHERE " & filterString & "  [ClientGUID] = ?"
             scmdbuf = "SELECT COUNT(*) FROM [Client]" & _
                         m_WhereString_1 & "  "
 

@@ -258,7 +258,7 @@ End Function
     End Function
 
     ''' <summary>
-    ''' Counts matching clients without filling a dataset. Filter is not applied to the count.
+    ''' Counts matching clients without filling a dataset. Filter is applied to the count.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.GetRecordCount
 
@@ -282,8 +282,8 @@ End Function
       ' This path does not call Initialize, so only a transaction already set on Transaction is
       ' used.
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      ' Same fixed condition as the row query in executePrivate, without filterString.
-      Dim whereString As String = " WHERE ([ClientGUID] = ?) AND ([ClientEntryTypeID] = 4)"
+      ' Same filterString and fixed condition as the row query in executePrivate.
+      Dim whereString As String = " WHERE " & filterString & "  ([ClientGUID] = ?) AND ([ClientEntryTypeID] = 4)"
       scmdbuf = "SELECT COUNT(*) FROM [Client]" & whereString & "  "
 
       cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)

@@ -191,20 +191,20 @@ Public Class InvoicePrint8DataAdapter
 		Initialize()
 
     ' Initialize connexion to the database
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
+    Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
    
 
-    InvoicePrint8Set = dataSet
-		' Initialize the parameters
-		SetFillParameters(appointmentGUID)
-		' The query reads its key from this field, not from fillDataParameters.
-		AV8Appoint = appointmentGUID 
-    ' Initialize the orders (sort)
-    orderString = GetOrderString(Order, True)
-    ' Recomputed on each call so changes made to Order after construction take effect.
-    reverseOrderString = GetOrderString(Order, False)
+      InvoicePrint8Set = dataSet
+      ' Initialize the parameters
+      SetFillParameters(appointmentGUID)
+      ' The query reads its key from this field, not from fillDataParameters.
+      AV8Appoint = appointmentGUID 
+      ' Initialize the orders (sort)
+      orderString = GetOrderString(Order, True)
+      ' Recomputed on each call so changes made to Order after construction take effect.
+      reverseOrderString = GetOrderString(Order, False)
 
-    Try
 			' Start row 0 with maxRows -1 sets no paging limit.
 			executePrivate(0, -1)
     Finally
@@ -226,9 +226,9 @@ Public Class InvoicePrint8DataAdapter
    
 
       InvoicePrint8Set = dataSet
-  		' Initialize the parameters
-  		SetFillParameters(appointmentGUID)
-  		AV8Appoint = appointmentGUID 
+      ' Initialize the parameters
+      SetFillParameters(appointmentGUID)
+      AV8Appoint = appointmentGUID 
       ' Initialize the orders (sort)
       orderString = GetOrderString(Order, True)
       reverseOrderString = GetOrderString(Order, False)
@@ -259,10 +259,9 @@ Public Class InvoicePrint8DataAdapter
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
 
     ' Build the where clause
-    Dim whereString As String = " WHERE " & "[AppointmentGUID] = ?"
+    Dim whereString As String = " WHERE " & filterString & " " & " [AppointmentGUID] = ?"
 
-    ' Only the key is tested; Filter is not applied, so with a filter set the count can exceed the
-    ' rows Fill loads.
+    ' The key and Filter are tested, as in the fill.
     scmdbuf = "SELECT COUNT(*) FROM [Appointments]" & whereString & "  " 
     cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		If (cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0) Then

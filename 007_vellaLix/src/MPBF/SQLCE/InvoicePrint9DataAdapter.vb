@@ -266,7 +266,7 @@ Namespace MPBF.SQLCE
 
         Private Function GetInternalRecordCount(ByVal clientGUID As Guid) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Dim m_WhereString As String = " WHERE T1.[ClientGUID] = ?"
+            Dim m_WhereString As String = " WHERE " & filterString & " " & " T1.[ClientGUID] = ?"
             scmdbuf = "SELECT COUNT(*) FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) INNER JOIN [AddressType] T4 ON T4.[AddressTypeGUID] = T1.[AddressTypeGUID])" _
                 & m_WhereString & "  "
 

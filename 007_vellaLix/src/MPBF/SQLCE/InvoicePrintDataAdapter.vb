@@ -387,9 +387,9 @@ Public Class InvoicePrintDataAdapter
     Private Function GetInternalRecordCount(ByVal gLGUID As System.Guid) As Integer
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
 
-        ' The count applies only the GLGUID condition, not Filter or paging. With Filter set it
-        ' can therefore exceed the number of rows a fill returns.
-        Dim whereString As String = " WHERE T1.[GLGUID] = ?"
+        ' The count applies Filter and the GLGUID condition, not paging, so it matches the rows
+        ' an unpaged fill returns.
+        Dim whereString As String = " WHERE " & filterString & "  T1.[GLGUID] = ?"
         Me.scmdbuf = "SELECT COUNT(*) FROM (((([InvoicesItems] T1 INNER JOIN [GeneralLedger] T2 ON T2.[GLGUID] = T1.[GLGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T2.[ClientGUID]) LEFT JOIN [Appointments] T4 ON T4.[AppointmentGUID] = T1.[InvoiceItemAppointmentGUID]) INNER JOIN [Items] T5 ON T5.[ItemGUID] = T1.[ItemGUID])" + whereString + "  "
 
         Me.cmInvoicesItemsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)

@@ -278,7 +278,7 @@ Namespace MPBF.SQLCE
 				If .IDbCommand.Parameters.Count = 0 Then
 					.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("MedicationGUID", System.Data.SqlDbType.UniqueIdentifier))
 				End If
-				.ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DELETE
+				.ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DELETE Or Deklarit.Data.ErrorMask.ForeignKey
 				.SetParameterGuid(0, rowMedications("MedicationGUID"))
 
 			End With

@@ -379,11 +379,11 @@ Namespace MPBF.SQLCE
       Dim L_WhereString As String
 
       ' The "?" placeholder binds by position, so the parameter added below must stay at index 0.
-      L_WhereString = " WHERE T1.[GLGUID] = ?"
+      L_WhereString = " WHERE " + filterString + "  T1.[GLGUID] = ?"
       Me.scmdbuf = "SELECT COUNT(*) FROM ((([GeneralLedger] T1 INNER JOIN [Client]" & _
         " T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID" & _
-        "] = T2.[ClientLastUpdatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentType" & _
-        "GUID] = T2.[PreferredPaymentTypeGUID])" & L_WhereString & "  "
+        "] = T1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentType" & _
+        "GUID] = T1.[GLPaymentTypeGUID])" & L_WhereString & "  "
       Me.cmGeneralLedgerSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
       If Me.cmGeneralLedgerSelect1.IDbCommand.Parameters.Count = 0 Then
         cmGeneralLedgerSelect1.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("GLGUID", SqlDbType.UniqueIdentifier))
@@ -471,8 +471,8 @@ Namespace MPBF.SQLCE
         "D], T2.[FriendlyClientID], T2.[ClientLastUpdatedBy] AS ClientLastUpdatedBy, T" & _
         "2.[PreferredPaymentTypeGUID] AS PreferredPaymentTypeGUID, T2.[LastName], T2.[Fi" & _
         "rstName] FROM ((([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[Cli" & _
-        "entGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT J" & _
-        "OIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T2.[PreferredPaymentTypeGUID])" & _
+        "entGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T1.[GLEntryCreatedBy]) LEFT J" & _
+        "OIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T1.[GLPaymentTypeGUID])" & _
         m_WhereString & " " & orderString & "  "
       Me.cmGeneralLedgerSelect2 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
       If Me.cmGeneralLedgerSelect2.IDbCommand.Parameters.Count = 0 Then

@@ -45,15 +45,15 @@ Public Class PaymentPrint_PayOnlyDataReader
         m_WhereString = " WHERE " & filterString & "  T1.[GLGUID] = ?"
 
         ' The first 13 columns follow the Attribute order. The client's name and reference columns
-        ' come after them. The user and payment type joined here belong to the client row, not the
-        ' ledger row.
+        ' come after them. The user and payment type joined here belong to the ledger row, not the
+        ' client row.
         scmdbuf = "SELECT T1.[GLGUID], T1.[ClientGUID], T1.[GLAmount], T1.[GLTransactionDateTime], T1.[GLPaymentTypeGUID]" & _
             ", T4.[PaymentType], T1.[GLTransactionNotes], T1.[GLEntryCreatedBy], T3.[UserFirstname], T3.[UserLastName]" & _
             ", T1.[GLLocationID], T1.[GLID], T2.[FriendlyClientID], T2.[ClientLastUpdatedBy] AS ClientLastUpdatedBy" & _
             ", T2.[PreferredPaymentTypeGUID] AS PreferredPaymentTypeGUID, T2.[LastName], T2.[FirstName]" & _
             " FROM ((([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & _
-            " LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy])" & _
-            " LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T2.[PreferredPaymentTypeGUID])" & _
+            " LEFT JOIN [Users] T3 ON T3.[UserID] = T1.[GLEntryCreatedBy])" & _
+            " LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T1.[GLPaymentTypeGUID])" & _
             m_WhereString & " " & orderString & "  "
 
         cmGeneralLedgerSelect3 = connDefault.GetNewCommand(scmdbuf, False)

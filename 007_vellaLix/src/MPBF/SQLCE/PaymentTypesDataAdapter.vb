@@ -365,7 +365,7 @@ Public Class PaymentTypesDataAdapter
         If (cmDeklaritDefault116.IDbCommand.Parameters.Count = 0) Then
             cmDeklaritDefault116.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("PaymentTypeGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
-        cmDeklaritDefault116.ErrorMask = (cmDeklaritDefault116.ErrorMask Or Deklarit.Data.ErrorMask.InvalidDelete)
+        cmDeklaritDefault116.ErrorMask = (cmDeklaritDefault116.ErrorMask Or Deklarit.Data.ErrorMask.InvalidDelete Or Deklarit.Data.ErrorMask.ForeignKey)
         cmDeklaritDefault116.SetParameterGuid(0, rowPaymentTypes.Item("PaymentTypeGUID"))
         cmDeklaritDefault116.ExecuteStmt()
         ' A reference from another table makes the delete fail with a foreign-key error. The

@@ -536,7 +536,7 @@ Public Class PostcodeDataAdapter
             ' clause comes after the SET list.
             cmPostcode.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("PostcodeGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
-        cmPostcode.ErrorMask = cmPostcode.ErrorMask Or Deklarit.Data.ErrorMask.DB_ERROR_NO_ROWS_AFFECTED_UPDATE
+        cmPostcode.ErrorMask = cmPostcode.ErrorMask Or Deklarit.Data.ErrorMask.DB_ERROR_NO_ROWS_AFFECTED_UPDATE Or Deklarit.Data.ErrorMask.ForeignKey
         cmPostcode.SetParameter(0, rowPostcode("Suburb"))
         cmPostcode.SetParameter(1, rowPostcode("Postcode"))
         cmPostcode.SetParameter(2, rowPostcode("StateID"))
@@ -558,7 +558,7 @@ Public Class PostcodeDataAdapter
         If cmPostcode.IDbCommand.Parameters.Count = 0 Then
             cmPostcode.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("PostcodeGUID", System.Data.SqlDbType.UniqueIdentifier))
         End If
-        cmPostcode.ErrorMask = cmPostcode.ErrorMask Or Deklarit.Data.ErrorMask.DB_ERROR_NO_ROWS_AFFECTED_UPDATE
+        cmPostcode.ErrorMask = cmPostcode.ErrorMask Or Deklarit.Data.ErrorMask.DB_ERROR_NO_ROWS_AFFECTED_UPDATE Or Deklarit.Data.ErrorMask.ForeignKey
         cmPostcode.SetParameterGuid(0, rowPostcode("PostcodeGUID"))
         cmPostcode.ExecuteStmt()
         ' When the database reports a foreign key error, the referencing table is identified by

@@ -439,9 +439,9 @@ Public Class ReferralReasonDataAdapter
         If CType(Tcmdbuf, Command).IDbCommand.Parameters.Count = 0 Then
             CType(Tcmdbuf, Command).IDbCommand.Parameters.Add(New SqlCeParameter("ReferralReasonGUID", SqlDbType.UniqueIdentifier))
         End If
-        ' The Restrict mask makes a delete blocked by a referencing row set ForeignKeyError
+        ' The ForeignKey flag makes a delete blocked by a referencing row set ForeignKeyError
         ' instead of raising a provider error.
-        CType(Tcmdbuf, Command).ErrorMask = CType(CType(Tcmdbuf, Command).ErrorMask Or Deklarit.Data.ErrorMask.Restrict, Deklarit.Data.ErrorMask)
+        CType(Tcmdbuf, Command).ErrorMask = CType(CType(Tcmdbuf, Command).ErrorMask Or Deklarit.Data.ErrorMask.Restrict Or Deklarit.Data.ErrorMask.ForeignKey, Deklarit.Data.ErrorMask)
         CType(Tcmdbuf, Command).SetParameterGuid(0, Me.rowReferralReason.Item("ReferralReasonGUID"))
         Tcmdbuf.ExecuteStmt()
         If Tcmdbuf.ForeignKeyError Then

@@ -435,7 +435,7 @@ Public Class ServeFrequencyDataAdapter
 			cmServeFrequencyChild1.IDbCommand.Parameters.Add(
 				New SqlCeParameter("ServeFrequencyID", SqlDbType.Int))
 		End If
-		cmServeFrequencyChild1.ErrorMask = cmServeFrequencyChild1.ErrorMask Or ErrorMask.NoDelete
+		cmServeFrequencyChild1.ErrorMask = cmServeFrequencyChild1.ErrorMask Or ErrorMask.NoDelete Or ErrorMask.ForeignKey
 		cmServeFrequencyChild1.SetParameter(0, rowServeFrequency("ServeFrequencyID"))
 		cmServeFrequencyChild1.ExecuteStmt()
 		' A foreign key failure only leads to the lookup in ClientFoodAnalysis. If a referencing

@@ -580,7 +580,7 @@ Namespace MPBF.SQLCE
                 cmUpdate.IDbCommand.Parameters.Add(New SqlCeParameter("FoodID", SqlDbType.NChar, 8))
                 cmUpdate.IDbCommand.Parameters.Add(New SqlCeParameter("ServeSizeID", SqlDbType.Int))
             End If
-            cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.NOT_NULL_VIOLATION
+            cmUpdate.ErrorMask = cmUpdate.ErrorMask Or ErrorMask.NOT_NULL_VIOLATION Or ErrorMask.ForeignKey
             cmUpdate.SetParameter(0, rowServeSize("Measure"))
             cmUpdate.SetParameter(1, rowServeSize("GramWeight"))
             cmUpdate.SetParameter(2, rowServeSize("FoodID"))
@@ -605,7 +605,7 @@ Namespace MPBF.SQLCE
             End If
 
 
-            cmDel.ErrorMask = cmDel.ErrorMask Or ErrorMask.NOT_NULL_VIOLATION
+            cmDel.ErrorMask = cmDel.ErrorMask Or ErrorMask.NOT_NULL_VIOLATION Or ErrorMask.ForeignKey
 
 
             cmDel.SetParameter(0, rowServeSize("ServeSizeID"))

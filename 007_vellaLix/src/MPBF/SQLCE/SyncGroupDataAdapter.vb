@@ -477,7 +477,7 @@ Namespace MPBF.SQLCE
 
                 End If
 
-                .ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DeleteOk
+                .ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DeleteOk Or Deklarit.Data.ErrorMask.ForeignKey
 
                 cmSyncGroupDelete.SetParameter(0, rowSyncGroup.Item("SyncGroupID"))
 

@@ -201,7 +201,7 @@ Namespace MPBF.SQLCE
 			InitializeMembers()
 			Try
 				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-	            Me.TemplateVariablesSet = dataSet
+				Me.TemplateVariablesSet = dataSet
 				LoadChildTemplatevariables(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

@@ -386,8 +386,8 @@ Namespace MPBF.SQLCE
 		Private Function GetInternalRecordCount(ByVal appointmentDate As DateTime) As Integer
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-			' No Filter text is added here.
-			Dim where As String = " WHERE " + "T1.[AppointmentDate] = ?"
+			' The Filter text is added as in the row query.
+			Dim where As String = " WHERE " + filterString + "T1.[AppointmentDate] = ?"
 
 			' Uses the same joins as the row query. The INNER JOIN on Client means appointments
 			' with no matching client row are not counted.

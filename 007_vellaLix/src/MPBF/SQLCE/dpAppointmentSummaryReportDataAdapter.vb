@@ -286,30 +286,30 @@ Public Class dpAppointmentSummaryReportDataAdapter
     Initialize()
     
     ' Gets the programmatic transaction if exists, or if none, creates a connection
-    connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
-
-    ' Sets the DataSet property 
-    dpAppointmentSummaryReportSet = dataSet
-    
-    ' Assigns the fillDataParameters to the input parameters
-		SetFillParameters(startDate, endDate)
-
-  	' Processing Code
-  	' <processing_block_2>
-
-	AV8StartDa = DateTimeUtil.ResetTime(startDate)
-	' executePrivate binds these adjusted dates. GetInternalRecordCount binds startDate and
-	' endDate as passed. They are set after Initialize, which resets both to DateTime.MinValue.
-	AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-		' Recomputed on every fill, because Order can be replaced or edited after the constructor
-		' built these strings.
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
- 
-  	' </processing_block_2>
-
     Try	 
+      connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
+
+      ' Sets the DataSet property 
+      dpAppointmentSummaryReportSet = dataSet
+    
+      ' Assigns the fillDataParameters to the input parameters
+      SetFillParameters(startDate, endDate)
+
+      ' Processing Code
+      ' <processing_block_2>
+
+      AV8StartDa = DateTimeUtil.ResetTime(startDate)
+      ' executePrivate binds these adjusted dates. GetInternalRecordCount binds startDate and
+      ' endDate as passed. They are set after Initialize, which resets both to DateTime.MinValue.
+      AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+      ' Recomputed on every fill, because Order can be replaced or edited after the constructor
+      ' built these strings.
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+ 
+      ' </processing_block_2>
+
 			' Executes the main SQL Statement
 			executePrivate(0, -1)
     Finally
@@ -341,16 +341,16 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
       dpAppointmentSummaryReportSet = dataSet
     
       ' Assigns the fillDataParameters to the input parameters
-  		SetFillParameters(startDate, endDate)
+      SetFillParameters(startDate, endDate)
 
-    	' Processing Code
-    	' <processing_block_2>
+      ' Processing Code
+      ' <processing_block_2>
 
-  	AV8StartDa = DateTimeUtil.ResetTime(startDate)
-  	AV9EndDate = DateTimeUtil.ResetTime(endDate)
+      AV8StartDa = DateTimeUtil.ResetTime(startDate)
+      AV9EndDate = DateTimeUtil.ResetTime(endDate)
 
-  		orderString = GetOrderString(Order, True)
-  		reverseOrderString = GetOrderString(Order, False)
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
 
       ' </processing_block_2>
 

@@ -283,7 +283,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Private Function GetInternalRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
         
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Dim whereString As String = " WHERE (T1.[PractitionerID] = ?) AND (T1.[AppointmentDate] = ?)"
+            Dim whereString As String = " WHERE " + filterString + "  (T1.[PractitionerID] = ?) AND (T1.[AppointmentDate] = ?)"
             scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + whereString + "  "
 
             cmAppointmentsSelect1 = Me.connDefault.GetNewCommand(scmdbuf,False)

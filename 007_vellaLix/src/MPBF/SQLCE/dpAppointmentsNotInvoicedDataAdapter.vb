@@ -331,9 +331,9 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        ' The count uses only the invoiced flag. It ignores Filter and the before-today test, so
-        ' it can be higher than the number of rows Fill adds.
-        Dim sWhereCondition As String = " WHERE T1.[AppointmentInvoiced] = 0"
+        ' The count uses Filter and the invoiced flag. It ignores the before-today test, so it
+        ' can be higher than the number of rows Fill adds.
+        Dim sWhereCondition As String = " WHERE " & filterString & "  T1.[AppointmentInvoiced] = 0"
 
         scmdbuf = "SELECT COUNT(*) FROM (([Appointments] T1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID])" & sWhereCondition & "  "
 

@@ -275,9 +275,9 @@ Namespace MPBF.SQLCE
 
         Private Function GetInternalRecordCount(ByVal clientGUID As Guid) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' The count uses the same join as the fill but ignores Filter and paging, so it counts
-            ' all of the client's appointments.
-            Dim strWherestring As String = " WHERE T1.[ClientGUID] = ?"
+            ' The count uses the same join and Filter as the fill but ignores paging, so it counts
+            ' all of the client's appointments that pass the Filter.
+            Dim strWherestring As String = " WHERE " + filterString + "  T1.[ClientGUID] = ?"
             scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & strWherestring & "  "
             cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
                 ' Adds the ClientGUID parameter only if the command has none, so a command that

@@ -243,9 +243,9 @@ Public Class dpClientContactsDataAdapter
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
     Dim whereString As String
-    whereString = " WHERE T1.[ClientGUID] = ?"
-        ' The count applies only the client condition, not Filter. With a filter set, it can
-        ' exceed the number of rows Fill loads.
+    whereString = " WHERE " & filterString & "  T1.[ClientGUID] = ?"
+        ' The count applies Filter and the client condition, as Fill does, so it matches the
+        ' number of rows Fill loads.
         scmdbuf = "SELECT COUNT(*) FROM ([Contacts] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" _
         & whereString _
         & "  "

@@ -250,12 +250,12 @@ Public Class dpClientInvoicesDataAdapter
 		End Try
 	End Function
 	''' <summary>
-	''' Counts every ledger row that has a matching client row.
+	''' Counts every ledger row that has a matching client row and passes the Filter.
 	''' </summary>
 	Private Function GetInternalRecordCount(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Int32
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim temporarywherestring As String = ""
+		Dim temporarywherestring As String = filterString
 
 		'COMMAND STRING
 		scmdbuf = "SELECT COUNT(*) FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + temporarywherestring + "  "

@@ -255,9 +255,9 @@ Public Class dpClientReferralsDataAdapter
 
     Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
         connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        Dim params As String = " WHERE T1.[ClientGUID] = ?"
-        ' This count uses the same joins as the select but takes no Filter text, so it counts
-        ' every referral of the client that has a matching Client row.
+        Dim params As String = " WHERE " & filterString & "  T1.[ClientGUID] = ?"
+        ' This count uses the same joins and Filter text as the select, so it counts every
+        ' referral of the client that has a matching Client row and passes the Filter.
         scmdbuf = "SELECT COUNT(*) FROM (([Referral] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Referrers] T3 ON T3.[ReferrerGUID] = T1.[ReferrerGUID])" & params & "  "
         cmReferralSelect1 = connDefault.GetNewCommand(scmdbuf, False)
         If cmReferralSelect1.IDbCommand.Parameters.Count = 0 Then

@@ -273,9 +273,9 @@ Public Class dpDietChartsDataAdapter
 
         ' Init
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ' The count uses only the client condition. Filter is not applied, so this counts every
-        ' consultation of the client.
-        Dim localFilter As String = " WHERE T2.[ClientGUID] = ?"
+        ' The count uses Filter and the client condition, so this counts every consultation of
+        ' the client that passes the Filter.
+        Dim localFilter As String = " WHERE " + Me.filterString + "  T2.[ClientGUID] = ?"
 
         ' sql command
         scmdbuf = "SELECT COUNT(*) FROM ([Consultation] T1 " + _

@@ -344,9 +344,9 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
         Dim PartialWhereString As String
 
-        ' Filter is not applied here, so with a Filter set the count covers every payment matching
-        ' the GUID, not just the filtered ones.
-        PartialWhereString = " WHERE [GLGUID] = ?"
+        ' Filter is applied here as in the fill, so with a Filter set the count covers only the
+        ' filtered payments matching the GUID.
+        PartialWhereString = " WHERE " + filterString + "  [GLGUID] = ?"
 
         ' Initialize the record count command 
         scmdbuf = "SELECT COUNT(*) FROM [GeneralLedgerPayment]" & PartialWhereString & _

@@ -239,7 +239,7 @@ Public Class dpHonosDataAdapter
 	Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		Dim whereString As String = " WHERE T2.[ClientGUID] = ?"
+		Dim whereString As String = " WHERE " + filterString + "  T2.[ClientGUID] = ?"
 
 		scmdbuf = "SELECT COUNT(*) FROM ([Consultation] T1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" + whereString + "  "
 			

@@ -347,9 +347,9 @@ Namespace MPBF.SQLCE
 
 		Private Function GetInternalRecordCount() As Integer
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			' The count uses only the fixed transaction-type condition and does not apply Filter.
-			' It can therefore differ from the number of rows a filtered fill loads.
-			Dim strFilterNoCondition As String = " WHERE [GLTransactionTypeID] = 2"
+			' The count uses Filter and the fixed transaction-type condition, as the fill does.
+			' It therefore matches the number of rows a filtered fill loads.
+			Dim strFilterNoCondition As String = " WHERE " & filterString & "  [GLTransactionTypeID] = 2"
 			scmdbuf = "SELECT COUNT(*) FROM [GeneralLedger]" & strFilterNoCondition & "  "
 			cmGeneralLedgerSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 

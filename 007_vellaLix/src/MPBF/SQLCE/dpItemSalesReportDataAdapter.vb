@@ -136,8 +136,8 @@ Namespace MPBF.SQLCE
             SetFillParameters(startDate, endDate)
 		
 
-    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
 
             orderString = GetOrderString(Order, True)
             reverseOrderString = GetOrderString(Order, False)
@@ -156,10 +156,10 @@ Namespace MPBF.SQLCE
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 	
             Me.dpItemSalesReportSet = dataSet
-    		SetFillParameters(startDate, endDate)
+            SetFillParameters(startDate, endDate)
         
-    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
 
             orderString = GetOrderString(Order, True)
             reverseOrderString = GetOrderString(Order, False)
@@ -184,7 +184,7 @@ Namespace MPBF.SQLCE
     Private Function GetInternalRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
 
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Dim whereString As String = " WHERE T4.[GLTransactionDateTime] >= ? and T4.[GLTransactionDateTime] <= ?"
+        Dim whereString As String = " WHERE " & filterString & "  T4.[GLTransactionDateTime] >= ? and T4.[GLTransactionDateTime] <= ?"
         Me.scmdbuf = "SELECT COUNT(*) FROM (((([InvoicesItems] T1 INNER JOIN [Items] T2 ON T2.[ItemGUID] = T1.[ItemGUID]) LEFT JOIN [Account] T3 ON T3.[AccountGUID] = T2.[AccountGUID]) INNER JOIN [GeneralLedger] T4 ON T4.[GLGUID] = T1.[GLGUID]) INNER JOIN [Client] T5 ON T5.[ClientGUID] = T4.[ClientGUID])" & whereString & "  "
         Me.cmInvoicesItemsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
         If Me.cmInvoicesItemsSelect1.IDbCommand.Parameters.Count = 0 Then
@@ -305,10 +305,14 @@ Namespace MPBF.SQLCE
 
             If Not (Me.m__FirstNameIsNull) AndAlso Not (Me.m__LastNameIsNull) Then
                 m_ClientFirstLastName = m_FirstName & " " & m_LastName
+            Else
+                m_ClientFirstLastName = ""
             End If
 
             If Not (Me.m__LastNameIsNull) AndAlso Not (Me.m__FirstNameIsNull) Then
                 m_ClientLastFirstName = m_LastName & ", " & m_FirstName
+            Else
+                m_ClientLastFirstName = ""
             End If
 
             m_ItemNettPrice = m_InvoiceItemSellPrice - m_ItemDiscount + m_ItemGSTAmount

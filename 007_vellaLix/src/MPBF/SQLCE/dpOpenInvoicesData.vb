@@ -235,7 +235,7 @@ Public Class dpOpenInvoicesDataAdapter
 
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim sDefaultWhereClause As String = " WHERE ([GLTransactionTypeID] = 2) AND ([InvoiceStatus] = 1)"
+        Dim sDefaultWhereClause As String = " WHERE " + Me.filterString + "  ([GLTransactionTypeID] = 2) AND ([InvoiceStatus] = 1)"
         Me.scmdbuf = "SELECT COUNT(*) FROM [GeneralLedger]" + sDefaultWhereClause + "  "
         Me.cmGeneralLedgerSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
         Me.cmGeneralLedgerSelect1.ErrorMask = (Me.cmGeneralLedgerSelect1.ErrorMask Or Deklarit.Data.Err.ErrNoMoreRows)

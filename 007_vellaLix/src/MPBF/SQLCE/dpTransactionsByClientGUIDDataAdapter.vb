@@ -363,9 +363,9 @@ Public Class dpTransactionsByClientGUIDDataAdapter
 
     Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ' This count uses only the client condition. Filter is not applied, so with a filter set
-        ' the count can differ from the number of rows Fill loads.
-        Dim attributeClientGUID As String = " WHERE " & attributeNames(Attribute.ClientGUID) & " = ?"
+        ' This count uses Filter and the client condition, as Fill does, so with a filter set
+        ' the count matches the number of rows Fill loads.
+        Dim attributeClientGUID As String = " WHERE " & filterString & "  " & attributeNames(Attribute.ClientGUID) & " = ?"
         ' The count uses the same inner join as the fill, so ledger entries whose ClientGUID has
         ' no Client row are left out of both.
         scmdbuf = "SELECT COUNT(*) FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & attributeClientGUID & "  "

@@ -268,6 +268,9 @@ Public Class InvoicePrint4DataAdapter
     ''' <returns>0 since rowcount is unknown</returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As system.Data.DataSet) As Integer Implements system.Data.IDataAdapter.Fill, IInvoicePrint4DataAdapter.Fill
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
         If Not InvoicePrint4Set Is Nothing Then
             Return Fill(InvoicePrint4Set)
@@ -289,6 +292,9 @@ Public Class InvoicePrint4DataAdapter
     ''' <returns>Number of rows processed (the value is always 0 since the total number of records is unknown. </returns>
     Public Overridable Overloads Function FillPage(ByVal dataSet As system.Data.DataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
         If Not InvoicePrint4Set Is Nothing Then
             Return FillPage(InvoicePrint4Set, startRow, maxRows)

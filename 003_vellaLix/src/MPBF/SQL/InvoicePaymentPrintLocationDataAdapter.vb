@@ -315,6 +315,9 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' Routes to the overload that reuses the LocationID held in fillDataParameters.
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IInvoicePaymentPrintLocationDataAdapter.Fill
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         Me.InvoicePaymentPrintLocationSet = TryCast(dataSet, InvoicePaymentPrintLocationDataSet)
         If Not (Me.InvoicePaymentPrintLocationSet Is Nothing) Then
             Return Fill(Me.InvoicePaymentPrintLocationSet)

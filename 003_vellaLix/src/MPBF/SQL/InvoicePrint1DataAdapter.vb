@@ -684,14 +684,20 @@ Partial Public Class InvoicePrint1DataAdapter
 				m_ReferrerFullNameAndTitle = m_ReferrerTitleDescription & " " & m_ReferrerFirstName & " " & m_ReferrerLastName
 			ElseIf Not m__ReferrerFirstNameIsNull AndAlso Not m__ReferrerLastNameIsNull Then
 				m_ReferrerFullNameAndTitle = m_ReferrerFirstName & " " & m_ReferrerLastName
+			Else
+				m_ReferrerFullNameAndTitle = ""
 			End If
 			If Not m__ReferrerFirstNameIsNull AndAlso Not m__ReferrerLastNameIsNull Then
 				m_ReferrerFullName = m_ReferrerFirstName & " " & m_ReferrerLastName
+			Else
+				m_ReferrerFullName = ""
 			End If
 			' Remaining visits equal allowed visits minus used visits. For example, 10 - 3 gives
 			' 7. It goes below zero when usage exceeds the allowance, as in 6 - 8 = -2.
 			If Not m__ReferralDurationNoOfVisitsIsNull AndAlso Not m__EAPReferralQtyUsedIsNull Then
 				m_EAPReferralQtyRemaining = m_ReferralDurationNoOfVisits - m_EAPReferralQtyUsed
+			Else
+				m_EAPReferralQtyRemaining = 0
 			End If
 			' Each read value goes in as DBNull when its null flag is set. The three computed
 			' columns are assigned directly.

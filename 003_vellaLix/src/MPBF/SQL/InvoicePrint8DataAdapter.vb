@@ -303,6 +303,9 @@ Namespace MPBF.SQL
         ' Fills a DataSet from a database
         Public Overloads Overridable Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IInvoicePrint8DataAdapter.Fill
             ' A DataSet that is not an InvoicePrint8DataSet is filled through a new one and merged.
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 
             If Not InvoicePrint8Set Is Nothing Then

@@ -381,8 +381,8 @@ Namespace MPBF.SQL
       L_WhereString = " WHERE T1.[GLGUID] = @GLGUID"
       Me.scmdbuf = "SELECT COUNT(*) FROM ((([GeneralLedger] T1 INNER JOIN [Client]" & _
         " T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID" & _
-        "] = T2.[ClientLastUpdatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentType" & _
-        "GUID] = T2.[PreferredPaymentTypeGUID])" & L_WhereString & "  "
+        "] = T1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentType" & _
+        "GUID] = T1.[GLPaymentTypeGUID])" & L_WhereString & "  "
       Me.cmGeneralLedgerSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
       If Me.cmGeneralLedgerSelect1.IDbCommand.Parameters.Count = 0 Then
         cmGeneralLedgerSelect1.IDbCommand.Parameters.Add(New System.Data.SqlClient.SqlParameter("@GLGUID", SqlDbType.UniqueIdentifier))
@@ -470,8 +470,8 @@ Namespace MPBF.SQL
         "D], T2.[FriendlyClientID], T2.[ClientLastUpdatedBy] AS ClientLastUpdatedBy, T" & _
         "2.[PreferredPaymentTypeGUID] AS PreferredPaymentTypeGUID, T2.[LastName], T2.[Fi" & _
         "rstName] FROM ((([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[Cli" & _
-        "entGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT J" & _
-        "OIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T2.[PreferredPaymentTypeGUID])" & _
+        "entGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T1.[GLEntryCreatedBy]) LEFT J" & _
+        "OIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T1.[GLPaymentTypeGUID])" & _
         m_WhereString & " " & orderString & "  "
       Me.cmGeneralLedgerSelect2 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
       If Me.cmGeneralLedgerSelect2.IDbCommand.Parameters.Count = 0 Then

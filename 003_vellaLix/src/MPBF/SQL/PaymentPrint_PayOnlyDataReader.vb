@@ -73,7 +73,7 @@ Namespace MPBF.SQL
             'Making the Where clause from the passed criteria
             m_WhereString = " WHERE " & filterString & "  " & "TM1.[GLGUID] = @GLGUID"
             'Building the SelectCommand
-            scmdbuf = "SELECT TM1.[GLGUID], TM1.[ClientGUID], TM1.[GLAmount], TM1.[GLTransactionDateTime], TM1.[GLPaymentTypeGUID], T4.[PaymentType], TM1.[GLTransactionNotes], TM1.[GLEntryCreatedBy], T3.[UserFirstname], T3.[UserLastName], TM1.[GLLocationID], TM1.[GLID], T2.[FriendlyClientID], T2.[ClientLastUpdatedBy] AS ClientLastUpdatedBy, T2.[PreferredPaymentTypeGUID] AS PreferredPaymentTypeGUID, T2.[LastName], T2.[FirstName] FROM ((([GeneralLedger] TM1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = TM1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T2.[PreferredPaymentTypeGUID])" & m_WhereString & " " & orderString & "  "
+            scmdbuf = "SELECT TM1.[GLGUID], TM1.[ClientGUID], TM1.[GLAmount], TM1.[GLTransactionDateTime], TM1.[GLPaymentTypeGUID], T4.[PaymentType], TM1.[GLTransactionNotes], TM1.[GLEntryCreatedBy], T3.[UserFirstname], T3.[UserLastName], TM1.[GLLocationID], TM1.[GLID], T2.[FriendlyClientID], T2.[ClientLastUpdatedBy] AS ClientLastUpdatedBy, T2.[PreferredPaymentTypeGUID] AS PreferredPaymentTypeGUID, T2.[LastName], T2.[FirstName] FROM ((([GeneralLedger] TM1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = TM1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = TM1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = TM1.[GLPaymentTypeGUID])" & m_WhereString & " " & orderString & "  "
 
             'Instanciate Commands
             cmGeneralLedgerSelect3 = connDefault.GetCommand(scmdbuf, False)

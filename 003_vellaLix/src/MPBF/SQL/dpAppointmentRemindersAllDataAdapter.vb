@@ -534,6 +534,8 @@ Namespace MPBF.SQL
 				' The combined name is built only when both parts are non-null.
 				If m__FirstNameIsNull = False AndAlso m__LastNameIsNull = False Then
 					m_ClientFirstLastName = m_FirstName & " " & m_LastName
+				Else
+					m_ClientFirstLastName = ""
 				End If
 
 				rowAppointments = dpAppointmentRemindersAllSet.Appointments.NewAppointmentsRow

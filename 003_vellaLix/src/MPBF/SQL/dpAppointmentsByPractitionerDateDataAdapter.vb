@@ -411,6 +411,8 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
             ' The combined name is built only when both first and last name are present.
             If (Not (Me.m__FirstNameIsNull) AndAlso Not (Me.m__LastNameIsNull)) Then
                 m_ClientFirstLastName = (m_FirstName & (" " & m_LastName))
+            Else
+                m_ClientFirstLastName = ""
             End If
             rowAppointments = dpAppointmentsByPractitionerDateSet.Appointments.NewAppointmentsRow
             ' IIf always evaluates both branches. That is harmless here because each branch is a

@@ -274,7 +274,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	Private Overloads Function GetInternalRecordCount(clientGUID As Guid) As Integer
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim opcount As String = ""
+		Dim opcount As String = filterString
 
 		scmdbuf = "SELECT COUNT(*) FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) LEFT JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & opcount & "  "
 		cmAddressSelect1 = connDefault.GetNewCommand(scmdbuf, false)

@@ -255,7 +255,9 @@ Public Class dpClientEmailsDataAdapter
       Try
       ' Set where clause if any to get the correct count of the rows
       SetFillParameters(lastApptDate)
-      Return GetInternalRecordCount(lastApptDate)
+      Dim countSet As New dpClientEmailsDataSet()
+      Fill(countSet, lastApptDate)
+      Return countSet.Email.Rows.Count
       Finally
          Cleanup()
       End Try
@@ -394,7 +396,7 @@ Public Class dpClientEmailsDataAdapter
             m_MailingList = dsDefault.Db.GetBoolean(EmailSelect2, 6, m__MailingListIsNull)
             m_FriendlyClientID = dsDefault.Db.GetString(EmailSelect2, 7, m__FriendlyClientIDIsNull)
             m_PreferredName = dsDefault.Db.GetString(EmailSelect2, 8, m__PreferredNameIsNull)
-            scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [MailingList], [LastName], [FirstName] FROM [Client] WHERE " + filterString + "  [ClientGUID] = @ClientGUID" + orderString + "  "
+            scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [MailingList], [LastName], [FirstName] FROM [Client] WHERE [ClientGUID] = @ClientGUID  "
             cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             ' The parameter is added only when the new command has none, so a command handed back
             ' with its parameter already in place is not given a second one.

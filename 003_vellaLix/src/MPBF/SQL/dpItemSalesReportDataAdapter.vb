@@ -305,10 +305,14 @@ Namespace MPBF.SQL
 
             If Not (Me.m__FirstNameIsNull) AndAlso Not (Me.m__LastNameIsNull) Then
                 m_ClientFirstLastName = m_FirstName & " " & m_LastName
+            Else
+                m_ClientFirstLastName = ""
             End If
 
             If Not (Me.m__LastNameIsNull) AndAlso Not (Me.m__FirstNameIsNull) Then
                 m_ClientLastFirstName = m_LastName & ", " & m_FirstName
+            Else
+                m_ClientLastFirstName = ""
             End If
 
             m_ItemNettPrice = m_InvoiceItemSellPrice - m_ItemDiscount + m_ItemGSTAmount

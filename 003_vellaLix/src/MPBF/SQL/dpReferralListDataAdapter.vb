@@ -494,26 +494,36 @@ Namespace MPBF.SQL
                 ' FirstName "Ann" give "Smith, Ann" here and "Ann Smith" below.
                 If Not Me.m__LastNameIsNull AndAlso Not Me.m__FirstNameIsNull Then
                     Me.m_ClientLastFirstName = Me.m_LastName & ", " & Me.m_FirstName
+                Else
+                    Me.m_ClientLastFirstName = ""
                 End If
 
                 If Not Me.m__FirstNameIsNull AndAlso Not Me.m__LastNameIsNull Then
                     Me.m_ClientFirstLastName = Me.m_FirstName & " " & Me.m_LastName
+                Else
+                    Me.m_ClientFirstLastName = ""
                 End If
 
                 ' Referrer names follow the same rule. ReferrerLastName "Lee" and
                 ' ReferrerFirstName "Sam" give "Lee, Sam" and "Sam Lee".
                 If Not Me.m__ReferrerLastNameIsNull AndAlso Not Me.m__ReferrerFirstNameIsNull Then
                     Me.m_ReferrerLastFirstName = Me.m_ReferrerLastName & ", " & Me.m_ReferrerFirstName
+                Else
+                    Me.m_ReferrerLastFirstName = ""
                 End If
 
                 If Not Me.m__ReferrerFirstNameIsNull AndAlso Not Me.m__ReferrerLastNameIsNull Then
                     Me.m_ReferrerFullName = Me.m_ReferrerFirstName & " " & Me.m_ReferrerLastName
+                Else
+                    Me.m_ReferrerFullName = ""
                 End If
 
                 ' Computed only when both counts are non-null. For example, 10 visits with 4 used
                 ' leaves 6. The result is negative when more visits were used than funded.
                 If Not Me.m__ReferralDurationNoOfVisitsIsNull AndAlso Not Me.m__EAPReferralQtyUsedIsNull Then
                     Me.m_EAPReferralQtyRemaining = Me.m_ReferralDurationNoOfVisits - Me.m_EAPReferralQtyUsed
+                Else
+                    Me.m_EAPReferralQtyRemaining = 0
                 End If
 
                 Me.rowReferral = Me.dpReferralListSet.Referral.NewReferralRow

@@ -184,11 +184,11 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByAccountGUID(ByVal dataSet As AccountDataSet, ByVal accountGUID As System.Guid) As Boolean Implements IAccountDataAdapter.FillByAccountGUID
 			Me.InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			AccountSet = dataSet
-			rowAccount = AccountSet.Account.NewAccountRow()
-			rowAccount.AccountGUID = accountGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				AccountSet = dataSet
+				rowAccount = AccountSet.Account.NewAccountRow()
+				rowAccount.AccountGUID = accountGUID
 				LoadByAccountGUID(0,-1)
 				dataSet.AcceptChanges()
 			Finally
@@ -240,9 +240,9 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPage(ByVal dataSet As AccountDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccountDataAdapter.FillPage
 			Me.InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			AccountSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				AccountSet = dataSet
 				LoadChildAccount(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

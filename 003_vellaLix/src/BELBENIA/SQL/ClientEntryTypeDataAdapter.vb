@@ -161,17 +161,17 @@ Public Class ClientEntryTypeDataAdapter
 		
 
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		
 
 		
-		ClientEntryTypeSet = dataSet
-		' This row is never added to the table. It only carries the key that
-		' ScanByClientEntryTypeID reads as its parameter.
-		rowClientEntryType = ClientEntryTypeSet.ClientEntryType.NewClientEntryTypeRow()
-		rowClientEntryType.ClientEntryTypeID = clientEntryTypeID
+			ClientEntryTypeSet = dataSet
+			' This row is never added to the table. It only carries the key that
+			' ScanByClientEntryTypeID reads as its parameter.
+			rowClientEntryType = ClientEntryTypeSet.ClientEntryType.NewClientEntryTypeRow()
+			rowClientEntryType.ClientEntryTypeID = clientEntryTypeID
 	
-		Try
 			' A maxRows of -1 loads every row matching the key.
 			LoadByClientEntryTypeID(0, -1)
 			dataSet.AcceptChanges()
@@ -211,13 +211,13 @@ Public Class ClientEntryTypeDataAdapter
 
 
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-
-		
-		ClientEntryTypeSet = dataSet
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+
+		
+			ClientEntryTypeSet = dataSet
+
 			LoadChildCliententrytype(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

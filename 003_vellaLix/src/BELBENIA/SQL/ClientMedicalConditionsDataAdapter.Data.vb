@@ -76,13 +76,13 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Boolean Implements IClientMedicalConditionsDataAdapter.FillByClientMedicalConditionGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
-		' This detached row carries the key into the scan. It is filled from the reader and added
-		' only when a row is found.
-		rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-		rowClientMedicalConditions.ClientMedicalConditionGUID = clientMedicalConditionGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
+			' This detached row carries the key into the scan. It is filled from the reader and added
+			' only when a row is found.
+			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+			rowClientMedicalConditions.ClientMedicalConditionGUID = clientMedicalConditionGUID
 			LoadByClientMedicalConditionGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -98,11 +98,11 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 
 	Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByMedicalConditionGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
-		rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-		rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
+			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+			rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
 			LoadByMedicalConditionGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -117,11 +117,11 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByMedicalConditionGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
-		rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-		rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
+			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+			rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
 			LoadByMedicalConditionGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -163,11 +163,11 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 
 	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
-		rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-		rowClientMedicalConditions.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
+			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+			rowClientMedicalConditions.ClientGUID = clientGUID
 			LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -178,11 +178,11 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByClientGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
-		rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
-		rowClientMedicalConditions.ClientGUID = clientGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
+			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
+			rowClientMedicalConditions.ClientGUID = clientGUID
 			LoadByClientGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -239,9 +239,9 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-		ClientMedicalConditionsSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			ClientMedicalConditionsSet = dataSet
 			LoadChildClientmedicalconditions(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

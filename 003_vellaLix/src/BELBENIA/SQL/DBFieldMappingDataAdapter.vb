@@ -225,13 +225,13 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function FillByDBFieldMappingID(ByVal dataSet As DBFieldMappingDataSet, ByVal dBFieldMappingID As Integer) As Boolean Implements IDBFieldMappingDataAdapter.FillByDBFieldMappingID
 			InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			
-			DBFieldMappingSet = dataSet
-			rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
-			
-			rowDBFieldMapping.DBFieldMappingID = dBFieldMappingID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			
+				DBFieldMappingSet = dataSet
+				rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
+			
+				rowDBFieldMapping.DBFieldMappingID = dBFieldMappingID
 				LoadByDBFieldMappingID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -252,13 +252,13 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function FillByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillByPractitionerTypeID
 			InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			
-			DBFieldMappingSet = dataSet
-			rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
-			
-			rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			
+				DBFieldMappingSet = dataSet
+				rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
+			
+				rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
 				LoadByPractitionerTypeID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -275,13 +275,13 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function FillPageByPractitionerTypeID(ByVal dataSet As DBFieldMappingDataSet, ByVal practitionerTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPageByPractitionerTypeID
 			InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			
-			DBFieldMappingSet = dataSet
-			rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
-			
-			rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			
+				DBFieldMappingSet = dataSet
+				rowDBFieldMapping = DBFieldMappingSet.DBFieldMapping.NewDBFieldMappingRow
+			
+				rowDBFieldMapping.PractitionerTypeID = practitionerTypeID
 				LoadByPractitionerTypeID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -351,11 +351,11 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function FillPage(ByVal dataSet As DBFieldMappingDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBFieldMappingDataAdapter.FillPage
 			InitializeMembers()
 			
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			
-			DBFieldMappingSet = dataSet
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			
+				DBFieldMappingSet = dataSet
+			
 				LoadChildDbfieldmapping(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

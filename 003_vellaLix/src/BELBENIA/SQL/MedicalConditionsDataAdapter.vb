@@ -155,14 +155,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As MedicalConditionsDataSet, ByVal medicalConditionGUID As Guid) As Boolean Implements IMedicalConditionsDataAdapter.FillByMedicalConditionGUID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.MedicalConditionsSet = dataSet
-            ' A detached row carries the key only so the scan can read it into
-            ' @MedicalConditionGUID.
-            rowMedicalConditions = Me.MedicalConditionsSet.MedicalConditions.NewMedicalConditionsRow()
-            rowMedicalConditions.MedicalConditionGUID = medicalConditionGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.MedicalConditionsSet = dataSet
+                ' A detached row carries the key only so the scan can read it into
+                ' @MedicalConditionGUID.
+                rowMedicalConditions = Me.MedicalConditionsSet.MedicalConditions.NewMedicalConditionsRow()
+                rowMedicalConditions.MedicalConditionGUID = medicalConditionGUID
+
                 Me.LoadByMedicalConditionGUID(0, -1)
                 dataSet.AcceptChanges()
 
@@ -193,10 +193,10 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPage(ByVal dataSet As MedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicalConditionsDataAdapter.FillPage
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.MedicalConditionsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.MedicalConditionsSet = dataSet
+
                 LoadChildMedicalconditions(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

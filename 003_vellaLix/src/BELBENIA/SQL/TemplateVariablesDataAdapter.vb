@@ -148,13 +148,13 @@ Public Class TemplateVariablesDataAdapter
     ''' </summary>
     Public Overridable Function FillByTemplateVariableID(ByVal dataSet As TemplateVariablesDataSet, ByVal templateVariableID As Integer) As Boolean Implements ITemplateVariablesDataAdapter.FillByTemplateVariableID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        TemplateVariablesSet = dataSet
-        ' This row carries only the key. The query reads its ID as the parameter value, fills in
-        ' the other columns and then adds the row to the table.
-        rowTemplateVariables = TemplateVariablesSet.TemplateVariables.NewTemplateVariablesRow()
-        rowTemplateVariables.TemplateVariableID = templateVariableID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            TemplateVariablesSet = dataSet
+            ' This row carries only the key. The query reads its ID as the parameter value, fills in
+            ' the other columns and then adds the row to the table.
+            rowTemplateVariables = TemplateVariablesSet.TemplateVariables.NewTemplateVariablesRow()
+            rowTemplateVariables.TemplateVariableID = templateVariableID
             LoadByTemplateVariableID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -183,9 +183,9 @@ Public Class TemplateVariablesDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As TemplateVariablesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplateVariablesDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        TemplateVariablesSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            TemplateVariablesSet = dataSet
             LoadChildTemplatevariables(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

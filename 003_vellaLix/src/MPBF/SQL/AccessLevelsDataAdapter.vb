@@ -162,11 +162,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillByAccessLevelID(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal accessLevelID As Integer) As Boolean Implements IAccessLevelsDataAdapter.FillByAccessLevelID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            AccessLevelsSet = dataSet
-            rowAccessLevels = AccessLevelsSet.AccessLevels.NewAccessLevelsRow
-            rowAccessLevels.AccessLevelID = accessLevelID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                AccessLevelsSet = dataSet
+                rowAccessLevels = AccessLevelsSet.AccessLevels.NewAccessLevelsRow
+                rowAccessLevels.AccessLevelID = accessLevelID
                 LoadByAccessLevelID(0, -1)
                 Dataset.AcceptChanges()
             Finally
@@ -206,9 +206,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As MPBF.AccessLevelsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAccessLevelsDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            AccessLevelsSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                AccessLevelsSet = dataSet
                 LoadChildAccesslevels(startRow, maxRows)
                 DirectCast(dataSet, System.Data.DataSet).AcceptChanges()
             Finally

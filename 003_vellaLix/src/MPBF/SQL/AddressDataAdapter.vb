@@ -159,16 +159,16 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByAddressGUID(ByVal dataSet As AddressDataSet, ByVal addressGUID As Guid) As Boolean Implements IAddressDataAdapter.FillByAddressGUID
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            ' The detached row only carries the search key. The scan reads the key from rowAddress
-            ' and then overwrites the row with the first result.
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.AddressGUID = addressGUID
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                ' The detached row only carries the search key. The scan reads the key from rowAddress
+                ' and then overwrites the row with the first result.
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.AddressGUID = addressGUID
+
+
                 LoadByAddressGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -191,13 +191,13 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.PostcodeGUID = postcodeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.PostcodeGUID = postcodeGUID
+
                 LoadByPostcodeGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -214,13 +214,13 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.PostcodeGUID = postcodeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.PostcodeGUID = postcodeGUID
+
                 LoadByPostcodeGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -280,13 +280,13 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.AddressTypeGUID = addressTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.AddressTypeGUID = addressTypeGUID
+
                 LoadByAddressTypeGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -303,13 +303,13 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.AddressTypeGUID = addressTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.AddressTypeGUID = addressTypeGUID
+
                 LoadByAddressTypeGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -365,14 +365,14 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.ClientGUID = clientGUID
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.ClientGUID = clientGUID
+
+
                 LoadByClientGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -389,14 +389,14 @@ Namespace MPBF.SQL
 
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-            rowAddress = AddressSet.Address.NewAddressRow()
-            rowAddress.ClientGUID = clientGUID
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+                rowAddress = AddressSet.Address.NewAddressRow()
+                rowAddress.ClientGUID = clientGUID
+
+
                 LoadByClientGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -472,11 +472,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As AddressDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressDataAdapter.FillPage
 
             Me.InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressSet = dataSet
+
                 LoadChildAddress(startRow, maxRows)
 
                 dataSet.AcceptChanges()

@@ -393,16 +393,16 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function FillByAddressTypeGUID(ByVal dataSet As AddressTypeDataSet, ByVal addressTypeGUID As Guid) As Boolean Implements IAddressTypeDataAdapter.FillByAddressTypeGUID
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressTypeSet = dataSet
-
-            ' This new row is never added to the table. It only holds the key that
-            ' ScanByAddressTypeGUID reads as its query parameter.
-            rowAddressType = AddressTypeSet.AddressType.NewAddressTypeRow
-            rowAddressType.AddressTypeGUID = addressTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressTypeSet = dataSet
+
+                ' This new row is never added to the table. It only holds the key that
+                ' ScanByAddressTypeGUID reads as its query parameter.
+                rowAddressType = AddressTypeSet.AddressType.NewAddressTypeRow
+                rowAddressType.AddressTypeGUID = addressTypeGUID
+
                 LoadByAddressTypeGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -441,11 +441,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As AddressTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAddressTypeDataAdapter.FillPage
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            AddressTypeSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                AddressTypeSet = dataSet
+
 
                 LoadChildAddresstype(startRow, maxRows)
 

@@ -126,16 +126,16 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Overloads Function FillByAppointmentAlterationID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal appointmentAlterationID As Integer) As Boolean Implements IAppointmentAlterationsDataAdapter.FillByAppointmentAlterationID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-
-        ' This row is never added to the table. It only carries the key value that
-        ' ScanByAppointmentAlterationID binds as its parameter.
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.AppointmentAlterationID = appointmentAlterationID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+
+            ' This row is never added to the table. It only carries the key value that
+            ' ScanByAppointmentAlterationID binds as its parameter.
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.AppointmentAlterationID = appointmentAlterationID
+
             LoadByAppointmentAlterationID(0, -1)
             DirectCast(dataSet, DataSet).AcceptChanges()
         Finally
@@ -153,15 +153,15 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid) As Integer Implements IAppointmentAlterationsDataAdapter.FillByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-        ' Detached row used only to carry the ClientGUID parameter into the scan. Loaded rows are
-        ' added separately.
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+            ' Detached row used only to carry the ClientGUID parameter into the scan. Loaded rows are
+            ' added separately.
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.ClientGUID = clientGUID
+
             LoadByClientGUID(0, -1)
             DirectCast(dataSet, DataSet).AcceptChanges()
         Finally
@@ -174,13 +174,13 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As AppointmentAlterationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IAppointmentAlterationsDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-        rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
-        rowAppointmentAlterations.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(DaCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+            rowAppointmentAlterations = AppointmentAlterationsSet.AppointmentAlterations.NewAppointmentAlterationsRow()
+            rowAppointmentAlterations.ClientGUID = clientGUID
+
             LoadByClientGUID(startRow, maxRows)
             DirectCast(dataSet, DataSet).AcceptChanges()
         Finally
@@ -244,11 +244,11 @@ Public Class AppointmentAlterationsDataAdapter
 
         ' The set passed in replaces the empty one created by InitializeMembers, so it must be
         ' assigned after that call.
-        connDefault = dsDefault.GetReadWriteConnection(Me.DaCurrentTransaction)
-
-        AppointmentAlterationsSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.DaCurrentTransaction)
+
+            AppointmentAlterationsSet = dataSet
+
             LoadChildAppointmentalterations(startRow, maxRows)
             DirectCast(dataSet, DataSet).AcceptChanges()
         Finally

@@ -281,14 +281,14 @@ Partial Public Class AppointmentsDataAdapter
     Public Overridable Function FillByAppointmentGUID(ByVal dataSet As AppointmentsDataSet, ByVal appointmentGUID As Guid) As Boolean Implements IAppointmentsDataAdapter.FillByAppointmentGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        ' The new row is detached and is never added to the table here. It only carries the key
-        ' value into the load.
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.AppointmentGUID = appointmentGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            ' The new row is detached and is never added to the table here. It only carries the key
+            ' value into the load.
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.AppointmentGUID = appointmentGUID
             LoadByAppointmentGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -306,12 +306,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.CancellationReasonGUID = cancellationReasonGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.CancellationReasonGUID = cancellationReasonGUID
             LoadByCancellationReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -328,12 +328,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.CancellationReasonGUID = cancellationReasonGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.CancellationReasonGUID = cancellationReasonGUID
             LoadByCancellationReasonGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -394,12 +394,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.AppointmentItemGUID = appointmentItemGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.AppointmentItemGUID = appointmentItemGUID
             LoadByAppointmentItemGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -413,12 +413,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.AppointmentItemGUID = appointmentItemGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.AppointmentItemGUID = appointmentItemGUID
             LoadByAppointmentItemGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -474,12 +474,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.ClientGUID = clientGUID
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -493,12 +493,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.ClientGUID = clientGUID
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -554,12 +554,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.PractitionerID = practitionerID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.PractitionerID = practitionerID
             LoadByPractitionerID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -573,12 +573,12 @@ Partial Public Class AppointmentsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.PractitionerID = practitionerID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.PractitionerID = practitionerID
             LoadByPractitionerID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -49,14 +49,14 @@ Partial Public Class AppointmentsDataAdapter
 
     Public Overridable Function FillByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32) As Integer Implements IAppointmentsDataAdapter.FillByAppointmentCreatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AppointmentsSet = dataSet
-        ' This row is never added to the table. It only carries the filter value that
-        ' LoadByAppointmentCreatedBy reads.
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AppointmentsSet = dataSet
+            ' This row is never added to the table. It only carries the filter value that
+            ' LoadByAppointmentCreatedBy reads.
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
+
             LoadByAppointmentCreatedBy(0, -1)
             ' Accepting changes marks the loaded rows Unchanged. Without this, the loaded rows
             ' would stay Added and a later Update would insert them again.
@@ -68,12 +68,12 @@ Partial Public Class AppointmentsDataAdapter
 
     Public Overridable Function FillPageByAppointmentCreatedBy(ByVal dataSet As AppointmentsDataSet, ByVal appointmentCreatedBy As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByAppointmentCreatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.AppointmentCreatedBy = appointmentCreatedBy
+
             ' The caller chooses startRow and maxRows. FillByAppointmentCreatedBy passes 0 and -1
             ' for the same query.
             LoadByAppointmentCreatedBy(startRow, maxRows)
@@ -115,14 +115,14 @@ Partial Public Class AppointmentsDataAdapter
 
     Public Overridable Function FillByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32) As Integer Implements IAppointmentsDataAdapter.FillByLabelID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AppointmentsSet = dataSet
-        ' This row is never added to the table. It only carries the label filter for
-        ' LoadByLabelID.
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.LabelID = labelID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AppointmentsSet = dataSet
+            ' This row is never added to the table. It only carries the label filter for
+            ' LoadByLabelID.
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.LabelID = labelID
+
             LoadByLabelID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -132,12 +132,12 @@ Partial Public Class AppointmentsDataAdapter
 
     Public Overridable Function FillPageByLabelID(ByVal dataSet As AppointmentsDataSet, ByVal labelID As Int32, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPageByLabelID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AppointmentsSet = dataSet
-        rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
-        rowAppointments.LabelID = labelID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AppointmentsSet = dataSet
+            rowAppointments = AppointmentsSet.Appointments.NewAppointmentsRow
+            rowAppointments.LabelID = labelID
+
             LoadByLabelID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -193,10 +193,10 @@ Partial Public Class AppointmentsDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal startRow As Int32, ByVal maxRows As Integer) As Integer Implements IAppointmentsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        AppointmentsSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            AppointmentsSet = dataSet
+
             LoadChildAppointments(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -163,13 +163,13 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillByBenefitTypeGUID(ByVal dataSet As BenefitTypeDataSet, ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            BenefitTypeSet = dataSet
-            ' This row is never added to the table. It only carries the key into
-            ' ScanByBenefitTypeGUID.
-            rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow()
-            rowBenefitType.BenefitTypeGUID = benefitTypeGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                BenefitTypeSet = dataSet
+                ' This row is never added to the table. It only carries the key into
+                ' ScanByBenefitTypeGUID.
+                rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow()
+                rowBenefitType.BenefitTypeGUID = benefitTypeGUID
                 LoadByBenefitTypeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -201,9 +201,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As BenefitTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            BenefitTypeSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                BenefitTypeSet = dataSet
 
                 LoadChildBenefittype(startRow, maxRows)
                 dataSet.AcceptChanges()

@@ -171,12 +171,12 @@ Namespace MPBF.SQL
 			' The key goes into a detached scratch row, and the scan reads its parameter from that
 			' row. The row reaches the table only when a match is loaded into it.
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
-			Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-			rowCalendarVisibility.UserCalendarViewGUID = userCalendarViewGUID
-
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
+				Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+				rowCalendarVisibility.UserCalendarViewGUID = userCalendarViewGUID
+
 				Me.LoadByUserCalendarViewGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -195,12 +195,12 @@ Namespace MPBF.SQL
 		''' </summary>
 		Public Overridable Function FillByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillByPractitionerID
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
-			Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-			rowCalendarVisibility.PractitionerID = practitionerID
-
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
+				Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+				rowCalendarVisibility.PractitionerID = practitionerID
+
 				Me.LoadByPractitionerID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -213,12 +213,12 @@ Namespace MPBF.SQL
 		''' </summary>
 		Public Overridable Function FillPageByPractitionerID(ByVal dataSet As CalendarVisibilityDataSet, ByVal practitionerID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByPractitionerID
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
-			Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-			rowCalendarVisibility.PractitionerID = practitionerID
-
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
+				Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+				rowCalendarVisibility.PractitionerID = practitionerID
+
 				Me.LoadByPractitionerID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -265,12 +265,12 @@ Namespace MPBF.SQL
 		''' </summary>
 		Public Overridable Function FillByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillByUserID
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
-			Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-			rowCalendarVisibility.UserID = userID
-
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
+				Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+				rowCalendarVisibility.UserID = userID
+
 				Me.LoadByUserID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -283,12 +283,12 @@ Namespace MPBF.SQL
 		''' </summary>
 		Public Overridable Function FillPageByUserID(ByVal dataSet As CalendarVisibilityDataSet, ByVal userID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICalendarVisibilityDataAdapter.FillPageByUserID
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
-			Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
-			rowCalendarVisibility.UserID = userID
-
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
+				Me.rowCalendarVisibility = Me.CalendarVisibilitySet.CalendarVisibility.NewCalendarVisibilityRow()
+				rowCalendarVisibility.UserID = userID
+
 				Me.LoadByUserID(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -353,9 +353,9 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPage(ByVal dataSet As CalendarVisibilityDataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements ICalendarVisibilityDataAdapter.FillPage
 			' One page of the whole table.
 			InitializeMembers()
-			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-			Me.CalendarVisibilitySet = dataSet
 			Try
+				Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+				Me.CalendarVisibilitySet = dataSet
 				Me.LoadChildCalendarvisibility(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

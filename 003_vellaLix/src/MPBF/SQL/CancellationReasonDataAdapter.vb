@@ -178,13 +178,13 @@ Public Class CancellationReasonDataAdapter
     '----------------------------------------------------------------------
     Public Overloads Overridable Function FillByCancellationReasonGUID(ByVal dataSet As CancellationReasonDataSet, ByVal cancellationReasonGUID As System.Guid) As Boolean Implements ICancellationReasonDataAdapter.FillByCancellationReasonGUID
         Me.InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CancellationReasonSet = dataSet
-        ' This detached row only carries the key into the query parameter. It is filled and added
-        ' to the table only if the key is found.
-        rowCancellationReason = CancellationReasonSet.CancellationReason.NewCancellationReasonRow
-        rowCancellationReason.CancellationReasonGUID = cancellationReasonGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CancellationReasonSet = dataSet
+            ' This detached row only carries the key into the query parameter. It is filled and added
+            ' to the table only if the key is found.
+            rowCancellationReason = CancellationReasonSet.CancellationReason.NewCancellationReasonRow
+            rowCancellationReason.CancellationReasonGUID = cancellationReasonGUID
             LoadByCancellationReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -205,6 +205,9 @@ Public Class CancellationReasonDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Fill, ICancellationReasonDataAdapter.Fill
         ' A typed dataset is filled directly. Any other DataSet is filled through a temporary
         ' typed set and merged in, and the method returns 0.
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         CancellationReasonSet = TryCast(dataSet, CancellationReasonDataSet)
         If Not CancellationReasonSet Is Nothing Then
             Return Fill(CancellationReasonSet)
@@ -221,9 +224,9 @@ Public Class CancellationReasonDataAdapter
     '----------------------------------------------------------------------
     Public Overloads Overridable Function FillPage(ByVal dataSet As CancellationReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ICancellationReasonDataAdapter.FillPage
         Me.InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CancellationReasonSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CancellationReasonSet = dataSet
             LoadChildCancellationreason(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

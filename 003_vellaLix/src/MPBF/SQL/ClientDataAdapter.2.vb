@@ -43,15 +43,15 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByOccupationGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        ' This new row is never added to the table; it only carries the filter key that
-        ' LoadByOccupationGUID reads.
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.OccupationGUID = occupationGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            ' This new row is never added to the table; it only carries the filter key that
+            ' LoadByOccupationGUID reads.
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.OccupationGUID = occupationGUID
+
             ' startRow 0 and maxRows -1 are the values every full fill passes; the paged fills
             ' pass the caller's values.
             Me.LoadByOccupationGUID(0, -1)
@@ -68,13 +68,13 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByOccupationGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.OccupationGUID = occupationGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.OccupationGUID = occupationGUID
+
             Me.LoadByOccupationGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -115,15 +115,15 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDataAdapter.FillByClientTitleGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        ' As in the other keyed fills, the unattached row only carries ClientTitleGUID for
-        ' LoadByClientTitleGUID.
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientTitleGUID = clientTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            ' As in the other keyed fills, the unattached row only carries ClientTitleGUID for
+            ' LoadByClientTitleGUID.
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientTitleGUID = clientTitleGUID
+
             Me.LoadByClientTitleGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -134,13 +134,13 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientTitleGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientTitleGUID = clientTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientTitleGUID = clientTitleGUID
+
             Me.LoadByClientTitleGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -178,15 +178,15 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDataAdapter.FillByClientEntryTypeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        ' ClientEntryTypeID is an Integer key, unlike the Guid keys above, and its count query
-        ' uses a DbType.Int32 parameter.
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientEntryTypeID = clientEntryTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            ' ClientEntryTypeID is an Integer key, unlike the Guid keys above, and its count query
+            ' uses a DbType.Int32 parameter.
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientEntryTypeID = clientEntryTypeID
+
             Me.LoadByClientEntryTypeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -197,13 +197,13 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientEntryTypeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientEntryTypeID = clientEntryTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientEntryTypeID = clientEntryTypeID
+
             Me.LoadByClientEntryTypeID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -241,14 +241,14 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientCreatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        ' The unattached row carries ClientCreatedBy for LoadByClientCreatedBy.
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientCreatedBy = clientCreatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            ' The unattached row carries ClientCreatedBy for LoadByClientCreatedBy.
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientCreatedBy = clientCreatedBy
+
             Me.LoadByClientCreatedBy(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -259,13 +259,13 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientCreatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientCreatedBy = clientCreatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientCreatedBy = clientCreatedBy
+
             Me.LoadByClientCreatedBy(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -303,14 +303,14 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDataAdapter.FillByClientLastUpdatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        ' The unattached row carries ClientLastUpdatedBy for LoadByClientLastUpdatedBy.
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            ' The unattached row carries ClientLastUpdatedBy for LoadByClientLastUpdatedBy.
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
             Me.LoadByClientLastUpdatedBy(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -321,13 +321,13 @@ Partial Public Class ClientDataAdapter
 
     Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPageByClientLastUpdatedBy
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
-
-        rowClient = ClientSet.Client.NewClientRow
-        rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
+
+            rowClient = ClientSet.Client.NewClientRow
+            rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
+
             Me.LoadByClientLastUpdatedBy(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -403,9 +403,9 @@ Partial Public Class ClientDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ClientDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ClientSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            ClientSet = dataSet
             Me.LoadChildClient(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -328,15 +328,15 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        ' NewClientRow gives a row that is not yet added to the Client table. It only carries the
-        ' lookup key into the load.
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            ' NewClientRow gives a row that is not yet added to the Client table. It only carries the
+            ' lookup key into the load.
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.ClientGUID = clientGUID
+
             Me.LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -361,13 +361,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.MaritalStatusGUID = maritalStatusGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.MaritalStatusGUID = maritalStatusGUID
+
             Me.LoadByMaritalStatusGUID(0, -1)
             ' Accepts all pending changes in the whole dataset, not only the rows just loaded.
             dataSet.AcceptChanges()
@@ -388,13 +388,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.MaritalStatusGUID = maritalStatusGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.MaritalStatusGUID = maritalStatusGUID
+
             Me.LoadByMaritalStatusGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -461,13 +461,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.BenefitTypeGUID = benefitTypeGUID
+
             Me.LoadByBenefitTypeGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -485,13 +485,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.BenefitTypeGUID = benefitTypeGUID
+
             Me.LoadByBenefitTypeGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -545,13 +545,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
             Me.LoadByThirdPartyBillableGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -569,13 +569,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
             Me.LoadByThirdPartyBillableGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -632,13 +632,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.FirstName = firstName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.FirstName = firstName
+
             Me.LoadByFirstName(0, -1)
             dataSet.AcceptChanges()
 
@@ -656,13 +656,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.FirstName = firstName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.FirstName = firstName
+
             Me.LoadByFirstName(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -719,13 +719,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.LastName = lastName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.LastName = lastName
+
             Me.LoadByLastName(0, -1)
             dataSet.AcceptChanges()
 
@@ -740,13 +740,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.LastName = lastName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.LastName = lastName
+
             Me.LoadByLastName(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -801,13 +801,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.EthnicityGUID = ethnicityGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.EthnicityGUID = ethnicityGUID
+
             Me.LoadByEthnicityGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -822,13 +822,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.EthnicityGUID = ethnicityGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.EthnicityGUID = ethnicityGUID
+
             Me.LoadByEthnicityGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -882,13 +882,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.HealthFundGUID = healthFundGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.HealthFundGUID = healthFundGUID
+
             Me.LoadByHealthFundGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -903,13 +903,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.HealthFundGUID = healthFundGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.HealthFundGUID = healthFundGUID
+
             Me.LoadByHealthFundGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 
@@ -967,13 +967,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
             Me.LoadByPreferredPaymentTypeGUID(0, -1)
             dataSet.AcceptChanges()
 
@@ -988,13 +988,13 @@ Partial Public Class ClientDataAdapter
         InitializeMembers()
 
         'Open connection
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ClientSet = dataSet
-        Me.rowClient = Me.ClientSet.Client.NewClientRow
-        Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ClientSet = dataSet
+            Me.rowClient = Me.ClientSet.Client.NewClientRow
+            Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
+
             Me.LoadByPreferredPaymentTypeGUID(startRow, maxRows)
             dataSet.AcceptChanges()
 

@@ -14,13 +14,13 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByEthnicityGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		' This row is not added to the table here; it only carries the key value that the load
-		' below filters on.
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.EthnicityGUID = ethnicityGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			' This row is not added to the table here; it only carries the key value that the load
+			' below filters on.
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.EthnicityGUID = ethnicityGUID
 			' Row 0 with maxRows -1 is the unpaged form of the same load; FillPageByEthnicityGUID
 			' passes the caller's bounds instead.
 			Me.LoadByEthnicityGUID(0, -1)
@@ -40,11 +40,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByEthnicityGUID(ByVal dataSet As ClientDetailsDataSet, ByVal ethnicityGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByEthnicityGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.EthnicityGUID = ethnicityGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.EthnicityGUID = ethnicityGUID
 			Me.LoadByEthnicityGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -98,11 +98,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByHealthFundGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.HealthFundGUID = healthFundGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.HealthFundGUID = healthFundGUID
 			Me.LoadByHealthFundGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -116,11 +116,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ClientDetailsDataSet, ByVal healthFundGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByHealthFundGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.HealthFundGUID = healthFundGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.HealthFundGUID = healthFundGUID
 			Me.LoadByHealthFundGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -167,11 +167,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByPreferredPaymentTypeGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
 			Me.LoadByPreferredPaymentTypeGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -185,11 +185,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByPreferredPaymentTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal preferredPaymentTypeGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByPreferredPaymentTypeGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.PreferredPaymentTypeGUID = preferredPaymentTypeGUID
 			Me.LoadByPreferredPaymentTypeGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -235,11 +235,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByOccupationGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.OccupationGUID = occupationGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.OccupationGUID = occupationGUID
 			Me.LoadByOccupationGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -253,11 +253,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByOccupationGUID(ByVal dataSet As ClientDetailsDataSet, ByVal occupationGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByOccupationGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.OccupationGUID = occupationGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.OccupationGUID = occupationGUID
 			Me.LoadByOccupationGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -303,11 +303,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid) As Integer Implements IClientDetailsDataAdapter.FillByClientTitleGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientTitleGUID = clientTitleGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientTitleGUID = clientTitleGUID
 			Me.LoadByClientTitleGUID(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -321,11 +321,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByClientTitleGUID(ByVal dataSet As ClientDetailsDataSet, ByVal clientTitleGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientTitleGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientTitleGUID = clientTitleGUID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientTitleGUID = clientTitleGUID
 			Me.LoadByClientTitleGUID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -371,11 +371,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientEntryTypeID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientEntryTypeID = clientEntryTypeID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientEntryTypeID = clientEntryTypeID
 			Me.LoadByClientEntryTypeID(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -389,11 +389,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByClientEntryTypeID(ByVal dataSet As ClientDetailsDataSet, ByVal clientEntryTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientEntryTypeID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientEntryTypeID = clientEntryTypeID
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientEntryTypeID = clientEntryTypeID
 			Me.LoadByClientEntryTypeID(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -439,11 +439,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientCreatedBy
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientCreatedBy = clientCreatedBy
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientCreatedBy = clientCreatedBy
 			Me.LoadByClientCreatedBy(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -457,11 +457,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByClientCreatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientCreatedBy
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientCreatedBy = clientCreatedBy
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientCreatedBy = clientCreatedBy
 			Me.LoadByClientCreatedBy(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -507,11 +507,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer) As Integer Implements IClientDetailsDataAdapter.FillByClientLastUpdatedBy
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
 			Me.LoadByClientLastUpdatedBy(0, -1)
 			dataSet.AcceptChanges
 		Finally 
@@ -525,11 +525,11 @@ Partial Public Class ClientDetailsDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByClientLastUpdatedBy(ByVal dataSet As ClientDetailsDataSet, ByVal clientLastUpdatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByClientLastUpdatedBy
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientDetailsSet = dataSet
-		Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
-			Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
 		Try 
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientDetailsSet = dataSet
+			Me.rowClient = Me.ClientDetailsSet.Client.NewClientRow
+				Me.rowClient.ClientLastUpdatedBy = clientLastUpdatedBy
 			Me.LoadByClientLastUpdatedBy(startRow, maxRows)
 			dataSet.AcceptChanges
 		Finally 
@@ -599,9 +599,9 @@ Partial Public Class ClientDetailsDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ClientDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPage
         Me.InitializeMembers()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.ClientDetailsSet = dataSet
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.ClientDetailsSet = dataSet
             Me.LoadChildClient(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

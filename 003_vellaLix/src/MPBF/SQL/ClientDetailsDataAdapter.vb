@@ -423,20 +423,20 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
 
         ' dsDefault is created inside InitializeMembers, so the connection can only be requested
         ' after it. On a first call made in the other order, dsDefault would still be Nothing.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ' This assignment must come after InitializeMembers, which points ClientDetailsSet at a
-        ' new empty dataset. Swapping the order would load into that throwaway set instead of the
-        ' caller's.
-        ClientDetailsSet = dataSet
-
-        ' The Load call below takes no key argument, so the search key travels in this field. The
-        ' row is created from the Client table but is never added to it here. It only holds the
-        ' key value set on the next line.
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.ClientGUID = clientGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ' This assignment must come after InitializeMembers, which points ClientDetailsSet at a
+            ' new empty dataset. Swapping the order would load into that throwaway set instead of the
+            ' caller's.
+            ClientDetailsSet = dataSet
+
+            ' The Load call below takes no key argument, so the search key travels in this field. The
+            ' row is created from the Client table but is never added to it here. It only holds the
+            ' key value set on the next line.
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.ClientGUID = clientGUID
+
             LoadByClientGUID(0, -1)
             ' AcceptChanges applies to the whole caller-supplied dataset. Loaded rows become
             ' Unchanged, so a later Update does not treat them as inserts. Any edits the caller
@@ -469,14 +469,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     Public Overridable Overloads Function FillByMaritalStatusGUID(ByVal dataSet As ClientDetailsDataSet, ByVal maritalStatusGUID As System.Guid) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.FillByMaritalStatusGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.MaritalStatusGUID = maritalStatusGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.MaritalStatusGUID = maritalStatusGUID
+
             ' This non-paged form uses startRow 0 and maxRows -1, as FillByClientGUID does.
             LoadByMaritalStatusGUID(0, -1)
             dataSet.AcceptChanges()
@@ -500,14 +500,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
                                                                       ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByMaritalStatusGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.MaritalStatusGUID = maritalStatusGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.MaritalStatusGUID = maritalStatusGUID
+
             ' startRow and maxRows pass through unchecked. Pair this with
             ' GetRecordCountByMaritalStatusGUID to size the paging. For example, a count of 23
             ' with maxRows 10 needs three calls.
@@ -579,14 +579,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     Public Overridable Overloads Function FillByBenefitTypeGUID(ByVal dataSet As ClientDetailsDataSet, ByVal benefitTypeGUID As System.Guid) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.FillByBenefitTypeGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.BenefitTypeGUID = benefitTypeGUID
+
             LoadByBenefitTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -609,14 +609,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
                                                                     ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByBenefitTypeGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.BenefitTypeGUID = benefitTypeGUID
+
             ' startRow and maxRows pass through unchecked. Use GetRecordCountByBenefitTypeGUID
             ' with the same key to know how many pages exist.
             LoadByBenefitTypeGUID(startRow, maxRows)
@@ -681,14 +681,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     Public Overridable Overloads Function FillByThirdPartyBillableGUID(ByVal dataSet As ClientDetailsDataSet, ByVal thirdPartyBillableGUID As System.Guid) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.FillByThirdPartyBillableGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
             LoadByThirdPartyBillableGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -711,14 +711,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
                                                                             ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByThirdPartyBillableGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.ThirdPartyBillableGUID = thirdPartyBillableGUID
+
             ' startRow and maxRows pass through unchecked. Use
             ' GetRecordCountByThirdPartyBillableGUID with the same key to know how many pages
             ' exist.
@@ -784,14 +784,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     Public Overridable Overloads Function FillByFirstName(ByVal dataSet As ClientDetailsDataSet, ByVal firstName As System.String) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.FillByFirstName
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.FirstName = firstName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.FirstName = firstName
+
             LoadByFirstName(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -813,14 +813,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
                                                               ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByFirstName
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.FirstName = firstName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.FirstName = firstName
+
             ' startRow and maxRows pass through unchecked. Use GetRecordCountByFirstName with the
             ' same name to know how many pages exist.
             LoadByFirstName(startRow, maxRows)
@@ -887,14 +887,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
     Public Overridable Overloads Function FillByLastName(ByVal dataSet As ClientDetailsDataSet, ByVal lastName As System.String) As Integer Implements vellaLix.MPBF.IClientDetailsDataAdapter.FillByLastName
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.LastName = lastName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.LastName = lastName
+
             LoadByLastName(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -916,14 +916,14 @@ Implements vellaLix.MPBF.IClientDetailsDataAdapter
                                                              ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientDetailsDataAdapter.FillPageByLastName
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        ClientDetailsSet = dataSet
-
-        rowClient = ClientDetailsSet.Client.NewClientRow
-        rowClient.LastName = lastName
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            ClientDetailsSet = dataSet
+
+            rowClient = ClientDetailsSet.Client.NewClientRow
+            rowClient.LastName = lastName
+
             ' startRow and maxRows pass through unchecked. Use GetRecordCountByLastName with the
             ' same name to know how many pages exist.
             LoadByLastName(startRow, maxRows)

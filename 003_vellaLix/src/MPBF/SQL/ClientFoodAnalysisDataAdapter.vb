@@ -191,17 +191,17 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByClientFoodAnalysisGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal clientFoodAnalysisGUID As Guid) As Boolean Implements IClientFoodAnalysisDataAdapter.FillByClientFoodAnalysisGUID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-
-			' This new row serves two purposes. It holds the key used as the query parameter, and
-			' it then receives the first matching record. If nothing matches, it is never added to
-			' the table.
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
-			Me.rowClientFoodAnalysis.ClientFoodAnalysisGUID = clientFoodAnalysisGUID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+
+				' This new row serves two purposes. It holds the key used as the query parameter, and
+				' it then receives the first matching record. If nothing matches, it is never added to
+				' the table.
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow()
+				Me.rowClientFoodAnalysis.ClientFoodAnalysisGUID = clientFoodAnalysisGUID
+
 				Me.LoadByClientFoodAnalysisGUID(0, -1)
 
 				' The loaded rows become Unchanged. Their values become the Original version that
@@ -223,13 +223,13 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid) As Integer Implements IClientFoodAnalysisDataAdapter.FillByAppointmentGUID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
+
 				Me.LoadByAppointmentGUID(0, -1)
 
 				dataSet.AcceptChanges()
@@ -247,12 +247,12 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByAppointmentGUID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.AppointmentGUID = appointmentGUID
 				Me.LoadByAppointmentGUID(startRow, maxRows)
 
 				dataSet.AcceptChanges()
@@ -305,13 +305,13 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillByServeSizeID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.ServeSizeID = serveSizeID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.ServeSizeID = serveSizeID
+
 				Me.LoadByServeSizeID(0, -1)
 
 				dataSet.AcceptChanges()
@@ -325,12 +325,12 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPageByServeSizeID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveSizeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByServeSizeID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.ServeSizeID = serveSizeID
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.ServeSizeID = serveSizeID
 				Me.LoadByServeSizeID(startRow, maxRows)
 
 				dataSet.AcceptChanges()
@@ -376,13 +376,13 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillByServeFrequencyID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
+
 				Me.LoadByServeFrequencyID(0, -1)
 
 				dataSet.AcceptChanges()
@@ -396,12 +396,12 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPageByServeFrequencyID(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal serveFrequencyID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPageByServeFrequencyID
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-			Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
-			Me.rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+				Me.rowClientFoodAnalysis = Me.ClientFoodAnalysisSet.ClientFoodAnalysis.NewClientFoodAnalysisRow
+				Me.rowClientFoodAnalysis.ServeFrequencyID = serveFrequencyID
 				Me.LoadByServeFrequencyID(startRow, maxRows)
 
 				dataSet.AcceptChanges()
@@ -445,6 +445,9 @@ Namespace MPBF.SQL
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer
+			If dataSet Is Nothing Then
+				Throw New ArgumentNullException("dataSet")
+			End If
 			Me.ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
 			If Not (Me.ClientFoodAnalysisSet Is Nothing) Then
 				Return Me.Fill(Me.ClientFoodAnalysisSet)
@@ -471,11 +474,11 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPage(ByVal dataSet As ClientFoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientFoodAnalysisDataAdapter.FillPage
 			Me.InitializeMembers()
 
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-			Me.ClientFoodAnalysisSet = dataSet
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+				Me.ClientFoodAnalysisSet = dataSet
+
 				Me.LoadChildClientfoodanalysis(startRow, maxRows)
 
 				dataSet.AcceptChanges()

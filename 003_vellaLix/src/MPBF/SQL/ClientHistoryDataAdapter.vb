@@ -495,16 +495,16 @@ Partial Public Class ClientHistoryDataAdapter
 	End Function
 
 	Public Overridable Function FillByClientHistoryGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientHistoryGUID As System.Guid) As Boolean Implements IClientHistoryDataAdapter.FillByClientHistoryGUID
-		' The connection is opened before the Try, so Cleanup runs only for failures inside the
-		' load itself.
+		' The connection is opened inside the Try, so Cleanup also runs when opening it
+		' fails.
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientHistorySet = dataSet
-		' NewClientHistoryRow returns a detached row that is not added to the table. Here it only
-		' carries the search key for the load that follows.
-		Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
-		Me.rowClientHistory.ClientHistoryGUID = clientHistoryGUID
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientHistorySet = dataSet
+			' NewClientHistoryRow returns a detached row that is not added to the table. Here it only
+			' carries the search key for the load that follows.
+			Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
+			Me.rowClientHistory.ClientHistoryGUID = clientHistoryGUID
 			Me.LoadByClientHistoryGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -524,11 +524,11 @@ Partial Public Class ClientHistoryDataAdapter
 	''' </summary>
 	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientHistoryDataAdapter.FillByClientGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientHistorySet = dataSet
-		Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
-		Me.rowClientHistory.ClientGUID = clientGUID
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientHistorySet = dataSet
+			Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
+			Me.rowClientHistory.ClientGUID = clientGUID
 			Me.LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -543,11 +543,11 @@ Partial Public Class ClientHistoryDataAdapter
 	''' </summary>
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientHistoryDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPageByClientGUID
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientHistorySet = dataSet
-		Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
-		Me.rowClientHistory.ClientGUID = clientGUID
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientHistorySet = dataSet
+			Me.rowClientHistory = Me.ClientHistorySet.ClientHistory.NewClientHistoryRow
+			Me.rowClientHistory.ClientGUID = clientGUID
 			' Paging follows whatever order LoadByClientGUID reads in, so pages are only stable if
 			' that order is.
 			Me.LoadByClientGUID(startRow, maxRows)
@@ -623,9 +623,9 @@ Partial Public Class ClientHistoryDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As ClientHistoryDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientHistoryDataAdapter.FillPage
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.ClientHistorySet = dataSet
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.ClientHistorySet = dataSet
 			Me.LoadChildClienthistory(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

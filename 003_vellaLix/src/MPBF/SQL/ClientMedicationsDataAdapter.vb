@@ -199,14 +199,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByClientMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientMedicationGUID As Guid) As Boolean Implements IClientMedicationsDataAdapter.FillByClientMedicationGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-            ' The search key is set on a new detached row that the scan reads it from. The same
-            ' row object is then filled with the first result and added.
-            rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-            rowClientMedications.ClientMedicationGUID = clientMedicationGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+                ' The search key is set on a new detached row that the scan reads it from. The same
+                ' row object is then filled with the first result and added.
+                rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+                rowClientMedications.ClientMedicationGUID = clientMedicationGUID
+
                 LoadByClientMedicationGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -223,12 +223,12 @@ Namespace MPBF.SQL
         End Function
         Public Overridable Function FillByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.FillByMedicationGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-            rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-            rowClientMedications.MedicationGUID = medicationGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+                rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+                rowClientMedications.MedicationGUID = medicationGUID
+
                 LoadByMedicationGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -248,12 +248,12 @@ Namespace MPBF.SQL
         Public Overridable Function FillPageByMedicationGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal medicationGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByMedicationGUID
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-            rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-            rowClientMedications.MedicationGUID = medicationGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+                rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+                rowClientMedications.MedicationGUID = medicationGUID
+
                 LoadByMedicationGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -308,12 +308,12 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid) As Integer Implements IClientMedicationsDataAdapter.FillByClientGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-            rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-            rowClientMedications.ClientGUID = clientGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+                rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+                rowClientMedications.ClientGUID = clientGUID
+
                 LoadByClientGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -333,12 +333,12 @@ Namespace MPBF.SQL
         Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicationsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPageByClientGUID
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-            rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
-            rowClientMedications.ClientGUID = clientGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+                rowClientMedications = ClientMedicationsSet.ClientMedications.NewClientMedicationsRow()
+                rowClientMedications.ClientGUID = clientGUID
+
                 LoadByClientGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -407,10 +407,10 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As ClientMedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicationsDataAdapter.FillPage
             ' startRow is zero-based and is ignored when maxRows is negative.
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ClientMedicationsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ClientMedicationsSet = dataSet
+
                 LoadChildClientmedications(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

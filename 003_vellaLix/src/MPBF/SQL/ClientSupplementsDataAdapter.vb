@@ -182,11 +182,11 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Function FillByClientSupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientSupplementGUID As System.Guid) As Boolean Implements IClientSupplementsDataAdapter.FillByClientSupplementGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
-        rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
-        rowClientSupplements.ClientSupplementGUID = clientSupplementGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
+            rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
+            rowClientSupplements.ClientSupplementGUID = clientSupplementGUID
             LoadByClientSupplementGUID(0, -1)
             dataSet.AcceptChanges()
             If Me.RcdFound24 = 0 Then
@@ -204,11 +204,11 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Overloads Function FillBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.FillBySupplementGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
-        rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
-        rowClientSupplements.SupplementGUID = supplementGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
+            rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
+            rowClientSupplements.SupplementGUID = supplementGUID
             LoadBySupplementGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -222,11 +222,11 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Overloads Function FillPageBySupplementGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal supplementGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageBySupplementGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
-        rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
-        rowClientSupplements.SupplementGUID = supplementGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
+            rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
+            rowClientSupplements.SupplementGUID = supplementGUID
             LoadBySupplementGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -283,11 +283,11 @@ Public Class ClientSupplementsDataAdapter
 
     Public Overridable Overloads Function FillByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientSupplementsDataAdapter.FillByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
-        rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
-        rowClientSupplements.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
+            rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
+            rowClientSupplements.ClientGUID = clientGUID
             LoadByClientGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -302,11 +302,11 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Overloads Function FillPageByClientGUID(ByVal dataSet As ClientSupplementsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPageByClientGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
-        rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
-        rowClientSupplements.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
+            rowClientSupplements = ClientSupplementsSet.ClientSupplements.NewClientSupplementsRow
+            rowClientSupplements.ClientGUID = clientGUID
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -376,9 +376,9 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Overloads Function FillPage(ByVal dataSet As ClientSupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientSupplementsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ClientSupplementsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ClientSupplementsSet = dataSet
             LoadChildClientsupplements(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

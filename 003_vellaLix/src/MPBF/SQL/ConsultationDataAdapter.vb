@@ -274,16 +274,16 @@ Namespace MPBF.SQL
 		'************************************************************************
 
 		Public Overridable Function FillByConsultationGUID(ByVal dataSet As ConsultationDataSet, ByVal consultationGUID As Guid) As Boolean Implements IConsultationDataAdapter.FillByConsultationGUID
-			' The connection is taken before the Try, so Cleanup runs only once the load has
-			' started.
+			' The connection is taken inside the Try, so Cleanup also runs when taking it
+			' fails.
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ConsultationSet = dataSet
-			' NewConsultationRow does not add the row to the table; here it holds the key for
-			' LoadByConsultationGUID.
-			rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
-			rowConsultation.ConsultationGUID = consultationGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ConsultationSet = dataSet
+				' NewConsultationRow does not add the row to the table; here it holds the key for
+				' LoadByConsultationGUID.
+				rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
+				rowConsultation.ConsultationGUID = consultationGUID
 				LoadByConsultationGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -309,12 +309,12 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid) As Integer Implements IConsultationDataAdapter.FillByAppointmentGUID
 
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ConsultationSet = dataSet
-			rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
-			' This row holds the appointment filter for LoadByAppointmentGUID.
-			rowConsultation.AppointmentGUID = appointmentGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ConsultationSet = dataSet
+				rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
+				' This row holds the appointment filter for LoadByAppointmentGUID.
+				rowConsultation.AppointmentGUID = appointmentGUID
 				LoadByAppointmentGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -339,11 +339,11 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPageByAppointmentGUID(ByVal dataSet As ConsultationDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPageByAppointmentGUID
 
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ConsultationSet = dataSet
-			rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
-			rowConsultation.AppointmentGUID = appointmentGUID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ConsultationSet = dataSet
+				rowConsultation = ConsultationSet.Consultation.NewConsultationRow()
+				rowConsultation.AppointmentGUID = appointmentGUID
 				' startRow and maxRows are passed on unchecked.
 				LoadByAppointmentGUID(startRow, maxRows)
 				dataSet.AcceptChanges()
@@ -446,9 +446,9 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillPage(ByVal dataSet As ConsultationDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IConsultationDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			ConsultationSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				ConsultationSet = dataSet
 				LoadChildConsultation(startRow, maxRows)
 
 				dataSet.AcceptChanges()

@@ -208,14 +208,14 @@ Public Class ContactTypesDataAdapter
         'Initializes common variables
         InitializeMembers()
         'Setup the connection to the database
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactTypesSet = dataSet
-        ' This fresh row only carries the key for the @ContactTypeID parameter in
-        ' ScanByContactTypeID. When a record is found, the scan fills the row and adds it to the
-        ' table.
-        rowContactTypes = ContactTypesSet.ContactTypes.NewContactTypesRow()
-        rowContactTypes.ContactTypeID = contactTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactTypesSet = dataSet
+            ' This fresh row only carries the key for the @ContactTypeID parameter in
+            ' ScanByContactTypeID. When a record is found, the scan fills the row and adds it to the
+            ' table.
+            rowContactTypes = ContactTypesSet.ContactTypes.NewContactTypesRow()
+            rowContactTypes.ContactTypeID = contactTypeID
             'Specifies on which uow level a Load subroutine is to be generated
             'Loads data for the ContactTypes table (level 0)
             'Loads data for the Contact Types table (level 0)
@@ -261,9 +261,9 @@ Public Class ContactTypesDataAdapter
         'Initializes common variables
         InitializeMembers()
         'Setup the connection to the database
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactTypesSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactTypesSet = dataSet
             'Specifies on which uow level a Load subroutine is to be generated
             'Loads data for the ContactTypes table (level 0)
             'Loads data for the Contact Types table (level 0)

@@ -233,15 +233,15 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        ' This row is never added to the table. It only carries the key to the scan, and
-        ' LoadByContactGUID replaces rowContacts with the last loaded row if one was found.
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.ContactGUID = contactGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            ' This row is never added to the table. It only carries the key to the scan, and
+            ' LoadByContactGUID replaces rowContacts with the last loaded row if one was found.
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.ContactGUID = contactGUID
+
             LoadByContactGUID(0, -1)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -267,12 +267,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.ClientGUID = clientGUID
             LoadByClientGUID(0, -1)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -294,12 +294,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.ClientGUID = clientGUID
             LoadByClientGUID(startRow, maxRows)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -384,12 +384,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.ContactTypeID = contactTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.ContactTypeID = contactTypeID
             LoadByContactTypeID(0, -1)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -411,12 +411,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.ContactTypeID = contactTypeID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.ContactTypeID = contactTypeID
             LoadByContactTypeID(startRow, maxRows)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -493,12 +493,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.LetterID = letterID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.LetterID = letterID
             LoadByLetterID(0, -1)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -520,12 +520,12 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
-        rowContacts = ContactsSet.Contacts.NewContactsRow()
-
-        rowContacts.LetterID = letterID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
+            rowContacts = ContactsSet.Contacts.NewContactsRow()
+
+            rowContacts.LetterID = letterID
             LoadByLetterID(startRow, maxRows)
 
             ' Accept changes - the DataSet was just filled with data.
@@ -623,9 +623,9 @@ Public Class ContactsDataAdapter
 
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ContactsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ContactsSet = dataSet
             LoadChildContacts(startRow, maxRows)
 
             ' Accept changes - the DataSet was just filled with data.

@@ -330,14 +330,14 @@ Public Class CountriesDataAdapter
     Public Overridable Overloads Function FillByCountryID(ByVal dataSet As CountriesDataSet, ByVal countryID As Integer) As Boolean Implements ICountriesDataAdapter.FillByCountryID
         'Add new row
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CountriesSet = dataSet
-        rowCountries = CountriesSet.Countries.NewCountriesRow
-        ' The key must be set before LoadByCountryID runs, because ScanByCountryID reads
-        ' @CountryID from this row.
-        rowCountries.CountryID = countryID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CountriesSet = dataSet
+            rowCountries = CountriesSet.Countries.NewCountriesRow
+            ' The key must be set before LoadByCountryID runs, because ScanByCountryID reads
+            ' @CountryID from this row.
+            rowCountries.CountryID = countryID
+
             LoadByCountryID(0, -1)
             ' Clear pending values
             CType(dataSet, DataSet).AcceptChanges()
@@ -386,9 +386,9 @@ Public Class CountriesDataAdapter
         ' With startRow 20 and maxRows 10, this loads the 21st to 30th rows by CountryID. A
         ' maxRows of 0 loads nothing.
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        CountriesSet = dataSet ' this set (input param) will be filled
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            CountriesSet = dataSet ' this set (input param) will be filled
             LoadChildCountries(startRow, maxRows) ' Load current page
             'Clear pending values
             CType(dataSet, DataSet).AcceptChanges()

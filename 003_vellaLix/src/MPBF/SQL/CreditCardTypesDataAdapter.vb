@@ -160,14 +160,14 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function FillByCreditCardTypeID(ByVal dataSet As CreditCardTypesDataSet, ByVal creditCardTypeID As Integer) As Boolean Implements ICreditCardTypesDataAdapter.FillByCreditCardTypeID
 			
 			Me.InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			CreditCardTypesSet = dataSet
-			' This detached row only carries the key into the query parameter. Loaded rows are
-			' added separately.
-			rowCreditCardTypes = CreditCardTypesSet.CreditCardTypes.NewCreditCardTypesRow()
-			rowCreditCardTypes.CreditCardTypeID = CType(creditCardTypeID,Integer)
-	
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				CreditCardTypesSet = dataSet
+				' This detached row only carries the key into the query parameter. Loaded rows are
+				' added separately.
+				rowCreditCardTypes = CreditCardTypesSet.CreditCardTypes.NewCreditCardTypesRow()
+				rowCreditCardTypes.CreditCardTypeID = CType(creditCardTypeID,Integer)
+	
 				Me.LoadByCreditCardTypeID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -201,10 +201,10 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPage(ByVal dataSet As CreditCardTypesDataSet, ByVal startRow as Integer, ByVal maxRows As Integer) As Integer Implements ICreditCardTypesDataAdapter.FillPage
 			
 			Me.InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			CreditCardTypesSet = dataSet
-	
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				CreditCardTypesSet = dataSet
+	
 				Me.LoadChildCreditcardtypes(startRow,maxRows)
 				dataSet.AcceptChanges()
 			Finally

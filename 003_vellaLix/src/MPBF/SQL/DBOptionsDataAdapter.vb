@@ -151,13 +151,13 @@ Namespace MPBF.SQL
 
 		Overridable Overloads Function FillByDBOptionID(ByVal dataSet As DBOptionsDataSet, ByVal dBOptionID As Integer) As Boolean Implements IDBOptionsDataAdapter.FillByDBOptionID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			DBOptionsSet = dataSet
-			' This row is never added to the table; it only carries the key into the scan query
-			' and is then overwritten by the fetched values.
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
-			rowDBOptions.DBOptionID = dBOptionID
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				DBOptionsSet = dataSet
+				' This row is never added to the table; it only carries the key into the scan query
+				' and is then overwritten by the fetched values.
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
+				rowDBOptions.DBOptionID = dBOptionID
 				LoadByDBOptionID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -173,11 +173,11 @@ Namespace MPBF.SQL
 
 		Overridable Overloads Function FillByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String) As Integer Implements IDBOptionsDataAdapter.FillByDBOption
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			DBOptionsSet = dataSet
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
-			rowDBOptions.DBOption = dBOption
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				DBOptionsSet = dataSet
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
+				rowDBOptions.DBOption = dBOption
 				LoadByDBOption(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -189,11 +189,11 @@ Namespace MPBF.SQL
 
 		Overridable Overloads Function FillPageByDBOption(ByVal dataSet As DBOptionsDataSet, ByVal dBOption As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPageByDBOption
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			DBOptionsSet = dataSet
-			rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
-			rowDBOptions.DBOption = dBOption
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				DBOptionsSet = dataSet
+				rowDBOptions = DBOptionsSet.DBOptions.NewDBOptionsRow()
+				rowDBOptions.DBOption = dBOption
 				LoadByDBOption(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally
@@ -255,9 +255,9 @@ Namespace MPBF.SQL
 
 		Overridable Overloads Function FillPage(ByVal dataSet As DBOptionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDBOptionsDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			DBOptionsSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				DBOptionsSet = dataSet
 				LoadChildDboptions(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

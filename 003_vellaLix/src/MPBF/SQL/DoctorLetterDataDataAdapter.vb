@@ -306,16 +306,16 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid) As Integer Implements IDoctorLetterDataDataAdapter.Fill
             ' Initialize must run first. It clears AV8Appoint and takes the transaction from the
-            ' thread slot, and the connection on the next line depends on that transaction.
+            ' thread slot, and the connection below depends on that transaction.
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            DoctorLetterDataSet = dataSet
-            SetFillParameters(appointmentGUID)
-            ' This is set after Initialize because Initialize resets it to Guid.Empty.
-            AV8Appoint = appointmentGUID
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                DoctorLetterDataSet = dataSet
+                SetFillParameters(appointmentGUID)
+                ' This is set after Initialize because Initialize resets it to Guid.Empty.
+                AV8Appoint = appointmentGUID
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
 
                 ' A maxRows of -1 means no limit, because the row counter starts at 0 and never
                 ' equals -1.
@@ -332,14 +332,14 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As DoctorLetterDataDataSet, ByVal appointmentGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IDoctorLetterDataDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            DoctorLetterDataSet = dataSet
-            SetFillParameters(appointmentGUID)
-            AV8Appoint = appointmentGUID
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                DoctorLetterDataSet = dataSet
+                SetFillParameters(appointmentGUID)
+                AV8Appoint = appointmentGUID
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
+
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

@@ -185,13 +185,13 @@ Public Class EmailDataAdapter
 		Dim bFound As Boolean
 
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.EmailSet = dataSet
-
-		Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
-		Me.rowEmail.EmailGUID = emailGUID
-
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.EmailSet = dataSet
+
+			Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
+			Me.rowEmail.EmailGUID = emailGUID
+
 			Me.LoadByEmailGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -213,13 +213,13 @@ Public Class EmailDataAdapter
 	Overloads Overridable Function FillByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid) As Integer Implements IEmailDataAdapter.FillByClientGUID
 
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.EmailSet = dataSet
-
-		Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
-		Me.rowEmail.ClientGUID = clientGUID
-
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.EmailSet = dataSet
+
+			Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
+			Me.rowEmail.ClientGUID = clientGUID
+
 			Me.LoadByClientGUID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -234,13 +234,13 @@ Public Class EmailDataAdapter
 	Overloads Overridable Function FillPageByClientGUID(ByVal dataSet As EmailDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPageByClientGUID
 
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.EmailSet = dataSet
-
-		Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
-		Me.rowEmail.ClientGUID = clientGUID
-
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.EmailSet = dataSet
+
+			Me.rowEmail = Me.EmailSet.Email.NewEmailRow()
+			Me.rowEmail.ClientGUID = clientGUID
+
 			Me.LoadByClientGUID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -307,9 +307,9 @@ Public Class EmailDataAdapter
 	Overridable Function FillPage(ByVal dataSet As EmailDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEmailDataAdapter.FillPage
 
 		Me.InitializeMembers()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		Me.EmailSet = dataSet
 		Try
+			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+			Me.EmailSet = dataSet
 			Me.LoadChildEmail(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

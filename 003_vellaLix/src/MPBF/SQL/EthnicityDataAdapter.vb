@@ -137,13 +137,13 @@ Public Class EthnicityDataAdapter
 
     Public Overridable Function FillByEthnicityGUID(ByVal dataSet As EthnicityDataSet, ByVal ethnicityGUID As Guid) As Boolean Implements IEthnicityDataAdapter.FillByEthnicityGUID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      EthnicitySet = dataSet
-      ' The detached row carries the key for the WHERE parameter and is filled and added as the
-      ' loaded row when a match is found.
-      rowEthnicity = EthnicitySet.Ethnicity.NewEthnicityRow
-      Me.rowEthnicity.EthnicityGUID = ethnicityGUID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        EthnicitySet = dataSet
+        ' The detached row carries the key for the WHERE parameter and is filled and added as the
+        ' loaded row when a match is found.
+        rowEthnicity = EthnicitySet.Ethnicity.NewEthnicityRow
+        Me.rowEthnicity.EthnicityGUID = ethnicityGUID
         LoadByEthnicityGUID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -179,9 +179,9 @@ Public Class EthnicityDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As EthnicityDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IEthnicityDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        EthnicitySet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            EthnicitySet = dataSet
             LoadChildEthnicity(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -120,15 +120,15 @@ Namespace MPBF.SQL
         Public Overridable Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodAnalysisDataAdapter.FillByFoodGroupID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.FoodAnalysisSet = dataSet
-            ' This row only carries the key for the query parameter and is not added to the table.
-            ' ScanLoadFoodgroups overwrites it with the stored values, and the loader adds it when
-            ' the key exists.
-            Me.rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
-            Me.rowFoodGroups.FoodGroupID = foodGroupID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.FoodAnalysisSet = dataSet
+                ' This row only carries the key for the query parameter and is not added to the table.
+                ' ScanLoadFoodgroups overwrites it with the stored values, and the loader adds it when
+                ' the key exists.
+                Me.rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
+                Me.rowFoodGroups.FoodGroupID = foodGroupID
+
                 LoadByFoodGroupID(0, -1)
                 FoodAnalysisSet.AcceptChanges()
 
@@ -177,10 +177,10 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodAnalysisDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.FoodAnalysisSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.FoodAnalysisSet = dataSet
+
                 LoadChildFoodgroups(startRow, maxRows)
                 Me.FoodAnalysisSet.AcceptChanges()
 

@@ -160,17 +160,17 @@ Namespace MPBF.SQL
       Me.InitializeMembers()
 
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodCategorySet = dataSet
-      rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-
-
-
-      ' The key goes into a detached row because ScanByFoodCategoryID reads its parameter from
-      ' rowFoodCategory. When a record is found, this same row is filled and added to the table.
-      rowFoodCategory.FoodCategoryID = foodCategoryID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        FoodCategorySet = dataSet
+        rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+
+
+
+        ' The key goes into a detached row because ScanByFoodCategoryID reads its parameter from
+        ' rowFoodCategory. When a record is found, this same row is filled and added to the table.
+        rowFoodCategory.FoodCategoryID = foodCategoryID
+
         Me.LoadByFoodCategoryID(0, -1)
         DirectCast(dataSet, DataSet).AcceptChanges()
       Finally
@@ -191,13 +191,13 @@ Namespace MPBF.SQL
 
       Me.InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodCategorySet = dataSet
-
-      rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-      ' ScanByFoodGroupID reads its filter value from this detached row.
-      rowFoodCategory.FoodGroupID = foodGroupID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        FoodCategorySet = dataSet
+
+        rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+        ' ScanByFoodGroupID reads its filter value from this detached row.
+        rowFoodCategory.FoodGroupID = foodGroupID
         Me.LoadByFoodGroupID(0, -1)
         DirectCast(dataSet, DataSet).AcceptChanges()
       Finally
@@ -210,12 +210,12 @@ Namespace MPBF.SQL
 
       Me.InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodCategorySet = dataSet
-
-      rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
-      rowFoodCategory.FoodGroupID = foodGroupID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        FoodCategorySet = dataSet
+
+        rowFoodCategory = FoodCategorySet.FoodCategory.NewFoodCategoryRow()
+        rowFoodCategory.FoodGroupID = foodGroupID
         Me.LoadByFoodGroupID(startRow, maxRows)
         DirectCast(dataSet, DataSet).AcceptChanges()
       Finally
@@ -287,9 +287,9 @@ Namespace MPBF.SQL
 
       Me.InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      FoodCategorySet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        FoodCategorySet = dataSet
         Me.LoadChildFoodcategory(startRow, maxRows)
         DirectCast(dataSet, DataSet).AcceptChanges()
       Finally

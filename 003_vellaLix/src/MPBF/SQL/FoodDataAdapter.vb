@@ -365,11 +365,11 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByFoodID(ByVal dataSet As FoodDataSet, ByVal foodID As String) As Boolean Implements IFoodDataAdapter.FillByFoodID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            FoodSet = dataSet
-            rowFood = FoodSet.Food.NewFoodRow()
-            rowFood.FoodID = foodID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                FoodSet = dataSet
+                rowFood = FoodSet.Food.NewFoodRow()
+                rowFood.FoodID = foodID
                 LoadByFoodID(0, -1)
 
                 ' The same AcceptChanges rule applies: pending edits anywhere in dataSet are
@@ -389,11 +389,11 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String) As Integer Implements IFoodDataAdapter.FillByFoodCategoryID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            FoodSet = dataSet
-            rowFood = FoodSet.Food.NewFoodRow()
-            rowFood.FoodCategoryID = foodCategoryID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                FoodSet = dataSet
+                rowFood = FoodSet.Food.NewFoodRow()
+                rowFood.FoodCategoryID = foodCategoryID
                 LoadByFoodCategoryID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -412,11 +412,11 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPageByFoodCategoryID(ByVal dataSet As FoodDataSet, ByVal foodCategoryID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPageByFoodCategoryID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            FoodSet = dataSet
-            rowFood = FoodSet.Food.NewFoodRow()
-            rowFood.FoodCategoryID = foodCategoryID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                FoodSet = dataSet
+                rowFood = FoodSet.Food.NewFoodRow()
+                rowFood.FoodCategoryID = foodCategoryID
                 LoadByFoodCategoryID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -477,9 +477,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As FoodDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            FoodSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                FoodSet = dataSet
                 LoadChildFood(startRow, maxRows)
 
                 dataSet.AcceptChanges()

@@ -196,17 +196,17 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(Transaction)
-            FoodGroupsSet = dataSet
-
-            ' Create a FoodGroupsDataSet.FoodGroupsRow 
-            rowFoodGroups = FoodGroupsSet.FoodGroups.NewFoodGroupsRow()
-
-            ' This detached row only carries the key into the query parameter, and it is never
-            ' added to the table.
-            rowFoodGroups.FoodGroupID = foodGroupID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Transaction)
+                FoodGroupsSet = dataSet
+
+                ' Create a FoodGroupsDataSet.FoodGroupsRow 
+                rowFoodGroups = FoodGroupsSet.FoodGroups.NewFoodGroupsRow()
+
+                ' This detached row only carries the key into the query parameter, and it is never
+                ' added to the table.
+                rowFoodGroups.FoodGroupID = foodGroupID
+
 
                 LoadByFoodGroupID(0, -1)
 
@@ -253,10 +253,10 @@ Namespace MPBF.SQL
                                                       ByVal maxRows As Integer) As Integer Implements IFoodGroupsDataAdapter.FillPage
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(Transaction)
-            FoodGroupsSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Transaction)
+                FoodGroupsSet = dataSet
+
                 LoadChildFoodGroups(startRow, maxRows)
 
                 dataSet.AcceptChanges()

@@ -52,13 +52,13 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid) As Integer Implements IGeneralLedgerDataAdapter.FillByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        ' The new row is not added to the table. It only carries the client key in
-        ' rowGeneralLedger for the load that follows.
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            ' The new row is not added to the table. It only carries the client key in
+            ' rowGeneralLedger for the load that follows.
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.ClientGUID = clientGUID
             ' The unpaged fill passes start row 0 and -1 where FillPageByClientGUID passes the
             ' caller's startRow and maxRows.
             LoadByClientGUID(0, -1)
@@ -76,11 +76,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillPageByClientGUID(ByVal dataSet As GeneralLedgerDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByClientGUID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.ClientGUID = clientGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.ClientGUID = clientGUID
             LoadByClientGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -120,13 +120,13 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLPractitionerID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        ' The same pattern applies to each key below: a detached row holds the practitioner,
-        ' creator or location filter value.
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLPractitionerID = gLPractitionerID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            ' The same pattern applies to each key below: a detached row holds the practitioner,
+            ' creator or location filter value.
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLPractitionerID = gLPractitionerID
             LoadByGLPractitionerID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -138,11 +138,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillPageByGLPractitionerID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLPractitionerID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLPractitionerID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLPractitionerID = gLPractitionerID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLPractitionerID = gLPractitionerID
             LoadByGLPractitionerID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -182,11 +182,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLEntryCreatedBy
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLEntryCreatedBy = gLEntryCreatedBy
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLEntryCreatedBy = gLEntryCreatedBy
             LoadByGLEntryCreatedBy(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -198,11 +198,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillPageByGLEntryCreatedBy(ByVal dataSet As GeneralLedgerDataSet, ByVal gLEntryCreatedBy As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLEntryCreatedBy
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLEntryCreatedBy = gLEntryCreatedBy
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLEntryCreatedBy = gLEntryCreatedBy
             LoadByGLEntryCreatedBy(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -242,11 +242,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillByGLLocationID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLLocationID = gLLocationID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLLocationID = gLLocationID
             LoadByGLLocationID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -258,11 +258,11 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillPageByGLLocationID(ByVal dataSet As GeneralLedgerDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPageByGLLocationID
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
-        Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.rowGeneralLedger.GLLocationID = gLLocationID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
+            Me.rowGeneralLedger = Me.GeneralLedgerSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.rowGeneralLedger.GLLocationID = gLLocationID
             LoadByGLLocationID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -322,9 +322,9 @@ Partial Public Class GeneralLedgerDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerDataAdapter.FillPage
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.GeneralLedgerSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.GeneralLedgerSet = dataSet
             LoadChildGeneralledger(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -164,16 +164,16 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillByPKGLNextID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal pKGLNextID As System.Guid) As Boolean Implements IGeneralLedgerNextIDDataAdapter.FillByPKGLNextID
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
-        ' This row is never added to the table. It only carries the key that the scan reads as its
-        ' parameter.
-        rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-        rowGeneralLedgerNextID.PKGLNextID = pKGLNextID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
+            ' This row is never added to the table. It only carries the key that the scan reads as its
+            ' parameter.
+            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+            rowGeneralLedgerNextID.PKGLNextID = pKGLNextID
+
             LoadByPKGLNextID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -193,15 +193,15 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeID
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
-        ' Detached row that only carries the filter value for the scan.
-        rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-        rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
+            ' Detached row that only carries the filter value for the scan.
+            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+
             LoadByGLNextIDTransactionTypeID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -218,14 +218,14 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillPageByGLNextIDTransactionTypeID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeID
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
-        rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-        rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
+            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+
             LoadByGLNextIDTransactionTypeID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -282,16 +282,16 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillByGLNextIDTransactionTypeIDGLNextIDLocationID
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
-        ' Detached row that only carries both filter values for the scan.
-        rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-        rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-        rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
+            ' Detached row that only carries both filter values for the scan.
+            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+            rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
+
             LoadByGLNextIDTransactionTypeIDGLNextIDLocationID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -305,15 +305,15 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal gLNextIDTransactionTypeID As System.Int32, ByVal gLNextIDLocationID As System.Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPageByGLNextIDTransactionTypeIDGLNextIDLocationID
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
-        rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
-        rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
-        rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
+            rowGeneralLedgerNextID = GeneralLedgerNextIDSet.GeneralLedgerNextID.NewGeneralLedgerNextIDRow()
+            rowGeneralLedgerNextID.GLNextIDTransactionTypeID = gLNextIDTransactionTypeID
+            rowGeneralLedgerNextID.GLNextIDLocationID = gLNextIDLocationID
+
             LoadByGLNextIDTransactionTypeIDGLNextIDLocationID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -389,11 +389,11 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerNextIDDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IGeneralLedgerNextIDDataAdapter.FillPage
         Call InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        GeneralLedgerNextIDSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            GeneralLedgerNextIDSet = dataSet
+
             LoadChildGeneralledgernextid(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -209,13 +209,13 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            ' This detached row only carries the key into the scan's parameter. The scan then
-            ' overwrites it with the fetched values and adds it to the table.
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GeneralLedgerPaymentGUID = generalLedgerPaymentGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                ' This detached row only carries the key into the scan's parameter. The scan then
+                ' overwrites it with the fetched values and adds it to the table.
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GeneralLedgerPaymentGUID = generalLedgerPaymentGUID
 
                 LoadByGeneralLedgerPaymentGUID(0, -1)
 
@@ -236,11 +236,11 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLGUID = gLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLGUID = gLGUID
 
                 LoadByGLGUID(0, -1)
 
@@ -261,11 +261,11 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLGUID = gLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLGUID = gLGUID
 
                 LoadByGLGUID(startRow, maxRows)
 
@@ -323,12 +323,12 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLGUID = gLGUID
-            rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLGUID = gLGUID
+                rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
 
                 LoadByGLGUIDGLPaymentForGLGUID(0, -1)
 
@@ -344,12 +344,12 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLGUID = gLGUID
-            rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLGUID = gLGUID
+                rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
 
                 LoadByGLGUIDGLPaymentForGLGUID(startRow, maxRows)
 
@@ -400,11 +400,11 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
 
                 LoadByGLPaymentForGLGUID(0, -1)
 
@@ -420,11 +420,11 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
-            rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
-            rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
+                rowGeneralLedgerPayment = Me.GeneralLedgerPaymentSet.GeneralLedgerPayment.NewGeneralLedgerPaymentRow()
+                rowGeneralLedgerPayment.GLPaymentForGLGUID = gLPaymentForGLGUID
 
                 LoadByGLPaymentForGLGUID(startRow, maxRows)
 
@@ -476,6 +476,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IGeneralLedgerPaymentDataAdapter.Fill
 
+            If dataSet Is Nothing Then
+                Throw New ArgumentNullException("dataSet")
+            End If
             Me.GeneralLedgerPaymentSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
 
             If Not GeneralLedgerPaymentSet Is Nothing Then
@@ -495,9 +498,9 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.GeneralLedgerPaymentSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.GeneralLedgerPaymentSet = dataSet
 
                 LoadChildGeneralledgerpayment(startRow, maxRows)
 

@@ -177,11 +177,11 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Overloads Function FillByHealthFundGUID(ByVal dataSet As HealthFundDataSet, ByVal healthFundGUID As System.Guid) As Boolean Implements IHealthFundDataAdapter.FillByHealthFundGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.HealthFundSet = dataSet
-            rowHealthFund = HealthFundSet.HealthFund.NewHealthFundRow()
-            rowHealthFund.HealthFundGUID = healthFundGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.HealthFundSet = dataSet
+                rowHealthFund = HealthFundSet.HealthFund.NewHealthFundRow()
+                rowHealthFund.HealthFundGUID = healthFundGUID
                 LoadByHealthFundGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -213,9 +213,9 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function FillPage(ByVal dataSet As HealthFundDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IHealthFundDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.HealthFundSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.HealthFundSet = dataSet
                 LoadChildHealthfund(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

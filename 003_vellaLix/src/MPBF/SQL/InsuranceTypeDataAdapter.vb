@@ -212,13 +212,13 @@ Namespace MPBF.SQL
 
       InitializeMembers()
       ' Fill data with the record found by the primary key value.
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      InsuranceTypeSet = dataSet
-      ' This row is never added to the table. It only carries the key that ScanByInsuranceTypeID
-      ' binds to @InsuranceTypeID.
-      rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
-      rowInsuranceType.InsuranceTypeID = insuranceTypeID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        InsuranceTypeSet = dataSet
+        ' This row is never added to the table. It only carries the key that ScanByInsuranceTypeID
+        ' binds to @InsuranceTypeID.
+        rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
+        rowInsuranceType.InsuranceTypeID = insuranceTypeID
         LoadByInsuranceTypeID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -264,9 +264,9 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInsuranceTypeDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      InsuranceTypeSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        InsuranceTypeSet = dataSet
         LoadChildInsurancetype(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

@@ -19,12 +19,12 @@ Namespace MPBF.SQL
     ''' <returns></returns>
     Public Overridable Function FillByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillByGLLocationID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      Me.InvoiceDetailsSet = dataSet
-      ' The new row is not added to the table; it only carries the location filter for the load.
-      Me.rowGeneralLedger = Me.InvoiceDetailsSet.GeneralLedger.NewGeneralLedgerRow()
-      rowGeneralLedger.GLLocationID = gLLocationID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Me.InvoiceDetailsSet = dataSet
+        ' The new row is not added to the table; it only carries the location filter for the load.
+        Me.rowGeneralLedger = Me.InvoiceDetailsSet.GeneralLedger.NewGeneralLedgerRow()
+        rowGeneralLedger.GLLocationID = gLLocationID
         ' 0 and -1 fill the places of startRow and maxRows that FillPageByGLLocationID passes
         ' through.
         LoadByGLLocationID(0, -1)
@@ -39,11 +39,11 @@ Namespace MPBF.SQL
     End Function
     Public Overridable Function FillPageByGLLocationID(ByVal dataSet As InvoiceDetailsDataSet, ByVal gLLocationID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillPageByGLLocationID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      Me.InvoiceDetailsSet = dataSet
-      Me.rowGeneralLedger = Me.InvoiceDetailsSet.GeneralLedger.NewGeneralLedgerRow()
-      rowGeneralLedger.GLLocationID = gLLocationID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Me.InvoiceDetailsSet = dataSet
+        Me.rowGeneralLedger = Me.InvoiceDetailsSet.GeneralLedger.NewGeneralLedgerRow()
+        rowGeneralLedger.GLLocationID = gLLocationID
         LoadByGLLocationID(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally
@@ -91,6 +91,9 @@ Namespace MPBF.SQL
     ''' <param name="dataSet">Deklarit.MPBF.InvoiceDetailsDataSet object to load data into</param>
     ''' <returns></returns>
     Public Overridable Overloads Function Fill(ByVal dataSet As Global.System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Fill, IInvoiceDetailsDataAdapter.Fill
+      If dataSet Is Nothing Then
+        Throw New ArgumentNullException("dataSet")
+      End If
       Me.InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
       If Not Me.InvoiceDetailsSet Is Nothing Then
         Return Fill(InvoiceDetailsSet)
@@ -108,9 +111,9 @@ Namespace MPBF.SQL
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As InvoiceDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoiceDetailsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      Me.InvoiceDetailsSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Me.InvoiceDetailsSet = dataSet
         LoadChildGeneralledger(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

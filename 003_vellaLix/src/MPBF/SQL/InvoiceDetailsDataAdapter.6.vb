@@ -181,6 +181,7 @@ Namespace MPBF.SQL
             Else
                 Informational2.Close()
             End If
+            Throw New ForeignKeyNotFoundException(resourceManager.GetString("refinterror"))
         End Sub
 
         ''' <summary>

@@ -175,13 +175,13 @@ Private Sub InitializeMembers()
     ''' </summary>
     Public Overridable Function FillByInvoiceItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemGUID As Guid) As Boolean Implements IInvoicesItemsDataAdapter.FillByInvoiceItemGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        ' NewInvoicesItemsRow creates a detached row; it becomes part of the table only when a
-        ' result is loaded into it.
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.InvoiceItemGUID = invoiceItemGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            ' NewInvoicesItemsRow creates a detached row; it becomes part of the table only when a
+            ' result is loaded into it.
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.InvoiceItemGUID = invoiceItemGUID
             LoadByInvoiceItemGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -195,11 +195,11 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByInvoiceItemAppointmentGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
             LoadByInvoiceItemAppointmentGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -214,11 +214,11 @@ Private Sub InitializeMembers()
     ''' </summary>
     Public Overridable Function FillPageByInvoiceItemAppointmentGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal invoiceItemAppointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByInvoiceItemAppointmentGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.InvoiceItemAppointmentGUID = invoiceItemAppointmentGUID
             LoadByInvoiceItemAppointmentGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -260,11 +260,11 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByItemGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.ItemGUID = itemGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.ItemGUID = itemGUID
             LoadByItemGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -275,11 +275,11 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillPageByItemGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal itemGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByItemGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.ItemGUID = itemGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.ItemGUID = itemGUID
             LoadByItemGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -316,11 +316,11 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid) As Integer Implements IInvoicesItemsDataAdapter.FillByGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.GLGUID = gLGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.GLGUID = gLGUID
             LoadByGLGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -331,11 +331,11 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillPageByGLGUID(ByVal dataSet As InvoicesItemsDataSet, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPageByGLGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
-        rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
-        rowInvoicesItems.GLGUID = gLGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
+            rowInvoicesItems = InvoicesItemsSet.InvoicesItems.NewInvoicesItemsRow()
+            rowInvoicesItems.GLGUID = gLGUID
             LoadByGLGUID(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -388,9 +388,9 @@ Private Sub InitializeMembers()
 
     Public Overridable Function FillPage(ByVal dataSet As InvoicesItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicesItemsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InvoicesItemsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InvoicesItemsSet = dataSet
             LoadChildInvoicesitems(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

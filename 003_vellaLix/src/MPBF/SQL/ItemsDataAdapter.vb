@@ -157,13 +157,13 @@ Public Class ItemsDataAdapter
 		' the table.
 		InitializeMembers()
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		itemsSet = dataSet
-		rowItems = itemsSet.Items.NewItemsRow()
-		rowItems.ItemGUID = itemGUID
-		
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			itemsSet = dataSet
+			rowItems = itemsSet.Items.NewItemsRow()
+			rowItems.ItemGUID = itemGUID
+		
 			LoadByItemGUID(0, -1)
 			CType(dataSet, System.Data.DataSet).AcceptChanges()
 		Finally
@@ -184,15 +184,15 @@ Public Class ItemsDataAdapter
 	Public Overridable Overloads Function FillByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid) As Integer Implements IItemsDataAdapter.FillByAccountGUID
 		InitializeMembers()
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		itemsSet = dataSet
-		' Carries the AccountGUID filter for ScanByAccountGUID; the scan then fills this same row
-		' object.
-		rowItems = itemsSet.Items.NewItemsRow()
-		rowItems.AccountGUID = accountGUID
-		
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			itemsSet = dataSet
+			' Carries the AccountGUID filter for ScanByAccountGUID; the scan then fills this same row
+			' object.
+			rowItems = itemsSet.Items.NewItemsRow()
+			rowItems.AccountGUID = accountGUID
+		
 			LoadByAccountGUID(0, -1)
 			CType(dataSet, System.Data.DataSet).AcceptChanges()
 		Finally
@@ -210,13 +210,13 @@ Public Class ItemsDataAdapter
 	Public Overridable Overloads Function FillPageByAccountGUID(dataSet As ItemsDataSet, accountGUID As System.Guid, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPageByAccountGUID
 		InitializeMembers()
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		itemsSet = dataSet
-		rowItems = itemsSet.Items.NewItemsRow()
-		rowItems.AccountGUID = accountGUID
-		
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			itemsSet = dataSet
+			rowItems = itemsSet.Items.NewItemsRow()
+			rowItems.AccountGUID = accountGUID
+		
 			LoadByAccountGUID(startRow, maxRows)
 			CType(dataSet, System.Data.DataSet).AcceptChanges()
 		Finally
@@ -288,11 +288,11 @@ Public Class ItemsDataAdapter
 	Public Overridable Overloads Function FillPage(dataSet As ItemsDataSet, startRow As Integer, maxRows As Integer) As Integer Implements IItemsDataAdapter.FillPage
 		InitializeMembers()
 		
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		itemsSet = dataSet
-		
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			itemsSet = dataSet
+		
 			LoadChildItems(startRow, maxRows)
 			CType(dataSet, System.Data.DataSet).AcceptChanges()
 		Finally

@@ -278,15 +278,15 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            LettersSet = dataSet
-            ' The new row is never added to the table. It only carries the LetterID used as the
-            ' query parameter in ScanByLetterID.
-            rowLetters = LettersSet.Letters.NewLettersRow
-
-            rowLetters.LetterID = letterID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                LettersSet = dataSet
+                ' The new row is never added to the table. It only carries the LetterID used as the
+                ' query parameter in ScanByLetterID.
+                rowLetters = LettersSet.Letters.NewLettersRow
+
+                rowLetters.LetterID = letterID
+
                 LoadByLetterID(0, -1)
                 dataSet.AcceptChanges()
 
@@ -326,9 +326,9 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            LettersSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                LettersSet = dataSet
 
                 LoadChildLetters(startRow, maxRows)
 

@@ -148,13 +148,13 @@ Public Class LocationsDataAdapter
 	End Function
 	Public Overridable Function FillByLocationID(ByVal dataSet As LocationsDataSet, ByVal locationID As Integer) As Boolean Implements ILocationsDataAdapter.FillByLocationID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.LocationsSet = dataSet
-		' This detached row only carries the key into the scan command. The first record read is
-		' then written into this same row, and the row is added to the table.
-		Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
-		Me.rowLocations.LocationID = locationID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			Me.LocationsSet = dataSet
+			' This detached row only carries the key into the scan command. The first record read is
+			' then written into this same row, and the row is added to the table.
+			Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
+			Me.rowLocations.LocationID = locationID
 			LoadByLocationID(0, -1)
 			LocationsSet.AcceptChanges()
 		Finally
@@ -170,13 +170,13 @@ Public Class LocationsDataAdapter
 	End Function
 	Public Overridable Function FillByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid) As Integer Implements ILocationsDataAdapter.FillByPostcodeGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.LocationsSet = dataSet
-		' The row only carries the postcode into the scan command, and the first record read then
-		' fills it.
-		Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
-		Me.rowLocations.PostcodeGUID = postcodeGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			Me.LocationsSet = dataSet
+			' The row only carries the postcode into the scan command, and the first record read then
+			' fills it.
+			Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
+			Me.rowLocations.PostcodeGUID = postcodeGUID
 			LoadByPostcodeGUID(0, -1)
 			LocationsSet.AcceptChanges()
 		Finally
@@ -186,11 +186,11 @@ Public Class LocationsDataAdapter
 	End Function
 	Public Overridable Function FillPageByPostcodeGUID(ByVal dataSet As LocationsDataSet, ByVal postcodeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPageByPostcodeGUID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.LocationsSet = dataSet
-		Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
-		Me.rowLocations.PostcodeGUID = postcodeGUID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			Me.LocationsSet = dataSet
+			Me.rowLocations = Me.LocationsSet.Locations.NewLocationsRow()
+			Me.rowLocations.PostcodeGUID = postcodeGUID
 			LoadByPostcodeGUID(startRow, maxRows)
 			LocationsSet.AcceptChanges()
 		Finally
@@ -241,9 +241,9 @@ Public Class LocationsDataAdapter
 	End Function
 	Public Overridable Function FillPage(ByVal dataSet As LocationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ILocationsDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Me.LocationsSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			Me.LocationsSet = dataSet
 			LoadChildLocations(startRow, maxRows)
 			LocationsSet.AcceptChanges()
 		Finally

@@ -132,16 +132,16 @@ Namespace MPBF.SQL
     ' FillByMaintenanceItemID
     Public Overridable Overloads Function FillByMaintenanceItemID(ByVal dataSet As MaintenanceItemsDataSet, ByVal maintenanceItemID As Integer) As Boolean Implements IMaintenanceItemsDataAdapter.FillByMaintenanceItemID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      MaintenanceItemsSet = dataSet
-
-
-      ' A new row that is not added to the table is used only to carry the key into the scan.
-      rowMaintenanceItems = MaintenanceItemsSet.MaintenanceItems.NewMaintenanceItemsRow
-
-      rowMaintenanceItems.MaintenanceItemID = maintenanceItemID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        MaintenanceItemsSet = dataSet
+
+
+        ' A new row that is not added to the table is used only to carry the key into the scan.
+        rowMaintenanceItems = MaintenanceItemsSet.MaintenanceItems.NewMaintenanceItemsRow
+
+        rowMaintenanceItems.MaintenanceItemID = maintenanceItemID
+
         LoadByMaintenanceItemID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -158,6 +158,9 @@ Namespace MPBF.SQL
     End Function
 
     Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IMaintenanceItemsDataAdapter.Fill
+      If dataSet Is Nothing Then
+        Throw New ArgumentNullException("dataSet")
+      End If
       MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
 
       If (Not MaintenanceItemsSet Is Nothing) Then
@@ -175,9 +178,9 @@ Namespace MPBF.SQL
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As MaintenanceItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMaintenanceItemsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      MaintenanceItemsSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        MaintenanceItemsSet = dataSet
         LoadChildMaintenanceitems(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

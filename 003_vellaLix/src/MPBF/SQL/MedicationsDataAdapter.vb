@@ -107,12 +107,12 @@ Public Class MedicationsDataAdapter
 
     Public Overridable Function FillByMedicationGUID(ByVal dataSet As MedicationsDataSet, ByVal medicationGUID As System.Guid) As Boolean Implements IMedicationsDataAdapter.FillByMedicationGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        MedicationsSet = dataSet
-        ' The key is set on an unattached row only so the scan can read its parameter from it.
-        rowMedications = MedicationsSet.Medications.NewMedicationsRow
-        rowMedications.MedicationGUID = medicationGUID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            MedicationsSet = dataSet
+            ' The key is set on an unattached row only so the scan can read its parameter from it.
+            rowMedications = MedicationsSet.Medications.NewMedicationsRow
+            rowMedications.MedicationGUID = medicationGUID
             LoadByMedicationGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -147,9 +147,9 @@ Public Class MedicationsDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As MedicationsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IMedicationsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        MedicationsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            MedicationsSet = dataSet
             LoadChildMedications(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -379,15 +379,15 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      ' The new row carries only the key used by ScanByNoteGUID. It becomes the loaded row when a
-      ' match is found.
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.NoteGUID = noteGUID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        ' The new row carries only the key used by ScanByNoteGUID. It becomes the loaded row when a
+        ' match is found.
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.NoteGUID = noteGUID
+
         LoadByNoteGUID(0, -1)
 
         dataSet.AcceptChanges()
@@ -411,16 +411,16 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      ' This row is never added by the Fill method itself. It carries the filter value into the
-      ' Scan method, and LoadDataNotes then overwrites it with the first result and adds it. The
-      ' filter must be set before the Load call.
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.UserID = userID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        ' This row is never added by the Fill method itself. It carries the filter value into the
+        ' Scan method, and LoadDataNotes then overwrites it with the first result and adds it. The
+        ' filter must be set before the Load call.
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.UserID = userID
+
         LoadByUserID(0, -1)
 
         dataSet.AcceptChanges()
@@ -440,13 +440,13 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.UserID = userID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.UserID = userID
+
         LoadByUserID(startRow, maxRows)
 
         dataSet.AcceptChanges()
@@ -466,13 +466,13 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+
         LoadBySendToUserID(0, -1)
 
         dataSet.AcceptChanges()
@@ -492,13 +492,13 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+
         LoadBySendToUserID(startRow, maxRows)
 
         dataSet.AcceptChanges()
@@ -518,14 +518,14 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+
         LoadBySendToUserIDUserAcknowledged(0, -1)
 
         dataSet.AcceptChanges()
@@ -545,14 +545,14 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+
         LoadBySendToUserIDUserAcknowledged(startRow, maxRows)
 
         dataSet.AcceptChanges()
@@ -572,15 +572,15 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-      rowNotes.SendAsPopup = sendAsPopup
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+        rowNotes.SendAsPopup = sendAsPopup
+
         LoadBySendToUserIDUserAcknowledgedSendAsPopup(0, -1)
 
         dataSet.AcceptChanges()
@@ -600,15 +600,15 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-      rowNotes.SendAsPopup = sendAsPopup
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+        rowNotes.SendAsPopup = sendAsPopup
+
         LoadBySendToUserIDUserAcknowledgedSendAsPopup(startRow, maxRows)
 
         dataSet.AcceptChanges()
@@ -628,18 +628,18 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-      rowNotes.SendAsPopup = sendAsPopup
-      ' NoteDate is compared as a date with no time part, so the time is cleared before it is used
-      ' as a filter.
-      rowNotes.NoteDate = ResetTime(noteDate)
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+        rowNotes.SendAsPopup = sendAsPopup
+        ' NoteDate is compared as a date with no time part, so the time is cleared before it is used
+        ' as a filter.
+        rowNotes.NoteDate = ResetTime(noteDate)
+
         LoadBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(0, -1)
 
         dataSet.AcceptChanges()
@@ -659,16 +659,16 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-      rowNotes = NotesSet.Notes.NewNotesRow()
-
-      rowNotes.SendToUserID = sendToUserID
-      rowNotes.UserAcknowledged = userAcknowledged
-      rowNotes.SendAsPopup = sendAsPopup
-      rowNotes.NoteDate = ResetTime(noteDate)
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+        rowNotes = NotesSet.Notes.NewNotesRow()
+
+        rowNotes.SendToUserID = sendToUserID
+        rowNotes.UserAcknowledged = userAcknowledged
+        rowNotes.SendAsPopup = sendAsPopup
+        rowNotes.NoteDate = ResetTime(noteDate)
+
         LoadBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(startRow, maxRows)
 
         dataSet.AcceptChanges()
@@ -749,10 +749,10 @@ Namespace MPBF.SQL
 
       InitializeMembers()
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-      NotesSet = dataSet
-
       Try
+        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        NotesSet = dataSet
+
 
         LoadChildNotes(startRow, maxRows)
 

@@ -148,12 +148,12 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' </summary>
     Public Overloads Overridable Function FillByNutrientID(ByVal dataSet As NutrientsDataSet, ByVal nutrientID As Integer) As Boolean Implements INutrientsDataAdapter.FillByNutrientID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        NutrientsSet = dataSet
-        ' This row only carries the ID for the query parameter and is not added to the table.
-        rowNutrients = NutrientsSet.Nutrients.NewNutrientsRow
-        rowNutrients.NutrientID = nutrientID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            NutrientsSet = dataSet
+            ' This row only carries the ID for the query parameter and is not added to the table.
+            rowNutrients = NutrientsSet.Nutrients.NewNutrientsRow
+            rowNutrients.NutrientID = nutrientID
             LoadByNutrientID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -188,9 +188,9 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As NutrientsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements INutrientsDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        NutrientsSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            NutrientsSet = dataSet
             LoadChildNutrients(startRow, maxRows)
 
             dataSet.AcceptChanges()

@@ -181,15 +181,15 @@ Public Class PaymentTypesDataAdapter
 		InitializeMembers() 'Initializes members
 
 		' Transaction Support
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		PaymentTypesSet = dataSet
-		' This detached row only carries the key for the query parameter. It is added to the table
-		' only if a match is read.
-		rowPaymentTypes = PaymentTypesSet.PaymentTypes.NewPaymentTypesRow()
-		rowPaymentTypes.PaymentTypeGUID = paymentTypeGUID
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			PaymentTypesSet = dataSet
+			' This detached row only carries the key for the query parameter. It is added to the table
+			' only if a match is read.
+			rowPaymentTypes = PaymentTypesSet.PaymentTypes.NewPaymentTypesRow()
+			rowPaymentTypes.PaymentTypeGUID = paymentTypeGUID
+
 			LoadByPaymentTypeGUID(0, -1)
 
 			dataSet.AcceptChanges()
@@ -227,10 +227,10 @@ Public Class PaymentTypesDataAdapter
 		InitializeMembers() 'Initializes members
 
 		' Transaction Support
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		PaymentTypesSet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			PaymentTypesSet = dataSet
 			LoadChildPaymenttypes(startRow, maxRows)
 
 			dataSet.AcceptChanges()

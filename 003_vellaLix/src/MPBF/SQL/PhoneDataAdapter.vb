@@ -168,11 +168,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillByPhoneGUID(ByVal dataSet As PhoneDataSet, ByVal phoneGUID As Guid) As Boolean Implements IPhoneDataAdapter.FillByPhoneGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
-            Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
-            Me.rowPhone.PhoneGUID = phoneGUID
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
+                Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
+                Me.rowPhone.PhoneGUID = phoneGUID
                 LoadByPhoneGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -190,11 +190,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByPhoneTypeGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
-            Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
-            Me.rowPhone.PhoneTypeGUID = phoneTypeGUID
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
+                Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
+                Me.rowPhone.PhoneTypeGUID = phoneTypeGUID
                 LoadByPhoneTypeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -210,11 +210,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillPageByPhoneTypeGUID(ByVal dataSet As PhoneDataSet, ByVal phoneTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByPhoneTypeGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
-            Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
-            Me.rowPhone.PhoneTypeGUID = phoneTypeGUID
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
+                Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
+                Me.rowPhone.PhoneTypeGUID = phoneTypeGUID
                 LoadByPhoneTypeGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -265,11 +265,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid) As Integer Implements IPhoneDataAdapter.FillByClientGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
-            Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
-            Me.rowPhone.ClientGUID = clientGUID
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
+                Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
+                Me.rowPhone.ClientGUID = clientGUID
                 LoadByClientGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -281,11 +281,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillPageByClientGUID(ByVal dataSet As PhoneDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPageByClientGUID
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
-            Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
-            Me.rowPhone.ClientGUID = clientGUID
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
+                Me.rowPhone = Me.PhoneSet.Phone.NewPhoneRow()
+                Me.rowPhone.ClientGUID = clientGUID
                 LoadByClientGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -340,9 +340,9 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As PhoneDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneDataAdapter.FillPage
             Me.InitializeMembers()
             ' Obtain a reference to the connection
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.PhoneSet = dataSet
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.PhoneSet = dataSet
                 LoadChildPhone(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -183,16 +183,16 @@ Namespace MPBF.SQL
             ByVal phoneTypeGUID As System.Guid) As Boolean Implements IPhoneTypeDataAdapter.FillByPhoneTypeGUID
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            PhoneTypeSet = dataSet
-
-            rowPhoneType = PhoneTypeSet.PhoneType.NewPhoneTypeRow()
-            ' The row is not yet in the table. It carries the key into ScanByPhoneTypeGUID and is
-            ' added only if a matching row is read.
-            rowPhoneType.PhoneTypeGUID = phoneTypeGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                PhoneTypeSet = dataSet
+
+                rowPhoneType = PhoneTypeSet.PhoneType.NewPhoneTypeRow()
+                ' The row is not yet in the table. It carries the key into ScanByPhoneTypeGUID and is
+                ' added only if a matching row is read.
+                rowPhoneType.PhoneTypeGUID = phoneTypeGUID
+
 
                 LoadByPhoneTypeGUID(0, -1)
                 dataSet.AcceptChanges()
@@ -236,11 +236,11 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As PhoneTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPhoneTypeDataAdapter.FillPage
 
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            PhoneTypeSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                PhoneTypeSet = dataSet
+
 
                 LoadChildPhonetype(startRow, maxRows)
                 dataSet.AcceptChanges()

@@ -144,14 +144,14 @@ Public Class PostcodeDataAdapter
 
 	Public Overridable Overloads Function FillByPostcodeGUID(ByVal dataSet As PostcodeDataSet, ByVal postcodeGUID As System.Guid ) As Boolean Implements IPostcodeDataAdapter.FillByPostcodeGUID
 		InitializeMembers()
-		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PostcodeSet = dataSet
-		' This row is never added to the table; it only carries the key that ScanByPostcodeGUID
-		' reads as its parameter.
-		rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-		rowPostcode.PostcodeGUID = postcodeGUID
-
 		Try
+			connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PostcodeSet = dataSet
+			' This row is never added to the table; it only carries the key that ScanByPostcodeGUID
+			' reads as its parameter.
+			rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+			rowPostcode.PostcodeGUID = postcodeGUID
+
 			LoadByPostcodeGUID(0, - 1)
 			dataSet.AcceptChanges()
 		Finally
@@ -172,12 +172,12 @@ Public Class PostcodeDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function FillByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 ) As Integer Implements IPostcodeDataAdapter.FillByStateID
 		InitializeMembers()
-		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PostcodeSet = dataSet
-		rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-		rowPostcode.StateID = stateID
-
 		Try
+			connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PostcodeSet = dataSet
+			rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+			rowPostcode.StateID = stateID
+
 			LoadByStateID(0, - 1)
 			dataSet.AcceptChanges()
 		Finally
@@ -188,12 +188,12 @@ Public Class PostcodeDataAdapter
 
 	Public Overridable Overloads Function FillPageByStateID(ByVal dataSet As PostcodeDataSet, ByVal stateID As System.Int32 , ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPageByStateID
 		InitializeMembers()
-		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PostcodeSet = dataSet
-		rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
-		rowPostcode.StateID = stateID
-
 		Try
+			connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PostcodeSet = dataSet
+			rowPostcode = PostcodeSet.Postcode.NewPostcodeRow()
+			rowPostcode.StateID = stateID
+
 			LoadByStateID(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally
@@ -256,10 +256,10 @@ Public Class PostcodeDataAdapter
 
 	Public Overridable Overloads Function FillPage(ByVal dataSet As PostcodeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPostcodeDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		PostcodeSet = dataSet
-
 		Try
+			connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			PostcodeSet = dataSet
+
 			LoadChildPostcode(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -133,16 +133,16 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByPractitionerTypeID(ByVal dataSet As PractitionerTypesDataSet, ByVal practitionerTypeID As Integer) As Boolean Implements IPractitionerTypesDataAdapter.FillByPractitionerTypeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            PractitionerTypesSet = dataSet
-
-            ' This detached row only carries the key for the query parameter. The scan overwrites
-            ' it with the loaded values and then adds it to the table.
-            rowPractitionerTypes = PractitionerTypesSet.PractitionerTypes.NewPractitionerTypesRow()
-
-            rowPractitionerTypes.PractitionerTypeID = practitionerTypeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                PractitionerTypesSet = dataSet
+
+                ' This detached row only carries the key for the query parameter. The scan overwrites
+                ' it with the loaded values and then adds it to the table.
+                rowPractitionerTypes = PractitionerTypesSet.PractitionerTypes.NewPractitionerTypesRow()
+
+                rowPractitionerTypes.PractitionerTypeID = practitionerTypeID
+
                 LoadByPractitionerTypeID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -187,11 +187,11 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            PractitionerTypesSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                PractitionerTypesSet = dataSet
+
 
                 LoadChildPractitionertypes(startRow, maxRows)
 

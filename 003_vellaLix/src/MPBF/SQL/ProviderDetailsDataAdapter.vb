@@ -139,21 +139,21 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillByProviderDetailsGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal providerDetailsGUID As Guid) As Boolean Implements IProviderDetailsDataAdapter.FillByProviderDetailsGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.ProviderDetailsGUID = providerDetailsGUID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.ProviderDetailsGUID = providerDetailsGUID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByProviderDetailsGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -172,23 +172,23 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32) As Integer Implements IProviderDetailsDataAdapter.FillByUserID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            ' This detached row only carries the filter value into ScanByUserID. The first row
-            ' read from the database overwrites it, and it is then added to the table as that row.
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.UserID = userID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                ' This detached row only carries the filter value into ScanByUserID. The first row
+                ' read from the database overwrites it, and it is then added to the table as that row.
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.UserID = userID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByUserID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -204,21 +204,21 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPageByUserID(ByVal dataSet As ProviderDetailsDataSet, ByVal userID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByUserID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.UserID = userID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.UserID = userID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByUserID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -267,21 +267,21 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32) As Integer Implements IProviderDetailsDataAdapter.FillByLocationID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.LocationID = locationID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.LocationID = locationID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByLocationID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -293,21 +293,21 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPageByLocationID(ByVal dataSet As ProviderDetailsDataSet, ByVal locationID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByLocationID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.LocationID = locationID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.LocationID = locationID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByLocationID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -352,21 +352,21 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid) As Integer Implements IProviderDetailsDataAdapter.FillByHealthFundGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.HealthFundGUID = healthFundGUID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.HealthFundGUID = healthFundGUID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByHealthFundGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -378,21 +378,21 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPageByHealthFundGUID(ByVal dataSet As ProviderDetailsDataSet, ByVal healthFundGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPageByHealthFundGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
-            rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
-
-
-            'BEGIN ASSIGN 'FILTER_EXPRESSION'
-
-            'SPECIFIED VALUE
-            rowProviderDetails.HealthFundGUID = healthFundGUID
-            'END ASSIGN 'FILTER_EXPRESSION'
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
+                rowProviderDetails = ProviderDetailsSet.ProviderDetails.NewProviderDetailsRow
+
+
+                'BEGIN ASSIGN 'FILTER_EXPRESSION'
+
+                'SPECIFIED VALUE
+                rowProviderDetails.HealthFundGUID = healthFundGUID
+                'END ASSIGN 'FILTER_EXPRESSION'
+
+
                 LoadByHealthFundGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -458,11 +458,11 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As ProviderDetailsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IProviderDetailsDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            'END ASSIGN 'DEFAULT_CONNECTION'
-
-            ProviderDetailsSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                'END ASSIGN 'DEFAULT_CONNECTION'
+
+                ProviderDetailsSet = dataSet
                 LoadChildProviderdetails(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -158,17 +158,17 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillByReferralGUID(ByVal dataSet As ReferralDataSet, ByVal referralGUID As Guid) As Boolean Implements IReferralDataAdapter.FillByReferralGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            ' This detached row carries the key to ScanByReferralGUID, which reads the query
-            ' parameter from rowReferral. The first fetched record overwrites this same row, which
-            ' is then added to the table. If nothing is found, it stays detached.
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ReferralGUID = referralGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                ' This detached row carries the key to ScanByReferralGUID, which reads the query
+                ' parameter from rowReferral. The first fetched record overwrites this same row, which
+                ' is then added to the table. If nothing is found, it stays detached.
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ReferralGUID = referralGUID
+
                 LoadByReferralGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -190,16 +190,16 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferralReasonGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            ' The filter value travels on rowReferral into ScanByReferralReasonGUID. It must be
-            ' set before the Load call, or the query runs with the wrong value.
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ReferralReasonGUID = referralReasonGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                ' The filter value travels on rowReferral into ScanByReferralReasonGUID. It must be
+                ' set before the Load call, or the query runs with the wrong value.
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ReferralReasonGUID = referralReasonGUID
+
                 LoadByReferralReasonGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -216,14 +216,14 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPageByReferralReasonGUID(ByVal dataSet As ReferralDataSet, ByVal referralReasonGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferralReasonGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ReferralReasonGUID = referralReasonGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ReferralReasonGUID = referralReasonGUID
+
                 LoadByReferralReasonGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -277,14 +277,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid) As Integer Implements IReferralDataAdapter.FillByReferrerGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ReferrerGUID = referrerGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ReferrerGUID = referrerGUID
+
                 LoadByReferrerGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -297,14 +297,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPageByReferrerGUID(ByVal dataSet As ReferralDataSet, ByVal referrerGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByReferrerGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ReferrerGUID = referrerGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ReferrerGUID = referrerGUID
+
                 LoadByReferrerGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -352,14 +352,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid) As Integer Implements IReferralDataAdapter.FillByClientGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ClientGUID = clientGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ClientGUID = clientGUID
+
                 LoadByClientGUID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -372,14 +372,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPageByClientGUID(ByVal dataSet As ReferralDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByClientGUID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.ClientGUID = clientGUID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.ClientGUID = clientGUID
+
                 LoadByClientGUID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -427,14 +427,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer) As Integer Implements IReferralDataAdapter.FillByInsuranceTypeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.InsuranceTypeID = insuranceTypeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.InsuranceTypeID = insuranceTypeID
+
                 LoadByInsuranceTypeID(0, -1)
 
                 dataSet.AcceptChanges()
@@ -447,14 +447,14 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPageByInsuranceTypeID(ByVal dataSet As ReferralDataSet, ByVal insuranceTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPageByInsuranceTypeID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
-
-            rowReferral = ReferralSet.Referral.NewReferralRow
-            rowReferral.InsuranceTypeID = insuranceTypeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
+
+                rowReferral = ReferralSet.Referral.NewReferralRow
+                rowReferral.InsuranceTypeID = insuranceTypeID
+
                 LoadByInsuranceTypeID(startRow, maxRows)
 
                 dataSet.AcceptChanges()
@@ -532,10 +532,10 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As ReferralDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.ReferralSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.ReferralSet = dataSet
                 LoadChildReferral(startRow, maxRows)
 
                 dataSet.AcceptChanges()

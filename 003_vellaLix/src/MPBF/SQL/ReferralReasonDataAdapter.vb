@@ -125,15 +125,15 @@ Public Class ReferralReasonDataAdapter
 
     Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean Implements IReferralReasonDataAdapter.FillByReferralReasonGUID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ReferralReasonSet = dataSet
-        ' This detached row only carries the key into the query parameter. It is filled by
-        ' ScanLoadReferralreason and then added to the table.
-        rowReferralReason = ReferralReasonSet.ReferralReason.NewReferralReasonRow
-
-        rowReferralReason.ReferralReasonGUID = referralReasonGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ReferralReasonSet = dataSet
+            ' This detached row only carries the key into the query parameter. It is filled by
+            ' ScanLoadReferralreason and then added to the table.
+            rowReferralReason = ReferralReasonSet.ReferralReason.NewReferralReasonRow
+
+            rowReferralReason.ReferralReasonGUID = referralReasonGUID
+
             LoadByReferralReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -163,9 +163,9 @@ Public Class ReferralReasonDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralReasonDataAdapter.FillPage
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ReferralReasonSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ReferralReasonSet = dataSet
             LoadChildReferralreason(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -192,14 +192,14 @@ Namespace MPBF.SQL
             InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            ' NewReferrersRow creates a detached row that only carries the key to
-            ' ScanByReferrerGUID. It is never added to the table.
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferrerGUID = referrerGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                ' NewReferrersRow creates a detached row that only carries the key to
+                ' ScanByReferrerGUID. It is never added to the table.
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferrerGUID = referrerGUID
                 LoadByReferrerGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -224,12 +224,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferralSourceGUID = referralSourceGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferralSourceGUID = referralSourceGUID
                 LoadByReferralSourceGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -249,12 +249,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferralSourceGUID = referralSourceGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferralSourceGUID = referralSourceGUID
                 LoadByReferralSourceGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -305,12 +305,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferrerTitleGUID = referrerTitleGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferrerTitleGUID = referrerTitleGUID
                 LoadByReferrerTitleGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -328,12 +328,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferrerTitleGUID = referrerTitleGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferrerTitleGUID = referrerTitleGUID
                 LoadByReferrerTitleGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -383,12 +383,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
                 LoadByReferrerPostcodeGUID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -406,12 +406,12 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
-            rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
-            rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
+                rowReferrers = ReferrersSet.Referrers.NewReferrersRow()
+                rowReferrers.ReferrerPostcodeGUID = referrerPostcodeGUID
                 LoadByReferrerPostcodeGUID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -474,10 +474,10 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Create connections etc.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            ReferrersSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                ReferrersSet = dataSet
                 LoadChildReferrers(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -149,13 +149,13 @@ Public Class ServeFrequencyDataAdapter
 	''' <remarks>GXGEN - @Link(Fill the data set with any record with the criteria)</remarks>
 	Public Overridable Function FillByServeFrequencyID(ByVal dataSet As ServeFrequencyDataSet, ByVal serveFrequencyID As Integer) As Boolean Implements IServeFrequencyDataAdapter.FillByServeFrequencyID
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		ServeFrequencySet = dataSet
-		' This new row first carries the key for the WHERE parameter. If the record is found, the
-		' same row object is filled from the database and added to the table.
-		rowServeFrequency = ServeFrequencySet.ServeFrequency.NewServeFrequencyRow
-		rowServeFrequency.ServeFrequencyID = serveFrequencyID
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			ServeFrequencySet = dataSet
+			' This new row first carries the key for the WHERE parameter. If the record is found, the
+			' same row object is filled from the database and added to the table.
+			rowServeFrequency = ServeFrequencySet.ServeFrequency.NewServeFrequencyRow
+			rowServeFrequency.ServeFrequencyID = serveFrequencyID
 			LoadByServeFrequencyID(0, -1)
 			dataSet.AcceptChanges()
 		Finally
@@ -175,6 +175,9 @@ Public Class ServeFrequencyDataAdapter
 	''' </summary>
 	Public Overridable Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Fill, IServeFrequencyDataAdapter.Fill
 		' A data set of another type is filled through a new ServeFrequencyDataSet and merged.
+		If dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
+		End If
 		ServeFrequencySet = TryCast(dataSet, ServeFrequencyDataSet)
 		If Not ServeFrequencySet Is Nothing Then
 			Return Fill(ServeFrequencySet)
@@ -191,9 +194,9 @@ Public Class ServeFrequencyDataAdapter
 	''' </summary>
 	Public Overridable Function FillPage(ByVal dataSet As ServeFrequencyDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeFrequencyDataAdapter.FillPage
 		InitializeMembers()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		ServeFrequencySet = dataSet
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			ServeFrequencySet = dataSet
 			Me.LoadChildServefrequency(startRow, maxRows)
 			dataSet.AcceptChanges()
 		Finally

@@ -150,12 +150,12 @@ Namespace MPBF.SQL
         Public Overridable Function FillByServeSizeID(ByVal dataSet As ServeSizeDataSet, ByVal serveSizeID As Integer) As Boolean Implements IServeSizeDataAdapter.FillByServeSizeID
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ServeSizeSet = dataSet
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
-            rowServeSize.ServeSizeID = serveSizeID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ServeSizeSet = dataSet
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
+                rowServeSize.ServeSizeID = serveSizeID
+
                 LoadByServeSizeID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -175,12 +175,12 @@ Namespace MPBF.SQL
         Public Overridable Function FillByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String) As Integer Implements IServeSizeDataAdapter.FillByFoodID
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ServeSizeSet = dataSet
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
-            rowServeSize.FoodID = foodID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ServeSizeSet = dataSet
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
+                rowServeSize.FoodID = foodID
+
                 LoadByFoodID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -195,12 +195,12 @@ Namespace MPBF.SQL
         Public Overridable Function FillPageByFoodID(ByVal dataSet As ServeSizeDataSet, ByVal foodID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPageByFoodID
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ServeSizeSet = dataSet
-            rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
-            rowServeSize.FoodID = foodID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ServeSizeSet = dataSet
+                rowServeSize = ServeSizeSet.ServeSize.NewServeSizeRow
+                rowServeSize.FoodID = foodID
+
                 LoadByFoodID(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -264,10 +264,10 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As ServeSizeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IServeSizeDataAdapter.FillPage
             InitializeMembers()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ServeSizeSet = dataSet
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ServeSizeSet = dataSet
+
                 LoadChildServesize(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -441,15 +441,15 @@ Namespace MPBF.SQL
 		Public Overridable Function FillBySnippetGUID(ByVal dataSet As SnippetsDataSet, ByVal snippetGUID As Guid) As Boolean Implements ISnippetsDataAdapter.FillBySnippetGUID
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			SnippetsSet = dataSet
-			rowSnippets = SnippetsSet.Snippets.NewSnippetsRow
-
-			' This detached row carries the key for the query. ScanLoadSnippets then overwrites it
-			' with the loaded values, and it is added to the table.
-			rowSnippets.SnippetGUID = snippetGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				SnippetsSet = dataSet
+				rowSnippets = SnippetsSet.Snippets.NewSnippetsRow
+
+				' This detached row carries the key for the query. ScanLoadSnippets then overwrites it
+				' with the loaded values, and it is added to the table.
+				rowSnippets.SnippetGUID = snippetGUID
+
 				LoadBySnippetGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -482,10 +482,10 @@ Namespace MPBF.SQL
 
 			InitializeMembers()
 
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			SnippetsSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				SnippetsSet = dataSet
+
 				LoadChildSnippets(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

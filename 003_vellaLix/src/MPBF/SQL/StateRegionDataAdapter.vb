@@ -133,16 +133,16 @@ Namespace MPBF.SQL
 		Public Overridable Function FillByStateID(ByVal dataSet As StateRegionDataSet, ByVal stateID As Integer) As _
 			Boolean Implements IStateRegionDataAdapter.FillByStateID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			
-			StateRegionSet = dataSet
-
-			' The row is only a carrier for the key parameter and is never added to the table.
-			' Rows are added by the scan.
-			rowStateRegion = StateRegionSet.StateRegion.NewStateRegionRow()
-			rowStateRegion.StateID = stateID
-			
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			
+				StateRegionSet = dataSet
+
+				' The row is only a carrier for the key parameter and is never added to the table.
+				' Rows are added by the scan.
+				rowStateRegion = StateRegionSet.StateRegion.NewStateRegionRow()
+				rowStateRegion.StateID = stateID
+			
 				LoadByStateID(0, -1)
 				dataSet.AcceptChanges()
 			Finally
@@ -179,10 +179,10 @@ Namespace MPBF.SQL
 		Public Overridable Function FillPage(ByVal dataSet As StateRegionDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As _
 			Integer Implements IStateRegionDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			StateRegionSet = dataSet
 			Try
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				StateRegionSet = dataSet
 				LoadChildStateregion(startRow, maxRows)
 				dataSet.AcceptChanges()
 			Finally

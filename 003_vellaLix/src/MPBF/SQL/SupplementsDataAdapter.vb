@@ -126,16 +126,16 @@ Namespace MPBF.SQL
       ' Every public entry point builds a new DataStore here and disposes it in Cleanup. Each call
       ' therefore works with its own store.
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-			Me.SupplementsSet = dataSet
-			
-			' The new row carries only the key into ScanBySupplementGUID. It is filled from the
-			' database and added to the table only if a match is found; otherwise the dataset is
-			' left unchanged and False is returned.
-			Me.rowSupplements = Me.SupplementsSet.Supplements.NewSupplementsRow()
-			Me.rowSupplements.SupplementGUID = supplementGUID
-			
 			Try																  
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+				Me.SupplementsSet = dataSet
+			
+				' The new row carries only the key into ScanBySupplementGUID. It is filled from the
+				' database and added to the table only if a match is found; otherwise the dataset is
+				' left unchanged and False is returned.
+				Me.rowSupplements = Me.SupplementsSet.Supplements.NewSupplementsRow()
+				Me.rowSupplements.SupplementGUID = supplementGUID
+			
 				LoadBySupplementGUID(0, -1)
 				dataSet.AcceptChanges()
 			Finally 
@@ -188,9 +188,9 @@ Namespace MPBF.SQL
     
     Public Overridable Function FillPage(ByVal dataSet As SupplementsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISupplementsDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      SupplementsSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        SupplementsSet = dataSet
         LoadChildSupplements(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

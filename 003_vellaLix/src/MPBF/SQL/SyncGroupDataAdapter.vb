@@ -178,14 +178,14 @@ Public Class SyncGroupDataAdapter
 
     Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean Implements ISyncGroupDataAdapter.FillBySyncGroupID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        SyncGroupSet = dataSet
-
-        ' This row is never added to the table. It only carries the key that ScanBySyncGroupID
-        ' reads for its parameter.
-        rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow
-        rowSyncGroup.SyncGroupID = syncGroupID
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            SyncGroupSet = dataSet
+
+            ' This row is never added to the table. It only carries the key that ScanBySyncGroupID
+            ' reads for its parameter.
+            rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow
+            rowSyncGroup.SyncGroupID = syncGroupID
             LoadBySyncGroupID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -220,10 +220,10 @@ Public Class SyncGroupDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncGroupDataAdapter.FillPage
         InitializeMembers()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        SyncGroupSet = dataSet
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            SyncGroupSet = dataSet
+
             LoadChildSyncgroup(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally

@@ -164,13 +164,13 @@ Namespace MPBF.SQL
         ''' <returns><c>True</c> if the requested row was found, <c>False</c> otherwise.</returns>
         Public Overridable Function FillBySyncTableID(ByVal dataSet As SyncTableDataSet, ByVal syncTableID As Integer) As Boolean Implements ISyncTableDataAdapter.FillBySyncTableID
             Me.InitializeMembers()
-            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncTableSet = dataSet
-            ' This detached row only carries the key into ScanBySyncTableID; it is never added to
-            ' the table.
-            rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
-            rowSyncTable.SyncTableID = syncTableID
             Try
+                connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncTableSet = dataSet
+                ' This detached row only carries the key into ScanBySyncTableID; it is never added to
+                ' the table.
+                rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
+                rowSyncTable.SyncTableID = syncTableID
                 LoadBySyncTableID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -192,11 +192,11 @@ Namespace MPBF.SQL
         ''' <returns>Invariably zero. </returns>
         Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer) As Integer Implements ISyncTableDataAdapter.FillBySyncGroupID
             Me.InitializeMembers()
-            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncTableSet = dataSet
-            rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
-            rowSyncTable.SyncGroupID = syncGroupID
             Try
+                connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncTableSet = dataSet
+                rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
+                rowSyncTable.SyncGroupID = syncGroupID
                 ' A maxRows of -1 means no limit.
                 LoadBySyncGroupID(0, -1)
                 dataSet.AcceptChanges()
@@ -217,11 +217,11 @@ Namespace MPBF.SQL
         ''' <returns>Invariably zero. </returns>
         Public Overridable Function FillPageBySyncGroupID(ByVal dataSet As SyncTableDataSet, ByVal syncGroupID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPageBySyncGroupID
             Me.InitializeMembers()
-            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncTableSet = dataSet
-            rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
-            rowSyncTable.SyncGroupID = syncGroupID
             Try
+                connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncTableSet = dataSet
+                rowSyncTable = SyncTableSet.SyncTable.NewSyncTableRow
+                rowSyncTable.SyncGroupID = syncGroupID
                 ' For startRow 0 the query uses TOP maxRows; otherwise it pages with ROW_NUMBER.
                 ' For example, startRow 20 with maxRows 10 returns the 21st to 30th matching rows
                 ' ordered by SyncTableID. A negative maxRows returns every matching row whatever
@@ -295,9 +295,9 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As SyncTableDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncTableDataAdapter.FillPage
             Me.InitializeMembers()
-            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncTableSet = dataSet
             Try
+                connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncTableSet = dataSet
                 LoadChildSynctable(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally

@@ -195,13 +195,13 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillByTemplateID(ByVal dataSet As TemplatesDataSet, ByVal templateID As Integer) As Boolean Implements ITemplatesDataAdapter.FillByTemplateID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      TemplatesSet = dataSet
-      ' This row carries the TemplateID parameter and then receives the record found.
-      rowTemplates = TemplatesSet.Templates.NewTemplatesRow
-      rowTemplates.TemplateID = templateID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        TemplatesSet = dataSet
+        ' This row carries the TemplateID parameter and then receives the record found.
+        rowTemplates = TemplatesSet.Templates.NewTemplatesRow
+        rowTemplates.TemplateID = templateID
         LoadByTemplateID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -220,14 +220,14 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer) As Integer Implements ITemplatesDataAdapter.FillByContactTypeID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      TemplatesSet = dataSet
-      ' This fresh row only carries the ContactTypeID parameter. The first matching record is
-      ' copied into it and added.
-      rowTemplates = TemplatesSet.Templates.NewTemplatesRow
-      rowTemplates.ContactTypeID = contactTypeID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        TemplatesSet = dataSet
+        ' This fresh row only carries the ContactTypeID parameter. The first matching record is
+        ' copied into it and added.
+        rowTemplates = TemplatesSet.Templates.NewTemplatesRow
+        rowTemplates.ContactTypeID = contactTypeID
         LoadByContactTypeID(0, -1)
         dataSet.AcceptChanges()
       Finally
@@ -240,12 +240,12 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillPageByContactTypeID(ByVal dataSet As TemplatesDataSet, ByVal contactTypeID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPageByContactTypeID
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-      TemplatesSet = dataSet
-      rowTemplates = TemplatesSet.Templates.NewTemplatesRow
-      rowTemplates.ContactTypeID = contactTypeID
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+        TemplatesSet = dataSet
+        rowTemplates = TemplatesSet.Templates.NewTemplatesRow
+        rowTemplates.ContactTypeID = contactTypeID
         LoadByContactTypeID(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally
@@ -315,9 +315,9 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITemplatesDataAdapter.FillPage
       InitializeMembers()
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      TemplatesSet = dataSet
       Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        TemplatesSet = dataSet
         LoadChildTemplates(startRow, maxRows)
         dataSet.AcceptChanges()
       Finally

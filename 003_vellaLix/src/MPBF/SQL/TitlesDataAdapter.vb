@@ -208,14 +208,14 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillByTitleGUID(ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Boolean Implements ITitlesDataAdapter.FillByTitleGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
-			TitlesSet = dataSet
-			' This row is not added to the table. It only carries the key that ScanByTitleGUID
-			' binds as the query parameter.
-			rowTitles = TitlesSet.Titles.NewTitlesRow
-			rowTitles.TitleGUID = titleGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
+				TitlesSet = dataSet
+				' This row is not added to the table. It only carries the key that ScanByTitleGUID
+				' binds as the query parameter.
+				rowTitles = TitlesSet.Titles.NewTitlesRow
+				rowTitles.TitleGUID = titleGUID
+
 				LoadByTitleGUID (0, -1)
 				dataSet.AcceptChanges
 
@@ -256,10 +256,10 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillPage (ByVal dataSet As TitlesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITitlesDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
-			TitlesSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
+				TitlesSet = dataSet
+
 				LoadChildTitles (startRow, maxRows)
 				dataSet.AcceptChanges()
 

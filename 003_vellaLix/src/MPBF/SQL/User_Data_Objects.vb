@@ -473,19 +473,19 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean) As Integer Implements IdpUserListDataAdapter.Fill
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(Transaction)
-            dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
-
-            ' Set the fill data parameters
-            SetFillParameters(enabledUsersOnly)
-            ' The query reads this field, not the stored parameter, so the argument given here
-            ' always decides the filter.
-            Me.AV8Enabled = enabledUsersOnly
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
-
-            ' Cleanup releases the data store here even when executePrivate throws.
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Transaction)
+                dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
+
+                ' Set the fill data parameters
+                SetFillParameters(enabledUsersOnly)
+                ' The query reads this field, not the stored parameter, so the argument given here
+                ' always decides the filter.
+                Me.AV8Enabled = enabledUsersOnly
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
+
+                ' Cleanup releases the data store here even when executePrivate throws.
                 ' No paging so default values are used to place API call
                 executePrivate(0, -1)
 
@@ -499,16 +499,16 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPage(ByVal dataSet As dpUserListDataSet, ByVal enabledUsersOnly As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserListDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(Transaction)
-            dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
-
-            ' Set the fill data parameters
-            SetFillParameters(enabledUsersOnly)
-            Me.AV8Enabled = enabledUsersOnly
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Transaction)
+                dpUserListSet = DirectCast(dataSet, dpUserListDataSet)
+
+                ' Set the fill data parameters
+                SetFillParameters(enabledUsersOnly)
+                Me.AV8Enabled = enabledUsersOnly
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
+
                 executePrivate(startRow, maxRows)
 
             Finally

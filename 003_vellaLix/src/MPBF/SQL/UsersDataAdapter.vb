@@ -327,17 +327,17 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
-        ' This detached row only carries the key into the scan. ScanLoadUsers then overwrites it
-        ' with the first row read, and it is added to the table as that row.
-        rowUsers = UsersSet.Users.NewUsersRow()
-
-        ' ScanByUserID reads the key back from this row, not from the parameter.
-        rowUsers.UserID = userID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
+            ' This detached row only carries the key into the scan. ScanLoadUsers then overwrites it
+            ' with the first row read, and it is added to the table as that row.
+            rowUsers = UsersSet.Users.NewUsersRow()
+
+            ' ScanByUserID reads the key back from this row, not from the parameter.
+            rowUsers.UserID = userID
+
 
             LoadByUserID(0, -1)
             dataSet.AcceptChanges()
@@ -373,15 +373,15 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
-        ' As in FillByUserID, the new row carries the search value and becomes the first row
-        ' loaded. Its other columns are overwritten by ScanLoadUsers.
-        rowUsers = UsersSet.Users.NewUsersRow()
-        rowUsers.UserTitleGUID = userTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
+            ' As in FillByUserID, the new row carries the search value and becomes the first row
+            ' loaded. Its other columns are overwritten by ScanLoadUsers.
+            rowUsers = UsersSet.Users.NewUsersRow()
+            rowUsers.UserTitleGUID = userTitleGUID
+
 
             LoadByUserTitleGUID(0, -1)
             dataSet.AcceptChanges()
@@ -414,13 +414,13 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
-        rowUsers = UsersSet.Users.NewUsersRow()
-        rowUsers.UserTitleGUID = userTitleGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
+            rowUsers = UsersSet.Users.NewUsersRow()
+            rowUsers.UserTitleGUID = userTitleGUID
+
 
             ' startRow is zero-based. With startRow 20 and maxRows 10, rows 21 to 30 in UserID
             ' order are returned.
@@ -511,13 +511,13 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
-        rowUsers = UsersSet.Users.NewUsersRow()
-        rowUsers.AccessLevelID = accessLevelID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
+            rowUsers = UsersSet.Users.NewUsersRow()
+            rowUsers.AccessLevelID = accessLevelID
+
 
             LoadByAccessLevelID(0, -1)
             dataSet.AcceptChanges()
@@ -550,13 +550,13 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
-        rowUsers = UsersSet.Users.NewUsersRow()
-        rowUsers.AccessLevelID = accessLevelID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
+            rowUsers = UsersSet.Users.NewUsersRow()
+            rowUsers.AccessLevelID = accessLevelID
+
 
             LoadByAccessLevelID(startRow, maxRows)
             dataSet.AcceptChanges()
@@ -666,10 +666,10 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
         'get database transaction
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        'assign data set
-        UsersSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            'assign data set
+            UsersSet = dataSet
 
             LoadChildUsers(startRow, maxRows)
             dataSet.AcceptChanges()
@@ -1701,6 +1701,7 @@ Public Class UsersDataAdapter
 
         End If
         rdrDependantUsers.Close()
+        Throw (New Deklarit.InvalidDeleteException(resourceManager.GetString("refinterror")))
 
     End Sub
 

@@ -42,6 +42,27 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J59: the referrer merges from the client's current referral: one with no referrer merges no earlier referral's.
+    <Fact>
+    Public Sub Merge_ACurrentReferralWithNoReferrerMergesNoOtherReferrer()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeAReferralWithNoReferrer)
+        Assert.Equal("Referred by .", result(0))
+    End Sub
+
+    Private Shared Sub MergeAReferralWithNoReferrer()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate("Referred by (Referrer Full Name).")
+        Dim client As Guid = AddClient(False), referrer As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', 0)", referrer.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [Referral] ([ReferralGUID], [ClientGUID], [ReferrerGUID], [IsCurrentReferral]) VALUES (?, ?, ?, 0)", Guid.NewGuid().ToString(), client.ToString(), referrer.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [Referral] ([ReferralGUID], [ClientGUID], [IsCurrentReferral]) VALUES (?, ?, 1)", Guid.NewGuid().ToString(), client.ToString())
+        End Using
+        editor.ClientGUID = client
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
+    End Sub
+
     ' J59: a merged date carries no time of day: the short date on a fresh machine, the Default Date Format once
     ' Options has one.
     <Fact>

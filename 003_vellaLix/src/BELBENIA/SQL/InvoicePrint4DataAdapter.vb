@@ -177,14 +177,14 @@ Public Class InvoicePrint4DataAdapter
     ''' The parameters for the SQL statement are managed by the Reader.</remarks>
     Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer) As Integer Implements IInvoicePrint4DataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-        Me.InvoicePrint4Set = dataSet
-        Me.SetFillParameters(locationID, userID)
-        AV8Locatio = locationID
-        AV9UserID = userID
-        orderString = GetOrderString(Me.[Order], True)
-        reverseOrderString = GetOrderString(Me.[Order], False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+            Me.InvoicePrint4Set = dataSet
+            Me.SetFillParameters(locationID, userID)
+            AV8Locatio = locationID
+            AV9UserID = userID
+            orderString = GetOrderString(Me.[Order], True)
+            reverseOrderString = GetOrderString(Me.[Order], False)
             Me.executePrivate(0, -1)
         Finally
             Me.Cleanup()
@@ -202,14 +202,14 @@ Public Class InvoicePrint4DataAdapter
     ''' <returns>Number of rows processed (the value is always 0 since the total number of records is unknown. </returns>
     Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
-        Me.InvoicePrint4Set = dataSet
-        Me.SetFillParameters(locationID, userID)
-        AV8Locatio = locationID
-        AV9UserID = userID
-        orderString = GetOrderString(Me.[Order], True)
-        reverseOrderString = GetOrderString(Me.[Order], False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+            Me.InvoicePrint4Set = dataSet
+            Me.SetFillParameters(locationID, userID)
+            AV8Locatio = locationID
+            AV9UserID = userID
+            orderString = GetOrderString(Me.[Order], True)
+            reverseOrderString = GetOrderString(Me.[Order], False)
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()

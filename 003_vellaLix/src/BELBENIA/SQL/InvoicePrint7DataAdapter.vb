@@ -201,15 +201,15 @@ Namespace MPBF.SQL
         Public Overridable Function Fill(dataSet As InvoicePrint7DataSet, _
           ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.Fill
             Me.Initialize()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.InvoicePrint7Set = dataSet
-            SetFillParameters(gLThirdPartyBillableGUID)
-            Me.AV8GLThird = gLThirdPartyBillableGUID
-            ' Order strings are rebuilt on each call, so a change to Order takes effect on the
-            ' next fill.
-            Me.orderString = Me.GetOrderString(Me.Order, True)
-            Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.InvoicePrint7Set = dataSet
+                SetFillParameters(gLThirdPartyBillableGUID)
+                Me.AV8GLThird = gLThirdPartyBillableGUID
+                ' Order strings are rebuilt on each call, so a change to Order takes effect on the
+                ' next fill.
+                Me.orderString = Me.GetOrderString(Me.Order, True)
+                Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
                 ' A maxRows of -1 means no row limit, from the first row.
                 Me.executePrivate(0, -1)
             Finally
@@ -224,13 +224,13 @@ Namespace MPBF.SQL
             ByVal gLThirdPartyBillableGUID As System.Guid, startRow As Integer, _
             maxRows As Integer) As Integer Implements IInvoicePrint7DataAdapter.FillPage
             Me.Initialize()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.InvoicePrint7Set = dataSet
-            SetFillParameters(gLThirdPartyBillableGUID)
-            Me.AV8GLThird = gLThirdPartyBillableGUID
-            Me.orderString = Me.GetOrderString(Me.Order, True)
-            Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.InvoicePrint7Set = dataSet
+                SetFillParameters(gLThirdPartyBillableGUID)
+                Me.AV8GLThird = gLThirdPartyBillableGUID
+                Me.orderString = Me.GetOrderString(Me.Order, True)
+                Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

@@ -191,6 +191,7 @@ Public Class dpAppointmentClientsDataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid) As Integer Implements IdpAppointmentClientsDataAdapter.Fill
 		Initialize()
+		Try
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		dpAppointmentClientsSet = dataSet
         Me.SetFillParameters(appointmentGUID)
@@ -198,7 +199,6 @@ Public Class dpAppointmentClientsDataAdapter
 		AV8Appoint = appointmentGUID
 		orderString = GetOrderString(Me.Order, True)
 		reverseOrderString = GetOrderString(Me.Order, False)
-		Try
             ' A maxRows of -1 selects all rows, and the read loop never reaches that count.
             executePrivate(0, -1)
 		Finally
@@ -210,13 +210,13 @@ Public Class dpAppointmentClientsDataAdapter
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentClientsDataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentClientsDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpAppointmentClientsSet = dataSet
-        Me.SetFillParameters(appointmentGUID)
-        AV8Appoint = appointmentGUID
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpAppointmentClientsSet = dataSet
+            Me.SetFillParameters(appointmentGUID)
+            AV8Appoint = appointmentGUID
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -276,14 +276,14 @@ Public Class dpDefaultEmailMessageDataAdapter
   Public Overridable Function Fill(ByVal dataSet As TemplatesDataSet) As Integer Implements IdpDefaultEmailMessageDataAdapter.Fill
     Initialize()
 
-    Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpDefaultEmailMessageSet = dataSet
-    Me.rowTemplates = Me.dpDefaultEmailMessageSet.Templates.NewTemplatesRow
-
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
-
     Try
+      Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpDefaultEmailMessageSet = dataSet
+      Me.rowTemplates = Me.dpDefaultEmailMessageSet.Templates.NewTemplatesRow
+
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+
       ' startRow 0 with maxRows -1 loads every matching row.
       executePrivate(0, -1)
     Finally
@@ -302,14 +302,14 @@ Public Class dpDefaultEmailMessageDataAdapter
   Public Overridable Function FillPage(ByVal dataSet As TemplatesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDefaultEmailMessageDataAdapter.FillPage
     Initialize()
 
-    Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpDefaultEmailMessageSet = dataSet
-    Me.rowTemplates = Me.dpDefaultEmailMessageSet.Templates.NewTemplatesRow
-
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
-
     Try
+      Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpDefaultEmailMessageSet = dataSet
+      Me.rowTemplates = Me.dpDefaultEmailMessageSet.Templates.NewTemplatesRow
+
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+
       executePrivate(startRow, maxRows)
     Finally
       Cleanup()

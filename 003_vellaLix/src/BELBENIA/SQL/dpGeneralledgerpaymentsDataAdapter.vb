@@ -201,14 +201,14 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 		Initialize()
 		' This must run after Initialize, which may first take the transaction from the thread
 		' data slot.
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpGeneralLedgerPaymentsSet = dataSet
-		SetFillParameters(invoiceGUID)
-		' This must be assigned after Initialize, which resets AV8Invoice to Guid.Empty.
-		AV8Invoice = invoiceGUID
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpGeneralLedgerPaymentsSet = dataSet
+			SetFillParameters(invoiceGUID)
+			' This must be assigned after Initialize, which resets AV8Invoice to Guid.Empty.
+			AV8Invoice = invoiceGUID
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
 			executePrivate(0, -1)
 		Finally
 			Cleanup()
@@ -221,13 +221,13 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 	''' </summary>
 	Overloads Overridable Function FillPage(ByVal dataSet As GeneralLedgerPaymentDataSet, ByVal invoiceGUID As [Guid], ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGeneralLedgerPaymentsDataAdapter.FillPage
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpGeneralLedgerPaymentsSet = dataSet
-		SetFillParameters(invoiceGUID)
-		AV8Invoice = invoiceGUID
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpGeneralLedgerPaymentsSet = dataSet
+			SetFillParameters(invoiceGUID)
+			AV8Invoice = invoiceGUID
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

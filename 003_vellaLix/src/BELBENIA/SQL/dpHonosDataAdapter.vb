@@ -205,23 +205,23 @@ Namespace MPBF.SQL
 Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGUID as System.Guid) As Integer Implements IdpHonosDataAdapter.Fill
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
 		
 
-			 dpHonosSet = dataset
+				 dpHonosSet = dataset
 
-			 SetFillParameters(ClientGUID)
-			 ' Set after Initialize, which resets it to Guid.Empty. executePrivate binds this
-			 ' value to @ClientGUID.
-			 AV8ClientG = ClientGUID
+				 SetFillParameters(ClientGUID)
+				 ' Set after Initialize, which resets it to Guid.Empty. executePrivate binds this
+				 ' value to @ClientGUID.
+				 AV8ClientG = ClientGUID
 
-			' Recomputed on each call so that changes made to Order after construction take
-			' effect.
-			orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
+				' Recomputed on each call so that changes made to Order after construction take
+				' effect.
+				orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
 
-		Try
 			executePrivate(0, -1)
 
 
@@ -241,20 +241,20 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 	
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-	
-	
-			dpHonosSet = dataset
-
-			SetFillParameters(ClientGUID)
-
-			AV8ClientG = ClientGUID
-
-			 orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+	
+	
+				dpHonosSet = dataset
+
+				SetFillParameters(ClientGUID)
+
+				AV8ClientG = ClientGUID
+
+				 orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
+
 			executePrivate(startRow, maxRows)
 
 		Finally

@@ -241,13 +241,13 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.InvoicePaymentPrintLocationSet = dataSet
-        SetFillParameters(locationID)
-        Me.AV8Locatio = locationID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.InvoicePaymentPrintLocationSet = dataSet
+            SetFillParameters(locationID)
+            Me.AV8Locatio = locationID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' With maxRows of -1 the row limit never applies, because the counter starts at 0 and
             ' only increases. The return value is always 0, not a row count.
             executePrivate(0, -1)
@@ -261,13 +261,13 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As InvoicePaymentPrintLocationDataSet, ByVal locationID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.InvoicePaymentPrintLocationSet = dataSet
-        SetFillParameters(locationID)
-        Me.AV8Locatio = locationID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.InvoicePaymentPrintLocationSet = dataSet
+            SetFillParameters(locationID)
+            Me.AV8Locatio = locationID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -276,7 +276,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     End Function
 
     ''' <summary>
-    ''' Only the LocationID condition is applied here. Filter and Order play no part in the count.
+    ''' Filter and the LocationID condition are applied here. Order plays no part in the count.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal locationID As Int32) As Int32 Implements IInvoicePaymentPrintLocationDataAdapter.GetRecordCount
         Dim recCount As Int32
@@ -292,7 +292,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
 
     Private Function GetInternalRecordCount(ByVal locationID As Int32) As Int32
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim where As String = " WHERE T1.[LocationID] = @LocationID"
+		Dim where As String = " WHERE " & Me.filterString & "  T1.[LocationID] = @LocationID"
 		scmdbuf = "SELECT COUNT(*) FROM (([Locations] T1 LEFT JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) LEFT JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID])" + where + "  "
 		cmLocationsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		If cmLocationsSelect1.IDbCommand.Parameters.Count = 0 Then

@@ -459,17 +459,17 @@ Partial Public Class InvoicePrint1DataAdapter
 		' Initialize must run before the connection is taken because it resolves the transaction
 		' passed to GetReadWriteConnection.
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		Me.InvoicePrint1Set = dataSet
-		Me.SetFillParameters(clientGUID)
-		
-		Me.AV8ClientG = clientGUID
-		' The order strings are rebuilt here so that changes made to Order since construction take
-		' effect.
-		Me.orderString = GetOrderString(Order, True)
-		Me.reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			Me.InvoicePrint1Set = dataSet
+			Me.SetFillParameters(clientGUID)
+		
+			Me.AV8ClientG = clientGUID
+			' The order strings are rebuilt here so that changes made to Order since construction take
+			' effect.
+			Me.orderString = GetOrderString(Order, True)
+			Me.reverseOrderString = GetOrderString(Order, False)
 			' A startRow of 0 skips nothing. A maxRows of -1 never equals the row counter, so
 			' every matching row is loaded.
 			Me.executePrivate(0, -1)
@@ -486,15 +486,15 @@ Partial Public Class InvoicePrint1DataAdapter
 											ByVal startRow As Integer, _
 											ByVal maxRows As Integer) As Integer Implements IInvoicePrint1DataAdapter.FillPage
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		
-		Me.InvoicePrint1Set = dataSet
-		Me.SetFillParameters(clientGUID)
-		
-		Me.AV8ClientG = clientGUID
-		Me.orderString = GetOrderString(Order, True)
-		Me.reverseOrderString = GetOrderString(Order, False)
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		
+			Me.InvoicePrint1Set = dataSet
+			Me.SetFillParameters(clientGUID)
+		
+			Me.AV8ClientG = clientGUID
+			Me.orderString = GetOrderString(Order, True)
+			Me.reverseOrderString = GetOrderString(Order, False)
 			Me.executePrivate(startRow, maxRows)
 		Finally
 			Me.Cleanup()
@@ -516,10 +516,10 @@ Partial Public Class InvoicePrint1DataAdapter
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		Dim parameterList As String = ""
 		' The client is bound as a parameter, not written into the SQL text.
-		parameterList = " WHERE (T1.[ClientGUID] = @ClientGUID) "
+		parameterList = " WHERE " & filterString & "  (T1.[ClientGUID] = @ClientGUID) "
 		
-		' The joins mirror executePrivate's query, so the count matches the rows an unfiltered
-		' Fill returns for the same client.
+		' The joins and Filter mirror executePrivate's query, so the count matches the rows Fill
+		' returns for the same client.
 		Me.scmdbuf = "SELECT COUNT(*) FROM ((((([Referral] T1 LEFT JOIN [ReferralReason] T2 ON T2.[ReferralReasonGUID] = T1.[ReferralReasonGUID]) LEFT JOIN [Referrers] T3 ON T3.[ReferrerGUID] = T1.[ReferrerGUID]) LEFT JOIN [Titles] T4 ON T4.[TitleGUID] = T3.[ReferrerTitleGUID]) LEFT JOIN [Postcode] T5 ON T5.[PostcodeGUID] = T3.[ReferrerPostcodeGUID]) LEFT JOIN [StateRegion] T6 ON T6.[StateID] = T5.[StateID])" & parameterList & "  " 
 		Me.cmReferralSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		' A command that already carries its parameter is reused as is; the parameter is added

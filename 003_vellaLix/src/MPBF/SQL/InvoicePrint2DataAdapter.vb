@@ -163,20 +163,20 @@ Public Class InvoicePrint2DataAdapter
 
         ' Initialize must run before this line, because it may supply daCurrentTransaction from
         ' the thread slot.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        InvoicePrint2Set = dataSet
-        SetFillParameters(userID)
-
-        AV8UserID = userID
-
-        ' The order strings are rebuilt here so changes to Order made after construction take
-        ' effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-        ' Finally disposes the store even when the query throws.
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            InvoicePrint2Set = dataSet
+            SetFillParameters(userID)
+
+            AV8UserID = userID
+
+            ' The order strings are rebuilt here so changes to Order made after construction take
+            ' effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+            ' Finally disposes the store even when the query throws.
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -188,17 +188,17 @@ Public Class InvoicePrint2DataAdapter
     Public Overridable Function FillPage(ByVal dataSet As InvoicePrint2DataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint2DataAdapter.FillPage
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        InvoicePrint2Set = dataSet
-        SetFillParameters(userID)
-
-        AV8UserID = userID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            InvoicePrint2Set = dataSet
+            SetFillParameters(userID)
+
+            AV8UserID = userID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -208,7 +208,7 @@ Public Class InvoicePrint2DataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts Users rows with this UserID. Filter and Order are not applied. Initialize is not
+    ''' Counts Users rows with this UserID. Filter is applied; Order is not. Initialize is not
     ''' called, so only a Transaction already set is used.
     ''' </summary>
     Public Overridable Function GetRecordCount(ByVal userID As Integer) As Integer Implements IInvoicePrint2DataAdapter.GetRecordCount
@@ -223,7 +223,7 @@ Public Class InvoicePrint2DataAdapter
     Private Function GetInternalRecordCount(ByVal userID As Integer) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        Dim whereString As String = " WHERE [UserID] = @UserID"
+        Dim whereString As String = " WHERE " & filterString & "  [UserID] = @UserID"
         scmdbuf = "SELECT COUNT(*) FROM [Users]" & whereString & "  "
 
         cmUsersSelect1 = connDefault.GetNewCommand(scmdbuf, False)

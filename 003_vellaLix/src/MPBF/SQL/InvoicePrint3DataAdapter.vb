@@ -151,18 +151,18 @@ Public Class InvoicePrint3DataAdapter
     Overridable Function Fill(ByVal dataSet As InvoicePrint3DataSet, ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.Fill
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint3Set = dataSet
-        SetFillParameters(clientGUID)
-        ' executePrivate binds this field, not the fill parameter.
-        AV8ClientG = clientGUID
-
-        ' Ordering of the resultset
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint3Set = dataSet
+            SetFillParameters(clientGUID)
+            ' executePrivate binds this field, not the fill parameter.
+            AV8ClientG = clientGUID
+
+            ' Ordering of the resultset
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             ' maxRows -1 never equals the row counter, so every row is read.
             executePrivate(0, -1)
         Finally
@@ -184,19 +184,19 @@ Public Class InvoicePrint3DataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-
-        Me.InvoicePrint3Set = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        'Ordering
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+
+            Me.InvoicePrint3Set = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            'Ordering
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -206,7 +206,7 @@ Public Class InvoicePrint3DataAdapter
     End Function
 
     ''' <summary>
-    ''' Counts the client's rows over the same joins, but without the Filter condition.
+    ''' Counts the client's rows over the same joins and Filter condition.
     ''' </summary>
     Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IInvoicePrint3DataAdapter.GetRecordCount
         Try
@@ -223,7 +223,7 @@ Public Class InvoicePrint3DataAdapter
 
         ' This local hides the field of the same name, so the field keeps its earlier value.
         Dim m_WhereString As String
-        m_WhereString = " WHERE T1.[ClientGUID] = @ClientGUID"
+        m_WhereString = " WHERE " & filterString & "  T1.[ClientGUID] = @ClientGUID"
         scmdbuf = "SELECT COUNT(*) " & _
             "FROM ((([Address] T1 " & _
             "INNER JOIN [AddressType] T2 ON T2.[AddressTypeGUID] = T1.[AddressTypeGUID]) " & _

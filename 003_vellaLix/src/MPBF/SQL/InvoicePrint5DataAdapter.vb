@@ -167,16 +167,16 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function Fill(ByVal dataSet As InvoicePrint5DataSet, ByVal referralGUID As Guid) As Integer Implements IInvoicePrint5DataAdapter.Fill
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicePrint5Set = dataSet
-            SetFillParameters(referralGUID)
-            AV8Referra = referralGUID
-
-            ' Read the ordering attributes
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicePrint5Set = dataSet
+                SetFillParameters(referralGUID)
+                AV8Referra = referralGUID
+
+                ' Read the ordering attributes
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(0, -1)
             Finally
                 Cleanup()
@@ -191,16 +191,16 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As InvoicePrint5DataSet, ByVal referralGUID As Guid, _
                                                   ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint5DataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            InvoicePrint5Set = dataSet
-            SetFillParameters(referralGUID)
-            AV8Referra = referralGUID
-
-            ' Read the ordering attributes
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                InvoicePrint5Set = dataSet
+                SetFillParameters(referralGUID)
+                AV8Referra = referralGUID
+
+                ' Read the ordering attributes
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

@@ -200,15 +200,15 @@ Namespace MPBF.SQL
         ) As Integer Implements IInvoicePrint6DataAdapter.Fill
             Initialize()
             ' The connection joins daCurrentTransaction when one is set.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 ' maxRows -1 never equals the row counter, so no page limit applies.
                 executePrivate(0, -1)
@@ -232,15 +232,15 @@ Namespace MPBF.SQL
                 ByVal maxRows As Integer _
         ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 executePrivate(startRow, maxRows)
 
@@ -254,8 +254,7 @@ Namespace MPBF.SQL
 
          
         ''' <summary>
-        ''' Counts only by ClientGUID: Filter is not applied here, so the count can differ from what
-        ''' Fill returns when a filter is set.
+        ''' Counts by ClientGUID and Filter, as Fill does.
         ''' </summary>
         Public Overridable Function GetRecordCount( _
                 ByVal gLReferencedClientGUID As System.Guid _
@@ -274,7 +273,7 @@ Namespace MPBF.SQL
         ) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim m_WhereString_1 As String = " WHERE [ClientGUID] = @GLReferencedClientGUID"
+            Dim m_WhereString_1 As String = " WHERE " & filterString & "  [ClientGUID] = @GLReferencedClientGUID"
             scmdbuf = "SELECT COUNT(*) FROM [Client]" & _
                         m_WhereString_1 & "  "
 

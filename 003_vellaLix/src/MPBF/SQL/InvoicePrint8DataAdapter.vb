@@ -201,22 +201,22 @@ Namespace MPBF.SQL
         Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid) As Integer Implements IInvoicePrint8DataAdapter.Fill
             Initialize()
             ' Initialize must run first, because it picks the transaction passed here.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' add reference to transaction
-
-            InvoicePrint8Set = dataSet
-
-            SetFillParameters(appointmentGUID)
-
-            ' set range on key attributes
-            AV8Appoint = appointmentGUID
-            ' The order strings are rebuilt per call, so changes to Order after construction take
-            ' effect.
-            orderString = GetOrderString(Order, True)
-            'memo last orderstring in order to be able to generate request for reverse order stream 
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ' add reference to transaction
+
+                InvoicePrint8Set = dataSet
+
+                SetFillParameters(appointmentGUID)
+
+                ' set range on key attributes
+                AV8Appoint = appointmentGUID
+                ' The order strings are rebuilt per call, so changes to Order after construction take
+                ' effect.
+                orderString = GetOrderString(Order, True)
+                'memo last orderstring in order to be able to generate request for reverse order stream 
+                reverseOrderString = GetOrderString(Order, False)
+
                 ' startRow 0 with maxRows -1 loads every matching row.
                 executePrivate(0, -1)
             Finally
@@ -231,19 +231,19 @@ Namespace MPBF.SQL
         ' Fills a page of a DataSet from a database
         Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint8DataSet, ByVal appointmentGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint8DataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' add reference to transaction
-
-            InvoicePrint8Set = dataSet
-
-            SetFillParameters(appointmentGUID)
-            ' set range on key attributes
-            AV8Appoint = appointmentGUID
-            orderString = GetOrderString(Order, True)
-            'memo last orderstring in order to be able to generate request for reverse order stream 
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                ' add reference to transaction
+
+                InvoicePrint8Set = dataSet
+
+                SetFillParameters(appointmentGUID)
+                ' set range on key attributes
+                AV8Appoint = appointmentGUID
+                orderString = GetOrderString(Order, True)
+                'memo last orderstring in order to be able to generate request for reverse order stream 
+                reverseOrderString = GetOrderString(Order, False)
+
                 ' startRow is zero-based and maxRows caps the rows loaded. A negative maxRows
                 ' means no cap.
                 executePrivate(startRow, maxRows)

@@ -202,23 +202,23 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid) As Integer Implements IInvoicePrint9DataAdapter.Fill
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint9Set = dataSet
-
-            'set the variables for the Fill statement
-
-            'variables for data adapter
-
-            SetFillParameters(clientGUID)
-
-            ' Stored Variables
-            AV8ClientG = clientGUID
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
-            'execute the select statement
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint9Set = dataSet
+
+                'set the variables for the Fill statement
+
+                'variables for data adapter
+
+                SetFillParameters(clientGUID)
+
+                ' Stored Variables
+                AV8ClientG = clientGUID
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
+                'execute the select statement
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -231,20 +231,20 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint9DataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint9DataAdapter.FillPage
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint9Set = dataSet
-
-            ' Set local members
-            SetFillParameters(clientGUID)
-
-            ' Stored Variables
-            AV8ClientG = clientGUID
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
-            ' Execute the Select Statement
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint9Set = dataSet
+
+                ' Set local members
+                SetFillParameters(clientGUID)
+
+                ' Stored Variables
+                AV8ClientG = clientGUID
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
+                ' Execute the Select Statement
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()
@@ -265,7 +265,7 @@ Namespace MPBF.SQL
 
         Private Function GetInternalRecordCount(ByVal clientGUID As Guid) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Dim m_WhereString As String = " WHERE T1.[ClientGUID] = @ClientGUID"
+            Dim m_WhereString As String = " WHERE " & filterString & " " & " T1.[ClientGUID] = @ClientGUID"
             scmdbuf = "SELECT COUNT(*) FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) INNER JOIN [AddressType] T4 ON T4.[AddressTypeGUID] = T1.[AddressTypeGUID])" _
                 & m_WhereString & "  "
 

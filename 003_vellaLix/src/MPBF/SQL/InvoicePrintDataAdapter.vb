@@ -297,22 +297,22 @@ Public Class InvoicePrintDataAdapter
         ' from the thread slot, and the connection is obtained with that transaction.
         Initialize()
 
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
-        Me.InvoicePrintSet = dataSet
-
-        Me.SetFillParameters(gLGUID)
-        ' This must come after Initialize, which resets AV8GLGUID to Guid.Empty. The select binds
-        ' AV8GLGUID, not the parameter array.
-        Me.AV8GLGUID = gLGUID
-
-        ' Both order strings are rebuilt on every fill so that an Order set after construction
-        ' takes effect. Order must not be Nothing here, since GetOrderString reads its Count.
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
-
-        ' Cleanup in Finally disposes the data store even when reading throws. On the normal path
-        ' executePrivate has already called Cleanup once.
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.InvoicePrintSet = dataSet
+
+            Me.SetFillParameters(gLGUID)
+            ' This must come after Initialize, which resets AV8GLGUID to Guid.Empty. The select binds
+            ' AV8GLGUID, not the parameter array.
+            Me.AV8GLGUID = gLGUID
+
+            ' Both order strings are rebuilt on every fill so that an Order set after construction
+            ' takes effect. Order must not be Nothing here, since GetOrderString reads its Count.
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
+
+            ' Cleanup in Finally disposes the data store even when reading throws. On the normal path
+            ' executePrivate has already called Cleanup once.
             ' Fill the DataSet table
             Me.executePrivate(0, -1)
         Finally
@@ -333,16 +333,16 @@ Public Class InvoicePrintDataAdapter
             ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrintDataAdapter.FillPage
 
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
-        Me.InvoicePrintSet = dataSet
-
-        Me.SetFillParameters(gLGUID)
-        Me.AV8GLGUID = gLGUID
-
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.InvoicePrintSet = dataSet
+
+            Me.SetFillParameters(gLGUID)
+            Me.AV8GLGUID = gLGUID
+
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
+
             ' Fill the DataSet table
             Me.executePrivate(startRow, maxRows)
         Finally
@@ -387,9 +387,8 @@ Public Class InvoicePrintDataAdapter
     Private Function GetInternalRecordCount(ByVal gLGUID As System.Guid) As Integer
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
 
-        ' The count applies only the GLGUID condition, not Filter or paging. With Filter set it
-        ' can therefore exceed the number of rows a fill returns.
-        Dim whereString As String = " WHERE T1.[GLGUID] = @GLGUID"
+        ' The count applies Filter and the GLGUID condition, as a fill does, but not paging.
+        Dim whereString As String = " WHERE " & filterString & "  T1.[GLGUID] = @GLGUID"
         Me.scmdbuf = "SELECT COUNT(*) FROM (((([InvoicesItems] T1 INNER JOIN [GeneralLedger] T2 ON T2.[GLGUID] = T1.[GLGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T2.[ClientGUID]) LEFT JOIN [Appointments] T4 ON T4.[AppointmentGUID] = T1.[InvoiceItemAppointmentGUID]) INNER JOIN [Items] T5 ON T5.[ItemGUID] = T1.[ItemGUID])" + whereString + "  "
 
         Me.cmInvoicesItemsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)

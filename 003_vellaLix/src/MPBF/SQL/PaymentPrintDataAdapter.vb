@@ -223,18 +223,18 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrintDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        PaymentPrintSet = dataSet
-        SetFillParameters(gLGUID)
-        AV8GLGUID = gLGUID
-
-        ' The order strings are rebuilt on every fill, so a change to Order after construction
-        ' takes effect here.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            PaymentPrintSet = dataSet
+            SetFillParameters(gLGUID)
+            AV8GLGUID = gLGUID
+
+            ' The order strings are rebuilt on every fill, so a change to Order after construction
+            ' takes effect here.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate()
         Finally
             Cleanup()
@@ -245,16 +245,16 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As PaymentPrintDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrintDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        PaymentPrintSet = dataSet
-        SetFillParameters(gLGUID)
-        AV8GLGUID = gLGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            PaymentPrintSet = dataSet
+            SetFillParameters(gLGUID)
+            AV8GLGUID = gLGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -275,10 +275,10 @@ Implements System.Data.IDataAdapter, IPaymentPrintDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        Dim WhereString As String = " WHERE T1.[GLGUID] = @GLGUID"
+        Dim WhereString As String = " WHERE " & filterString & " " & " T1.[GLGUID] = @GLGUID"
 
-        ' This count uses the same joins as executePrivate but never applies Filter, so it can
-        ' differ from a filtered fill.
+        ' This count uses the same joins and Filter as executePrivate, so it matches a filtered
+        ' fill.
         scmdbuf = "SELECT COUNT(*) FROM ((([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentTypeGUID] = T1.[GLPaymentTypeGUID])" & WhereString & "  "
 
         cmGeneralLedgerSelect1 = connDefault.GetNewCommand(scmdbuf, False)

@@ -300,23 +300,23 @@ Namespace MPBF.SQL
     Public Overridable Function Fill(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.Fill
 
       Initialize()
-      Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-      ' Set the PaymentPrint_PayOnlySet variable
-      Me.PaymentPrint_PayOnlySet = dataSet
-
-      ' We need to regenerate the parameters in case we change the action query
-      Me.SetFillParameters(gLGUID)
-
-      ' Setting key variable values for main select 
-      Me.AV8GLGUID = gLGUID
-
-      ' Initialize strings needed for ordering data
-      orderString = GetOrderString(Me.Order, True)
-      reverseOrderString = GetOrderString(Me.Order, False)
-
-      ' Finally makes the data store get disposed even if the query throws.
       Try
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+        ' Set the PaymentPrint_PayOnlySet variable
+        Me.PaymentPrint_PayOnlySet = dataSet
+
+        ' We need to regenerate the parameters in case we change the action query
+        Me.SetFillParameters(gLGUID)
+
+        ' Setting key variable values for main select 
+        Me.AV8GLGUID = gLGUID
+
+        ' Initialize strings needed for ordering data
+        orderString = GetOrderString(Me.Order, True)
+        reverseOrderString = GetOrderString(Me.Order, False)
+
+        ' Finally makes the data store get disposed even if the query throws.
         'Execute the fill method for the datareader scenario
         executePrivate(0, -1)
       Finally
@@ -329,22 +329,22 @@ Namespace MPBF.SQL
     Public Overridable Function FillPage(ByVal dataSet As PaymentPrint_PayOnlyDataSet, ByVal gLGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IPaymentPrint_PayOnlyDataAdapter.FillPage
 
       Initialize()
-      Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-      ' Set the PaymentPrint_PayOnlySet variable
-      Me.PaymentPrint_PayOnlySet = dataSet
-
-      ' We need to regenerate the parameters in case we change the action query
-      Me.SetFillParameters(gLGUID)
-
-      ' Setting key variable values for main select 
-      Me.AV8GLGUID = gLGUID
-
-      ' Initialize strings needed for ordering data
-      orderString = GetOrderString(Me.Order, True)
-      reverseOrderString = GetOrderString(Me.Order, False)
-
       Try
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+        ' Set the PaymentPrint_PayOnlySet variable
+        Me.PaymentPrint_PayOnlySet = dataSet
+
+        ' We need to regenerate the parameters in case we change the action query
+        Me.SetFillParameters(gLGUID)
+
+        ' Setting key variable values for main select 
+        Me.AV8GLGUID = gLGUID
+
+        ' Initialize strings needed for ordering data
+        orderString = GetOrderString(Me.Order, True)
+        reverseOrderString = GetOrderString(Me.Order, False)
+
         'Execute the fill method for the datareader
         executePrivate(startRow, maxRows)
       Finally
@@ -378,7 +378,7 @@ Namespace MPBF.SQL
       Dim L_WhereString As String
 
       ' The "?" placeholder binds by position, so the parameter added below must stay at index 0.
-      L_WhereString = " WHERE T1.[GLGUID] = @GLGUID"
+      L_WhereString = " WHERE " + filterString + "  T1.[GLGUID] = @GLGUID"
       Me.scmdbuf = "SELECT COUNT(*) FROM ((([GeneralLedger] T1 INNER JOIN [Client]" & _
         " T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID" & _
         "] = T1.[GLEntryCreatedBy]) LEFT JOIN [PaymentTypes] T4 ON T4.[PaymentType" & _

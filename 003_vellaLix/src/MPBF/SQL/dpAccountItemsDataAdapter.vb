@@ -191,15 +191,15 @@ Namespace MPBF.SQL
 
             Me.Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.dpAccountItemsSet = dataSet
-            Me.rowItems = Me.dpAccountItemsSet.Items.NewItemsRow
-
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.dpAccountItemsSet = dataSet
+                Me.rowItems = Me.dpAccountItemsSet.Items.NewItemsRow
+
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
+
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -213,15 +213,15 @@ Namespace MPBF.SQL
 
             Me.Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            Me.dpAccountItemsSet = dataSet
-            Me.rowItems = Me.dpAccountItemsSet.Items.NewItemsRow
-
-            orderString = GetOrderString(Me.Order, True)
-            reverseOrderString = GetOrderString(Me.Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                Me.dpAccountItemsSet = dataSet
+                Me.rowItems = Me.dpAccountItemsSet.Items.NewItemsRow
+
+                orderString = GetOrderString(Me.Order, True)
+                reverseOrderString = GetOrderString(Me.Order, False)
+
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

@@ -328,18 +328,18 @@ Namespace MPBF.SQL
 			' Resets the per-row buffers and picks up a thread-slot transaction, so this must run
 			' before the connection is taken.
 			Initialize()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			Me.dpAppointmentRemindersAllSet = dataSet
-
-			SetFillParameters(appointmentDate)
-			' The query compares AppointmentDate for equality and binds this value, not the raw
-			' argument.
-			AV8Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
-			orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				Me.dpAppointmentRemindersAllSet = dataSet
+
+				SetFillParameters(appointmentDate)
+				' The query compares AppointmentDate for equality and binds this value, not the raw
+				' argument.
+				AV8Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+				orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
+
 				' Retrieve all rows.
 				executePrivate(0, -1)
 			Finally
@@ -352,16 +352,16 @@ Namespace MPBF.SQL
 
 		Public Overridable Function FillPage(ByVal dataSet As AppointmentsDataSet, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentRemindersAllDataAdapter.FillPage
 			Initialize()
-			Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			Me.dpAppointmentRemindersAllSet = dataSet
-
-			SetFillParameters(appointmentDate)
-			AV8Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
-			orderString = GetOrderString(Order, True)
-			reverseOrderString = GetOrderString(Order, False)
-
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				Me.dpAppointmentRemindersAllSet = dataSet
+
+				SetFillParameters(appointmentDate)
+				AV8Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+				orderString = GetOrderString(Order, True)
+				reverseOrderString = GetOrderString(Order, False)
+
 				' startRow rows are skipped first, then at most maxRows rows are loaded. A maxRows
 				' of 0 loads nothing, and a negative value loads everything after startRow.
 				executePrivate(startRow, maxRows)
@@ -385,8 +385,8 @@ Namespace MPBF.SQL
 		Private Function GetInternalRecordCount(ByVal appointmentDate As DateTime) As Integer
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-			' No Filter text is added here.
-			Dim where As String = " WHERE " + "T1.[AppointmentDate] = @AppointmentDate"
+			' The Filter text is added as in the row query.
+			Dim where As String = " WHERE " + filterString + "T1.[AppointmentDate] = @AppointmentDate"
 
 			' Uses the same joins as the row query. The INNER JOIN on Client means appointments
 			' with no matching client row are not counted.

@@ -284,6 +284,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
     Initialize()
     
     ' Gets the programmatic transaction if exists, or if none, creates a connection
+    Try
     connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
 
     ' Sets the DataSet property 
@@ -307,7 +308,6 @@ Public Class dpAppointmentSummaryReportDataAdapter
  
   	' </processing_block_2>
 
-    Try	 
 			' Executes the main SQL Statement
 			executePrivate(0, -1)
     Finally
@@ -332,26 +332,26 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
     Initialize()
     
     ' Gets the programmatic transaction if exists, or if none, creates a connection
-    connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
-
-    ' Sets the DataSet property 
-    dpAppointmentSummaryReportSet = dataSet
-    
-    ' Assigns the fillDataParameters to the input parameters
-		SetFillParameters(startDate, endDate)
-
-  	' Processing Code
-  	' <processing_block_2>
-
-	AV8StartDa = DateTimeUtil.ResetTime(startDate)
-	AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
-    ' </processing_block_2>
-
     Try
+      connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
+
+      ' Sets the DataSet property 
+      dpAppointmentSummaryReportSet = dataSet
+    
+      ' Assigns the fillDataParameters to the input parameters
+  		SetFillParameters(startDate, endDate)
+
+    	' Processing Code
+    	' <processing_block_2>
+
+  	AV8StartDa = DateTimeUtil.ResetTime(startDate)
+  	AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+  		orderString = GetOrderString(Order, True)
+  		reverseOrderString = GetOrderString(Order, False)
+
+      ' </processing_block_2>
+
 
       ' Executes the main SQL statement
       executePrivate(startRow, maxRows)

@@ -245,16 +245,16 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         ' Initialize must come first. It resets the per-row fields and picks up the thread's
         ' transaction before the connection is requested.
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpAppointmentsByPractitionerDateSet = dataSet
-        SetFillParameters(practitionerID, appointmentDate)
-        Me.AV8Practit = practitionerID
-        ' The bound date value goes through DateTimeUtil.ResetTime and is sent as DbType.Date.
-        Me.AV9Appoint = DateTimeUtil.ResetTime(appointmentDate)
-        ' Rebuilt on every fill, so changes made to Order after construction take effect here.
-        Me.orderString = Me.GetOrderString(Me.Order, True)
-        Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpAppointmentsByPractitionerDateSet = dataSet
+            SetFillParameters(practitionerID, appointmentDate)
+            Me.AV8Practit = practitionerID
+            ' The bound date value goes through DateTimeUtil.ResetTime and is sent as DbType.Date.
+            Me.AV9Appoint = DateTimeUtil.ResetTime(appointmentDate)
+            ' Rebuilt on every fill, so changes made to Order after construction take effect here.
+            Me.orderString = Me.GetOrderString(Me.Order, True)
+            Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -264,14 +264,14 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.FillPage
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpAppointmentsByPractitionerDateSet = dataSet
-        SetFillParameters(practitionerID, appointmentDate)
-        Me.AV8Practit = practitionerID
-        Me.AV9Appoint = DateTimeUtil.ResetTime(appointmentDate)
-        Me.orderString = Me.GetOrderString(Me.Order, True)
-        Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpAppointmentsByPractitionerDateSet = dataSet
+            SetFillParameters(practitionerID, appointmentDate)
+            Me.AV8Practit = practitionerID
+            Me.AV9Appoint = DateTimeUtil.ResetTime(appointmentDate)
+            Me.orderString = Me.GetOrderString(Me.Order, True)
+            Me.reverseOrderString = Me.GetOrderString(Me.Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -254,24 +254,24 @@ Public Class dpAppointmentsDataAdapter
         Initialize()
         ' Must follow Initialize, which may take the transaction from the thread slot that this
         ' connection is opened with.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsSet = dataSet
-
-
-        SetFillParameters(startDate, endDate)
-
-
-        ' These are the values bound to @StartDate and @EndDate. They must be set after
-        ' Initialize, which resets both to DateTime.MinValue.
-        AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-        AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-        ' Recomputed on every fill so that changes made to Order after construction are used.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsSet = dataSet
+
+
+            SetFillParameters(startDate, endDate)
+
+
+            ' These are the values bound to @StartDate and @EndDate. They must be set after
+            ' Initialize, which resets both to DateTime.MinValue.
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+            ' Recomputed on every fill so that changes made to Order after construction are used.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -289,21 +289,21 @@ Public Class dpAppointmentsDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsSet = dataSet
-
-
-        SetFillParameters(startDate, endDate)
-
-
-        AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-        AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsSet = dataSet
+
+
+            SetFillParameters(startDate, endDate)
+
+
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -251,18 +251,18 @@ Implements System.Data.IDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As dpAppointmentsNotInvoicedDataSet) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.Fill
 
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        Me.dpAppointmentsNotInvoicedSet = dataSet
-        Me.rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow()
-
-
-
-        Me.orderString = GetOrderString(Me.Order, True)
-
-        Me.reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            Me.dpAppointmentsNotInvoicedSet = dataSet
+            Me.rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow()
+
+
+
+            Me.orderString = GetOrderString(Me.Order, True)
+
+            Me.reverseOrderString = GetOrderString(Me.Order, False)
+
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -277,16 +277,16 @@ Implements System.Data.IDataAdapter
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpAppointmentsNotInvoicedDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpAppointmentsNotInvoicedDataAdapter.FillPage
 
         Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        Me.dpAppointmentsNotInvoicedSet = dataSet
-        Me.rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow()
-
-        Me.orderString = GetOrderString(Me.Order, True)
-
-        Me.reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            Me.dpAppointmentsNotInvoicedSet = dataSet
+            Me.rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow()
+
+            Me.orderString = GetOrderString(Me.Order, True)
+
+            Me.reverseOrderString = GetOrderString(Me.Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

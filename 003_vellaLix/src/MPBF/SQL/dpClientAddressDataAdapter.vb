@@ -209,17 +209,17 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 		' is taken.
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpClientAddressSet = dataSet
-
-		SetFillParameters(clientGUID)
-		AV8ClientG = clientGUID
-
-		' Rebuilt on every fill because Order can be replaced or changed after construction.
-		orderString = GetOrderString(Order, true)
-		reverseOrderString = GetOrderString(Order, false)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpClientAddressSet = dataSet
+
+			SetFillParameters(clientGUID)
+			AV8ClientG = clientGUID
+
+			' Rebuilt on every fill because Order can be replaced or changed after construction.
+			orderString = GetOrderString(Order, true)
+			reverseOrderString = GetOrderString(Order, false)
+
 			' Start at the first row with no row limit.
 			executePrivate(0, -1)
 		Finally
@@ -238,16 +238,16 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpClientAddressSet = dataSet
-
-		SetFillParameters(clientGUID)
-		AV8ClientG = clientGUID
-
-		orderString = GetOrderString(Order, true)
-		reverseOrderString = GetOrderString(Order, false)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpClientAddressSet = dataSet
+
+			SetFillParameters(clientGUID)
+			AV8ClientG = clientGUID
+
+			orderString = GetOrderString(Order, true)
+			reverseOrderString = GetOrderString(Order, false)
+
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

@@ -244,18 +244,18 @@ Public Class dpClientAddressExportDataAdapter
     Public Overridable Function Fill(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid) As Integer Implements IdpClientAddressExportDataAdapter.Fill
         ' Initialize clears the filter fields, so they are assigned after it runs.
         Me.Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpClientAddressExportSet = dataSet
-        ' executePrivate reads fillDataParameters(1), so the array must exist before it runs.
-        SetFillParameters(clientEntryTypeID, addressTypeGUID)
-        AV8ClientE = clientEntryTypeID
-        AV9Address = addressTypeGUID
-
-        ' Recomputed on every fill, so changes made to Order after construction take effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpClientAddressExportSet = dataSet
+            ' executePrivate reads fillDataParameters(1), so the array must exist before it runs.
+            SetFillParameters(clientEntryTypeID, addressTypeGUID)
+            AV8ClientE = clientEntryTypeID
+            AV9Address = addressTypeGUID
+
+            ' Recomputed on every fill, so changes made to Order after construction take effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             Me.executePrivate(0, -1)
         Finally
             Me.Cleanup()
@@ -266,16 +266,16 @@ Public Class dpClientAddressExportDataAdapter
     <CLSCompliantAttribute(False)> _
     Public Overridable Function FillPage(ByVal dataSet As dpClientAddressExportDataSet, ByVal clientEntryTypeID As Integer, ByVal addressTypeGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAddressExportDataAdapter.FillPage
         Me.Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpClientAddressExportSet = dataSet
-        SetFillParameters(clientEntryTypeID, addressTypeGUID)
-        AV8ClientE = clientEntryTypeID
-        AV9Address = addressTypeGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpClientAddressExportSet = dataSet
+            SetFillParameters(clientEntryTypeID, addressTypeGUID)
+            AV8ClientE = clientEntryTypeID
+            AV9Address = addressTypeGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()

@@ -227,19 +227,19 @@ Public Class dpClientAppointmentsDataAdapter
 
     ' Initialize must run first, because it may pick up the transaction from the thread slot that
     ' this connection joins.
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpClientAppointmentsSet = dataSet
-    SetFillParameters(clientGUID)
-
-    'Simple where conditions
-        AV8ClientG = ClientGUID
-
-        ' The order strings are recomputed on each call, so changes to Order take effect on the
-        ' next fill.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpClientAppointmentsSet = dataSet
+      SetFillParameters(clientGUID)
+
+      'Simple where conditions
+          AV8ClientG = ClientGUID
+
+          ' The order strings are recomputed on each call, so changes to Order take effect on the
+          ' next fill.
+          orderString = GetOrderString(Order, True)
+          reverseOrderString = GetOrderString(Order, False)
       executePrivate(0,-1)
 
     Finally
@@ -258,15 +258,15 @@ Public Class dpClientAppointmentsDataAdapter
 
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    dpClientAppointmentsSet = dataSet
-    SetFillParameters(clientGUID)
-
-     AV8ClientG = ClientGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      dpClientAppointmentsSet = dataSet
+      SetFillParameters(clientGUID)
+
+       AV8ClientG = ClientGUID
+
+          orderString = GetOrderString(Order, True)
+          reverseOrderString = GetOrderString(Order, False)
       executePrivate(startRow,maxRows)
 
     Finally

@@ -219,17 +219,17 @@ Public Class dpClientBirthdaysDataAdapter
     ''' </summary>
     Overridable Function Fill(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpClientBirthdaysSet = dataSet
-        SetFillParameters(startMonth, startDay, endMonth, endDay)
-        Me.AV8StartMo = startMonth
-        Me.AV9StartDa = startDay
-        Me.AV10EndMon = endMonth
-        Me.AV11EndDay = endDay
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-        
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpClientBirthdaysSet = dataSet
+            SetFillParameters(startMonth, startDay, endMonth, endDay)
+            Me.AV8StartMo = startMonth
+            Me.AV9StartDa = startDay
+            Me.AV10EndMon = endMonth
+            Me.AV11EndDay = endDay
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+        
             Me.executePrivate(0, -1)
             
         Finally
@@ -245,17 +245,17 @@ Public Class dpClientBirthdaysDataAdapter
     ''' </summary>
     Overridable Function FillPage(ByVal dataSet As dpClientBirthdaysDataSet, ByVal startMonth As Integer, ByVal startDay As Integer, ByVal endMonth As Integer, ByVal endDay As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientBirthdaysDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpClientBirthdaysSet = dataSet
-        SetFillParameters(startMonth, startDay, endMonth, endDay)
-        Me.AV8StartMo = startMonth
-        Me.AV9StartDa = startDay
-        Me.AV10EndMon = endMonth
-        Me.AV11EndDay = endDay
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-        
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpClientBirthdaysSet = dataSet
+            SetFillParameters(startMonth, startDay, endMonth, endDay)
+            Me.AV8StartMo = startMonth
+            Me.AV9StartDa = startDay
+            Me.AV10EndMon = endMonth
+            Me.AV11EndDay = endDay
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+        
             Me.executePrivate(startRow, maxRows)
         Finally
             Cleanup()

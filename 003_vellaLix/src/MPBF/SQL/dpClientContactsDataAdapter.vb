@@ -181,16 +181,16 @@ Public Class dpClientContactsDataAdapter
     Me.Initialize()
 
     'Init the DataStore object
-    Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpClientContactsSet = dataSet
-
-    Me.SetFillParameters(clientGUID)
-    Me.AV8ClientG = clientGUID
-    ' Rebuilt on every fill, so changes made to Order after construction take effect.
-    orderString = Me.GetOrderString(Me.Order, True)
-    reverseOrderString = Me.GetOrderString(Me.Order, False)
-
     Try
+      Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpClientContactsSet = dataSet
+
+      Me.SetFillParameters(clientGUID)
+      Me.AV8ClientG = clientGUID
+      ' Rebuilt on every fill, so changes made to Order after construction take effect.
+      orderString = Me.GetOrderString(Me.Order, True)
+      reverseOrderString = Me.GetOrderString(Me.Order, False)
+
       executePrivate(0, -1)
     Finally
       Me.Cleanup()
@@ -205,15 +205,15 @@ Public Class dpClientContactsDataAdapter
     Me.Initialize()
 
     'Init the DataStore object
-    Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Me.dpClientContactsSet = dataSet
-
-    Me.SetFillParameters(clientGUID)
-    Me.AV8ClientG = clientGUID
-    orderString = Me.GetOrderString(Me.Order, True)
-    reverseOrderString = Me.GetOrderString(Me.Order, False)
-
     Try
+      Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+      Me.dpClientContactsSet = dataSet
+
+      Me.SetFillParameters(clientGUID)
+      Me.AV8ClientG = clientGUID
+      orderString = Me.GetOrderString(Me.Order, True)
+      reverseOrderString = Me.GetOrderString(Me.Order, False)
+
       executePrivate(startRow, maxRows)
     Finally
       Me.Cleanup()
@@ -241,9 +241,8 @@ Public Class dpClientContactsDataAdapter
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
     Dim whereString As String
-    whereString = " WHERE T1.[ClientGUID] = @ClientGUID"
-        ' The count applies only the client condition, not Filter. With a filter set, it can
-        ' exceed the number of rows Fill loads.
+    whereString = " WHERE " & filterString & "  T1.[ClientGUID] = @ClientGUID"
+        ' The count applies Filter and the client condition, as Fill does.
         scmdbuf = "SELECT COUNT(*) FROM ([Contacts] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" _
         & whereString _
         & "  "

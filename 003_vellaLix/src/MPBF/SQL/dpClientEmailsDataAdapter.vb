@@ -193,18 +193,18 @@ Public Class dpClientEmailsDataAdapter
       Initialize()
 
       'open connection
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      ' fill method for basic table, return dataset of rows
-      dpClientEmailsSet = dataSet
+        Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        ' fill method for basic table, return dataset of rows
+        dpClientEmailsSet = dataSet
 
-      ' Initialize the parameter for the SQL Query before execution
-      SetFillParameters(lastApptDate)
-        ' The comparison against each client's latest appointment uses this value, not the raw
-        ' parameter.
-        AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
-      Me.orderString = GetOrderString(Me.Order, True)
-      Me.reverseOrderString = GetOrderString(Me.Order, False)
-        Try 
+        ' Initialize the parameter for the SQL Query before execution
+        SetFillParameters(lastApptDate)
+          ' The comparison against each client's latest appointment uses this value, not the raw
+          ' parameter.
+          AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
+        Me.orderString = GetOrderString(Me.Order, True)
+        Me.reverseOrderString = GetOrderString(Me.Order, False)
         ' Start at row 0 with -1 as maxRows, so all qualifying rows are loaded.
         executePrivate(0, -1)
       Finally
@@ -227,16 +227,16 @@ Public Class dpClientEmailsDataAdapter
       Initialize()
 
       'open connection
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      ' fill method for basic table, return dataset of rows
-      dpClientEmailsSet = dataSet
+        Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ' fill method for basic table, return dataset of rows
+            dpClientEmailsSet = dataSet
 
-      ' Initialize the parameter for the SQL Query before execution
-      SetFillParameters(lastApptDate)
-        AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
-        Me.orderString = GetOrderString(Me.Order, True)
-        Me.reverseOrderString = GetOrderString(Me.Order, False) 
-        Try 
+            ' Initialize the parameter for the SQL Query before execution
+            SetFillParameters(lastApptDate)
+              AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
+              Me.orderString = GetOrderString(Me.Order, True)
+              Me.reverseOrderString = GetOrderString(Me.Order, False) 
             ' startRow is zero-based, and only rows that pass the date test are counted toward it.
             executePrivate(startRow, maxRows)      
       Finally

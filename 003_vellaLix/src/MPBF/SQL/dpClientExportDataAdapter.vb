@@ -174,29 +174,29 @@ Public Class dpClientExportDataAdapter
 		Call Initialize()
 
 		' Create all connection objects
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		' Initialize incoming data container
-		Me.dpClientExportSet = dataSet
-
-		' Use the input parameters to set the fill parameters.
-
-		Call SetFillParameters(clientEntryTypeID, startDate, endDate)
-
-
-		' No server-side procedures so just assign input params
-		' with Userexit parameters if provided
-		AV8ClientE = clientEntryTypeID
-		AV9StartDa = DateTimeUtil.ResetTime(startDate)
-		AV10EndDat = DateTimeUtil.ResetTime(endDate)
-
-		' Set order string and reverse order string
-		orderString = GetOrderString(Order, True)
-		' Recomputed on each call so entries added to Order after construction take effect.
-		reverseOrderString = GetOrderString(Order, False)
-
-		' Call the main subroutine
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			' Initialize incoming data container
+			Me.dpClientExportSet = dataSet
+
+			' Use the input parameters to set the fill parameters.
+
+			Call SetFillParameters(clientEntryTypeID, startDate, endDate)
+
+
+			' No server-side procedures so just assign input params
+			' with Userexit parameters if provided
+			AV8ClientE = clientEntryTypeID
+			AV9StartDa = DateTimeUtil.ResetTime(startDate)
+			AV10EndDat = DateTimeUtil.ResetTime(endDate)
+
+			' Set order string and reverse order string
+			orderString = GetOrderString(Order, True)
+			' Recomputed on each call so entries added to Order after construction take effect.
+			reverseOrderString = GetOrderString(Order, False)
+
+			' Call the main subroutine
 			' 0 and -1 mean start at the first row with no row limit.
 			executePrivate_override(0, -1)
 		Finally
@@ -590,28 +590,28 @@ Public Overridable Overloads Function Fill(ByVal dataSet As dpClientExportDataSe
 	Call Initialize()
 
 	' Create all connection objects
-	connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-	' Initialize incoming data container
-	Me.dpClientExportSet = dataSet
-
-	' Use the input parameters to set the fill parameters.
-
-	Call SetFillParameters(clientEntryTypeID, startDate, endDate)
-
-
-	' No server-side procedures so just assign input params
-	' with Userexit parameters if provided
-	AV8ClientE = clientEntryTypeID
-	AV9StartDa = DateTimeUtil.ResetTime(startDate)
-	AV10EndDat = DateTimeUtil.ResetTime(endDate)
-
-	' Set order string and reverse order string
-	orderString = GetOrderString(Order, True)
-	reverseOrderString = GetOrderString(Order, False)
-
-	' Call the main subroutine
 	Try
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+		' Initialize incoming data container
+		Me.dpClientExportSet = dataSet
+
+		' Use the input parameters to set the fill parameters.
+
+		Call SetFillParameters(clientEntryTypeID, startDate, endDate)
+
+
+		' No server-side procedures so just assign input params
+		' with Userexit parameters if provided
+		AV8ClientE = clientEntryTypeID
+		AV9StartDa = DateTimeUtil.ResetTime(startDate)
+		AV10EndDat = DateTimeUtil.ResetTime(endDate)
+
+		' Set order string and reverse order string
+		orderString = GetOrderString(Order, True)
+		reverseOrderString = GetOrderString(Order, False)
+
+		' Call the main subroutine
 		executePrivate(0, -1)
 	Finally
 		Call Cleanup()
@@ -633,28 +633,28 @@ Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientExportDa
 	Call Initialize()
 
 	' Create all connection objects
-	connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-	' Initialize incoming data container
-	Me.dpClientExportSet = dataSet
-
-	' Use the input parameters to set the fill parameters.
-
-	Call SetFillParameters(clientEntryTypeID, startDate, endDate)
-
-
-	' No server-side procedures so just assign input params
-	' with Userexit parameters if provided
-	AV8ClientE = clientEntryTypeID
-	AV9StartDa = DateTimeUtil.ResetTime(startDate)
-	AV10EndDat = DateTimeUtil.ResetTime(endDate)
-
-	' Set order string and reverse order string
-	orderString = GetOrderString(Order, True)
-	reverseOrderString = GetOrderString(Order, False)
-
-	' Call the main subroutine
 	Try
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+		' Initialize incoming data container
+		Me.dpClientExportSet = dataSet
+
+		' Use the input parameters to set the fill parameters.
+
+		Call SetFillParameters(clientEntryTypeID, startDate, endDate)
+
+
+		' No server-side procedures so just assign input params
+		' with Userexit parameters if provided
+		AV8ClientE = clientEntryTypeID
+		AV9StartDa = DateTimeUtil.ResetTime(startDate)
+		AV10EndDat = DateTimeUtil.ResetTime(endDate)
+
+		' Set order string and reverse order string
+		orderString = GetOrderString(Order, True)
+		reverseOrderString = GetOrderString(Order, False)
+
+		' Call the main subroutine
 		executePrivate(startRow, maxRows)
 	Finally
 		Call Cleanup()

@@ -247,12 +247,12 @@ Public Class dpClientInvoicesDataAdapter
 		End Try
 	End Function
 	''' <summary>
-	''' Counts every ledger row that has a matching client row.
+	''' Counts every ledger row that has a matching client row and passes the Filter.
 	''' </summary>
 	Private Function GetInternalRecordCount(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Int32
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim temporarywherestring As String = ""
+		Dim temporarywherestring As String = "" + filterString + "  "
 
 		'COMMAND STRING
 		scmdbuf = "SELECT COUNT(*) FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + temporarywherestring + "  "
@@ -335,17 +335,17 @@ Public Class dpClientInvoicesDataAdapter
 		Initialize()
 		' Must follow Initialize, because Initialize may take daCurrentTransaction from the
 		' thread's named data slot.
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpClientInvoicesSet = dataSet
-		SetFillParameters(clientGUID, gLTransactionTypeID)
-		AV8ClientG = (clientGUID)
-		AV9GLTrans = (gLTransactionTypeID)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpClientInvoicesSet = dataSet
+			SetFillParameters(clientGUID, gLTransactionTypeID)
+			AV8ClientG = (clientGUID)
+			AV9GLTrans = (gLTransactionTypeID)
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			' A maxRows of -1 never equals rowCounter, so every row is read.
 			executePrivate(0, -1)
 		Finally
@@ -361,17 +361,17 @@ Public Class dpClientInvoicesDataAdapter
 	Public Overridable Function FillPage(ByVal dataSet As dpClientInvoicesDataSet, ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientInvoicesDataAdapter.FillPage
 
 		Initialize()
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpClientInvoicesSet = dataSet
-		SetFillParameters(clientGUID, gLTransactionTypeID)
-		AV8ClientG = (clientGUID)
-		AV9GLTrans = (gLTransactionTypeID)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpClientInvoicesSet = dataSet
+			SetFillParameters(clientGUID, gLTransactionTypeID)
+			AV8ClientG = (clientGUID)
+			AV9GLTrans = (gLTransactionTypeID)
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

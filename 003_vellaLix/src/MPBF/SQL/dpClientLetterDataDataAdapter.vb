@@ -370,15 +370,15 @@ Namespace MPBF.SQL
             Initialize()
             ' The connection is taken with the current transaction, so these reads run inside it
             ' when one is set.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientLetterDataSet = dataSet
-            SetFillParameters(clientGUID)
-            ' AV8ClientG is the value bound to @ClientGUID in every query run by executePrivate.
-            ' Initialize clears it, so it has to be set after that call.
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientLetterDataSet = dataSet
+                SetFillParameters(clientGUID)
+                ' AV8ClientG is the value bound to @ClientGUID in every query run by executePrivate.
+                ' Initialize clears it, so it has to be set after that call.
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 ' Starting at 0 with maxRows -1 selects the all-rows query shape.
                 executePrivate(0, -1)
             Finally
@@ -474,13 +474,13 @@ Namespace MPBF.SQL
 
             ' Same steps as Fill, except that startRow and maxRows choose the paged query shapes.
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientLetterDataSet = dataSet
-            SetFillParameters(clientGUID)
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientLetterDataSet = dataSet
+                SetFillParameters(clientGUID)
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

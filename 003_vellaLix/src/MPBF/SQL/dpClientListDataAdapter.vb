@@ -274,22 +274,22 @@ Namespace MPBF.SQL
             Initialize()
 
             ' Set the default database and create a connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-
-            ' executePrivate adds rows to this set, so it must be assigned before that call.
-            dpClientListSet = dataSet
-            SetFillParameters(clientEntryTypeID,  clientPractitionerID,  includeInactiveClients,  clientAndThirdParty)
-            AV8ClientE = clientEntryTypeID
-            AV9ClientP = clientPractitionerID
-            AV10Includ = includeInactiveClients
-            AV11Client = clientAndThirdParty
-
-            ' Create the order strings
-            orderString = Me.GetOrderString(Order, True)
-            reverseOrderString = Me.GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+
+                ' executePrivate adds rows to this set, so it must be assigned before that call.
+                dpClientListSet = dataSet
+                SetFillParameters(clientEntryTypeID,  clientPractitionerID,  includeInactiveClients,  clientAndThirdParty)
+                AV8ClientE = clientEntryTypeID
+                AV9ClientP = clientPractitionerID
+                AV10Includ = includeInactiveClients
+                AV11Client = clientAndThirdParty
+
+                ' Create the order strings
+                orderString = Me.GetOrderString(Order, True)
+                reverseOrderString = Me.GetOrderString(Order, False)
+
                 ' startRow 0 with maxRows -1 reads every matching row.
                 executePrivate(0, -1)
             Finally
@@ -309,21 +309,21 @@ Namespace MPBF.SQL
             Initialize()
 
             ' Set the default database and create a connection
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-
-            dpClientListSet = dataSet
-            SetFillParameters(clientEntryTypeID,  clientPractitionerID,  includeInactiveClients,  clientAndThirdParty)
-            AV8ClientE = clientEntryTypeID
-            AV9ClientP = clientPractitionerID
-            AV10Includ = includeInactiveClients
-            AV11Client = clientAndThirdParty
-
-            ' Create the order strings
-            orderString = Me.GetOrderString(Order, True)
-            reverseOrderString = Me.GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+
+                dpClientListSet = dataSet
+                SetFillParameters(clientEntryTypeID,  clientPractitionerID,  includeInactiveClients,  clientAndThirdParty)
+                AV8ClientE = clientEntryTypeID
+                AV9ClientP = clientPractitionerID
+                AV10Includ = includeInactiveClients
+                AV11Client = clientAndThirdParty
+
+                ' Create the order strings
+                orderString = Me.GetOrderString(Order, True)
+                reverseOrderString = Me.GetOrderString(Order, False)
+
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

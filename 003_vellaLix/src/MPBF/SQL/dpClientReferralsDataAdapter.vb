@@ -206,15 +206,15 @@ Public Class dpClientReferralsDataAdapter
         Initialize()
 
         ' The current transaction is passed in so the read joins it when one exists.
-        connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        dpClientReferralsSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-        ' Both order strings are rebuilt on every fill, so a change to Order after construction
-        ' takes effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            dpClientReferralsSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+            ' Both order strings are rebuilt on every fill, so a change to Order after construction
+            ' takes effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -225,13 +225,13 @@ Public Class dpClientReferralsDataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As dpClientReferralsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReferralsDataAdapter.FillPage
         Initialize()
 
-        connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        dpClientReferralsSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            dpClientReferralsSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -254,9 +254,9 @@ Public Class dpClientReferralsDataAdapter
 
     Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
         connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
-        Dim params As String = " WHERE T1.[ClientGUID] = @ClientGUID"
-        ' This count uses the same joins as the select but takes no Filter text, so it counts
-        ' every referral of the client that has a matching Client row.
+        Dim params As String = " WHERE " & filterString & "  T1.[ClientGUID] = @ClientGUID"
+        ' This count uses the same joins and Filter text as the select, so it counts every
+        ' referral of the client that has a matching Client row and passes the Filter.
         scmdbuf = "SELECT COUNT(*) FROM (([Referral] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Referrers] T3 ON T3.[ReferrerGUID] = T1.[ReferrerGUID])" & params & "  "
         cmReferralSelect1 = connDefault.GetNewCommand(scmdbuf, False)
         If cmReferralSelect1.IDbCommand.Parameters.Count = 0 Then

@@ -304,16 +304,16 @@ Public Class dpClientReportsDataAdapter
   Overridable Function Fill(ByVal dataSet As dpClientReportsDataSet) As Integer Implements IdpClientReportsDataAdapter.Fill
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpClientReportsSet = dataSet
-    rowClient = dpClientReportsSet.Client.NewClientRow()
-
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
-
-    ' Execute Private method 
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpClientReportsSet = dataSet
+      rowClient = dpClientReportsSet.Client.NewClientRow()
+
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+
+      ' Execute Private method 
       executePrivate(0, -1)
     Finally
       Cleanup()
@@ -328,16 +328,16 @@ Public Class dpClientReportsDataAdapter
                              ) As Integer Implements IdpClientReportsDataAdapter.FillPage
     Initialize()
 
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-    dpClientReportsSet = dataSet
-    rowClient = dpClientReportsSet.Client.NewClientRow()
-
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
-
-    ' Execute Private method 
     Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+      dpClientReportsSet = dataSet
+      rowClient = dpClientReportsSet.Client.NewClientRow()
+
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
+
+      ' Execute Private method 
       executePrivate(startRow, maxRows)
     Finally
       Cleanup()

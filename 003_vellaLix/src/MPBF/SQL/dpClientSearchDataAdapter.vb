@@ -149,24 +149,24 @@ Public Class dpClientSearchDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String) As Integer Implements IdpClientSearchDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpClientSearchSet = dataSet
-        SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
-
-
-        'Initialize member variables to the values of current members in 
-        ' Parameters.
-        AV8ClientF = clientFirstLastName
-        AV9FirstNa = firstName
-        AV10LastNa = lastName
-        AV11PhoneN = phoneNo
-        AV12Client = clientGUID
-        AV13Friend = friendlyClientID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpClientSearchSet = dataSet
+            SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
+
+
+            'Initialize member variables to the values of current members in 
+            ' Parameters.
+            AV8ClientF = clientFirstLastName
+            AV9FirstNa = firstName
+            AV10LastNa = lastName
+            AV11PhoneN = phoneNo
+            AV12Client = clientGUID
+            AV13Friend = friendlyClientID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -176,26 +176,26 @@ Public Class dpClientSearchDataAdapter
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpClientSearchDataSet, ByVal clientFirstLastName As String, ByVal firstName As String, ByVal lastName As String, ByVal phoneNo As String, ByVal clientGUID As System.Guid, ByVal friendlyClientID As String, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientSearchDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpClientSearchSet = dataSet
-
-        SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
-
-
-        'Initialize member variables to the values of current members in 
-        ' Parameters.
-        AV8ClientF = clientFirstLastName
-        AV9FirstNa = firstName
-        AV10LastNa = lastName
-        AV11PhoneN = phoneNo
-        AV12Client = clientGUID
-        AV13Friend = friendlyClientID
-
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpClientSearchSet = dataSet
+
+            SetFillParameters(clientFirstLastName, firstName, lastName, phoneNo, clientGUID, friendlyClientID)
+
+
+            'Initialize member variables to the values of current members in 
+            ' Parameters.
+            AV8ClientF = clientFirstLastName
+            AV9FirstNa = firstName
+            AV10LastNa = lastName
+            AV11PhoneN = phoneNo
+            AV12Client = clientGUID
+            AV13Friend = friendlyClientID
+
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -166,13 +166,13 @@ Public Class dpConsultationItemsDataAdapter
         Initialize()
         ' The connection joins daCurrentTransaction, which Initialize may have taken from the
         ' thread's transaction slot.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpConsultationItemsSet = dataSet
-        rowItems = dpConsultationItemsSet.Items.NewItemsRow
-        ' Order is read at fill time, so set it before calling.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpConsultationItemsSet = dataSet
+            rowItems = dpConsultationItemsSet.Items.NewItemsRow
+            ' Order is read at fill time, so set it before calling.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' A maxRows of -1 loads every row, because the row counter in the loop never equals
             ' it.
             executePrivate(0, -1)
@@ -186,12 +186,12 @@ Public Class dpConsultationItemsDataAdapter
     ' Description: Fills a page in a DataSet
     Public Overridable Function FillPage(ByVal dataSet As dpConsultationItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements vellaLix.MPBF.IdpConsultationItemsDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpConsultationItemsSet = dataSet
-        rowItems = dpConsultationItemsSet.Items.NewItemsRow
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpConsultationItemsSet = dataSet
+            rowItems = dpConsultationItemsSet.Items.NewItemsRow
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
             Return 0
 

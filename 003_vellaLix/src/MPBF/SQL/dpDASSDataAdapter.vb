@@ -377,16 +377,16 @@ Public Class dpDASSDataAdapter
 
     Public Overridable Function Fill(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid) As Integer Implements IdpDASSDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpDASSSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpDASSSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
+
 
             executePrivate(0, -1)
         Finally
@@ -397,16 +397,16 @@ Public Class dpDASSDataAdapter
 
     Public Overridable Function FillPage(ByVal dataSet As dpDASSDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDASSDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpDASSSet = dataSet
-        SetFillParameters(clientGUID)
-        AV8ClientG = clientGUID
-
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpDASSSet = dataSet
+            SetFillParameters(clientGUID)
+            AV8ClientG = clientGUID
+
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
+
             executePrivate(startRow, maxRows)
 
         Finally

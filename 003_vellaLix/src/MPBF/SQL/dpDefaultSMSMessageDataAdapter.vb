@@ -184,17 +184,17 @@ Public Class dpDefaultSMSMessageDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpDefaultSMSMessageSet = dataSet
-        rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow()
-
-        ' Nov. 25, 2013: The ordering is dynamic and can be modified
-        ' by the user at runtime -> call GetOrderString() at runtime.
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpDefaultSMSMessageSet = dataSet
+            rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow()
+
+            ' Nov. 25, 2013: The ordering is dynamic and can be modified
+            ' by the user at runtime -> call GetOrderString() at runtime.
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
             ' Execute defined CommandText
             executePrivate(0, -1)
         Finally
@@ -209,17 +209,17 @@ Public Class dpDefaultSMSMessageDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpDefaultSMSMessageSet = dataSet
-        rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow()
-
-        ' Nov. 25, 2013: The ordering is dynamic and can be modified
-        ' by the user at runtime -> call GetOrderString() at runtime.
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpDefaultSMSMessageSet = dataSet
+            rowTemplates = dpDefaultSMSMessageSet.Templates.NewTemplatesRow()
+
+            ' Nov. 25, 2013: The ordering is dynamic and can be modified
+            ' by the user at runtime -> call GetOrderString() at runtime.
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
             ' Execute defined CommandText
             executePrivate(startRow, maxRows)
         Finally

@@ -280,22 +280,22 @@ Public Class dpDietChartsDataAdapter
         ' GUID is assigned after it.
         Initialize()
         'Get a connection object
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        'Fill into dataSet
-        dpDietChartsSet = dataSet
-
-        'Fill fillDataParameters
-        SetFillParameters(clientGUID)
-
-        'Assign value to MembersVariable for Parameter Binding
-        AV8ClientG = clientGUID
-
-        'Get Order strings
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            'Fill into dataSet
+            dpDietChartsSet = dataSet
+
+            'Fill fillDataParameters
+            SetFillParameters(clientGUID)
+
+            'Assign value to MembersVariable for Parameter Binding
+            AV8ClientG = clientGUID
+
+            'Get Order strings
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
             ' startRow 0 with maxRows -1 loads every matching row in one query.
             executePrivate(0, -1)
 
@@ -310,22 +310,22 @@ Public Class dpDietChartsDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As dpDietChartsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpDietChartsDataAdapter.FillPage
         Initialize()
         'Get a connection object
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        'Fill into dataSet 
-        dpDietChartsSet = dataSet
-
-        'Fill fillDataParameters
-        SetFillParameters(clientGUID)
-
-        'Assign value to MembersVariable for Parameter Binding
-        AV8ClientG = clientGUID
-
-        'Get Order strings
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            'Fill into dataSet 
+            dpDietChartsSet = dataSet
+
+            'Fill fillDataParameters
+            SetFillParameters(clientGUID)
+
+            'Assign value to MembersVariable for Parameter Binding
+            AV8ClientG = clientGUID
+
+            'Get Order strings
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
+
             executePrivate(startRow, maxRows)
 
         Finally

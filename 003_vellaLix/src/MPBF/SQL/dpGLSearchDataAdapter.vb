@@ -314,17 +314,17 @@ Public Class dpGLSearchDataAdapter
         ' Initialize comes first: it clears the AV fields before they are set below, and it picks
         ' up the thread's transaction before the connection is requested with it.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpGLSearchSet = dataSet
-        SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
-        ' Copy paramvariables to class namespace variables
-        AV8GLTrans = gLTransactionTypeID
-        AV9GLID = gLID
-        AV10GLGUID = gLGUID
-        ' Code added for performance - Compilation of orderstring 
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpGLSearchSet = dataSet
+            SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
+            ' Copy paramvariables to class namespace variables
+            AV8GLTrans = gLTransactionTypeID
+            AV9GLID = gLID
+            AV10GLGUID = gLGUID
+            ' Code added for performance - Compilation of orderstring 
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' startRow 0 with maxRows -1 loads every matching row.
             executePrivate(0, -1)
         Finally
@@ -351,17 +351,17 @@ Public Class dpGLSearchDataAdapter
     ''' </remarks>
     Public Overridable Function FillPage(ByVal dataSet As dpGLSearchDataSet, ByVal gLTransactionTypeID As Integer, ByVal gLID As Integer, ByVal gLGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpGLSearchDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpGLSearchSet = dataSet
-        SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
-        ' Copy paramvariables to class namespace variables
-        AV8GLTrans = gLTransactionTypeID
-        AV9GLID = gLID
-        AV10GLGUID = gLGUID
-        ' Code added for performance - Compilation of orderstring 
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpGLSearchSet = dataSet
+            SetFillParameters(gLTransactionTypeID, gLID, gLGUID)
+            ' Copy paramvariables to class namespace variables
+            AV8GLTrans = gLTransactionTypeID
+            AV9GLID = gLID
+            AV10GLGUID = gLGUID
+            ' Code added for performance - Compilation of orderstring 
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

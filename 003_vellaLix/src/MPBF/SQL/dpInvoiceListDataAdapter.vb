@@ -172,15 +172,15 @@ Public Class dpInvoiceListDataAdapter
         Initialize()
         ' The connection is taken after Initialize, so it uses the transaction from the thread
         ' slot when none was set.
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        '' temporary dataset is the parameter
-        dpInvoiceListSet = dataSet
-        rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            '' temporary dataset is the parameter
+            dpInvoiceListSet = dataSet
+            rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -194,16 +194,16 @@ Public Class dpInvoiceListDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As dpInvoiceListDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpInvoiceListDataAdapter.FillPage
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        '' temporary dataset is the parameter
-
-        dpInvoiceListSet = dataSet
-        rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            '' temporary dataset is the parameter
+
+            dpInvoiceListSet = dataSet
+            rowGeneralLedger = dpInvoiceListSet.GeneralLedger.NewGeneralLedgerRow
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -129,19 +129,19 @@ Namespace MPBF.SQL
 
     Public Overridable Function Fill(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer Implements IdpItemSalesReportDataAdapter.Fill
 		Initialize()
-		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		
-		Me.dpItemSalesReportSet = dataSet
-		SetFillParameters(startDate, endDate)
-		
-
-	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
- 	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+		
+            Me.dpItemSalesReportSet = dataSet
+            SetFillParameters(startDate, endDate)
+		
+
+    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Me.Cleanup()
@@ -152,18 +152,18 @@ Namespace MPBF.SQL
 
     Public Overridable Function FillPage(ByVal dataSet As dpItemSalesReportDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpItemSalesReportDataAdapter.FillPage
 		Initialize()
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-	
-        Me.dpItemSalesReportSet = dataSet
-		SetFillParameters(startDate, endDate)
-        
-	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
- 	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+	
+            Me.dpItemSalesReportSet = dataSet
+    		SetFillParameters(startDate, endDate)
+        
+    	AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+     	AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()
@@ -184,7 +184,7 @@ Namespace MPBF.SQL
     Private Function GetInternalRecordCount(ByVal startDate As DateTime, ByVal endDate As DateTime) As Integer
 
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Dim whereString As String = " WHERE T4.[GLTransactionDateTime] >= @StartDate and T4.[GLTransactionDateTime] <= @EndDate"
+        Dim whereString As String = " WHERE " & filterString & "  T4.[GLTransactionDateTime] >= @StartDate and T4.[GLTransactionDateTime] <= @EndDate"
         Me.scmdbuf = "SELECT COUNT(*) FROM (((([InvoicesItems] T1 INNER JOIN [Items] T2 ON T2.[ItemGUID] = T1.[ItemGUID]) LEFT JOIN [Account] T3 ON T3.[AccountGUID] = T2.[AccountGUID]) INNER JOIN [GeneralLedger] T4 ON T4.[GLGUID] = T1.[GLGUID]) INNER JOIN [Client] T5 ON T5.[ClientGUID] = T4.[ClientGUID])" & whereString & "  "
         Me.cmInvoicesItemsSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
         If Me.cmInvoicesItemsSelect1.IDbCommand.Parameters.Count = 0 Then

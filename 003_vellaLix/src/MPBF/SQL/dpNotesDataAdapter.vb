@@ -266,22 +266,22 @@ Public Class dpNotesDataAdapter
 		' up from the thread slot.
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpNotesSet = dataSet
-
-		SetFillParameters(userID, sendToUserID, noteDate)
-
-		AV8UserID = userID
-		AV9SendToU = sendToUserID
-		' The time part is dropped because the query matches NoteDate with equality, so only the
-		' calendar day may take part in the comparison.
-		AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpNotesSet = dataSet
+
+			SetFillParameters(userID, sendToUserID, noteDate)
+
+			AV8UserID = userID
+			AV9SendToU = sendToUserID
+			' The time part is dropped because the query matches NoteDate with equality, so only the
+			' calendar day may take part in the comparison.
+			AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			' startRow 0 with maxRows -1 takes the unpaged branch of executePrivate and returns
 			' every matching row.
 			executePrivate(0, -1)
@@ -299,21 +299,21 @@ Public Class dpNotesDataAdapter
 
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-		dpNotesSet = dataSet
-
-		SetFillParameters(userID, sendToUserID, noteDate)
-
-		AV8UserID = userID
-		AV9SendToU = sendToUserID
-		AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
-
-
-		orderString = GetOrderString(Order, True)
-		reverseOrderString = GetOrderString(Order, False)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+			dpNotesSet = dataSet
+
+			SetFillParameters(userID, sendToUserID, noteDate)
+
+			AV8UserID = userID
+			AV9SendToU = sendToUserID
+			AV10NoteDa = DateTimeUtil.ResetTime(noteDate)
+
+
+			orderString = GetOrderString(Order, True)
+			reverseOrderString = GetOrderString(Order, False)
+
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()

@@ -191,12 +191,12 @@ Public Class dpOpenInvoicesDataAdapter
 
     Public Overridable Overloads Function Fill(ByVal dataSet As dpOpenInvoicesDataSet) As Integer Implements IdpOpenInvoicesDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpOpenInvoicesSet = dataSet
-        Me.rowGeneralLedger = Me.dpOpenInvoicesSet.GeneralLedger.NewGeneralLedgerRow
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpOpenInvoicesSet = dataSet
+            Me.rowGeneralLedger = Me.dpOpenInvoicesSet.GeneralLedger.NewGeneralLedgerRow
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
             Me.executePrivate(0, -1)
         Finally
             Me.Cleanup()
@@ -206,12 +206,12 @@ Public Class dpOpenInvoicesDataAdapter
 
     Public Overridable Overloads Function FillPage(ByVal dataSet As dpOpenInvoicesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpOpenInvoicesDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpOpenInvoicesSet = dataSet
-        Me.rowGeneralLedger = Me.dpOpenInvoicesSet.GeneralLedger.NewGeneralLedgerRow()
-        Me.orderString = GetOrderString(Order, True)
-        Me.reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpOpenInvoicesSet = dataSet
+            Me.rowGeneralLedger = Me.dpOpenInvoicesSet.GeneralLedger.NewGeneralLedgerRow()
+            Me.orderString = GetOrderString(Order, True)
+            Me.reverseOrderString = GetOrderString(Order, False)
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()
@@ -235,7 +235,7 @@ Public Class dpOpenInvoicesDataAdapter
 
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim sDefaultWhereClause As String = " WHERE ([GLTransactionTypeID] = 2) AND ([InvoiceStatus] = 1)"
+        Dim sDefaultWhereClause As String = " WHERE " + Me.filterString + "  ([GLTransactionTypeID] = 2) AND ([InvoiceStatus] = 1)"
         Me.scmdbuf = "SELECT COUNT(*) FROM [GeneralLedger]" + sDefaultWhereClause + "  "
         Me.cmGeneralLedgerSelect1 = Me.connDefault.GetNewCommand(Me.scmdbuf, False)
         Me.cmGeneralLedgerSelect1.ErrorMask = (Me.cmGeneralLedgerSelect1.ErrorMask Or Deklarit.Data.Err.ErrNoMoreRows)

@@ -328,19 +328,19 @@ Namespace MPBF.SQL
             Me.Initialize()
             ' The connection is taken inside the current transaction, if any, so the read sees
             ' that transaction's uncommitted changes.
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.dpPaymentSummarySet = dataSet
-            Me.SetFillParameters(startDate, endDate, bankedPayments, allPayments)
-            ' Milliseconds are dropped from both bounds before they are used in the filter.
-            Me.AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
-            Me.AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
-            Me.AV10Banked = bankedPayments
-            Me.AV11AllPay = allPayments
-            ' The order strings are rebuilt on every fill. Entries added to Order after
-            ' construction take effect here, not in the constructor.
-            Me.orderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, True)
-            Me.reverseOrderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, False)
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.dpPaymentSummarySet = dataSet
+                Me.SetFillParameters(startDate, endDate, bankedPayments, allPayments)
+                ' Milliseconds are dropped from both bounds before they are used in the filter.
+                Me.AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+                Me.AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
+                Me.AV10Banked = bankedPayments
+                Me.AV11AllPay = allPayments
+                ' The order strings are rebuilt on every fill. Entries added to Order after
+                ' construction take effect here, not in the constructor.
+                Me.orderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, True)
+                Me.reverseOrderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, False)
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -356,16 +356,16 @@ Namespace MPBF.SQL
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As GeneralLedgerDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal bankedPayments As Boolean, ByVal allPayments As Boolean, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPaymentSummaryDataAdapter.FillPage
             Me.Initialize()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-            Me.dpPaymentSummarySet = dataSet
-            Me.SetFillParameters(startDate, endDate, bankedPayments, allPayments)
-            Me.AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
-            Me.AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
-            Me.AV10Banked = bankedPayments
-            Me.AV11AllPay = allPayments
-            Me.orderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, True)
-            Me.reverseOrderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, False)
             Try
+                Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+                Me.dpPaymentSummarySet = dataSet
+                Me.SetFillParameters(startDate, endDate, bankedPayments, allPayments)
+                Me.AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+                Me.AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
+                Me.AV10Banked = bankedPayments
+                Me.AV11AllPay = allPayments
+                Me.orderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, True)
+                Me.reverseOrderString = dpPaymentSummaryDataAdapter.GetOrderString(Order, False)
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()

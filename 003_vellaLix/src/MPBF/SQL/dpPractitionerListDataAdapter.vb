@@ -197,17 +197,17 @@ Namespace MPBF.SQL
 
             ' Initialize runs first because it may set Transaction, which the connection is then
             ' opened in.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpPractitionerListSet = dataSet
-            SetFillParameters(enabledUsersOnly)
-            ' The filter in executePrivate reads AV8Enabled, not the stored fill parameter.
-            AV8Enabled = enabledUsersOnly
-            ' These are rebuilt on every fill, so changes to Order made after construction take
-            ' effect.
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpPractitionerListSet = dataSet
+                SetFillParameters(enabledUsersOnly)
+                ' The filter in executePrivate reads AV8Enabled, not the stored fill parameter.
+                AV8Enabled = enabledUsersOnly
+                ' These are rebuilt on every fill, so changes to Order made after construction take
+                ' effect.
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 ' maxRows -1 means no paging. No TOP or ROW_NUMBER is used, and the row loop never
                 ' stops on the count.
                 executePrivate(0, -1)
@@ -230,14 +230,14 @@ Namespace MPBF.SQL
 
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            dpPractitionerListSet = dataSet
-            SetFillParameters(enabledUsersOnly)
-            AV8Enabled = enabledUsersOnly
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                dpPractitionerListSet = dataSet
+                SetFillParameters(enabledUsersOnly)
+                AV8Enabled = enabledUsersOnly
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

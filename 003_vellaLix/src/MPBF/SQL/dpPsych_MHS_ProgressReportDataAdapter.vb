@@ -192,20 +192,20 @@ Namespace MPBF.SQL
 
         Public Overridable Function Fill(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.Fill
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.dpPsych_MHS_ProgressReportSet = dataSet
-            SetFillParameters(startDate, endDate)
-
-            ' executePrivate binds these reset values, not the startDate and endDate arguments.
-            Me.AV8StartDa = DateTimeUtil.ResetTime(startDate)
-
-            Me.AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-            ' Order is read again on every fill, so changes to Order made between calls affect the
-            ' next query.
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.dpPsych_MHS_ProgressReportSet = dataSet
+                SetFillParameters(startDate, endDate)
+
+                ' executePrivate binds these reset values, not the startDate and endDate arguments.
+                Me.AV8StartDa = DateTimeUtil.ResetTime(startDate)
+
+                Me.AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+                ' Order is read again on every fill, so changes to Order made between calls affect the
+                ' next query.
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(0, -1)
             Finally
                 Cleanup()
@@ -215,17 +215,17 @@ Namespace MPBF.SQL
 
         Public Overridable Function FillPage(ByVal dataSet As dpPsych_MHS_ProgressReportDataSet, ByVal startDate As Date, ByVal endDate As Date, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpPsych_MHS_ProgressReportDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Me.dpPsych_MHS_ProgressReportSet = dataSet
-            SetFillParameters(startDate, endDate)
-
-            Me.AV8StartDa = DateTimeUtil.ResetTime(startDate)
-
-            Me.AV9EndDate = DateTimeUtil.ResetTime(endDate)
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                Me.dpPsych_MHS_ProgressReportSet = dataSet
+                SetFillParameters(startDate, endDate)
+
+                Me.AV8StartDa = DateTimeUtil.ResetTime(startDate)
+
+                Me.AV9EndDate = DateTimeUtil.ResetTime(endDate)
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 ' Same steps as Fill, except that only the requested page of rows is copied.
                 executePrivate(startRow, maxRows)
             Finally

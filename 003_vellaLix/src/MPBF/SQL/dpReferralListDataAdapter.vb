@@ -264,24 +264,24 @@ Namespace MPBF.SQL
         Public Overridable Overloads Function Fill(ByVal dataSet As dpReferralListDataSet, ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpReferralListDataAdapter.Fill
 
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-            Me.dpReferralListSet = dataSet
-
-            'get the parameters
-            SetFillParameters(startDate, endDate)
-            ' The query receives these ResetTime results, not the raw startDate and endDate.
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-
-            ' Rebuilt on every fill, so changes made to Order after construction take effect here.
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
-
-            ' Cleanup runs in Finally so the data store is disposed even when the query throws.
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+                Me.dpReferralListSet = dataSet
+
+                'get the parameters
+                SetFillParameters(startDate, endDate)
+                ' The query receives these ResetTime results, not the raw startDate and endDate.
+                AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+                AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+
+                ' Rebuilt on every fill, so changes made to Order after construction take effect here.
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
+
+                ' Cleanup runs in Finally so the data store is disposed even when the query throws.
                 Me.executePrivate(0, -1)
             Finally
                 Me.Cleanup()
@@ -297,21 +297,21 @@ Namespace MPBF.SQL
 
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-            Me.dpReferralListSet = dataSet
-
-            'get the parameters
-            SetFillParameters(startDate, endDate)
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
-
-
-            Me.orderString = GetOrderString(Order, True)
-            Me.reverseOrderString = GetOrderString(Order, False)
-
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+                Me.dpReferralListSet = dataSet
+
+                'get the parameters
+                SetFillParameters(startDate, endDate)
+                AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetTime(startDate)
+                AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetTime(endDate)
+
+
+                Me.orderString = GetOrderString(Order, True)
+                Me.reverseOrderString = GetOrderString(Order, False)
+
+
                 Me.executePrivate(startRow, maxRows)
             Finally
                 Me.Cleanup()
@@ -322,7 +322,7 @@ Namespace MPBF.SQL
 
         ''' <summary>
         ''' Counts rows whose ReferralDate is between the two dates, using the same joins as the
-        ''' fill query. The Filter property is not applied here.
+        ''' fill query. The Filter property is applied as well.
         ''' </summary>
         Public Overridable Function GetRecordCount(ByVal startDate As Date, ByVal endDate As Date) As Integer Implements IdpReferralListDataAdapter.GetRecordCount
 
@@ -342,7 +342,7 @@ Namespace MPBF.SQL
 
             connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Dim sWhereString As String
-            sWhereString = " WHERE T1.[ReferralDate] >= @StartDate and T1.[ReferralDate] <= @EndDate"
+            sWhereString = " WHERE " & filterString & "  T1.[ReferralDate] >= @StartDate and T1.[ReferralDate] <= @EndDate"
             scmdbuf = "SELECT COUNT(*) FROM (((([Referral] T1 LEFT JOIN [ReferralReason] T2 ON T2.[ReferralReasonGUID] = T1.[ReferralReasonGUID]) LEFT JOIN [Referrers] T3 ON T3.[ReferrerGUID] = T1.[ReferrerGUID]) LEFT JOIN [ReferralSource] T4 ON T4.[ReferralSourceGUID] = T3.[ReferralSourceGUID]) INNER JOIN [Client] T5 ON T5.[ClientGUID] = T1.[ClientGUID])" & sWhereString & "  "
             cmReferralSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             ' Parameters are added only when the command has none, so a command that already

@@ -323,16 +323,16 @@ Public Class dpSMSResultsDataAdapter
         ' connection is opened with it. It also resets AV8Contact and AV9Reminde, which are only
         ' set afterwards.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpSMSResultsSet = dataSet
-        SetFillParameters(contactDate, reminderAppointmentDate)
-        AV8Contact = DateTimeUtil.ResetTime(contactDate)
-        AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
-        ' The order strings are rebuilt on every call, so changes made to Order after construction
-        ' take effect.
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpSMSResultsSet = dataSet
+            SetFillParameters(contactDate, reminderAppointmentDate)
+            AV8Contact = DateTimeUtil.ResetTime(contactDate)
+            AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
+            ' The order strings are rebuilt on every call, so changes made to Order after construction
+            ' take effect.
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
             Me.executePrivate(0, -1 ) 
         Finally
             ' The Finally disposes the data store even when the query throws.
@@ -367,14 +367,14 @@ Public Class dpSMSResultsDataAdapter
     ''' </remarks>
     Public Overridable Function FillPage(ByVal dataSet As ContactsDataSet, ByVal contactDate As DateTime, ByVal reminderAppointmentDate As DateTime, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSMSResultsDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Me.dpSMSResultsSet = dataSet
-        SetFillParameters(contactDate, reminderAppointmentDate)
-        AV8Contact = DateTimeUtil.ResetTime(contactDate)
-        AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
-        orderString = GetOrderString(Me.Order, True)
-        reverseOrderString = GetOrderString(Me.Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            Me.dpSMSResultsSet = dataSet
+            SetFillParameters(contactDate, reminderAppointmentDate)
+            AV8Contact = DateTimeUtil.ResetTime(contactDate)
+            AV9Reminde = DateTimeUtil.ResetTime(reminderAppointmentDate)
+            orderString = GetOrderString(Me.Order, True)
+            reverseOrderString = GetOrderString(Me.Order, False)
             Me.executePrivate(startRow, maxRows)
         Finally
             Me.Cleanup()

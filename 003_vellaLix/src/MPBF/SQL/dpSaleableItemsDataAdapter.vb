@@ -178,15 +178,15 @@ Public Class dpSaleableItemsDataAdapter
     Public Overridable Overloads Function Fill(ByVal dataSet As dpSaleableItemsDataSet) As Integer Implements IdpSaleableItemsDataAdapter.Fill
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpSaleableItemsSet = dataSet
-
-        rowItems = dpSaleableItemsSet.Items.NewItemsRow()
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpSaleableItemsSet = dataSet
+
+            rowItems = dpSaleableItemsSet.Items.NewItemsRow()
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -197,15 +197,15 @@ Public Class dpSaleableItemsDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As dpSaleableItemsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpSaleableItemsDataAdapter.FillPage
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpSaleableItemsSet = dataSet
-
-        rowItems = dpSaleableItemsSet.Items.NewItemsRow()
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpSaleableItemsSet = dataSet
+
+            rowItems = dpSaleableItemsSet.Items.NewItemsRow()
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

@@ -236,13 +236,13 @@ Public Class dpThirdPartyBillersDataAdapter
         ' Initialize resets the per-row fields and picks up a thread transaction before the
         ' connection is opened with it.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpThirdPartyBillersSet = dataSet
-        rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
-        ' Order is read again here, so changes made after construction apply to this fill.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpThirdPartyBillersSet = dataSet
+            rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
+            ' Order is read again here, so changes made after construction apply to this fill.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -255,12 +255,12 @@ Public Class dpThirdPartyBillersDataAdapter
     '</summary>
     Public Overridable Function FillPage(ByVal dataSet As dpThirdPartyBillersDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpThirdPartyBillersDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        Me.dpThirdPartyBillersSet = dataSet
-        rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+            Me.dpThirdPartyBillersSet = dataSet
+            rowClient = Me.dpThirdPartyBillersSet.Client.NewClientRow
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             ' startRow counts rows skipped from the start of the ordered result. maxRows -1 means
             ' no limit.
             executePrivate(startRow, maxRows)
@@ -275,8 +275,7 @@ Public Class dpThirdPartyBillersDataAdapter
     '</summary>
     Public Overridable Function GetRecordCount() As Integer Implements IdpThirdPartyBillersDataAdapter.GetRecordCount
         Try
-            ' The count uses only the fixed [ClientEntryTypeID] = 3 condition and ignores Filter,
-            ' so with a filter set it can exceed the rows Fill loads.
+            ' The count uses Filter and the fixed [ClientEntryTypeID] = 3 condition, as Fill does.
             Return GetInternalRecordCount()
         Finally
             Cleanup()
@@ -286,7 +285,7 @@ Public Class dpThirdPartyBillersDataAdapter
     Private Function GetInternalRecordCount() As Integer
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
         Dim StrWhere As String
-        StrWhere = " WHERE [ClientEntryTypeID] = 3"
+        StrWhere = " WHERE " & filterString & "  [ClientEntryTypeID] = 3"
         scmdbuf = "SELECT COUNT(*) FROM [Client]" & StrWhere & "  "
         cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
         cmClientSelect1.ErrorMask = cmClientSelect1.ErrorMask Or CType(1, ErrorMask)

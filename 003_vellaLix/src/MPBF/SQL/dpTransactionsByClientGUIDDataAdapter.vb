@@ -306,17 +306,17 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         ' Initialize must run first. It resets the per-row fields and resolves Transaction before
         ' the connection is requested.
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpTransactionsByClientGUIDSet = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        ' The order strings are rebuilt on each fill because Order may have been replaced since
-        ' construction.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpTransactionsByClientGUIDSet = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            ' The order strings are rebuilt on each fill because Order may have been replaced since
+            ' construction.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             Call executePrivate(0, -1)
         Finally
             Cleanup()
@@ -329,15 +329,15 @@ Public Class dpTransactionsByClientGUIDDataAdapter
         ' Before executing SQL: Initialize class!
         ' After execute SQL: Cleanup class!
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        dpTransactionsByClientGUIDSet = dataSet
-        SetFillParameters(clientGUID)
-
-        AV8ClientG = clientGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            dpTransactionsByClientGUIDSet = dataSet
+            SetFillParameters(clientGUID)
+
+            AV8ClientG = clientGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             Call executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -363,9 +363,8 @@ Public Class dpTransactionsByClientGUIDDataAdapter
 
     Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        ' This count uses only the client condition. Filter is not applied, so with a filter set
-        ' the count can differ from the number of rows Fill loads.
-        Dim attributeClientGUID As String = " WHERE " & attributeNames(Attribute.ClientGUID) & " = @ClientGUID"
+        ' This count uses Filter and the client condition, as Fill does.
+        Dim attributeClientGUID As String = " WHERE " & filterString & "  " & attributeNames(Attribute.ClientGUID) & " = @ClientGUID"
         ' The count uses the same inner join as the fill, so ledger entries whose ClientGUID has
         ' no Client row are left out of both.
         scmdbuf = "SELECT COUNT(*) FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & attributeClientGUID & "  "

@@ -228,23 +228,23 @@ Namespace MPBF.SQL
         Public Overridable Function Fill(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.Fill
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpTransactionsByStartDateEndDateSet = dataSet
-
-            SetFillParameters(startDate, endDate, transactionTypeID)
-
-            ' AV8StartDa, AV9EndDate and AV10Transa are the values executePrivate reads to build
-            ' the query.
-            AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-            AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-            AV10Transa = CType(transactionTypeID, Integer)
-
-            ' Order is read again on every fill, so changes a caller makes to Order after
-            ' construction take effect here.
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpTransactionsByStartDateEndDateSet = dataSet
+
+                SetFillParameters(startDate, endDate, transactionTypeID)
+
+                ' AV8StartDa, AV9EndDate and AV10Transa are the values executePrivate reads to build
+                ' the query.
+                AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+                AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+                AV10Transa = CType(transactionTypeID, Integer)
+
+                ' Order is read again on every fill, so changes a caller makes to Order after
+                ' construction take effect here.
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
                 executePrivate(0, -1)
             Finally
                 Cleanup()
@@ -259,17 +259,17 @@ Namespace MPBF.SQL
         Public Overridable Function FillPage(ByVal dataSet As dpTransactionsByStartDateEndDateDataSet, ByVal startDate As DateTime, ByVal endDate As DateTime, ByVal transactionTypeID As TransactionType, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpTransactionsByStartDateEndDateDataAdapter.FillPage
             Initialize()
 
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpTransactionsByStartDateEndDateSet = dataSet
-            SetFillParameters(startDate, endDate, transactionTypeID)
-
-            AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-            AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
-            AV10Transa = CType(transactionTypeID, Integer)
-
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpTransactionsByStartDateEndDateSet = dataSet
+                SetFillParameters(startDate, endDate, transactionTypeID)
+
+                AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
+                AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+                AV10Transa = CType(transactionTypeID, Integer)
+
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup()

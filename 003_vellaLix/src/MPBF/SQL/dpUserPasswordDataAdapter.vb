@@ -207,16 +207,16 @@ Public Class dpUserPasswordDataAdapter
     ''' </summary>
     Public Overridable Function Fill(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer) As Integer Implements IdpUserPasswordDataAdapter.Fill
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.dpUserPasswordSet = dataSet
-        SetFillParameters(userID)
-        m_UserID = userID
-
-        orderString = Me.GetOrderString(Me.Order, True)
-        reverseOrderString = Me.GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.dpUserPasswordSet = dataSet
+            SetFillParameters(userID)
+            m_UserID = userID
+
+            orderString = Me.GetOrderString(Me.Order, True)
+            reverseOrderString = Me.GetOrderString(Me.Order, False)
+
             ' startRow 0 with maxRows -1 means no TOP and no row limit.
             executePrivate(0, -1)
         Finally
@@ -230,16 +230,16 @@ Public Class dpUserPasswordDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As dpUserPasswordDataSet, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpUserPasswordDataAdapter.FillPage
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.dpUserPasswordSet = dataSet
-        SetFillParameters(userID)
-        m_UserID = userID
-
-        orderString = Me.GetOrderString(Me.Order, True)
-        reverseOrderString = Me.GetOrderString(Me.Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.dpUserPasswordSet = dataSet
+            SetFillParameters(userID)
+            m_UserID = userID
+
+            orderString = Me.GetOrderString(Me.Order, True)
+            reverseOrderString = Me.GetOrderString(Me.Order, False)
+
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()

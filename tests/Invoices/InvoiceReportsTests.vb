@@ -71,6 +71,12 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, Owing.ToString()}, RunInDomain(AddressOf Referrals))
     End Sub
 
+    ' A referral with no referrer is listed with no referrer's name, though the one listed before it has one.
+    <Fact>
+    Public Sub ReferralReport_AReferralWithNoReferrerShowsNoOtherReferrer()
+        Assert.Equal(New Object() {"Amy Carter", ""}, RunInDomain(AddressOf ReferralsOneWithNoReferrer))
+    End Sub
+
     ' The invoices of a referred client count as income of the client who referred them.
     <Fact>
     Public Sub ReferralValueReport_CountsTheReferredClientsInvoicesToTheReferrer()
@@ -226,6 +232,19 @@ Public Class InvoiceReportsTests
         Using view As New vellaLix.UI.ReferralReport
             Dim referrals As DataTable = Rows(view)
             AppDomain.CurrentDomain.SetData("result", New Object() {referrals.Rows.Count, referrals.Rows(0)("ClientGUID").ToString()})
+        End Using
+    End Sub
+
+    Private Shared Sub ReferralsOneWithNoReferrer()
+        Dim referrer As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerInactive]) VALUES (?, 'Amy', 'Carter', 0)", referrer.ToString())
+            SoloDatabase.Execute(con, "UPDATE [Referral] SET [ReferrerGUID] = ?", referrer.ToString())
+            SoloDatabase.Execute(con, "INSERT INTO [Referral] ([ReferralGUID], [ClientGUID], [ReferralDate]) VALUES (?, ?, ?)", Guid.NewGuid().ToString(), PaidUp.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+        End Using
+        Using view As New vellaLix.UI.ReferralReport
+            AppDomain.CurrentDomain.SetData("result", Rows(view).Rows.Cast(Of DataRow)().Select(Function(r) CObj(r("ReferrerFullName").ToString())).ToArray())
         End Using
     End Sub
 

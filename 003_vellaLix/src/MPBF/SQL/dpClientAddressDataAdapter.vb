@@ -209,17 +209,17 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 		' is taken.
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpClientAddressSet = dataSet
-
-		SetFillParameters(clientGUID)
-		AV8ClientG = clientGUID
-
-		' Rebuilt on every fill because Order can be replaced or changed after construction.
-		orderString = GetOrderString(Order, true)
-		reverseOrderString = GetOrderString(Order, false)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpClientAddressSet = dataSet
+
+			SetFillParameters(clientGUID)
+			AV8ClientG = clientGUID
+
+			' Rebuilt on every fill because Order can be replaced or changed after construction.
+			orderString = GetOrderString(Order, true)
+			reverseOrderString = GetOrderString(Order, false)
+
 			' Start at the first row with no row limit.
 			executePrivate(0, -1)
 		Finally
@@ -238,16 +238,16 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		dpClientAddressSet = dataSet
-
-		SetFillParameters(clientGUID)
-		AV8ClientG = clientGUID
-
-		orderString = GetOrderString(Order, true)
-		reverseOrderString = GetOrderString(Order, false)
-
 		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+			dpClientAddressSet = dataSet
+
+			SetFillParameters(clientGUID)
+			AV8ClientG = clientGUID
+
+			orderString = GetOrderString(Order, true)
+			reverseOrderString = GetOrderString(Order, false)
+
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()
@@ -274,7 +274,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	Private Overloads Function GetInternalRecordCount(clientGUID As Guid) As Integer
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim opcount As String = ""
+		Dim opcount As String = filterString
 
 		scmdbuf = "SELECT COUNT(*) FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) LEFT JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & opcount & "  "
 		cmAddressSelect1 = connDefault.GetNewCommand(scmdbuf, false)

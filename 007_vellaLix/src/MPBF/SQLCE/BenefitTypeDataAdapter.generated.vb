@@ -262,13 +262,13 @@ Public Class BenefitTypeDataAdapter
     ByVal benefitTypeGUID As System.Guid) As Boolean Implements IBenefitTypeDataAdapter.FillByBenefitTypeGUID
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        BenefitTypeSet = dataSet
-        rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow
-
-        rowBenefitType.BenefitTypeGUID = benefitTypeGUID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            BenefitTypeSet = dataSet
+            rowBenefitType = BenefitTypeSet.BenefitType.NewBenefitTypeRow
+
+            rowBenefitType.BenefitTypeGUID = benefitTypeGUID
+
             LoadByBenefitTypeGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -308,9 +308,9 @@ Public Class BenefitTypeDataAdapter
     ByVal maxRows As Integer) As Integer Implements IBenefitTypeDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        BenefitTypeSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            BenefitTypeSet = dataSet
             LoadChildBenefittype(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -369,7 +369,7 @@ Public Class BenefitTypeDataAdapter
 
         InitializeMembers()
 
-        BenefitTypeSet = CType(dataSet, BenefitTypeDataSet)
+        BenefitTypeSet = TryCast(dataSet, BenefitTypeDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not BenefitTypeSet Is Nothing Then
 
@@ -566,7 +566,7 @@ Public Class BenefitTypeDataAdapter
 
         ' Deleting a row that is already gone is not an error, so a missing row still raises
         ' Updated.
-        cmDefault.ErrorMask = cmDefault.ErrorMask Or ErrorMask.IgnoreOnRowNotFound
+        cmDefault.ErrorMask = cmDefault.ErrorMask Or ErrorMask.IgnoreOnRowNotFound Or ErrorMask.ForeignKey
         cmDefault.SetParameter(0, rowBenefitType("BenefitTypeGUID"))
 
         cmDefault.ExecuteStmt()

@@ -136,12 +136,12 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function FillByFoodGroupID(ByVal dataSet As FoodAnalysisDataSet, ByVal foodGroupID As String) As Boolean Implements IFoodAnalysisDataAdapter.FillByFoodGroupID
 			InitializeMembers()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			FoodAnalysisSet = dataSet
-			rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
-			rowFoodGroups.FoodGroupID = foodGroupID
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				FoodAnalysisSet = dataSet
+				rowFoodGroups = FoodAnalysisSet.FoodGroups.NewFoodGroupsRow
+				rowFoodGroups.FoodGroupID = foodGroupID
 				LoadByFoodGroupID(0, -1)
 				CType(dataSet, DataSet).AcceptChanges()
 			Finally
@@ -157,7 +157,8 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		End Function
 
 		''' <summary>
-		''' The argument is cast to FoodAnalysisDataSet before loading.
+		''' A FoodAnalysisDataSet is loaded directly; any other data set receives the loaded rows
+		''' through Merge.
 		''' </summary>
 		Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, IFoodAnalysisDataAdapter.Fill
 			FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)
@@ -178,10 +179,10 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function FillPage(ByVal dataSet As FoodAnalysisDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IFoodAnalysisDataAdapter.FillPage
 			InitializeMembers()
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-			FoodAnalysisSet = dataSet
 			Try
+				Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+				FoodAnalysisSet = dataSet
 				LoadChildFoodgroups(startRow, maxRows)
                 CType(dataSet, DataSet).AcceptChanges()
             Finally
@@ -346,6 +347,9 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 			cmServeSizeInsert.SetParameter(2, rowServeSize("Measure"))
 			cmServeSizeInsert.SetParameter(3, rowServeSize("GramWeight"))
 			cmServeSizeInsert.ExecuteStmt()
+			If cmServeSizeInsert.DupKey Then
+				Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+			End If
 			OnServeSizeUpdated(New ServeSizeEventArgs(rowServeSize, StatementType.Insert))
 		End Sub
 

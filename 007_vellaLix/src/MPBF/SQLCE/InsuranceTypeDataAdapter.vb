@@ -131,12 +131,12 @@ Public Class InsuranceTypeDataAdapter
 
     Public Overridable Function FillByInsuranceTypeID(ByVal dataSet As InsuranceTypeDataSet, ByVal insuranceTypeID As Integer) As Boolean Implements IInsuranceTypeDataAdapter.FillByInsuranceTypeID
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InsuranceTypeSet = dataSet
-        rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
-        rowInsuranceType.InsuranceTypeID = insuranceTypeID
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InsuranceTypeSet = dataSet
+            rowInsuranceType = InsuranceTypeSet.InsuranceType.NewInsuranceTypeRow()
+            rowInsuranceType.InsuranceTypeID = insuranceTypeID
+
             LoadByInsuranceTypeID(0, -1)
             dataSet.AcceptChanges()
 
@@ -172,9 +172,9 @@ Public Class InsuranceTypeDataAdapter
     Public Overridable Function FillPage(ByVal dataSet As InsuranceTypeDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInsuranceTypeDataAdapter.FillPage
 
         InitializeMembers()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        InsuranceTypeSet = dataSet
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            InsuranceTypeSet = dataSet
             LoadChildInsurancetype(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -358,6 +358,9 @@ Public Class InsuranceTypeDataAdapter
         cmInsuranceType.SetParameter(0, rowInsuranceType.Item("InsuranceTypeID"))
         cmInsuranceType.SetParameter(1, rowInsuranceType.Item("InsuranceType"))
         cmInsuranceType.ExecuteStmt()
+        If (cmInsuranceType.DupKey) Then
+            Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+        End If
 
 
         OnInsuranceTypeUpdated(New InsuranceTypeEventArgs(rowInsuranceType, System.Data.StatementType.Insert))
@@ -392,7 +395,7 @@ Public Class InsuranceTypeDataAdapter
         If (cmInsuranceType.IDbCommand.Parameters.Count = 0) Then
             cmInsuranceType.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("InsuranceTypeID", SqlDbType.Int))
         End If
-        cmInsuranceType.ErrorMask = cmInsuranceType.ErrorMask Or ErrorMask.IgnoreOnMissingKeyErr
+        cmInsuranceType.ErrorMask = cmInsuranceType.ErrorMask Or ErrorMask.IgnoreOnMissingKeyErr Or ErrorMask.ForeignKey
         cmInsuranceType.SetParameter(0, rowInsuranceType.Item("InsuranceTypeID"))
         cmInsuranceType.ExecuteStmt()
         ' A foreign-key failure is turned into ReferralInvalidDeleteException when a Referral row

@@ -265,25 +265,25 @@ Public Class InvoicePrint4DataAdapter
     Overridable Overloads Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.Fill
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint4Set = dataSet
-
-        SetFillParameters(locationID, userID)
-
-
-        ' executePrivate binds these fields rather than the arguments, so they must be set before
-        ' it runs.
-        AV8Locatio = locationID
-        AV9UserID = userID
-
-        ' Recomputed on every call, so changes to Order made since construction are used.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-
-        ' Create new DataReader
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint4Set = dataSet
+
+            SetFillParameters(locationID, userID)
+
+
+            ' executePrivate binds these fields rather than the arguments, so they must be set before
+            ' it runs.
+            AV8Locatio = locationID
+            AV9UserID = userID
+
+            ' Recomputed on every call, so changes to Order made since construction are used.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+
+            ' Create new DataReader
             ' A maxRows of -1 places no limit on the rows read.
             executePrivate(0, -1)
         Finally
@@ -297,22 +297,22 @@ Public Class InvoicePrint4DataAdapter
     Overridable Overloads Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Int32, ByVal userID As Int32, ByVal startRow As Int32, ByVal maxRows As Int32) As Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
         Initialize()
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.InvoicePrint4Set = dataSet
-
-        SetFillParameters(locationID, userID)
-
-
-        AV8Locatio = locationID
-        AV9UserID = userID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
-
-        ' Create new DataReader
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.InvoicePrint4Set = dataSet
+
+            SetFillParameters(locationID, userID)
+
+
+            AV8Locatio = locationID
+            AV9UserID = userID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
+
+            ' Create new DataReader
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -326,8 +326,8 @@ Public Class InvoicePrint4DataAdapter
 #Region " GetRecordCount "
 
     ''' <summary>
-    ''' The count applies only the location and user conditions, not Filter. Over the same inner
-    ''' join it therefore matches an unfiltered Fill. Providers whose HealthFundGUID has no
+    ''' The count applies the location and user conditions and Filter. Over the same inner
+    ''' join it therefore matches Fill. Providers whose HealthFundGUID has no
     ''' HealthFund row are left out of both.
     ''' </summary>
     Overridable Function GetRecordCount(ByVal locationID As Int32, ByVal userID As Int32) As Int32 Implements IInvoicePrint4DataAdapter.GetRecordCount
@@ -347,7 +347,7 @@ Public Class InvoicePrint4DataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Dim m_WhereString As String
-        m_WhereString = " WHERE (T1.[LocationID] = ?) AND (T1.[UserID] = ?)"
+        m_WhereString = " WHERE " & filterString & "  (T1.[LocationID] = ?) AND (T1.[UserID] = ?)"
 
         scmdbuf = "SELECT COUNT(*) FROM ([ProviderDetails] T1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = T1.[HealthFundGUID])" & m_WhereString & "  "
         cmProviderDetailsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
@@ -379,6 +379,9 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As System.Int32 Implements System.Data.IDataAdapter.Fill, IInvoicePrint4DataAdapter.Fill
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then
@@ -399,6 +402,9 @@ Public Class InvoicePrint4DataAdapter
 
     Overridable Overloads Function FillPage(ByVal dataSet As System.Data.DataSet, ByVal startRow As System.Int32, ByVal maxRows As System.Int32) As System.Int32 Implements IInvoicePrint4DataAdapter.FillPage
 
+        If dataSet Is Nothing Then
+            Throw New ArgumentNullException("dataSet")
+        End If
         Me.InvoicePrint4Set = TryCast(dataSet, InvoicePrint4DataSet)
 
         If Not (Me.InvoicePrint4Set Is Nothing) Then

@@ -202,15 +202,15 @@ Namespace MPBF.SQLCE
         ) As Integer Implements IInvoicePrint6DataAdapter.Fill
             Initialize()
             ' The connection joins daCurrentTransaction when one is set.
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 ' maxRows -1 never equals the row counter, so no page limit applies.
                 executePrivate(0, -1)
@@ -234,15 +234,15 @@ Namespace MPBF.SQLCE
                 ByVal maxRows As Integer _
         ) As Integer Implements IInvoicePrint6DataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            InvoicePrint6Set = dataSet
-            SetFillParameters(gLReferencedClientGUID)
-
-            AV8GLRefer = gLReferencedClientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, False)
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                InvoicePrint6Set = dataSet
+                SetFillParameters(gLReferencedClientGUID)
+
+                AV8GLRefer = gLReferencedClientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, False)
+
 
                 executePrivate(startRow, maxRows)
 
@@ -256,8 +256,7 @@ Namespace MPBF.SQLCE
 
          
         ''' <summary>
-        ''' Counts only by ClientGUID: Filter is not applied here, so the count can differ from what
-        ''' Fill returns when a filter is set.
+        ''' Counts by ClientGUID and Filter, as Fill does.
         ''' </summary>
         Public Overridable Function GetRecordCount( _
                 ByVal gLReferencedClientGUID As System.Guid _
@@ -276,7 +275,7 @@ Namespace MPBF.SQLCE
         ) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim m_WhereString_1 As String = " WHERE [ClientGUID] = ?"
+            Dim m_WhereString_1 As String = " WHERE " & filterString & "  [ClientGUID] = ?"
             scmdbuf = "SELECT COUNT(*) FROM [Client]" & _
                         m_WhereString_1 & "  "
 

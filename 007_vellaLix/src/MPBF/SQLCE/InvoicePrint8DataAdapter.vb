@@ -191,20 +191,20 @@ Public Class InvoicePrint8DataAdapter
 		Initialize()
 
     ' Initialize connexion to the database
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
+    Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
    
 
-    InvoicePrint8Set = dataSet
-		' Initialize the parameters
-		SetFillParameters(appointmentGUID)
-		' The query reads its key from this field, not from fillDataParameters.
-		AV8Appoint = appointmentGUID 
-    ' Initialize the orders (sort)
-    orderString = GetOrderString(Order, True)
-    ' Recomputed on each call so changes made to Order after construction take effect.
-    reverseOrderString = GetOrderString(Order, False)
+      InvoicePrint8Set = dataSet
+      ' Initialize the parameters
+      SetFillParameters(appointmentGUID)
+      ' The query reads its key from this field, not from fillDataParameters.
+      AV8Appoint = appointmentGUID 
+      ' Initialize the orders (sort)
+      orderString = GetOrderString(Order, True)
+      ' Recomputed on each call so changes made to Order after construction take effect.
+      reverseOrderString = GetOrderString(Order, False)
 
-    Try
 			' Start row 0 with maxRows -1 sets no paging limit.
 			executePrivate(0, -1)
     Finally
@@ -221,18 +221,18 @@ Public Class InvoicePrint8DataAdapter
     Initialize()
 
     ' Initialize connexion to the database
-    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
+    Try
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
    
 
-    InvoicePrint8Set = dataSet
-		' Initialize the parameters
-		SetFillParameters(appointmentGUID)
-		AV8Appoint = appointmentGUID 
-    ' Initialize the orders (sort)
-    orderString = GetOrderString(Order, True)
-    reverseOrderString = GetOrderString(Order, False)
+      InvoicePrint8Set = dataSet
+      ' Initialize the parameters
+      SetFillParameters(appointmentGUID)
+      AV8Appoint = appointmentGUID 
+      ' Initialize the orders (sort)
+      orderString = GetOrderString(Order, True)
+      reverseOrderString = GetOrderString(Order, False)
 
-    Try
       executePrivate(startRow, maxRows)
     Finally
       Cleanup()
@@ -259,10 +259,9 @@ Public Class InvoicePrint8DataAdapter
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction) 
 
     ' Build the where clause
-    Dim whereString As String = " WHERE " & "[AppointmentGUID] = ?"
+    Dim whereString As String = " WHERE " & filterString & " " & " [AppointmentGUID] = ?"
 
-    ' Only the key is tested; Filter is not applied, so with a filter set the count can exceed the
-    ' rows Fill loads.
+    ' The key and Filter are tested, as in the fill.
     scmdbuf = "SELECT COUNT(*) FROM [Appointments]" & whereString & "  " 
     cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 		If (cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0) Then
@@ -287,6 +286,9 @@ Public Class InvoicePrint8DataAdapter
 
 	Public Overridable Overloads Function Fill(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Fill, Global.vellaLix.MPBF.IInvoicePrint8DataAdapter.Fill
 		' A DataSet of any other type is filled through a new typed set and merged.
+		If dataSet Is Nothing Then
+			Throw New ArgumentNullException("dataSet")
+		End If
 		InvoicePrint8Set = TryCast(dataSet, InvoicePrint8DataSet)
 		If Not (InvoicePrint8Set Is Nothing) Then
 			Return Fill(InvoicePrint8Set)

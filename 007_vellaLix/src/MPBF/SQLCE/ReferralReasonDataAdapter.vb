@@ -164,16 +164,16 @@ Public Class ReferralReasonDataAdapter
 
     Public Overridable Function FillByReferralReasonGUID(ByVal dataSet As ReferralReasonDataSet, ByVal referralReasonGUID As Guid) As Boolean Implements IReferralReasonDataAdapter.FillByReferralReasonGUID
         InitializeMembers()
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ReferralReasonSet = dataSet
-        ' This row is never added to the table. It only holds the key that
-        ' ScanByReferralReasonGUID reads as the query parameter, and matching rows are loaded into
-        ' fresh rows.
-        Me.rowReferralReason = Me.ReferralReasonSet.ReferralReason.NewReferralReasonRow
-        Me.rowReferralReason.ReferralReasonGUID = referralReasonGUID
-
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ReferralReasonSet = dataSet
+            ' This row is never added to the table. It only holds the key that
+            ' ScanByReferralReasonGUID reads as the query parameter, and matching rows are loaded into
+            ' fresh rows.
+            Me.rowReferralReason = Me.ReferralReasonSet.ReferralReason.NewReferralReasonRow
+            Me.rowReferralReason.ReferralReasonGUID = referralReasonGUID
+
             LoadByReferralReasonGUID(0, -1)
             dataSet.AcceptChanges()
         Finally
@@ -212,10 +212,10 @@ Public Class ReferralReasonDataAdapter
     ''' </summary>
     Public Overridable Function FillPage(ByVal dataSet As ReferralReasonDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IReferralReasonDataAdapter.FillPage
         InitializeMembers()
-        Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Me.ReferralReasonSet = dataSet
         Try
+            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            Me.ReferralReasonSet = dataSet
             LoadChildReferralreason(startRow, maxRows)
             dataSet.AcceptChanges()
         Finally
@@ -439,9 +439,9 @@ Public Class ReferralReasonDataAdapter
         If CType(Tcmdbuf, Command).IDbCommand.Parameters.Count = 0 Then
             CType(Tcmdbuf, Command).IDbCommand.Parameters.Add(New SqlCeParameter("ReferralReasonGUID", SqlDbType.UniqueIdentifier))
         End If
-        ' The Restrict mask makes a delete blocked by a referencing row set ForeignKeyError
+        ' The ForeignKey flag makes a delete blocked by a referencing row set ForeignKeyError
         ' instead of raising a provider error.
-        CType(Tcmdbuf, Command).ErrorMask = CType(CType(Tcmdbuf, Command).ErrorMask Or Deklarit.Data.ErrorMask.Restrict, Deklarit.Data.ErrorMask)
+        CType(Tcmdbuf, Command).ErrorMask = CType(CType(Tcmdbuf, Command).ErrorMask Or Deklarit.Data.ErrorMask.Restrict Or Deklarit.Data.ErrorMask.ForeignKey, Deklarit.Data.ErrorMask)
         CType(Tcmdbuf, Command).SetParameterGuid(0, Me.rowReferralReason.Item("ReferralReasonGUID"))
         Tcmdbuf.ExecuteStmt()
         If Tcmdbuf.ForeignKeyError Then

@@ -155,15 +155,15 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillBySyncGroupID(ByVal dataSet As SyncGroupDataSet, ByVal syncGroupID As Integer) As Boolean Implements ISyncGroupDataAdapter.FillBySyncGroupID
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-            SyncGroupSet = dataSet
-            ' This row only carries the key for the lookup. LoadDataSyncgroup fills it from the
-            ' reader and adds it to the table when the ID exists.
-            rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow()
-            rowSyncGroup.SyncGroupID = syncGroupID
-
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+                SyncGroupSet = dataSet
+                ' This row only carries the key for the lookup. LoadDataSyncgroup fills it from the
+                ' reader and adds it to the table when the ID exists.
+                rowSyncGroup = SyncGroupSet.SyncGroup.NewSyncGroupRow()
+                rowSyncGroup.SyncGroupID = syncGroupID
+
                 LoadBySyncGroupID(0, -1)
                 dataSet.AcceptChanges()
             Finally
@@ -201,9 +201,9 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function FillPage(ByVal dataSet As SyncGroupDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ISyncGroupDataAdapter.FillPage
             InitializeMembers()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            SyncGroupSet = dataSet
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                SyncGroupSet = dataSet
                 LoadChildSyncgroup(startRow, maxRows)
                 dataSet.AcceptChanges()
             Finally
@@ -413,6 +413,9 @@ Namespace MPBF.SQLCE
             End With
 
             cmSyncGroupInsert.ExecuteStmt()
+            If cmSyncGroupInsert.DupKey Then
+                Throw New Deklarit.DuplicateKeyException(resourceManager.GetString("noupdate"))
+            End If
 
             ' Raised after the insert, with the row carrying the ID that was actually stored.
             OnSyncGroupUpdated(New SyncGroupEventArgs(rowSyncGroup, StatementType.Insert))
@@ -474,7 +477,7 @@ Namespace MPBF.SQLCE
 
                 End If
 
-                .ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DeleteOk
+                .ErrorMask = .ErrorMask Or Deklarit.Data.ErrorMask.DeleteOk Or Deklarit.Data.ErrorMask.ForeignKey
 
                 cmSyncGroupDelete.SetParameter(0, rowSyncGroup.Item("SyncGroupID"))
 

@@ -181,9 +181,9 @@ Namespace MPBF.SQLCE
 		End Function
 
 		Public Overridable Overloads Function Fill(ByVal dataSet As TitlesDataSet) As Integer Implements ITitlesDataAdapter.Fill
-			' Once GetFillParameters has been called, every later Fill loads only the title whose
-			' GUID is in the first parameter's Value. It throws TitlesNotFoundException when no
-			' such title exists.
+			' Once GetFillParameters has been called and a value set, every later Fill loads only
+			' the title whose GUID is in the first parameter's Value. It throws
+			' TitlesNotFoundException when no such title exists.
 			If Not fillDataParameters Is Nothing AndAlso Not fillDataParameters(0).Value Is Nothing Then
 				' We have to fill this dataset based on the parameters used in the most recent call
 				Fill (dataSet, New System.Guid (fillDataParameters (0).Value.ToString ()))
@@ -208,14 +208,14 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillByTitleGUID(ByVal dataSet As TitlesDataSet, ByVal titleGUID As System.Guid) As Boolean Implements ITitlesDataAdapter.FillByTitleGUID
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
-			TitlesSet = dataSet
-			' This row is not added to the table. It only carries the key that ScanByTitleGUID
-			' binds as the query parameter.
-			rowTitles = TitlesSet.Titles.NewTitlesRow
-			rowTitles.TitleGUID = titleGUID
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
+				TitlesSet = dataSet
+				' This row is not added to the table. It only carries the key that ScanByTitleGUID
+				' binds as the query parameter.
+				rowTitles = TitlesSet.Titles.NewTitlesRow
+				rowTitles.TitleGUID = titleGUID
+
 				LoadByTitleGUID (0, -1)
 				dataSet.AcceptChanges
 
@@ -256,10 +256,10 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function FillPage (ByVal dataSet As TitlesDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements ITitlesDataAdapter.FillPage
 			InitializeMembers()
-			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
-			TitlesSet = dataSet
-
 			Try
+				connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
+				TitlesSet = dataSet
+
 				LoadChildTitles (startRow, maxRows)
 				dataSet.AcceptChanges()
 

@@ -205,20 +205,20 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         
             Initialize()
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpAppointmentsByPractitionerDateSet = dataSet
-            Me.SetFillParameters(practitionerID, appointmentDate)
-    
-            ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
-            AV8Practit = practitionerID
-            AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
-            
-            ' Initialize order string.
-
-            orderString = GetOrderString( Order, True )
-            reverseOrderString = GetOrderString( Order, False )
-    
             Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpAppointmentsByPractitionerDateSet = dataSet
+                Me.SetFillParameters(practitionerID, appointmentDate)
+    
+                ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
+                AV8Practit = practitionerID
+                AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+            
+                ' Initialize order string.
+
+                orderString = GetOrderString( Order, True )
+                reverseOrderString = GetOrderString( Order, False )
+    
                 
                 executePrivate(0, -1)
     
@@ -241,20 +241,20 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         
             Initialize()
        
-            Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpAppointmentsByPractitionerDateSet = dataSet
-            Me.SetFillParameters(practitionerID, appointmentDate)
+            Try
+                Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpAppointmentsByPractitionerDateSet = dataSet
+                Me.SetFillParameters(practitionerID, appointmentDate)
     
-            ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
-            AV8Practit = practitionerID
-            AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
+                ' Assign the parameters of ExecutePrivate method from this.fillDataParameters
+                AV8Practit = practitionerID
+                AV9Appoint = Deklarit.Utils.DateTimeUtil.ResetTime(appointmentDate)
     
             
-            ' Initialize order string.
+                ' Initialize order string.
                     
-            orderString = GetOrderString( Order, True )
-            reverseOrderString = GetOrderString( Order, False )
-            Try
+                orderString = GetOrderString( Order, True )
+                reverseOrderString = GetOrderString( Order, False )
                 
                 executePrivate(startRow, maxRows)    
                 
@@ -283,7 +283,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Private Function GetInternalRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
         
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            Dim whereString As String = " WHERE (T1.[PractitionerID] = ?) AND (T1.[AppointmentDate] = ?)"
+            Dim whereString As String = " WHERE " + filterString + "  (T1.[PractitionerID] = ?) AND (T1.[AppointmentDate] = ?)"
             scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + whereString + "  "
 
             cmAppointmentsSelect1 = Me.connDefault.GetNewCommand(scmdbuf,False)
@@ -434,6 +434,8 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
                 m_FirstName = dsDefault.Db.GetString(AppointmentsSelect2, 8, m__FirstNameIsNull).TrimEnd(Chr(32))
                 If ((Not m__FirstNameIsNull) AndAlso (Not m__LastNameIsNull)) Then
                     m_ClientFirstLastName = (m_FirstName + (" " + m_LastName))
+                Else
+                    m_ClientFirstLastName = ""
                 End If
                 rowAppointments = dpAppointmentsByPractitionerDateSet.Appointments.NewAppointmentsRow
                 rowAppointments("AppointmentGUID") = IIf(m__AppointmentGUIDIsNull, CType(System.Convert.DBNull, Object), m_AppointmentGUID)

@@ -275,17 +275,17 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsNotInvoicedSet = dataSet
-        rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
-
-
-        ' The order strings are rebuilt on each fill, so changes made to Order after construction
-        ' take effect here.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsNotInvoicedSet = dataSet
+            rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
+
+
+            ' The order strings are rebuilt on each fill, so changes made to Order after construction
+            ' take effect here.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -300,15 +300,15 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        dpAppointmentsNotInvoicedSet = dataSet
-        rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
-
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
         Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+
+            dpAppointmentsNotInvoicedSet = dataSet
+            rowAppointments = dpAppointmentsNotInvoicedSet.Appointments.NewAppointmentsRow
+
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
             executePrivate(startRow, maxRows)
         Finally
             Cleanup()
@@ -331,9 +331,9 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        ' The count uses only the invoiced flag. It ignores Filter and the before-today test, so
-        ' it can be higher than the number of rows Fill adds.
-        Dim sWhereCondition As String = " WHERE T1.[AppointmentInvoiced] = 0"
+        ' The count uses Filter and the invoiced flag. It ignores the before-today test, so it
+        ' can be higher than the number of rows Fill adds.
+        Dim sWhereCondition As String = " WHERE " & filterString & "  T1.[AppointmentInvoiced] = 0"
 
         scmdbuf = "SELECT COUNT(*) FROM (([Appointments] T1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID])" & sWhereCondition & "  "
 
@@ -398,7 +398,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
                 '''''''''''''
                 ' The built statement will retrieve the column values from the client object
                 '''''''''''''
-                scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [LastName], [FirstName] FROM [Client] WHERE " & filterString & "  [ClientGUID] = ?" & orderString & "  "
+                scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [LastName], [FirstName] FROM [Client] WHERE [ClientGUID] = ?  "
 
                 cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 
@@ -443,7 +443,7 @@ Public Class dpAppointmentsNotInvoicedDataAdapter
                     '''''''''''''
                     ' The built statement will retrieve the column values from the items object
                     '''''''''''''
-                    scmdbuf = "SELECT [ItemDescription] FROM [Items] WHERE " & filterString & "  [ItemGUID] = ?" & orderString & "  "
+                    scmdbuf = "SELECT [ItemDescription] FROM [Items] WHERE [ItemGUID] = ?  "
 
                     cmItemsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
 

@@ -226,15 +226,15 @@ Namespace MPBF.SQLCE
             ' Initialize must run before the connection is taken, because it picks up the thread's
             ' transaction that GetReadWriteConnection enlists in.
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientAppointmentsSet = dataSet
-            SetFillParameters(clientGUID)
-            ' The query binds AV8ClientG, so this call's GUID is the one used, whatever value the
-            ' stored fill parameter holds.
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, false)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientAppointmentsSet = dataSet
+                SetFillParameters(clientGUID)
+                ' The query binds AV8ClientG, so this call's GUID is the one used, whatever value the
+                ' stored fill parameter holds.
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, false)
                 executePrivate(0, -1)
             Finally
                 Cleanup
@@ -245,13 +245,13 @@ Namespace MPBF.SQLCE
 
         Public Overridable Function FillPage(ByVal dataSet As dpClientAppointmentsDataSet, ByVal clientGUID As Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
             Initialize()
-            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            dpClientAppointmentsSet = dataSet
-            SetFillParameters(clientGUID)
-            AV8ClientG = clientGUID
-            orderString = GetOrderString(Order, True)
-            reverseOrderString = GetOrderString(Order, false)
             Try
+                connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+                dpClientAppointmentsSet = dataSet
+                SetFillParameters(clientGUID)
+                AV8ClientG = clientGUID
+                orderString = GetOrderString(Order, True)
+                reverseOrderString = GetOrderString(Order, false)
                 executePrivate(startRow, maxRows)
             Finally
                 Cleanup
@@ -275,9 +275,9 @@ Namespace MPBF.SQLCE
 
         Private Function GetInternalRecordCount(ByVal clientGUID As Guid) As Integer
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' The count uses the same join as the fill but ignores Filter and paging, so it counts
-            ' all of the client's appointments.
-            Dim strWherestring As String = " WHERE T1.[ClientGUID] = ?"
+            ' The count uses the same join and Filter as the fill but ignores paging, so it counts
+            ' all of the client's appointments that pass the Filter.
+            Dim strWherestring As String = " WHERE " + filterString + "  T1.[ClientGUID] = ?"
             scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & strWherestring & "  "
             cmAppointmentsSelect1 = connDefault.GetNewCommand(scmdbuf, False)
                 ' Adds the ClientGUID parameter only if the command has none, so a command that

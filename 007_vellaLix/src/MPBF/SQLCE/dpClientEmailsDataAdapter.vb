@@ -196,18 +196,18 @@ Public Class dpClientEmailsDataAdapter
       Initialize()
 
       'open connection
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      ' fill method for basic table, return dataset of rows
-      dpClientEmailsSet = dataSet
+        Try
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        ' fill method for basic table, return dataset of rows
+        dpClientEmailsSet = dataSet
 
-      ' Initialize the parameter for the SQL Query before execution
-      SetFillParameters(lastApptDate)
-        ' The comparison against each client's latest appointment uses this value, not the raw
-        ' parameter.
-        AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
-      Me.orderString = GetOrderString(Me.Order, True)
-      Me.reverseOrderString = GetOrderString(Me.Order, False)
-        Try 
+        ' Initialize the parameter for the SQL Query before execution
+        SetFillParameters(lastApptDate)
+          ' The comparison against each client's latest appointment uses this value, not the raw
+          ' parameter.
+          AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
+        Me.orderString = GetOrderString(Me.Order, True)
+        Me.reverseOrderString = GetOrderString(Me.Order, False)
         ' Start at row 0 with -1 as maxRows, so all qualifying rows are loaded.
         executePrivate(0, -1)
       Finally
@@ -230,16 +230,16 @@ Public Class dpClientEmailsDataAdapter
       Initialize()
 
       'open connection
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-      ' fill method for basic table, return dataset of rows
-      dpClientEmailsSet = dataSet
+        Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+            ' fill method for basic table, return dataset of rows
+            dpClientEmailsSet = dataSet
 
-      ' Initialize the parameter for the SQL Query before execution
-      SetFillParameters(lastApptDate)
-        AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
-        Me.orderString = GetOrderString(Me.Order, True)
-        Me.reverseOrderString = GetOrderString(Me.Order, False) 
-        Try 
+            ' Initialize the parameter for the SQL Query before execution
+            SetFillParameters(lastApptDate)
+              AV8LastApp = DateTimeUtil.ResetTime(lastApptDate) 
+              Me.orderString = GetOrderString(Me.Order, True)
+              Me.reverseOrderString = GetOrderString(Me.Order, False) 
             ' startRow is zero-based, and only rows that pass the date test are counted toward it.
             executePrivate(startRow, maxRows)      
       Finally
@@ -258,7 +258,9 @@ Public Class dpClientEmailsDataAdapter
       Try
       ' Set where clause if any to get the correct count of the rows
       SetFillParameters(lastApptDate)
-      Return GetInternalRecordCount(lastApptDate)
+      Dim countSet As New dpClientEmailsDataSet()
+      Fill(countSet, lastApptDate)
+      Return countSet.Email.Rows.Count
       Finally
          Cleanup()
       End Try
@@ -397,7 +399,7 @@ Public Class dpClientEmailsDataAdapter
             m_MailingList = dsDefault.Db.GetBoolean(EmailSelect2, 6, m__MailingListIsNull)
             m_FriendlyClientID = dsDefault.Db.GetString(EmailSelect2, 7, m__FriendlyClientIDIsNull)
             m_PreferredName = dsDefault.Db.GetString(EmailSelect2, 8, m__PreferredNameIsNull)
-            scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [MailingList], [LastName], [FirstName] FROM [Client] WHERE " + filterString + "  [ClientGUID] = ?" + orderString + "  "
+            scmdbuf = "SELECT [PreferredName], [FriendlyClientID], [MailingList], [LastName], [FirstName] FROM [Client] WHERE [ClientGUID] = ?  "
             cmClientSelect1 = connDefault.GetNewCommand(scmdbuf, False)
             ' The parameter is added only when the new command has none, so a command handed back
             ' with its parameter already in place is not given a second one.

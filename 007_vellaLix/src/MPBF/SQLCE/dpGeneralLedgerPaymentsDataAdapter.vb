@@ -266,21 +266,21 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         Initialize()
 
 
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        dpGeneralLedgerPaymentsSet = dataSet
-
-        SetFillParameters(invoiceGUID)
-
-        ' This must follow Initialize, which resets AV8Invoice to Guid.Empty. executePrivate binds
-        ' this value.
-        AV8Invoice = invoiceGUID
-
-        ' Rebuilt on every fill, so changes made to Order after construction take effect.
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            dpGeneralLedgerPaymentsSet = dataSet
+
+            SetFillParameters(invoiceGUID)
+
+            ' This must follow Initialize, which resets AV8Invoice to Guid.Empty. executePrivate binds
+            ' this value.
+            AV8Invoice = invoiceGUID
+
+            ' Rebuilt on every fill, so changes made to Order after construction take effect.
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(0, -1)
 
         Finally
@@ -299,18 +299,18 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
         Initialize()
 
 
-        connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-
-        dpGeneralLedgerPaymentsSet = dataSet
-
-        SetFillParameters(invoiceGUID)
-
-        AV8Invoice = invoiceGUID
-
-        orderString = GetOrderString(Order, True)
-        reverseOrderString = GetOrderString(Order, False)
-
         Try
+            connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
+
+            dpGeneralLedgerPaymentsSet = dataSet
+
+            SetFillParameters(invoiceGUID)
+
+            AV8Invoice = invoiceGUID
+
+            orderString = GetOrderString(Order, True)
+            reverseOrderString = GetOrderString(Order, False)
+
             executePrivate(startRow, maxRows)
 
         Finally
@@ -344,9 +344,9 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
         Dim PartialWhereString As String
 
-        ' Filter is not applied here, so with a Filter set the count covers every payment matching
-        ' the GUID, not just the filtered ones.
-        PartialWhereString = " WHERE [GLGUID] = ?"
+        ' Filter is applied here as in the fill, so with a Filter set the count covers only the
+        ' filtered payments matching the GUID.
+        PartialWhereString = " WHERE " + filterString + "  [GLGUID] = ?"
 
         ' Initialize the record count command 
         scmdbuf = "SELECT COUNT(*) FROM [GeneralLedgerPayment]" & PartialWhereString & _

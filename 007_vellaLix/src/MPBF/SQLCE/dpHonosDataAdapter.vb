@@ -171,16 +171,16 @@ Public Class dpHonosDataAdapter
 
         Initialize()
 
-        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+        Try
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 #End Region 'Set Datastore stuff
 
-        dpHonosSet = dataSet
-        Me.SetFillParameters(clientGUID)
-        AV8ClientG = CType(clientGUID, System.Guid)
-        orderString = GetOrderString(Me.Order(), True)
-        reverseOrderString = GetOrderString(Me.Order(), False)
+            dpHonosSet = dataSet
+            Me.SetFillParameters(clientGUID)
+            AV8ClientG = CType(clientGUID, System.Guid)
+            orderString = GetOrderString(Me.Order(), True)
+            reverseOrderString = GetOrderString(Me.Order(), False)
 
-        Try
             executePrivate(0, -1)
         Finally
             Cleanup()
@@ -201,16 +201,16 @@ Public Class dpHonosDataAdapter
 
 		Initialize()
 
-		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
+		Try
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 #End Region 'Set Datastore stuff
 
-		dpHonosSet = dataSet
-		Me.SetFillParameters(clientGUID)
-		AV8ClientG = CType(clientGUID, System.Guid)
-		orderString = GetOrderString(Me.Order(), True)
-		reverseOrderString = GetOrderString(Me.Order(), False)
+			dpHonosSet = dataSet
+			Me.SetFillParameters(clientGUID)
+			AV8ClientG = CType(clientGUID, System.Guid)
+			orderString = GetOrderString(Me.Order(), True)
+			reverseOrderString = GetOrderString(Me.Order(), False)
 
-		Try
 			executePrivate(startRow, maxRows)
 		Finally
 			Cleanup()
@@ -239,7 +239,7 @@ Public Class dpHonosDataAdapter
 	Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		Dim whereString As String = " WHERE T2.[ClientGUID] = ?"
+		Dim whereString As String = " WHERE " + filterString + "  T2.[ClientGUID] = ?"
 
 		scmdbuf = "SELECT COUNT(*) FROM ([Consultation] T1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" + whereString + "  "
 			

@@ -255,42 +255,12 @@ Public Class dpClientEmailsDataAdapter
    
    ' method for return the total row numbers that match the SQL SELECT Statement
    Public Overridable Function GetRecordCount(ByVal lastApptDate As DateTime) As Integer Implements IdpClientEmailsDataAdapter.GetRecordCount
-      Try
-      ' Set where clause if any to get the correct count of the rows
-      SetFillParameters(lastApptDate)
+      ' Fill applies the date and the Filter, and releases the data store itself.
       Dim countSet As New dpClientEmailsDataSet()
       Fill(countSet, lastApptDate)
       Return countSet.Email.Rows.Count
-      Finally
-         Cleanup()
-      End Try
    End Function
    
-   Private Function GetInternalRecordCount(ByVal lastApptDate As DateTime) As Integer
-
-      'open connection
-      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-
-        Dim addWhereClause As String = "" 
-        
-
-      'AddwhereClause we do not need to add the where clause that is already included in the fillstring 
-      scmdbuf = "SELECT COUNT(*) FROM ([Email] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + addWhereClause + "  "
-
-      cmEmailSelect1 = connDefault.GetNewCommand(scmdbuf, False)
-      cmEmailSelect1.ErrorMask = cmEmailSelect1.ErrorMask Or ErrorMask.ByPassNotFound
-
-      EmailSelect1 = cmEmailSelect1.FetchData()
-      ' Read Value from pseudo column at index 0
-      If EmailSelect1.IsDBNull(0) Then
-         m_RecordCount = 0
-      Else
-         m_RecordCount = EmailSelect1.GetInt32(0)
-      End If
-      EmailSelect1.Close()
-
-      Return m_RecordCount
-   End Function
    '
    ' Fill method for database table(s)
    '

@@ -133,7 +133,7 @@ Public Class HL7_Argus
         For Each tmpAddress In argusaddress
             bIsIt = False
             For Each tmpDataRow In _argusAddresses.Tables(0).Rows()
-                If tmpDataRow.Item("Mail").ToString.ToLower.Contains(tmpAddress.ToLower) Then
+                If tmpAddress.Length > 0 AndAlso tmpDataRow.Item("Mail").ToString.ToLower = tmpAddress.ToLower Then
                     bIsIt = True
                     Exit For
                 End If

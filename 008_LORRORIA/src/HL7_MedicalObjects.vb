@@ -240,7 +240,7 @@ Public Class HL7_MedicalObjects
             result = result.Replace(vbLf, "")
             ' The name pattern is <folder>\<LastName><FirstName>_yyyyMMdd_HHmmss.hl7, with no
             ' separator between the name parts.
-            tmpFilename = String.Format("{0}\{1}{2}_{3}.hl7", MO_DropFolder, client.Client(0).LastName, client.Client(0).FirstName, dateStr)
+            tmpFilename = String.Format("{0}\{1}{2}_{3}.hl7", MO_DropFolder, If(client.Client(0).IsLastNameNull, "", client.Client(0).LastName), If(client.Client(0).IsFirstNameNull, "", client.Client(0).FirstName), dateStr)
 
             ' ASCII encoding turns any non-ASCII character in names or the RTF into '?'. The False
             ' argument replaces an existing file.
@@ -380,14 +380,15 @@ Public Class HL7_MedicalObjects
         End Sub
 
         Private Function GetHomeAddressTypeGUID() As Guid
-            Dim uow As New UnitOfWork()
-            ' Matches the type name 'Home' exactly. A new UnitOfWork is opened on each call.
-            Dim result As XPCollection(Of AddressType) = _
-                New XPCollection(Of AddressType)(uow, CriteriaOperator.Parse("AddressType_ = 'Home'"))
+            Using uow As New UnitOfWork()
+                ' Matches the type name 'Home' exactly. A new UnitOfWork is opened on each call.
+                Dim result As XPCollection(Of AddressType) = _
+                    New XPCollection(Of AddressType)(uow, CriteriaOperator.Parse("AddressType_ = 'Home'"))
 
-            If result.Count > 0 Then
-                Return result.Item(0).AddressTypeGUID
-            End If
+                If result.Count > 0 Then
+                    Return result.Item(0).AddressTypeGUID
+                End If
+            End Using
         End Function
        
         ''' <summary>

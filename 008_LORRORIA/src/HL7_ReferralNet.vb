@@ -17,6 +17,7 @@ Imports NHapi.Model.V231.Segment
 Imports NHapi.Model.V231.Datatype
 
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports System.Security.Cryptography
 Imports System.ServiceModel.Description
 
@@ -229,6 +230,7 @@ Public Class HL7_ReferralNet
 
                 ' The stripped text is used both in OBX-5 and in the RTF attachment below, so both
                 ' documents carry the same content.
+                rtfDoc = Regex.Replace(rtfDoc, "(\\[A-Za-z]+-?\d*)\r\n", "$1 ")
                 rtfDoc = rtfDoc.Replace(vbCrLf, "")
                 FTConverted.Value = rtfDoc
 
@@ -243,7 +245,7 @@ Public Class HL7_ReferralNet
 
             ' The file name is built from the patient's last and first names plus the
             ' second-resolution timestamp, in the temp folder.
-            Dim oPath As String = String.Format("{0}\{1}{2}_{3}.hl7", My.Computer.FileSystem.SpecialDirectories.Temp, client.Client(0).LastName, client.Client(0).FirstName, CurrentDateString)
+            Dim oPath As String = String.Format("{0}\{1}{2}_{3}.hl7", My.Computer.FileSystem.SpecialDirectories.Temp, If(client.Client(0).IsLastNameNull, "", client.Client(0).LastName), If(client.Client(0).IsFirstNameNull, "", client.Client(0).FirstName), CurrentDateString)
             ' ".hl7" is four characters, so the RTF name is the same path ending in ".rtf". Only
             ' the .hl7 file is written to disk; the RTF name is used only as the document name.
             Dim oPathRTF As String = Left(oPath, Len(oPath) - 4) & ".rtf"
@@ -384,13 +386,14 @@ Public Class HL7_ReferralNet
         ''' Looks up the address type named 'Home' through XPO. Returns Guid.Empty when none exists.
         ''' </summary>
         Private Function GetHomeAddressTypeGUID() As Guid
-            Dim UOW As New UnitOfWork
-            Dim crit As CriteriaOperator = CriteriaOperator.Parse("AddressType_ = 'Home'")
-            Dim coll = New XPCollection(Of AddressType)(UOW, crit)
+            Using UOW As New UnitOfWork
+                Dim crit As CriteriaOperator = CriteriaOperator.Parse("AddressType_ = 'Home'")
+                Dim coll = New XPCollection(Of AddressType)(UOW, crit)
 
-            If coll.Count > 0 Then
-                Return coll(0).AddressTypeGUID
-            End If
+                If coll.Count > 0 Then
+                    Return coll(0).AddressTypeGUID
+                End If
+            End Using
 
             Dim ret As New Guid
             Return ret

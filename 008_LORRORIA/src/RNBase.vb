@@ -20,12 +20,12 @@ Public Class RNBase
 
 
     ''' <summary>
-    ''' These credentials are Shared, so each new RNBase overwrites them for every instance. Search
-    ''' and fetchRecipientCert use the values of the most recently constructed instance.
+    ''' These credentials belong to each instance. Search and fetchRecipientCert use the values
+    ''' given to this instance's constructor.
     ''' </summary>
-    Private Shared SIGNING_KEY_IDENTIFIER As String
-    Private Shared REFERRALNET_USER_ID As String
-    Private Shared REFERRALNET_USER_PASSWORD As String
+    Private SIGNING_KEY_IDENTIFIER As String
+    Private REFERRALNET_USER_ID As String
+    Private REFERRALNET_USER_PASSWORD As String
 
     ''' <summary>
     ''' Every extrinsic object (document entry) in a submission is given this object type.
@@ -63,15 +63,15 @@ Public Class RNBase
     ''' 
     Public Sub New(ByVal ReferralNetID As String, ByVal ReferralNetPassword As String, Optional ByVal UserID As String = "")
 
-        ' These values are written to Shared fields, so they affect instances already created.
+        ' These values are stored on this instance only.
         REFERRALNET_USER_ID = ReferralNetID
         REFERRALNET_USER_PASSWORD = ReferralNetPassword
         ' An empty UserID makes the ReferralNet ID serve as the identifier for the RFC822 name on
         ' the signing certificate.
         If UserID = "" Then
-            RNBase.SIGNING_KEY_IDENTIFIER = REFERRALNET_USER_ID
+            Me.SIGNING_KEY_IDENTIFIER = REFERRALNET_USER_ID
         Else
-            RNBase.SIGNING_KEY_IDENTIFIER = UserID
+            Me.SIGNING_KEY_IDENTIFIER = UserID
         End If
         ' This replaces the process-wide callback for every HTTPS connection in the AppDomain, not
         ' just ReferralNet. It accepts a server certificate only when there are no SSL policy
@@ -96,8 +96,8 @@ Public Class RNBase
         ' set. Setting the username first would put it on the behavior that gets removed.
         referral.ChannelFactory.Endpoint.Behaviors.Remove(Of ClientCredentials)()
         referral.ChannelFactory.Endpoint.Behaviors.Add(New CustomCredentials())
-        ' This call is authenticated with the username and password passed in, not the shared
-        ' constructor credentials. The recipient key lookup below does use the shared ones.
+        ' This call is authenticated with the username and password passed in, not the instance's
+        ' constructor credentials. The recipient key lookup below does use the instance ones.
         referral.ClientCredentials.UserName.UserName = ReferralNetUsername
         referral.ClientCredentials.UserName.Password = ReferralNetPassword
 
@@ -161,7 +161,7 @@ Public Class RNBase
             ' before any document is packaged. Each document's own flag still decides whether that
             ' document is signed and encrypted.
             If encrypt Then
-                ' fetchRecipientCert reports its own failures in a MsgBox and returns Nothing,
+                ' fetchRecipientCert returns Nothing when no usable key is found,
                 ' which is why this check throws.
                 RecipientCert = fetchRecipientCert(ToUserId)
                 If IsNothing(RecipientCert) Then
@@ -224,6 +224,12 @@ Public Class RNBase
             ' Every failure reaches the caller as a plain Exception carrying only the message. The
             ' original type, inner exception and stack trace are dropped.
             Throw New Exception(ex.Message)
+        Finally
+            Try
+                referral.Close()
+            Catch
+                referral.Abort()
+            End Try
         End Try
 
 
@@ -363,7 +369,7 @@ Public Class RNBase
                         For Each token As String In tokens
                             If token.Contains("RFC822 Name=") Then
 
-                                If token.Substring(12).ToLower().Equals(keyIdentifier.ToLower()) Then
+                                If token.Trim().Substring(12).ToLower().Equals(keyIdentifier.ToLower()) Then
                                     payloadcerts.Add(c)
                                 End If
                             End If
@@ -385,7 +391,7 @@ Public Class RNBase
                     While extensions.MoveNext
                         Dim extension As X509Extension = extensions.Current
 
-                        If (Not IsNothing(extension.Oid.FriendlyName)) AndAlso extension.Oid.FriendlyName.Equals("Key Usage") Then
+                        If extension.Oid.Value = "2.5.29.15" Then
                             Dim x As X509KeyUsageExtension = CType(extension, X509KeyUsageExtension)
                             If (x.KeyUsages And X509KeyUsageFlags.DigitalSignature) <> 0 Then
                                 Return cert
@@ -418,7 +424,7 @@ Public Class RNBase
         Dim referral As New ReferralNetWS.Referral_PortTypeClient(CURRENT_PORT)
         referral.ChannelFactory.Endpoint.Behaviors.Remove(Of ClientCredentials)()
         referral.ChannelFactory.Endpoint.Behaviors.Add(New CustomCredentials())
-        ' Searches use the Shared credentials from the most recent constructor call.
+        ' Searches use the credentials given to this instance's constructor.
         referral.ClientCredentials.UserName.UserName = REFERRALNET_USER_ID
         referral.ClientCredentials.UserName.Password = REFERRALNET_USER_PASSWORD
 
@@ -718,7 +724,7 @@ Public Class RNBase
         Dim referral As New ReferralNetWS.Referral_PortTypeClient(CURRENT_PORT)
         referral.ChannelFactory.Endpoint.Behaviors.Remove(Of ClientCredentials)()
         referral.ChannelFactory.Endpoint.Behaviors.Add(New CustomCredentials())
-        ' This uses the Shared constructor credentials, not the username and password passed to
+        ' This uses the instance's constructor credentials, not the username and password passed to
         ' sendMessage.
         referral.ClientCredentials.UserName.UserName = REFERRALNET_USER_ID
         referral.ClientCredentials.UserName.Password = REFERRALNET_USER_PASSWORD
@@ -745,14 +751,15 @@ Public Class RNBase
             End If
 
         Catch ex As Exception
-            ' Errors are shown to the user here and not rethrown, so the caller sees only a
-            ' Nothing result.
+            ' Errors are shown to the user here and then rethrown, so the caller sees the real
+            ' cause.
             MsgBox(ex.Message)
+            Throw
         End Try
 
 
-        ' This is Nothing when the status is not Success, when no certificate has keyEncipherment,
-        ' or when an exception occurs.
+        ' This is Nothing when the status is not Success or when no certificate has
+        ' keyEncipherment.
         Return recipientCert
 
     End Function

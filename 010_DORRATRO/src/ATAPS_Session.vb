@@ -246,11 +246,11 @@ Public Class ATAPS_Session
         Dim minslen As Integer = CInt(ts.TotalMinutes)
         Dim sessionDuration As String
 
-        ' Upper bounds are inclusive. For example, 09:00 to 09:31 is 31 minutes and shows "0-30
+        ' Upper bounds are inclusive. For example, 09:00 to 09:30 is 30 minutes and shows "0-30
         ' mins", while 09:00 to 09:46 shows "46-60 mins". A negative length, where the end is
         ' before the start, also falls in the first band.
         Select Case minslen
-            Case Is <= 31
+            Case Is <= 30
                 sessionDuration = "0-30 mins"
             Case Is <= 45
                 sessionDuration = "31-45 mins"

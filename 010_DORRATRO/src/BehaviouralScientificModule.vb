@@ -232,6 +232,7 @@ Public Class ControlBasePrinting
     Public Sub PrintPreview()
         GetLink()
         pcl.ShowPreviewDialog()
+        pcl.PrintingSystem.Dispose()
     End Sub
 
     ''' <summary>

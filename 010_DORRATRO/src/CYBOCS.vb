@@ -294,20 +294,20 @@ Public Class CYBOCS
         LoadHistoryChart()
     End Sub
     Private Sub LoadHistoryChart()
-        ' GetDataTable returns Nothing when the query yields no rows, and the chart then keeps
-        ' whatever series it already shows.
+        ' GetDataTable returns Nothing when the query yields no rows, and the chart is then
+        ' left empty.
         Dim dt As DataTable = GetDataTable( _
             String.Format("SELECT Appointments.ClientGUID, Appointments.AppointmentDate, Consultation.CNumeric67 FROM Appointments INNER JOIN " & _
             "Consultation ON Appointments.AppointmentGUID = Consultation.AppointmentGUID WHERE Appointments.ClientGUID = '{0}'", _clientGUID))
-
-        If IsNothing(dt) Then Return
-
-        RemoveEmptyAppointments(dt)
 
         '' Remove Current Series
         For i As Integer = ChartControl1.Series.Count - 1 To 0 Step -1
             ChartControl1.Series.RemoveAt(i)
         Next
+
+        If IsNothing(dt) Then Return
+
+        RemoveEmptyAppointments(dt)
 
         Dim scoreSeries As Series = New Series("Scores", ViewType.Line)
 
@@ -389,21 +389,21 @@ Public Class CYBOCS
         Dim score As Integer
         Dim oldString As String
         For i As Integer = 1 To 5
-            ' An unanswered item converts to 0 here, so it adds nothing and is written as "0" in
-            ' the score string.
+            ' An unanswered item converts to 0 here, so it adds nothing and is written as an empty
+            ' entry in the score string.
             score = DirectCast(LayoutControl1.Controls("rbCYBOCS" & i.ToString), rbYBOCS).RadioGroup1.EditValue
             _total += score
             _obsession += score
             ' Each score is followed by ";", so ten answers give ten separators. For example,
             ' 2,3,1,1,0,4,4,2,1,0 becomes "2;3;1;1;0;4;4;2;1;0;", with total 18.
-            sb.Append(score.ToString())
+            If DirectCast(LayoutControl1.Controls("rbCYBOCS" & i.ToString), rbYBOCS).RadioGroup1.EditValue IsNot Nothing Then sb.Append(score.ToString())
             sb.Append(";")
         Next
         For i As Integer = 6 To 10
             score = DirectCast(LayoutControl1.Controls("rbCYBOCS" & i.ToString), rbYBOCS).RadioGroup1.EditValue
             _total += score
             _compulsion += score
-            sb.Append(score.ToString())
+            If DirectCast(LayoutControl1.Controls("rbCYBOCS" & i.ToString), rbYBOCS).RadioGroup1.EditValue IsNot Nothing Then sb.Append(score.ToString())
             sb.Append(";")
         Next
 
@@ -553,8 +553,9 @@ Public Class CYBOCS
             ' The export leaves the stream positioned at its end, so it is rewound before the
             ' Bitmap reads it.
             ms.Seek(0, SeekOrigin.Begin)
-            Dim img As Bitmap = New Bitmap(ms)
-            System.Windows.Forms.Clipboard.SetImage(img)
+            Using img As Bitmap = New Bitmap(ms)
+                System.Windows.Forms.Clipboard.SetImage(img)
+            End Using
             XtraMessageBox.Show("Chart Image copied to clipboard", "Chart Copied", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Finally

@@ -35,7 +35,8 @@ Partial Public Class DASS
 
         ' Deleting inside this loop is followed by AcceptChanges, so a row that no longer holds
         ' any of the three scores is removed from the table.
-        For Each consultationRow As dpDASSDataSet.ConsultationRow In dpDASSDS.Consultation.Rows
+        For r As Integer = cnt - 1 To 0 Step -1
+            Dim consultationRow As dpDASSDataSet.ConsultationRow = CType(dpDASSDS.Consultation.Rows(r), dpDASSDataSet.ConsultationRow)
 
             i += 1
 
@@ -132,7 +133,9 @@ Partial Public Class DASS
 
             ' Each answer is followed by ";", so answers of 2, 0 and 3 give "2;0;3;" and the
             ' string keeps one entry per question.
-            DASSResponse.Append(questionScore.ToString())
+            If CType(Me.LayoutControl1.Controls("RbDASS" & i.ToString()), RbDASS).RadioGroup1.EditValue IsNot Nothing Then
+                DASSResponse.Append(questionScore.ToString())
+            End If
             DASSResponse.Append(";")
 
 
@@ -199,6 +202,7 @@ Partial Public Class DASS
         'But in this case, you need to change the Startposition to CenterParent for the call outlined below, which is set when the form is constructed
         DASSInfoForm.StartPosition = FormStartPosition.CenterParent
         DASSInfoForm.ShowDialog()
+        DASSInfoForm.Dispose()
     End Sub
 
 

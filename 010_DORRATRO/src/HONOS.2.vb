@@ -15,9 +15,9 @@ Partial Public Class HONOS
         Dim dpHonosDA As MPBF.IdpHonosDataAdapter = MPBF.DataAdapterFactory.GetdpHonosDataAdapter
         dpHonosDA.Fill(dpHonosDS, ClientHistoryRow.ClientGUID)
 
-        ' Only the first row passed in is kept, so beRefresh always reloads the client that was
-        ' loaded first.
-        If _ClientHistoryRow Is Nothing Then _ClientHistoryRow = ClientHistoryRow
+        ' The latest row passed in is kept, so beRefresh reloads the client that was loaded
+        ' last.
+        _ClientHistoryRow = ClientHistoryRow
 
         ' Remove Empty Appointments
         RemoveEmptyAppointments(dpHonosDS)
@@ -58,7 +58,7 @@ Partial Public Class HONOS
             For Each col As DataColumn In dpHonosDS.Consultation.Columns
                 ' Zeros become DBNull, so a zero total counts as empty in HasNumericValues.
                 If col.ColumnName.StartsWith("CNumeric") Then
-                    If CInt(row.Item(col.ColumnName)) = 0 Then
+                    If Not row.Item(col.ColumnName) Is DBNull.Value AndAlso CInt(row.Item(col.ColumnName)) = 0 Then
                         row.Item(col.ColumnName) = DBNull.Value
                     End If
 
@@ -195,7 +195,7 @@ Partial Public Class HONOS
     ''' </summary>
     Private Sub RbHONOS1_ScoreChanged() Handles RbHONOS2.ScoreChanged, RbHONOS3.ScoreChanged, RbHONOS4.ScoreChanged, RbHONOS5.ScoreChanged, RbHONOS6.ScoreChanged, RbHONOS7.ScoreChanged, RbHONOS8.ScoreChanged, RbHONOS9.ScoreChanged, RbHONOS10.ScoreChanged, RbHONOS11.ScoreChanged, RbHONOS12.ScoreChanged, RbHONOS1.ScoreChanged
         Dim score As Decimal = 0
-        score = CDec(RbHONOS1.rgrpHONOS.EditValue) + CDec(RbHONOS2.rgrpHONOS.EditValue) + CDec(RbHONOS3.rgrpHONOS.EditValue) + CDec(RbHONOS4.rgrpHONOS.EditValue) + CDec(RbHONOS5.rgrpHONOS.EditValue) + CDec(RbHONOS6.rgrpHONOS.EditValue) + CDec(RbHONOS7.rgrpHONOS.EditValue) + CDec(RbHONOS8.rgrpHONOS.EditValue) + CDec(RbHONOS9.rgrpHONOS.EditValue) + CDec(RbHONOS10.rgrpHONOS.EditValue) + CDec(RbHONOS11.rgrpHONOS.EditValue) + CDec(RbHONOS12.rgrpHONOS.EditValue)
+        score = ItemValue(RbHONOS1.rgrpHONOS.EditValue) + ItemValue(RbHONOS2.rgrpHONOS.EditValue) + ItemValue(RbHONOS3.rgrpHONOS.EditValue) + ItemValue(RbHONOS4.rgrpHONOS.EditValue) + ItemValue(RbHONOS5.rgrpHONOS.EditValue) + ItemValue(RbHONOS6.rgrpHONOS.EditValue) + ItemValue(RbHONOS7.rgrpHONOS.EditValue) + ItemValue(RbHONOS8.rgrpHONOS.EditValue) + ItemValue(RbHONOS9.rgrpHONOS.EditValue) + ItemValue(RbHONOS10.rgrpHONOS.EditValue) + ItemValue(RbHONOS11.rgrpHONOS.EditValue) + ItemValue(RbHONOS12.rgrpHONOS.EditValue)
 
         consultationRow.BeginEdit()
         consultationRow.CNumeric20 = score
@@ -205,6 +205,11 @@ Partial Public Class HONOS
         consultationRow.EndEdit()
 
     End Sub
+
+    Private Function ItemValue(ByVal value As Object) As Decimal
+        If value Is Nothing OrElse value Is DBNull.Value Then Return 0
+        Return CDec(value)
+    End Function
 
     Private Sub ddDisorder_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddDisorder.EditValueChanged
         ' Any value except 10 disables the free text, but text already bound to CText40 is left

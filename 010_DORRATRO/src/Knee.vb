@@ -178,7 +178,7 @@ Public Class Knee
         Next
 
         _consultationRow.BeginEdit()
-        If s.ToString = ";;;;;;;;;;;;;;;;;;;;;;;;;;" Then
+        If s.ToString = New System.Text.StringBuilder().Insert(0, "0;", 26).ToString Then
             _consultationRow.Item(ConsultationField) = Nothing
         Else
             _consultationRow.Item(Me.ConsultationField) = s.ToString

@@ -63,7 +63,7 @@ Public Class Oral_Pathology
             strItemName = "CText" & i
             hostLayout.Items.FindByName(strItemName).ShowInCustomizationForm = False
         Next i
-        For i = 127 To 133
+        For i = 134 To 140
             strItemName = "CBool" & i
             hostLayout.Items.FindByName(strItemName).ShowInCustomizationForm = False
         Next i

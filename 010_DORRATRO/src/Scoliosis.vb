@@ -126,7 +126,7 @@ Public Class Scoliosis
 
         currentConsultationRow.BeginEdit()
 
-        If sb.ToString = ";;;" Then
+        If sb.ToString = "0;0;;" Then
             currentConsultationRow.Item(ConsultationField) = Nothing
         Else
             currentConsultationRow.Item(ConsultationField) = sb.ToString

@@ -242,8 +242,9 @@ Public Class YBOCS
 
             ChartControl1.ExportToImage(theImageStream, System.Drawing.Imaging.ImageFormat.Png)
             theImageStream.Seek(0, IO.SeekOrigin.Begin)
-            Dim theImage As New Bitmap(theImageStream)
-            Clipboard.SetImage(theImage)
+            Using theImage As New Bitmap(theImageStream)
+                Clipboard.SetImage(theImage)
+            End Using
 
             DevExpress.XtraEditors.XtraMessageBox.Show("Chart Image copied to clipboard", "Chart Copied", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -434,18 +435,18 @@ Public Class YBOCS
         Dim dt As DataTable = GetDataTable("SELECT Appointments.ClientGUID, Appointments.AppointmentDate, Consultation.CNumeric68 FROM Appointments INNER JOIN Consultation ON Appointments.AppointmentGUID = Consultation.AppointmentGUID WHERE Appointments.ClientGUID = '" & _clientGUID.ToString & "'")
 
        
-        ' GetDataTable returns Nothing when the query finds no rows. The chart then keeps whatever
-        ' series it already had.
+        'remove existing series
+        For i As Integer = ChartControl1.Series.Count - 1 To 0 Step -1
+            ChartControl1.Series.RemoveAt(i)
+        Next
+
+        ' GetDataTable returns Nothing when the query finds no rows. The chart then shows no
+        ' series.
         If IsNothing(dt) Then
             Exit Sub
         End If
         'remove empty appointment records
         RemoveEmptyAppointments(dt)
-
-        'remove existing series
-        For i As Integer = ChartControl1.Series.Count - 1 To 0 Step -1
-            ChartControl1.Series.RemoveAt(i)
-        Next
 
         'add new series
         Dim ser As New Series("Scores", ViewType.Line)
@@ -521,11 +522,11 @@ Public Class YBOCS
         For i As Integer = 1 To 5
             Dim theControl As rbYBOCS = DirectCast(LayoutControl1.Controls("rbYBOCS" & i), rbYBOCS)
             ' CInt of an unset EditValue (Nothing) is 0, so an unanswered item adds 0 to the sums
-            ' and is stored as "0".
+            ' and is stored as an empty field.
             value = CInt(theControl.RadioGroup1.EditValue)
             _total += value
             _obsession += value
-            sb.Append(value.ToString)
+            If theControl.RadioGroup1.EditValue IsNot Nothing Then sb.Append(value.ToString)
             sb.Append(";")
         Next
         For j As Integer = 6 To 10
@@ -536,7 +537,7 @@ Public Class YBOCS
             value = CInt(theControl.RadioGroup1.EditValue)
             _total += value
             _compulsion += value
-            sb.Append(value.ToString)
+            If theControl.RadioGroup1.EditValue IsNot Nothing Then sb.Append(value.ToString)
             sb.Append(";")
         Next
 
@@ -545,10 +546,9 @@ Public Class YBOCS
         _consultationRow.BeginEdit()
 
 
-        ' The scores string always has ten fields, because CInt turns an unanswered item into 0.
-        ' An all-blank entry therefore never occurs, and every change writes ten numbers to
-        ' CText47.
-        Dim empty As String = ";;;;;"
+        ' The scores string always has ten fields; an unanswered item leaves its field empty.
+        ' When all ten are blank, CText47 is cleared instead of storing ten empty fields.
+        Dim empty As String = ";;;;;;;;;;"
         If sb.ToString = empty Then
             _consultationRow.CText47 = Nothing
 

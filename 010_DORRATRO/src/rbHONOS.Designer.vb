@@ -12,7 +12,7 @@ Partial Class rbHONOS
         'rgrpHONOS
         '
         Me.rgrpHONOS.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.rgrpHONOS.EditValue = 9
+        Me.rgrpHONOS.EditValue = New Decimal(New Integer() {9, 0, 0, 0})
         Me.rgrpHONOS.Location = New System.Drawing.Point(0, 0)
         Me.rgrpHONOS.Name = "rgrpHONOS"
         Me.rgrpHONOS.Properties.Columns = 6

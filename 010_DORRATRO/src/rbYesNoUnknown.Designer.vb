@@ -26,7 +26,7 @@ Partial Class rbYesNoUnknown
         'rgrpYesNo
         '
         Me.rgrpYesNo.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.rgrpYesNo.EditValue = False
+        Me.rgrpYesNo.EditValue = ""
         Me.rgrpYesNo.Location = New System.Drawing.Point(0, 0)
         Me.rgrpYesNo.Name = "rgrpYesNo"
         Me.rgrpYesNo.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem("Yes", "Yes"), New DevExpress.XtraEditors.Controls.RadioGroupItem("No", "No"), New DevExpress.XtraEditors.Controls.RadioGroupItem("Unknown", "Unknown")})

@@ -272,7 +272,7 @@ Public Class FileSync
             agent = New SyncOrchestrator()
             agent.LocalProvider = sourceProvider
             agent.RemoteProvider = targetProvider
-            agent.Direction = SyncDirectionOrder.UploadAndDownload
+            agent.Direction = If(QuadaLia.FileUploadOnly, SyncDirectionOrder.Upload, SyncDirectionOrder.UploadAndDownload)
 
 
             ' Wire up handlers for the StateChanged and SessionProgress events.
@@ -388,10 +388,9 @@ Public Class FileSync
 
 
     Private Sub Provider_ApplyingChange(ByVal sender As Object, ByVal e As ApplyingChangeEventArgs)
-        ' An update is skipped when the incoming file is empty or has the same size
-        ' as the current file.
+        ' An update is skipped when the incoming file is empty.
         If e.ChangeType = ChangeType.Update Then
-            If e.NewFileData.Size = 0 OrElse e.NewFileData.Size = e.CurrentFileData.Size Then
+            If e.NewFileData.Size = 0 Then
                 e.SkipChange = True
             End If
         End If

@@ -51,13 +51,14 @@ Module Logger
             Try
                 Dim syncLog As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(sl())
                 ' FileInfo.Name keeps the extension, so Synclog_<date>.txt becomes
-                ' Synclog_<date>.txt_0.txt. If that move fails, the loop tries _1, then _2.
+                ' Synclog_<date>.txt_0.txt. If that name is taken, the loop tries _1, then _2; any other failure ends it.
                 My.Computer.FileSystem.MoveFile(sl(), IO.Path.Combine(syncLog.DirectoryName, String.Format("{0}_{1}.txt", syncLog.Name, index)))
                 ' Writing here recreates today's log, so the new file's first line marks the
                 ' rollover.
                 Log("New logfile created")
                 fileMoveNotComplete = True
             Catch ex As Exception
+                If Not IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(sl()), String.Format("{0}_{1}.txt", IO.Path.GetFileName(sl()), index))) Then Exit Do
                 index = index + 1
             End Try
         Loop
@@ -72,6 +73,7 @@ Module Logger
                 fLog("New logfile created")
                 fileMoveNotComplete = True
             Catch ex As Exception
+                If Not IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(fsl), String.Format("{0}_{1}.txt", IO.Path.GetFileName(fsl), index))) Then Exit Do
                 index = index + 1
             End Try
         Loop

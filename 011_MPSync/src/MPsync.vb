@@ -321,6 +321,7 @@ Public Class MPSync
             appt_tmr = Nothing
         End If
 
+        Try
         If _MainView.syncInProgress Then
             dLog("Sync already in progress - skipping Appointment Book check")
         ElseIf DateDiff(DateInterval.Second, LastTimerCheck, Now) < 60 Then
@@ -348,8 +349,9 @@ Public Class MPSync
             AppointmentsLastUpdated()
 
         End If
-
-        StartApptCheckTimer()
+        Finally
+            StartApptCheckTimer()
+        End Try
         ConnectDrive()
 
     End Sub
@@ -402,6 +404,8 @@ Public Class MPSync
             sqlCmd.Connection.Close()
         Catch ex As Exception
             result = DateTime.MinValue
+        Finally
+            sqlCmd.Connection.Close()
         End Try
 
         Return result
@@ -447,8 +451,8 @@ Public Class MPSync
 #Region "DB Sync calls"
 
     ''' <summary>
-    ''' Stops the appointment check during the sync. It stays stopped until StartApptCheckTimer is
-    ''' called again.
+    ''' Stops the appointment check during the sync. It is started again when the sync finishes or
+    ''' does not start.
     ''' </summary>
     Friend Sub SyncNow(ByVal RecreatingDB As Boolean)
 
@@ -460,6 +464,7 @@ Public Class MPSync
         End If
 
         SyncGroup(ScopeGroup.All, RecreatingDB)
+        If Not _MainView.syncInProgress Then StartApptCheckTimer()
 
     End Sub
 
@@ -680,6 +685,7 @@ Public Class MPSync
         ' Cleared before the completion routine runs, so a sync requested from SyncCompleted is
         ' not refused. All of this runs on the worker thread.
         _MainView.syncInProgress = False
+        If docs_tmr IsNot Nothing Then StartApptCheckTimer()
 
         If _recreatingDB Then
             DBSyncCompleteStartup()
@@ -981,11 +987,11 @@ Public Class MPSync
                     ' earlier runs.
                     TotalChanges = 0
 
-                    ' Enum.GetValues returns values sorted by number, so scopes run as
-                    ' Appointments, Clients, Consultations, Notes, Referral, Maintenance,
-                    ' Invoices, Other, then AuditLog. AuditLog must keep the highest value because
-                    ' it is treated as the final scope.
-                    For Each s As Scope In [Enum].GetValues(GetType(Scope))
+                    ' Enum.GetValues returns values sorted by number and Clients is moved to the
+                    ' front, so scopes run as Clients, Appointments, Consultations, Notes, Referral,
+                    ' Maintenance, Invoices, Other, then AuditLog. AuditLog must keep the highest
+                    ' value because it is treated as the final scope.
+                    For Each s As Scope In [Enum].GetValues(GetType(Scope)).Cast(Of Scope)().OrderBy(Function(x) If(x = Scope.Clients, 0, 1))
 
                         If s = Scope.All Then Continue For
 
@@ -1385,9 +1391,12 @@ Public Class MPSync
                     Dim WProxy As New SqlSyncProviderProxy("Appointments", getNetworkConnectionString,
                                                            TimeZoneInfo.Local.ToSerializedString, MPSync._QuadaLia)
 
-                    Dim result As DateTime = WProxy.LastAppointmentUpdate()
-
-                    WProxy.CloseProxy()
+                    Dim result As DateTime
+                    Try
+                        result = WProxy.LastAppointmentUpdate()
+                    Finally
+                        WProxy.CloseProxy()
+                    End Try
 
                     Return result
                 Case Else

@@ -17,11 +17,6 @@ Public Class Main
     Private _mPSync As MPSync
     Private _LANNEVEL As MPPresenter.QuadaLia
     Delegate Sub UpdateDisplayDBLogDelegate()
-    ''' <summary>
-    ''' Declared WithEvents so the Handles clause on DoWork follows whichever worker the field
-    ''' currently holds.
-    ''' </summary>
-    Private WithEvents _bgwUpload As System.ComponentModel.BackgroundWorker
     Private currentFile As String
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -30,7 +25,7 @@ Public Class Main
     End Sub
 
     ''' <summary>
-    ''' Disposes only the watcher, the worker and the settings; _mPSync is left to OnStop through
+    ''' Disposes only the watcher and the settings; _mPSync is left to OnStop through
     ''' Shutdown.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
@@ -38,10 +33,6 @@ Public Class Main
             If (Not _fswLocalDocs Is Nothing) Then
                 _fswLocalDocs.Dispose()
                 _fswLocalDocs = Nothing
-            End If
-            If (Not _bgwUpload Is Nothing) Then
-                _bgwUpload.Dispose()
-                _bgwUpload = Nothing
             End If
 
 
@@ -93,6 +84,7 @@ Public Class Main
                     Return
                 End Try
             End If
+            If _fswLocalDocs IsNot Nothing Then _fswLocalDocs.Dispose()
             _fswLocalDocs = New FileSystemWatcher
             With _fswLocalDocs
                 .Path = _LANNEVEL.LocalDocumentFolder
@@ -124,15 +116,17 @@ Public Class Main
         If My.Computer.FileSystem.DirectoryExists(e.FullPath) Then Return
 
         ' Only the last path is remembered, so A, B, A uploads A twice, while repeated events for
-        ' one file in a row upload once.
-        If e.FullPath = currentFile Then Return ' already being processed
+        ' one file during its upload upload once.
+        Dim fullPath As String = e.FullPath
+        If fullPath = currentFile Then Return ' already being processed
 
-        currentFile = e.FullPath
+        currentFile = fullPath
 
-        ' Assigning the field before RunWorkerAsync is what attaches _bgwUpload_DoWork to the new
-        ' worker. Earlier workers keep running unreferenced.
-        _bgwUpload = New System.ComponentModel.BackgroundWorker
-        _bgwUpload.RunWorkerAsync(e.FullPath)
+        ' Each file gets its own worker with _bgwUpload_DoWork attached before RunWorkerAsync, so
+        ' earlier workers keep their handler while running unreferenced.
+        Dim worker As New System.ComponentModel.BackgroundWorker
+        AddHandler worker.DoWork, AddressOf _bgwUpload_DoWork
+        worker.RunWorkerAsync(fullPath)
 
     End Sub
 
@@ -170,9 +164,13 @@ Public Class Main
         Return _mPSync.CanConnectToWebSyncDB
     End Function
 
-    Private Sub _bgwUpload_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles _bgwUpload.DoWork
+    Private Sub _bgwUpload_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
         ' Runs on a thread-pool thread, and the argument is the full path passed to
         ' RunWorkerAsync.
-        MPSync.UploadFile(e.Argument.ToString)
+        Try
+            MPSync.UploadFile(e.Argument.ToString)
+        Finally
+            Threading.Interlocked.CompareExchange(currentFile, Nothing, CStr(e.Argument))
+        End Try
     End Sub
 End Class

@@ -44,11 +44,14 @@ Public Class VistaTools
         Dim lineValue As String = _quadaLiaFile
         Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(lineValue)
             MyReader.SetDelimiters("|")
+            MyReader.HasFieldsEnclosedInQuotes = False
+            MyReader.TrimWhiteSpace = False
             While Not MyReader.EndOfData
                 currentRow = MyReader.ReadFields()
+                If currentRow.Length < 2 Then Continue While
                 Dim currentField As String = currentRow(0)
                 Try 'the property may no longer exist in quadaLia - ignore this 
-                    CallByName(settings, currentRow(0), CallType.[Set], currentRow(1))
+                    CallByName(settings, currentRow(0), CallType.[Set], String.Join("|", currentRow, 1, currentRow.Length - 1))
                 Catch ex As MissingMemberException
                     'our settings file specifies these fields but also other data that no longer exists in quadaLia    
                 End Try

@@ -53,12 +53,13 @@ Public Class AccountView
     End Property
 
     Public Sub AddNew() Implements MPPresenter.IAccount.AddNew, IMaintenanceControlGrid.AddNew
-        AccountBindingSource.AddNew()
+        GridView1.AddNewRow()
     End Sub
 
     Public Sub ApplyChanges() Implements MPPresenter.IAccount.ApplyChanges, IMaintenanceControlGrid.ApplyChanges
-        ' Commits any pending edit on the binding source before the presenter saves.
-        AccountBindingSource.EndEdit()
+        ' Commits any pending edit on the grid before the presenter saves.
+        GridView1.CloseEditor()
+        GridView1.UpdateCurrentRow()
         presenter.Update()
     End Sub
 

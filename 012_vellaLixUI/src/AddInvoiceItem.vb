@@ -214,7 +214,9 @@ Public Class AddInvoiceItem
         Finally
             ' Runs even if the query or a read throws. The exception still reaches the caller, and
             ' Load reports it.
+            If dr IsNot Nothing Then dr.Close()
             cmd.Connection.Close()
+            cmd.Dispose()
         End Try
         With ddAppointments.Properties
             .DataSource = _dt
@@ -229,7 +231,7 @@ Public Class AddInvoiceItem
 #End Region
 
     Private Sub gvAccountItems_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gvAccountItems.DoubleClick
-        AddItem()
+        If btnAdd.Enabled Then AddItem()
     End Sub
 
     Private Sub gvAccountItems_FocusedRowChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles gvAccountItems.FocusedRowChanged
@@ -258,6 +260,7 @@ Public Class AddInvoiceItem
 
     Private Sub ddClient_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddClient.EditValueChanged
         _invoiceItemAddition.ReferencedClientGUID = ddClient.EditValue
+        ddAppointments.EditValue = Nothing
         ' The appointments are queried again on every client change, because they are filtered by
         ' client.
         GetAppointments()

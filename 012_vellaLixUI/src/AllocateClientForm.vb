@@ -81,6 +81,8 @@ Public Class AllocateClientForm
 
             MainForm.ShowNewWaitDialog("Updating ...")
             Dim recordsProcessed As Integer = 0
+            Dim failed As Boolean = False
+            Dim errorMessage As String = String.Empty
             Try
                 ' This is the same list the caller passed in, so IsProcessed changes are visible
                 ' to the caller.
@@ -100,17 +102,27 @@ Public Class AllocateClientForm
                 Next
 
             Catch ex As Exception
+                failed = True
+                errorMessage = ex.Message
                 Exit Sub
             Finally
                 ' This runs even after an exception exits the loop. The stored last number grows
                 ' only by the records committed. Example: 1000 plus 4 committed gives "1004".
                 MPLicense.Config.setDBOptionValue("LastGeneratedClientID", String.Format("{0}", OrignalLastNumber + recordsProcessed))
                 MainForm.HideNewWaitDialog()
-                XtraMessageBox.Show(String.Format("Record quantity updated : {0}", recordsProcessed),
-                                    "Finished",
-                                    MessageBoxButtons.OK,
-                                    MessageBoxIcon.Information)
-                Me.DialogResult = Windows.Forms.DialogResult.OK
+                If failed Then
+                    XtraMessageBox.Show(String.Format("Update stopped with an error after {0} record(s) : {1}", recordsProcessed, errorMessage),
+                                        "Error",
+                                        MessageBoxButtons.OK,
+                                        MessageBoxIcon.Error)
+                    Me.DialogResult = Windows.Forms.DialogResult.Abort
+                Else
+                    XtraMessageBox.Show(String.Format("Record quantity updated : {0}", recordsProcessed),
+                                        "Finished",
+                                        MessageBoxButtons.OK,
+                                        MessageBoxIcon.Information)
+                    Me.DialogResult = Windows.Forms.DialogResult.OK
+                End If
                 ' Needs an open form named "MainForm" of type MainForm; otherwise this cast
                 ' throws.
                 DirectCast(My.Application.OpenForms("MainForm"), MainForm).SyncGroup(MPSync.MPSync.ScopeGroup.Main)

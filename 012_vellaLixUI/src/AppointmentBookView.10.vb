@@ -123,43 +123,46 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
         ' recurse. Every path from here must reach the AddHandler at the end, or later fetches
         ' stop being handled.
         RemoveHandler SchedulerStorage1.FetchAppointments, New DevExpress.XtraScheduler.FetchAppointmentsEventHandler(AddressOf Me.SchedulerStorage1_FetchAppointments)
-        Dim refetchNeeded As Boolean = False
-        Dim needFetchStart As DateTime = e.Interval.Start
-        Dim needFetchEnd As DateTime = e.Interval.End
+        Try
+            Dim refetchNeeded As Boolean = False
+            Dim needFetchStart As DateTime = e.Interval.Start
+            Dim needFetchEnd As DateTime = e.Interval.End
 
-        If _lastFetchedInterval Is Nothing Then
-            ' The first fetch widens the visible range by one month before and two after. For
-            ' example, 10–17 Mar is cached as 10 Feb–17 May.
-            _lastFetchedInterval = New DevExpress.XtraScheduler.TimeInterval(DateAdd(DateInterval.Month, -1, e.Interval.Start), DateAdd(DateInterval.Month, 2, e.Interval.End))
-            refetchNeeded = True
-        End If
-
-        ' The cached interval only ever grows: it becomes the union of itself and the requested
-        ' one. For example, cached 1 Feb–1 May and requested 20 Apr–10 May give a refetch with 1
-        ' Feb–10 May.
-        If _lastFetchedInterval.Start <= needFetchStart Then
-            ' Comparing a DateTime with Nothing tests for DateTime.MinValue, so a cached start at
-            ' MinValue is not reused.
-            If _lastFetchedInterval.Start <> Nothing Then
-                needFetchStart = _lastFetchedInterval.Start
+            If _lastFetchedInterval Is Nothing Then
+                ' The first fetch widens the visible range by one month before and two after. For
+                ' example, 10–17 Mar is cached as 10 Feb–17 May.
+                _lastFetchedInterval = New DevExpress.XtraScheduler.TimeInterval(DateAdd(DateInterval.Month, -1, e.Interval.Start), DateAdd(DateInterval.Month, 2, e.Interval.End))
+                refetchNeeded = True
             End If
-        Else
-            refetchNeeded = True
-        End If
 
-        If _lastFetchedInterval.End >= needFetchEnd Then
-            needFetchEnd = _lastFetchedInterval.End
-        Else
-            refetchNeeded = True
-        End If
+            ' The cached interval only ever grows: it becomes the union of itself and the requested
+            ' one. For example, cached 1 Feb–1 May and requested 20 Apr–10 May give a refetch with 1
+            ' Feb–10 May.
+            If _lastFetchedInterval.Start <= needFetchStart Then
+                ' Comparing a DateTime with Nothing tests for DateTime.MinValue, so a cached start at
+                ' MinValue is not reused.
+                If _lastFetchedInterval.Start <> Nothing Then
+                    needFetchStart = _lastFetchedInterval.Start
+                End If
+            Else
+                refetchNeeded = True
+            End If
 
-        ' The reload runs only when the request reaches outside the cached interval.
-        If refetchNeeded Then
-            _lastFetchedInterval = New DevExpress.XtraScheduler.TimeInterval(needFetchStart, needFetchEnd)
-            ManualUpdateAppointments(False)
-        End If
+            If _lastFetchedInterval.End >= needFetchEnd Then
+                needFetchEnd = _lastFetchedInterval.End
+            Else
+                refetchNeeded = True
+            End If
 
-        AddHandler SchedulerStorage1.FetchAppointments, New DevExpress.XtraScheduler.FetchAppointmentsEventHandler(AddressOf Me.SchedulerStorage1_FetchAppointments)
+            ' The reload runs only when the request reaches outside the cached interval.
+            If refetchNeeded Then
+                _lastFetchedInterval = New DevExpress.XtraScheduler.TimeInterval(needFetchStart, needFetchEnd)
+                ManualUpdateAppointments(False)
+            End If
+
+        Finally
+            AddHandler SchedulerStorage1.FetchAppointments, New DevExpress.XtraScheduler.FetchAppointmentsEventHandler(AddressOf Me.SchedulerStorage1_FetchAppointments)
+        End Try
     End Sub
 
     Private Sub schAppointments_CustomDrawAppointmentBackground(ByVal sender As Object, ByVal e As DevExpress.XtraScheduler.CustomDrawObjectEventArgs) Handles schAppointments.CustomDrawAppointmentBackground
@@ -193,7 +196,7 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
     End Sub
 
     Private Sub FillRoundedRect(ByVal gr As Graphics, ByVal br As Brush, ByVal r As Rectangle, ByVal roundRadius As Integer)
-        Using path As New Region(CreateRoundedRectPath(r, roundRadius))
+        Using gp As Drawing2D.GraphicsPath = CreateRoundedRectPath(r, roundRadius), path As New Region(gp)
             gr.FillRegion(br, path)
         End Using
     End Sub
@@ -533,9 +536,9 @@ Partial Public Class AppointmentBookView : Inherits DevExpress.XtraBars.Ribbon.R
             For i As Integer = 0 To aptsCol.Count - 1
                 Dim apptCancelled As Appointment = aptsCol(i)
                 ' Only conflicts whose AppointmentCancelled field equals False are kept, so
-                ' cancelled appointments never block a booking. A non-Boolean value is dropped,
-                ' and a Nothing value throws.
-                If apptCancelled.CustomFields("AppointmentCancelled").Equals(False) Then
+                ' cancelled appointments never block a booking. A non-Boolean or Nothing value is
+                ' dropped.
+                If Object.Equals(apptCancelled.CustomFields("AppointmentCancelled"), False) Then
                     aptsToElimiate.Add(apptCancelled)
                 End If
             Next

@@ -146,7 +146,7 @@ Partial Public Class AppointmentBookView
   ''' equals Boolean True.
   ''' </summary>
   Private Shared Function RequiredApt(ByVal apt As DevExpress.XtraScheduler.Appointment) As Boolean
-    If apt.CustomFields("AppointmentCancelled").Equals(True) Then Return False
+    If Object.Equals(apt.CustomFields("AppointmentCancelled"), True) Then Return False
     Return True
   End Function
 
@@ -439,6 +439,7 @@ Partial Public Class AppointmentBookView
     If grdWaitList.IsPrintingAvailable Then
       Dim link As DevExpress.XtraPrinting.PrintableComponentLink = GetLink()
       link.ShowPreviewDialog()
+      link.PrintingSystem.Dispose()
     Else
       DevExpress.XtraEditors.XtraMessageBox.Show("Printing subsystem not available: Do you have a printer installed?", "Printing Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End If
@@ -480,9 +481,9 @@ Partial Public Class AppointmentBookView
     Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colRemoveClient)).Visible = True
     Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colPhone)).Visible = True
     Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colCreateAppointment)).Visible = True
-    Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colCreateAppointment)).VisibleIndex = InsertPos
+    Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colRemoveClient)).VisibleIndex = InsertPos
     Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colPhone)).VisibleIndex = MovePos
-    Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colRemoveClient)).VisibleIndex = MovePos2
+    Me.gvWaitList.Columns(Me.gvWaitList.Columns.IndexOf(Me.colCreateAppointment)).VisibleIndex = MovePos2
 
     Return PCL
   End Function

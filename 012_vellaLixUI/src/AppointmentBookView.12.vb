@@ -33,7 +33,8 @@ Partial Public Class AppointmentBookView
         ' Text is drawn only into the empty-rows area, which is what the grid paints when it has
         ' no rows.
         Dim r As Rectangle = vi.ViewRects.EmptyRows
-        e.Graphics.DrawString(_text, f, Brushes.Black, r)
+        If view.RowCount = 0 Then e.Graphics.DrawString(_text, f, Brushes.Black, r)
+        f.Dispose()
     End Sub
 
     Private Sub LoadQuickViewCalendar()
@@ -134,17 +135,18 @@ Partial Public Class AppointmentBookView
 #Region "appointment reminders"
 
     Private Sub ApptReminderFrm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
-        ' Unhooks this form's close handler so the form instance held in ApptReminderFrm keeps no
+        ' Unhooks this form's close handler so the form that closed keeps no
         ' subscription after closing.
-        RemoveHandler ApptReminderFrm.FormClosed, AddressOf ApptReminderFrm_FormClosed
+        Dim closedFrm As AppointmentRemindersView = DirectCast(sender, AppointmentRemindersView)
+        RemoveHandler closedFrm.FormClosed, AddressOf ApptReminderFrm_FormClosed
 
-        If Not IsNothing(ApptReminderFrm.OpenApt) Then
+        If Not IsNothing(closedFrm.OpenApt) Then
             Dim xform As AppointmentBookView = Me
-            Dim X = DirectCast(ApptReminderFrm.OpenApt, PersistentObject).CustomFields("ClientGUID")
+            Dim X = DirectCast(closedFrm.OpenApt, PersistentObject).CustomFields("ClientGUID")
             ' Nothing assigned to a Guid gives Guid.Empty, so a missing ClientGUID field reaches
             ' FindSelectedAppointment as Guid.Empty.
             Dim ClientGUID As Guid = If(X Is Nothing, Nothing, DirectCast(X, Guid))
-            xform.FindSelectedAppointment(ClientGUID, ApptReminderFrm.OpenApt.Start, False, True)
+            xform.FindSelectedAppointment(ClientGUID, closedFrm.OpenApt.Start, False, True)
         End If
 
     End Sub
@@ -404,6 +406,7 @@ Partial Public Class AppointmentBookView
                         ' The button also leaves the layout control's Controls collection, not
                         ' just the layout group.
                         schLayoutControl.Controls.Remove(c.Control)
+                        ctlButton.Dispose()
                     End If
                 End If
             Next
@@ -484,11 +487,10 @@ Partial Public Class AppointmentBookView
     End Sub
 
     Public Function ConvertImageToIcon(theImage As Image) As Icon
-        Dim memoryStream As New MemoryStream()
-        theImage.Save(memoryStream, System.Drawing.Imaging.ImageFormat.Icon)
-        ' Rewinds the stream so the Icon constructor reads the image from its first byte.
-        memoryStream.Position = 0
-        Return New Icon(memoryStream)
+        ' There is no icon encoder, so the icon is made from the bitmap's icon handle.
+        Using bmp As New Bitmap(theImage)
+            Return Icon.FromHandle(bmp.GetHicon())
+        End Using
     End Function
 
     Private Sub _bgwSendEmailNotification_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles _bgwSendEmailNotification.RunWorkerCompleted

@@ -72,13 +72,12 @@ Partial Public Class AppointmentBookView
     Private Sub ToolTipController1_GetActiveObjectInfo(ByVal sender As Object, ByVal e As DevExpress.Utils.ToolTipControllerGetActiveObjectInfoEventArgs) Handles ToolTipController1.GetActiveObjectInfo
 
         If e.Info Is Nothing AndAlso e.SelectedControl Is grdClientTasks Then
-            Me.ttInfo = Nothing
             Dim view As GridView = TryCast(grdClientTasks.FocusedView, GridView)
             Dim hi As GridHitInfo = view.CalcHitInfo(e.ControlMousePosition)
             If hi.InRowCell Then
                 ' A new tooltip object is built only when the pointer moves to a different cell;
                 ' the last row and column are shared by both task grids.
-                If hi.RowHandle <> Me.lastRowHandle OrElse hi.Column IsNot Me.lastColumn Then
+                If Me.ttInfo Is Nothing OrElse hi.RowHandle <> Me.lastRowHandle OrElse hi.Column IsNot Me.lastColumn Then
                     Me.lastRowHandle = hi.RowHandle
                     Me.lastColumn = hi.Column
                     ' The tooltip always shows the message column's text, whichever column is
@@ -89,23 +88,26 @@ Partial Public Class AppointmentBookView
                     Dim id As String = String.Format("{0} - {1}", hi.RowHandle, hi.Column.Name)
                     Me.ttInfo = New DevExpress.Utils.ToolTipControlInfo(CObj(id), text)
                 End If
+            Else
+                Me.ttInfo = Nothing
             End If
             If Me.ttInfo IsNot Nothing Then
                 e.Info = Me.ttInfo
             End If
 
         ElseIf e.Info Is Nothing AndAlso e.SelectedControl Is grdMyTasks Then
-            Me.ttInfo = Nothing
             Dim view As GridView = TryCast(grdMyTasks.FocusedView, GridView)
             Dim hi As GridHitInfo = view.CalcHitInfo(e.ControlMousePosition)
             If hi.InRowCell Then
-                If hi.RowHandle <> Me.lastRowHandle OrElse hi.Column IsNot Me.lastColumn Then
+                If Me.ttInfo Is Nothing OrElse hi.RowHandle <> Me.lastRowHandle OrElse hi.Column IsNot Me.lastColumn Then
                     Me.lastRowHandle = hi.RowHandle
                     Me.lastColumn = hi.Column
                     Dim text As String = view.GetRowCellDisplayText(hi.RowHandle, Me.colMessage)
                     Dim id As String = String.Format("{0} - {1}", hi.RowHandle, hi.Column.Name)
                     Me.ttInfo = New DevExpress.Utils.ToolTipControlInfo(CObj(id), text)
                 End If
+            Else
+                Me.ttInfo = Nothing
             End If
             If Me.ttInfo IsNot Nothing Then
                 e.Info = Me.ttInfo
@@ -163,8 +165,10 @@ Partial Public Class AppointmentBookView
                 frh = view.FocusedRowHandle
                 Dim thisTask As vellaLix.Data.Task = DirectCast(view.GetRow(frh), vellaLix.Data.Task)
                 ' mark the Incoming RE: Message/Reply Message as Completed.
-                thisTask.Completed = True
-                presenter.UpdateIncomingSMS()
+                If thisTask IsNot Nothing Then
+                    thisTask.Completed = True
+                    presenter.UpdateIncomingSMS()
+                End If
 
             Case Windows.Forms.DialogResult.No
                 ' Reply message stays unread
@@ -225,7 +229,7 @@ Partial Public Class AppointmentBookView
         ' folder.
         Dim pdfPath As String =
             My.Computer.FileSystem.SpecialDirectories.Temp _
-            + String.Format("\Appointments_{0}.pdf", Format(Now(), "yyyyMMddhhmmss"))
+            + String.Format("\Appointments_{0}.pdf", Format(Now(), "yyyyMMddHHmmss"))
         rpt.ExportToPdf(pdfPath)
 
         Dim attachments As List(Of String) = New List(Of String)

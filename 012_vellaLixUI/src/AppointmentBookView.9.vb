@@ -33,6 +33,8 @@ Partial Public Class AppointmentBookView
         Set(ByVal value As DevExpress.Xpo.XPCollection(Of Data.Task))
             ' This text shows in place of an empty due date in both task grids.
             repoDate.NullText = "Due Date not set"
+            ' A new list drops the cached tooltip, which belongs to a row of the old one.
+            Me.ttInfo = Nothing
 
             grdClientTasks.DataSource = value
             ' UserIDs holds a ", "-separated ID list, so the four tests cover a lone ID, a middle,

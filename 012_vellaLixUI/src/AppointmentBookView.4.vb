@@ -242,13 +242,15 @@ Partial Public Class AppointmentBookView
 
             SetRulerTimeInterval()
 
+            Dim outlookKey As Microsoft.Win32.RegistryKey = Nothing
             Try
                 ' Outlook is detected by its App Paths key under HKLM.
-                If My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE") IsNot Nothing Then
+                outlookKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE")
+                If outlookKey IsNot Nothing Then
                     isOutlookInstalled = True
                 End If
             Finally
-                My.Computer.Registry.LocalMachine.Close()
+                If outlookKey IsNot Nothing Then outlookKey.Close()
                 ' The export button is shown only when that key exists.
                 If Not isOutlookInstalled Then
                     barbtnitmOutlookExport.Visibility = BarItemVisibility.Never

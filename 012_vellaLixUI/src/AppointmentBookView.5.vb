@@ -154,7 +154,7 @@ Partial Public Class AppointmentBookView
         Notification_Practitioner = s.FindObject(Of Users)(CriteriaOperator.Parse("[UserID] = ?", e.Objects(0).ResourceId))
 
 
-        If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
+        If Notification_Practitioner IsNot Nothing AndAlso Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
             'NOTE: Can only handle one Appointment at a time full deletions
 
             Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
@@ -188,6 +188,8 @@ Partial Public Class AppointmentBookView
             presenter.DeleteAppointmentReminder()
         Catch ex As Exception
             MainForm.HideNewWaitDialog()
+            XtraMessageBox.Show(String.Format("Error removing the Consult or Reminder record for this Appointment.{0}Details: {1}", vbNewLine, ex.Message), "Appointment delete error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Logger.Log("Appointments", "E", ClientGUID, String.Format("{0}{1}{2}", ex.Message, vbNewLine, ex.StackTrace))
         End Try
         MainForm.HideNewWaitDialog()
 
@@ -275,7 +277,7 @@ Partial Public Class AppointmentBookView
         Dim s As New Session(XpoDefault.DataLayer)
         Notification_Practitioner = s.FindObject(Of Users)(CriteriaOperator.Parse("[UserID] = ?", practID))
 
-        If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
+        If Notification_Practitioner IsNot Nothing AndAlso Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
             Notification_Appointment = e.Objects(0)
             Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
 
@@ -343,6 +345,7 @@ Partial Public Class AppointmentBookView
                 presenter.CheckAppointmentReferral(_initialAppointmentReferralGUID, appointmentReferralGUID)
             Catch ex As Exception
                 XtraMessageBox.Show(String.Format("An error occurred while saving your changes - It may be that someone else has also edited this appointment while you were editing it.{0}Your changes have not been saved and the Appointment Book will be refreshed{0}Details: {1}", vbNewLine, ex.Message), "Changes not applied", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
             Finally
             End Try
 
@@ -380,6 +383,8 @@ Partial Public Class AppointmentBookView
             'Update calendar view to reflect changes
             schAppointments.ActiveView.LayoutChanged()
         Catch ex As Exception
+            XtraMessageBox.Show(String.Format("Error processing the Appointment change.{0}Details: {1}", vbNewLine, ex.Message), "Appointment change error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Logger.Log("Appointments", "E", ClientGUID, String.Format("{0}{1}{2}", ex.Message, vbNewLine, ex.StackTrace))
         Finally
             AddHandler SchedulerStorage1.FetchAppointments, AddressOf SchedulerStorage1_FetchAppointments
         End Try

@@ -82,12 +82,12 @@ ExitSub:
 
         ' When the appointment was created remotely, ClientGUID keeps the value set before this
         ' call.
-        If _createdRemotely = False Then ClientGUID = CType(e.Appointment.CustomFields("ClientGUID"), Guid)
+        If _createdRemotely = False Then ClientGUID = CType(apt.CustomFields("ClientGUID"), Guid)
         ' A DBNull referral field is checked first, because casting DBNull to Guid throws.
-        If IsDBNull(e.Appointment.CustomFields("AppointmentReferralGUID")) Then
+        If IsDBNull(apt.CustomFields("AppointmentReferralGUID")) Then
             _initialAppointmentReferralGUID = Guid.Empty
         Else
-            _initialAppointmentReferralGUID = CType(e.Appointment.CustomFields("AppointmentReferralGUID"), Guid)
+            _initialAppointmentReferralGUID = CType(apt.CustomFields("AppointmentReferralGUID"), Guid)
         End If
         ' The client and referral fields are written back only when a client is known.
         If ClientGUID <> Guid.Empty Then
@@ -373,7 +373,7 @@ ExitSub:
                 ' Referral counts are skipped only when the text is exactly "Cancelled".
                 If cds.ToString <> "Cancelled" Then
                     Dim refInfo As MPPresenter.ReferralInfo
-                    If My.MyApplication.LANNEVEL.ShowReferralCount AndAlso Not IsNothing(apt.CustomFields("AppointmentReferralGUID")) Then
+                    If My.MyApplication.LANNEVEL.ShowReferralCount AndAlso Not IsNothing(apt.CustomFields("AppointmentReferralGUID")) AndAlso Not IsDBNull(apt.CustomFields("AppointmentReferralGUID")) Then
                         Dim AppointmentReferralGUID As Guid = Guid.Empty
                         ' Only a non-empty referral GUID is looked up. A failed lookup is reported
                         ' and the remaining sections are still built.

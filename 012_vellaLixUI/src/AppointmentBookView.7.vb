@@ -309,10 +309,8 @@ Partial Public Class AppointmentBookView
                     e.Menu.Items.Add(mnuItmSendClientSMS)
 
                     ' Needs a reminder record keyed by this appointment's GUID. When
-                    ' GetObjectByKey finds none, this line throws and the outer Catch logs step 4.
-                    ' None of the later items, the reordering or the recurrence items are then
-                    ' added.
-                    If _AppointmentReminder.AppointmentSMSReminder = True Then
+                    ' GetObjectByKey finds none, the reminder items are skipped.
+                    If _AppointmentReminder IsNot Nothing AndAlso _AppointmentReminder.AppointmentSMSReminder = True Then
                         mnuItmSendClientSMSReminder = Nothing
                         mnuItmSendClientSMSReminder = New DXMenuItem
                         ' A sent reminder stays in the menu but disabled, so it shows its state
@@ -333,7 +331,7 @@ Partial Public Class AppointmentBookView
                     End If
                     breakPtLine = 5
 
-                    If _AppointmentReminder.AppointmentEmailReminder = True Then
+                    If _AppointmentReminder IsNot Nothing AndAlso _AppointmentReminder.AppointmentEmailReminder = True Then
                         mnuItmSendClientEmailReminder = Nothing
                         mnuItmSendClientEmailReminder = New DXMenuItem
                         If _AppointmentReminder.AppointmentEmailReminderSent = False Then
@@ -352,7 +350,7 @@ Partial Public Class AppointmentBookView
                     End If
                     breakPtLine = 6
 
-                    If _AppointmentReminder.AppointmentPhoneReminder = True Then
+                    If _AppointmentReminder IsNot Nothing AndAlso _AppointmentReminder.AppointmentPhoneReminder = True Then
                         mnuItmSendClientPhoneReminder = Nothing
                         mnuItmSendClientPhoneReminder = New DXMenuCheckItem
                         With mnuItmSendClientPhoneReminder

@@ -549,8 +549,8 @@ Partial Public Class AppointmentBookView
     Public Sub ManualUpdateAppointments(ByVal RunSync As Boolean)
         Try
             ' True syncs the Appointments group through MainForm, and False only reloads through
-            ' the presenter. Sync exceptions reach the outer Catch and show no message; only load
-            ' errors are shown.
+            ' the presenter. Sync exceptions reach the outer Catch and are shown there; load
+            ' errors are shown by the inner Catch.
             If RunSync Then
                 CType(My.Application.OpenForms.Item("MainForm"), MainForm).SyncGroup(MPSync.MPSync.ScopeGroup.Appointments)
             Else
@@ -563,7 +563,8 @@ Partial Public Class AppointmentBookView
                 End Try
             End If
         Catch ex2 As Exception
-
+            Dim msg As String = String.Format("Error syncing appointments :{0}{1}", vbCrLf, ex2.Message)
+            XtraMessageBox.Show(msg, My.Resources.ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

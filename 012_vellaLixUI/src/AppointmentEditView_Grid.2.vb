@@ -440,7 +440,8 @@ LoadClientDetails:
 
     Private Sub CheckAllowPostDatedAppointments()
         If My.MyApplication.LANNEVEL.AllowPostDatedAppointments = False Then
-            If ApptInPast() And Me.chkAppointmentCancelled.Checked = False Then
+            ' The start entered on the form is checked, not the stored one.
+            If dtStart.DateTime + timeStart.Time.TimeOfDay < Date.Now And Me.chkAppointmentCancelled.Checked = False Then
                 Cursor.Current = Cursors.Default
                 XtraMessageBox.Show("The Appointment cannot be in the past. Please select a date and start time in the future", "Invalid Appointment Start Time", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.DisableClose = True

@@ -187,7 +187,7 @@ Partial Public Class AppointmentEditView_Grid
         If IsIntervalValid() Then
             presenter.End = dtEnd.DateTime.Date + timeEnd.Time.TimeOfDay
         Else
-            timeEnd.EditValue = presenter.End.TimeOfDay
+            timeEnd.EditValue = Date.MinValue.AddTicks(presenter.End.TimeOfDay.Ticks)
         End If
     End Sub
 
@@ -342,7 +342,7 @@ Partial Public Class AppointmentEditView_Grid
     Private Sub cboClients_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboClients.EditValueChanged, cboMeetings.EditValueChanged
         If IsUpdateSuspended Then Exit Sub
         ' This handler runs for both cboClients and cboMeetings.
-        ClientID = CType(cboClients.EditValue, Guid)
+        ClientID = CType(CType(sender, BaseEdit).EditValue, Guid)
         ' The presenter gets the client GUID before GetClientPrefs, and before the referral, flag
         ' and consultation lookups that follow.
         presenter.ClientGUID = ClientID
@@ -447,23 +447,24 @@ Partial Public Class AppointmentEditView_Grid
 
     Private Sub btnNewClient_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNewClient.Click
 
-        Dim ClientRegistrations As New ClientNew
-        Dim old As Cursor
+        Using ClientRegistrations As New ClientNew
+            Dim old As Cursor
 
-        If ClientRegistrations.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' The previous cursor is restored in Finally, even if reloading the clients throws.
-            old = Cursor.Current
-            Try
-                Cursor.Current = Cursors.WaitCursor
-                ClientID = ClientRegistrations.ClientGUID
-                presenter.GetClients()
-                ' Selecting the new client raises cboClients_EditValueChanged, which loads that
-                ' client's referrals, flags and default consultation type.
-                cboClients.EditValue = ClientID
-            Finally
-                Cursor.Current = old
-            End Try
-        End If
+            If ClientRegistrations.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' The previous cursor is restored in Finally, even if reloading the clients throws.
+                old = Cursor.Current
+                Try
+                    Cursor.Current = Cursors.WaitCursor
+                    ClientID = ClientRegistrations.ClientGUID
+                    presenter.GetClients()
+                    ' Selecting the new client raises cboClients_EditValueChanged, which loads that
+                    ' client's referrals, flags and default consultation type.
+                    cboClients.EditValue = ClientID
+                Finally
+                    Cursor.Current = old
+                End Try
+            End If
+        End Using
     End Sub
 
     Public Sub GetConsultationItems() Implements IAppointmentEdit.GetConsultationItems

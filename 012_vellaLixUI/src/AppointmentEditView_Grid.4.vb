@@ -443,8 +443,8 @@ Public Class AppointmentRemindersView
 
     ''' <summary>
     ''' Singular or plural caption from the item count. For one selected reminder, the subject gets
-    ''' " - notes" when notes are non-empty. If the notes field is Nothing, the subject label is
-    ''' left as it was.
+    ''' " - notes" when notes are non-empty. If the notes field is Nothing, the subject is shown
+    ''' alone.
     ''' </summary>
     Protected Overrides Sub UpdateCaptions()
         Dim count As Integer = lbItems.Items.Count
@@ -458,12 +458,14 @@ Public Class AppointmentRemindersView
                 Dim reminderItem As ReminderItem = actualReminderRanges(0)
 
                 Dim notes = reminderItem.Reminder.Appointment.CustomFields("AppointmentNotes")
-                If (Not IsNothing(notes)) Then
+                If Not IsNothing(notes) AndAlso Not IsDBNull(notes) Then
                     If CStr(notes).Length > 0 Then
                         lblSubject.Text = reminderItem.Reminder.Appointment.Subject + " - " + CStr(notes)
                     Else
                         lblSubject.Text = reminderItem.Reminder.Appointment.Subject
                     End If
+                Else
+                    lblSubject.Text = reminderItem.Reminder.Appointment.Subject
                 End If
                 captionResStr = SchedulerLocalizer.GetString(SchedulerStringId.Caption_StartTime)
                 lblStart.Text = String.Format(captionResStr, reminderItem.ActualAppointment.Start.ToString)

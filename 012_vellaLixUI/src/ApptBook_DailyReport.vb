@@ -51,7 +51,7 @@ Public Class ApptBook_DailyReport
                 If apt.Type = AppointmentType.Normal Then
                     ProcessApptCE(apt)
                 Else
-                    'for recurring, we dont show the occurrence if there is an exception for that same date - in that case use the exceptions object to build the report
+                    'for recurring, we dont show the occurrence if there is an exception made from that occurrence - in that case use the exceptions object to build the report
                     'therefore we have to do the same loop for both the occurrence and exception arrays
                     Dim calc As OccurrenceCalculator = OccurrenceCalculator.CreateInstance(apt.RecurrenceInfo)
                     ' Occurrences are calculated across the whole recurrence range, widened by one
@@ -63,13 +63,10 @@ Public Class ApptBook_DailyReport
                     For c1 = 0 To occurences.Count - 1
                         Dim matchfound As Boolean = False
                         For c2 = 0 To exceptions.Count - 1
-                            Dim t1 As Date = DirectCast(occurences(c1), Appointment).Start
-                            Dim t2 As Date = DirectCast(exceptions(c2), Appointment).Start
-                            ' Occurrences and exceptions are matched on calendar date only, not
-                            ' time. An exception moved to another time on the same day still
-                            ' replaces that day's occurrence, and two exceptions on one date are
-                            ' both printed.
-                            If t1.Date.Equals(t2.Date) Then
+                            ' Occurrences and exceptions are matched on recurrence index, so an
+                            ' exception replaces the occurrence it was made from, whatever day or
+                            ' time it was moved to.
+                            If DirectCast(occurences(c1), Appointment).RecurrenceIndex = DirectCast(exceptions(c2), Appointment).RecurrenceIndex Then
                                 matchfound = True
                                 ' A deleted occurrence still sets matchfound, so the series
                                 ' occurrence for that date is suppressed and nothing is printed
@@ -120,7 +117,7 @@ Public Class ApptBook_DailyReport
                 If apt.Type = AppointmentType.Normal Then
                     ProcessAppt(apt)
                 Else
-                    'for recurring, we dont show the occurrence if there is an exception for that same date - in that case use the exceptions object to build the report
+                    'for recurring, we dont show the occurrence if there is an exception made from that occurrence - in that case use the exceptions object to build the report
                     'therefore we have to do the same loop for both the occurrence and exception arrays
                     Dim calc As OccurrenceCalculator = OccurrenceCalculator.CreateInstance(apt.RecurrenceInfo)
                     ' Same widened range as the CE path. Only the report date survives the check
@@ -130,9 +127,7 @@ Public Class ApptBook_DailyReport
                     For c1 = 0 To occurences.Count - 1
                         Dim matchfound As Boolean = False
                         For c2 = 0 To exceptions.Count - 1
-                            Dim t1 As Date = DirectCast(occurences(c1), Appointment).Start
-                            Dim t2 As Date = DirectCast(exceptions(c2), Appointment).Start
-                            If t1.Date.Equals(t2.Date) Then
+                            If DirectCast(occurences(c1), Appointment).RecurrenceIndex = DirectCast(exceptions(c2), Appointment).RecurrenceIndex Then
                                 matchfound = True
                                 If DirectCast(exceptions(c2), Appointment).Type <> AppointmentType.DeletedOccurrence Then
                                     ProcessAppt(DirectCast(exceptions(c2), Appointment))

@@ -81,6 +81,7 @@ Namespace DevExpress.XtraScheduler
                 occurrence.Start = start
                 occurrence.End = start + pattern.Duration
                 occurrence.RecurrencePattern = pattern
+                occurrence.RecurrenceIndex = count - 1
                 result.Add(occurrence)
             End While
             Return result
@@ -403,6 +404,9 @@ Namespace DevExpress.XtraScheduler
 
         ' The pattern an occurrence or exception belongs to; Nothing for others.
         Public Property RecurrencePattern As Appointment
+
+        ' An occurrence's or exception's place in its pattern's series (0 the first); -1 for others.
+        Public Property RecurrenceIndex As Integer = -1
 
         Public ReadOnly Property IsOccurrence As Boolean
             Get

@@ -55,7 +55,7 @@ Public Class AuditLog
         End If
 
         ' ToDate here is already shifted one day forward, so equal From and To dates pass.
-        If CDate(Me.ToDate) < CDate(Me.FromDate) Then
+        If CDate(Me.ToDate) <= CDate(Me.FromDate) Then
             XtraMessageBox.Show("'From' date must be prior to the 'To' date", "Invalid Date Selected.", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If

@@ -92,6 +92,7 @@ Public Class BaseMaintenance
     Private Sub LoadControl(ByVal MaintenanceControl As String)
         'clear any previous controls from the panel
         RemoveExistingUserControl()
+        ctl = Nothing
 
 
         Select Case MaintenanceControl
@@ -293,6 +294,7 @@ Public Class BaseMaintenance
     Private Sub RemoveExistingUserControl()
         For Each ctl As UserControl In PanelControl1.Controls
             PanelControl1.Controls.Remove(ctl)
+            ctl.Dispose()
         Next
 
     End Sub
@@ -340,7 +342,7 @@ Public Class BaseMaintenance
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         'cancel all unsaved changes
-        ctl.Cancel()
+        If Not IsNothing(ctl) Then ctl.Cancel()
         ' Close still raises FormClosing, which saves the layout and checks ctl.HasChanges
         ' again.
         Me.Close()
@@ -464,10 +466,9 @@ Public Class BaseMaintenance
             Return _showAutoFilterRow
         End Get
         Set(ByVal value As Boolean)
-            ' The setter passes the value straight to ctl, so a list control must be loaded
-            ' before this is set.
+            ' The setter passes the value straight to ctl when a list control is loaded.
             _showAutoFilterRow = value
-            ctl.SetAutoFilterRow(value)
+            If Not IsNothing(ctl) Then ctl.SetAutoFilterRow(value)
         End Set
     End Property
 

@@ -325,6 +325,8 @@ Public Class BodyChart
             ByVal e As System.EventArgs) _
    Handles chkbtnArrow.CheckedChanged
 
+      If Not chkbtnArrow.Checked Then Exit Sub
+
       Dim annotation As New LineAnnotation()
       annotation.Outline.Width = _lineThickness
       annotation.Outline.Color = _lineColour
@@ -344,6 +346,8 @@ Public Class BodyChart
             ByVal e As System.EventArgs) _
    Handles chkbtnCircle.CheckedChanged
 
+      If Not chkbtnCircle.Checked Then Exit Sub
+
       Dim annotation As EllipseAnnotation = New EllipseAnnotation()
       annotation.Symmetry = True
       annotation.BackColor = Color.Transparent
@@ -362,6 +366,8 @@ Public Class BodyChart
             ByVal e As System.EventArgs) _
    Handles chkbtnSquare.CheckedChanged
 
+      If Not chkbtnSquare.Checked Then Exit Sub
+
       Dim annotation As RectangleAnnotation = New RectangleAnnotation()
       annotation.Symmetry = True
       annotation.BackColor = Color.Transparent
@@ -379,6 +385,8 @@ Public Class BodyChart
             ByVal sender As System.Object,
             ByVal e As System.EventArgs) _
    Handles chkbtnText.CheckedChanged
+
+      If Not chkbtnText.Checked Then Exit Sub
 
       Dim annotation As New TextAnnotation
       ' The font size depends on the image resolution, so text keeps its size relative to the
@@ -399,6 +407,8 @@ Public Class BodyChart
             ByVal sender As System.Object,
             ByVal e As System.EventArgs) _
    Handles chkbtnLine.CheckedChanged
+
+      If Not chkbtnLine.Checked Then Exit Sub
 
       Dim annotation As New LineAnnotation()
       annotation.Outline.Width = _lineThickness
@@ -466,6 +476,7 @@ Public Class BodyChart
          Dim tempFile As String = My.Computer.FileSystem.GetTempFileName
          pageImageViewer.Image.Save(tempFile, AvailableEncoders.CreateEncoder(_currentFile))
          My.Computer.FileSystem.CopyFile(tempFile, _currentFile, True)
+         My.Computer.FileSystem.DeleteFile(tempFile)
       Catch ex As Exception
          XtraMessageBox.Show(ex.Message, "Error saving file", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
@@ -556,6 +567,7 @@ Public Class BodyChart
                   Dim tempFile As String = My.Computer.FileSystem.GetTempFileName
                   pageImageViewer.Image.Save(tempFile, AvailableEncoders.CreateEncoder(_currentFile))
                   My.Computer.FileSystem.CopyFile(tempFile, _currentFile, True)
+                  My.Computer.FileSystem.DeleteFile(tempFile)
                   RemoveHandler LayoutViewThumbs.FocusedRowChanged, AddressOf LayoutViewThumbs_FocusedRowChanged
                   PopulateAnnotationThumbnailViewer()
                   ' Focus is restored to the file being opened, not the one just saved, and the
@@ -578,12 +590,16 @@ Public Class BodyChart
       _currentFile = selectedImage
 
       'Duplicate to temp
+      Dim previousWorkingFile As String = _workingFile
       _workingFile = My.Computer.FileSystem.GetTempFileName
 
       My.Computer.FileSystem.CopyFile(_currentFile, _workingFile, True)
 
       If Not IsNothing(pageImageViewer.Image) Then
-         pageImageViewer.Image = Nothing
+         pageImageViewer.Images.ClearAndDisposeItems()
+      End If
+      If Not String.IsNullOrEmpty(previousWorkingFile) Then
+         File.Delete(previousWorkingFile)
       End If
       _workingImage = New VintasoftImage(_workingFile)
       pageImageViewer.Image = _workingImage

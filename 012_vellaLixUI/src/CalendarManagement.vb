@@ -95,7 +95,7 @@ Public Class CalendarManagement
             found = False
             userid = _user.UserID
             For Each _cv As CalendarVisibility In Me.CalendarList
-                If _cv.Practitioner.UserID.Equals(userid) Then
+                If _cv.Practitioner IsNot Nothing AndAlso _cv.Practitioner.UserID.Equals(userid) Then
                     found = True
                     Exit For
                 End If

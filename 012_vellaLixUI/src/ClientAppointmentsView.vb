@@ -305,10 +305,10 @@ Public Class ClientAppointmentsView
                   info.RowHandle, info.Column, "Text")),
                   GetCancelledReason(info.RowHandle))
             End If
-        End If
 
-        ' Assign the tip to the current object.
-        e.Info = lastInfo
+            ' Assign the tip to the current object.
+            e.Info = lastInfo
+        End If
     End Sub
 
     Private Function GetCancelledReason(ByVal rowHandle As Integer) As String

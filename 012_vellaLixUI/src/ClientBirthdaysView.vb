@@ -192,8 +192,9 @@ Public Class ClientBirthdaysView
         ' RowCount counts only rows the view shows, so an active filter that hides every row also
         ' blocks the export.
         If gvClientBirthdays.RowCount = 0 Then Exit Sub
-        Dim frm As New ContactDetailExportForm(Me.gvClientBirthdays)
-        frm.ShowDialog()
+        Using frm As New ContactDetailExportForm(Me.gvClientBirthdays)
+            frm.ShowDialog()
+        End Using
     End Sub
 #End Region
 

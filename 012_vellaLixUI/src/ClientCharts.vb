@@ -110,9 +110,10 @@ Public Class ClientCharts
             chrtClient.ExportToImage(ms, System.Drawing.Imaging.ImageFormat.Png)
             ' ExportToImage leaves the position at the end; the Bitmap must read from the start.
             ms.Seek(0, IO.SeekOrigin.Begin)
-            Dim img As New System.Drawing.Bitmap(ms)
-            Clipboard.Clear()
-            Clipboard.SetImage(img)
+            Using img As New System.Drawing.Bitmap(ms)
+                Clipboard.Clear()
+                Clipboard.SetImage(img)
+            End Using
         Finally
             ' Closed only after SetImage, because a Bitmap built from a stream needs that stream
             ' open while it is used.

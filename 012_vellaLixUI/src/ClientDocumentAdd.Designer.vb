@@ -122,7 +122,7 @@ Partial Class ClientDocumentAdd
         Me.btnSelectFile.Size = New System.Drawing.Size(344, 22)
         Me.btnSelectFile.StyleController = Me.LayoutControl1
         Me.btnSelectFile.TabIndex = 7
-        ConditionValidationRule1.ConditionOperator = DevExpress.XtraEditors.DXErrorProvider.ConditionOperator.IsBlank
+        ConditionValidationRule1.ConditionOperator = DevExpress.XtraEditors.DXErrorProvider.ConditionOperator.IsNotBlank
         ConditionValidationRule1.ErrorText = "This value is not valid"
         Me.DxValidationProvider1.SetValidationRule(Me.btnSelectFile, ConditionValidationRule1)
         '

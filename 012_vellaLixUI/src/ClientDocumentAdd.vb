@@ -65,7 +65,9 @@ Public Class ClientDocumentAdd
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
-        Me.Dispose()
+        If Not isFormClosing Then
+            Me.Dispose()
+        End If
     End Sub
 
     Private Sub btnCloseSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCloseSave.Click
@@ -85,7 +87,9 @@ Public Class ClientDocumentAdd
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
             End If
             Me.Close()
-            Me.Dispose()
+            If Not isFormClosing Then
+                Me.Dispose()
+            End If
 
             ' An open ClientForm is refreshed so it shows the new document.
             If Not IsNothing(My.Application.OpenForms.Item("ClientForm")) Then
@@ -175,11 +179,13 @@ Public Class ClientDocumentAdd
             scanDevice = Me.scanDeviceManager.Devices.Current
             My.Application.LANNEVEL.ScannerName = scanDevice.Info.ProductName
 
+        Else
+            Me.scanDeviceManager.Close()
+            Me.scanDeviceManager = Nothing
         End If
 
-        ' Only the chosen device is kept, in scanDevice. Its product name is saved in settings so
-        ' later scans can find it again by name.
-        Me.scanDeviceManager = Nothing
+        ' The chosen device is kept in scanDevice, with its manager kept for later closing. Its
+        ' product name is saved in settings so later scans can find it again by name.
         Return result
     End Function
 
@@ -487,12 +493,20 @@ Public Class ClientDocumentAdd
             Else
                 UnsubscribeFromDeviceEvents()
                 scanDevice.AcquiredImages.Clear()
+                If scanDevice.State = DeviceState.Enabled Then
+                    scanDevice.Disable()
+                End If
+                If scanDevice.State = DeviceState.Opened Then
+                    scanDevice.Close()
+                End If
                 scanDevice = Nothing
             End If
 
         End If
         If Not IsNothing(scanDeviceManager) Then
-
+            If scanDeviceManager.State <> DeviceManagerState.Closed Then
+                scanDeviceManager.Close()
+            End If
             scanDeviceManager = Nothing
         End If
 

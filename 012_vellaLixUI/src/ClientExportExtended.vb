@@ -100,7 +100,9 @@ Public Class ClientExportExtended
                 .CommandText = String.Format(strSQL_ClientsByDatePeriod, Format(FromDate, "yyyy-MM-dd"), Format(ToDate, "yyyy-MM-dd"), Format(New Date(Now.Year, 1, 1), "yyyy-MM-dd"), Format((New Date(Now.Year + 1, 1, 1)), "yyyy-MM-dd"))
             End If
             .Connection.Open()
-            Dim dr As IDataReader = .ExecuteReader
+            Dim dr As IDataReader = Nothing
+            Try
+            dr = .ExecuteReader
             ' If the reader returns no rows, the table stays Nothing and the grid is bound to
             ' Nothing, so it shows empty.
             _clientExportTable = Nothing
@@ -127,7 +129,10 @@ Public Class ClientExportExtended
                 newRow.ItemArray = objValues
                 _clientExportTable.Rows.Add(newRow)
             End While
-            .Connection.Close()
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                .Connection.Close()
+            End Try
         End With
         cmd = Nothing
 

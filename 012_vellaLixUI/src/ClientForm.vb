@@ -395,6 +395,11 @@ Public Class ClientForm
         ' DeleteClient returns True only after a deletion. The list is then reloaded and the view
         ' cleared.
         If cControl.DeleteClient Then
+            RemoveHandler baritmClient.EditValueChanged, AddressOf baritmClient_EditValueChanged
+            baritmClient.EditValue = Guid.Empty
+            AddHandler baritmClient.EditValueChanged, AddressOf baritmClient_EditValueChanged
+            Me.ClientGUID = Guid.Empty
+            ClientName = Nothing
             RefreshClientDetailsLookups()
             EnableControls()
             LoadClientDetails(Guid.Empty)
@@ -503,6 +508,7 @@ Public Class ClientForm
             XtraMessageBox.Show("Letter Template location not set - Please select the location of your vellaLix Letter Templates in the Options window", "Template Location not set", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
+        If Not IO.Directory.Exists(LetterFolder) Then Exit Sub
         fileList = IO.Directory.GetFiles(LetterFolder, "*.*", SearchOption.TopDirectoryOnly)
 
         For Each FileName As String In fileList
@@ -628,7 +634,7 @@ Public Class ClientForm
 
     Private Sub bbiGenogram_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiGenogram.ItemClick
         If _clientGUIDIsValid Then
-            Dim uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
             Dim client As Data.Client = uow.FindObject(Of Data.Client)(DevExpress.Data.Filtering.CriteriaOperator.Parse("ClientGUID = ?", _clientGUID))
 
             If client Is Nothing Then
@@ -647,6 +653,7 @@ Public Class ClientForm
             ' Double quotes are removed from the names so they cannot end the quoted arguments
             ' early. The birth date uses the current culture's short date format.
             Process.Start("FamilyShow.exe", String.Format("/F ""{0}"" /CF ""{1}"" /CL ""{2}"" /CB ""{3}"" /CG ""{4}"" /G ""{5}""", filePath, Replace(client.FirstName, """", ""), Replace(client.LastName, """", ""), client.DateOfBirth.ToShortDateString, client.Gender, client.ClientGUID))
+            End Using
         End If
     End Sub
 

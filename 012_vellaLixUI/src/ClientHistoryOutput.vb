@@ -19,6 +19,9 @@ Public Class ClientHistoryOutput
             ' Runs before the rows and names are filled in, so the template's saved text cannot
             ' replace them.
             Me.LoadLayout(defaultClientHistoryLayout)
+            tblDetails = Relink(tblDetails)
+            lblPracticeName = Relink(lblPracticeName)
+            lblClientName = Relink(lblClientName)
         End If
 
         _fieldList = FieldList
@@ -28,6 +31,12 @@ Public Class ClientHistoryOutput
         PracticeAndClientName(ClientName)
 
     End Sub
+
+    Private Function Relink(Of T As XRControl)(ByVal current As T) As T
+        Dim found As T = TryCast(Me.FindControl(current.Name, True), T)
+        If found Is Nothing Then Return current
+        Return found
+    End Function
 
     Private Sub PracticeAndClientName(ByVal ClientName As String)
         lblPracticeName.Text = My.MyApplication.LANNEVEL.PracticeName

@@ -22,6 +22,6 @@ Public Class ClientImageDialog
 
     Private Sub ClientImageDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.mp16
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        Me.DialogResult = Windows.Forms.DialogResult.None
     End Sub
 End Class

@@ -23,7 +23,7 @@ Public Class ClientImportErrors
             Dim Suburb As String = strNew(0)
             Dim Postie As String = strNew(1)
 
-            Dim uoW As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+            Using uoW As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
             Dim newPC As New vellaLix.Data.Postcode(uoW)
             newPC.Suburb = Suburb
             newPC.Postcode_ = Postie
@@ -60,6 +60,7 @@ Public Class ClientImportErrors
             End If
 
             uoW.CommitChanges()
+            End Using
             ' Every row with the same error text is the same suburb and postcode pair, so all of
             ' them are removed once the pair is saved.
             Dim fieldError As String = Me.GridView1.GetFocusedRowCellDisplayText(colError)

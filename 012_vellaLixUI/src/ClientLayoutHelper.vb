@@ -149,7 +149,7 @@ Module ClientLayoutHelper
                 ' when the two files differ in size.
                 If Not My.Computer.FileSystem.GetFileInfo(PracticeClientLayoutFile).Length.Equals(My.Computer.FileSystem.GetFileInfo(tmpPracticeClientLayoutFile).Length) Then
                     'Files are different so backup old temp one
-                    System.IO.File.Move(tmpPracticeClientLayoutFile, System.IO.Path.Combine(_userDir, "PracticeLayout_" & Format(Now, "yyyyMMdd_hhmmss") & ".xml"))
+                    System.IO.File.Move(tmpPracticeClientLayoutFile, System.IO.Path.Combine(_userDir, "PracticeLayout_" & Format(Now, "yyyyMMdd_HHmmss") & ".xml"))
                     System.IO.File.Copy(PracticeClientLayoutFile, tmpPracticeClientLayoutFile, True)
                 End If
             End If
@@ -301,7 +301,7 @@ Module ClientLayoutHelper
             ' Any practice layout already in the remote folder is moved to a timestamped
             ' backup before the new one is written.
             If My.Computer.FileSystem.FileExists(PracticeClientLayoutFile) Then
-                System.IO.File.Move(PracticeClientLayoutFile, System.IO.Path.Combine(My.MyApplication.LANNEVEL.RemoteDocumentPath, "PracticeLayout_" & Format(Now, "yyyyMMdd_hhmmss") & ".xml"))
+                System.IO.File.Move(PracticeClientLayoutFile, System.IO.Path.Combine(My.MyApplication.LANNEVEL.RemoteDocumentPath, "PracticeLayout_" & Format(Now, "yyyyMMdd_HHmmss") & ".xml"))
             End If
 
             My.Computer.FileSystem.CopyFile(tmpPracticeClientLayoutFile, PracticeClientLayoutFile, True)

@@ -275,12 +275,12 @@ Partial Public Class ClientNew
 
     Private Function AddAddress() As Boolean
         'Add the main Client Address
-        If Not String.IsNullOrEmpty(teAddressLine1.Text) AndAlso IsNothing(lueSuburb.EditValue) Then
+        If (Not String.IsNullOrEmpty(teAddressLine1.Text) OrElse Not String.IsNullOrEmpty(teAddressLine2.Text)) AndAlso IsNothing(lueSuburb.EditValue) Then
             XtraMessageBox.Show("An address must include a Postcode", "No Postcode Selected", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
 
-        If Not String.IsNullOrEmpty(teAddressLine1.Text) AndAlso Not IsNothing(lueSuburb.EditValue) Then
+        If (Not String.IsNullOrEmpty(teAddressLine1.Text) OrElse Not String.IsNullOrEmpty(teAddressLine2.Text)) AndAlso Not IsNothing(lueSuburb.EditValue) Then
             Try
                 Dim add As New Address(presenter.Session)
                 With add
@@ -293,10 +293,9 @@ Partial Public Class ClientNew
                 End With
                 _client.Addresses.Add(add)
             Catch ex As Exception
-                ' The error is shown here rather than thrown, so AddClient just stops without
+                ' The error is rethrown so btnOK_Click shows it and leaves the form open without
                 ' committing.
-                XtraMessageBox.Show(ex.Message, "Error adding Address", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Return False
+                Throw
             End Try
         End If
         Return True

@@ -179,6 +179,7 @@ Partial Public Class ClientNew
 
         With lstPossibleMatches
             selIndex = .SelectedIndex
+            If selIndex < 0 Then Exit Sub
             ' The Guid is read before Close, while the list is still usable.
             clientGUID = CType(.GetItemValue(selIndex), Guid)
 
@@ -219,7 +220,12 @@ Partial Public Class ClientNew
             lcMain.RestoreDefaultLayout()
         End If
 
-        SaveLayout(False)
+        ' A layout that cannot be written leaves the restored one on screen: LoadLayout runs this
+        ' while the form is built, and New Client must still open.
+        Try
+            SaveLayout(False)
+        Catch ex As Exception
+        End Try
 
     End Sub
     Friend Sub LoadLayout()
@@ -255,7 +261,7 @@ Partial Public Class ClientNew
     End Sub
     Friend Sub SaveLayout(BackupCopyOnly As Boolean)
         ' The directory is created outside the Try, so a failure here reaches the caller. Write
-        ' errors inside the Try are discarded.
+        ' errors inside the Try are rethrown to the caller.
         Dim dirExists As Boolean = My.Computer.FileSystem.DirectoryExists(userDir)
         If Not dirExists Then
             My.Computer.FileSystem.CreateDirectory(userDir)
@@ -275,7 +281,7 @@ Partial Public Class ClientNew
             lcMain.SaveLayoutToXml(file)
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Friend Sub SaveDefaultLayout()
@@ -291,7 +297,7 @@ Partial Public Class ClientNew
             lcMain.SaveLayoutToXml(file)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -299,10 +305,10 @@ Partial Public Class ClientNew
 
         Try
             Resetlayout()
-        Catch ex As Exception
-        Finally
 
             XtraMessageBox.Show("Layout successfully restored to default settings.", "Reset Layout", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            XtraMessageBox.Show("Layout could not be restored." & vbNewLine & ex.Message, "Reset Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -313,17 +319,17 @@ Partial Public Class ClientNew
     Private Sub bbiSaveLayout_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiSaveLayout.ItemClick
         Try
             SaveLayout(False)
-        Catch ex As Exception
-        Finally
             XtraMessageBox.Show("Layout successfully saved.", "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            XtraMessageBox.Show("Layout could not be saved." & vbNewLine & ex.Message, "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub bbiSaveAsDefaultLayout_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiSaveAsDefaultLayout.ItemClick
         Try
             SaveDefaultLayout()
-        Catch ex As Exception
-        Finally
             XtraMessageBox.Show("Default layout successfully saved.", "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            XtraMessageBox.Show("Default layout could not be saved." & vbNewLine & ex.Message, "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -365,11 +371,19 @@ Partial Public Class ClientNew
     End Sub
     Private Sub lcMain_HideCustomization(sender As System.Object, e As System.EventArgs) Handles lcMain.HideCustomization
         ' Closing the customization form saves the edited layout as the current one.
-        SaveLayout(False)
+        Try
+            SaveLayout(False)
+        Catch ex As Exception
+            XtraMessageBox.Show("Layout could not be saved." & vbNewLine & ex.Message, "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
     Private Sub lcMain_ShowCustomization(sender As System.Object, e As System.EventArgs) Handles lcMain.ShowCustomization
         ' A timestamped backup is taken each time customization starts, before any change is made.
-        SaveLayout(True)
+        Try
+            SaveLayout(True)
+        Catch ex As Exception
+            XtraMessageBox.Show("Layout backup could not be saved." & vbNewLine & ex.Message, "Save Layout", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub lueSuburb_Enter(sender As Object, e As EventArgs) Handles lueSuburb.Enter

@@ -89,7 +89,7 @@ Partial Class ClientPhoneCall
         '
         'ddClientList
         '
-        Me.ddClientList.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ClientBindingSource, "ClientGUID", True))
+        Me.ddClientList.DataBindings.Add(New System.Windows.Forms.Binding("EditValue", Me.ClientBindingSource, "ClientGUID", True, System.Windows.Forms.DataSourceUpdateMode.Never))
         Me.ddClientList.Location = New System.Drawing.Point(58, 12)
         Me.ddClientList.Name = "ddClientList"
         Me.ddClientList.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})

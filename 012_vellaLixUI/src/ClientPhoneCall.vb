@@ -156,4 +156,9 @@ Public Class ClientPhoneCall
         ' and saving depends on that.
         presenter = New MPPresenter.ClientPhoneCallPresenter(Me)
     End Sub
+
+    Private Sub ClientPhoneCall_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        _timer.Stop()
+        _timer.Dispose()
+    End Sub
 End Class

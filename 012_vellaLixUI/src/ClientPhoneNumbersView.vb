@@ -4,7 +4,7 @@ Imports vellaLix.Data
 Imports DevExpress.XtraGrid.Views.Grid
 
 Public Class ClientPhoneNumbersView
-    Dim _session As New UnitOfWork
+    Dim _session As UnitOfWork
     Dim _clientGUID As String
 
     Public Sub New(session As UnitOfWork, clientGUID As String, clientName As String)

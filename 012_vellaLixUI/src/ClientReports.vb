@@ -12,8 +12,9 @@ Public Class ClientReports
     Private Sub GetAddresses()
         ' With no rows in the view there is nothing to export, so no dialog opens.
         If gvClients.RowCount = 0 Then Return
-        Dim cef As New ContactDetailExportForm(Me.gvClients)
-        cef.ShowDialog()
+        Using cef As New ContactDetailExportForm(Me.gvClients)
+            cef.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click

@@ -71,6 +71,7 @@ Public Class ClientSearchControl
 
     Public WriteOnly Property AppointmentList() As DataTable Implements MPPresenter.IClientSearch.AppointmentList
         Set(ByVal value As DataTable)
+            lastRowHandle = -1
             Me.grdAppointments.DataSource = value
         End Set
     End Property
@@ -180,8 +181,8 @@ Public Class ClientSearchControl
                 ' A new tooltip object is built only when the pointer moves to another row. For
                 ' the same row the cached object is handed back, so the reason is not looked up
                 ' again on every mouse move.
-                If lastRowHandle <> info.RowHandle Then
-                    lastRowHandle = info.RowHandle
+                If lastRowHandle <> view.GetDataSourceRowIndex(info.RowHandle) Then
+                    lastRowHandle = view.GetDataSourceRowIndex(info.RowHandle)
                     lastInfo = New ToolTipControlInfo(New DevExpress.XtraGrid.GridToolTipInfo(view, New DevExpress.XtraGrid.Views.Base.CellToolTipInfo(info.RowHandle, info.Column, "Text")), GetCancelledReason(info.RowHandle))
                 End If
                 e.Info = lastInfo

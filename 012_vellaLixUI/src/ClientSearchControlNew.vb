@@ -108,6 +108,8 @@ Public Class ClientSearchControlNew
             If DirectCast(My.Application.OpenForms.Item("MainForm"), MainForm).GetInvoiceView Then
                 DirectCast(My.Application.OpenForms.Item("InvoiceMasterForm"), InvoiceMasterForm).LoadGLRecord(ClientGUID)
                 Me.ParentForm.Close()
+            Else
+                Me.ParentForm.Show()
             End If
         Catch ex As Exception
             Throw ex
@@ -181,7 +183,6 @@ Public Class ClientSearchControlNew
         Catch ex As Exception
             Throw ex
         Finally
-            UpdateResultView()
             MainForm.HideNewWaitDialog()
         End Try
     End Sub
@@ -334,6 +335,8 @@ Public Class ClientSearchControlNew
         If frmClientAppointments.DialogResult = Windows.Forms.DialogResult.OK Then
             Me.ParentForm.Close()
             GoToAppointment(New Guid(cID), frmClientAppointments.AppointmentDate, False)
+        Else
+            Me.ParentForm.Show()
         End If
     End Sub
 

@@ -68,7 +68,7 @@ Public Class ClientStats
                     .ValueDataMembers.AddRange(New String() {"Quantity"})
 
                     'Percents as pie labels!
-                    CType(.Label.PointOptions, PiePointOptions).PointView = PointView.Argument
+                    CType(.Label.PointOptions, PiePointOptions).PointView = PointView.Values
                     CType(.Label, PieSeriesLabel).Position = PieSeriesLabelPosition.TwoColumns
 
                     ' Each slice label shows its share of the total, so quantities 30 and 10 show

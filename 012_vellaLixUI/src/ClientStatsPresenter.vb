@@ -134,7 +134,9 @@ Public Class ClientStatsPresenter
 
             .Connection.Open()
 
-            Dim dr As IDataReader = .ExecuteReader
+            Dim dr As IDataReader = Nothing
+            Try
+            dr = .ExecuteReader
             Dim ds As New System.Data.DataSet
             Dim table As DataTable = Nothing
 
@@ -172,7 +174,10 @@ Public Class ClientStatsPresenter
                 _view.reportdata = Nothing
             End If
 
-            .Connection.Close()
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                .Connection.Close()
+            End Try
 
         End With
 

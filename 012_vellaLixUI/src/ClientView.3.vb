@@ -399,7 +399,7 @@ Partial Public Class ClientView
 
             ' Copying the lookup's value into the XPO object here lets a changed default
             ' consultation type show up in the session check that follows.
-            thisClient.DefaultConsultationTypeGUID = CType(grdConsultationType.EditValue, Guid)
+            If Not IsNothing(thisClient) Then thisClient.DefaultConsultationTypeGUID = CType(grdConsultationType.EditValue, Guid)
 
             'force client details to save if other Details have changed
             If presenter.OtherDetailsSession.GetObjectsToSave.Count > 0 Or presenter.OtherDetailsSession.GetObjectsToDelete.Count > 0 Then val_clientdetails_are_dirty = True
@@ -455,11 +455,13 @@ Partial Public Class ClientView
             End If
             If PromptUser Then
                 If val_clienttasks_are_dirty Then
-                    ' For tasks, Yes and No both continue to the save. Only Cancel stops, and
+                    ' For tasks, No skips the task save below. Only Cancel stops, and
                     ' there is no rollback.
                     Select Case XtraMessageBox.Show("Client Task Details have changed.  Save Changes?", "Client Tasks changed", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                         Case Global.System.Windows.Forms.DialogResult.Cancel
                             Return False
+                        Case Global.System.Windows.Forms.DialogResult.No
+                            val_clienttasks_are_dirty = False
                         Case Else
                             'continue with save
                     End Select

@@ -114,7 +114,7 @@ Partial Public Class ClientView
             'supplement
             gvClientSupplements.PostEditor()
 
-            iRetval = 106
+            iRetval = 120
             gvTasks.PostEditor()
 
             iRetval = 106
@@ -216,6 +216,8 @@ Partial Public Class ClientView
                     sMsg = "Consultation"
                 Case 117
                     sMsg = "Client History"
+                Case 120
+                    sMsg = "Tasks"
             End Select
 
             XtraMessageBox.Show(String.Format("Error posting {0} data - please check that all fields are completed before saving", sMsg), "Save data error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -24,6 +24,7 @@ Partial Public Class ClientView
             AndAlso Not referrerGuid.Equals(Guid.Empty) Then
                 Dim dr As DataRowView = TryCast(ReferrerID1LookupEdit.GetRowByKeyValue(referrerGuid), DataRowView)
                 Dim isInactive As Boolean = False
+                If dr Is Nothing Then Return
 
                 If dr("ReferrerInactive").Equals(True) Then
                     e.Appearance.BackColor = Color.FromArgb(&HFF, &HC0, &HC0)

@@ -294,9 +294,9 @@ Partial Public Class ClientView
                     btnPrintAllContactsLayoutItem.MaxSize = New Size(0, 30)
                     btnPrintAllDocs_LayoutItem.SizeConstraintsType = DevExpress.XtraLayout.SizeConstraintsType.Custom
                     btnPrintAllDocs_LayoutItem.MaxSize = New Size(0, 30)
-                    _layoutversion = "3.5.0.0"
-                    SaveLayout(False)
                 End If
+                _layoutversion = "3.5.0.0"
+                SaveLayout(False)
             End If
             ' Two saved versions share this step, so both end at 4.0.0.0.
             If _layoutversion = "3.5.0.0" Or _layoutversion = "3.8.0.2" Then

@@ -69,7 +69,7 @@ Partial Public Class ClientView
         For I As Integer = 1 To _consultMemoEditQty
             Dim cTextEdit As Object = _mostPreviousConsult.Consultation(0)(STR__CText & I.ToString)
 
-            If Not String.IsNullOrEmpty(CStr(cTextEdit)) Then
+            If Not IsDBNull(cTextEdit) AndAlso Not String.IsNullOrEmpty(CStr(cTextEdit)) Then
                 DirectCast(ClientLayout.Controls(STR__CText & I.ToString & STR__MemoEdit), MemoEdit).ErrorText = String.Format("{0}{1}", STR__LastAppt, _mostPreviousConsult.Consultation(0)(String.Format("{0}{1}", STR__CText, I)))
             Else
                 DirectCast(ClientLayout.Controls(STR__CText & I.ToString & STR__MemoEdit), MemoEdit).ErrorText = STR__LastApptNoDataAvailable
@@ -80,8 +80,8 @@ Partial Public Class ClientView
             Dim cCheck As Object = _mostPreviousConsult.Consultation(0)(STR__CBool & I.ToString)
 
             ' A stored False converts to the text "False", which is not empty, so it shows as
-            ' "Last Appt: False". Only an empty string counts as no data here.
-            If Not String.IsNullOrEmpty(CStr(cCheck)) Then
+            ' "Last Appt: False". Only a null or an empty string counts as no data here.
+            If Not IsDBNull(cCheck) AndAlso Not String.IsNullOrEmpty(CStr(cCheck)) Then
                 DirectCast(ClientLayout.Controls(String.Format("CBool{0}CheckEdit", I)), CheckEdit).ErrorText = String.Format(STR__LastAppt1, _mostPreviousConsult.Consultation(0)(String.Format("{0}{1}", STR__CBool, I)))
             Else
                 DirectCast(ClientLayout.Controls(String.Format("CBool{0}CheckEdit", I)), CheckEdit).ErrorText = STR__LastApptNoDataAvailable
@@ -301,6 +301,7 @@ OK:
         Dim f As ConsultationPrevDetail = New ConsultationPrevDetail(errorText)
         f.StartPosition = FormStartPosition.CenterScreen
         f.ShowDialog()
+        f.Dispose()
 
     End Sub
 
@@ -470,6 +471,7 @@ OK:
                         ' SMS records open it with True. Contacts are reloaded only after OK.
                         Dim p As New ClientPhoneCallEdit(c, False)
                         If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+                        p.Dispose()
 
                     Case ApplicationEnums.ContactType.Email
                         ' An email with no DocumentLocation is edited as a phone-call record.
@@ -490,6 +492,7 @@ OK:
 
                             Dim p As New ClientPhoneCallEdit(c, True)
                             If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+                            p.Dispose()
                         Else
 
                             Dim sDocumentLocation As String = CStr(gvContacts.GetFocusedRowCellValue("DocumentLocation"))
@@ -498,12 +501,14 @@ OK:
                             ' Outlook check and goes straight to OpenEditDocument.
                             If sDocumentLocation.EndsWith("msg") Then
                                 Dim bShowOutlookInstallNotice As Boolean = False
+                                Dim outlookKey As Microsoft.Win32.RegistryKey = Nothing
                                 Try
                                     ' Set True only when the App Paths key for OUTLOOK.EXE exists
                                     ' on the local machine.
-                                    If My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE") IsNot Nothing Then bShowOutlookInstallNotice = True
+                                    outlookKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE")
+                                    If outlookKey IsNot Nothing Then bShowOutlookInstallNotice = True
                                 Finally
-                                    My.Computer.Registry.CurrentUser.Close()
+                                    If outlookKey IsNot Nothing Then outlookKey.Close()
                                 End Try
 
                                 If bShowOutlookInstallNotice Then
@@ -535,6 +540,7 @@ OK:
 
                         Dim p As New ClientPhoneCallEdit(c, True)
                         If p.ShowDialog() = DialogResult.OK Then presenter.LoadContacts()
+                        p.Dispose()
 
                 End Select
 
@@ -557,6 +563,7 @@ OK:
 
         ' Draw text 
         e.Graphics.DrawString(text, font, Brushes.Black, r)
+        font.Dispose()
     End Sub
 
     Private Sub gvContacts_DoubleClick(sender As Object, e As EventArgs) Handles gvContacts.DoubleClick
@@ -740,7 +747,7 @@ OK:
     ''' screen does not reach.
     ''' </summary>
     Private Sub btnAddImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddImage.Click
-        Dim imageDialog As New ClientImageDialog
+        Using imageDialog As New ClientImageDialog
         If imageDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         Select Case imageDialog.UseWebcam
             Case 1
@@ -751,6 +758,7 @@ OK:
                 presenter.DeleteClientImage(My.MyApplication.Online)
                 PictureEdit1.Image = My.Resources.anonymous
         End Select
+        End Using
     End Sub
 
 #End Region

@@ -251,7 +251,7 @@ Partial Class ClientView
         Me.colGST.FieldName = "GST"
         Me.colGST.Name = "colGST"
         Me.colGST.Visible = True
-        Me.colGST.VisibleIndex = 3
+        Me.colGST.VisibleIndex = 4
         Me.colGST.Width = 124
         Me.colInvoiceTimestamp.Caption = "InvoiceTimestamp"
         Me.colInvoiceTimestamp.FieldName = "InvoiceTimestamp"

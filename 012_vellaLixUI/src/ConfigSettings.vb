@@ -45,7 +45,9 @@ Public Class ConfigSettings
             ' An existing setting keeps its other attributes; only value is replaced.
             If Not (IsNothing(e)) Then
                 ' element exists, so we're just going to update the value
-                e.SetAttribute("value", value)
+                Dim v As XmlNode = e.SelectSingleNode("value")
+                If IsNothing(v) Then v = e.AppendChild(doc.CreateElement("value"))
+                v.InnerText = value
             Else
                 ' element doesn't exist so we're going to add one
                 '   E.g.
@@ -54,9 +56,11 @@ Public Class ConfigSettings
                 '   </setting>			
                 e = CType(doc.CreateElement("setting"), XmlElement)
                 e.SetAttribute("name", name)
-                e.SetAttribute("value", value)
                 e.SetAttribute("serializeAs", "String")
-                node.AppendChild(e)
+                Dim valueNode As XmlNode = doc.CreateElement("value")
+                valueNode.InnerText = value
+                e.AppendChild(valueNode)
+                node.SelectSingleNode("*").AppendChild(e)
             End If
             ' save it
             doc.Save(getConfigFilePath())
@@ -80,8 +84,9 @@ Public Class ConfigSettings
             End If
 
             ' remove the node we want
-            node.RemoveChild(node.SelectSingleNode( _
-               String.Format("//add[@name='{0}']", name)))
+            Dim s As XmlNode = node.SelectSingleNode( _
+               String.Format(".//setting[@name='{0}']", name))
+            s.ParentNode.RemoveChild(s)
 
             ' save it
             doc.Save(getConfigFilePath())

@@ -79,7 +79,7 @@ Public Class ContactDetailExportForm
 
     Public Property PhoneTypeList As vellaLix.MPBF.PhoneTypeDataSet Implements vellaLix.MPPresenter.IContactDetailExport.PhoneTypeList
         Get
-            Return CType(lstAddress.DataSource, PhoneTypeDataSet)
+            Return CType(lstPhone.DataSource, PhoneTypeDataSet)
         End Get
         Set(value As PhoneTypeDataSet)
             value.PhoneType.DefaultView.Sort = "PhoneType"

@@ -66,7 +66,7 @@ Public Class CreateInvoice
             Return CType(CInt(rgrpInvoiceType.EditValue), ApplicationEnums.ClientType)
         End Get
         Set(ByVal value As ApplicationEnums.ClientType)
-            rgrpInvoiceType.EditValue = value
+            rgrpInvoiceType.EditValue = CInt(value)
         End Set
     End Property
 

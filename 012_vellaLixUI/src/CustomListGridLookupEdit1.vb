@@ -10,6 +10,7 @@ Public Class CustomListGridLookupEdit1
         FieldToLinkTo = Field
         LookupGUID = lookupGuid
         Dim uow As UnitOfWork = New UnitOfWork
+        _uowItems = uow
         ' Restrict the drop-down to items of this field's own list. This replaces the unfiltered
         ' item collection set in the designer.
         Dim itemCollection As XPCollection(Of CustomListItem) = New XPCollection(Of CustomListItem)(uow, CriteriaOperator.Parse("CustomListGUID = '" & FieldToLinkTo.CustomListGUID.ToString & "'"))
@@ -43,6 +44,12 @@ Public Class CustomListGridLookupEdit1
     End Sub
     Private _customListValue As XPCollection(Of CustomListValue)
     Private FieldToLinkTo As CustomListField
+    Private _uowItems As UnitOfWork
+
+    Private Sub CustomListGridLookupEdit1_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _uowItems IsNot Nothing Then _uowItems.Dispose()
+        If _uowCLV IsNot Nothing Then _uowCLV.Dispose()
+    End Sub
 
     Public Property _uowCLV As UnitOfWork
 

@@ -71,6 +71,7 @@ Public Class DashboardViewer
         End Select
 
         ' Per-user copy, e.g. UserFiles\42\Referrals.xml for user 42.
+        Dim previousDashboard As String = currentDashboard
         currentDashboard = IO.Path.Combine(IO.Path.Combine(My.MyApplication.LANNEVEL.UserFiles, My.MyApplication.UserID.ToString), dashBoardFileName)
 
         ' The first open copies the shared template from UserFiles\Dashboards, so later saves
@@ -82,6 +83,7 @@ Public Class DashboardViewer
                 My.Computer.FileSystem.CopyFile(defaultdash, currentDashboard)
             Else
                 DevExpress.XtraEditors.XtraMessageBox.Show("Dashboard Template not found", "Contact Support", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                currentDashboard = previousDashboard
                 Exit Sub
             End If
 

@@ -236,7 +236,7 @@ Module DocumentManagement
             Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(File, fileTo, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
 
             'add a record to Contacts to show the movement of the file
-            Dim uow As New UnitOfWork(XpoDefault.DataLayer)
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
 
             Dim ObjContact As New Data.Contacts(uow)
             With ObjContact
@@ -253,6 +253,7 @@ Module DocumentManagement
             ' The record is committed only after the copy succeeded. If the commit throws, the
             ' copied file stays in place but False is returned.
             uow.CommitChanges()
+            End Using
 
             blRC = True
         Catch ex As Exception

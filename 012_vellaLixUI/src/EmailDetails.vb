@@ -67,8 +67,8 @@ Partial Public Class EmailDetails
                 LayoutControlItemReferrerEmail.HideToCustomization()
                 LayoutControlItemSendToReferrer.HideToCustomization()
             Else
-                With New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
-                    Dim CurrentReferral As Data.Referral = .FindObject(Of Data.Referral)(DevExpress.Data.Filtering.CriteriaOperator.Parse("Client.ClientGUID = ? AND IsCurrentReferral = ?", clientGUID, True))
+                Using uow As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+                    Dim CurrentReferral As Data.Referral = uow.FindObject(Of Data.Referral)(DevExpress.Data.Filtering.CriteriaOperator.Parse("Client.ClientGUID = ? AND IsCurrentReferral = ?", clientGUID, True))
 
                     If CurrentReferral IsNot Nothing Then
                         teReferrerEmail.Text = CurrentReferral.Referrers.ReferrerEmail
@@ -82,7 +82,7 @@ Partial Public Class EmailDetails
                             teReferrerEmail.Text = Nothing
                         End If
                     End If
-                End With
+                End Using
             End If
 
 

@@ -7,6 +7,8 @@ Public Class FormPractitionerList
 
     Private TempGridCheckMarksSelection As GridCheckMarksSelectionPL
 
+    Private _unitOfWork As UnitOfWork
+
     Private _SelectedPractitionersInString As String = ""
     Private _SelectedPractitioners As New List(Of vellaLix.Data.Users)
 
@@ -87,9 +89,10 @@ Public Class FormPractitionerList
 
         ' Only enabled users, sorted by name, excluding the primary practitioner. A non-numeric
         ' primary practitioner throws here; Nothing becomes 0.
+        _unitOfWork = New UnitOfWork(XpoDefault.DataLayer)
         gcPractitionerList.DataSource =
             New DevExpress.Xpo.XPCollection(Of vellaLix.Data.Users)(
-                New UnitOfWork(XpoDefault.DataLayer),
+                _unitOfWork,
                 CriteriaOperator.Parse("UserEnabled = ? AND (NOT UserID = ?)", True, Convert.ToInt16(_primaryPractitioner)),
                 New SortProperty("UserFirstLastName", DevExpress.Xpo.DB.SortingDirection.Ascending))
 
@@ -111,6 +114,13 @@ Public Class FormPractitionerList
 
     Private Sub sbFind_Click(sender As Object, e As System.EventArgs) Handles sbFind.Click
         gvPractitionerList.OptionsFind.AlwaysVisible = True
+    End Sub
+
+    Private Sub FormPractitionerList_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        If _unitOfWork IsNot Nothing Then
+            _unitOfWork.Dispose()
+            _unitOfWork = Nothing
+        End If
     End Sub
 
 End Class

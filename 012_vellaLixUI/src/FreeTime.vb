@@ -42,7 +42,7 @@ Public Class FreeTime
         Else
             ddPractitioner.EditValue = PractitionerID
         End If
-        If ddPractitioner.Properties.Items.Count = 1 Then ddPractitioner.EditValue = 16
+        If ddPractitioner.Properties.Items.Count = 1 Then ddPractitioner.EditValue = CType(ddPractitioner.Properties.Items(0), ComboBoxItem).Value
         ' Get all Active practitioners into the dd of Practitioners
         Dim dtr As IdpPractitionerListDataAdapter = DataAdapterFactory.GetdpPractitionerListDataAdapter
         Dim ds As dpPractitionerListDataSet = New dpPractitionerListDataSet
@@ -62,8 +62,9 @@ Public Class FreeTime
 
         Dim FirstLocationLabel As AppointmentLabel = ExistingAppointmentsStorage.Appointments.Labels(0)
         ' The default location is the first label of the full storage, found again by its position
-        ' in the filtered list.
+        ' in the filtered list, or the first active label when that one is inactive.
         Dim FirstFilteredLabelIndex As Integer = GetFilteredLabelIndex(FirstLocationLabel)
+        If FirstFilteredLabelIndex < 0 Then FirstFilteredLabelIndex = 0
 
         ddLocation.Label = filteredStorage.Appointments.Labels(FirstFilteredLabelIndex)
         dteStart.DateTime = Today
@@ -274,15 +275,15 @@ Public Class FreeTime
             colPractitionerID.Visible = True
             colPractitionerID.GroupIndex = 0
             colStartDate.GroupIndex = 1
-            ' Both ends are cut to midnight, so the interval ends at the start of the chosen end
+            ' Both ends are cut to midnight, and the interval runs to the end of the chosen end
             ' date.
-            GetAllFreeAppointments(New TimeInterval(dteStart.DateTime.Date, dteEnd.DateTime.Date), Duration, 0, _locationid)
+            GetAllFreeAppointments(New TimeInterval(dteStart.DateTime.Date, dteEnd.DateTime.Date.AddDays(1)), Duration, 0, _locationid)
         Else
             _practitionerID = ddPractitioner.EditValue
             colPractitionerID.GroupIndex = -1
             colStartDate.GroupIndex = 0
             colPractitionerID.Visible = False
-            GetAllFreeAppointments(New TimeInterval(dteStart.DateTime.Date, dteEnd.DateTime.Date), Duration, _practitionerID, _locationid)
+            GetAllFreeAppointments(New TimeInterval(dteStart.DateTime.Date, dteEnd.DateTime.Date.AddDays(1)), Duration, _practitionerID, _locationid)
         End If
 
         ' If no slots were found the table stays Nothing, and the grid draws its empty text.
@@ -383,16 +384,18 @@ Public Class FreeTime
             Dim EmptyText As String = "No Appointments are available for the dates selected"
             Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender
             Dim vi As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridViewInfo = View.GetViewInfo()
-            Dim f As New Font("Tahoma", 10, FontStyle.Regular)
-            Dim r As Rectangle = vi.ViewRects.EmptyRows
-            e.Graphics.DrawString(EmptyText, f, Brushes.Black, r)
+            Using f As New Font("Tahoma", 10, FontStyle.Regular)
+                Dim r As Rectangle = vi.ViewRects.EmptyRows
+                e.Graphics.DrawString(EmptyText, f, Brushes.Black, r)
+            End Using
         Else
             Dim EmptyText As String = "Click 'Find Free Time' to display available Appointments"
             Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender
             Dim vi As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridViewInfo = View.GetViewInfo()
-            Dim f As New Font("Tahoma", 10, FontStyle.Regular)
-            Dim r As Rectangle = vi.ViewRects.EmptyRows
-            e.Graphics.DrawString(EmptyText, f, Brushes.Black, r)
+            Using f As New Font("Tahoma", 10, FontStyle.Regular)
+                Dim r As Rectangle = vi.ViewRects.EmptyRows
+                e.Graphics.DrawString(EmptyText, f, Brushes.Black, r)
+            End Using
         End If
     End Sub
 

@@ -36,8 +36,8 @@ Public Class IncomingSMSReport
 
 #Region " Form Setup "
     ''' <summary>
-    ''' NullText becomes "(Select)" only when nullText is empty. Any other value leaves the editor's
-    ''' current NullText unchanged.
+    ''' NullText becomes "(Select)" only when nullText is empty. Any other value becomes the editor's
+    ''' NullText.
     ''' </summary>
     Private Sub InitLookUpEdit(ByVal lookUpEditor As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit, ByVal displayMember As String, ByVal valueMember As String, ByVal nullText As String)
         With lookUpEditor
@@ -49,7 +49,7 @@ Public Class IncomingSMSReport
             .ShowFooter = False
             .DropDownRows = 7
             .AllowNullInput = DevExpress.Utils.DefaultBoolean.True
-            If nullText.Equals(String.Empty) Then .NullText = "(Select)"
+            .NullText = If(nullText.Equals(String.Empty), "(Select)", nullText)
             .NullValuePromptShowForEmptyValue = True
         End With
     End Sub
@@ -176,6 +176,7 @@ Public Class IncomingSMSReport
         If Me.grdIncomingSMS.IsPrintingAvailable Then
             Dim printLink As PrintableComponentLink = GetLink()
             printLink.PrintDlg()
+            printLink.PrintingSystem.Dispose()
         Else
             XtraMessageBox.Show(
                 "Printing subsystem not available: Do you have a printer installed?",
@@ -236,6 +237,7 @@ Public Class IncomingSMSReport
 
 
         Dim gv As GridView = CType(sender, GridView)
+        If gv.RowCount > 0 Then Exit Sub
         Dim view As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridViewInfo = CType(gv.GetViewInfo, DevExpress.XtraGrid.Views.Grid.ViewInfo.GridViewInfo)
         Dim sampleFont As New Font("Tahoma", 8, FontStyle.Regular)
 
@@ -244,6 +246,7 @@ Public Class IncomingSMSReport
 
         'Draw empty area message
         e.Graphics.DrawString(emptyMsg, sampleFont, Brushes.Black, emptyAreaRectangle)
+        sampleFont.Dispose()
 
     End Sub
 

@@ -507,7 +507,7 @@ Partial Class InvTemp
         Me.XrTableCell17.Size = New System.Drawing.Size(170, 79)
         XrSummary1.FormatString = "{0:$0.00}"
         XrSummary1.IgnoreNullValues = True
-        XrSummary1.Running = DevExpress.XtraReports.UI.SummaryRunning.Page
+        XrSummary1.Running = DevExpress.XtraReports.UI.SummaryRunning.Report
         Me.XrTableCell17.Summary = XrSummary1
         Me.XrTableCell17.Text = "InvoiceTotalAmount"
         '

@@ -258,6 +258,7 @@ Public Class InvoiceDS
                     _totalAmountPaid = CDec(.ExecuteScalar())
                 Catch ex As Exception
                     _totalAmountPaid = 0
+                    Throw
                 Finally
                     .Connection.Close()
                 End Try
@@ -283,10 +284,11 @@ Public Class InvoiceDS
             End If
         Next
         If Not IsDBNull(_appointmentGUID) AndAlso Not _appointmentGUID.Equals(Guid.Empty) Then
-            Dim _uowsession As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
-            Dim Appointment As vellaLix.Data.Appointments = _uowsession.GetObjectByKey(Of vellaLix.Data.Appointments)(_appointmentGUID)
+            Using _uowsession As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
+                Dim Appointment As vellaLix.Data.Appointments = _uowsession.GetObjectByKey(Of vellaLix.Data.Appointments)(_appointmentGUID)
 
-            If Not IsNothing(Appointment) Then _referralGUID = Appointment.AppointmentReferralGUID
+                If Not IsNothing(Appointment) Then _referralGUID = Appointment.AppointmentReferralGUID
+            End Using
         End If
 
         Return (_referralGUID)
@@ -517,7 +519,7 @@ Public Class InvoiceDS
                     For Each row As DataRow In Me.ReferencedClientAddress.Rows
                         If Not IsNothing(row.Item("ReferencedClientSuburb")) Then
 
-                            row.Item("ReferencedClientSuburbStatePostcode") = CStr(row.Item("ReferencedClientSuburb")) & "  " & CStr(row.Item("ReferencedClientStateRegion")) & "  " & CStr(row.Item("ReferencedClientPostcode"))
+                            row.Item("ReferencedClientSuburbStatePostcode") = String.Format("{0}  {1}  {2}", row.Item("ReferencedClientSuburb"), row.Item("ReferencedClientStateRegion"), row.Item("ReferencedClientPostcode"))
 
                         End If
                     Next row

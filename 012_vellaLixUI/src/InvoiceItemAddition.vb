@@ -32,10 +32,9 @@ Public Class InvoiceItemAddition
     End Sub
     Private Sub GetAccountList()
         Dim MyAccountAdapter As IAccountDataAdapter = DataAdapterFactory.GetAccountDataAdapter()
-        Using MyDataset As New AccountDataSet
-            MyAccountAdapter.Fill(MyDataset)
-            CategoryList = MyDataset
-        End Using
+        Dim MyDataset As New AccountDataSet
+        MyAccountAdapter.Fill(MyDataset)
+        CategoryList = MyDataset
     End Sub
 
     Public Property ClientGUIDToBeCharged As Guid

@@ -37,6 +37,7 @@ Public Class InvoiceMasterView
     Private _clientEntryTypeID As MPPresenter.ApplicationEnums.ClientType
     Private _clientThirdPartyInvoices As DevExpress.Xpo.XPView
     Private _thirdPartyClients As DevExpress.Xpo.XPView
+    Private _focusedRowFont As Font
 
     Public Sub New()
 
@@ -488,10 +489,11 @@ Public Class InvoiceMasterView
         e.Painter.DrawObject(e.Info)
         If Not e.Column Is Nothing Then
             Dim state As Drawing.Drawing2D.GraphicsState = e.Graphics.Save()
-            Dim fmt As New System.Drawing.StringFormat()
-            fmt.Trimming = StringTrimming.EllipsisCharacter
-            fmt.FormatFlags = fmt.FormatFlags Or StringFormatFlags.NoWrap Or StringFormatFlags.DirectionVertical
-            e.Graphics.DrawString(e.Column.Caption, e.Appearance.Font, e.Appearance.GetForeBrush(e.Cache), r, fmt)
+            Using fmt As New System.Drawing.StringFormat()
+                fmt.Trimming = StringTrimming.EllipsisCharacter
+                fmt.FormatFlags = fmt.FormatFlags Or StringFormatFlags.NoWrap Or StringFormatFlags.DirectionVertical
+                e.Graphics.DrawString(e.Column.Caption, e.Appearance.Font, e.Appearance.GetForeBrush(e.Cache), r, fmt)
+            End Using
             e.Graphics.Restore(state)
 
         End If
@@ -530,7 +532,7 @@ Public Class InvoiceMasterView
                     grdThirdPartyInvoicesLayoutGroup.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 End If
                 If ClientEntryTypeID = MPPresenter.ApplicationEnums.ClientType.Client_LinkedToClient Then
-                    GetThirdPartyClients(GLGUID)
+                    GetThirdPartyClients(GLGUID, TransactionType)
                 End If
                 ControlVisibilty(False, True)
             Case MPBF.TransactionType.Payment
@@ -543,15 +545,13 @@ Public Class InvoiceMasterView
 
         ' For a linked-to-client invoice this runs a second time, after the call inside the
         ' Invoice case.
-        GetThirdPartyClients(GLGUID)
+        GetThirdPartyClients(GLGUID, TransactionType)
 
     End Sub
 
-    Private Sub GetThirdPartyClients(ByVal GLGUID As Guid)
+    Private Sub GetThirdPartyClients(ByVal GLGUID As Guid, ByVal lTransactionType As MPBF.TransactionType)
         If ClientEntryTypeID = MPPresenter.ApplicationEnums.ClientType.Client_LinkedToClient Then
-            ' Reads the current _transaction rather than the passed GUID. For linked-to-client
-            ' entries a transaction must already be set, or this throws.
-            If CInt(_transaction("GLTransactionTypeID")) = TransactionType.Invoice Then
+            If lTransactionType = TransactionType.Invoice Then
                 grdThirdPartyInvoicesLayoutGroup.Text = "Clients listed in the Selected Invoice..."
                 grdThirdPartyInvoicesLayoutGroup.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 ' Both third-party setters bind the same grid, so it shows whichever list was
@@ -604,7 +604,7 @@ Public Class InvoiceMasterView
             MainForm.AddToMostRecentList(sTransactionRecordAsString, MainForm.arMRUTransactionList)
         End If
 
-        GetThirdPartyClients(GLGUID)
+        GetThirdPartyClients(GLGUID, TransactionType)
 
     End Sub
 
@@ -851,12 +851,22 @@ Public Class InvoiceMasterView
     End Sub
 
     Private Sub gvTransactions_RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles gvTransactions.RowStyle
-        ' A new bold font is built each time the focused row is styled.
+        ' A bold font is built once for the focused row and reused.
         If e.RowHandle = Me.gvTransactions.FocusedRowHandle Then
             Dim fnt As Font = e.Appearance.Font
-            e.Appearance.Font = New Font(fnt, FontStyle.Bold)
+            If _focusedRowFont Is Nothing Then
+                _focusedRowFont = New Font(fnt, FontStyle.Bold)
+            End If
+            e.Appearance.Font = _focusedRowFont
         End If
 
+    End Sub
+
+    Private Sub InvoiceMasterView_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _focusedRowFont IsNot Nothing Then
+            _focusedRowFont.Dispose()
+            _focusedRowFont = Nothing
+        End If
     End Sub
 
 End Class

@@ -75,6 +75,7 @@ Public Class InvoiceOptions
         ' The next number changes only after the admin dialog returns OK.
         Dim auth As New OptionsAdminAuthorise
         Dim res As DialogResult = auth.ShowDialog(Me)
+        auth.Dispose()
         If res = DialogResult.OK Then
             Me.UpdateNextID(MPBF.TransactionType.Payment)
         End If
@@ -100,6 +101,8 @@ Public Class InvoiceOptions
 
         ddStandardInvoice.Properties.BeginUpdate()
         ddThirdPartyInvoice.Properties.BeginUpdate()
+        ddStandardInvoice.Properties.Items.Clear()
+        ddThirdPartyInvoice.Properties.Items.Clear()
         For Each file As String In System.IO.Directory.GetFiles(TemplateLocation)
             ' A case-sensitive suffix test with no dot, so "x.REPX" is skipped.
             If file.EndsWith("repx") Then
@@ -118,6 +121,7 @@ Public Class InvoiceOptions
         ' The next number changes only after the admin dialog returns OK.
         Dim auth As New OptionsAdminAuthorise
         Dim res As DialogResult = auth.ShowDialog(Me)
+        auth.Dispose()
         If res = DialogResult.OK Then
             Me.UpdateNextID(MPBF.TransactionType.Invoice)
         End If
@@ -164,6 +168,7 @@ Public Class InvoiceOptions
             End If
 
         End With
+        openFileDialog1.Dispose()
     End Sub
 
     Private Sub txtPaymentTemplate_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnPaymentTemplate.ButtonClick
@@ -189,6 +194,7 @@ Public Class InvoiceOptions
             End If
 
         End With
+        openFileDialog1.Dispose()
     End Sub
 
     Private Sub btnReceiptTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -208,6 +214,7 @@ Public Class InvoiceOptions
             ' Detached so a value pushed from the presenter is not sent straight back to it.
             RemoveHandler Me.chkUseDiffInvNosPerLocation.CheckedChanged, AddressOf Me.chkUseDiffInvNosPerLocation_CheckedChanged
             Me.chkUseDiffInvNosPerLocation.Checked = Value
+            Me.EnableLocationControls()
             AddHandler Me.chkUseDiffInvNosPerLocation.CheckedChanged, AddressOf Me.chkUseDiffInvNosPerLocation_CheckedChanged
         End Set
     End Property
@@ -347,6 +354,7 @@ Public Class InvoiceOptions
     Private Sub chkAllowInvoicePriceEditing_EditValueChanging(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
         Dim auth As New OptionsAdminAuthorise
         Dim res As DialogResult = auth.ShowDialog(Me)
+        auth.Dispose()
         If res <> DialogResult.OK Then e.Cancel = True
     End Sub
 

@@ -149,6 +149,8 @@ Public Class InvoicePaymentHelper
          If Me.InvoiceSentToPrinter = True Then
             EndPrintProcess()
          End If
+         ' Reset the value for the next pass...
+         _InvoiceSentToPrinter = False
       Catch ex As Exception
          XtraMessageBox.Show(ex.Message, "Error Printing Invoice", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
@@ -180,6 +182,7 @@ Public Class InvoicePaymentHelper
             Return False
          End If
       End If
+      Return True
    End Function
 
 #End Region
@@ -201,6 +204,10 @@ Public Class InvoicePaymentHelper
          XtraMessageBox.Show("Error Getting Invoice Data")
          Return -1
       End If
+      If _invoiceDS.InvoiceItems.Rows.Count = 0 Then
+         XtraMessageBox.Show("No Invoice Items")
+         Return -1
+      End If
       ' GetPractitionerInfo must run before the generic field pass below. In the Solo edition
       ' it writes a practitioner ID of 1 into the first item row, and that value is then picked
       ' up by the pass.
@@ -210,10 +217,6 @@ Public Class InvoicePaymentHelper
       End If
       If GetInvoiceDetails() = -1 Then
          XtraMessageBox.Show("Error Getting Invoice Details")
-         Return -1
-      End If
-      If _invoiceDS.InvoiceItems.Rows.Count = 0 Then
-         XtraMessageBox.Show("No Invoice Items")
          Return -1
       End If
 
@@ -427,7 +430,11 @@ Public Class InvoicePaymentHelper
          ' A control whose Tag equals the column name also gets the value, which lets several
          ' controls show the same column.
          If CType(xrc.Tag, String) = FieldName Then
-            xrc.Text = FieldValue
+            If Not IsDBNull(FieldValue) Then
+               xrc.Text = FieldValue
+            Else
+               xrc.Text = ""
+            End If
          End If
       Next
 

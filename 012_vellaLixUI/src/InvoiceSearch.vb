@@ -54,8 +54,9 @@ Public Class InvoiceSearch
     Private Sub ddClients_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGLID.EditValueChanged
         ' A search runs on every edit. Empty or non-numeric text skips it, and the grid keeps the
         ' previous results.
-        If Not txtGLID.EditValue Is Nothing AndAlso txtGLID.Text <> String.Empty AndAlso IsNumeric(txtGLID.EditValue) Then
-            Me.presenter.GetTransactions(CInt(Me.txtGLID.EditValue))
+        Dim gLID As Integer
+        If Not txtGLID.EditValue Is Nothing AndAlso txtGLID.Text <> String.Empty AndAlso IsNumeric(txtGLID.EditValue) AndAlso Integer.TryParse(txtGLID.Text, gLID) Then
+            Me.presenter.GetTransactions(gLID)
         End If
     End Sub
 
@@ -92,6 +93,7 @@ Public Class InvoiceSearch
     End Sub
 
     Public Sub GoToGLRecord() Implements IInvoiceSearch.GoToGLRecord
+        If Not gvTransactions.IsDataRow(gvTransactions.FocusedRowHandle) Then Return
         Me._gLGUID = CType(gvTransactions.GetFocusedRowCellValue(colGLGUID), System.Guid)
         Me._clientGUID = CType(gvTransactions.GetFocusedRowCellValue(colClientGUID), System.Guid)
         ' The grid shades rows whose type ID is 1 or 2, so the type is read from the same focused

@@ -168,7 +168,7 @@ Partial Class InvoiceSplitter
         Me.txtClientAmount.Size = New System.Drawing.Size(103, 20)
         Me.txtClientAmount.StyleController = Me.LayoutControl1
         Me.txtClientAmount.TabIndex = 7
-        ConditionValidationRule1.ConditionOperator = DevExpress.XtraEditors.DXErrorProvider.ConditionOperator.LessOrEqual
+        ConditionValidationRule1.ConditionOperator = DevExpress.XtraEditors.DXErrorProvider.ConditionOperator.Greater
         ConditionValidationRule1.ErrorText = "Client amount cannot be $0.00"
         ConditionValidationRule1.Value1 = New Decimal(New Integer() {0, 0, 0, 0})
         Me.DxValidationProvider1.SetValidationRule(Me.txtClientAmount, ConditionValidationRule1)

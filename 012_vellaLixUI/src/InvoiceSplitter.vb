@@ -159,7 +159,7 @@ PassedValidation:
         Me.ClientAmount = CType(Me.txtClientAmount.EditValue, Decimal)
         Dim lTotalTest As Decimal = Me.ClientAmount + Me.ThirdPartyAmount
 
-        Me.btnOK.Enabled = True
+        Me.btnOK.Enabled = (Me.ThirdPartyAmount >= 0D AndAlso Me.ClientAmount >= 0D)
 
     End Sub
 

@@ -1001,7 +1001,7 @@ Partial Class InvoiceTemplate
         Me.XrTableCell2.StyleName = "Arial9Bold"
         Me.XrTableCell2.StylePriority.UseBackColor = False
         Me.XrTableCell2.StylePriority.UsePadding = False
-        Me.XrTableCell2.Text = "Date"
+        Me.XrTableCell2.Text = "Qty"
         Me.XrTableCell2.TextAlignment = DevExpress.XtraPrinting.TextAlignment.TopLeft
         '
         'XrPanel1
@@ -1429,7 +1429,7 @@ Partial Class InvoiceTemplate
         Me.TotalAmountDue.StylePriority.UseTextAlignment = False
         XrSummary6.FormatString = "{0:$0.00}"
         XrSummary6.IgnoreNullValues = True
-        XrSummary6.Running = DevExpress.XtraReports.UI.SummaryRunning.Page
+        XrSummary6.Running = DevExpress.XtraReports.UI.SummaryRunning.Report
         Me.TotalAmountDue.Summary = XrSummary6
         Me.TotalAmountDue.Text = "InvoiceTotalAmount"
         Me.TotalAmountDue.TextAlignment = DevExpress.XtraPrinting.TextAlignment.TopCenter

@@ -62,7 +62,7 @@ Partial Public Class InvoiceView
         End If
 
         Dim HasEMailAddress As Boolean = presenter.ClientHasEMailAddress
-        Dim frmEmailDetails As New EmailDetails("Client Invoice", HasEMailAddress, True, True, Me.ClientGUIDToBeCharged, True)
+        Using frmEmailDetails As New EmailDetails("Client Invoice", HasEMailAddress, True, True, Me.ClientGUIDToBeCharged, True)
         frmEmailDetails.StartPosition = FormStartPosition.CenterParent
 
         If frmEmailDetails.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -75,9 +75,10 @@ Partial Public Class InvoiceView
                 _fileAttachment = ""
 
                 MessageBody = frmEmailDetails.MessageBody
-                ' The file name comes from the subject with spaces turned into underscores. For
+                ' The file name comes from the subject with spaces and characters not allowed in
+                ' file names turned into underscores. For
                 ' example, the subject "Invoice 42" gives Temp\Invoice_42.pdf.
-                _fileAttachment = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Format("{0}.pdf", _emailSubject.Replace(" ", "_")))
+                _fileAttachment = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Format("{0}.pdf", String.Join("_", _emailSubject.Split(IO.Path.GetInvalidFileNameChars())).Replace(" ", "_")))
 
                 Dim cancelled As Boolean
 
@@ -122,6 +123,7 @@ Partial Public Class InvoiceView
                 MainForm.HideNewWaitDialog()
             End Try
         End If
+        End Using
 
     End Sub
 
@@ -191,7 +193,7 @@ Partial Public Class InvoiceView
     End Function
 
     Private Function GetLocation() As Integer
-        Dim frmLocationSelector As New InvoiceLocationSelector(LocationList)
+        Using frmLocationSelector As New InvoiceLocationSelector(LocationList)
         frmLocationSelector.StartPosition = FormStartPosition.CenterScreen
         frmLocationSelector.ShowDialog()
 
@@ -201,6 +203,7 @@ Partial Public Class InvoiceView
         End If
 
         Return frmLocationSelector.LocationID
+        End Using
     End Function
 
     Public Function AddNewInvoice(ByVal Appointment As MPBF.AppointmentsDataSet.AppointmentsRow) As Integer

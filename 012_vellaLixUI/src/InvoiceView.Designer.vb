@@ -1160,7 +1160,7 @@ Partial Class InvoiceView
         Me.LayoutControlItem26.Location = New System.Drawing.Point(269, 431)
         Me.LayoutControlItem26.Name = "LayoutControlItem26"
         Me.LayoutControlItem26.ShowInCustomizationForm = False
-        Me.LayoutControlItem5.AllowHide = False
+        Me.LayoutControlItem26.AllowHide = False
         Me.LayoutControlItem26.Size = New System.Drawing.Size(275, 29)
         Me.LayoutControlItem26.Text = "Payment Amount:"
         Me.LayoutControlItem26.TextAlignMode = DevExpress.XtraLayout.TextAlignModeItem.CustomSize

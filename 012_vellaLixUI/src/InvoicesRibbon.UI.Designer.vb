@@ -241,7 +241,7 @@ Partial Class InvoiceMasterForm
         Me.RibbonControl1.ExpandCollapseItem.Name = ""
         Me.RibbonControl1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.RibbonControl1.ExpandCollapseItem, Me.barbtnitmGo, Me.barbtnitmRefresh, Me.barbtnitmSearch, Me.baritmClient1, Me.barbtnitmClientDetails, Me.barbtnitmNewInvoice, Me.barbtnitmNewPayment, Me.barbtnitmStatement})
         Me.RibbonControl1.Location = New System.Drawing.Point(0, 0)
-        Me.RibbonControl1.MaxItemId = 3
+        Me.RibbonControl1.MaxItemId = 35
         Me.RibbonControl1.Name = "RibbonControl1"
         Me.RibbonControl1.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.pgeInvoices})
         Me.RibbonControl1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.ddClient, Me.ClientGridLookupEdit})
@@ -252,7 +252,7 @@ Partial Class InvoiceMasterForm
         Me.barbtnitmNewInvoice.Caption = "New Invoice"
         Me.barbtnitmNewInvoice.Enabled = False
         Me.barbtnitmNewInvoice.Glyph = My.Resources.Resources.taxes_add_16
-        Me.barbtnitmNewInvoice.Id = 0
+        Me.barbtnitmNewInvoice.Id = 33
         Me.barbtnitmNewInvoice.LargeGlyph = My.Resources.Resources.taxes_add_32
         Me.barbtnitmNewInvoice.Name = "barbtnitmNewInvoice"
         '
@@ -270,7 +270,7 @@ Partial Class InvoiceMasterForm
         Me.barbtnitmStatement.Caption = "Statement"
         Me.barbtnitmStatement.Enabled = False
         Me.barbtnitmStatement.Glyph = My.Resources.Resources.spread_sheet_down_16
-        Me.barbtnitmStatement.Id = 2
+        Me.barbtnitmStatement.Id = 34
         Me.barbtnitmStatement.LargeGlyph = My.Resources.Resources.spread_sheet_down_32
         Me.barbtnitmStatement.Name = "barbtnitmStatement"
         '

@@ -38,6 +38,7 @@ Partial Public Class InvoiceMasterForm
 
         _clientGUIDToBeCharged = lClientGUIDToBeCharged
         _transType = lTransactionType
+        AddHandler baritmClient1.EditValueChanged, AddressOf baritmClient1_EditValueChanged
 
     End Sub
 
@@ -50,6 +51,7 @@ Partial Public Class InvoiceMasterForm
         _referencedClientGUID = lReferencedClientGUID
         _amountToBeCharged = lAmountToBeCharged
         _transType = TransactionType.Invoice
+        AddHandler baritmClient1.EditValueChanged, AddressOf baritmClient1_EditValueChanged
 
     End Sub
 #End Region
@@ -492,7 +494,7 @@ Partial Public Class InvoiceMasterForm
     End Sub
 
     Private Sub barbtnitmStatement_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmStatement.ItemClick
-        Dim selector As New StatementSelector
+        Using selector As New StatementSelector
         Dim retval As DialogResult = selector.ShowDialog
         If retval = DialogResult.OK Then
             Dim sHelper As New StatementHelper(ClientGUIDToBeCharged)
@@ -518,5 +520,6 @@ Partial Public Class InvoiceMasterForm
                     sHelper.FillStatement(sdate, edate)
             End Select
         End If
+        End Using
     End Sub
 End Class

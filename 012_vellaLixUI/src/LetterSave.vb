@@ -35,7 +35,7 @@ Public Class LetterSave
                     DocumentType = MPPresenter.ApplicationEnums.DocumentType.rtf
                     DocumentTypeExtension = ".rtf"
                 Case Else
-                    DocumentType = MPPresenter.ApplicationEnums.DocumentType.doc
+                    DocumentType = MPPresenter.ApplicationEnums.DocumentType.docx
                     DocumentTypeExtension = ".docx"
             End Select
         Else

@@ -108,7 +108,7 @@ Public Class LetterSaveOptions
         End If
         rgrpSaveOptions.Properties.Items(0).Description = "Save to Client record disabled - no Client selected"
         rgrpSaveOptions.Properties.Items(0).Enabled = False
-        rgrpSaveOptions.EditValue = False
+        rgrpSaveOptions.EditValue = rgrpSaveOptions.Properties.Items(1).Value
     End Sub
 
     Private Sub rgrpSaveOptions_EditValueChanged(sender As Object, e As EventArgs) Handles rgrpSaveOptions.EditValueChanged

@@ -179,6 +179,7 @@ Public Class LoginForm
             .Owner = Me
             Me.SendToBack()
             .ShowDialog()
+            .Dispose()
         End With
 
         Return _password

@@ -59,6 +59,7 @@ Partial Public Class MainForm
         End Using
 
       '' Add MYOB Link
+      If navbaritmMYOBExports Is Nothing OrElse Not navgrpReports.ItemLinks.Cast(Of DevExpress.XtraNavBar.NavBarItemLink)().Any(Function(l) l.Item Is navbaritmMYOBExports) Then
       navbaritmMYOBExports = New DevExpress.XtraNavBar.NavBarItem
       With navbaritmMYOBExports
          .Caption = "MYOB Exports"
@@ -66,6 +67,7 @@ Partial Public Class MainForm
          .SmallImage = MYOB16
       End With
       navgrpReports.ItemLinks.Add(navbaritmMYOBExports)
+      End If
 
         ' refresh and sort alphabetically
         navgrpReports.NavBar.Refresh()
@@ -90,6 +92,12 @@ Partial Public Class MainForm
         Dim ReportGuid As String = Mid(CStr(NavigationBarClicked.Tag), 8)
         Dim ReportQueryString As String
         ReportQueryString = GetCustomReportQueryString(New System.Guid(ReportGuid))
+        If ReportQueryString Is Nothing Then
+            DevExpress.XtraEditors.XtraMessageBox.Show("Cannot execute Report.  " _
+                        & "The Report definition could not be found.", "Invalid Query", _
+                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         ' The query is lowercased before the check, so "Select" is accepted, but any leading space
         ' or comment makes it fail.
         If Not (ReportQueryString.ToLower.StartsWith("select") Or ReportQueryString.ToLower.StartsWith("declare")) Then
@@ -102,10 +110,11 @@ Partial Public Class MainForm
         ' such as "updated" or "dropdown" causes the query to be rejected.
         If ReportQueryString.ToLower.Contains("delete") OrElse ReportQueryString.ToLower.Contains("update") _
                     OrElse ReportQueryString.Contains(";") OrElse ReportQueryString.ToLower.Contains("alter") _
-                    OrElse ReportQueryString.ToLower.Contains("drop") Then
+                    OrElse ReportQueryString.ToLower.Contains("drop") OrElse ReportQueryString.ToLower.Contains("insert") _
+                    OrElse ReportQueryString.ToLower.Contains("exec") OrElse ReportQueryString.ToLower.Contains("truncate") Then
 
             DevExpress.XtraEditors.XtraMessageBox.Show("Cannot execute Report.  " _
-                    & "Report Queries cannot contain DELETE, UPDATE, DROP or ALTER commands, or any semicolons.", "Invalid Query", _
+                    & "Report Queries cannot contain DELETE, UPDATE, DROP, ALTER, INSERT, EXEC or TRUNCATE commands, or any semicolons.", "Invalid Query", _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -210,7 +219,11 @@ Partial Public Class MainForm
             Using ReportCollection As New XPCollection(Of ReportDefinition)(unitOfWork)
                 ' The query is loaded fresh on every click, so edits to a report definition take
                 ' effect without rebuilding the bar.
-                Return ReportCollection.Lookup(ReportGUID).ReportQueryString
+                Dim report As ReportDefinition = ReportCollection.Lookup(ReportGUID)
+                If report Is Nothing Then
+                    Return Nothing
+                End If
+                Return report.ReportQueryString
             End Using
         End Using
     End Function

@@ -83,6 +83,8 @@ Partial Public Class MainForm
 
         Catch ex As Exception
             Me.HideNewWaitDialog()
+            Me.Cursor = Cursors.Default
+            Me.statBarLeft.Caption = "Ready"
             XtraMessageBox.Show("Error when backing up database - Message:" & vbNewLine + ex.Message, "vellaLix", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         Finally
             ' The wait dialog is hidden here on every path, even where it was already hidden
@@ -261,6 +263,7 @@ Partial Public Class MainForm
 
                 If shutdownfrm.DialogResult = Windows.Forms.DialogResult.Cancel Then
                     e.Cancel = True
+                    shutdownfrm.Dispose()
                     Exit Sub
                 ElseIf shutdownfrm.chkDoNotPromptOnShutdown.EditValue.Equals(True) Then
                     My.Application.LANNEVEL.DoNotPromptOnShutdown = True
@@ -274,6 +277,7 @@ Partial Public Class MainForm
                     CloseApplication(True, shutdownfrm.BackupDocs)
 
                 End If
+                shutdownfrm.Dispose()
             End If
         Else
             OKToClose = True

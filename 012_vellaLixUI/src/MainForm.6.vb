@@ -40,12 +40,11 @@ Partial Public Class MainForm
 #Region "New Appointment"
 
     Private Sub barbtnitmAppointmentNew_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmNewAppointment.ItemClick, barbtnitmMenuNewAppointment.ItemClick
-        ' "Is ClientForm" compares against the default form instance, not any client window. The
-        ' appointment is prefilled, and flagged as created remotely, only when that instance is
-        ' active and holds a client.
-        If Not IsNothing(ActiveMdiChild) AndAlso ActiveMdiChild Is ClientForm Then
+        ' "TypeOf ... Is ClientForm" matches any client window. The appointment is prefilled, and
+        ' flagged as created remotely, only when a client window is active and holds a client.
+        If Not IsNothing(ActiveMdiChild) AndAlso TypeOf ActiveMdiChild Is ClientForm Then
             If CType(ActiveMdiChild, ClientForm).ClientGUID <> Guid.Empty Then
-                CreateNewAppointment(ClientForm.ClientGUID, True)
+                CreateNewAppointment(CType(ActiveMdiChild, ClientForm).ClientGUID, True)
             Else
                 CreateNewAppointment()
             End If
@@ -311,9 +310,8 @@ Partial Public Class MainForm
             End Select
         Finally
             Cursor.Current = cur
+            HideNewWaitDialog()
         End Try
-
-        HideNewWaitDialog()
 
         elapsedTime = DateDiff(DateInterval.Second, startTime, Now())
 
@@ -510,8 +508,11 @@ Partial Public Class MainForm
             frmActiveEditor.BringToFront()
         End If
 
-        ' This runs for a reused editor too. Its text and document variables are cleared with no
-        ' check for unsaved changes, and read-only is switched off.
+        ' This runs for a reused editor too. After unsaved changes are confirmed for discard, its
+        ' text and document variables are cleared, and read-only is switched off.
+        If HasUnSavedChanges(frmActiveEditor) AndAlso XtraMessageBox.Show("Discard unsaved changes?", "Unsaved changes detected", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
+            Exit Sub
+        End If
         frmActiveEditor.RichEditControl.ResetText()
         frmActiveEditor.RichEditControl.Document.Variables.Clear()
         frmActiveEditor.RichEditControl.ReadOnly = False

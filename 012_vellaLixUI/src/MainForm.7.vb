@@ -469,7 +469,7 @@ Partial Public Class MainForm
         ' This takes the last seven characters of the tooltip: for a 20-character tooltip, Mid
         ' starts at 14 and returns characters 14 to 20.
         Dim l As Integer = Len(CType(sender, AppMenuFileLabel).ToolTip)
-        If l >= (6) Then
+        If l >= (7) Then
             strTransactionGUID = Mid(CType(sender, AppMenuFileLabel).ToolTip, l - (7 - 1))
         End If
         ' The stored entry has the form GUID|text||transaction, with the third field left empty.

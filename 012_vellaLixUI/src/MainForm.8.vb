@@ -377,15 +377,16 @@ Partial Public Class MainForm
         UpdateCheckResult = -1
 
         Try
-            Dim upgradeCheckProcess = Process.Start(System.IO.Path.Combine(Application.StartupPath, "vellaLixUpdater.exe"), " -upGradeCheckOK -quickcheck -justcheck -noerr")
-            ' The updater gets up to 60000 ms (60 s) before it is killed and its exit code
-            ' discarded.
-            upgradeCheckProcess.WaitForExit(60000)
-            If Not upgradeCheckProcess.HasExited Then
-                upgradeCheckProcess.Kill()
-            Else
-                UpdateCheckResult = upgradeCheckProcess.ExitCode
-            End If
+            Using upgradeCheckProcess = Process.Start(System.IO.Path.Combine(Application.StartupPath, "vellaLixUpdater.exe"), " -upGradeCheckOK -quickcheck -justcheck -noerr")
+                ' The updater gets up to 60000 ms (60 s) before it is killed and its exit code
+                ' discarded.
+                upgradeCheckProcess.WaitForExit(60000)
+                If Not upgradeCheckProcess.HasExited Then
+                    upgradeCheckProcess.Kill()
+                Else
+                    UpdateCheckResult = upgradeCheckProcess.ExitCode
+                End If
+            End Using
         Catch ex As Win32Exception
 
         End Try
@@ -757,7 +758,11 @@ Partial Public Class MainForm
         If Not String.IsNullOrEmpty(My.Application.LANNEVEL.SyncLog) Then
 
             ' Starting the log path opens it with the program associated with its file type.
-            System.Diagnostics.Process.Start(My.Application.LANNEVEL.SyncLog)
+            Try
+                System.Diagnostics.Process.Start(My.Application.LANNEVEL.SyncLog)
+            Catch ex As Exception
+                XtraMessageBox.Show(ex.Message, "Error opening the sync log")
+            End Try
 
         End If
 

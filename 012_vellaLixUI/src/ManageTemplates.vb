@@ -108,6 +108,7 @@ Public Class ManageTemplates
                             ' original file stays in place.
                             File.Copy(originalName, newName)
                             File.Delete(originalName)
+                            dr("FilePath") = newName
                         Catch ex As Exception
                             XtraMessageBox.Show("Error renaming " + originalName + vbNewLine + ex.Message, "File rename", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
@@ -203,6 +204,7 @@ Public Class ManageTemplates
                 bHasWord = True
             End If
         End If
+        If Not IsNothing(registryKey) Then registryKey.Close()
         If bHasWord Then
 
             Dim response As DialogResult = XtraMessageBox.Show("This will update your template to the current Word version on your computer." + vbNewLine + "Proceed?", "Upgrade", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)

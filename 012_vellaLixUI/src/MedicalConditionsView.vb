@@ -98,7 +98,7 @@ Public Class MedicalConditionsView
     ''' Export grid to Excel
     ''' </summary>
     Public Sub ExcelExport(ByVal fileLocation As String) Implements MPPresenter.IMedicalConditions.ExcelExport, IMaintenanceControlGrid.ExcelExport
-        MainForm.ExportReportToExcel(Me.GridView1, String.Format("Data Maintenance - Medication Conditions",
+        MainForm.ExportReportToExcel(Me.GridView1, String.Format("Data Maintenance - Medication Conditions ({0})",
                     Format(Now(), "yyyyMMdd")), Nothing)
     End Sub
 

@@ -148,15 +148,16 @@ Public Class NewNoteView
             ' The original note's text is copied to the received box before _note is replaced by a
             ' new popup note in the same unit of work, so the original is not edited by this
             ' reply.
+            Dim receivedNote As Notes = _note
             _note = New Notes(_uowNote)
 
             With _note
-                .UserID = _note.SendToUserID
+                .UserID = receivedNote.SendToUserID
                 .NoteText = String.Empty
                 .NoteCreated = DateTime.Now
                 .IsPublic = False
                 .NoteDate = System.DateTime.Now
-                .SendToUserID = _note.UserID
+                .SendToUserID = receivedNote.UserID
                 .UserAcknowledgedTime = Nothing
                 .SendAsPopup = True
                 .UserAcknowledged = False

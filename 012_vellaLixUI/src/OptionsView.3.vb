@@ -130,8 +130,10 @@ Partial Public Class OptionsView
         ' case the page stays hidden.
         Dim PermitOutlookSync As Boolean = False
         Try
-            If My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE") IsNot Nothing Then
+            Dim outlookKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE")
+            If outlookKey IsNot Nothing Then
                 PermitOutlookSync = True
+                outlookKey.Close()
             End If
         Finally
             My.Computer.Registry.LocalMachine.Close()
@@ -420,8 +422,8 @@ Partial Public Class OptionsView
     End Sub
 
     ''' <summary>
-    ''' The form closes only when applying succeeds. On a validation or user save failure it stays
-    ''' open so the user can correct the problem.
+    ''' The form closes only when applying succeeds. On a validation, user save or location save
+    ''' failure it stays open so the user can correct the problem.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If ApplyChanges() Then
@@ -438,7 +440,7 @@ Partial Public Class OptionsView
     End Sub
 
     ''' <summary>
-    ''' Returns False when there are validation errors or the users fail to save. Calendars,
+    ''' Returns False when there are validation errors or the users or the locations fail to save. Calendars,
     ''' practitioner providers and the division are written before the users, so they are already
     ''' saved when a user save fails.
     ''' </summary>
@@ -466,12 +468,14 @@ Partial Public Class OptionsView
             presenter.UpdateAllPractitionersAllClients()
         End If
 
-        ' An exception from saving locations is caught here, so the remaining settings below are
-        ' still saved.
+        ' An exception from saving locations is caught here and reported, so the remaining settings
+        ' below are still saved and the form stays open so the user can correct the problem.
+        Dim locationsSaved As Boolean = True
         Try
             UpdateLocations()
         Catch ex As Exception
-
+            XtraMessageBox.Show("The locations could not be saved. " & ex.Message, "Practice Options", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            locationsSaved = False
         End Try
 
         SaveSettings()
@@ -494,6 +498,7 @@ Partial Public Class OptionsView
         My.Settings.Reload()
 
         UpdateAppointmentBook()
+        If Not locationsSaved Then Return False
         ' This assumes MainForm is open. The practice sync runs after every successful apply,
         ' including Apply without closing.
         CType(My.Application.OpenForms("MainForm"), MainForm).SyncGroup(MPSync.MPSync.ScopeGroup.Practice)

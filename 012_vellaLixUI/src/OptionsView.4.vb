@@ -328,7 +328,7 @@ Partial Public Class OptionsView
 
             End With
 
-            dsBackupFiles.Tables(0).Rows.Add(rw)
+            If (cnt2 <> 5 AndAlso cnt2 <> 7) OrElse NetworkDBIsLocal() Then dsBackupFiles.Tables(0).Rows.Add(rw)
             cnt2 += 1
         End While
 
@@ -338,8 +338,8 @@ Partial Public Class OptionsView
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(dirString)
 
             Dim file As String
-            ' This drops the folder path and one separator, leaving the bare file name.
-            file = foundFile.Substring(Len(dirString) + 1)
+            ' This drops the folder path, leaving the bare file name.
+            file = Path.GetFileName(foundFile)
 
             Dim rwFileDetail As DataRow
             rwFileDetail = tblBackupFiles.NewRow
@@ -348,12 +348,12 @@ Partial Public Class OptionsView
             Dim strDBDocSet As String
             Dim strDocType As String
 
-            strType = file.Substring(0, 4).ToLower
+            strType = Mid(file, 1, 4).ToLower
 
             Select Case strType
                 Case "mpdb"
                     ' Characters 5 to 9 pick the store, so "mpdb_local.bak" gives "local".
-                    strDBDocSet = file.Substring(5, 5).ToLower
+                    strDBDocSet = Mid(file, 6, 5).ToLower
 
                     Select Case strDBDocSet
                         Case "local"
@@ -377,7 +377,7 @@ Partial Public Class OptionsView
                 Case "mpdo"
                     ' Document names are read from character 7, so "mpdocs_network.zip" gives
                     ' "netwo".
-                    strDocType = file.Substring(7, 5).ToLower
+                    strDocType = Mid(file, 8, 5).ToLower
 
                     Select Case strDocType
                         Case "local"
@@ -455,8 +455,8 @@ Partial Public Class OptionsView
             ' when a step throws.
             MainForm.HideNewWaitDialog()
             StatusBarText = "Ready..."
-            XtraMessageBox.Show("Backup completed", "vellaLix Backup", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End Try
+        XtraMessageBox.Show("Backup completed", "vellaLix Backup", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
     End Sub
 

@@ -88,7 +88,7 @@ Partial Public Class OptionsView
       Dim filesRestored As Boolean
 
 
-      If tlBackupFiles.Selection Is Nothing Then Exit Sub
+      If tlBackupFiles.Selection Is Nothing OrElse tlBackupFiles.Selection.Count = 0 Then Exit Sub
 
       If tlBackupFiles.Selection(0).GetValue(colBackupFilePath) Is Nothing OrElse IsDBNull(tlBackupFiles.Selection(0).GetValue(colBackupFilePath)) Then
         MainForm.HideNewWaitDialog()
@@ -241,6 +241,7 @@ Partial Public Class OptionsView
       Me.TopMost = False
       Dim templatesForm As New Templates("Email")
       templatesForm.ShowDialog()
+      templatesForm.Dispose()
 
     End Sub
 
@@ -248,6 +249,7 @@ Partial Public Class OptionsView
       Me.TopMost = False
       Dim templatesForm As New Templates("SMS")
       templatesForm.ShowDialog()
+      templatesForm.Dispose()
     End Sub
 
 #End Region

@@ -185,8 +185,8 @@ Partial Public Class OptionsView
     End Sub
 
     ''' <summary>
-    ''' The layout file is overwritten as soon as a file is picked. The question below only decides
-    ''' whether an open Client form reloads it now.
+    ''' The layout file is overwritten only after the user confirms the question below, and an open
+    ''' Client form then reloads it.
     ''' </summary>
     Private Sub btnRestoreLayoutFromFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRestoreLayoutFromFile.Click
         Dim ofdlg As New OpenFileDialog
@@ -200,7 +200,7 @@ Partial Public Class OptionsView
             .ShowReadOnly = False
             .ShowHelp = False
             If .ShowDialog() = Windows.Forms.DialogResult.OK And .FileName <> "" Then
-                ClientLayoutHelper.OverwriteLayoutFile(.FileName)
+                ' The chosen file is copied once the user confirms below.
             Else
                 Exit Sub
             End If
@@ -212,6 +212,7 @@ Partial Public Class OptionsView
                                      "Do you wish to continue and lose any Customisations you may have made?", _
                                      "Restore Layout To Saved Version", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (result = Windows.Forms.DialogResult.Yes) Then
+            ClientLayoutHelper.OverwriteLayoutFile(ofdlg.FileName)
 
             If Not IsNothing(My.Application.OpenForms("ClientForm")) Then
                 CType(My.Application.OpenForms("ClientForm"), ClientForm).cControl.LoadLayout()
@@ -464,6 +465,8 @@ Partial Public Class OptionsView
         MainForm.HideNewWaitDialog()
 
         frmAllocate.ShowDialog()
+        frmAllocate.Dispose()
+        uowClients.Dispose()
 
         ' After the allocation form closes, the spin edit is reloaded from the stored
         ' LastGeneratedClientID, so the screen shows the stored value rather than the local
@@ -521,7 +524,7 @@ Partial Public Class OptionsView
             .InitialDirectory = My.MyApplication.LANNEVEL.UserFiles
             .Multiselect = False
             .FileName = ""
-            .Filter = "Image files (*.jpg)|*.JPG|*.jpeg|*.JPEG|*.png|*.PNG|*.bmp|*.BMP)"
+            .Filter = "Image files (*.jpg;*.jpeg;*.png;*.bmp)|*.JPG;*.JPEG;*.PNG;*.BMP"
             .Title = "Please select a file..."
             .SupportMultiDottedExtensions = False
             .ShowReadOnly = False

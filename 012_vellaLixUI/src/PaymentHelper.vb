@@ -96,9 +96,9 @@ Public Class PaymentHelper
             Me.ProcessLocationDetails()
             Me.ProcessReferrer()
             ProcessLogo()
-            ' This is the last write to the client name, so it replaces the value ProcessPayment
-            ' set.
-            _payTemplate.ClientFullName.Text = _payDS.GeneralLedger(0).ClientFirstLastName
+            ' When the name is present, this is the last write to the client name, so it replaces
+            ' the value ProcessPayment set.
+            If Not _payDS.GeneralLedger(0).IsClientFirstLastNameNull Then _payTemplate.ClientFullName.Text = _payDS.GeneralLedger(0).ClientFirstLastName
         End If
     End Function
 

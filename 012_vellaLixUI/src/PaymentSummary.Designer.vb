@@ -118,7 +118,7 @@ Partial Class PaymentSummary
         Me.gvPayments.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.colPaymentGUID, Me.colClientGUID, Me.colPaidAmount, Me.colPaymentDate, Me.colPaymentAcceptedBy, Me.colPaymentTypeGUID, Me.colPaymentNotes, Me.colPaymentsInvoiceGUID, Me.colPaymentID, Me.colLocationID, Me.colPaymentBanked, Me.colPaymentBankedDate, Me.colGLPractitionerID})
         Me.gvPayments.CustomizationFormBounds = New System.Drawing.Rectangle(706, 111, 208, 323)
         Me.gvPayments.GridControl = Me.grdPayments
-        Me.gvPayments.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "GLAmount", Nothing, "Paid: {0:c2}")})
+        Me.gvPayments.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Sum, "GLAmount", Nothing, "Paid: {0:c2}")})
         Me.gvPayments.Name = "gvPayments"
         Me.gvPayments.OptionsLayout.LayoutVersion = "2.21.3.0"
         Me.gvPayments.OptionsPrint.PrintPreview = True
@@ -163,7 +163,7 @@ Partial Class PaymentSummary
         Me.colPaidAmount.FieldName = "GLAmount"
         Me.colPaidAmount.Name = "colPaidAmount"
         Me.colPaidAmount.OptionsColumn.AllowEdit = False
-        Me.colPaidAmount.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "GLAmount", "Total: {0:C2}")})
+        Me.colPaidAmount.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "GLAmount", "Total: {0:C2}")})
         Me.colPaidAmount.Visible = True
         Me.colPaidAmount.VisibleIndex = 6
         '

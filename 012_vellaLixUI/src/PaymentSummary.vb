@@ -187,7 +187,7 @@ Public Class PaymentSummary
         presenter.Save()
         ' Changes are accepted only after Save returns. If Save throws, the rows stay modified and
         ' the close prompt still offers to save them.
-        PaymentsList.AcceptChanges()
+        If PaymentsList IsNot Nothing Then PaymentsList.AcceptChanges()
     End Sub
 
     Private Sub btnPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPreview.Click
@@ -206,6 +206,7 @@ Public Class PaymentSummary
             Dim link As DevExpress.XtraPrinting.PrintableComponentLink = GetLink()
 
             link.PrintDlg()
+            link.PrintingSystem.Dispose()
         Else
             XtraMessageBox.Show("Printing subsystem not available: Do you have a printer installed?", "Printing Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
@@ -284,10 +285,12 @@ Public Class PaymentSummary
         Dim v As GridView = CType(sender, GridView)
         Dim vi As GridViewInfo = CType(v.GetViewInfo(), GridViewInfo)
 
-        Dim emptyFont As New Font("Tahoma", 8, FontStyle.Regular)
-        ' This draws only when the view has no rows, inside the area where rows would be.
-        Dim r As Rectangle = vi.ViewRects.EmptyRows
-        e.Graphics.DrawString(emptyText, emptyFont, Brushes.Black, r)
+        If v.RowCount <> 0 Then Exit Sub
+        Using emptyFont As New Font("Tahoma", 8, FontStyle.Regular)
+            ' This draws only when the view has no rows, inside the area where rows would be.
+            Dim r As Rectangle = vi.ViewRects.EmptyRows
+            e.Graphics.DrawString(emptyText, emptyFont, Brushes.Black, r)
+        End Using
     End Sub
 
     Private Sub gvPayments_ShowingEditor(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles gvPayments.ShowingEditor

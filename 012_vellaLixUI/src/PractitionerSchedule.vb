@@ -16,6 +16,9 @@ Public Class PractitionerSchedule
 
         ' Replaces the storage set in the designer with the one owned by the appointment book.
         SchedulerControl1.Storage = ApptBook.AvailableHoursSchedulerStorage
+        AddHandler ApptBook.AvailableHoursSchedulerStorage.AppointmentsChanged, AddressOf SchedulerStorage1_AppointmentsChanged
+        AddHandler ApptBook.AvailableHoursSchedulerStorage.AppointmentsDeleted, AddressOf SchedulerStorage1_AppointmentsChanged
+        AddHandler ApptBook.AvailableHoursSchedulerStorage.AppointmentsInserted, AddressOf SchedulerStorage1_AppointmentsChanged
 
         SetWorkHours()
 
@@ -36,6 +39,13 @@ Public Class PractitionerSchedule
     ''' </summary>
     Private Sub SchedulerStorage1_AppointmentsChanged(ByVal sender As Object, ByVal e As DevExpress.XtraScheduler.PersistentObjectsEventArgs) Handles AvailableHoursSchedulerStorage.AppointmentsChanged, AvailableHoursSchedulerStorage.AppointmentsDeleted, AvailableHoursSchedulerStorage.AppointmentsInserted
         _apptBook.UpdateSchedule()
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
+        RemoveHandler _apptBook.AvailableHoursSchedulerStorage.AppointmentsChanged, AddressOf SchedulerStorage1_AppointmentsChanged
+        RemoveHandler _apptBook.AvailableHoursSchedulerStorage.AppointmentsDeleted, AddressOf SchedulerStorage1_AppointmentsChanged
+        RemoveHandler _apptBook.AvailableHoursSchedulerStorage.AppointmentsInserted, AddressOf SchedulerStorage1_AppointmentsChanged
+        MyBase.OnFormClosed(e)
     End Sub
 
     Private Sub SchedulerControl1_AllowAppointmentConflicts(ByVal sender As System.Object, ByVal e As DevExpress.XtraScheduler.AppointmentConflictEventArgs) Handles SchedulerControl1.AllowAppointmentConflicts
@@ -63,10 +73,11 @@ Public Class PractitionerSchedule
             End If
 
             openRecurrenceForm = e.OpenRecurrenceForm
-            Dim Form As New PractitionerScheduleEditView(Me, apt, openRecurrenceForm)
-            Form.LookAndFeel.ParentLookAndFeel = Me.LookAndFeel.ParentLookAndFeel
+            Using Form As New PractitionerScheduleEditView(Me, apt, openRecurrenceForm)
+                Form.LookAndFeel.ParentLookAndFeel = Me.LookAndFeel.ParentLookAndFeel
 
-            e.DialogResult = Form.ShowDialog()
+                e.DialogResult = Form.ShowDialog()
+            End Using
             ' Handled is set on every path, including errors, so the scheduler never opens its own
             ' form.
             e.Handled = True

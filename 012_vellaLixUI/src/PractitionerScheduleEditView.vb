@@ -149,11 +149,11 @@ Public Class PractitionerScheduleEditView
         ' here.
         form.Dispose()
 
-        ' Abort from the recurrence dialog removes the recurrence; any other result applies the
-        ' edited pattern.
+        ' Abort from the recurrence dialog removes the recurrence; OK applies the edited
+        ' pattern.
         If res = System.Windows.Forms.DialogResult.Abort Then
             presenter.RemoveRecurrence()
-        Else
+        ElseIf res = System.Windows.Forms.DialogResult.OK Then
             presenter.ApplyRecurrence(ptr)
             If Object.Equals(presenter.EditedAppointmentCopy, copy) = False Then
 
@@ -216,7 +216,7 @@ Public Class PractitionerScheduleEditView
         filteredStorage.Appointments.Labels.Clear()
         For Each lbl As DevExpress.XtraScheduler.AppointmentLabel In storagetmp.Appointments.Labels
             ' Labels whose name ends in "(Inactive)" cannot be picked, but they stay in the full
-            ' storage.
+            ' storage (the edited appointment's own label is added back in UpdateForm).
             If Not lbl.DisplayName.EndsWith("(Inactive)") Then
                 filteredStorage.Appointments.Labels.Add(lbl)
             End If
@@ -233,6 +233,10 @@ Public Class PractitionerScheduleEditView
                     schedular.Storage.Appointments.Labels(CInt(presenter.LabelId))
 
             Dim labelIndex As Integer = GetFilteredLabelIndex(alabel)
+            If labelIndex < 0 Then
+                filteredStorage.Appointments.Labels.Add(alabel)
+                labelIndex = GetFilteredLabelIndex(alabel)
+            End If
             edLabel.Storage = filteredStorage
             edLabel.Label = filteredStorage.Appointments.Labels(labelIndex)
             cboPractitioner.EditValue = presenter.ResourceId()

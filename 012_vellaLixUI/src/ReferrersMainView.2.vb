@@ -59,14 +59,14 @@ Partial Public Class ReferrersMainView
     End Property
 
     ''' <summary>
-    ''' Any pending edit is committed and saved before the dialog opens. The name check only catches
-    ''' a DBNull last name, and it runs after that save.
+    ''' Any pending edit is committed and saved before the dialog opens. The name check catches
+    ''' a missing or empty last name, and it runs after that save.
     ''' </summary>
     Private Sub btnAddress_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnAddress.ButtonClick
         Me.ReferrersBindingSource.EndEdit()
         Me.presenter.Update()
 
-        If IsDBNull(Me.GridView1.GetFocusedRowCellValue("ReferrerLastName")) Then
+        If String.IsNullOrEmpty(Convert.ToString(Me.GridView1.GetFocusedRowCellValue("ReferrerLastName"))) Then
             XtraMessageBox.Show("Please enter the Referrers Name before adding an Address", "No Name Entered", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -132,7 +132,7 @@ Partial Public Class ReferrersMainView
     Public Sub ExcelExport(ByVal fileLocation As String) Implements IMaintenanceControlGrid.ExcelExport
         Me.MaintenanceGridControl.MainView = Me.GridView2
         Me.GridView2.BestFitColumns()
-        MainForm.ExportReportToExcel(Me.GridView1, String.Format("Data Maintenance - Referrers ({0})", Format(Date.Now, "yyyyMMdd")), Nothing)
+        MainForm.ExportReportToExcel(Me.GridView2, String.Format("Data Maintenance - Referrers ({0})", Format(Date.Now, "yyyyMMdd")), Nothing)
         Me.MaintenanceGridControl.MainView = Me.GridView1
     End Sub
 

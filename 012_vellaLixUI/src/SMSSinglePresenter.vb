@@ -39,6 +39,7 @@ Public Class SMSSinglePresenter
 
             ' An empty number returns False without any message, unlike the other failure paths.
             If Not String.Empty.Equals(UInum) Then
+                UInum = UInum.TrimStart(" "c, "*"c)
                 If UInum.StartsWith("0") Then
                     UInum = Mid(UInum, 2)
                 End If
@@ -50,7 +51,7 @@ Public Class SMSSinglePresenter
                     UInum = String.Concat(Me._view.CountryID, UInum)
                 End If
                 ' Spaces and asterisks are removed only after the prefix check, so that check sees
-                ' the number as typed.
+                ' the number as typed, apart from any leading spaces and asterisks.
                 UInum = Replace(UInum, " ", "")
                 UInum = Replace(UInum, "*", "")
 

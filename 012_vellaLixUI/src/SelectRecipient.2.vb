@@ -219,6 +219,7 @@ Partial Public Class SelectRecipient
         End If
         ' The row is removed from the dataset only. It reaches storage when Save runs.
         ReferrersBindingSource.RemoveCurrent()
+        barbtnitmSave.Enabled = True
     End Sub
 
     Public ReadOnly Property RecipientGUID() As Guid Implements MPPresenter.ISelectRecipient.RecipientGUID
@@ -250,10 +251,18 @@ Partial Public Class SelectRecipient
         ' CheckedForUnsaved is set right after the check so that the FormClosing raised by
         ' Me.Close() below does not prompt a second time.
         CheckForUnsavedChanges()
+        If Not OKToClose Then
+            Exit Sub
+        End If
         CheckedForUnsaved = True
         Dim proceed As DialogResult = DialogResult.No
         ' A focused row is needed here, because the recipient is read before the provider is
         ' checked.
+        Recipient = Nothing
+        If IsNothing(Recipient) Then
+            CheckedForUnsaved = False
+            Exit Sub
+        End If
         Dim recipientName As String = Recipient.ReferrerFullNameAndTitle
         Dim providerName As String
         Select Case SecureMessagingProvider

@@ -9,15 +9,16 @@ Public Class Shutdown
 
         If My.MyApplication.NetworkVersion Then
             Dim sqlServer = My.MyApplication.LANNEVEL.LocalSQLServer
-            ' The server counts as local if its name starts with ".\", this computer's name, or
-            ' one of this host's IP addresses.
+            ' The server counts as local if its name starts with ".\", or its host part is this
+            ' computer's name or one of this host's IP addresses.
             If Not sqlServer.StartsWith(".\") Then
-                If Not sqlServer.StartsWith(My.Computer.Name) Then
+                Dim serverHost As String = sqlServer.Split("\"c, ","c)(0)
+                If Not (String.Equals(serverHost, My.Computer.Name, StringComparison.OrdinalIgnoreCase) OrElse serverHost.StartsWith(My.Computer.Name & ".", StringComparison.OrdinalIgnoreCase)) Then
                     Dim isLocal As Boolean = False
                     Dim hostname As String = System.Net.Dns.GetHostName()
                     Dim localIP As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(hostname)
                     For Each address As System.Net.IPAddress In localIP.AddressList
-                        If sqlServer.StartsWith(address.ToString) Then
+                        If String.Equals(serverHost, address.ToString, StringComparison.OrdinalIgnoreCase) Then
                             isLocal = True
                         End If
                     Next

@@ -94,8 +94,11 @@ Public Class SoloUsername
             ' changes.
             .CommandText = "UPDATE Users SET UserFirstName=@First ,UserLastName=@Last WHERE UserID = 1"
             .Connection.Open()
-            .ExecuteNonQuery()
-            .Connection.Close()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                .Connection.Close()
+            End Try
         End With
 
 

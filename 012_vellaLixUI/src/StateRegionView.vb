@@ -78,7 +78,7 @@ Public Class StateRegionView
 
     Public Sub ExcelExport(ByVal fileLocation As String) Implements IMaintenanceControlGrid.ExcelExport
         Dim ExcelFileName As String
-        ExcelFileName = String.Format("Data Maintenance - GST Codes ({0})", Format(Date.Now, "yyyyMMdd"))
+        ExcelFileName = String.Format("Data Maintenance - State Regions ({0})", Format(Date.Now, "yyyyMMdd"))
         MainForm.ExportReportToExcel(GridView1, ExcelFileName, Nothing)
     End Sub
 

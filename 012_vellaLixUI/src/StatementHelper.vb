@@ -37,7 +37,7 @@ Public Class StatementHelper
             "Client ON GeneralLedger.ClientGUID = Client.ClientGUID LEFT OUTER JOIN " & _
             "GeneralLedgerPayment ON GeneralLedger.GLGUID = GeneralLedgerPayment.GLPaymentForGLGUID " & _
             "GROUP BY GeneralLedger.ClientGUID, GeneralLedger.GLTransactionTypeID, GeneralLedger.GLTransactionDateTime,  " & _
-            "GeneralLedgerPayment.GLPaymentForGLGUID, GeneralLedger.GLAmount " & _
+            "GeneralLedgerPayment.GLPaymentForGLGUID, GeneralLedger.GLAmount, GeneralLedger.GLGUID " & _
             "HAVING      (GeneralLedger.GLTransactionTypeID = 2) AND (GeneralLedger.GLAmount - SUM(COALESCE (GeneralLedgerPayment.AmountPaid, 0)) > 0) AND  " & _
             "(GeneralLedger.GLTransactionDateTime >= CONVERT(DATETIME, '{0}', 102)) AND  " & _
             "(GeneralLedger.GLTransactionDateTime < CONVERT(DATETIME, '{1}', 102)) OR (GeneralLedger.GLTransactionTypeID = 2) AND " & _
@@ -61,7 +61,7 @@ Public Class StatementHelper
     "Client ON GeneralLedger.ClientGUID = Client.ClientGUID LEFT OUTER JOIN " & _
     "GeneralLedgerPayment ON GeneralLedger.GLGUID = GeneralLedgerPayment.GLPaymentForGLGUID " & _
     "GROUP BY GeneralLedger.ClientGUID, GeneralLedger.GLTransactionTypeID, GeneralLedger.GLTransactionDateTime,  " & _
-    "GeneralLedgerPayment.GLPaymentForGLGUID, GeneralLedger.GLAmount " & _
+    "GeneralLedgerPayment.GLPaymentForGLGUID, GeneralLedger.GLAmount, GeneralLedger.GLGUID " & _
     "HAVING      (GeneralLedger.GLTransactionTypeID = 2) AND (GeneralLedger.GLAmount - SUM(COALESCE (GeneralLedgerPayment.AmountPaid, 0)) > 0) AND  " & _
     "(GeneralLedger.GLTransactionDateTime < CONVERT(DATETIME, '{0}', 102)) OR (GeneralLedger.GLTransactionTypeID = 2) AND " & _
     "(GeneralLedger.GLTransactionDateTime < CONVERT(DATETIME, '{0}', 102)) AND  (GeneralLedgerPayment.GLPaymentForGLGUID IS NULL) " & _
@@ -87,6 +87,7 @@ Public Class StatementHelper
             Dim sc As IDbCommand = MPLicense.Config.getDBCommand
 
             Dim result As Object
+            Try
             With sc
                 .Connection.Open()
 
@@ -153,9 +154,11 @@ Public Class StatementHelper
 
                 End If
 
-                .Connection.Close()
-
             End With
+            Finally
+                sc.Connection.Close()
+                sc.Dispose()
+            End Try
 
         End Sub
 
@@ -479,7 +482,7 @@ Public Class StatementHelper
             Return True
         End If
 
-        Dim ss As New Session(XpoDefault.DataLayer)
+        Using ss As New Session(XpoDefault.DataLayer)
         Dim view As New XPView(ss, GetType(Users))
 
         view.CriteriaString = "UserID = " + _practitionerID.ToString
@@ -499,6 +502,7 @@ Public Class StatementHelper
         If useBusiness = False Then _userABN = CStr(view.Item(0)("UserABN"))
 
         Return useBusiness
+        End Using
 
     End Function
     Private Sub ProcessClientName()

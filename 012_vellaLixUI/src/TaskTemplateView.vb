@@ -236,7 +236,10 @@ Public Class TaskTemplateView
 
             Case 1
                 ' Passes only the stored file name, not a full path.
-                DocumentManagement.OpenEditResource(gvTaskTemplate.GetFocusedRowCellValue("FileName").ToString, Nothing)
+                Dim resourceFileName As String = Convert.ToString(gvTaskTemplate.GetFocusedRowCellValue("FileName"))
+                If Not String.IsNullOrEmpty(resourceFileName) Then
+                    DocumentManagement.OpenEditResource(resourceFileName, Nothing)
+                End If
 
         End Select
     End Sub

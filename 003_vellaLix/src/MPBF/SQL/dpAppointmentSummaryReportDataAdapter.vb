@@ -268,9 +268,9 @@ Public Class dpAppointmentSummaryReportDataAdapter
   Private Sub SetFillParameters(startDate As DateTime, endDate As DateTime)			
   If fillDataParameters Is Nothing
     GetFillParameters()
-    fillDataParameters(0).Value = startDate
-    fillDataParameters(1).Value = endDate
   End If
+  fillDataParameters(0).Value = startDate
+  fillDataParameters(1).Value = endDate
       
   
   End Sub 

@@ -237,9 +237,9 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
         If ((Me.fillDataParameters Is Nothing) _
                     = True) Then
             GetFillParameters()
-            fillDataParameters(0).Value = practitionerID
-            fillDataParameters(1).Value = appointmentDate
         End If
+        fillDataParameters(0).Value = practitionerID
+        fillDataParameters(1).Value = appointmentDate
     End Sub
     Public Overridable Function Fill(ByVal dataSet As dpAppointmentsByPractitionerDateDataSet, ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer Implements IdpAppointmentsByPractitionerDateDataAdapter.Fill
         ' Initialize must come first. It resets the per-row fields and picks up the thread's

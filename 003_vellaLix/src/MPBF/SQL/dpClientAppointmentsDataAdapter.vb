@@ -203,10 +203,9 @@ Public Class dpClientAppointmentsDataAdapter
     Dim param As DbParameter
     If fillDataParameters Is Nothing Then
       GetFillParameters()
-      param = fillDataParameters(0)
-      param.Value = clientGUID
-
     End If
+    param = fillDataParameters(0)
+    param.Value = clientGUID
 
   End Sub
 

@@ -394,8 +394,8 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     ' filling from more than one DA. In this case they cast the DA as a base DA class and in which
     ' case calling the overloaded fill works fine and calls the overload with no unique parameters. Disregard.
     Public Overridable Overloads Function Fill(ByVal dataSet As System.Data.DataSet) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.Fill, System.Data.IDataAdapter.Fill
-        ' The dataset is cast to the typed dataset before the call is passed on to the typed
-        ' overload.
+        ' A typed dataset is passed on to the typed overload; any other dataset is filled through
+        ' a new typed dataset that is then merged into it.
         dpTransactionsByClientGUIDSet = TryCast(dataSet, dpTransactionsByClientGUIDDataSet)
         If Not dpTransactionsByClientGUIDSet Is Nothing Then
             Return Fill(dpTransactionsByClientGUIDSet)

@@ -688,9 +688,8 @@ Partial Public Class MainForm
 
         Finally
             Cursor.Current = previousCursor
-
+            HideNewWaitDialog()
         End Try
-        HideNewWaitDialog()
 
     End Sub
 

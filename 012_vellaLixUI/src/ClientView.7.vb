@@ -555,6 +555,7 @@ OK:
                                 & ControlChars.CrLf & "or you can drag and drop an email from Outlook, Windows Mail or Outlook Express straight into the list here"
 
         Dim gv As GridView = CType(sender, GridView)
+        If gv.RowCount > 0 Then Exit Sub
         Dim vi As GridViewInfo = CType(gv.GetViewInfo(), GridViewInfo)
         Dim font As Font = New Font("Tahoma", 8, FontStyle.Regular)
 
@@ -589,15 +590,21 @@ OK:
     ''' The empty-grid message of the client's list grids, drawn like the contacts grid's.
     ''' </summary>
     Private Sub ProcessEmptyDataGrid(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs, ByVal listName As String)
+        If CType(sender, GridView).RowCount > 0 Then Exit Sub
         Dim vi As GridViewInfo = CType(CType(sender, GridView).GetViewInfo(), GridViewInfo)
-        e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), New Font("Tahoma", 8, FontStyle.Regular), Brushes.Black, vi.ViewRects.EmptyRows)
+        Using f As New Font("Tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), f, Brushes.Black, vi.ViewRects.EmptyRows)
+        End Using
     End Sub
 
     ''' <summary>
     ''' The same message for a card view, drawn over the whole empty view.
     ''' </summary>
     Private Sub ProcessEmptyDataGrid_Card(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs, ByVal listName As String)
-        e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), New Font("Tahoma", 8, FontStyle.Regular), Brushes.Black, e.Bounds)
+        If CType(sender, CardView).RowCount > 0 Then Exit Sub
+        Using f As New Font("Tahoma", 8, FontStyle.Regular)
+            e.Graphics.DrawString(String.Format("No {0} recorded for the selected Client", listName), f, Brushes.Black, e.Bounds)
+        End Using
     End Sub
 
 

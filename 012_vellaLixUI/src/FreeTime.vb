@@ -380,6 +380,7 @@ Public Class FreeTime
     Private Sub GridView1_CustomDrawEmptyForeground(ByVal sender As Object, _
    ByVal e As DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs) _
    Handles GridView1.CustomDrawEmptyForeground
+        If CType(sender, DevExpress.XtraGrid.Views.Grid.GridView).RowCount > 0 Then Exit Sub
         If _findButtonClicked = True Then
             Dim EmptyText As String = "No Appointments are available for the dates selected"
             Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender

@@ -34,9 +34,11 @@ Partial Public Class TransactionReport
         Dim sText As String = "No data available for the selected timeframe"
         Dim v As GridView = CType(sender, GridView)
         Dim vi As GridViewInfo = CType(v.GetViewInfo, GridViewInfo)
+        If v.RowCount <> 0 Then Exit Sub
         Dim f As Font = New Font("Tahoma", 8, FontStyle.Regular)
         Dim r As Rectangle = vi.ViewRects.EmptyRows
         e.Graphics.DrawString(sText, f, Brushes.Black, r)
+        f.Dispose()
     End Sub
 
 

@@ -1211,7 +1211,7 @@ Partial Class InvoiceTemplate
         Me.AmountPaid.Size = New System.Drawing.Size(274, 64)
         Me.AmountPaid.StylePriority.UseTextAlignment = False
         XrSummary5.FormatString = "{0:$0.00}"
-        XrSummary5.Running = DevExpress.XtraReports.UI.SummaryRunning.Page
+        XrSummary5.Running = DevExpress.XtraReports.UI.SummaryRunning.Report
         Me.AmountPaid.Summary = XrSummary5
         Me.AmountPaid.Text = "AmountPaid"
         Me.AmountPaid.TextAlignment = DevExpress.XtraPrinting.TextAlignment.TopCenter

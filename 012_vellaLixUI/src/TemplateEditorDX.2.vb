@@ -618,7 +618,7 @@ Partial Public Class TemplateEditorDX
                     ' The attachment is named after the subject with spaces turned into
                     ' underscores, so "Test Results" becomes Test_Results plus the extension in
                     ' the Temp folder.
-                    Me._fileAttachment = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Me._eMailSubject.Replace(" ", "_"))
+                    Me._fileAttachment = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Join("_", Me._eMailSubject.Split(Path.GetInvalidFileNameChars())).Replace(" ", "_"))
 
                     Select Case eMail.AttachmentType
                         Case 0

@@ -263,11 +263,11 @@ Partial Public Class OptionsView
 
       Dim computerName As String = My.Computer.Name
       Dim networkDBServer As String = LANNEVEL.LocalSQLServer
-      ' ".", "(local)" or this machine's name at the start of the server name all mean this
-      ' computer. StartsWith is case-sensitive here.
+      ' ".", "(local)" at the start of the server name, or this machine's name as its host part
+      ' (in any letter case), all mean this computer.
       If networkDBServer.StartsWith(".") Or _
         networkDBServer.StartsWith("(local)") Or _
-        networkDBServer.StartsWith(computerName) Then
+        String.Equals(networkDBServer.Split("\"c, ","c, "."c)(0), computerName, StringComparison.OrdinalIgnoreCase) Then
         Return True
       End If
 

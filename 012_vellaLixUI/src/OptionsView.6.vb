@@ -229,6 +229,7 @@ Partial Public Class OptionsView
         Dim frm As New CalendarManagement
         frm.StartPosition = FormStartPosition.CenterScreen
         frm.ShowDialog()
+        frm.Dispose()
 
         presenter.RefreshCalendarList()
 
@@ -323,6 +324,7 @@ Partial Public Class OptionsView
         Dim frm As New OptionsAdminAuthorise
         Dim res As DialogResult
         res = frm.ShowDialog(Me)
+        frm.Dispose()
 
         ' The practice layout is saved only after authorisation returns OK.
         If res = Windows.Forms.DialogResult.OK Then

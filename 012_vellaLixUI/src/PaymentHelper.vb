@@ -267,19 +267,20 @@ Public Class PaymentHelper
 
 
     Private Function UseBusinessABN() As Boolean
-        Dim session As New DevExpress.Xpo.Session(DevExpress.Xpo.XpoDefault.DataLayer)
-        Dim view As New DevExpress.Xpo.XPView(session, GetType(Data.Users))
+        Using session As New DevExpress.Xpo.Session(DevExpress.Xpo.XpoDefault.DataLayer)
+            Dim view As New DevExpress.Xpo.XPView(session, GetType(Data.Users))
 
-        ' This filters to the user on the invoice's first Users row.
-        view.CriteriaString = "UserID = " + _invoiceDS.Users.Item(0).UserID.ToString
+            ' This filters to the user on the invoice's first Users row.
+            view.CriteriaString = "UserID = " + _invoiceDS.Users.Item(0).UserID.ToString
 
-        view.Properties.AddRange( _
-        New DevExpress.Xpo.ViewProperty() _
-        {New DevExpress.Xpo.ViewProperty("UserID", DevExpress.Xpo.SortDirection.None, "[UserID]", False, True), _
-            New DevExpress.Xpo.ViewProperty("UserUseBusinessABN", DevExpress.Xpo.SortDirection.None, "[UserUseBusinessABN]", False, True)})
+            view.Properties.AddRange( _
+            New DevExpress.Xpo.ViewProperty() _
+            {New DevExpress.Xpo.ViewProperty("UserID", DevExpress.Xpo.SortDirection.None, "[UserID]", False, True), _
+                New DevExpress.Xpo.ViewProperty("UserUseBusinessABN", DevExpress.Xpo.SortDirection.None, "[UserUseBusinessABN]", False, True)})
 
-        ' Only the first matching row is read, and its value is converted to Boolean on return.
-        Return view(0)("UserUseBusinessABN")
+            ' Only the first matching row is read, and its value is converted to Boolean on return.
+            Return view(0)("UserUseBusinessABN")
+        End Using
 
     End Function
 

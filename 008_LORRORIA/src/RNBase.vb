@@ -457,8 +457,11 @@ Public Class RNBase
 
 
             Finally
-
-
+                Try
+                    referral.Close()
+                Catch
+                    referral.Abort()
+                End Try
             End Try
         Catch ex As Exception
             ' Throw ex restarts the stack trace at this method.
@@ -755,6 +758,12 @@ Public Class RNBase
             ' cause.
             MsgBox(ex.Message)
             Throw
+        Finally
+            Try
+                referral.Close()
+            Catch
+                referral.Abort()
+            End Try
         End Try
 
 

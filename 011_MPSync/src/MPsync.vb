@@ -1433,9 +1433,11 @@ Public Class MPSync
                     Dim WProxy As New SqlSyncProviderProxy("Appointments", getNetworkConnectionString,
                                                            TimeZoneInfo.Local.ToSerializedString, MPSync._QuadaLia)
 
-                    total = WProxy.AppointmentCount()
-
-                    WProxy.CloseProxy()
+                    Try
+                        total = WProxy.AppointmentCount()
+                    Finally
+                        WProxy.CloseProxy()
+                    End Try
 
             End Select
             Return total
@@ -1465,9 +1467,12 @@ Public Class MPSync
                     Dim WProxy As New SqlSyncProviderProxy("Notes", getNetworkConnectionString,
                                                            TimeZoneInfo.Local.ToSerializedString, MPSync._QuadaLia)
 
-                    Dim result As Integer = WProxy.NotesCount()
-
-                    WProxy.CloseProxy()
+                    Dim result As Integer
+                    Try
+                        result = WProxy.NotesCount()
+                    Finally
+                        WProxy.CloseProxy()
+                    End Try
 
                     Return result
 

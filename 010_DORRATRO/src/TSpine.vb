@@ -180,8 +180,8 @@ Public Class TSpine
         sbValue.Append(";")
 
         _consultationRow.BeginEdit()
-        ' Six empty fields store Nothing instead of bare separators.
-        If sbValue.ToString = ";;;;;;" Then
+        ' Four zero selectors and two empty texts store Nothing instead of bare values.
+        If sbValue.ToString = "0;0;0;0;;;" Then
             _consultationRow.Item(ConsultationField) = Nothing
         Else
             _consultationRow.Item(ConsultationField) = sbValue.ToString

@@ -296,8 +296,8 @@ Public Class ClientAppointmentsView
         Dim info As GridHitInfo = view.CalcHitInfo(e.ControlMousePosition)
         If info.InRowCell AndAlso info.Column.Equals(colAppointmentCancelled) Then
             ' Only reassign the tip if it is not already assigned to the current cell.
-            If lastRowHandle <> info.RowHandle Then
-                lastRowHandle = info.RowHandle
+            If lastRowHandle <> view.GetDataSourceRowIndex(info.RowHandle) Then
+                lastRowHandle = view.GetDataSourceRowIndex(info.RowHandle)
 
                 ' Assign the tip to the current cell.
                 lastInfo = New ToolTipControlInfo(

@@ -235,8 +235,9 @@ Public Class ClientExportExtended
         If gvClients.RowCount = 0 Then Exit Sub
 
         'export selected options
-        Dim dlgCustomise As New ContactDetailExportForm(gvClients)
-        dlgCustomise.ShowDialog()
+        Using dlgCustomise As New ContactDetailExportForm(gvClients)
+            dlgCustomise.ShowDialog()
+        End Using
 
     End Sub
     Private Sub btnGoToClient_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnGoToClient.ButtonClick

@@ -360,7 +360,7 @@ Partial Public Class AppointmentBookView
             Dim s As New Session(XpoDefault.DataLayer)
             Notification_Practitioner = s.FindObject(Of Users)(CriteriaOperator.Parse("[UserID] = ?", practID))
 
-            If Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
+            If Notification_Practitioner IsNot Nothing AndAlso Notification_Practitioner.IsAllowSendEmailOnAppointmentChanges = True Then
                 Notification_Appointment = e.Objects(0)
                 Notification_Location = s.FindObject(Of Data.Locations)(CriteriaOperator.Parse("[LocationID] = ?", Notification_Appointment.LabelId))
 

@@ -356,6 +356,7 @@ Public Class BaseMaintenance
 
     End Sub
     Private Sub ApplyChanges()
+        If IsNothing(ctl) Then Exit Sub
         Try
             ctl.ApplyChanges()
             ' This sync runs only after ctl.ApplyChanges returns. A refused delete jumps past
@@ -372,7 +373,7 @@ Public Class BaseMaintenance
 
 #End Region
     Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
-        ctl.ExcelExport("")
+        If Not IsNothing(ctl) Then ctl.ExcelExport("")
     End Sub
 
     Private Sub SimpleButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimpleButton2.Click
@@ -454,7 +455,7 @@ Public Class BaseMaintenance
 
     End Sub
     Private Sub btnRelatedRecords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRelatedRecords.Click
-        ctl.ShowRelatedRecords()
+        If Not IsNothing(ctl) Then ctl.ShowRelatedRecords()
     End Sub
 
     Private Sub chkAutofilter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutofilter.CheckedChanged

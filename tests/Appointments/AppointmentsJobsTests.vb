@@ -101,6 +101,35 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(ProgramDomain.Messages.First(Function(m) m.StartsWith("No Client")), stillOpen, Query("SELECT * FROM [Appointments]").Rows.Count)
     End Sub
 
+    ' J17: New Appointment, clicked while a client's record is the open window, books that client.
+    <Fact>
+    Public Sub NewAppointment_FromAClientsRecordIsForThatClient()
+        Assert.Equal(New Object() {RecordClient}, ProgramDomain.Run(AddressOf NewAppointmentFromTheRecord))
+    End Sub
+
+    Private Shared ReadOnly RecordClient As New Guid("88888888-8888-8888-8888-888888888888")
+
+    Private Shared Sub NewAppointmentFromTheRecord()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Jo', 'Bloggs', 1)", RecordClient.ToString())
+        End Using
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.GetClientView(RecordClient)
+        ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+        Dim picked As Object = Nothing
+        Dim look As EventHandler = Sub()
+                                       Dim form As vellaLix.UI.AppointmentEditView_Grid = Application.OpenForms.OfType(Of vellaLix.UI.AppointmentEditView_Grid)().FirstOrDefault()
+                                       If form Is Nothing OrElse Not form.Visible Then Return
+                                       picked = form.cboClients.EditValue
+                                       form.btnCancel.PerformClick()
+                                   End Sub
+        AddHandler Application.Idle, look
+        main.barbtnitmNewAppointment.PerformClick()
+        RemoveHandler Application.Idle, look
+        ProgramDomain.SetResult(picked)
+    End Sub
+
     ' J18: an appointment moved in the book (dropped at another time, outside the practitioner's hours, which the user
     ' accepts) is stored at its new time, its length kept.
     <Fact>
@@ -118,6 +147,37 @@ Public Class AppointmentsJobsTests
         view.schAppointments.GetVisibleAppointments()(0).Start = tomorrow.AddHours(14)
         Dim row As DataRow = Query("SELECT [AppointmentStartTime], [AppointmentEndTime] FROM [Appointments]").Rows(0)
         ProgramDomain.SetResult(CDate(row(0)), CDate(row(1)))
+    End Sub
+
+    ' J18: with appointments in the past not allowed, a date moved into the past in the appointment's form is refused
+    ' with a message, and the appointment keeps its stored start.
+    <Fact>
+    Public Sub EditAppointment_AStartMovedIntoThePastIsRefused()
+        Assert.Equal(New Object() {True, Today.AddDays(1).AddHours(10)}, ProgramDomain.Run(AddressOf MoveIntoThePast))
+    End Sub
+
+    Private Shared Sub MoveIntoThePast()
+        Dim tomorrow As Date = Today.AddDays(1)
+        AddAppointment(tomorrow.AddHours(10), "60")
+        Dim view As vellaLix.UI.AppointmentBookView = Book()
+        vellaLix.UI.My.MyApplication.LANNEVEL.AllowPostDatedAppointments = False
+        ProgramDomain.Answer = DialogResult.Yes
+        Dim pressed As Boolean
+        Dim press As EventHandler = Sub()
+                                        Dim form As vellaLix.UI.AppointmentEditView_Grid = Application.OpenForms.OfType(Of vellaLix.UI.AppointmentEditView_Grid)().FirstOrDefault(Function(f) f.Visible)
+                                        If form Is Nothing Then Return
+                                        If pressed Then
+                                            form.btnCancel.PerformClick()
+                                        Else
+                                            pressed = True
+                                            form.dtStart.DateTime = Today.AddDays(-1)
+                                            form.btnOK.PerformClick()
+                                        End If
+                                    End Sub
+        AddHandler Application.Idle, press
+        view.FindSelectedAppointment(CType(Query("SELECT [ClientGUID] FROM [Appointments]").Rows(0)(0), Guid), tomorrow.AddHours(10), False, True)
+        RemoveHandler Application.Idle, press
+        ProgramDomain.SetResult(ProgramDomain.Messages.Any(Function(m) m.StartsWith("Invalid Appointment Start Time")), CDate(Query("SELECT [AppointmentStartTime] FROM [Appointments]").Rows(0)(0)))
     End Sub
 
     ' J24: an appointment whose reminder has come due is listed in the reminders window; Dismiss ends the reminder, which

@@ -137,6 +137,25 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, String.Join(" ", Query("SELECT [FirstName] FROM [Client] ORDER BY [FirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
+    ' J38: a task edited in the client's Tasks grid, answered No at "Client Task Details have changed" as the
+    ' client window closes, is not stored.
+    <Fact>
+    Public Sub ClientRecord_ATaskChangeAnsweredNoIsNotStored()
+        Assert.Equal(New Object() {"Ring back", "Client Tasks changed: Client Task Details have changed.  Save Changes?"}, ProgramDomain.Run(AddressOf DeclineATaskChange))
+    End Sub
+
+    Private Shared Sub DeclineATaskChange()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Task] ([TaskGUID], [Client], [DateCreated], [DateDue], [Message], [Completed]) VALUES (?, ?, ?, ?, 'Ring back', 0)", Guid.NewGuid().ToString(), Client.ToString(), Date.Today, Date.Today.AddDays(7))
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.gvTasks.SetRowCellValue(0, record.cControl.colMessage, "Ring back tomorrow")
+        ProgramDomain.Answer = DialogResult.No
+        record.Close()
+        ProgramDomain.SetResult(Query("SELECT [Message] FROM [Task]").Rows(0)(0), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J38: Referred by (Client) lists the practice's clients; the one picked is shown and stored.
     <Fact>
     Public Sub ClientRecord_ReferredByListsAndStoresTheReferringClient()
@@ -386,6 +405,52 @@ Public Class ClientsJobsTests
                                 String.Join(" ", saved.ItemArray.Select(Function(v) CInt(v))), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
+    ' J44: picking the client's appointment shows, on each consultation field, what the client's previous
+    ' consultation held there, and "No Data Available" where it held nothing.
+    <Fact>
+    Public Sub Consultation_ShowsThePreviousConsultationsAnswers()
+        Assert.Equal(New Object() {"Last Appt: Anxious", "Last Appt: No Data Available", ""}, ProgramDomain.Run(AddressOf ShowPreviousConsultation))
+    End Sub
+
+    Private Shared Sub ShowPreviousConsultation()
+        Dim appointment As Guid = AddPsychologyAppointment()
+        Dim previous As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [AppointmentDate], [AppointmentStartTime], [AppointmentEndTime], [PractitionerID], [LabelID]) VALUES (?, ?, ?, ?, ?, ?, ?)", previous, Client, Date.Today.AddDays(-7), Date.Today.AddDays(-7).AddHours(10), Date.Today.AddDays(-7).AddHours(11), 1, 0)
+            SoloDatabase.Execute(con, "UPDATE [Appointments] SET [AppointmentCancelled] = 0")
+            SoloDatabase.Execute(con, "INSERT INTO [Consultation] ([ConsultationGUID], [AppointmentGUID], [CText1]) VALUES (?, ?, 'Anxious')", Guid.NewGuid(), previous)
+        End Using
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.LoadAppointment(appointment)
+        Dim field = Function(name As String) CType(record.cControl.ClientLayout.Controls(name), DevExpress.XtraEditors.MemoEdit).ErrorText
+        ProgramDomain.SetResult(field("CText1MemoEdit"), field("CText2MemoEdit"), String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
+    ' J57: Y-BOCS items left unasked are saved blank and come back unanswered when the record is reopened; an
+    ' item answered "0 - None" comes back as 0.
+    <Fact>
+    Public Sub ClientScreen_YbocsItemsLeftUnansweredComeBackUnanswered()
+        Assert.Equal(New Object() {"2;;;;;0;;;;;", Nothing, 0, ""}, ProgramDomain.Run(AddressOf AnswerAndReopenYbocs))
+    End Sub
+
+    Private Shared Sub AnswerAndReopenYbocs()
+        Dim appointment As Guid = AddPsychologyAppointment()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        record.cControl.LoadAppointment(appointment)
+        Dim answers = ShowPanel(Of DORRATRO.YBOCS)(record).Controls(0).Controls.OfType(Of DORRATRO.rbYBOCS)().ToDictionary(Function(c) c.Name.ToLower())
+        answers("rbybocs1").RadioGroup1.EditValue = 2
+        answers("rbybocs6").RadioGroup1.EditValue = 0
+        record.barbtnitmSave.PerformClick()
+        record.Close()
+
+        ProgramDomain.OpenMainWindow().GetClientView(Client)
+        Dim reopened As vellaLix.UI.ClientForm = ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
+        reopened.cControl.LoadAppointment(appointment)
+        answers = ShowPanel(Of DORRATRO.YBOCS)(reopened).Controls(0).Controls.OfType(Of DORRATRO.rbYBOCS)().ToDictionary(Function(c) c.Name.ToLower())
+        ProgramDomain.SetResult(Query("SELECT [CText47] FROM [Consultation]").Rows(0)(0), answers("rbybocs2").RadioGroup1.EditValue, answers("rbybocs6").RadioGroup1.EditValue, String.Join(" | ", ProgramDomain.Messages))
+    End Sub
+
     ' J49: the consultation's panels take no answers until an appointment is picked, and do once one is.
     <Fact>
     Public Sub ClientScreen_ThePanelsAreEnabledOnlyWithAnAppointmentPicked()
@@ -518,4 +583,34 @@ Public Class ClientsJobsTests
         Return panel
     End Function
 
+    ' J38: the photo button of the client's record asks where the photo comes from; Delete removes the stored photo.
+    <Fact>
+    Public Sub ClientRecord_PhotoDeleteRemovesTheStoredPhoto()
+        Assert.Equal(New Object() {False}, ProgramDomain.Run(AddressOf DeletePhoto))
+    End Sub
+
+    Private Shared Sub DeletePhoto()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        Dim photo As String = IO.Path.Combine(New vellaLix.MPPresenter.ClientFolder(Client).LocalSaveLocation, "ClientImage")
+        IO.File.WriteAllText(photo, "")
+        WhenOpen(Of vellaLix.UI.ClientImageDialog)(Sub(dialog)
+                                                        dialog.rgrpSource.EditValue = 2
+                                                        dialog.btnOK.PerformClick()
+                                                    End Sub)
+        record.cControl.btnAddImage.PerformClick()
+        ProgramDomain.SetResult(IO.File.Exists(photo))
+    End Sub
+
+    ' J38: Delete of the client's record, confirmed, deletes the client and leaves the window with no client to edit.
+    <Fact>
+    Public Sub ClientRecord_DeleteLeavesNoClientToEdit()
+        Assert.Equal(New Object() {0, "No Client Selected", False}, ProgramDomain.Run(AddressOf DeleteClient))
+    End Sub
+
+    Private Shared Sub DeleteClient()
+        Dim record As vellaLix.UI.ClientForm = OpenClient()
+        ProgramDomain.Answer = DialogResult.Yes
+        record.barbtnitmDelete.PerformClick()
+        ProgramDomain.SetResult(Query("SELECT [ClientGUID] FROM [Client]").Rows.Count, record.Text, record.cControl.Enabled)
+    End Sub
 End Class

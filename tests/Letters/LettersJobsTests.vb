@@ -282,6 +282,33 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J62: in Send Securely's list, a send declined at the confirmation and then made to another referrer
+    ' goes to that other referrer.
+    <Fact>
+    Public Sub SendSecurely_ADeclinedSendThenGoesToTheNextReferrerPicked()
+        Dim result As Object() = ProgramDomain.Run(AddressOf SendSecurelyAfterADeclinedSend)
+        Assert.Contains("PRD|RT^Referred to Provider^HL70286|Stone^Ben", CStr(result(0)))
+        Assert.DoesNotContain("Carter^Amy", CStr(result(0)))
+    End Sub
+
+    Private Shared Sub SendSecurelyAfterADeclinedSend()
+        Dim drop As String = Nothing
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenForMedicalObjects(drop)
+        AddListedReferrer()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerFirstName], [ReferrerLastName], [ReferrerSecureMessagingProvider], [MedicalObjectsUserID], [ReferrerInactive]) VALUES (?, 'Ben', 'Stone', '3', 'MO456', 0)", Guid.NewGuid().ToString())
+        End Using
+        InRecipientWindow(editor, Sub(recipient)
+                                     For Each pick As String In {"Amy", "Ben"}
+                                         recipient.gvAddress.FocusedRowHandle = Enumerable.Range(0, 2).First(Function(r) CStr(recipient.gvAddress.GetRowCellValue(r, "ReferrerFirstName")) = pick)
+                                         ProgramDomain.Answer = If(pick = "Amy", DialogResult.No, DialogResult.Yes)
+                                         recipient.barbtnitmSend.PerformClick()
+                                     Next
+                                 End Sub)
+        ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
+    End Sub
+
     ' J62/J98: a recipient made with New... in Send Securely's list is stored with its names at the first Save,
     ' and the letter then goes to it.
     <Fact>

@@ -76,6 +76,22 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(grid.RowCount, String.Join("|", saved))
     End Sub
 
+    ' J93: an account typed into the row the navigator adds is stored by Apply while its cell is still being edited.
+    <Fact>
+    Public Sub Accounts_ANewAccountStillBeingTypedIsSavedByApply()
+        Assert.Equal(New Object() {"Rent", ""}, ProgramDomain.Run(AddressOf AddAccount))
+    End Sub
+
+    Private Shared Sub AddAccount()
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("AccountView")
+        Dim grid As DevExpress.XtraGrid.GridControl = host.PanelControl1.Controls.OfType(Of vellaLix.UI.AccountView)().First().MaintenanceGridControl
+        grid.EmbeddedNavigator.Buttons.DoClick(grid.EmbeddedNavigator.Buttons.Append)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = "Rent"
+        host.btnApply.PerformClick()
+        ProgramDomain.SetResult(String.Join("|", Query("SELECT [AccountName] FROM [Account]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' J97: a click on a row's indicator focuses that row, so the list deletes the payment type clicked.
     <Fact>
     Public Sub PaymentTypes_TheRowWhoseIndicatorIsClickedIsDeleted()

@@ -148,6 +148,31 @@ Public Class OptionsJobsTests
         End Using
     End Sub
 
+    ' J104: Options' Backup tab lists a database backup under Local Datastore, also when the backup
+    ' folder is set with a closing separator.
+    <Fact>
+    Public Sub BackupTab_ListsTheBackupsOfAFolderSetWithAClosingSeparator()
+        Assert.Equal(New Object() {"Local Datastore"}, ProgramDomain.Run(AddressOf ListBackups))
+    End Sub
+
+    Private Shared Sub ListBackups()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim backups As String = Directory.CreateDirectory(Path.Combine(ProgramDomain.Folder, "Backups")).FullName
+        File.WriteAllText(Path.Combine(backups, "mpdb_local_20240101.bak"), "")
+        vellaLix.UI.My.MyApplication.LANNEVEL.DatabaseBackupLocation = backups & Path.DirectorySeparatorChar
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpBackup
+                                                          Dim listed As TreeNode = Nodes(options.tlBackupFiles.Nodes).FirstOrDefault(Function(n) n.Text = "mpdb_local_20240101.bak")
+                                                          ProgramDomain.SetResult(If(listed Is Nothing, Nothing, listed.Parent.Text))
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+    End Sub
+
+    Private Shared Function Nodes(ByVal level As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return level.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
+    End Function
+
     ' An error that no handler of Options catches is reported; Options then closes to a main window
     ' that is enabled again (Mono would end the program, leaving the main window disabled when its
     ' close is cancelled).

@@ -101,4 +101,22 @@ Public Class FileSyncTests
         Next
         Assert.Equal("Progress report", File.ReadAllText(uploaded))
     End Sub
+
+    <Fact>
+    Public Sub ANetworkDocumentEditedToTheSameSizeReachesTheLocalFolder()
+        Dim settings As New QuadaLia() With {.LocalDocumentFolder = local, .RemoteDocumentPath = network, .SyncTransport = "LAN",
+                                              .SyncLog = Path.Combine(folder, "logs"), .ApptCheckFreq = 300}
+        Dim view As New SyncView() With {.Settings = settings}
+        Dim plan As String = Path.Combine(network, "plan.txt")
+        File.WriteAllText(plan, "Session 1 of 6")
+        sync.Startup(view, False)
+        Assert.True(SyncDocuments(view))
+        Assert.Equal("Session 1 of 6", File.ReadAllText(Path.Combine(local, "plan.txt")))
+
+        ' Another computer corrects the plan: same length, later time.
+        File.WriteAllText(plan, "Session 2 of 6")
+        File.SetLastWriteTimeUtc(plan, DateTime.UtcNow.AddMinutes(1))
+        Assert.True(SyncDocuments(view))
+        Assert.Equal("Session 2 of 6", File.ReadAllText(Path.Combine(local, "plan.txt")))
+    End Sub
 End Class

@@ -243,7 +243,7 @@ Public Class FreeTime
         Private Shared Function RequiredApt(ByVal apt As Appointment) As Boolean
             ' Only an AppointmentCancelled value equal to True drops the booking. Any other value
             ' keeps it as a clash.
-            If apt.CustomFields("AppointmentCancelled").Equals(True) Then
+            If Object.Equals(apt.CustomFields("AppointmentCancelled"), True) Then
                 Return False
             End If
             Return True

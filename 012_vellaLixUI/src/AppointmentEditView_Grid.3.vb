@@ -68,6 +68,10 @@ Partial Public Class AppointmentEditView_Grid
 
             Dim label As AppointmentLabel = schedular.Storage.Appointments.Labels(presenter.LabelId)
             Dim filteredLabelIndex As Integer = GetFilteredLabelIndex(label)
+            If filteredLabelIndex < 0 Then
+                filteredStorage.Appointments.Labels.Add(label)
+                filteredLabelIndex = GetFilteredLabelIndex(label)
+            End If
             edLabel.Storage = filteredStorage
             edLabel.Label = filteredStorage.Appointments.Labels(filteredLabelIndex)
             cboPractitioner.EditValue = presenter.ResourceId

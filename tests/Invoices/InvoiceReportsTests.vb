@@ -23,6 +23,12 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, 100D}, RunInDomain(AddressOf OutstandingBalance306090))
     End Sub
 
+    ' Two unpaid invoices of a client of the same day and amount are both owed, and both stand in the Current band.
+    <Fact>
+    Public Sub OutstandingBalance_TwoEqualInvoicesOfADayAreBothOwed()
+        Assert.Equal(New Object() {200D, 200D}, RunInDomain(AddressOf OutstandingBalanceOfTwoEqualInvoices))
+    End Sub
+
     ' Only the invoice with a balance still owing is listed, with that balance.
     <Fact>
     Public Sub OutstandingInvoices_ListsTheInvoicesStillOwing()
@@ -173,6 +179,21 @@ Public Class InvoiceReportsTests
             Dim balances As DataTable = Rows(view)
             Dim firstBand As Object = balances.Rows(0)("0_30")
             AppDomain.CurrentDomain.SetData("result", New Object() {balances.Rows.Count, If(IsDBNull(firstBand), -1D, CDec(firstBand))})
+        End Using
+    End Sub
+
+    Private Shared Sub OutstandingBalanceOfTwoEqualInvoices()
+        Dim client As Guid = Guid.NewGuid()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID]) VALUES (?, 'Cy', 'Brown', 1)", client.ToString())
+            For Each invoice As Guid In {Guid.NewGuid(), Guid.NewGuid()}
+                SoloDatabase.Execute(con, "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID], [GLAmount], [GLTransactionDateTime], [InvoiceStatus]) VALUES (?, ?, 2, 100, ?, 1)", invoice.ToString(), client.ToString(), Date.Today.ToString("yyyy-MM-dd HH:mm:ss"))
+            Next
+        End Using
+        Using view As New vellaLix.UI.OutstandingBalance
+            Dim balance As DataRow = Rows(view).Rows.Cast(Of DataRow)().Single(Function(r) r("ClientGUID").ToString() = client.ToString())
+            AppDomain.CurrentDomain.SetData("result", New Object() {CDec(balance("Outstanding")), CDec(balance("Current"))})
         End Using
     End Sub
 

@@ -700,7 +700,7 @@ Partial Public Class TemplateEditorDX
                     Dim attachment As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Format("{0}.rtf", Me.SelectedTemplate))
                     RichEditControl.SaveDocument(attachment, DocumentFormat.Rtf)
                     With client.Client(0)
-                        result = argus.SendWrappedMessage(user.UserFirstname & " " & user.UserLastName, settings.UserEmailAddress, Me.SelectedTemplate, If(.IsClientTitleNull, "", .ClientTitle), .FirstName, .LastName, If(.IsDateOfBirthNull, "", Format(.DateOfBirth, "yyyyMMdd")), presenter.GetFriendlyClientID(Me.ClientGUID), Me.SelectedTemplate, Format(Now, "yyyyMMdd"), recipient.ArgusEmailAddress, recipient.ReferrerFullNameAndTitle, attachment)
+                        result = argus.SendWrappedMessage(user.UserFirstname & " " & user.UserLastName, settings.UserEmailAddress, Me.SelectedTemplate, If(.IsClientTitleNull, "", .ClientTitle), If(.IsFirstNameNull, "", .FirstName), If(.IsLastNameNull, "", .LastName), If(.IsDateOfBirthNull, "", Format(.DateOfBirth, "yyyyMMdd")), presenter.GetFriendlyClientID(Me.ClientGUID), Me.SelectedTemplate, Format(Now, "yyyyMMdd"), recipient.ArgusEmailAddress, recipient.ReferrerFullNameAndTitle, attachment)
                     End With
                 End If
                 sent = result = "OK"

@@ -511,6 +511,7 @@ skipSort:
             If IsNothing(link) Then Exit Sub
 
             link.PrintDlg()
+            link.PrintingSystem.Dispose()
         Else
             DevExpress.XtraEditors.XtraMessageBox.Show("Printing subsystem not available: Do you have a printer installed?", "Printing Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If

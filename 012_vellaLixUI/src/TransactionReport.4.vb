@@ -16,6 +16,7 @@ Partial Public Class TransactionReport
     ''' </summary>
     Private LevelName As String = "Payments"
     Private WithEvents ttc As New ToolTipController
+    Private _focusedRowFont As Font
     Private Enum GroupByType
         None = 0
         DateRange = 1
@@ -293,10 +294,20 @@ Partial Public Class TransactionReport
         ' Negative handles belong to group, filter and new-item rows; only data rows are styled.
         If e.RowHandle < 0 Then Exit Sub
         If e.RowHandle = gvExtendedTransactionList.FocusedRowHandle Then
-            ' The bold font is built from the current appearance font, so its family and size are
-            ' kept. For example, Tahoma 8 becomes Tahoma 8 bold.
+            ' The bold font is built once from the current appearance font, so its family and size
+            ' are kept, and reused. For example, Tahoma 8 becomes Tahoma 8 bold.
             Dim f As Font = e.Appearance.Font
-            e.Appearance.Font = New Font(f, FontStyle.Bold)
+            If _focusedRowFont Is Nothing Then
+                _focusedRowFont = New Font(f, FontStyle.Bold)
+            End If
+            e.Appearance.Font = _focusedRowFont
+        End If
+    End Sub
+
+    Private Sub TransactionReport_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If _focusedRowFont IsNot Nothing Then
+            _focusedRowFont.Dispose()
+            _focusedRowFont = Nothing
         End If
     End Sub
 

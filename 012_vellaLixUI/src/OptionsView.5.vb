@@ -88,7 +88,7 @@ Partial Public Class OptionsView
       Dim filesRestored As Boolean
 
 
-      If tlBackupFiles.Selection Is Nothing Then Exit Sub
+      If tlBackupFiles.Selection Is Nothing OrElse tlBackupFiles.Selection.Count = 0 Then Exit Sub
 
       If tlBackupFiles.Selection(0).GetValue(colBackupFilePath) Is Nothing OrElse IsDBNull(tlBackupFiles.Selection(0).GetValue(colBackupFilePath)) Then
         MainForm.HideNewWaitDialog()
@@ -241,6 +241,7 @@ Partial Public Class OptionsView
       Me.TopMost = False
       Dim templatesForm As New Templates("Email")
       templatesForm.ShowDialog()
+      templatesForm.Dispose()
 
     End Sub
 
@@ -248,6 +249,7 @@ Partial Public Class OptionsView
       Me.TopMost = False
       Dim templatesForm As New Templates("SMS")
       templatesForm.ShowDialog()
+      templatesForm.Dispose()
     End Sub
 
 #End Region
@@ -261,11 +263,11 @@ Partial Public Class OptionsView
 
       Dim computerName As String = My.Computer.Name
       Dim networkDBServer As String = LANNEVEL.LocalSQLServer
-      ' ".", "(local)" or this machine's name at the start of the server name all mean this
-      ' computer. StartsWith is case-sensitive here.
+      ' ".", "(local)" at the start of the server name, or this machine's name as its host part
+      ' (in any letter case), all mean this computer.
       If networkDBServer.StartsWith(".") Or _
         networkDBServer.StartsWith("(local)") Or _
-        networkDBServer.StartsWith(computerName) Then
+        String.Equals(networkDBServer.Split("\"c, ","c, "."c)(0), computerName, StringComparison.OrdinalIgnoreCase) Then
         Return True
       End If
 

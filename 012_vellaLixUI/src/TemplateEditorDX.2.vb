@@ -618,7 +618,7 @@ Partial Public Class TemplateEditorDX
                     ' The attachment is named after the subject with spaces turned into
                     ' underscores, so "Test Results" becomes Test_Results plus the extension in
                     ' the Temp folder.
-                    Me._fileAttachment = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Me._eMailSubject.Replace(" ", "_"))
+                    Me._fileAttachment = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Join("_", Me._eMailSubject.Split(Path.GetInvalidFileNameChars())).Replace(" ", "_"))
 
                     Select Case eMail.AttachmentType
                         Case 0
@@ -700,7 +700,7 @@ Partial Public Class TemplateEditorDX
                     Dim attachment As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, String.Format("{0}.rtf", Me.SelectedTemplate))
                     RichEditControl.SaveDocument(attachment, DocumentFormat.Rtf)
                     With client.Client(0)
-                        result = argus.SendWrappedMessage(user.UserFirstname & " " & user.UserLastName, settings.UserEmailAddress, Me.SelectedTemplate, If(.IsClientTitleNull, "", .ClientTitle), .FirstName, .LastName, If(.IsDateOfBirthNull, "", Format(.DateOfBirth, "yyyyMMdd")), presenter.GetFriendlyClientID(Me.ClientGUID), Me.SelectedTemplate, Format(Now, "yyyyMMdd"), recipient.ArgusEmailAddress, recipient.ReferrerFullNameAndTitle, attachment)
+                        result = argus.SendWrappedMessage(user.UserFirstname & " " & user.UserLastName, settings.UserEmailAddress, Me.SelectedTemplate, If(.IsClientTitleNull, "", .ClientTitle), If(.IsFirstNameNull, "", .FirstName), If(.IsLastNameNull, "", .LastName), If(.IsDateOfBirthNull, "", Format(.DateOfBirth, "yyyyMMdd")), presenter.GetFriendlyClientID(Me.ClientGUID), Me.SelectedTemplate, Format(Now, "yyyyMMdd"), recipient.ArgusEmailAddress, recipient.ReferrerFullNameAndTitle, attachment)
                     End With
                 End If
                 sent = result = "OK"

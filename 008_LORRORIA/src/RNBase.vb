@@ -225,11 +225,7 @@ Public Class RNBase
             ' original type, inner exception and stack trace are dropped.
             Throw New Exception(ex.Message)
         Finally
-            Try
-                referral.Close()
-            Catch
-                referral.Abort()
-            End Try
+            CloseClient(referral)
         End Try
 
 
@@ -457,11 +453,7 @@ Public Class RNBase
 
 
             Finally
-                Try
-                    referral.Close()
-                Catch
-                    referral.Abort()
-                End Try
+                CloseClient(referral)
             End Try
         Catch ex As Exception
             ' Throw ex restarts the stack trace at this method.
@@ -722,6 +714,17 @@ Public Class RNBase
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Closes a ReferralNet client, or aborts it when the close fails.
+    ''' </summary>
+    Private Shared Sub CloseClient(ByVal client As ICommunicationObject)
+        Try
+            client.Close()
+        Catch
+            client.Abort()
+        End Try
+    End Sub
+
     Private Function fetchRecipientCert(ByVal recipientId As String) As X509Certificate2
 
         Dim referral As New ReferralNetWS.Referral_PortTypeClient(CURRENT_PORT)
@@ -759,11 +762,7 @@ Public Class RNBase
             MsgBox(ex.Message)
             Throw
         Finally
-            Try
-                referral.Close()
-            Catch
-                referral.Abort()
-            End Try
+            CloseClient(referral)
         End Try
 
 

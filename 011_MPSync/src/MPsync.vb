@@ -401,7 +401,6 @@ Public Class MPSync
         Try
             sqlCmd.Connection.Open()
             result = CDate(sqlCmd.ExecuteScalar)
-            sqlCmd.Connection.Close()
         Catch ex As Exception
             result = DateTime.MinValue
         Finally

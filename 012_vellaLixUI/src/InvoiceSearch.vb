@@ -55,7 +55,7 @@ Public Class InvoiceSearch
         ' A search runs on every edit. Empty or non-numeric text skips it, and the grid keeps the
         ' previous results.
         Dim gLID As Integer
-        If Not txtGLID.EditValue Is Nothing AndAlso txtGLID.Text <> String.Empty AndAlso IsNumeric(txtGLID.EditValue) AndAlso Integer.TryParse(txtGLID.Text, gLID) Then
+        If Not txtGLID.EditValue Is Nothing AndAlso Integer.TryParse(txtGLID.Text, gLID) Then
             Me.presenter.GetTransactions(gLID)
         End If
     End Sub

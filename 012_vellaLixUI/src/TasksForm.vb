@@ -160,6 +160,7 @@ Public Class TasksForm
         Catch ex As Exception
             ' The wait dialog is hidden on both the failure and the success path.
             MainForm.HideNewWaitDialog()
+            XtraMessageBox.Show("Changes could not be saved: " & ex.Message, "Save Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
         MainForm.HideNewWaitDialog()
@@ -178,7 +179,7 @@ Public Class TasksForm
     End Sub
 
     Private Sub beAddNewTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles beAddNewTemplate.Click
-        Dim NewTemplateForm As New TaskTemplateAdd(_session, Nothing)
+        Using NewTemplateForm As New TaskTemplateAdd(_session, Nothing)
         NewTemplateForm.ShowDialog()
         If NewTemplateForm.DialogResult = Windows.Forms.DialogResult.OK Then
             ' A template with an empty name is not committed and the list is not refreshed.
@@ -187,6 +188,7 @@ Public Class TasksForm
             _session.CommitChanges()
             RefreshTaskTemplates()
         End If
+        End Using
     End Sub
 
     Private Sub gvTasksAssigned_InitNewRow(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles gvTasksAssigned.InitNewRow

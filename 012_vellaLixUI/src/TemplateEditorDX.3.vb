@@ -238,6 +238,7 @@ Partial Public Class TemplateEditorDX
                 cp.FontName = "Arial"
                 cp.FontSize = 10
                 cp.ForeColor = Color.Black
+                If measureFont IsNot Nothing Then measureFont.Dispose()
                 measureFont = New System.Drawing.Font(cp.FontName, cp.FontSize.Value)
 
 
@@ -280,6 +281,7 @@ Partial Public Class TemplateEditorDX
 
 
                 If currentPage <= pagesNeeded Then
+                    mylabeledRE.Document.CaretPosition = mylabeledRE.Document.Range.End
                     InsertPageBreak(mylabeledRE)
 
                     currentParagraph = mySubDoc.InsertParagraph(mySubDoc.Range.End)
@@ -305,6 +307,7 @@ Partial Public Class TemplateEditorDX
 
         If DrawLabelFramesOnly = False Then
             mylabeledRE.ShowPrintPreview()
+            mylabeledRE.Dispose()
         End If
 
         MainForm.HideNewWaitDialog()
@@ -384,6 +387,8 @@ Partial Public Class TemplateEditorDX
 
             removeStart = newText.IndexOf(fieldName)
 
+            If removeStart < 0 Then Return newText
+
             removeLength = fieldName.Length
 
             ' Substring throws when the field ends the text; in that case no trailing space is
@@ -396,9 +401,14 @@ Partial Public Class TemplateEditorDX
 
             End Try
 
-            If removeStart > 0 AndAlso (newText.Substring(removeStart - 1, 1) = " " Or newText.Substring(removeStart - 1, 1) = vbLf) Then
-                removeStart = removeStart - 2
-                removeLength = removeLength + 2
+            ' One space goes with the field: the one after it, else the one (or the line break) before it.
+            If removeLength = fieldName.Length AndAlso removeStart > 0 AndAlso (newText.Substring(removeStart - 1, 1) = " " Or newText.Substring(removeStart - 1, 1) = vbLf) Then
+                removeStart = removeStart - 1
+                removeLength = removeLength + 1
+                If removeStart > 0 AndAlso newText.Substring(removeStart, 1) = vbLf AndAlso newText.Substring(removeStart - 1, 1) = vbCr Then
+                    removeStart = removeStart - 1
+                    removeLength = removeLength + 1
+                End If
             End If
 
             Return newText.Remove(removeStart, removeLength)

@@ -224,7 +224,8 @@ Partial Public Class TemplateEditorDX
             For Each row As DataRow In DirectCast(ddTemplates.DataSource, DataTable).Rows
                 Try
                     richCtl.LoadDocument(row("ReportPath").ToString, DocumentFormat.OpenXml)
-                Catch ex As Exception 'do nothing; we are only holding a list box in memory
+                Catch ex As Exception 'skip a template that cannot be loaded
+                    Continue For
                 End Try
                 If (richCtl.Document.Variables("LabelText") IsNot Nothing) Then fileList.Add(New LabelTemplateFile(row("ID").ToString, row("ReportPath").ToString, row("Report").ToString))
             Next
@@ -747,7 +748,7 @@ Partial Public Class TemplateEditorDX
     End Sub
     Private Sub CallFileSaveAs(ByVal currFileName As String, ByVal defaultExt As String, ByVal initialFolder As String)
         'select an approriate filter
-        Dim sf As New SaveFileDialog
+        Using sf As New SaveFileDialog
         With sf
             .Title = "Save document..."
             .AddExtension = True
@@ -790,6 +791,7 @@ Partial Public Class TemplateEditorDX
                 LoadFileMain(RichEditControl.Options.DocumentSaveOptions.CurrentFileName, False, False)
             End If
         End With
+        End Using
     End Sub
 
 #End Region
@@ -820,8 +822,8 @@ Partial Public Class TemplateEditorDX
                     Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.pdf)
                     If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                         SaveToClientRecord(SaveLetter)
-                        Exit Sub
                     End If
+                    Exit Sub
                 Else
                     Exit Sub
                 End If

@@ -232,6 +232,7 @@ Partial Public Class TemplateEditorDX
         ' All field replacements run inside BeginUpdate/EndUpdate, so the control lays out once
         ' after the whole merge instead of after each replacement.
         RichEditControl.BeginUpdate()
+        Try
         Dim printDoc As New System.Drawing.Printing.PrintDocument
         printDoc.PrinterSettings.FromPage = 0
         ' The page count is taken before any field is merged, so it reflects the template's layout
@@ -296,10 +297,16 @@ Partial Public Class TemplateEditorDX
         Else
             printDoc.DefaultPageSettings.Landscape = False
         End If
-        printDoc.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("new size", CInt(Document.Sections(0).Page.Width), CInt(Document.Sections(0).Page.Height))
+        ' PaperSize takes hundredths of an inch, so the page size is read in inches.
+        Dim savedUnit As DevExpress.Office.DocumentUnit = Document.Unit
+        Document.Unit = DevExpress.Office.DocumentUnit.Inch
+        printDoc.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("new size", CInt(Document.Sections(0).Page.Width * 100), CInt(Document.Sections(0).Page.Height * 100))
+        Document.Unit = savedUnit
         printDoc.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins(1, 1, 1, 1)
-        RichEditControl.EndUpdate()
         Return printDoc
+        Finally
+            RichEditControl.EndUpdate()
+        End Try
     End Function
 
     ''' <summary>

@@ -304,13 +304,14 @@ Public Class Templates
         DefaultTemplateCheckBox.Enabled = True
     End Sub
 
-    Private Sub TemplatesBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TemplatesBindingSource.PositionChanged
+    Private Sub TemplatesBindingSource_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TemplatesBindingSource.PositionChanged, TemplatesBindingSource.CurrentChanged
         If IsNothing(TemplateList) Then Exit Sub
         ' A lone template is forced to be the default and locked, so each type always has one.
-        If TemplateList.Templates.Count = 1 Then
+        ' Select leaves out the templates removed before saving; Mono raises only CurrentChanged for a removal.
+        If TemplateList.Templates.Select().Length = 1 Then
             DefaultTemplateCheckBox.Checked = True
             DefaultTemplateCheckBox.Enabled = False
-        ElseIf TemplateList.Templates.Count > 1 Then
+        ElseIf TemplateList.Templates.Select().Length > 1 Then
             DefaultTemplateCheckBox.Enabled = True
         End If
 

@@ -118,6 +118,8 @@ Public Class ThirdPartyAddition
     End Property
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        ' A failed save puts this copy back, so the next OK finds the rows deleted for empty fields.
+        Dim unsaved As ClientDetailsDataSet = CType(ClientDetails.Copy(), ClientDetailsDataSet)
         If Not ValidateThirdParty() Then Exit Sub
         Try
             ' ClientGUID is taken from the client row so the caller can read it after the dialog
@@ -129,6 +131,7 @@ Public Class ThirdPartyAddition
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
+            _clientDetails = unsaved
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Error Saving Details", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         End Try
 
@@ -145,7 +148,9 @@ Public Class ThirdPartyAddition
             ClientDetails.Client(0).LastName = Me.LastNameTextEdit.Text
             ClientDetails.Client(0).Notes = Me.NotesMemoEdit.Text
 
-            If Not Me.ddPreferredPaymentMethod.EditValue Is Nothing Then
+            If TypeOf Me.ddPreferredPaymentMethod.EditValue Is DBNull Then
+                ClientDetails.Client(0).SetPreferredPaymentTypeGUIDNull()
+            ElseIf Not Me.ddPreferredPaymentMethod.EditValue Is Nothing Then
                 ClientDetails.Client(0).PreferredPaymentTypeGUID = CType(Me.ddPreferredPaymentMethod.EditValue, Guid)
             End If
 
@@ -166,6 +171,8 @@ Public Class ThirdPartyAddition
                 Return False
             End If
 
+            ' A cleared fax deletes the second phone row, which the fax field showed.
+            If String.IsNullOrEmpty(PhoneNoTextEdit1.Text) AndAlso ClientDetails.Phone.Rows.Count > 1 Then ClientDetails.Phone(1).Delete()
             ' Phone(0) was just filled from PhoneNoTextEdit. If that is blank, the fax moves into
             ' row 0 and is typed Fax. If both are blank, the row is deleted.
             If String.IsNullOrEmpty(ClientDetails.Phone(0).PhoneNo) Then

@@ -124,6 +124,7 @@ Public Class ThirdPartyBillersView
         ' InvalidCastException.
         EditThirdParty.LoadThirdParty(CType(GridView1.GetFocusedRowCellValue(colClientGUID), System.Guid))
         Result = EditThirdParty.ShowDialog
+        EditThirdParty.Dispose()
 
         If Result = DialogResult.OK Then
             ' The grid's pending edits are saved before the list is reloaded.
@@ -281,6 +282,7 @@ Public Class ThirdPartyBillersView
         If AddingThirdParty.ShowDialog = Windows.Forms.DialogResult.OK Then
             presenter.ReloadList()
         End If
+        AddingThirdParty.Dispose()
 
     End Sub
 

@@ -71,12 +71,12 @@ Partial Public Class TransactionReport
     End Property
 
     Private Function ValidateInputs() As Boolean
-        If String.IsNullOrEmpty(Me.ToDate) Then
+        If String.IsNullOrEmpty(Me.ToDate) OrElse dteTo.DateTime = NoDate Then
             XtraMessageBox.Show("'To' date is not defined", "Invalid Date Selected.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
 
-        If String.IsNullOrEmpty(Me.FromDate) Then
+        If String.IsNullOrEmpty(Me.FromDate) OrElse dteFrom.DateTime = NoDate Then
             XtraMessageBox.Show("'From' date is not defined", "Invalid Date Selected.", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If

@@ -29,7 +29,7 @@ Public Class UpdateNotifier
             .NewVersionTextEdit.Text = _newVersion
             'and update details
             Dim updateLines() As String
-            updateLines = _updateNotes.Split(vbCrLf.ToCharArray)
+            updateLines = _updateNotes.Split(New String() {vbCrLf}, StringSplitOptions.None)
             .UpdateDetails.Lines = updateLines
         End With
 

@@ -20,6 +20,8 @@ Public Class WebCalendar
 
     Private Sub btnTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
         Try
+            Me.btnTestConnection.Image = My.Resources.cancel_16
+            Me.btnTestConnection.Text = "Test Credentials (Failed)"
             ' Commit the values on screen first, because the check is built only from the user's
             ' ID and not from these fields.
             Save()

@@ -35,7 +35,7 @@ Public Class iCalExportForm
         Me.Destination = rgrpDestination.EditValue
         My.Computer.Registry.SetValue(regLocation, "iCalDestination", Me.Destination)
         My.Computer.Registry.SetValue(regLocation, "iCalExportType", Me.ExportType)
-        rgrpExport.EditValue = My.Computer.Registry.CurrentUser.GetValue(regLocation & "iCalExport", 0)
+        rgrpExport.EditValue = My.Computer.Registry.GetValue(regLocation, "iCalExportType", 0)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -44,9 +44,6 @@ Public Class iCalExportForm
 
     Private Function GetTypeList(ByVal listbox As DevExpress.XtraScheduler.UI.ResourcesCheckedListBoxControl) As List(Of String)
 
-        ' Returns Nothing, not an empty list, whenever no calendar is checked, whatever the export
-        ' type.
-        If listbox.CheckedItems.Count = 0 Then Return Nothing
         Dim idlist As New List(Of String)
 
         Select Case Me.ExportType

@@ -37,8 +37,8 @@ Partial Public Class TemplateEditorDX
 #Region "Template Data Population (Contact Details etc)"
     ''' <summary>
     ''' Fills "(BenefitType)" placeholders with the presenter's benefit type, or "No Benefit Type
-    ''' Selected" when it is empty. Nothing is replaced unless the backward search has a current
-    ''' result.
+    ''' Selected" when it is empty. Nothing is replaced unless the backward search finds one before
+    ''' the caret.
     ''' </summary>
     Private Sub ProcessBenefitType()
         Dim ResultString As String = ""
@@ -47,7 +47,7 @@ Partial Public Class TemplateEditorDX
         Dim searchLimits As DocumentRange = Document.CreateRange(0, selection)
         Dim res As ISearchResult = Document.StartSearch(SearchString, SearchOptions.WholeWord, SearchDirection.Backward, searchLimits)
 
-        If res.CurrentResult IsNot Nothing Then
+        If res.FindNext() Then
             'if ProcessClientData doesn't find anything to process, then we don't replace anything in the SubDocument
             Dim ReplacementInDocument As Int32 = 0
             Dim BenefitType As String = presenter.GetBenefitType
@@ -507,7 +507,7 @@ Partial Public Class TemplateEditorDX
     ''' <remarks></remarks>
     Private Overloads Sub SaveDocumentToFile(Optional ByVal DocType As MPPresenter.ApplicationEnums.DocumentType = MPPresenter.ApplicationEnums.DocumentType.None)
 
-        Dim sLD As New LetterSaveOptions(Me.ClientGUID, DocType)
+        Using sLD As New LetterSaveOptions(Me.ClientGUID, DocType)
 
         sLD.StartPosition = FormStartPosition.CenterScreen
         sLD.ShowDialog()
@@ -556,6 +556,7 @@ Partial Public Class TemplateEditorDX
                     End If
             End Select
         End If
+        End Using
 
     End Sub
 #End Region
@@ -585,7 +586,7 @@ Partial Public Class TemplateEditorDX
 
             Dim eMailAddress() As String = presenter.GetClientEmail(Me.ClientGUID)
 
-            Dim eMail As New EmailDetails(Me._selectedTemplate, ClientHasEmailAddress, SendDocoAsAttachment, False, Me.ClientGUID, False)
+            Using eMail As New EmailDetails(Me._selectedTemplate, ClientHasEmailAddress, SendDocoAsAttachment, False, Me.ClientGUID, False)
             eMail.StartPosition = FormStartPosition.CenterParent
 
             If eMail.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -659,6 +660,7 @@ Partial Public Class TemplateEditorDX
                     XtraMessageBox.Show("No Recipients entered - Message Cancelled.", "Cancelled", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
+            End Using
         End If
     End Sub
 
@@ -1071,8 +1073,11 @@ Partial Public Class TemplateEditorDX
 
     Private Sub ddClientsContainer_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddClientsContainer.EditValueChanged
         ' Nothing converts to Guid.Empty here, so clearing the client dropdown, as
-        ' ResetClientAndAppointments does, leaves _clientGUID pointing at the previous client.
-        If CType(Me.ddClientsContainer.EditValue, Guid) = Guid.Empty Then Exit Sub
+        ' ResetClientAndAppointments does, clears _clientGUID.
+        If CType(Me.ddClientsContainer.EditValue, Guid) = Guid.Empty Then
+            Me._clientGUID = Guid.Empty
+            Exit Sub
+        End If
 
         Me._clientGUID = CType(Me.ddClientsContainer.EditValue, Guid)
 

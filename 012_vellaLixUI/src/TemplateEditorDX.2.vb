@@ -675,7 +675,7 @@ Partial Public Class TemplateEditorDX
             Exit Sub
         End If
 
-        Dim recipientForm As New SelectRecipient(presenter.GetCLientReferrer)
+        Using recipientForm As New SelectRecipient(presenter.GetCLientReferrer)
         recipientForm.StartPosition = FormStartPosition.CenterParent
         If recipientForm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
 
@@ -714,6 +714,7 @@ Partial Public Class TemplateEditorDX
         Else
             XtraMessageBox.Show("The letter could not be sent securely." & vbNewLine & result, "Not sent", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
+        End Using
     End Sub
 
 #Region "Properties"

@@ -658,13 +658,14 @@ Partial Public Class TemplateEditorDX
         End If
         Dim currFileName As String = RichEditControl.Options.DocumentSaveOptions.CurrentFileName
         If currFileName.Equals(String.Empty) Then
-            Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+            Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
             If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                 SaveToClientRecord(SaveLetter)
                 Exit Sub
             Else
                 Exit Sub
             End If
+            End Using
         Else
             ' SaveToClientRecord stores files under a folder named by the client GUID. A
             ' current path containing that GUID is therefore treated as already being in this
@@ -678,21 +679,23 @@ Partial Public Class TemplateEditorDX
                         ' The title asterisk is cleared by hand after the in-place overwrite.
                         Text = Replace(Me.Text, "*", "")
                     ElseIf answer = Windows.Forms.DialogResult.No Then
-                        Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+                        Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
                         If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                             SaveToClientRecord(SaveLetter)
                             Exit Sub
                         End If
+                        End Using
                     End If
                 End If
             Else
-                Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+                Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
                 If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                     SaveToClientRecord(SaveLetter)
                     Exit Sub
                 Else
                     Exit Sub
                 End If
+                End Using
             End If
         End If
     End Sub
@@ -819,10 +822,11 @@ Partial Public Class TemplateEditorDX
                 ElseIf answer = Windows.Forms.DialogResult.No Then
                     ' Picking No asks for another name and saves through a recursive call. The
                     ' outer call then returns, so the rest of this path is not run twice.
-                    Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.pdf)
+                    Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.pdf)
                     If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                         SaveToClientRecord(SaveLetter)
                     End If
+                    End Using
                     Exit Sub
                 Else
                     Exit Sub

@@ -382,11 +382,11 @@ skipSort:
         ' Only week groups on the date fields are relabelled. Other group rows keep the grid's
         ' text.
         If (info.Column.FieldName = "InvoiceDate" Or info.Column.FieldName = "PaymentDate") AndAlso info.Column.GroupInterval = ColumnGroupInterval.DateRange Then
-            Dim aDate As Date = gvInvoices.GetGroupRowValue(info.RowHandle)
+            Dim aDate As Date = CType(sender, GridView).GetGroupRowValue(info.RowHandle)
             aDate = FirstDateInWeek(aDate)
             ' The label shows the week's first day, with the row count summary appended after it.
             Dim DateString As String = "Week of " & Format(aDate, "dd/MM/yyyy")
-            Dim CountText As String = " " & gvInvoices.GetGroupSummaryText(info.RowHandle)
+            Dim CountText As String = " " & CType(sender, GridView).GetGroupSummaryText(info.RowHandle)
             info.GroupText = info.Column.FieldName & ": " & DateString & CountText
         End If
     End Sub
@@ -402,7 +402,7 @@ skipSort:
 
             ' Calculate the first date of the week
 
-            Do Until aDate.DayOfWeek <= DayOfWeek.Monday
+            Do Until aDate.DayOfWeek = DayOfWeek.Monday
                 aDate = aDate.AddDays(-1)
             Loop
             FirstDateInWeek = aDate
@@ -440,8 +440,8 @@ skipSort:
     End Sub
     Private Function GetLink() As PrintableComponentLink
 
-        ' Returning Nothing tells the print buttons the user cancelled.
-        If IsNothing(viewToExport) Then Return Nothing
+        ' Returning Nothing tells the print buttons the user cancelled or no report is loaded.
+        If IsNothing(viewToExport) OrElse IsNothing(TransactionList) Then Return Nothing
         Dim printingSystem1 As PrintingSystem = New PrintingSystem()
         Dim link As PrintableComponentLink = New PrintableComponentLink(printingSystem1)
 
@@ -506,7 +506,8 @@ skipSort:
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         If grdTransactions.IsPrintingAvailable Then
-
+            'Ask the user what they want to Print
+            GetViewToExport()
             Dim link As PrintableComponentLink = GetLink()
             If IsNothing(link) Then Exit Sub
 

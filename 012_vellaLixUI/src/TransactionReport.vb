@@ -117,7 +117,7 @@ Partial Public Class TransactionReport
     Private lastinfo As DevExpress.Utils.ToolTipControlInfo
 
 
-    Private viewToExport As DataToExport
+    Private viewToExport As DataToExport?
 
 
 #End Region

@@ -198,14 +198,15 @@ Partial Public Class TransactionReport
 
 
     Private Sub GetViewToExport()
-        Dim ViewTranOtions As New TransactionReportExportOptions
-        ' Anything other than OK, including closing the dialog, clears viewToExport. Callers take
-        ' that as a cancel.
-        If ViewTranOtions.ShowDialog <> Windows.Forms.DialogResult.OK Then
-            viewToExport = Nothing
-            Exit Sub
-        End If
-        viewToExport = ViewTranOtions.Export
+        Using ViewTranOtions As New TransactionReportExportOptions
+            ' Anything other than OK, including closing the dialog, clears viewToExport. Callers
+            ' take that as a cancel.
+            If ViewTranOtions.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                viewToExport = Nothing
+                Exit Sub
+            End If
+            viewToExport = ViewTranOtions.Export
+        End Using
 
     End Sub
 #End Region

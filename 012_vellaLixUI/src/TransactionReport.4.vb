@@ -248,7 +248,7 @@ Partial Public Class TransactionReport
         If IsNothing(detailView) = True Then Exit Sub
         Dim GLGUID As Guid = detailView.GetFocusedDataRow.Item("GLGUID")
         Dim lTransactionType As MPBF.TransactionType
-        lTransactionType = MPBF.TransactionType.Invoice
+        lTransactionType = MPBF.TransactionType.Payment
         ' ClientGUID is read from the focused master payment row, not from the detail row.
         Dim ClientGuid As Guid = gvPayments.GetFocusedDataRow.Item("ClientGUID")
         OpenRecord(ClientGuid, GLGUID, lTransactionType)

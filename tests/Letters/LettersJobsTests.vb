@@ -92,6 +92,36 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(merged.ToArray(), ProgramDomain.Messages.ToArray())
     End Sub
 
+    ' J59: a (BenefitType) field before the caret merges the client's benefit type (none chosen here).
+    <Fact>
+    Public Sub Merge_FillsTheBenefitTypeBeforeTheCaret()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheBenefitType)
+        Assert.Equal("Benefit: No Benefit Type Selected", result(0))
+    End Sub
+
+    Private Shared Sub MergeTheBenefitType()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate("Benefit: (BenefitType)")
+        editor.ClientGUID = AddClient()
+        editor.RichEditControl.Document.CaretPosition = editor.RichEditControl.Document.Range.End
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
+    End Sub
+
+    ' J59: a client picked in the editor's client list and then cleared from it is not merged.
+    <Fact>
+    Public Sub Merge_AClientClearedFromTheListIsNotMerged()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeAfterTheClientIsCleared)
+        Assert.Equal("Hello (First Name)", result(0))
+    End Sub
+
+    Private Shared Sub MergeAfterTheClientIsCleared()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        editor.ddClientsContainer.EditValue = AddClient()
+        editor.ddClientsContainer.EditValue = Nothing
+        editor.btnMerge.PerformClick()
+        ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
+    End Sub
+
     ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
     <Fact>
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
@@ -431,6 +461,36 @@ Public Class LettersJobsTests
         editor.bbiLabelWizard.PerformClick()
         RemoveHandler Application.Idle, answer
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
+    End Sub
+
+    ' J63: Start Merge with more clients than a sheet holds puts each sheet's labels on a page of its own.
+    <Fact>
+    Public Sub LabelStartMerge_PutsEachSheetOnItsOwnPage()
+        Dim result As Object() = ProgramDomain.Run(AddressOf MergeThreeSheets)
+        Assert.Equal({True, True, True}, CType(result(0), Boolean()))
+    End Sub
+
+    ' Three clients on one-label sheets; for each page of the preview, whether a label is drawn on it.
+    Private Shared Sub MergeThreeSheets()
+        Dim editor As vellaLix.UI.TemplateEditorDX = OpenTemplate()
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim setup As vellaLix.UI.LabelSetupForm = CType(GetType(vellaLix.UI.TemplateEditorDX).GetField("frmLabelSetup", flags).GetValue(editor), vellaLix.UI.LabelSetupForm)
+        setup.NoOfRows = 1 : setup.NoOfColumns = 1 : setup.LabelWidth = 50 : setup.LabelHeight = 30
+        GetType(vellaLix.UI.TemplateEditorDX).GetField("SelectedClients", flags).SetValue(editor, Enumerable.Range(1, 3).Select(Function(i) New vellaLix.UI.AddressDetail With {.FirstName = "Client" & i}).ToList())
+        Dim drawn As Boolean() = Nothing
+        Dim answer As EventHandler = Sub()
+                                         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                             If TypeOf form Is vellaLix.UI.InitLabelMerge Then CType(form, vellaLix.UI.InitLabelMerge).btnOK.PerformClick()
+                                             If TypeOf form Is DevExpress.XtraRichEdit.RichEditPrintPreviewForm Then
+                                                 drawn = form.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of PictureBox)().Select(Function(p) Enumerable.Range(0, 100).Any(Function(x) CType(p.Image, Drawing.Bitmap).GetPixel(x, x).ToArgb() <> Drawing.Color.White.ToArgb())).ToArray()
+                                                 form.Close()
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        editor.bbiStartMerge.PerformClick()
+        RemoveHandler Application.Idle, answer
+        ProgramDomain.SetResult(drawn)
     End Sub
 
     ' J63: in Labels › List Selection a click on the first client and a Ctrl+click on the third pick those two,

@@ -249,6 +249,37 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(invoices.Rows.Count, CDec(invoices.Rows(0)("InvoiceTotal")), CDec(invoices.Rows(0)("InvoiceGSTTotal")))
     End Sub
 
+    ' J73: Load with the From date cleared asks for it instead of listing from the year one.
+    <Fact>
+    Public Sub TransactionSummary_AnEmptyFromDateIsAskedFor()
+        Assert.Equal(New Object() {"Invalid Date Selected.: 'From' date is not defined", True}, ProgramDomain.Run(AddressOf AddClient, AddressOf LoadWithoutFromDate))
+    End Sub
+
+    Private Shared Sub LoadWithoutFromDate()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        main.barbtnitmTransactionSummary.PerformClick()
+        Dim report As vellaLix.UI.TransactionReport = ProgramDomain.OpenForm(Of vellaLix.UI.TransactionReport)()
+        report.dteFrom.EditValue = Nothing
+        report.btnLoad.PerformClick()
+        ProgramDomain.SetResult(String.Join("|", ProgramDomain.Messages), report.TransactionList Is Nothing)
+    End Sub
+
+    ' J73: grouped by week, an invoice of Sunday 5 January 2025 falls in the week of Monday 30 December.
+    <Fact>
+    Public Sub TransactionSummary_ASundayIsInTheWeekOfItsMonday()
+        Assert.Equal(New Object() {0}, ProgramDomain.Run(AddressOf GroupSundayWithItsMonday))
+    End Sub
+
+    Private Shared Sub GroupSundayWithItsMonday()
+        Using report As New vellaLix.UI.TransactionReport()
+            Dim dates As New DevExpress.XtraGrid.Views.Base.CustomColumnSortEventArgs(report.gvInvoices.Columns("InvoiceDate"), #1/5/2025#, #12/30/2024#)
+            ' The grid asks the view's CustomColumnGroup handlers whether two rows' dates fall in one group.
+            Dim group As DevExpress.XtraGrid.Views.Base.CustomColumnSortEventHandler = GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetField("CustomColumnGroupEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(report.gvInvoices)
+            group(report.gvInvoices, dates)
+            ProgramDomain.SetResult(dates.Result)
+        End Using
+    End Sub
+
     ' J70: Transaction Search finds the invoice by its number, and Go to opens it in invoicing.
     <Fact>
     Public Sub TransactionSearch_FindsAndOpensTheInvoice()

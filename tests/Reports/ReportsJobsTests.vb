@@ -334,6 +334,38 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(types.Rows(0)(0), CStr(types.Rows(0)(1)).Trim(), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' J99: a third party's payment method cleared with Delete and its cleared fax are saved as cleared.
+    <Fact>
+    Public Sub ThirdPartyBillers_ClearedPaymentMethodAndFaxAreSaved()
+        Assert.Equal(New Object() {True, 1, ""}, ProgramDomain.Run(AddressOf ClearThirdPartyPaymentAndFax))
+    End Sub
+
+    Private Shared Sub ClearThirdPartyPaymentAndFax()
+        Dim client As Guid = Guid.NewGuid()
+        Dim payment As Guid = Guid.NewGuid()
+        Execute("INSERT INTO [PaymentTypes] ([PaymentTypeGUID], [PaymentType]) VALUES (?, ?)", payment, "Cheque")
+        Execute("INSERT INTO [Client] ([ClientGUID], [FirstName], [LastName], [ClientEntryTypeID], [PreferredPaymentTypeGUID]) VALUES (?, ?, ?, ?, ?)", client, "Acme", "", 3, payment)
+        ' Phones are read in PhoneGUID order, so the second row is the one shown as the fax.
+        Execute("INSERT INTO [Phone] ([PhoneGUID], [ClientGUID], [PrimaryPhone], [PhoneNo]) VALUES (?, ?, ?, ?)", New Guid("11111111-1111-1111-1111-111111111111"), client, True, "9999 0000")
+        Execute("INSERT INTO [Phone] ([PhoneGUID], [ClientGUID], [PrimaryPhone], [PhoneNo]) VALUES (?, ?, ?, ?)", New Guid("22222222-2222-2222-2222-222222222222"), client, False, "9999 0001")
+        Dim view As vellaLix.UI.ThirdPartyBillersView = OpenMaintenance("ThirdPartyBillersView").PanelControl1.Controls.OfType(Of vellaLix.UI.ThirdPartyBillersView)().First()
+        Dim edited As Boolean
+        Dim edit As EventHandler = Sub()
+                                       For Each form As vellaLix.UI.ThirdPartyAddition In Application.OpenForms.OfType(Of vellaLix.UI.ThirdPartyAddition)().ToList()
+                                           If edited Then Return
+                                           edited = True
+                                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.ddPreferredPaymentMethod, New Object() {New KeyEventArgs(Keys.Delete)})
+                                           form.PhoneNoTextEdit1.Text = ""
+                                           form.btnOK.PerformClick()
+                                           form.Close()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, edit
+        view.btnEdit.GetType().GetMethod("RaiseButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view.btnEdit, New Object() {view.btnEdit, New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(view.btnEdit.Buttons(0))})
+        RemoveHandler Application.Idle, edit
+        ProgramDomain.SetResult(Query("SELECT [PreferredPaymentTypeGUID] FROM [Client] WHERE [ClientEntryTypeID] = 3").Rows(0)(0) Is DBNull.Value, Query("SELECT [PhoneNo] FROM [Phone]").Rows.Count, String.Join("|", ProgramDomain.Messages))
+    End Sub
+
     ' J98 referrers, J100 custom lists, J101 snippets, J102 task templates,
     ' J90's report definitions: a row added in the list is saved by Apply.
     <Theory>

@@ -155,6 +155,8 @@ Partial Public Class UsersView
 
     Private Sub btnTestConnection_Click(sender As System.Object, e As System.EventArgs) Handles btnTestConnection.Click
         Try
+            Me.btnTestConnection.Image = My.Resources.cancel_16
+            Me.btnTestConnection.Text = "5 - Test Credentials (Failed)"
             ' Save runs before the Google client is created for this user.
             Save()
             _googleCal = Nothing
@@ -166,7 +168,7 @@ Partial Public Class UsersView
                     Me.btnTestConnection.Image = My.Resources.ok_16
                     Me.btnTestConnection.Text = "5 - Test Credentials (Succeeded)"
                 Else
-                    ' On failure only the image changes; the button text is left as it was.
+                    ' The failure image and text set before the check stay.
                     Me.btnTestConnection.Image = My.Resources.cancel_16
                     XtraMessageBox.Show("Error Checking Connection to Google" & ControlChars.NewLine & _
                                         "Please check your login and Access Code", "Connection failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -202,6 +204,8 @@ Partial Public Class UsersView
         ' The constructor is outside the Try, so any error it throws is not caught here.
         _googleCal = New MPGCal.Main(User.UserID, MainForm)
         Try
+            Me.btnCheckCalendarID.Image = My.Resources.cancel_16
+            Me.btnCheckCalendarID.Text = "6 - Calendar accessible (Failed)"
             If _googleCal.GCalExists Then
                 Me.btnCheckCalendarID.Image = My.Resources.ok_16
                 Me.btnCheckCalendarID.Text = "6 - Calendar accessible (Succeeded)"

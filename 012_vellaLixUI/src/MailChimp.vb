@@ -33,6 +33,8 @@ Public Class MailChimp
 #Region "Event Handlers"
     Private Sub btnTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
         Try
+            btnTestConnection.Image = My.Resources.cancel_16
+            btnTestConnection.Text = "Test Credentials (Failed)"
             ' Both values are stored before the check below, so blank fields overwrite the stored
             ' ones even when the test is refused.
             Save()

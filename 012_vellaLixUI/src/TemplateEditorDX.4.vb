@@ -224,7 +224,8 @@ Partial Public Class TemplateEditorDX
             For Each row As DataRow In DirectCast(ddTemplates.DataSource, DataTable).Rows
                 Try
                     richCtl.LoadDocument(row("ReportPath").ToString, DocumentFormat.OpenXml)
-                Catch ex As Exception 'do nothing; we are only holding a list box in memory
+                Catch ex As Exception 'skip a template that cannot be loaded
+                    Continue For
                 End Try
                 If (richCtl.Document.Variables("LabelText") IsNot Nothing) Then fileList.Add(New LabelTemplateFile(row("ID").ToString, row("ReportPath").ToString, row("Report").ToString))
             Next
@@ -657,13 +658,14 @@ Partial Public Class TemplateEditorDX
         End If
         Dim currFileName As String = RichEditControl.Options.DocumentSaveOptions.CurrentFileName
         If currFileName.Equals(String.Empty) Then
-            Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+            Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
             If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                 SaveToClientRecord(SaveLetter)
                 Exit Sub
             Else
                 Exit Sub
             End If
+            End Using
         Else
             ' SaveToClientRecord stores files under a folder named by the client GUID. A
             ' current path containing that GUID is therefore treated as already being in this
@@ -677,21 +679,23 @@ Partial Public Class TemplateEditorDX
                         ' The title asterisk is cleared by hand after the in-place overwrite.
                         Text = Replace(Me.Text, "*", "")
                     ElseIf answer = Windows.Forms.DialogResult.No Then
-                        Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+                        Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
                         If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                             SaveToClientRecord(SaveLetter)
                             Exit Sub
                         End If
+                        End Using
                     End If
                 End If
             Else
-                Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
+                Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.none)
                 If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                     SaveToClientRecord(SaveLetter)
                     Exit Sub
                 Else
                     Exit Sub
                 End If
+                End Using
             End If
         End If
     End Sub
@@ -747,7 +751,7 @@ Partial Public Class TemplateEditorDX
     End Sub
     Private Sub CallFileSaveAs(ByVal currFileName As String, ByVal defaultExt As String, ByVal initialFolder As String)
         'select an approriate filter
-        Dim sf As New SaveFileDialog
+        Using sf As New SaveFileDialog
         With sf
             .Title = "Save document..."
             .AddExtension = True
@@ -790,6 +794,7 @@ Partial Public Class TemplateEditorDX
                 LoadFileMain(RichEditControl.Options.DocumentSaveOptions.CurrentFileName, False, False)
             End If
         End With
+        End Using
     End Sub
 
 #End Region
@@ -817,11 +822,12 @@ Partial Public Class TemplateEditorDX
                 ElseIf answer = Windows.Forms.DialogResult.No Then
                     ' Picking No asks for another name and saves through a recursive call. The
                     ' outer call then returns, so the rest of this path is not run twice.
-                    Dim SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.pdf)
+                    Using SaveLetter As New LetterSave(ClientGUID, SelectedTemplate, ApplicationEnums.DocumentType.pdf)
                     If SaveLetter.ShowDialog = Windows.Forms.DialogResult.OK Then
                         SaveToClientRecord(SaveLetter)
-                        Exit Sub
                     End If
+                    End Using
+                    Exit Sub
                 Else
                     Exit Sub
                 End If

@@ -89,7 +89,7 @@ Public Class SoloDatabaseTests
         End Using
 
         Dim missing As New List(Of String)
-        Dim sources As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "007_vellaLix", "src")
+        Dim sources As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "MPBFSQLCE", "src")
         Dim files As String() = Directory.GetFiles(sources, "*.vb", SearchOption.AllDirectories).Where(Function(f) f.Contains(Path.DirectorySeparatorChar & "SQLCE" & Path.DirectorySeparatorChar)).ToArray()
         Assert.NotEmpty(files)
         For Each file As String In files

@@ -1,4 +1,4 @@
-' Tests of the XPO stand-in through the program's own persistent classes (001_vellaLix/src/Data) on a
+' Tests of the XPO stand-in through the program's own persistent classes (MPBF/src/Data) on a
 ' fresh solo database made from the shipped schema (Config.CreateSoloDatabase) in a temporary folder.
 Imports DevExpress.Data.Filtering
 Imports DevExpress.Xpo

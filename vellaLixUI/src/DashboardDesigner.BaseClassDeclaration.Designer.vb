@@ -1,4 +1,0 @@
-Partial Class DashboardDesigner
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

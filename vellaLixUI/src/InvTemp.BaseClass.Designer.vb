@@ -1,4 +1,0 @@
-Partial Class InvTemp
-    Inherits DevExpress.XtraReports.UI.XtraReport
-
-End Class

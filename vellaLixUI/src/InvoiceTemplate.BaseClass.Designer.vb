@@ -1,4 +1,0 @@
-Partial Class InvoiceTemplate
-    Inherits DevExpress.XtraReports.UI.XtraReport
-
-End Class

@@ -383,7 +383,7 @@ Namespace MPBF.SQL
             ClientSet.Client.AddClientRow(rowClient)
         End Sub
 
-        Private Function GetFirstAppointmentDate0(ByVal E13ClientG As System.Guid) As Date
+        Private Function GetFirstAppointmentDate0(ByVal clientGUID As System.Guid) As Date
 
             ' X38Appoint is shared by both date functions and reset on each call, so a date from
             ' an earlier call never leaks into this one.
@@ -397,53 +397,53 @@ Namespace MPBF.SQL
                 cmGetFirstAppointmentDate0.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
             ' Index 0 is the single @ClientGUID parameter.
-            cmGetFirstAppointmentDate0.SetParameterGuid(0, E13ClientG)
+            cmGetFirstAppointmentDate0.SetParameterGuid(0, clientGUID)
 
-            Dim E25Appoint As IDataReader = cmGetFirstAppointmentDate0.FetchData()
+            Dim reader As IDataReader = cmGetFirstAppointmentDate0.FetchData()
             If cmGetFirstAppointmentDate0.HasMoreRows Then
                 ' MIN over a client with no appointments gives NULL, so Date.MinValue is returned.
                 ' Callers must read Date.MinValue as "no appointments".
-                If E25Appoint.IsDBNull(0) Then
+                If reader.IsDBNull(0) Then
                     X38Appoint = Date.MinValue
-                Else : X38Appoint = E25Appoint.GetDateTime(0)
+                Else : X38Appoint = reader.GetDateTime(0)
                 End If
             End If
             ' The reader is closed before returning. SqlClient allows only one open reader per
             ' connection unless multiple active result sets are enabled, so a reader left open
             ' would block the next command.
-            E25Appoint.Close()
+            reader.Close()
 
 
             Return X38Appoint
 
         End Function
 
-        Private Function GetLastAppointmentDate0(ByVal E13ClientG As System.Guid) As Date
+        Private Function GetLastAppointmentDate0(ByVal clientGUID As System.Guid) As Date
 
             X38Appoint = Date.MinValue
             Dim cmGetLastAppointmentDate0 As ReadWriteCommand = connDefault.GetCommand("SELECT MAX([AppointmentDate]) FROM [Appointments] WITH (NOLOCK) WHERE [ClientGUID] = @ClientGUID ", False)
             If cmGetLastAppointmentDate0.IDbCommand.Parameters.Count = 0 Then
                 cmGetLastAppointmentDate0.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
-            cmGetLastAppointmentDate0.SetParameterGuid(0, E13ClientG)
+            cmGetLastAppointmentDate0.SetParameterGuid(0, clientGUID)
 
-            Dim E25Appoint As IDataReader = cmGetLastAppointmentDate0.FetchData()
+            Dim reader As IDataReader = cmGetLastAppointmentDate0.FetchData()
             If cmGetLastAppointmentDate0.HasMoreRows Then
                 ' MAX gives NULL when the client has no appointments, and Date.MinValue is
                 ' returned in that case.
-                If E25Appoint.IsDBNull(0) Then
+                If reader.IsDBNull(0) Then
                     X38Appoint = Date.MinValue
-                Else : X38Appoint = E25Appoint.GetDateTime(0)
+                Else : X38Appoint = reader.GetDateTime(0)
                 End If
             End If
-            E25Appoint.Close()
+            reader.Close()
 
 
             Return X38Appoint
 
         End Function
 
-        Private Function GetAppointmentsAttended0(ByVal E13ClientG As System.Guid) As Integer
+        Private Function GetAppointmentsAttended0(ByVal clientGUID As System.Guid) As Integer
 
             ' Gx_cnt is shared by both count functions and reset here, so a failed read returns 0
             ' rather than the previous count.
@@ -455,24 +455,24 @@ Namespace MPBF.SQL
             If cmGetAppointmentsAttended0.IDbCommand.Parameters.Count = 0 Then
                 cmGetAppointmentsAttended0.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
-            cmGetAppointmentsAttended0.SetParameterGuid(0, E13ClientG)
+            cmGetAppointmentsAttended0.SetParameterGuid(0, clientGUID)
 
-            Dim E25Appoint As IDataReader = cmGetAppointmentsAttended0.FetchData()
+            Dim reader As IDataReader = cmGetAppointmentsAttended0.FetchData()
             If cmGetAppointmentsAttended0.HasMoreRows Then
                 ' COUNT(*) always returns a row with a non-null int, so this branch yields 0 only
                 ' if that no longer holds.
-                If E25Appoint.IsDBNull(0) Then
+                If reader.IsDBNull(0) Then
                     Gx_cnt = 0
-                Else : Gx_cnt = E25Appoint.GetInt32(0)
+                Else : Gx_cnt = reader.GetInt32(0)
                 End If
             End If
-            E25Appoint.Close()
+            reader.Close()
 
             Return Gx_cnt
 
         End Function
 
-        Private Function GetAppointmentsCancelled0(ByVal E13ClientG As System.Guid) As Integer
+        Private Function GetAppointmentsCancelled0(ByVal clientGUID As System.Guid) As Integer
 
             Gx_cnt = 0
             ' Only AppointmentCancelled = 1 counts as cancelled. See the attended count for rows
@@ -481,16 +481,16 @@ Namespace MPBF.SQL
             If cmGetAppointmentsCancelled0.IDbCommand.Parameters.Count = 0 Then
                 cmGetAppointmentsCancelled0.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
-            cmGetAppointmentsCancelled0.SetParameterGuid(0, E13ClientG)
+            cmGetAppointmentsCancelled0.SetParameterGuid(0, clientGUID)
 
-            Dim E25Appoint As IDataReader = cmGetAppointmentsCancelled0.FetchData()
+            Dim reader As IDataReader = cmGetAppointmentsCancelled0.FetchData()
             If cmGetAppointmentsCancelled0.HasMoreRows Then
-                If E25Appoint.IsDBNull(0) Then
+                If reader.IsDBNull(0) Then
                     Gx_cnt = 0
-                Else : Gx_cnt = E25Appoint.GetInt32(0)
+                Else : Gx_cnt = reader.GetInt32(0)
                 End If
             End If
-            E25Appoint.Close()
+            reader.Close()
 
             Return Gx_cnt
 

@@ -19,7 +19,7 @@ Namespace MPBF.SQL
 		''' Returns the date of the client's most recent appointment, or DateTime.MinValue when the
 		''' client has none. The result is also left in X38Appoint.
 		''' </summary>
-		Private Function GetLastAppointmentDate0(ByVal E13ClientG As Guid) As DateTime
+		Private Function GetLastAppointmentDate0(ByVal clientGUID As Guid) As DateTime
 			' Reset first, so a query that yields no row returns MinValue and not the value left
 			' from an earlier client.
 			X38Appoint = DateTime.MinValue
@@ -34,7 +34,7 @@ Namespace MPBF.SQL
 			End If
 			' The value is set by position, so @ClientGUID must stay the command's only parameter,
 			' at index 0.
-			cmd.SetParameterGuid(0, E13ClientG)
+			cmd.SetParameterGuid(0, clientGUID)
 			reader = cmd.FetchData()
 			' An aggregate without GROUP BY yields exactly one row, even when the client has no
 			' appointments.
@@ -57,7 +57,7 @@ Namespace MPBF.SQL
 		''' Counts every appointment of the client not flagged cancelled, whatever its date. Returns
 		''' 0 when there are none. The result is also left in Gx_cnt.
 		''' </summary>
-		Private Function GetAppointmentsAttended0(ByVal E13ClientG As Guid) As Integer
+		Private Function GetAppointmentsAttended0(ByVal clientGUID As Guid) As Integer
 			Gx_cnt = 0
 			Dim reader As IDataReader
 			' NOLOCK applies here too, so the count can include uncommitted rows.
@@ -65,7 +65,7 @@ Namespace MPBF.SQL
 			If (cmd.IDbCommand.Parameters.Count = 0) Then
 				cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
 			End If
-			cmd.SetParameterGuid(0, E13ClientG)
+			cmd.SetParameterGuid(0, clientGUID)
 			reader = cmd.FetchData()
 			If cmd.HasMoreRows Then
 				' COUNT(*) never yields NULL. This branch only keeps the result at 0 if it ever

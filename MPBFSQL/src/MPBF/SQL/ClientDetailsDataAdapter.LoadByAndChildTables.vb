@@ -721,7 +721,7 @@ Namespace MPBF.SQL
         ''' Returns the earliest AppointmentDate for the client, or Nothing (Date.MinValue) when
         ''' there is none, so callers must test for that value rather than for a null.
         ''' </summary>
-        Private Function GetFirstAppointmentDate0(ByVal E13ClientG As Guid) As Date
+        Private Function GetFirstAppointmentDate0(ByVal clientGUID As Guid) As Date
             ' The result lives in a field, so it is reset first; otherwise a date from an earlier
             ' call would be returned when no row comes back.
             X38Appoint = Nothing
@@ -737,7 +737,7 @@ Namespace MPBF.SQL
                 Cmd.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", System.Data.DbType.Guid))
             End If
             ' Index 0 is the single parameter added above, @ClientGUID.
-            Cmd.SetParameterGuid(0, E13ClientG)
+            Cmd.SetParameterGuid(0, clientGUID)
             Reader = Cmd.FetchData()
             ' When no row is returned the result stays Nothing.
             If Cmd.HasMoreRows Then

@@ -427,7 +427,7 @@ Namespace MPBF.SQL
         ''' and those of other referrals, because only ClientGUID is filtered. Returns Date.MinValue
         ''' when there is no row or the minimum is null.
         ''' </summary>
-        Protected Function GetFirstAppointmentDate0(ByVal E13ClientG As Guid) As Date
+        Protected Function GetFirstAppointmentDate0(ByVal clientGUID As Guid) As Date
             X38Appoint = Date.MinValue
 
             m_WhereString = " WHERE [ClientGUID] = @ClientGUID"
@@ -439,7 +439,7 @@ Namespace MPBF.SQL
                 cmAppointmentsSelect3.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
 
-            cmAppointmentsSelect3.SetParameterGuid(0, E13ClientG)
+            cmAppointmentsSelect3.SetParameterGuid(0, clientGUID)
 
             cmAppointmentsSelect3.ErrorMask = cmAppointmentsSelect3.ErrorMask Or ErrorMask.Lock
             AppointmentsSelect3 = cmAppointmentsSelect3.FetchData()

@@ -482,7 +482,7 @@ Public Class dpClientBirthdaysDataAdapter
 	ClientSelect2.Close()
 	Cleanup()
 	End Sub
-    Protected Function GetLastAppointmentDate0(ByVal E13ClientG As System.Guid) As System.DateTime
+    Protected Function GetLastAppointmentDate0(ByVal clientGUID As System.Guid) As System.DateTime
 		Me.X38Appoint = Date.MinValue
 			' MAX returns NULL for a client with no appointments. That case yields Date.MinValue,
 			' which then appears in LastAppointmentDate.
@@ -492,7 +492,7 @@ Public Class dpClientBirthdaysDataAdapter
 			If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then
 				 cmAppointmentsSelect1.IDbCommand.Parameters.Add( dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
 			End If
-			cmAppointmentsSelect1.SetParameterGuid(0, E13ClientG)
+			cmAppointmentsSelect1.SetParameterGuid(0, clientGUID)
 			cmAppointmentsSelect1.ErrorMask = cmAppointmentsSelect1.ErrorMask Or ErrorMask.DK_EM_EOFEXCEPTION
 			AppointmentsSelect1 = cmAppointmentsSelect1.FetchData()
 			If cmAppointmentsSelect1.HasMoreRows Then
@@ -506,14 +506,14 @@ Public Class dpClientBirthdaysDataAdapter
 		    Return (X38Appoint)
 	End Function
 
-    Protected Function GetAppointmentsAttended0(ByVal E13ClientG As System.Guid) As Integer
+    Protected Function GetAppointmentsAttended0(ByVal clientGUID As System.Guid) As Integer
 		Me.Gx_cnt = 0
 			' Counts only appointments not marked cancelled.
 			cmAppointmentsSelect2 = connDefault.GetCommand("SELECT COUNT(*) FROM [Appointments] WHERE ( [ClientGUID] = @ClientGUID) and ( [AppointmentCancelled] = 0) ", False)
 			If cmAppointmentsSelect2.IDbCommand.Parameters.Count = 0 Then
 				 cmAppointmentsSelect2.IDbCommand.Parameters.Add( dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
 			End If
-			cmAppointmentsSelect2.SetParameterGuid(0, E13ClientG)
+			cmAppointmentsSelect2.SetParameterGuid(0, clientGUID)
 			cmAppointmentsSelect2.ErrorMask = cmAppointmentsSelect2.ErrorMask Or ErrorMask.DK_EM_EOFEXCEPTION
 			AppointmentsSelect2 = cmAppointmentsSelect2.FetchData()
 			If cmAppointmentsSelect2.HasMoreRows Then

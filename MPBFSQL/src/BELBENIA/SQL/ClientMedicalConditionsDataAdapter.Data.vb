@@ -57,7 +57,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 		Else
 			Try
 				InitializeMembers()
-				connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+				connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 				ClientMedicalConditionsSet = dataSet
 				' startRow 0 with maxRows -1 loads every row, with neither TOP nor a row window.
 				LoadChildClientmedicalconditions(0, -1)
@@ -77,7 +77,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function FillByClientMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientMedicalConditionGUID As System.Guid) As Boolean Implements IClientMedicalConditionsDataAdapter.FillByClientMedicalConditionGUID
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			' This detached row carries the key into the scan. It is filled from the reader and added
 			' only when a row is found.
@@ -99,7 +99,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function FillByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByMedicalConditionGUID
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
 			rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
@@ -118,7 +118,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function FillPageByMedicalConditionGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal medicalConditionGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByMedicalConditionGUID
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
 			rowClientMedicalConditions.MedicalConditionGUID = medicalConditionGUID
@@ -142,7 +142,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	End Function ' GetRecordCountByMedicalConditionGUID
 
     Private Overloads Function GetInternalRecordCountByMedicalConditionGUID(ByVal medicalConditionGUID As System.Guid) As Integer
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		' NOLOCK reads uncommitted data, so the count can include rows that another transaction
 		' later rolls back.
 		cmClientMedicalConditionsSelect1 = connDefault.GetCommand("SELECT COUNT(*) FROM [ClientMedicalConditions] WITH (NOLOCK) WHERE [MedicalConditionGUID] = @MedicalConditionGUID ", false)
@@ -164,7 +164,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function FillByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid) As Integer Implements IClientMedicalConditionsDataAdapter.FillByClientGUID
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
 			rowClientMedicalConditions.ClientGUID = clientGUID
@@ -179,7 +179,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function FillPageByClientGUID(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal clientGUID As System.Guid, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPageByClientGUID
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			rowClientMedicalConditions = ClientMedicalConditionsSet.ClientMedicalConditions.NewClientMedicalConditionsRow()
 			rowClientMedicalConditions.ClientGUID = clientGUID
@@ -203,7 +203,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	End Function ' GetRecordCountByClientGUID
 
     Private Overloads Function GetInternalRecordCountByClientGUID(ByVal clientGUID As System.Guid) As Integer
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		cmClientMedicalConditionsSelect2 = connDefault.GetCommand("SELECT COUNT(*) FROM [ClientMedicalConditions] WITH (NOLOCK) WHERE [ClientGUID] = @ClientGUID ", false)
 		If cmClientMedicalConditionsSelect2.IDbCommand.Parameters.Count = 0 Then
 			cmClientMedicalConditionsSelect2.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
@@ -240,7 +240,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Overloads Function FillPage(ByVal dataSet As ClientMedicalConditionsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IClientMedicalConditionsDataAdapter.FillPage
 		InitializeMembers()
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			ClientMedicalConditionsSet = dataSet
 			LoadChildClientmedicalconditions(startRow, maxRows)
 			dataSet.AcceptChanges()
@@ -262,7 +262,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	End Function ' GetRecordCount
 
     Private Overloads Function GetInternalRecordCount() As Integer
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		cmClientMedicalConditionsSelect3 = connDefault.GetCommand("SELECT COUNT(*) FROM [ClientMedicalConditions] WITH (NOLOCK) ", false)
 		ClientMedicalConditionsSelect3 = cmClientMedicalConditionsSelect3.FetchData()
 		If ClientMedicalConditionsSelect3.IsDBNull(0) Then
@@ -297,7 +297,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	Public Overridable Function Update(ByVal dataSet As DataSet) as Integer Implements System.Data.IDataAdapter.Update, IClientMedicalConditionsDataAdapter.Update
 		InitializeMembers()
 		ClientMedicalConditionsSet = CType(dataSet, ClientMedicalConditionsDataSet)
-		connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		If Not ClientMedicalConditionsSet Is Nothing Then
 			Try

@@ -178,7 +178,7 @@ Public Class InvoicePrint4DataAdapter
     Public Overloads Overridable Function Fill(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer) As Integer Implements IInvoicePrint4DataAdapter.Fill
         Initialize()
         Try
-            connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.InvoicePrint4Set = dataSet
             Me.SetFillParameters(locationID, userID)
             AV8Locatio = locationID
@@ -203,7 +203,7 @@ Public Class InvoicePrint4DataAdapter
     Public Overloads Overridable Function FillPage(ByVal dataSet As InvoicePrint4DataSet, ByVal locationID As Integer, ByVal userID As Integer, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IInvoicePrint4DataAdapter.FillPage
         Initialize()
         Try
-            connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+            connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Me.InvoicePrint4Set = dataSet
             Me.SetFillParameters(locationID, userID)
             AV8Locatio = locationID
@@ -241,7 +241,7 @@ Public Class InvoicePrint4DataAdapter
     ''' <returns>number of records</returns>
     ''' <remarks>Only called by getRecordCount</remarks>
     Private Function GetInternalRecordCount(ByVal locationID As Integer, ByVal userID As Integer) As Integer
-        connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Dim whereString As String = " WHERE (T1.[LocationID] = @LocationID) AND (T1.[UserID] = @UserID)"
         scmdbuf = "SELECT COUNT(*) FROM ([ProviderDetails] T1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = T1.[HealthFundGUID])" & whereString & "  "
         cmProviderDetailsSelect1 = connDefault.GetCommand(scmdbuf, False)

@@ -88,9 +88,7 @@ Namespace MPBF.SQL
 
                 ' A new empty collection is returned on every call, so mappings added to it are
                 ' lost.
-                Dim Tables As DataTableMappingCollection = New DataTableMappingCollection()
-
-                Return Tables
+                Return New DataTableMappingCollection()
             End Get
         End Property
 

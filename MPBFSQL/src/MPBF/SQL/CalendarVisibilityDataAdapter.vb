@@ -232,8 +232,7 @@ Namespace MPBF.SQL
 		Public Overridable Function GetRecordCountByPractitionerID(ByVal practitionerID As System.Int32) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByPractitionerID
 			Try
 				InitializeMembers()
-				Dim tmp As Integer = Me.GetInternalRecordCountByPractitionerID(practitionerID)
-				Return tmp
+				Return Me.GetInternalRecordCountByPractitionerID(practitionerID)
 			Finally
 				Me.Cleanup()
 			End Try
@@ -302,8 +301,7 @@ Namespace MPBF.SQL
 		Public Overridable Function GetRecordCountByUserID(ByVal userID As System.Int32) As Integer Implements ICalendarVisibilityDataAdapter.GetRecordCountByUserID
 			Try
 				InitializeMembers()
-				Dim tmp As Integer = Me.GetInternalRecordCountByUserID(userID)
-				Return tmp
+				Return Me.GetInternalRecordCountByUserID(userID)
 			Finally
 				Me.Cleanup()
 			End Try
@@ -371,8 +369,7 @@ Namespace MPBF.SQL
 			' Counts the whole table with the same NOLOCK caveat.
 			Try
 				InitializeMembers()
-				Dim tmp As Integer = Me.GetInternalRecordCount()
-				Return tmp
+				Return Me.GetInternalRecordCount()
 			Finally
 				Me.Cleanup()
 			End Try

@@ -99,8 +99,7 @@ Public Class CancellationReasonDataAdapter
         Get
             ' A new empty collection is returned on each call, so mappings added to it are not
             ' kept.
-            Dim myDataTableMappingCollection As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-            Return myDataTableMappingCollection
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
     '----------------------------------------------------------------------

@@ -291,7 +291,7 @@ Namespace MPBF.SQL
 			If Me.cmClientFoodAnalysisSelect1.IDbCommand.Parameters.Count = 0 Then
 				Me.cmClientFoodAnalysisSelect1.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@AppointmentGUID", System.Data.DbType.Guid))
 			End If
-			CType(Me.cmClientFoodAnalysisSelect1, Deklarit.Data.ReadWriteCommand).SetParameterGuid(0, appointmentGUID)
+			Me.cmClientFoodAnalysisSelect1.SetParameterGuid(0, appointmentGUID)
 			Me.ClientFoodAnalysisSelect1 = Me.cmClientFoodAnalysisSelect1.FetchData()
 			If Me.ClientFoodAnalysisSelect1.IsDBNull(0) Then
 				Me.recordCount = 0

@@ -195,9 +195,7 @@ Namespace MPBF.SQL
 			Get
 				' A new, empty collection is built on every call, so mappings added to it are not
 				' kept.
-				Dim c As ITableMappingCollection = New DataTableMappingCollection()
-
-				Return c
+				Return New DataTableMappingCollection()
 			End Get
 		End Property
 #End Region

@@ -233,8 +233,7 @@ Public Class CountriesDataAdapter
         Get
             ' A new empty collection is built on every call, so mappings added through this
             ' property are lost.
-            Dim mappings = New DataTableMappingCollection()
-            Return mappings
+            Return New DataTableMappingCollection()
         End Get
     End Property
 

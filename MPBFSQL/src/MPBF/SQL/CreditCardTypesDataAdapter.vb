@@ -166,7 +166,7 @@ Namespace MPBF.SQL
 				' This detached row only carries the key into the query parameter. Loaded rows are
 				' added separately.
 				rowCreditCardTypes = CreditCardTypesSet.CreditCardTypes.NewCreditCardTypesRow()
-				rowCreditCardTypes.CreditCardTypeID = CType(creditCardTypeID,Integer)
+				rowCreditCardTypes.CreditCardTypeID = creditCardTypeID
 	
 				Me.LoadByCreditCardTypeID(0, -1)
 				dataSet.AcceptChanges()

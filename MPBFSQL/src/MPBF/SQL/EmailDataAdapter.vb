@@ -580,7 +580,7 @@ Public Class EmailDataAdapter
 				cmdS.IDbCommand.Parameters.Add(Me.dsDefault.GetDbParameter("@EmailGUID", DbType.Guid))
 			End If
 			cmdS.SetParameterGuid(0, Me.rowEmail("EmailGUID"))
-			Dim irdS As IDataReader = CType(cmdS.FetchData(), IDataReader)
+			Dim irdS As IDataReader = cmdS.FetchData()
 			' A lock held by another session is reported as EmailDataLockedException, before any
 			' values are compared.
 			If (cmdS.Locked) Then

@@ -57,9 +57,7 @@ Public Class EthnicityDataAdapter
         Get
             ' A new empty collection is returned on each call, so mappings added to it are not
             ' kept.
-            Dim tableMapping As System.Data.ITableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-
-            Return tableMapping
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -10,8 +10,7 @@ Public Class GetLocalDataFile
         ' A missing "DBServerSolo" setting returns Nothing, so the next line throws.
         Dim localDBs As SettingElement = mysettings.Get("DBServerSolo")
         ' Setting values are stored as XML; InnerText gives the plain string.
-        Dim fileloc As String = localDBs.Value.ValueXml.InnerText
-        Return fileloc
+        Return localDBs.Value.ValueXml.InnerText
     End Function
 
 

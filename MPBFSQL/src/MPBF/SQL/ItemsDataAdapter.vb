@@ -233,8 +233,7 @@ Public Class ItemsDataAdapter
 			InitializeMembers()
 			' Both the count and Cleanup run in the Try, so the DataStore is disposed even when
 			' the query fails.
-			Dim recordCount As Integer = GetInternalRecordCountByAccountGUID(accountGUID)
-			Return recordCount
+			Return GetInternalRecordCountByAccountGUID(accountGUID)
 		Finally
 			Cleanup()
 		End Try
@@ -307,8 +306,7 @@ Public Class ItemsDataAdapter
 	Public Overridable Overloads Function GetRecordCount() As Integer Implements IItemsDataAdapter.GetRecordCount
 		Try
 			InitializeMembers()
-			Dim recordCount As Integer = GetInternalRecordCount()
-			Return recordCount
+			Return GetInternalRecordCount()
 		Finally
 			Cleanup()
 		End Try

@@ -262,11 +262,11 @@ Public Class MaritalStatusDataAdapter
         ' into the caller's DataSet.
         MaritalStatusSet = TryCast(dataSet, MaritalStatusDataSet)
         If Not (MaritalStatusSet Is Nothing) Then
-            Return Fill(CType(MaritalStatusSet, MaritalStatusDataSet))
+            Return Fill(MaritalStatusSet)
         Else
             MaritalStatusSet = New MaritalStatusDataSet()
             ' Create the Tables DataSet with all the table schemas
-            Fill(CType(MaritalStatusSet, MaritalStatusDataSet))
+            Fill(MaritalStatusSet)
             ' Merge them into the target DataSet parameter
             dataSet.Merge(MaritalStatusSet)
         End If

@@ -32,7 +32,7 @@ Namespace MPBF.SQL
 
       ' The connection joins the adapter's Transaction when one is set, so the count runs inside
       ' that transaction.
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       ' generate a standard select using fields from the Notes table
       cmNotesSelect1 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) WHERE [SendToUserID] = @SendToUserID ", False)
 
@@ -77,7 +77,7 @@ Namespace MPBF.SQL
     ' StandardSelect
     Private Function GetInternalRecordCountBySendToUserIDUserAcknowledged(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean) As Integer
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       ' generate a standard select using fields from the Notes table
       cmNotesSelect2 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) WHERE [UserAcknowledged] = @UserAcknowledged and [SendToUserID] = @SendToUserID ", False)
 
@@ -122,7 +122,7 @@ Namespace MPBF.SQL
     ' StandardSelect
     Private Function GetInternalRecordCountBySendToUserIDUserAcknowledgedSendAsPopup(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As Boolean, ByVal sendAsPopup As Boolean) As Integer
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
       ' generate a standard select using fields from the Notes table
       cmNotesSelect3 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) WHERE [SendAsPopup] = @SendAsPopup and [UserAcknowledged] = @UserAcknowledged and [SendToUserID] = @SendToUserID ", False)
@@ -170,7 +170,7 @@ Namespace MPBF.SQL
     ' StandardSelect
     Private Function GetInternalRecordCountBySendToUserIDUserAcknowledgedSendAsPopupNoteDate(ByVal sendToUserID As System.Int32, ByVal userAcknowledged As System.Boolean, ByVal sendAsPopup As System.Boolean, ByVal noteDate As System.DateTime) As Integer
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
       ' generate a standard select using fields from the Notes table
       cmNotesSelect4 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) WHERE [SendAsPopup] = @SendAsPopup and [UserAcknowledged] = @UserAcknowledged and [NoteDate] = @NoteDate and [SendToUserID] = @SendToUserID ", False)

@@ -354,7 +354,7 @@ Namespace MPBF.SQL
         Try
           InitializeMembers()
 
-          connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+          connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
           NotesSet = dataSet
 
           ' Start 0 with -1 rows means an unpaged load of the whole table.
@@ -380,7 +380,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         ' The new row carries only the key used by ScanByNoteGUID. It becomes the loaded row when a
         ' match is found.
@@ -412,7 +412,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         ' This row is never added by the Fill method itself. It carries the filter value into the
         ' Scan method, and LoadDataNotes then overwrites it with the first result and adds it. The
@@ -441,7 +441,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -467,7 +467,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -493,7 +493,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -519,7 +519,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -546,7 +546,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -573,7 +573,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -601,7 +601,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -629,7 +629,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -660,7 +660,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
         rowNotes = NotesSet.Notes.NewNotesRow()
 
@@ -696,7 +696,7 @@ Namespace MPBF.SQL
     ' StandardSelect
     Private Function GetInternalRecordCountByUserID(ByVal userID As System.Int32) As Integer
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       ' generate a standard select using fields from the Notes table
       cmNotesSelect5 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) WHERE [UserID] = @UserID ", False)
 
@@ -750,7 +750,7 @@ Namespace MPBF.SQL
       InitializeMembers()
 
       Try
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         NotesSet = dataSet
 
 
@@ -781,7 +781,7 @@ Namespace MPBF.SQL
     ' StandardSelect
     Private Function GetInternalRecordCount() As Integer
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       ' generate a standard select using fields from the Notes table
       cmNotesSelect6 = connDefault.GetCommand("SELECT COUNT(*) FROM [Notes] WITH (NOLOCK) ", False)
 
@@ -824,7 +824,7 @@ Namespace MPBF.SQL
 
       NotesSet = CType(dataSet, NotesDataSet)
 
-      connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+      connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
       If Not NotesSet Is Nothing Then
         Try

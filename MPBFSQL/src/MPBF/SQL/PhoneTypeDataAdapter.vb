@@ -109,8 +109,7 @@ Namespace MPBF.SQL
 
         Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim tmc As ITableMappingCollection = New DataTableMappingCollection
-                Return tmc
+                Return New DataTableMappingCollection
             End Get
         End Property
 

@@ -1165,7 +1165,7 @@ Namespace MPBF.SQL
             resourceManagerTables = New System.Resources.ResourceManager("Tables", System.Reflection.Assembly.GetExecutingAssembly)
             RcdFound130 = 0
             scmdbuf = ""
-            recordCount = CType(0, Integer)
+            recordCount = 0
             _Gxremove = False
             ' Each field gets a fresh Object until ReadRowProviderdetails stores the real values.
             m__ProviderNumberOriginal = New Object

@@ -674,36 +674,36 @@ Namespace MPBF.SQL
             ' normalised on rows that still have them. The time of day is stripped before saving:
             ' 14:30 on a given day is written as midnight of that day.
             If rowReferral.RowState <> DataRowState.Deleted Then
-                rowReferral("ReferralDate") = Deklarit.Utils.DateTimeUtil.ResetTimeObject(CType(rowReferral("ReferralDate"), Object))
+                rowReferral("ReferralDate") = Deklarit.Utils.DateTimeUtil.ResetTimeObject(rowReferral("ReferralDate"))
             End If
             If rowReferral.RowState <> DataRowState.Added Then
-                Me.m__IsCurrentReferralOriginal = CType(rowReferral("IsCurrentReferral", DataRowVersion.Original), Object)
-                Me.m__ReferralDurationNoOfVisitsOriginal = CType(rowReferral("ReferralDurationNoOfVisits", DataRowVersion.Original), Object)
-                Me.m__EAPReferralQtyUsedOriginal = CType(rowReferral("EAPReferralQtyUsed", DataRowVersion.Original), Object)
-                Me.m__EAPReferralNumberOriginal = CType(rowReferral("EAPReferralNumber", DataRowVersion.Original), Object)
-                Me.m__ReferralDetailsOriginal = CType(rowReferral("ReferralDetails", DataRowVersion.Original), Object)
-                Me.m__ReferralDateOriginal = CType(rowReferral("ReferralDate", DataRowVersion.Original), Object)
-                Me.m__ReferralDurationMonthsOriginal = CType(rowReferral("ReferralDurationMonths", DataRowVersion.Original), Object)
-                Me.m__ReferralOrderNoOriginal = CType(rowReferral("ReferralOrderNo", DataRowVersion.Original), Object)
-                Me.m__ReferralATAPSNoOriginal = CType(rowReferral("ReferralATAPSNo", DataRowVersion.Original), Object)
-                Me.m__ClientGUIDOriginal = CType(rowReferral("ClientGUID", DataRowVersion.Original), Object)
-                Me.m__InsuranceTypeIDOriginal = CType(rowReferral("InsuranceTypeID", DataRowVersion.Original), Object)
-                Me.m__ReferrerGUIDOriginal = CType(rowReferral("ReferrerGUID", DataRowVersion.Original), Object)
-                Me.m__ReferralReasonGUIDOriginal = CType(rowReferral("ReferralReasonGUID", DataRowVersion.Original), Object)
+                Me.m__IsCurrentReferralOriginal = rowReferral("IsCurrentReferral", DataRowVersion.Original)
+                Me.m__ReferralDurationNoOfVisitsOriginal = rowReferral("ReferralDurationNoOfVisits", DataRowVersion.Original)
+                Me.m__EAPReferralQtyUsedOriginal = rowReferral("EAPReferralQtyUsed", DataRowVersion.Original)
+                Me.m__EAPReferralNumberOriginal = rowReferral("EAPReferralNumber", DataRowVersion.Original)
+                Me.m__ReferralDetailsOriginal = rowReferral("ReferralDetails", DataRowVersion.Original)
+                Me.m__ReferralDateOriginal = rowReferral("ReferralDate", DataRowVersion.Original)
+                Me.m__ReferralDurationMonthsOriginal = rowReferral("ReferralDurationMonths", DataRowVersion.Original)
+                Me.m__ReferralOrderNoOriginal = rowReferral("ReferralOrderNo", DataRowVersion.Original)
+                Me.m__ReferralATAPSNoOriginal = rowReferral("ReferralATAPSNo", DataRowVersion.Original)
+                Me.m__ClientGUIDOriginal = rowReferral("ClientGUID", DataRowVersion.Original)
+                Me.m__InsuranceTypeIDOriginal = rowReferral("InsuranceTypeID", DataRowVersion.Original)
+                Me.m__ReferrerGUIDOriginal = rowReferral("ReferrerGUID", DataRowVersion.Original)
+                Me.m__ReferralReasonGUIDOriginal = rowReferral("ReferralReasonGUID", DataRowVersion.Original)
             Else
-                Me.m__IsCurrentReferralOriginal = CType(rowReferral("IsCurrentReferral"), Object)
-                Me.m__ReferralDurationNoOfVisitsOriginal = CType(rowReferral("ReferralDurationNoOfVisits"), Object)
-                Me.m__EAPReferralQtyUsedOriginal = CType(rowReferral("EAPReferralQtyUsed"), Object)
-                Me.m__EAPReferralNumberOriginal = CType(rowReferral("EAPReferralNumber"), Object)
-                Me.m__ReferralDetailsOriginal = CType(rowReferral("ReferralDetails"), Object)
-                Me.m__ReferralDateOriginal = CType(rowReferral("ReferralDate"), Object)
-                Me.m__ReferralDurationMonthsOriginal = CType(rowReferral("ReferralDurationMonths"), Object)
-                Me.m__ReferralOrderNoOriginal = CType(rowReferral("ReferralOrderNo"), Object)
-                Me.m__ReferralATAPSNoOriginal = CType(rowReferral("ReferralATAPSNo"), Object)
-                Me.m__ClientGUIDOriginal = CType(rowReferral("ClientGUID"), Object)
-                Me.m__InsuranceTypeIDOriginal = CType(rowReferral("InsuranceTypeID"), Object)
-                Me.m__ReferrerGUIDOriginal = CType(rowReferral("ReferrerGUID"), Object)
-                Me.m__ReferralReasonGUIDOriginal = CType(rowReferral("ReferralReasonGUID"), Object)
+                Me.m__IsCurrentReferralOriginal = rowReferral("IsCurrentReferral")
+                Me.m__ReferralDurationNoOfVisitsOriginal = rowReferral("ReferralDurationNoOfVisits")
+                Me.m__EAPReferralQtyUsedOriginal = rowReferral("EAPReferralQtyUsed")
+                Me.m__EAPReferralNumberOriginal = rowReferral("EAPReferralNumber")
+                Me.m__ReferralDetailsOriginal = rowReferral("ReferralDetails")
+                Me.m__ReferralDateOriginal = rowReferral("ReferralDate")
+                Me.m__ReferralDurationMonthsOriginal = rowReferral("ReferralDurationMonths")
+                Me.m__ReferralOrderNoOriginal = rowReferral("ReferralOrderNo")
+                Me.m__ReferralATAPSNoOriginal = rowReferral("ReferralATAPSNo")
+                Me.m__ClientGUIDOriginal = rowReferral("ClientGUID")
+                Me.m__InsuranceTypeIDOriginal = rowReferral("InsuranceTypeID")
+                Me.m__ReferrerGUIDOriginal = rowReferral("ReferrerGUID")
+                Me.m__ReferralReasonGUIDOriginal = rowReferral("ReferralReasonGUID")
             End If
             ' A deleted row's fields can only be read through its Original version, so the rest of
             ' the save works on a detached copy holding those values. The copy, not the row in the
@@ -769,7 +769,7 @@ Namespace MPBF.SQL
             If cmdClientCheck.IDbCommand.Parameters.Count = 0 Then
                 cmdClientCheck.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
-            cmdClientCheck.SetParameterGuid(0, CType(rowReferral("ClientGUID"), Object))
+            cmdClientCheck.SetParameterGuid(0, rowReferral("ClientGUID"))
             readerClient = cmdClientCheck.FetchData()
             If Not cmdClientCheck.HasMoreRows Then
                 readerClient.Close()
@@ -786,7 +786,7 @@ Namespace MPBF.SQL
                     If cmdReferrersCheck.IDbCommand.Parameters.Count = 0 Then
                         cmdReferrersCheck.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferrerGUID", DbType.Guid))
                     End If
-                    cmdReferrersCheck.SetParameterGuid(0, CType(rowReferral("ReferrerGUID"), Object))
+                    cmdReferrersCheck.SetParameterGuid(0, rowReferral("ReferrerGUID"))
                     readerReferrers = cmdReferrersCheck.FetchData()
 
                     If Not cmdReferrersCheck.HasMoreRows Then
@@ -807,7 +807,7 @@ Namespace MPBF.SQL
                     If cmdReferralReasonCheck.IDbCommand.Parameters.Count = 0 Then
                         cmdReferralReasonCheck.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralReasonGUID", DbType.Guid))
                     End If
-                    cmdReferralReasonCheck.SetParameterGuid(0, CType(rowReferral("ReferralReasonGUID"), Object))
+                    cmdReferralReasonCheck.SetParameterGuid(0, rowReferral("ReferralReasonGUID"))
                     readerReferralReason = cmdReferralReasonCheck.FetchData()
 
                     If Not cmdReferralReasonCheck.HasMoreRows Then
@@ -827,7 +827,7 @@ Namespace MPBF.SQL
                 If cmdInsuranceTypeCheck.IDbCommand.Parameters.Count = 0 Then
                     cmdInsuranceTypeCheck.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InsuranceTypeID", DbType.Int32))
                 End If
-                cmdInsuranceTypeCheck.SetParameter(0, CType(rowReferral("InsuranceTypeID"), Object))
+                cmdInsuranceTypeCheck.SetParameter(0, rowReferral("InsuranceTypeID"))
                 readerInsuranceType = cmdInsuranceTypeCheck.FetchData()
 
                 If Not cmdInsuranceTypeCheck.HasMoreRows AndAlso Not 0 = rowReferral.InsuranceTypeID Then
@@ -847,7 +847,7 @@ Namespace MPBF.SQL
             If cmdRecordSelect.IDbCommand.Parameters.Count = 0 Then
                 cmdRecordSelect.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralGUID", DbType.Guid))
             End If
-            cmdRecordSelect.SetParameterGuid(0, CType(rowReferral("ReferralGUID"), Object))
+            cmdRecordSelect.SetParameterGuid(0, rowReferral("ReferralGUID"))
             cmdKey = cmdRecordSelect.FetchData()
             If cmdRecordSelect.HasMoreRows Then
                 RcdFound60 = 1
@@ -889,7 +889,7 @@ Namespace MPBF.SQL
                 If cmdRecordLock.IDbCommand.Parameters.Count = 0 Then
                     cmdRecordLock.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralGUID", DbType.Guid))
                 End If
-                cmdRecordLock.SetParameterGuid(0, CType(rowReferral("ReferralGUID"), Object))
+                cmdRecordLock.SetParameterGuid(0, rowReferral("ReferralGUID"))
                 Dim reader As IDataReader = cmdRecordLock.FetchData()
                 ' If another transaction holds the row, this throws ReferralDataLockedException
                 ' and does not wait. The whole Update then rolls back.
@@ -901,13 +901,13 @@ Namespace MPBF.SQL
                 ' A missing row also counts as a change. If another user deleted the referral, the
                 ' save fails with ReferralDataChangedException and does not update nothing without
                 ' notice.
-                If Not cmdRecordLock.HasMoreRows OrElse (Not Me.m__IsCurrentReferralOriginal.Equals(CType(dsDefault.Db.GetBoolean(reader, 1), Object)) OrElse Not Me.m__ReferralDurationNoOfVisitsOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 2), Object)) OrElse Not Me.m__EAPReferralQtyUsedOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 3), Object)) OrElse Not StringUtil.ObjectStringEquals(CType(Me.m__EAPReferralNumberOriginal, Object), CType(dsDefault.Db.GetString(reader, 4), Object)) OrElse Not StringUtil.ObjectStringEquals(CType(Me.m__ReferralDetailsOriginal, Object), CType(dsDefault.Db.GetString(reader, 5), Object))) Then
+                If Not cmdRecordLock.HasMoreRows OrElse (Not Me.m__IsCurrentReferralOriginal.Equals(CType(dsDefault.Db.GetBoolean(reader, 1), Object)) OrElse Not Me.m__ReferralDurationNoOfVisitsOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 2), Object)) OrElse Not Me.m__EAPReferralQtyUsedOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 3), Object)) OrElse Not StringUtil.ObjectStringEquals(Me.m__EAPReferralNumberOriginal, CType(dsDefault.Db.GetString(reader, 4), Object)) OrElse Not StringUtil.ObjectStringEquals(Me.m__ReferralDetailsOriginal, CType(dsDefault.Db.GetString(reader, 5), Object))) Then
                     _Condition = True
                 End If
                 ' The test is split over three conditions only to keep each expression short. Any
                 ' one of the thirteen columns differing raises the exception below. Dates are
                 ' compared as dates and strings through the string helper.
-                If _Condition OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateEquals(CType(Me.m__ReferralDateOriginal, Object), CType(dsDefault.Db.GetDateTime(reader, 6), Object)) OrElse Not Me.m__ReferralDurationMonthsOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 7), Object)) OrElse Not StringUtil.ObjectStringEquals(CType(Me.m__ReferralOrderNoOriginal, Object), CType(dsDefault.Db.GetString(reader, 8), Object)) OrElse Not StringUtil.ObjectStringEquals(CType(Me.m__ReferralATAPSNoOriginal, Object), CType(dsDefault.Db.GetString(reader, 9), Object)) OrElse Not Me.m__ClientGUIDOriginal.Equals(CType(dsDefault.Db.GetGuidNE(reader, 10), Object))) Then
+                If _Condition OrElse (Not Deklarit.Utils.DateTimeUtil.ObjectDateEquals(Me.m__ReferralDateOriginal, CType(dsDefault.Db.GetDateTime(reader, 6), Object)) OrElse Not Me.m__ReferralDurationMonthsOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 7), Object)) OrElse Not StringUtil.ObjectStringEquals(Me.m__ReferralOrderNoOriginal, CType(dsDefault.Db.GetString(reader, 8), Object)) OrElse Not StringUtil.ObjectStringEquals(Me.m__ReferralATAPSNoOriginal, CType(dsDefault.Db.GetString(reader, 9), Object)) OrElse Not Me.m__ClientGUIDOriginal.Equals(CType(dsDefault.Db.GetGuidNE(reader, 10), Object))) Then
                     _Condition = True
                 End If
                 If _Condition OrElse (Not Me.m__InsuranceTypeIDOriginal.Equals(CType(dsDefault.Db.GetInt32(reader, 11), Object)) OrElse Not Me.m__ReferrerGUIDOriginal.Equals(CType(dsDefault.Db.GetGuidNE(reader, 12), Object)) OrElse Not Me.m__ReferralReasonGUIDOriginal.Equals(CType(dsDefault.Db.GetGuidNE(reader, 13), Object))) Then
@@ -946,20 +946,20 @@ Namespace MPBF.SQL
             End If
             cmdRecordInsert.ErrorMask = cmdRecordInsert.ErrorMask Or CType(2, ErrorMask)
             cmdRecordInsert.ErrorMask = cmdRecordInsert.ErrorMask Or CType(16, ErrorMask)
-            cmdRecordInsert.SetParameterGuid(0, CType(rowReferral("ReferralGUID"), Object))
-            cmdRecordInsert.SetParameter(1, CType(rowReferral("IsCurrentReferral"), Object))
-            cmdRecordInsert.SetParameter(2, CType(rowReferral("ReferralDurationNoOfVisits"), Object))
-            cmdRecordInsert.SetParameter(3, CType(rowReferral("EAPReferralQtyUsed"), Object))
-            cmdRecordInsert.SetParameter(4, CType(rowReferral("EAPReferralNumber"), Object))
-            cmdRecordInsert.SetParameter(5, CType(rowReferral("ReferralDetails"), Object))
-            cmdRecordInsert.SetParameterDateObject(6, CType(rowReferral("ReferralDate"), Object))
-            cmdRecordInsert.SetParameter(7, CType(rowReferral("ReferralDurationMonths"), Object))
-            cmdRecordInsert.SetParameter(8, CType(rowReferral("ReferralOrderNo"), Object))
-            cmdRecordInsert.SetParameter(9, CType(rowReferral("ReferralATAPSNo"), Object))
-            cmdRecordInsert.SetParameterGuid(10, CType(rowReferral("ClientGUID"), Object))
-            cmdRecordInsert.SetParameter(11, CType(rowReferral("InsuranceTypeID"), Object))
-            cmdRecordInsert.SetParameterGuid(12, CType(rowReferral("ReferrerGUID"), Object))
-            cmdRecordInsert.SetParameterGuid(13, CType(rowReferral("ReferralReasonGUID"), Object))
+            cmdRecordInsert.SetParameterGuid(0, rowReferral("ReferralGUID"))
+            cmdRecordInsert.SetParameter(1, rowReferral("IsCurrentReferral"))
+            cmdRecordInsert.SetParameter(2, rowReferral("ReferralDurationNoOfVisits"))
+            cmdRecordInsert.SetParameter(3, rowReferral("EAPReferralQtyUsed"))
+            cmdRecordInsert.SetParameter(4, rowReferral("EAPReferralNumber"))
+            cmdRecordInsert.SetParameter(5, rowReferral("ReferralDetails"))
+            cmdRecordInsert.SetParameterDateObject(6, rowReferral("ReferralDate"))
+            cmdRecordInsert.SetParameter(7, rowReferral("ReferralDurationMonths"))
+            cmdRecordInsert.SetParameter(8, rowReferral("ReferralOrderNo"))
+            cmdRecordInsert.SetParameter(9, rowReferral("ReferralATAPSNo"))
+            cmdRecordInsert.SetParameterGuid(10, rowReferral("ClientGUID"))
+            cmdRecordInsert.SetParameter(11, rowReferral("InsuranceTypeID"))
+            cmdRecordInsert.SetParameterGuid(12, rowReferral("ReferrerGUID"))
+            cmdRecordInsert.SetParameterGuid(13, rowReferral("ReferralReasonGUID"))
             cmdRecordInsert.ExecuteStmt()
             ' A duplicate ReferralGUID ends in ReferralDuplicateKeyException. A foreign key
             ' failure is traced to the missing parent by CheckIntegrityErrorsReferral, which
@@ -1001,20 +1001,20 @@ Namespace MPBF.SQL
                 cmdRecordUpdate.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralGUID", DbType.Guid))
             End If
             cmdRecordUpdate.ErrorMask = cmdRecordUpdate.ErrorMask Or CType(2, ErrorMask)
-            cmdRecordUpdate.SetParameter(0, CType(rowReferral("IsCurrentReferral"), Object))
-            cmdRecordUpdate.SetParameter(1, CType(rowReferral("ReferralDurationNoOfVisits"), Object))
-            cmdRecordUpdate.SetParameter(2, CType(rowReferral("EAPReferralQtyUsed"), Object))
-            cmdRecordUpdate.SetParameter(3, CType(rowReferral("EAPReferralNumber"), Object))
-            cmdRecordUpdate.SetParameter(4, CType(rowReferral("ReferralDetails"), Object))
-            cmdRecordUpdate.SetParameterDateObject(5, CType(rowReferral("ReferralDate"), Object))
-            cmdRecordUpdate.SetParameter(6, CType(rowReferral("ReferralDurationMonths"), Object))
-            cmdRecordUpdate.SetParameter(7, CType(rowReferral("ReferralOrderNo"), Object))
-            cmdRecordUpdate.SetParameter(8, CType(rowReferral("ReferralATAPSNo"), Object))
-            cmdRecordUpdate.SetParameterGuid(9, CType(rowReferral("ClientGUID"), Object))
-            cmdRecordUpdate.SetParameter(10, CType(rowReferral("InsuranceTypeID"), Object))
-            cmdRecordUpdate.SetParameterGuid(11, CType(rowReferral("ReferrerGUID"), Object))
-            cmdRecordUpdate.SetParameterGuid(12, CType(rowReferral("ReferralReasonGUID"), Object))
-            cmdRecordUpdate.SetParameterGuid(13, CType(rowReferral("ReferralGUID"), Object))
+            cmdRecordUpdate.SetParameter(0, rowReferral("IsCurrentReferral"))
+            cmdRecordUpdate.SetParameter(1, rowReferral("ReferralDurationNoOfVisits"))
+            cmdRecordUpdate.SetParameter(2, rowReferral("EAPReferralQtyUsed"))
+            cmdRecordUpdate.SetParameter(3, rowReferral("EAPReferralNumber"))
+            cmdRecordUpdate.SetParameter(4, rowReferral("ReferralDetails"))
+            cmdRecordUpdate.SetParameterDateObject(5, rowReferral("ReferralDate"))
+            cmdRecordUpdate.SetParameter(6, rowReferral("ReferralDurationMonths"))
+            cmdRecordUpdate.SetParameter(7, rowReferral("ReferralOrderNo"))
+            cmdRecordUpdate.SetParameter(8, rowReferral("ReferralATAPSNo"))
+            cmdRecordUpdate.SetParameterGuid(9, rowReferral("ClientGUID"))
+            cmdRecordUpdate.SetParameter(10, rowReferral("InsuranceTypeID"))
+            cmdRecordUpdate.SetParameterGuid(11, rowReferral("ReferrerGUID"))
+            cmdRecordUpdate.SetParameterGuid(12, rowReferral("ReferralReasonGUID"))
+            cmdRecordUpdate.SetParameterGuid(13, rowReferral("ReferralGUID"))
             cmdRecordUpdate.ExecuteStmt()
             If cmdRecordUpdate.ForeignKeyError Then
                 CheckIntegrityErrorsReferral()
@@ -1038,7 +1038,7 @@ Namespace MPBF.SQL
                 cmdRecordDelete.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralGUID", DbType.Guid))
             End If
             cmdRecordDelete.ErrorMask = cmdRecordDelete.ErrorMask Or CType(2, ErrorMask)
-            cmdRecordDelete.SetParameterGuid(0, CType(rowReferral("ReferralGUID"), Object))
+            cmdRecordDelete.SetParameterGuid(0, rowReferral("ReferralGUID"))
             cmdRecordDelete.ExecuteStmt()
             OnReferralUpdated(New ReferralEventArgs(rowReferral, StatementType.Delete))
 
@@ -1088,7 +1088,7 @@ Namespace MPBF.SQL
             If cmReferralSelect8.IDbCommand.Parameters.Count = 0 Then
                 cmReferralSelect8.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralGUID", DbType.Guid))
             End If
-            cmReferralSelect8.SetParameterGuid(0, CType(rowReferral("ReferralGUID"), Object))
+            cmReferralSelect8.SetParameterGuid(0, rowReferral("ReferralGUID"))
             ReferralSelect8 = cmReferralSelect8.FetchData()
             RcdFound60 = 0
             ScanLoadReferral()
@@ -1113,7 +1113,7 @@ Namespace MPBF.SQL
             If cmReferralSelect8.IDbCommand.Parameters.Count = 0 Then
                 cmReferralSelect8.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferralReasonGUID", DbType.Guid))
             End If
-            cmReferralSelect8.SetParameterGuid(0, CType(rowReferral("ReferralReasonGUID"), Object))
+            cmReferralSelect8.SetParameterGuid(0, rowReferral("ReferralReasonGUID"))
             ReferralSelect8 = cmReferralSelect8.FetchData()
             RcdFound60 = 0
             ScanLoadReferral()
@@ -1138,7 +1138,7 @@ Namespace MPBF.SQL
             If cmReferralSelect8.IDbCommand.Parameters.Count = 0 Then
                 cmReferralSelect8.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ReferrerGUID", DbType.Guid))
             End If
-            cmReferralSelect8.SetParameterGuid(0, CType(rowReferral("ReferrerGUID"), Object))
+            cmReferralSelect8.SetParameterGuid(0, rowReferral("ReferrerGUID"))
             ReferralSelect8 = cmReferralSelect8.FetchData()
             RcdFound60 = 0
             ScanLoadReferral()
@@ -1163,7 +1163,7 @@ Namespace MPBF.SQL
             If cmReferralSelect8.IDbCommand.Parameters.Count = 0 Then
                 cmReferralSelect8.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@ClientGUID", DbType.Guid))
             End If
-            cmReferralSelect8.SetParameterGuid(0, CType(rowReferral("ClientGUID"), Object))
+            cmReferralSelect8.SetParameterGuid(0, rowReferral("ClientGUID"))
             ReferralSelect8 = cmReferralSelect8.FetchData()
             RcdFound60 = 0
             ScanLoadReferral()
@@ -1188,7 +1188,7 @@ Namespace MPBF.SQL
             If cmReferralSelect8.IDbCommand.Parameters.Count = 0 Then
                 cmReferralSelect8.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InsuranceTypeID", DbType.Int32))
             End If
-            cmReferralSelect8.SetParameter(0, CType(rowReferral("InsuranceTypeID"), Object))
+            cmReferralSelect8.SetParameter(0, rowReferral("InsuranceTypeID"))
             ReferralSelect8 = cmReferralSelect8.FetchData()
             RcdFound60 = 0
             ScanLoadReferral()

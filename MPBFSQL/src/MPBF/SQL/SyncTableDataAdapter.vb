@@ -465,10 +465,10 @@ Namespace MPBF.SQL
             Dim ds As IDataReader = cm.FetchData()
             If cm.HasMoreRows Then
                 RcdFound69 = 1
-                rowSyncTable("SyncTableID") = dsDefault.Db.GetInt32(CType(ds, IDataReader), 0)
-                rowSyncTable("SyncTable") = dsDefault.Db.GetString(CType(ds, IDataReader), 1)
-                rowSyncTable("SyncOrder") = dsDefault.Db.GetInt32(CType(ds, IDataReader), 2)
-                rowSyncTable("SyncGroupID") = dsDefault.Db.GetInt32(CType(ds, IDataReader), 3)
+                rowSyncTable("SyncTableID") = dsDefault.Db.GetInt32(ds, 0)
+                rowSyncTable("SyncTable") = dsDefault.Db.GetString(ds, 1)
+                rowSyncTable("SyncOrder") = dsDefault.Db.GetInt32(ds, 2)
+                rowSyncTable("SyncGroupID") = dsDefault.Db.GetInt32(ds, 3)
                 sMode69 = Gx_mode
                 Gx_mode = StatementType.Select
                 Gx_mode = sMode69
@@ -502,7 +502,7 @@ Namespace MPBF.SQL
                 ' values and the stored ones, counts as a concurrent edit. Example: the row was
                 ' loaded with SyncOrder 3 and another user saved 5, so saving now throws
                 ' SyncTableDataChangedException even if only the SyncTable column was edited here.
-                If (Not cm.HasMoreRows OrElse (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__SyncTableOriginal, dsDefault.Db.GetString(CType(ds, IDataReader), 1))) OrElse (Not (m__SyncOrderOriginal.Equals(dsDefault.Db.GetInt32(CType(ds, IDataReader), 2))) OrElse Not (m__SyncGroupIDOriginal.Equals(dsDefault.Db.GetInt32(CType(ds, IDataReader), 3)))))) Then
+                If (Not cm.HasMoreRows OrElse (Not (Deklarit.Utils.StringUtil.ObjectStringEquals(m__SyncTableOriginal, dsDefault.Db.GetString(ds, 1))) OrElse (Not (m__SyncOrderOriginal.Equals(dsDefault.Db.GetInt32(ds, 2))) OrElse Not (m__SyncGroupIDOriginal.Equals(dsDefault.Db.GetInt32(ds, 3)))))) Then
                     ds.Close()
                     Throw New SyncTableDataChangedException(String.Format(System.Globalization.CultureInfo.InvariantCulture, resourceManager.GetString("waschg"), resourceManagerTables.GetString("SyncTable")))
                 End If
@@ -694,10 +694,10 @@ Namespace MPBF.SQL
             Gx_mode = StatementType.Select
             If cmSyncTableSelect5.HasMoreRows Then
                 RcdFound69 = 1
-                rowSyncTable("SyncTableID") = dsDefault.Db.GetInt32(CType(SyncTableSelect5, IDataReader), 0)
-                rowSyncTable("SyncTable") = dsDefault.Db.GetString(CType(SyncTableSelect5, IDataReader), 1)
-                rowSyncTable("SyncOrder") = dsDefault.Db.GetInt32(CType(SyncTableSelect5, IDataReader), 2)
-                rowSyncTable("SyncGroupID") = dsDefault.Db.GetInt32(CType(SyncTableSelect5, IDataReader), 3)
+                rowSyncTable("SyncTableID") = dsDefault.Db.GetInt32(SyncTableSelect5, 0)
+                rowSyncTable("SyncTable") = dsDefault.Db.GetString(SyncTableSelect5, 1)
+                rowSyncTable("SyncOrder") = dsDefault.Db.GetInt32(SyncTableSelect5, 2)
+                rowSyncTable("SyncGroupID") = dsDefault.Db.GetInt32(SyncTableSelect5, 3)
             End If
         End Sub
 

@@ -237,8 +237,7 @@ Namespace MPBF.SQL
 			TitlesSet = TryCast (dataSet, TitlesDataSet)
 			'Primary Fill
 			If Not TitlesSet Is Nothing Then
-				Dim rowsAffected As Integer = Fill (TitlesSet)
-				Return rowsAffected
+				Return Fill(TitlesSet)
 			Else
 				' A DataSet that is not a TitlesDataSet is filled through a new typed set and then
 				' merged into the caller's set.

@@ -155,8 +155,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Public Property MissingMappingAction() As System.Data.MissingMappingAction Implements IDataAdapter.MissingMappingAction
         Get
             ' Fixed at Passthrough. The setter ignores its value.
-            Dim missingMappingActionReturnValue As System.Data.MissingMappingAction = System.Data.MissingMappingAction.Passthrough
-            Return missingMappingActionReturnValue
+            Return System.Data.MissingMappingAction.Passthrough
         End Get
         Set(ByVal Value As System.Data.MissingMappingAction)
         End Set
@@ -165,8 +164,7 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
     Public Property MissingSchemaAction() As System.Data.MissingSchemaAction Implements IDataAdapter.MissingSchemaAction
         Get
             ' Fixed at Ignore. The setter ignores its value.
-            Dim missingSchemaActionReturnValue As System.Data.MissingSchemaAction = System.Data.MissingSchemaAction.Ignore
-            Return missingSchemaActionReturnValue
+            Return System.Data.MissingSchemaAction.Ignore
         End Get
         Set(ByVal Value As System.Data.MissingSchemaAction)
         End Set

@@ -378,12 +378,12 @@ Public Class dpAppointmentsDataAdapter
 
         If dpAppointmentsSet IsNot Nothing Then
 
-            Return Fill(CType(dpAppointmentsSet, AppointmentsDataSet))
+            Return Fill(dpAppointmentsSet)
 
         Else
 
             dpAppointmentsSet = New AppointmentsDataSet()
-            Fill(CType(dpAppointmentsSet, AppointmentsDataSet))
+            Fill(dpAppointmentsSet)
 
             dataSet.Merge(dpAppointmentsSet)
 
@@ -400,12 +400,12 @@ Public Class dpAppointmentsDataAdapter
 
         If dpAppointmentsSet IsNot Nothing Then
 
-            Return FillPage(CType(dpAppointmentsSet, AppointmentsDataSet), startRow, maxRows)
+            Return FillPage(dpAppointmentsSet, startRow, maxRows)
 
         Else
 
             dpAppointmentsSet = New AppointmentsDataSet()
-            FillPage(CType(dpAppointmentsSet, AppointmentsDataSet), startRow, maxRows)
+            FillPage(dpAppointmentsSet, startRow, maxRows)
 
             dataSet.Merge(dpAppointmentsSet)
 

@@ -742,14 +742,14 @@ Namespace MPBF.SQL
                                         System.Reflection.Assembly.GetExecutingAssembly())
 
             ' Initialization of block variables (layout=BLOCK), block=dpClientList
-            AV8ClientE = CType(0, Integer)
-            AV9ClientP = CType(0, Integer)
+            AV8ClientE = 0
+            AV9ClientP = 0
             ' Initialization dialog parameters
             AV10Includ = CType(False, Boolean)
             AV11Client = CType(False, Boolean)
             scmdbuf = ""
             sWhereString = ""
-            m_RecordCount = CType(0, Integer)
+            m_RecordCount = 0
             m_WhereString = ""
             sDynOrderString = ""
             sDynRevOrderString = ""

@@ -227,9 +227,7 @@ Public Class dpNotesDataReader
     Private Shared attributeNames() As String = New String() {"TM1.[NoteGUID]", "TM1.[UserID]", "TM1.[NoteText]", "TM1.[NoteCreated]", "TM1.[IsPublic]", "TM1.[NoteDate]", "TM1.[SendToUserID]", "TM1.[SendAsPopup]", "TM1.[UserAcknowledged]", "TM1.[UserAcknowledgedTime]"}
 
     Public Shared Function GetAttributeName(ByVal attributeValue As Attribute) As String
-        Dim attributeName As String = attributeNames(attributeValue)
-
-        Return attributeName
+        Return attributeNames(attributeValue)
 
     End Function
 

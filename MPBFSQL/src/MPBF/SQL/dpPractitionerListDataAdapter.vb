@@ -154,8 +154,7 @@ Namespace MPBF.SQL
             Get
                 ' A new empty collection is made on every call, so mappings added to it are not
                 ' kept.
-                Dim tableMappingsValue As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
-                Return tableMappingsValue
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

@@ -82,10 +82,10 @@ Namespace MPBF.SQL
 
         Public Property Order() As ArrayList Implements IdpPsych_MHS_ProgressReportDataAdapter.Order
             Get
-                Return CType(orderArray, ArrayList)
+                Return orderArray
             End Get
             Set(ByVal Value As ArrayList)
-                orderArray = CType(Value, ArrayList)
+                orderArray = Value
             End Set
         End Property
 

@@ -236,8 +236,8 @@ Namespace MPBF.SQL
 
                 ' AV8StartDa, AV9EndDate and AV10Transa are the values executePrivate reads to build
                 ' the query.
-                AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-                AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+                AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+                AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
                 AV10Transa = CType(transactionTypeID, Integer)
 
                 ' Order is read again on every fill, so changes a caller makes to Order after
@@ -264,8 +264,8 @@ Namespace MPBF.SQL
                 dpTransactionsByStartDateEndDateSet = dataSet
                 SetFillParameters(startDate, endDate, transactionTypeID)
 
-                AV8StartDa = DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-                AV9EndDate = DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+                AV8StartDa = DateTimeUtil.ResetMilliseconds(startDate)
+                AV9EndDate = DateTimeUtil.ResetMilliseconds(endDate)
                 AV10Transa = CType(transactionTypeID, Integer)
 
                 orderString = GetOrderString(Order, True)

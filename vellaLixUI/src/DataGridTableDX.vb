@@ -21,11 +21,11 @@ Public Class LetterEditorDataGridTableDX
     End Property
 
     '-------------------------------------------------------------------------------------------------------
-    Public Sub New(ByVal title__1 As String, ByVal theEditor As RichEditControl, ByVal view As XPView,
+    Public Sub New(ByVal tableTitle As String, ByVal theEditor As RichEditControl, ByVal view As XPView,
                    ByVal currentPosition As DocumentPosition)
         ' Default styles are built per instance. Each construction adds new table and paragraph
         ' styles to the document under fixed names.
-        Title = title__1
+        Title = tableTitle
 
         Editor = theEditor
         TableData = view

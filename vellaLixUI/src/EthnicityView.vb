@@ -96,8 +96,8 @@ Public Class EthnicityView
     End Sub
 
     Public Function CanDeleteRecord(ByVal RecordID As System.Guid) As Boolean
-        Dim X As New MPPresenter.MaintenanceReferentialIntegrity()
-        Return X.OKToDelete(MaintenanceTables.Ethnicity, RecordID)
+        Dim refIntegrity As New MPPresenter.MaintenanceReferentialIntegrity()
+        Return refIntegrity.OKToDelete(MaintenanceTables.Ethnicity, RecordID)
     End Function
 
     Public Sub DeleteRecord() Implements IMaintenanceControlGrid.DeleteRecord

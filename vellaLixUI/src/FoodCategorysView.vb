@@ -89,8 +89,8 @@ Public Class FoodCategorysView
     End Sub
 
     Public Function CanDeleteRecord(ByVal RecordID As String) As Boolean Implements MPPresenter.IFoodCategorys.CanDeleteRecord
-        Dim integrityCef As New MaintenanceReferentialIntegrity
-        Return integrityCef.OKToDelete("FoodCategory", RecordID)
+        Dim refIntegrity As New MaintenanceReferentialIntegrity
+        Return refIntegrity.OKToDelete("FoodCategory", RecordID)
     End Function
 
     Public Sub DeleteRecord() Implements MPPresenter.IFoodCategorys.DeleteRecord, IMaintenanceControlGrid.DeleteRecord

@@ -301,9 +301,9 @@ Public Class IncomingSMSReport
         ShowOriginalMessage(Me.gvIncomingSMS.GetFocusedRowCellValue(colSMSSessionID))
     End Sub
 
-    Private Sub ShowOriginalMessage(ByVal p1 As Object)
+    Private Sub ShowOriginalMessage(ByVal smsSessionID As Object)
         ' A row with no session id shows nothing.
-        If IsNothing(p1) Then Exit Sub
+        If IsNothing(smsSessionID) Then Exit Sub
         XtraMessageBox.Show("Not Implemented")
     End Sub
 

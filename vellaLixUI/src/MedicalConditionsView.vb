@@ -125,8 +125,8 @@ Public Class MedicalConditionsView
     ''' return true if record can be deleted
     ''' </summary>
     Public Function CanDeleteRecord(RecordID As Guid) As Boolean Implements MPPresenter.IMedicalConditions.CanDeleteRecord
-        Dim clsBizR As MaintenanceReferentialIntegrity = New MaintenanceReferentialIntegrity
-        Return clsBizR.OKToDelete(MPPresenter.ApplicationEnums.MaintenanceTables.MedicalConditions, RecordID)
+        Dim refIntegrity As MaintenanceReferentialIntegrity = New MaintenanceReferentialIntegrity
+        Return refIntegrity.OKToDelete(MPPresenter.ApplicationEnums.MaintenanceTables.MedicalConditions, RecordID)
     End Function
 
     Public Sub DeleteRecord() Implements MPPresenter.IMedicalConditions.DeleteRecord, IMaintenanceControlGrid.DeleteRecord

@@ -236,8 +236,7 @@ Public Class FreeTime
         ' Only return Appts that are not cancelled
         Protected Overrides Function GetAppointments(ByVal interval As TimeInterval, ByVal resource As Resource) As AppointmentBaseCollection
             Dim baseCollection As AppointmentBaseCollection = MyBase.GetAppointments(interval, resource)
-            Dim cancelledApts As AppointmentBaseCollection = baseCollection.FindAll(AddressOf RequiredApt)
-            Return cancelledApts
+            Return baseCollection.FindAll(AddressOf RequiredApt)
         End Function
 
         Private Shared Function RequiredApt(ByVal apt As Appointment) As Boolean

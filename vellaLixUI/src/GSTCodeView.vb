@@ -162,7 +162,7 @@ Public Class GSTCodeView
         RecordID = CType(GridView1.GetFocusedRowCellValue(GridView1.Columns(IDField)), Guid)
         ' The name comes from the cell's display text here, while DeleteRecord reads the raw cell
         ' value.
-        RecordName = CType(GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName)), String)
+        RecordName = GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName))
     End Sub
 
     ReadOnly Property MaintenanceGrid() As DevExpress.XtraGrid.Views.Grid.GridView Implements IMaintenanceControlGrid.MaintenanceGrid

@@ -166,7 +166,7 @@ Public Class MedicationsView
     ''' </summary>
     Private Overloads Sub GetRecord(ByRef RecordID As Guid, ByRef RecordName As String)
         RecordID = CType(GridView1.GetFocusedRowCellValue(GridView1.Columns(IDField)), Guid)
-        RecordName = CStr(Me.GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName)))
+        RecordName = Me.GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName))
     End Sub
 
 #End Region

@@ -623,9 +623,9 @@ Public Class InvoiceMasterView
         ' 1 is Payment and 2 is Invoice, the same values the grid's row colouring tests. Any other
         ' ID leaves the local at its default.
         Select Case CInt(row("GLTransactionTypeID"))
-            Case 1
+            Case MPBF.TransactionType.Payment
                 TransactionType = MPBF.TransactionType.Payment
-            Case 2
+            Case MPBF.TransactionType.Invoice
                 TransactionType = MPBF.TransactionType.Invoice
         End Select
         Dim GLGUID As Guid = row("GLGUID")
@@ -714,7 +714,7 @@ Public Class InvoiceMasterView
         Next
 
         Select Case True
-            Case CDec(OustandingBalanceTotal) >= 0
+            Case OustandingBalanceTotal >= 0
                 Me.OustandingBalanceLabel.BackColor = System.Drawing.Color.Green
             Case Else
                 Me.OustandingBalanceLabel.BackColor = System.Drawing.Color.Red

@@ -488,12 +488,12 @@ Partial Public Class InvoiceView
         ' A null typed column throws when read, so the status defaults to 0 before it is compared.
         If Invoice.IsInvoiceStatusNull Then
 
-            Invoice.InvoiceStatus = 0
+            Invoice.InvoiceStatus = ApplicationEnums.InvoiceState.Closed
 
         End If
 
         ' Only status 1 prompts. Yes keeps it at 1 and No sets it to 0.
-        If Invoice.InvoiceStatus = 1 Then
+        If Invoice.InvoiceStatus = ApplicationEnums.InvoiceState.Open Then
 
             Select Case XtraMessageBox.Show("Leave Invoice Open?" & vbNewLine & vbNewLine & "Leaving an Invoice Open allows you to add additional Appointments directly from the Appointment book" & vbNewLine & vbNewLine & "Click 'Yes' to leave the Invoice Open, 'No' to close the Invoice", "Invoice Status - Open", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
@@ -501,7 +501,7 @@ Partial Public Class InvoiceView
 
                 Case Windows.Forms.DialogResult.No
 
-                    InvoiceDetails.GeneralLedger(0).InvoiceStatus = 0
+                    InvoiceDetails.GeneralLedger(0).InvoiceStatus = ApplicationEnums.InvoiceState.Closed
 
                 Case Windows.Forms.DialogResult.Cancel
 

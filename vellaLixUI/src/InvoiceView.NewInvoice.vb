@@ -154,7 +154,7 @@ Partial Public Class InvoiceView
         _clientGUIDToBeCharged = lClientGUIDToBeCharged
         _referencedClientGUID = lReferencedClientGUID
         ' AddNewPartialInvoice sets the same transaction type.
-        _transactionTypeID = 2
+        _transactionTypeID = MPBF.TransactionType.Invoice
 
         ' Third parties never get an automatic payment. For any other entry type,
         ' AutoGeneratePayment keeps the value from the previous invoice.
@@ -279,7 +279,7 @@ Partial Public Class InvoiceView
 
         Me.LocationID = Appointment.LabelID
         Me.ClientEntryTypeID = MPPresenter.ApplicationEnums.ClientType.ThirdParty
-        _transactionTypeID = 2
+        _transactionTypeID = MPBF.TransactionType.Invoice
 
         Return InitialiseNewAppointmentInvoice(lThirdPartyGUIDToBeCharged, lReferencedClientGUID, lAmountToBeCharged, Appointment)
 

@@ -425,7 +425,7 @@ Partial Public Class ClientView
 
             ' Only access level 1 loses these tabs. Removing them from the customization form
             ' stops such users from bringing them back through customization.
-            If My.MyApplication.AccessLevel = 1 Then
+            If My.MyApplication.AccessLevel = MPPresenter.ApplicationEnums.AccessLevels.Reception Then
                 Me.tbpAppointments.Visibility = XtraLayout.Utils.LayoutVisibility.Never
                 Me.tbpHistory.Visibility = XtraLayout.Utils.LayoutVisibility.Never
                 Me.tbpAppointments.ShowInCustomizationForm = False

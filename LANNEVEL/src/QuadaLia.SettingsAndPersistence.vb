@@ -20,7 +20,7 @@ Partial Public Class QuadaLia
 
     ''' <summary>
     ''' Settings that the deserialising constructor reads and the program's screens use; like the
-    ''' auto-properties in QuadaLia.2.vb they hold the value as given.
+    ''' auto-properties in QuadaLia.SettingsHolidayToWorkHours.vb they hold the value as given.
     ''' </summary>
     Property ApptCheckFreq As Integer
     Property ArgusActive As Boolean

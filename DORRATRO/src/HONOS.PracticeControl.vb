@@ -49,10 +49,10 @@ Partial Public Class HONOS
     ''' edited.
     ''' </summary>
     Private Sub RemoveEmptyAppointments(ByVal dpHonosDS As MPBF.dpHonosDataSet)
-        Dim Enum1 As Int32 = 0
-        Dim Enum1Count As Int32 = dpHonosDS.Consultation.Rows.Count
+        Dim rowNumber As Int32 = 0
+        Dim rowCount As Int32 = dpHonosDS.Consultation.Rows.Count
         For Each row As MPBF.dpHonosDataSet.ConsultationRow In dpHonosDS.Consultation.Rows
-            Enum1 += 1
+            rowNumber += 1
 
             ' Convert all 0 to DBNull
             For Each col As DataColumn In dpHonosDS.Consultation.Columns

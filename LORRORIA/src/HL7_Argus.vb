@@ -115,7 +115,7 @@ Public Class HL7_Argus
         ' Entries are not trimmed, so a space after a comma becomes part of the address compared
         ' below.
         Dim argusaddress() As String = EmailAddresses.Split(",")
-        Dim bIsIt As Boolean
+        Dim isInAddressBook As Boolean
 
         Dim tmpAddress As String
 
@@ -131,16 +131,16 @@ Public Class HL7_Argus
 
         'Loop through all the recipients
         For Each tmpAddress In argusaddress
-            bIsIt = False
+            isInAddressBook = False
             For Each tmpDataRow In _argusAddresses.Tables(0).Rows()
                 If tmpAddress.Length > 0 AndAlso tmpDataRow.Item("Mail").ToString.ToLower = tmpAddress.ToLower Then
-                    bIsIt = True
+                    isInAddressBook = True
                     Exit For
                 End If
             Next
 
 
-            If Not bIsIt Then
+            If Not isInAddressBook Then
 
                 ' One line, ending in CrLf, is added for each missing address. An empty result
                 ' means every address was found.

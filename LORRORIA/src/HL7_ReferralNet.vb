@@ -345,17 +345,17 @@ Public Class HL7_ReferralNet
         End Property
 
         Friend Sub GetHomeAddress(ByVal AddressList As AddressDataTable)
-            Dim hType = GetHomeAddressTypeGUID()
+            Dim homeAddressTypeGUID = GetHomeAddressTypeGUID()
             Dim pCode As PostcodeRow
 
-            If IsNothing(hType) Then
+            If IsNothing(homeAddressTypeGUID) Then
                 Exit Sub
             End If
 
             ' Every row of the Home type is applied in turn, so with several home addresses the
             ' last one wins.
             For Each adrRow As AddressRow In AddressList
-                If adrRow.AddressTypeGUID.Equals(hType) Then
+                If adrRow.AddressTypeGUID.Equals(homeAddressTypeGUID) Then
                     If adrRow.IsAddressLine1Null Then
                         AddressLine1 = ""
                     Else
@@ -395,8 +395,7 @@ Public Class HL7_ReferralNet
                 End If
             End Using
 
-            Dim ret As New Guid
-            Return ret
+            Return New Guid
         End Function
 
         ''' <summary>

@@ -106,8 +106,8 @@ Partial Public Class DASS
         Me.consultationRow = ConsultationRow
         ' Each editor carries only the single binding added below. Removing it stops the editor
         ' from staying bound to the previously loaded row.
-        If (CType(txtDASSScores, DevExpress.XtraEditors.TextEdit)).DataBindings.Count > 0 Then
-            CType(txtDASSScores, DevExpress.XtraEditors.TextEdit).DataBindings.RemoveAt(0)
+        If txtDASSScores.DataBindings.Count > 0 Then
+            txtDASSScores.DataBindings.RemoveAt(0)
         End If
         If (CType(txtDepressionScore, DevExpress.XtraEditors.TextEdit)).DataBindings.Count > 0 Then
             CType(txtDepressionScore, DevExpress.XtraEditors.TextEdit).DataBindings.RemoveAt(0)
@@ -119,11 +119,11 @@ Partial Public Class DASS
             CType(txtStressScore, DevExpress.XtraEditors.TextEdit).DataBindings.RemoveAt(0)
         End If
 
-        If (CType(txtDASSScores, DevExpress.XtraEditors.TextEdit)).DataBindings.Count = 0 Then
+        If txtDASSScores.DataBindings.Count = 0 Then
             ' CText38 holds the 42 answers as one semicolon-separated string. Formatting is off,
             ' so the raw string is bound.
             Dim bindingItem As New System.Windows.Forms.Binding("EditValue", Me.consultationRow, "CText38", False)
-            CType(txtDASSScores, DevExpress.XtraEditors.TextEdit).DataBindings.Add(bindingItem)
+            txtDASSScores.DataBindings.Add(bindingItem)
         End If
         If (CType(txtDepressionScore, DevExpress.XtraEditors.TextEdit)).DataBindings.Count = 0 Then
             Dim bindingItem As New System.Windows.Forms.Binding("EditValue", Me.consultationRow, "CNumeric61", False)

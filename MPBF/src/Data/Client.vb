@@ -217,7 +217,7 @@ Public Class Client
         Get
             ' Sum of the stored count and the live attended count. Example: AppointmentQtyOnLoad
             ' of 12 plus 3 attended appointments gives 15.
-            Return CInt(AppointmentQtyOnLoad) + CInt(AppointmentsAttended)
+            Return AppointmentQtyOnLoad + AppointmentsAttended
         End Get
     End Property
 
@@ -242,7 +242,7 @@ Public Class Client
             If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
-                Return CInt(Year(DateOfBirth))
+                Return Year(DateOfBirth)
             End If
         End Get
     End Property
@@ -252,7 +252,7 @@ Public Class Client
             If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
-                Return CInt(Month(DateOfBirth))
+                Return Month(DateOfBirth)
             End If
         End Get
     End Property
@@ -262,7 +262,7 @@ Public Class Client
             If DateOfBirth = Date.MinValue Then
                 Return 0
             Else
-                Return CInt(Day(DateOfBirth))
+                Return Day(DateOfBirth)
             End If
         End Get
     End Property

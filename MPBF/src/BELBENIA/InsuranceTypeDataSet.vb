@@ -339,8 +339,7 @@ Public Class InsuranceTypeDataSet
 
         Public Overloads Function NewInsuranceTypeRow() As InsuranceTypeRow
             ' The row is detached until AddInsuranceTypeRow is called, and it holds no name yet.
-            Dim rowInsuranceTypeRow As InsuranceTypeRow = CType(Me.NewRow,InsuranceTypeRow)
-            Return rowInsuranceTypeRow
+            Return CType(Me.NewRow,InsuranceTypeRow)
         End Function
 
         ''' <summary>

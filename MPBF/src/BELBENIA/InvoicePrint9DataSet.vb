@@ -374,8 +374,7 @@ Public Class InvoicePrint9DataSet
         Public Overloads Function NewAddressRow() As AddressRow
             ' The returned row is detached and holds two new GUIDs. PostcodeGUID is Guid.Empty and
             ' every other column is DBNull until it is set.
-            Dim rowAddressRow As AddressRow = DirectCast(Me.NewRow(), AddressRow)
-            Return rowAddressRow
+            Return DirectCast(Me.NewRow(), AddressRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As System.Data.DataRowBuilder) As System.Data.DataRow

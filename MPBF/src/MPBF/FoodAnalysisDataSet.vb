@@ -441,8 +441,7 @@ Partial Public Class FoodAnalysisDataSet
         Public Function NewServeSizeRow() As ServeSizeRow
             ' NewRow goes through NewRowFromBuilder, so the cast always succeeds. The row stays
             ' detached until it is added.
-            Dim rowServeSizeRow As ServeSizeRow = CType(Me.NewRow, ServeSizeRow)
-            Return rowServeSizeRow
+            Return CType(Me.NewRow, ServeSizeRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow

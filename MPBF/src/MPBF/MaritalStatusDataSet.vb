@@ -318,9 +318,7 @@ Public Class MaritalStatusDataSet
         End Sub
 
         Public Function NewMaritalStatusRow() As MaritalStatusRow
-            Dim rowMaritalStatusRow As MaritalStatusRow
-            rowMaritalStatusRow = CType(Me.NewRow, MaritalStatusRow)
-            Return rowMaritalStatusRow
+            Return CType(Me.NewRow, MaritalStatusRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow

@@ -317,8 +317,7 @@ Public Class dpAccountItemsDataSet
         End Sub
 
         Public Function NewItemsRow() As ItemsRow
-            Dim rowItemsRow As ItemsRow = CType(Me.NewRow, ItemsRow)
-            Return rowItemsRow
+            Return CType(Me.NewRow, ItemsRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow

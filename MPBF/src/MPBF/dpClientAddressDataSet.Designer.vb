@@ -281,8 +281,7 @@ Public Class dpClientAddressDataSet
         End Sub
 
         Public Overloads Function NewAddressRow() As AddressRow
-            Dim rowAddressRow As AddressRow = DirectCast(Me.NewRow(), AddressRow)
-            Return rowAddressRow
+            Return DirectCast(Me.NewRow(), AddressRow)
         End Function
 
         Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow

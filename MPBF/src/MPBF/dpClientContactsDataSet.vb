@@ -727,8 +727,7 @@ Namespace MPBF
 
         Public Function NewContactsRow() As ContactsRow
 
-            Dim rowContactsRow As ContactsRow = CType(Me.NewRow, ContactsRow)
-            Return rowContactsRow
+            Return CType(Me.NewRow, ContactsRow)
 
         End Function
 

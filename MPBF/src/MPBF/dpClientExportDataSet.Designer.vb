@@ -319,8 +319,7 @@ Public Class dpClientExportDataSet
     End Sub
 
     Public Function NewAppointmentsRow() As AppointmentsRow
-      Dim rowAppointmentsRow As AppointmentsRow = CType(Me.NewRow(), AppointmentsRow)
-      Return rowAppointmentsRow
+      Return CType(Me.NewRow(), AppointmentsRow)
     End Function
 
     Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow

@@ -396,8 +396,7 @@ Public Class dpClientListDataSet
         End Sub
 
         Public Function NewClientRow() As ClientRow
-            Dim rowClientRow As ClientRow = CType(Me.NewRow, ClientRow)
-            Return rowClientRow
+            Return CType(Me.NewRow, ClientRow)
         End Function
 
         ''' <summary>

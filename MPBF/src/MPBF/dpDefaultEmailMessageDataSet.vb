@@ -370,8 +370,7 @@ Namespace MPBF
             End Sub
 
             Public Function NewTemplatesRow() As TemplatesRow
-                Dim rowTemplatesRow As TemplatesRow = CType(Me.NewRow, TemplatesRow)
-                Return rowTemplatesRow
+                Return CType(Me.NewRow, TemplatesRow)
             End Function
 
             ''' <summary>

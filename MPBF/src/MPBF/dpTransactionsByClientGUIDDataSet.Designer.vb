@@ -314,8 +314,7 @@ Public Class dpTransactionsByClientGUIDDataSet
         End Sub
         
         Public Function NewGeneralLedgerRow() As GeneralLedgerRow
-            Dim rowGeneralLedgerRow As GeneralLedgerRow = CType(Me.NewRow,GeneralLedgerRow)
-            Return rowGeneralLedgerRow
+            Return CType(Me.NewRow,GeneralLedgerRow)
         End Function
         
         Protected Overrides Function NewRowFromBuilder(ByVal builder As System.Data.DataRowBuilder) As System.Data.DataRow

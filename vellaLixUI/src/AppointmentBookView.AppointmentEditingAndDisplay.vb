@@ -96,7 +96,7 @@ ExitSub:
         End If
         ' Times supplied ahead of time override the slot the scheduler chose. The flag is cleared
         ' so they apply to one form only.
-        If _newApptTimesAreKnown Then   '3944
+        If _newApptTimesAreKnown Then
             apt.Start = _newApptStart
             apt.End = _newApptEnd
             apt.LabelId = _newApptLocation
@@ -111,7 +111,7 @@ ExitSub:
         If e.DialogResult = Windows.Forms.DialogResult.OK Then
             ' This runs only when the form returns OK. The cancelled flag is read from apt, while
             ' the invoice lookup and deletion use the GUID of e.Appointment.
-            If CType(apt.CustomFields("AppointmentCancelled"), Boolean) AndAlso presenter.IsAppointmentInvoiced(GetAppointmentGUID(e.Appointment)) Then     '5624
+            If CType(apt.CustomFields("AppointmentCancelled"), Boolean) AndAlso presenter.IsAppointmentInvoiced(GetAppointmentGUID(e.Appointment)) Then
                 Dim delInv As DialogResult
                 delInv = DevExpress.XtraEditors.XtraMessageBox.Show("This Cancelled Appointment has been Invoiced - Do you wish to delete the Invoice?", "Cancelled Appointment has been Invoiced", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If delInv = Windows.Forms.DialogResult.Yes Then
@@ -122,7 +122,6 @@ ExitSub:
         ' ClientGUID is cleared after every form, so the next create or edit does not inherit this
         ' client.
         ClientGUID = Guid.Empty
-        '5289
         e.Handled = True
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         aef.Dispose()
@@ -189,7 +188,7 @@ ExitSub:
                 schAppointments.SelectedAppointments.Remove(apt)
             End If
 
-        Catch ex As System.InvalidCastException         '3792
+        Catch ex As System.InvalidCastException
             Logger.Log("ApptCreateEdit1", "E", Guid.Empty, String.Format("{0} - {1}", ex.Message, ex.StackTrace))
             e.Handled = True
         Catch ex As System.Exception
@@ -201,10 +200,10 @@ ExitSub:
 
     Public Sub CalendarsUpdated() Implements MPPresenter.IAppointmentBook.CalendarsUpdated
         SetVisibleCalendars_UpdateColourPrefs()
-        SetWorkHours()  '3479
+        SetWorkHours()
     End Sub
 
-    Private Sub SetVisibleCalendars_UpdateColourPrefs()    '3479
+    Private Sub SetVisibleCalendars_UpdateColourPrefs()
         ' Does nothing until calendar data has been bound.
         If VwAvailableCalendarsBindingSource.DataSource Is Nothing Then Exit Sub
         Dim vas As vwAvailableCalendarsDataSet = CType(VwAvailableCalendarsBindingSource.DataSource, vwAvailableCalendarsDataSet)
@@ -212,7 +211,7 @@ ExitSub:
         For Each resource As vwAvailableCalendarsDataSet.vwAvailableCalendarsRow In vas.vwAvailableCalendars
             ' This only ever unchecks calendars. A calendar already unchecked stays unchecked even
             ' when ShowCalendar is True.
-            If My.MyApplication.LANNEVEL.ShowAvailablePractitionersOnly = False Then    '4752 check userprefs
+            If My.MyApplication.LANNEVEL.ShowAvailablePractitionersOnly = False Then    ' check userprefs
                 If resource.ShowCalendar = False Then
                     ResourcesCheckedListBoxControl1.Items(resCount).CheckState = CheckState.Unchecked
                 End If
@@ -295,8 +294,8 @@ ExitSub:
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping2)
         Dim customFieldMapping2a As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentConfirmationLetter", "AppointmentConfirmationLetter")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping2a)
-        Dim customFieldMapping2b As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentSMSReminder", "AppointmentSMSReminder")     '5727
-        Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping2b)                                                                                                                         '5727
+        Dim customFieldMapping2b As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentSMSReminder", "AppointmentSMSReminder")
+        Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping2b)
 
         Dim customFieldMapping2c As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentConfirmationLetterSent", "AppointmentConfirmationLetterSent")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping2c)
@@ -312,26 +311,24 @@ ExitSub:
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping7)
         Dim customFieldMapping8 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentCancelled", "AppointmentCancelled")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping8)
-        '5804
-        Dim customFieldMapping9a As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentNotes", "AppointmentNotes")  '5804
+        Dim customFieldMapping9a As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentNotes", "AppointmentNotes")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping9a)
         ' Code reads this field as "ItemGUID", while the column is AppointmentItemGUID.
-        Dim customFieldMapping10 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("ItemGUID", "AppointmentItemGUID")       '5283
+        Dim customFieldMapping10 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("ItemGUID", "AppointmentItemGUID")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping10)
-        Dim customFieldMapping10b As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentSMSReminderSent", "AppointmentSMSReminderSent") '5727
+        Dim customFieldMapping10b As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentSMSReminderSent", "AppointmentSMSReminderSent")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping10b)
-        '5727
         Dim customFieldMapping11 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentEmailReminderSent", "AppointmentEmailReminderSent")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping11)
         Dim customFieldMapping12 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentPhoneReminderSent", "AppointmentPhoneReminderSent")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping12)
-        Dim customFieldMapping13 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentTypeID", "AppointmentTypeID")     '4769 - 4770
+        Dim customFieldMapping13 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentTypeID", "AppointmentTypeID")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping13)
-        Dim customFieldMapping14 As New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("CancellationReasonGUID", "CancellationReasonGUID")       '4769 -  4770
-        Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping14)                                                                 '4769 - 4770
-        Dim customFieldMapping15 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentReferralGUID", "AppointmentReferralGUID")               '1517 'ref to tblAppointmentReferral
+        Dim customFieldMapping14 As New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("CancellationReasonGUID", "CancellationReasonGUID")
+        Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping14)
+        Dim customFieldMapping15 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentReferralGUID", "AppointmentReferralGUID")               'ref to tblAppointmentReferral
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping15)
-        Dim customFieldMapping16 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("OutlookEntryID", "OutlookEntryID")                           '4680
+        Dim customFieldMapping16 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("OutlookEntryID", "OutlookEntryID")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping16)
         Dim customFieldMapping17 As DevExpress.XtraScheduler.AppointmentCustomFieldMapping = New DevExpress.XtraScheduler.AppointmentCustomFieldMapping("AppointmentGLGUID", "AppointmentGLGUID")
         Me.SchedulerStorage1.Appointments.CustomFieldMappings.Add(customFieldMapping17)
@@ -343,10 +340,10 @@ ExitSub:
     Private Sub schAppointments_InitAppointmentDisplayText(ByVal sender As Object, ByVal e As DevExpress.XtraScheduler.AppointmentDisplayTextEventArgs) Handles schAppointments.InitAppointmentDisplayText
         e.Description = GetCustomDescription(e.Appointment)
         ' A non-client appointment that has notes shows the notes in place of its default text.
-        If String.IsNullOrEmpty(e.Appointment.CustomFields("AppointmentNotes").ToString) = False AndAlso   '5804
-         e.Appointment.CustomFields("AppointmentTypeID") = MPPresenter.ApplicationEnums.AppointmentTypes.NonClientAppointment Then                                                                                   '5804
-            e.Text = e.Appointment.CustomFields("AppointmentNotes").ToString                                                                                                                                                      '5804
-        End If                                                                                                                                                                                                                    '5804
+        If String.IsNullOrEmpty(e.Appointment.CustomFields("AppointmentNotes").ToString) = False AndAlso
+         e.Appointment.CustomFields("AppointmentTypeID") = MPPresenter.ApplicationEnums.AppointmentTypes.NonClientAppointment Then
+            e.Text = e.Appointment.CustomFields("AppointmentNotes").ToString
+        End If
     End Sub
 
     ''' <summary>

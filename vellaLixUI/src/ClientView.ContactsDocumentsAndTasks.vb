@@ -106,7 +106,6 @@ Partial Public Class ClientView
             ConsultationBindingSource.ResetBindings(False)
             BindLayoutEditors(ConsultationBindingSource)
 
-            ' Case 2934
             If value.Consultation.Rows.Count = 1 Then
                 ConsultationBindingSource.Position = 0
 
@@ -169,7 +168,6 @@ Partial Public Class ClientView
         End Set
     End Property
 
-    ' Case 3000
     Public Property MedicationsList As MedicationsDataSet Implements IClient.MedicationsList
         Get
             Return _medicationsList

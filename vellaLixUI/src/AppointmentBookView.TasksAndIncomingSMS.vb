@@ -162,8 +162,8 @@ Partial Public Class AppointmentBookView
                 Dim view As GridView = gvIncomingSMS
                 ' The focused row is the row acted on, replacing any row stored when the context
                 ' menu opened.
-                frh = view.FocusedRowHandle
-                Dim thisTask As vellaLix.Data.Task = DirectCast(view.GetRow(frh), vellaLix.Data.Task)
+                incomingSMSRowHandle = view.FocusedRowHandle
+                Dim thisTask As vellaLix.Data.Task = DirectCast(view.GetRow(incomingSMSRowHandle), vellaLix.Data.Task)
                 ' mark the Incoming RE: Message/Reply Message as Completed.
                 If thisTask IsNot Nothing Then
                     thisTask.Completed = True
@@ -178,7 +178,7 @@ Partial Public Class AppointmentBookView
 
     Private Sub gvIncomingSMS_PopupMenuShowing(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs)
         ' Records the row under the pointer when the context menu opens.
-        frh = e.HitInfo.RowHandle
+        incomingSMSRowHandle = e.HitInfo.RowHandle
     End Sub
 
     Private Sub repobtnCompleted_ButtonClick(ByVal sender As Object, ByVal e As ButtonPressedEventArgs) Handles repobtnCompleted.ButtonClick, btnCompleted.ButtonClick

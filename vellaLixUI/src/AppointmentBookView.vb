@@ -247,5 +247,5 @@ Partial Public Class AppointmentBookView
     ''' Class-level Dim makes this field Private.
     ''' </summary>
     Dim ttInfo As DevExpress.Utils.ToolTipControlInfo
-    Private frh As Integer
+    Private incomingSMSRowHandle As Integer
 End Class

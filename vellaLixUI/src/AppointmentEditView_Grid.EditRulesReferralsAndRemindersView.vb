@@ -321,9 +321,9 @@ Partial Public Class AppointmentEditView_Grid
     Public Function ContinueWithInvalidTime() As Boolean Implements MPPresenter.IAppointmentEdit.ContinueWithInvalidTime
         Dim ValidateMessage As String = "The Appointment time falls outside of the usual Working Hours.{0}{0}Do you wish to continue with these Times?{0}Start : {1}{0}End : {2}"
         ' Carriage return and line feed, used as {0} in the message.
-        Dim thebr As String = Chr(13) & Chr(10)
+        Dim lineBreak As String = Chr(13) & Chr(10)
 
-        Dim questionResult As DialogResult = DevExpress.XtraEditors.XtraMessageBox.Show(String.Format(ValidateMessage, thebr, timeStart.Time.ToShortTimeString, timeEnd.Time.ToShortTimeString), "Validate Start/End Times", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+        Dim questionResult As DialogResult = DevExpress.XtraEditors.XtraMessageBox.Show(String.Format(ValidateMessage, lineBreak, timeStart.Time.ToShortTimeString, timeEnd.Time.ToShortTimeString), "Validate Start/End Times", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         ' Only an explicit Yes accepts the out-of-hours times.
         If questionResult = Windows.Forms.DialogResult.Yes Then
             Return True

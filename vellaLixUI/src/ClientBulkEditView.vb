@@ -153,9 +153,9 @@ Public Class ClientBulkEditView
                     ' The client to delete is taken from the binding manager's current position
                     ' for the focused view's data source.
                     Dim bm As BindingManagerBase = gc.BindingContext(gc.FocusedView.DataSource)
-                    Dim DeleteMe As Data.Client = CType(bm.Current, Data.Client)
-                    If Not IsNothing(DeleteMe) Then
-                        presenter.Delete(DeleteMe)
+                    Dim clientToDelete As Data.Client = CType(bm.Current, Data.Client)
+                    If Not IsNothing(clientToDelete) Then
+                        presenter.Delete(clientToDelete)
                     End If
                 Else
                     _baseMaintenance.ShowDeletionRelatedRecords(MPPresenter.ApplicationEnums.MaintenanceTables.ClientBulkEdit, RecordID, RecordName, False)

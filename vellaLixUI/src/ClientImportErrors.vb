@@ -16,24 +16,24 @@ Public Class ClientImportErrors
 
     Private Sub btneditAddSuburb_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btneditAddSuburb.ButtonClick
         Try
-            Dim Errr As String = Me.GridView1.GetFocusedRowCellDisplayText(colError)
+            Dim errorText As String = Me.GridView1.GetFocusedRowCellDisplayText(colError)
             ' The error text is expected as "Suburb|Postcode". Without a "|", strNew(1) throws and
             ' the Catch below reports it, so nothing is saved.
-            Dim strNew() As String = Errr.Split("|"c)
+            Dim strNew() As String = errorText.Split("|"c)
             Dim Suburb As String = strNew(0)
-            Dim Postie As String = strNew(1)
+            Dim postcodeText As String = strNew(1)
 
             Using uoW As New DevExpress.Xpo.UnitOfWork(DevExpress.Xpo.XpoDefault.DataLayer)
             Dim newPC As New vellaLix.Data.Postcode(uoW)
             newPC.Suburb = Suburb
-            newPC.Postcode_ = Postie
+            newPC.Postcode_ = postcodeText
 
             ' A state is looked up only for country code 61. Any other country saves the pair with
             ' no state.
             If My.MyApplication.LANNEVEL.CountryCode = 61 Then
                 ' The state comes from the postcode's first digit; for example, "3000" gives "3",
                 ' which is VIC. An empty postcode falls to Case Else.
-                Select Case Microsoft.VisualBasic.Left(Postie, 1)
+                Select Case Microsoft.VisualBasic.Left(postcodeText, 1)
                     Case "0"
                         newPC.StateRegion = uoW.FindObject(Of Data.StateRegion)(vellaLix.Data.StateRegion.Fields.StateRegion_ = "NT")
                     Case "1"

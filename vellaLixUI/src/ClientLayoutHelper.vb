@@ -173,8 +173,7 @@ Module ClientLayoutHelper
         ClientLayout.OptionsCustomizationForm.DefaultRestoreDirectory = _userDir
         ClientLayout.OptionsCustomizationForm.DefaultSaveDirectory = _userDir
 
-        Dim layoutFile As String = GetLayoutFile()
-        Return layoutFile
+        Return GetLayoutFile()
     End Function
 
     Public Function SaveLayout(ByRef ClientLayout As LayoutControl) As Integer
@@ -191,8 +190,8 @@ Module ClientLayoutHelper
 
     Public Function GetDefaultPracticeLayout() As MPBF.DBFieldMappingDataSet
         Dim tmpDBF As New MPBF.DBFieldMappingDataSet
-        Dim DaDBF As MPBF.IDBFieldMappingDataAdapter = DataAdapterFactory.GetDBFieldMappingDataAdapter
-        DaDBF.FillByPractitionerTypeID(tmpDBF, My.MyApplication.LANNEVEL.PracticeType)
+        Dim fieldMappingAdapter As MPBF.IDBFieldMappingDataAdapter = DataAdapterFactory.GetDBFieldMappingDataAdapter
+        fieldMappingAdapter.FillByPractitionerTypeID(tmpDBF, My.MyApplication.LANNEVEL.PracticeType)
         Return tmpDBF
     End Function
 

@@ -147,10 +147,10 @@ Partial Public Class ClientView
     ''' returns no row, so the result is False.
     ''' </summary>
     Friend Function IsClientLockedByMe(ClientGUID As Guid) As Boolean
-        Dim EmtyGUID As New Guid
+        Dim emptyGUID As New Guid
 
         ' An empty Guid means no client is loaded, so there is nothing to check.
-        If EmtyGUID.Equals(ClientGUID) Then Return False
+        If emptyGUID.Equals(ClientGUID) Then Return False
 
         cmd = Config.getDBCommand
 
@@ -182,9 +182,9 @@ Partial Public Class ClientView
     ''' different user.
     ''' </summary>
     Private Function IsClientLocked(ByVal MyClientID As Guid) As Boolean
-        Dim EmtyGUID As New Guid
+        Dim emptyGUID As New Guid
 
-        If EmtyGUID.Equals(MyClientID) Then Return False
+        If emptyGUID.Equals(MyClientID) Then Return False
 
         ' These fields are reset before the query so values from an earlier lookup never reach
         ' the lock prompts.
@@ -263,9 +263,9 @@ Partial Public Class ClientView
     Friend Sub SetClientRecordLock(ByVal myClientID As Guid, ByVal LockOrUnlock As ClientRecordLock)
         If Not Config.getIsNetworkVersion Then Exit Sub
 
-        Dim EmtyGUID As New Guid
+        Dim emptyGUID As New Guid
 
-        If EmtyGUID.Equals(myClientID) Then Exit Sub
+        If emptyGUID.Equals(myClientID) Then Exit Sub
 
         cmd = Config.getDBCommand
 

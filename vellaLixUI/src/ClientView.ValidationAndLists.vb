@@ -471,53 +471,53 @@ Partial Public Class ClientView
     Private Function GetCustomListValueColumns(ByVal item As CustomListField) As LookUpColumnInfoCollection
         Dim cListValueColumns As New LookUpColumnInfoCollection()
 
-        Dim cc As New LookUpColumnInfo("CustomListValueGUID")
-        cc.Visible = False
-        cListValueColumns.Add(cc)
+        Dim valueGuidInfo As New LookUpColumnInfo("CustomListValueGUID")
+        valueGuidInfo.Visible = False
+        cListValueColumns.Add(valueGuidInfo)
 
-        Dim dd As New LookUpColumnInfo("CustomListFieldGUID")
-        dd.Visible = False
-        cListValueColumns.Add(dd)
+        Dim fieldGuidInfo As New LookUpColumnInfo("CustomListFieldGUID")
+        fieldGuidInfo.Visible = False
+        cListValueColumns.Add(fieldGuidInfo)
 
-        Dim ee As New LookUpColumnInfo("ClientGUID")
-        ee.Visible = False
-        cListValueColumns.Add(ee)
+        Dim clientGuidInfo As New LookUpColumnInfo("ClientGUID")
+        clientGuidInfo.Visible = False
+        cListValueColumns.Add(clientGuidInfo)
 
         'this is a new column
-        Dim llv As New LookUpColumnInfo("ConsultationGUID")
-        llv.Visible = False
-        cListValueColumns.Add(llv)
+        Dim consultationGuidInfo As New LookUpColumnInfo("ConsultationGUID")
+        consultationGuidInfo.Visible = False
+        cListValueColumns.Add(consultationGuidInfo)
 
-        Dim ff1 As New LookUpColumnInfo("CustomListItemGUID")
-        cListValueColumns.Add(ff1)
+        Dim itemGuidInfo As New LookUpColumnInfo("CustomListItemGUID")
+        cListValueColumns.Add(itemGuidInfo)
 
-        Dim ff As New LookUpColumnInfo("ValueCheckbox1")
+        Dim checkbox1Info As New LookUpColumnInfo("ValueCheckbox1")
         If Not item.ShowCheckbox1 Then
-            ff.Visible = False
+            checkbox1Info.Visible = False
         End If
         ' The caption is set even when the column is hidden, so the item's title is in place
         ' whichever way the flag is set.
-        ff.Caption = item.Checkbox1Title
-        cListValueColumns.Add(ff)
+        checkbox1Info.Caption = item.Checkbox1Title
+        cListValueColumns.Add(checkbox1Info)
 
-        Dim gg As New LookUpColumnInfo("ValueCheckbox2")
+        Dim checkbox2Info As New LookUpColumnInfo("ValueCheckbox2")
         If Not item.ShowCheckbox2 Then
-            gg.Visible = False
+            checkbox2Info.Visible = False
         End If
-        gg.Caption = item.Checkbox2Title
-        cListValueColumns.Add(gg)
+        checkbox2Info.Caption = item.Checkbox2Title
+        cListValueColumns.Add(checkbox2Info)
 
-        Dim hh As New LookUpColumnInfo("ValueNotes")
+        Dim notesInfo As New LookUpColumnInfo("ValueNotes")
         If Not item.ShowNotes Then
-            hh.Visible = False
+            notesInfo.Visible = False
         End If
-        cListValueColumns.Add(hh)
+        cListValueColumns.Add(notesInfo)
 
-        Dim ii As New LookUpColumnInfo("ValueDate")
+        Dim dateInfo As New LookUpColumnInfo("ValueDate")
         If Not item.ShowDate Then
-            ii.Visible = False
+            dateInfo.Visible = False
         End If
-        cListValueColumns.Add(ii)
+        cListValueColumns.Add(dateInfo)
 
         Return cListValueColumns
     End Function

@@ -279,7 +279,7 @@ Partial Public Class AppointmentBookView
                 ' Client, reminder, invoice, task, arrival and copy items are added only for
                 ' appointment type 1. Other types, or an appointment not found by GUID, get only
                 ' the common items below.
-                If _appointment.AppointmentTypeID = 1 Then
+                If _appointment.AppointmentTypeID = vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Regular Then
                     mnuItmShowAllClientAppointments = Nothing
                     mnuItmShowAllClientAppointments = New DXMenuItem
                     With mnuItmShowAllClientAppointments

@@ -386,7 +386,7 @@ Partial Public Class AppointmentBookView
       For Each PractitionerID As String In _frm.IDList
         ' Practitioner IDs arrive as strings and are converted to Integer for the resource
         ' lookup.
-        Dim pract = CType(Me.SchedulerStorage1.Resources, DevExpress.XtraScheduler.ResourceStorage).GetResourceById(CType(PractitionerID, Integer))
+        Dim pract = Me.SchedulerStorage1.Resources.GetResourceById(CType(PractitionerID, Integer))
         Dim resourcename As String = pract.Caption
         CType(My.Application.OpenForms.Item("MainForm"), MainForm).statBarLeft.Caption = "Exporting appointments for " & resourcename
         ' Lets the status bar repaint before the export for this practitioner occupies the UI

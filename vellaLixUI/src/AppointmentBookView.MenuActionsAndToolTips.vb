@@ -526,7 +526,7 @@ Partial Public Class AppointmentBookView
         apptList.BeginUpdate()
 
         ' At access level 2, only appointments in the current user's own resource column are kept.
-        If My.MyApplication.AccessLevel = 2 Then
+        If My.MyApplication.AccessLevel = MPPresenter.ApplicationEnums.AccessLevels.FullAccess Then
             Dim _CurrentUserID = My.MyApplication.UserID
             ' The loop runs backwards so that removing an item does not shift the indices still to
             ' be visited.

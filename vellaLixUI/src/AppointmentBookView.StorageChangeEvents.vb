@@ -130,7 +130,7 @@ Partial Public Class AppointmentBookView
         ' Appointment.AppointmentTypeID is 1.
         If RemindersUpdated.Contains("Cancelled") Then
             XtraMessageBox.Show(String.Format("Appointment cancelled.{0}{0}{1}", vbNewLine, Trim(RemindersUpdated)), "Appointment cancelled", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        ElseIf Appointment.AppointmentTypeID = 1 Then
+        ElseIf Appointment.AppointmentTypeID = vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Regular Then
             XtraMessageBox.Show(String.Format("Appointment times have changed - Reminder/s need to be re-sent.{0}{0}{1}", vbNewLine, Trim(RemindersUpdated)), "Appointment changed", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         ' Cleared after display so the same text is not shown again on the next change.

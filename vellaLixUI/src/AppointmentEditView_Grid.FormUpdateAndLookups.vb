@@ -100,7 +100,7 @@ Partial Public Class AppointmentEditView_Grid
 
             ' Reminder checkboxes are loaded only when the appointment type ID is 1. Otherwise
             ' they keep their current state.
-            If presenter.AppointmentTypeID = 1 Then
+            If presenter.AppointmentTypeID = vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Regular Then
                 chkSendSMSReminder.Checked = presenter.SMSReminder
                 chkSendEmailReminder.Checked = presenter.EmailReminder
                 chkSMSRemindersSent.Checked = presenter.SMSReminderSent

@@ -50,12 +50,10 @@ Partial Public Class AppointmentEditView_Grid
         End If
     End Sub
     Private Function GetFilteredLabelIndex(ByVal lbl As AppointmentLabel) As Integer
-        Dim item As Integer = filteredStorage.Appointments.Labels.IndexOf(lbl)
-        Return item
+        Return filteredStorage.Appointments.Labels.IndexOf(lbl)
     End Function
     Private Function GetActualLabelIndex(ByVal lbl As AppointmentLabel) As Integer
-        Dim item As Integer = schedular.Storage.Appointments.Labels.IndexOf(lbl)
-        Return item
+        Return schedular.Storage.Appointments.Labels.IndexOf(lbl)
     End Function
 
     Private _apt As New Appointment
@@ -359,7 +357,7 @@ LoadClientDetails:
 
         ' This reads the type already held by the presenter, before the radio group value is
         ' assigned below, so reminder flags are copied only when the stored type is 1.
-        If presenter.AppointmentTypeID = 1 Then
+        If presenter.AppointmentTypeID = vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Regular Then
             presenter.SMSReminder = chkSendSMSReminder.Checked
             presenter.EmailReminder = chkSendEmailReminder.Checked
             presenter.SMSReminderSent = chkSMSRemindersSent.Checked
@@ -384,10 +382,10 @@ LoadClientDetails:
         presenter.AppointmentReferralGUID = CType(ddReferral.EditValue, Guid)
 
         Select Case CInt(rgrpApptType.EditValue)
-            Case 3
+            Case vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Casual
                 ' For casual appointments the casual notes replace the general notes set above.
                 presenter.AppointmentNotes = meNotesCasual.Text
-                presenter.AppointmentTypeID = 3
+                presenter.AppointmentTypeID = vellaLix.MPBF.MPConstants.AppointmentTypeIDs.Casual
         End Select
 
 

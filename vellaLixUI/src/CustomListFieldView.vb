@@ -109,9 +109,7 @@ Public Class CustomListFieldView
     Public Function CanDeleteRecord(ByVal RecordID As Guid) As Boolean
         'checks to see if the Record being deleted is referred to by other Data
         Dim refInt As New MaintenanceReferentialIntegrity
-        Dim canDelete As Boolean = refInt.OKToDelete(ApplicationEnums.MaintenanceTables.CustomListField, RecordID)
-
-        Return canDelete
+        Return refInt.OKToDelete(ApplicationEnums.MaintenanceTables.CustomListField, RecordID)
     End Function
 
     Public Sub DeleteRecord() Implements IMaintenanceControlGrid.DeleteRecord

@@ -5,7 +5,7 @@ Imports Xunit
 ' fresh solo database, each through the screen's own entry point and buttons.
 Public Class AppointmentTasksJobsTests
 
-    ' J23: a new task for user 1, saved with OK, is a Task row created by the logged-in user.
+    ' A new task for user 1, saved with OK, is a Task row created by the logged-in user.
     <Fact>
     Public Sub NewTask_OK_SavesTheTask()
         Assert.Equal(New Object() {"1", "Call back", 1L}, ProgramDomain.Run(AddressOf SaveNewTask))
@@ -23,7 +23,7 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(row(0), row(1), CLng(row(2)))
     End Sub
 
-    ' J23: a new task for the client picked by name in its client list (a lookup over a view) is saved for
+    ' A new task for the client picked by name in its client list (a lookup over a view) is saved for
     ' that client.
     <Fact>
     Public Sub NewTask_ForAClientPickedByName_SavesItForTheClient()
@@ -43,7 +43,7 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(Query("SELECT [Client] FROM [Task]").Rows(0)(0).ToString())
     End Sub
 
-    ' J23: the appointment book's client-task grid shows a task's client, through its "Client!Key" column.
+    ' The appointment book's client-task grid shows a task's client, through its "Client!Key" column.
     <Fact>
     Public Sub AppointmentBook_ClientTasks_ShowTheTasksClient()
         Assert.Equal(New Object() {"33333333-3333-3333-3333-333333333333"}, ProgramDomain.Run(AddressOf ShowClientTask))
@@ -57,7 +57,7 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(Convert.ToString(book.gvClientTasks.GetRowCellValue(0, book.colClient)))
     End Sub
 
-    ' J23: "Add new Task Template" on a client's task list writes the template named in its dialog.
+    ' "Add new Task Template" on a client's task list writes the template named in its dialog.
     <Fact>
     Public Sub TaskList_AddNewTemplate_SavesTheTemplate()
         Assert.Equal(New Object() {"Review", 7L}, ProgramDomain.Run(AddressOf AddTaskTemplate))
@@ -82,7 +82,7 @@ Public Class AppointmentTasksJobsTests
         ProgramDomain.SetResult(row(0), CLng(row(1)))
     End Sub
 
-    ' J23: a template picked in the template cell of a client's new task fills in the task's message and due date.
+    ' A template picked in the template cell of a client's new task fills in the task's message and due date.
     <Fact>
     Public Sub TaskList_TemplatePicked_FillsTheTask()
         Assert.Equal(New Object() {"Ring the client", Today.AddDays(7)}, ProgramDomain.Run(AddressOf PickTaskTemplate))
@@ -103,7 +103,7 @@ Public Class AppointmentTasksJobsTests
         End Using
     End Sub
 
-    ' J28: a client's appointment list shows the client's appointments, and "delete selected" removes the
+    ' A client's appointment list shows the client's appointments, and "delete selected" removes the
     ' ticked one once the user says yes.
     <Fact>
     Public Sub ClientAppointments_DeleteSelected_RemovesTheTickedAppointment()
@@ -128,7 +128,7 @@ Public Class AppointmentTasksJobsTests
     End Sub
 
 
-    ' J29: "Create Invoice" for a client billed to a third party opens on the third-party invoice with that
+    ' "Create Invoice" for a client billed to a third party opens on the third-party invoice with that
     ' party chosen, and OK hands both on to the invoicing.
     <Fact>
     Public Sub CreateInvoice_ClientBilledToAThirdParty_OffersThatParty()

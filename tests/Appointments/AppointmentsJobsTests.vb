@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-' The appointment jobs (J16..J24) behind the login, on a fresh solo database.
+' The appointment jobs behind the login, on a fresh solo database.
 Public Class AppointmentsJobsTests
 
     Private Shared Function Book() As vellaLix.UI.AppointmentBookView
@@ -17,7 +17,7 @@ Public Class AppointmentsJobsTests
         End Using
     End Function
 
-    ' J16: the ribbon's "Appointment Book" opens the book with today's appointments in it.
+    ' The ribbon's "Appointment Book" opens the book with today's appointments in it.
     <Fact>
     Public Sub AppointmentBook_OpensWithTheStoredAppointments()
         Assert.Equal(New Object() {True, 1}, ProgramDomain.Run(AddressOf OpenTheBook))
@@ -29,7 +29,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(view.Visible, view.schAppointments.GetVisibleAppointments().Length)
     End Sub
 
-    ' J16: an appointment whose client has no first name shows no other client's name in the book.
+    ' An appointment whose client has no first name shows no other client's name in the book.
     <Fact>
     Public Sub AppointmentBook_ClientWithoutAFirstNameShowsNoOtherClientsName()
         Assert.Equal(New Object() {"Jo Bloggs||Jo Bloggs"}, ProgramDomain.Run(AddressOf BookWithAClientWithoutAFirstName))
@@ -60,7 +60,7 @@ Public Class AppointmentsJobsTests
         End Using
     End Sub
 
-    ' J17: New Appointment's OK with no client says so and keeps the form open; with the client picked, OK
+    ' New Appointment's OK with no client says so and keeps the form open; with the client picked, OK
     ' stores the appointment and closes it.
     <Fact>
     Public Sub NewAppointment_StaysOpenUntilAClientIsPicked()
@@ -101,7 +101,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(ProgramDomain.Messages.First(Function(m) m.StartsWith("No Client")), stillOpen, Query("SELECT * FROM [Appointments]").Rows.Count)
     End Sub
 
-    ' J17: New Appointment, clicked while a client's record is the open window, books that client.
+    ' New Appointment, clicked while a client's record is the open window, books that client.
     <Fact>
     Public Sub NewAppointment_FromAClientsRecordIsForThatClient()
         Assert.Equal(New Object() {RecordClient}, ProgramDomain.Run(AddressOf NewAppointmentFromTheRecord))
@@ -130,7 +130,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(picked)
     End Sub
 
-    ' J18: an appointment moved in the book (dropped at another time, outside the practitioner's hours, which the user
+    ' An appointment moved in the book (dropped at another time, outside the practitioner's hours, which the user
     ' accepts) is stored at its new time, its length kept.
     <Fact>
     Public Sub AppointmentBook_MovedAppointmentIsStored()
@@ -149,7 +149,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(CDate(row(0)), CDate(row(1)))
     End Sub
 
-    ' J18: with appointments in the past not allowed, a date moved into the past in the appointment's form is refused
+    ' With appointments in the past not allowed, a date moved into the past in the appointment's form is refused
     ' with a message, and the appointment keeps its stored start.
     <Fact>
     Public Sub EditAppointment_AStartMovedIntoThePastIsRefused()
@@ -180,7 +180,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(ProgramDomain.Messages.Any(Function(m) m.StartsWith("Invalid Appointment Start Time")), CDate(Query("SELECT [AppointmentStartTime] FROM [Appointments]").Rows(0)(0)))
     End Sub
 
-    ' J24: an appointment whose reminder has come due is listed in the reminders window; Dismiss ends the reminder, which
+    ' An appointment whose reminder has come due is listed in the reminders window; Dismiss ends the reminder, which
     ' the book stores (so it is not listed again after a restart), and the window closes with it.
     <Fact>
     Public Sub Reminder_DismissedIsStoredWithoutItsReminder()
@@ -197,7 +197,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(caption, reminders.Visible, IsDBNull(Query("SELECT [ReminderInfo] FROM [Appointments]").Rows(0)(0)))
     End Sub
 
-    ' J24: Open Item in the reminders window opens the reminder's appointment.
+    ' Open Item in the reminders window opens the reminder's appointment.
     <Fact>
     Public Sub Reminder_OpenItemOpensTheAppointment()
         Assert.Equal(New Object() {"Jo Bloggs"}, ProgramDomain.Run(AddressOf OpenAReminder))
@@ -231,7 +231,7 @@ Public Class AppointmentsJobsTests
         Return reminders.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single(Function(b) b.Text = text)
     End Function
 
-    ' J22: the daily list of a practitioner's day lists each appointment with its client's name, a booking with no
+    ' The daily list of a practitioner's day lists each appointment with its client's name, a booking with no
     ' referral and no phone reminder (their columns empty) included.
     <Fact>
     Public Sub DailyList_ListsTheDaysClients()
@@ -246,7 +246,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(report.Lines.Any(Function(l) l.Contains("Jo  Bloggs")))
     End Sub
 
-    ' J22: the book's Print Preview shows the day's page, with no printer on the machine.
+    ' The book's Print Preview shows the day's page, with no printer on the machine.
     <Fact>
     Public Sub PrintPreview_ShowsTheDaysPageWithoutAPrinter()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf PreviewTheDay))
@@ -268,7 +268,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(pages, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J21: the book's waiting list, folded into the strip at its side, opens from its caption there.
+    ' The book's waiting list, folded into the strip at its side, opens from its caption there.
     <Fact>
     Public Sub WaitingList_OpensFromItsCaption()
         Assert.Equal(New Object() {False, True}, ProgramDomain.Run(AddressOf OpenTheWaitingList))
@@ -284,7 +284,7 @@ Public Class AppointmentsJobsTests
         ProgramDomain.SetResult(folded, view.dockPanelWaitingList.Visible)
     End Sub
 
-    ' J21: a client added through the waiting list's new-item row is stored with the note typed for them; a new-item
+    ' A client added through the waiting list's new-item row is stored with the note typed for them; a new-item
     ' row nothing is entered in is not stored as the focus leaves the list, which saves it.
     <Fact>
     Public Sub WaitingList_OnlyTheRowEnteredIsStored()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' Merging duplicate client records (J39, System › "Merge Client Records..."), on a fresh solo database
+' Merging duplicate client records (System › "Merge Client Records..."), on a fresh solo database
 ' made from the shipped schema. The program's settings are given to a domain of their own.
 Public Class ClientMergeTests
 

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-' The client jobs (J36-J47) behind the login, on a fresh solo database, started as a user starts them.
+' The client jobs behind the login, on a fresh solo database, started as a user starts them.
 Public Class ClientsJobsTests
 
     Private Shared ReadOnly Client As New Guid("33333333-3333-3333-3333-333333333333")
@@ -38,7 +38,7 @@ Public Class ClientsJobsTests
         Return ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
     End Function
 
-    ' J36: Find Client, three letters of the name typed, shows the client in the results.
+    ' Find Client, three letters of the name typed, shows the client in the results.
     <Fact>
     Public Sub FindClient_ShowsTheClientsFoundByName()
         Assert.Equal(New Object() {1, "Doyle"}, ProgramDomain.Run(AddressOf FindClient))
@@ -57,7 +57,7 @@ Public Class ClientsJobsTests
         main.barbtnitmFindClient.PerformClick()
     End Sub
 
-    ' J36: the client found opens from the results' Client Record link.
+    ' The client found opens from the results' Client Record link.
     <Fact>
     Public Sub FindClient_TheResultsLinkOpensTheClient()
         Assert.Equal(New Object() {"Jane"}, ProgramDomain.Run(AddressOf OpenFoundClient))
@@ -84,7 +84,7 @@ Public Class ClientsJobsTests
         Return ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()
     End Function
 
-    ' J38: the client's record, opened from the main window, shows the client's details.
+    ' The client's record, opened from the main window, shows the client's details.
     <Fact>
     Public Sub ClientRecord_ShowsTheClientsDetails()
         Assert.Equal(New Object() {"Jane", "Doyle", "77"}, ProgramDomain.Run(AddressOf ShowClient))
@@ -95,7 +95,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, record.cControl.LastNameTextEdit.Text, record.cControl.FriendlyIDTextEdit.Text)
     End Sub
 
-    ' J38: in the solo version the client's practitioner can't be changed, even by a user allowed to edit it.
+    ' In the solo version the client's practitioner can't be changed, even by a user allowed to edit it.
     <Fact>
     Public Sub ClientRecord_SoloKeepsThePractitionerDisabled()
         Assert.Equal(New Object() {False}, ProgramDomain.Run(AddressOf ShowPractitioner))
@@ -105,7 +105,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(OpenClient().cControl.cboPractitioner.Enabled)
     End Sub
 
-    ' J38: Save stores the name still being typed, with the cursor in its box.
+    ' Save stores the name still being typed, with the cursor in its box.
     <Fact>
     Public Sub ClientRecord_SaveStoresTheValueStillBeingTyped()
         Assert.Equal(New Object() {"Janet"}, ProgramDomain.Run(AddressOf SaveTypedName))
@@ -119,7 +119,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(Query("SELECT [FirstName] FROM [Client]").Rows(0)(0))
     End Sub
 
-    ' J38: the next client opened in the client window is shown, and saved, as itself (not with the last client's values).
+    ' The next client opened in the client window is shown, and saved, as itself (not with the last client's values).
     <Fact>
     Public Sub ClientRecord_TheNextClientOpenedIsShownAndSavedAsItself()
         Assert.Equal(New Object() {"Bob", "Bob Jane"}, ProgramDomain.Run(AddressOf OpenNextClient))
@@ -137,7 +137,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.FirstNameTextEdit.Text, String.Join(" ", Query("SELECT [FirstName] FROM [Client] ORDER BY [FirstName]").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
-    ' J38: a task edited in the client's Tasks grid, answered No at "Client Task Details have changed" as the
+    ' A task edited in the client's Tasks grid, answered No at "Client Task Details have changed" as the
     ' client window closes, is not stored.
     <Fact>
     Public Sub ClientRecord_ATaskChangeAnsweredNoIsNotStored()
@@ -156,7 +156,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(Query("SELECT [Message] FROM [Task]").Rows(0)(0), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J38: Referred by (Client) lists the practice's clients; the one picked is shown and stored.
+    ' Referred by (Client) lists the practice's clients; the one picked is shown and stored.
     <Fact>
     Public Sub ClientRecord_ReferredByListsAndStoresTheReferringClient()
         Assert.Equal(New Object() {"Doyne, Bob", "44444444-4444-4444-4444-444444444444"}, ProgramDomain.Run(AddressOf PickReferringClient))
@@ -173,7 +173,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(record.cControl.lueReferredBy.Text, Query("SELECT [ReferredByClient] FROM [Client] WHERE [FirstName] = 'Jane'").Rows(0)(0).ToString())
     End Sub
 
-    ' J38: a yes/no column of the client's medical conditions that names no editor (Current) shows a check box; a
+    ' A yes/no column of the client's medical conditions that names no editor (Current) shows a check box; a
     ' click ticks it, and Save stores the tick; the grid posting the row as the focus leaves it afterwards leaves
     ' nothing to save (no "Client History Details have changed" box on moving on).
     <Fact>
@@ -203,7 +203,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(current.GetType().Name, CBool(Query("SELECT [MedicalConditionCurrent] FROM [ClientMedicalConditions]").Rows(0)(0)), record.cControl.presenter.ClientHistoryExtendedTablesHaveChanges())
     End Sub
 
-    ' J38: a psychology practice's default layout shows the referral grid on History > Referrals; a referral entered there
+    ' A psychology practice's default layout shows the referral grid on History > Referrals; a referral entered there
     ' (reason, referrer, date, current) is stored with the client, shown again with no message box when the record is
     ' reopened (the ATAPS panel binds the referral too) and listed by the Referral Report.
     <Fact>
@@ -244,7 +244,7 @@ Public Class ClientsJobsTests
         Return record.cControl.grdReferral
     End Function
 
-    ' J56: New on the ATAPS tab, details typed and saved, twice: two referrals are stored for the client, the first
+    ' New on the ATAPS tab, details typed and saved, twice: two referrals are stored for the client, the first
     ' keeping its details.
     <Fact>
     Public Sub ATAPS_NewASecondTimeStoresASecondReferral()
@@ -267,7 +267,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(String.Join("|", stored.Select(Function(r) r(0) & " " & (r(1).ToString() = Client.ToString()))), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J43: a saved change is logged under the user logged in (the audit log's User column).
+    ' A saved change is logged under the user logged in (the audit log's User column).
     <Fact>
     Public Sub AuditLog_LogsTheChangeUnderTheLoggedInUser()
         Assert.Equal(New Object() {1}, ProgramDomain.Run(AddressOf SaveAuditedName))
@@ -278,7 +278,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(Query("SELECT [AuditUserID] FROM [AuditLog] WHERE [AuditFieldName] = 'FirstName'").Rows(0)(0))
     End Sub
 
-    ' J43: the record's Audit Log, loaded, lists the client's changes of the last days.
+    ' The record's Audit Log, loaded, lists the client's changes of the last days.
     <Fact>
     Public Sub AuditLog_ListsTheClientsChanges()
         Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowAuditLog))
@@ -298,7 +298,7 @@ Public Class ClientsJobsTests
         record.barbtnitmAuditLog.PerformClick()
     End Sub
 
-    ' J42: Record Phone Contact for the open client, timed and saved, stores the call with its notes.
+    ' Record Phone Contact for the open client, timed and saved, stores the call with its notes.
     <Fact>
     Public Sub PhoneContact_StoresTheTimedCallForTheClient()
         Assert.Equal(New Object() {Client.ToString(), "Asked to move her visit"}, ProgramDomain.Run(AddressOf RecordPhoneCall))
@@ -315,7 +315,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(contact(0).ToString(), contact(1))
     End Sub
 
-    ' J40: Attach Document for the open client, a path typed and described, stores a copy of the file and lists it.
+    ' Attach Document for the open client, a path typed and described, stores a copy of the file and lists it.
     <Fact>
     Public Sub AttachDocument_StoresACopyOfTheTypedFileForTheClient()
         Assert.Equal(New Object() {"Referral letter", "letter.txt", "Dear Doctor", 1}, ProgramDomain.Run(AddressOf AttachDocument))
@@ -338,7 +338,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(contact(0), IO.Path.GetFileName(stored), If(stored <> file AndAlso IO.File.Exists(stored), IO.File.ReadAllText(stored), ""), record.cControl.gvDocuments.RowCount)
     End Sub
 
-    ' J41: Attach Email for the open client, a saved .eml file dropped on it, records the message as an e-mail.
+    ' Attach Email for the open client, a saved .eml file dropped on it, records the message as an e-mail.
     <Fact>
     Public Sub AttachEmail_RecordsTheDroppedEmlFile()
         Assert.Equal(New Object() {2, "Test-results-for-Jane", True}, ProgramDomain.Run(AddressOf AttachEmail))
@@ -358,7 +358,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(contact(0), contact(1).ToString().Split(CChar(vbCr))(0), IO.File.Exists(IO.Path.Combine(MPLicense.Config.getDocumentStorageLocal(), Client.ToString(), "Test-results-for-Jane.eml")))
     End Sub
 
-    ' J49-J57: for a psychology practice the client screen shows each assessment panel on its page of the
+    ' For a psychology practice the client screen shows each assessment panel on its page of the
     ' consultation; K10 and DASS-21 answers are scored and saved, and shown again with their scores when the
     ' record is reopened.
     <Fact>
@@ -405,7 +405,7 @@ Public Class ClientsJobsTests
                                 String.Join(" ", saved.ItemArray.Select(Function(v) CInt(v))), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J44: picking the client's appointment shows, on each consultation field, what the client's previous
+    ' Picking the client's appointment shows, on each consultation field, what the client's previous
     ' consultation held there, and "No Data Available" where it held nothing.
     <Fact>
     Public Sub Consultation_ShowsThePreviousConsultationsAnswers()
@@ -427,7 +427,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(field("CText1MemoEdit"), field("CText2MemoEdit"), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J57: Y-BOCS items left unasked are saved blank and come back unanswered when the record is reopened; an
+    ' Y-BOCS items left unasked are saved blank and come back unanswered when the record is reopened; an
     ' item answered "0 - None" comes back as 0.
     <Fact>
     Public Sub ClientScreen_YbocsItemsLeftUnansweredComeBackUnanswered()
@@ -451,7 +451,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(Query("SELECT [CText47] FROM [Consultation]").Rows(0)(0), answers("rbybocs2").RadioGroup1.EditValue, answers("rbybocs6").RadioGroup1.EditValue, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J49: the consultation's panels take no answers until an appointment is picked, and do once one is.
+    ' The consultation's panels take no answers until an appointment is picked, and do once one is.
     <Fact>
     Public Sub ClientScreen_ThePanelsAreEnabledOnlyWithAnAppointmentPicked()
         Assert.Equal(New Object() {False, True}, ProgramDomain.Run(AddressOf PickAnAppointment))
@@ -465,7 +465,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(before, ShowPanel(Of DORRATRO.K10)(record).Enabled)
     End Sub
 
-    ' J45: Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back
+    ' Options' Reset Client Layout to Default puts a panel that Customise moved into Consultation Details back
     ' on its own page, and hides a field Customise added, also in the next client window; done with the layout scrolled
     ' down, it leaves the next window's body chart where it stands unscrolled.
     <Fact>
@@ -495,7 +495,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(movedTo, movedBack, panelShown, hidden, reopened.ClientLayout.Items.FindByName("CNumeric1").IsHidden, scrolled, reopened.ClientLayout.Controls.OfType(Of vellaLix.UI.BodyChart)().Single().Top - top)
     End Sub
 
-    ' J44: Print Consultations lists a consultation's answers under their captions: a numeric field Customise added
+    ' Print Consultations lists a consultation's answers under their captions: a numeric field Customise added
     ' and renamed, and the K10 panel's answers and score.
     <Fact>
     Public Sub PrintConsultations_ListsTheRenamedFieldAndThePanelsAnswers()
@@ -526,7 +526,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(answer("Weight kg"), answer("K10 answers"), answer("K10 score"), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J46: with Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
+    ' With Options' Show Body Chart ticked, the very first client window (whose layout upgrade adds the Body
     ' Chart page) shows the body chart on that page; the picture added there is shown at once, takes a line drawn
     ' across it, which is saved in it, and is shown when the record is reopened.
     <Fact>
@@ -583,7 +583,7 @@ Public Class ClientsJobsTests
         Return panel
     End Function
 
-    ' J38: the photo button of the client's record asks where the photo comes from; Delete removes the stored photo.
+    ' The photo button of the client's record asks where the photo comes from; Delete removes the stored photo.
     <Fact>
     Public Sub ClientRecord_PhotoDeleteRemovesTheStoredPhoto()
         Assert.Equal(New Object() {False}, ProgramDomain.Run(AddressOf DeletePhoto))
@@ -601,7 +601,7 @@ Public Class ClientsJobsTests
         ProgramDomain.SetResult(IO.File.Exists(photo))
     End Sub
 
-    ' J38: Delete of the client's record, confirmed, deletes the client and leaves the window with no client to edit.
+    ' Delete of the client's record, confirmed, deletes the client and leaves the window with no client to edit.
     <Fact>
     Public Sub ClientRecord_DeleteLeavesNoClientToEdit()
         Assert.Equal(New Object() {0, "No Client Selected", False}, ProgramDomain.Run(AddressOf DeleteClient))

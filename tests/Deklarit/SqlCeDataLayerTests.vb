@@ -284,7 +284,7 @@ Public Class SqlCeDataLayerTests
         Assert.Equal(0, Stored().MaritalStatus.Count)
     End Sub
 
-    ' Issue 49: a save is audited under user 1 while the last user's setting is present but empty.
+    ' A save is audited under user 1 while the last user's setting is present but empty.
     <Fact>
     Public Sub SaveWithAnEmptyLastUserIsAuditedUnderTheFirstUser()
         InProgramSettings(AddressOf SaveClientHistoryWithEmptyLastUser, Guid.NewGuid())

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' Banking (J74) and the invoice reports (J75-J80, J86-J89), each opened as the main window opens it, on a fresh solo
+' Banking and the invoice reports, each opened as the main window opens it, on a fresh solo
 ' database made from the shipped schema. The program's settings are given to a domain of their own.
 Public Class InvoiceReportsTests
 
@@ -89,7 +89,7 @@ Public Class InvoiceReportsTests
         Assert.Equal(New Object() {1, "Ann Smith", 100D}, RunInDomain(AddressOf ReferrerRevenue))
     End Sub
 
-    ' J74: a payment whose Banked box is clicked is stamped banked today, and saved so.
+    ' A payment whose Banked box is clicked is stamped banked today, and saved so.
     <Fact>
     Public Sub Banking_AClickedPaymentIsBankedToday()
         Assert.Equal(New Object() {1, Date.Today}, RunInDomain(AddressOf Banking))

@@ -1,14 +1,14 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-' The invoicing jobs (J65-J74), each started as a user starts it from the main window behind the login,
+' The invoicing jobs, each started as a user starts it from the main window behind the login,
 ' on a fresh solo database made from the shipped schema with one client who has an invoice of 100.
 Public Class InvoicesJobsTests
 
     Private Shared ReadOnly Client As New Guid("55555555-5555-5555-5555-555555555555")
     Private Shared ReadOnly Invoice As New Guid("66666666-6666-6666-6666-666666666666")
 
-    ' J65: the Invoices button opens invoicing; choosing the client lists their transactions.
+    ' The Invoices button opens invoicing; choosing the client lists their transactions.
     <Fact>
     Public Sub Invoices_ListsTheClientsTransactions()
         Assert.Equal(New Object() {"Invoices - Ann Smith", 1, 100D}, ProgramDomain.Run(AddressOf AddClient, AddressOf OpenInvoicing))
@@ -20,7 +20,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(invoicing.Text, transactions.Rows.Count, CDec(transactions.Rows(0)("GLAmount")))
     End Sub
 
-    ' J65: the client picked by name in the ribbon's Bill to is the one invoiced.
+    ' The client picked by name in the ribbon's Bill to is the one invoiced.
     <Fact>
     Public Sub Invoices_TheClientPickedInBillToIsInvoiced()
         Assert.Equal(New Object() {"Invoices - Ann Smith", Client}, ProgramDomain.Run(AddressOf AddClient, AddressOf PickClient))
@@ -40,7 +40,7 @@ Public Class InvoicesJobsTests
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    ' J66: New Invoice makes and saves a second invoice for the client (its item dialog left), and Save closes the edit.
+    ' New Invoice makes and saves a second invoice for the client (its item dialog left), and Save closes the edit.
     <Fact>
     Public Sub NewInvoice_SavesANewInvoiceForTheClient()
         Assert.Equal(New Object() {2L, False}, ProgramDomain.Run(AddressOf AddClient, AddressOf CreateInvoice))
@@ -63,7 +63,7 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
-    ' J69: New Payment records what the client paid once it is saved.
+    ' New Payment records what the client paid once it is saved.
     <Fact>
     Public Sub NewPayment_RecordsThePayment()
         Assert.Equal(New Object() {1L, 100D}, ProgramDomain.Run(AddressOf AddClient, AddressOf RecordPayment))
@@ -83,7 +83,7 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
-    ' J69: paying part of an invoice that holds GST stores the payment's share of that GST (half paid, half the GST).
+    ' Paying part of an invoice that holds GST stores the payment's share of that GST (half paid, half the GST).
     <Fact>
     Public Sub NewPayment_PaysItsShareOfTheInvoicesGST()
         Assert.Equal(New Object() {50D, 5D}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf PayHalfTheInvoice))
@@ -116,7 +116,7 @@ Public Class InvoicesJobsTests
 
     Private Shared ReadOnly PreferredType As New Guid("77777777-7777-7777-7777-777777777777")
 
-    ' J69: a new payment takes the client's preferred payment type.
+    ' A new payment takes the client's preferred payment type.
     <Fact>
     Public Sub NewPayment_TakesTheClientsPreferredPaymentType()
         Assert.Equal(New Object() {PreferredType.ToString()}, ProgramDomain.Run(AddressOf AddClientWithPreferredType, AddressOf NewPaymentType))
@@ -141,7 +141,7 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
-    ' J67: Preview shows the invoice through the template the program falls back to: its item with its GST, and its total.
+    ' Preview shows the invoice through the template the program falls back to: its item with its GST, and its total.
     <Fact>
     Public Sub Preview_ShowsTheInvoicesItemsGSTAndTotal()
         Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf PreviewInvoice))
@@ -169,7 +169,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(shown.Contains("1  $100.00  $10.00  $100.00"), shown.Contains("Total Amount Due  $100.00"))
     End Sub
 
-    ' J68: E-mail Invoice sends the invoice to the client's e-mail address, with the invoice attached as a PDF.
+    ' E-mail Invoice sends the invoice to the client's e-mail address, with the invoice attached as a PDF.
     <Fact>
     Public Sub EmailInvoice_SendsTheInvoiceAsAPdfToTheClient()
         Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf EmailInvoice))
@@ -234,7 +234,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(sent.Contains("ann@example.test"), sent.Contains("application/pdf") AndAlso sent.Contains("Client_Invoice.pdf"))
     End Sub
 
-    ' J73: the Transaction Summary lists the invoice dated today with its total and GST.
+    ' The Transaction Summary lists the invoice dated today with its total and GST.
     <Fact>
     Public Sub TransactionSummary_ListsTodaysInvoiceWithItsGST()
         Assert.Equal(New Object() {1, 100D, 10D}, ProgramDomain.Run(AddressOf AddClientWithGSTItem, AddressOf SummariseTransactions))
@@ -249,7 +249,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(invoices.Rows.Count, CDec(invoices.Rows(0)("InvoiceTotal")), CDec(invoices.Rows(0)("InvoiceGSTTotal")))
     End Sub
 
-    ' J73: Load with the From date cleared asks for it instead of listing from the year one.
+    ' Load with the From date cleared asks for it instead of listing from the year one.
     <Fact>
     Public Sub TransactionSummary_AnEmptyFromDateIsAskedFor()
         Assert.Equal(New Object() {"Invalid Date Selected.: 'From' date is not defined", True}, ProgramDomain.Run(AddressOf AddClient, AddressOf LoadWithoutFromDate))
@@ -264,7 +264,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(String.Join("|", ProgramDomain.Messages), report.TransactionList Is Nothing)
     End Sub
 
-    ' J73: grouped by week, an invoice of Sunday 5 January 2025 falls in the week of Monday 30 December.
+    ' Grouped by week, an invoice of Sunday 5 January 2025 falls in the week of Monday 30 December.
     <Fact>
     Public Sub TransactionSummary_ASundayIsInTheWeekOfItsMonday()
         Assert.Equal(New Object() {0}, ProgramDomain.Run(AddressOf GroupSundayWithItsMonday))
@@ -280,7 +280,7 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
-    ' J70: Transaction Search finds the invoice by its number, and Go to opens it in invoicing.
+    ' Transaction Search finds the invoice by its number, and Go to opens it in invoicing.
     <Fact>
     Public Sub TransactionSearch_FindsAndOpensTheInvoice()
         Assert.Equal(New Object() {1, True, Invoice.ToString()}, ProgramDomain.Run(AddressOf AddClient, AddressOf SearchTransactions))
@@ -302,7 +302,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(found, invoicing.InvMasterView.ctlInvoice.Visible, invoicing.InvMasterView.ctlInvoice.Invoice.GLGUID.ToString())
     End Sub
 
-    ' J66: Delete removes the invoice and its item, and the client's other invoice then opens.
+    ' Delete removes the invoice and its item, and the client's other invoice then opens.
     <Fact>
     Public Sub DeleteInvoice_RemovesItsRowsAndTheOtherInvoiceOpens()
         Assert.Equal(New Object() {0L, 0L, Invoice}, ProgramDomain.Run(AddressOf AddClientWithCodedItem, AddressOf DeleteNewInvoice))
@@ -323,7 +323,7 @@ Public Class InvoicesJobsTests
         ProgramDomain.SetResult(CountRows("GeneralLedger", deleted), CountRows("InvoicesItems", deleted), editor.Invoice.GLGUID)
     End Sub
 
-    ' J66: Delete refuses an invoice linked to a third party's invoice, and the next invoice number stays as it was.
+    ' Delete refuses an invoice linked to a third party's invoice, and the next invoice number stays as it was.
     <Fact>
     Public Sub DeleteInvoice_ARefusedDeleteKeepsTheNextInvoiceNumber()
         Assert.Equal(New Object() {1L, 3L}, ProgramDomain.Run(AddressOf AddClientWithLinkedInvoice, AddressOf DeleteLinkedInvoice))
@@ -358,7 +358,7 @@ Public Class InvoicesJobsTests
         End Using
     End Sub
 
-    ' J66: Cancel on a new invoice leaves neither the invoice nor its item.
+    ' Cancel on a new invoice leaves neither the invoice nor its item.
     <Fact>
     Public Sub CancelNewInvoice_LeavesNoRows()
         Assert.Equal(New Object() {0L, 0L}, ProgramDomain.Run(AddressOf AddClientWithCodedItem, AddressOf CancelNewInvoice))

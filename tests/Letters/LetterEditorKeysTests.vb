@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Editing a letter (J58): the search key and the header/footer items.
+' Editing a letter: the search key and the header/footer items.
 Partial Public Class LettersJobsTests
 
     ' F3 on the selected word selects its next occurrence (on the next line), Shift+F3 the one before again.

@@ -2,18 +2,18 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The letters jobs (J58..J64) behind the login, on a fresh solo database, with a small template in the
+' The letters jobs behind the login, on a fresh solo database, with a small template in the
 ' domain's folder (the template folder the settings name).
 Public Class LettersJobsTests
 
-    ' J58: a click on a template's link in the Letters group opens the editor with that template.
+    ' A click on a template's link in the Letters group opens the editor with that template.
     <Fact>
     Public Sub TemplateLink_OpensTheTemplateInTheEditor()
         Dim result As Object() = ProgramDomain.Run(AddressOf OpenTheTemplate)
         Assert.Equal("Hello (First Name)", result(0))
     End Sub
 
-    ' J59: "Merge" in the editor fills the template's fields from the selected client.
+    ' "Merge" in the editor fills the template's fields from the selected client.
     <Fact>
     Public Sub Merge_FillsTheClientsFields()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheTemplate)
@@ -27,7 +27,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J59: the appointment dates of a client with no appointment merge as empty text.
+    ' The appointment dates of a client with no appointment merge as empty text.
     <Fact>
     Public Sub Merge_LeavesTheAppointmentDatesOfAClientWithNoneEmpty()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeForAClientWithNoAppointment)
@@ -42,7 +42,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J59: the referrer merges from the client's current referral: one with no referrer merges no earlier referral's.
+    ' The referrer merges from the client's current referral: one with no referrer merges no earlier referral's.
     <Fact>
     Public Sub Merge_ACurrentReferralWithNoReferrerMergesNoOtherReferrer()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeAReferralWithNoReferrer)
@@ -63,7 +63,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
     End Sub
 
-    ' J59: a merged date carries no time of day: the short date on a fresh machine, the Default Date Format once
+    ' A merged date carries no time of day: the short date on a fresh machine, the Default Date Format once
     ' Options has one.
     <Fact>
     Public Sub Merge_WritesDatesInTheDefaultDateFormat()
@@ -92,7 +92,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(merged.ToArray(), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J59: a (BenefitType) field before the caret merges the client's benefit type (none chosen here).
+    ' A (BenefitType) field before the caret merges the client's benefit type (none chosen here).
     <Fact>
     Public Sub Merge_FillsTheBenefitTypeBeforeTheCaret()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeTheBenefitType)
@@ -107,7 +107,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
     End Sub
 
-    ' J59: a client picked in the editor's client list and then cleared from it is not merged.
+    ' A client picked in the editor's client list and then cleared from it is not merged.
     <Fact>
     Public Sub Merge_AClientClearedFromTheListIsNotMerged()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeAfterTheClientIsCleared)
@@ -122,7 +122,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim())
     End Sub
 
-    ' J60: "Save to Client Record" stores the letter under the given name in the client's documents.
+    ' "Save to Client Record" stores the letter under the given name in the client's documents.
     <Fact>
     Public Sub SaveToClientRecord_StoresTheLetterInTheClientsDocuments()
         Dim result As Object() = ProgramDomain.Run(AddressOf SaveToClientRecord)
@@ -147,7 +147,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(ProgramDomain.Folder, "Intro for Ann*", SearchOption.AllDirectories).Length, String.Join("|", ClientContacts(client, 4)), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J61: "Email" sends the letter's text to the entered recipient through the SMTP server the settings name
+    ' "Email" sends the letter's text to the entered recipient through the SMTP server the settings name
     ' (a small listener on this machine).
     <Fact>
     Public Sub Email_SendsTheLetterThroughTheSettingsServer()
@@ -247,7 +247,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(editor.RichEditControl.Text.Trim(), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J62: "Send Securely" sends the letter to the recipient picked in SelectRecipient through the recipient's
+    ' "Send Securely" sends the letter to the recipient picked in SelectRecipient through the recipient's
     ' provider: for a Medical-Objects recipient the HL7 REF^I12 referral is written into the drop folder.
     <Fact>
     Public Sub SendSecurely_WritesTheReferralForAMedicalObjectsRecipient()
@@ -312,7 +312,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J62: in Send Securely's list, a send declined at the confirmation and then made to another referrer
+    ' In Send Securely's list, a send declined at the confirmation and then made to another referrer
     ' goes to that other referrer.
     <Fact>
     Public Sub SendSecurely_ADeclinedSendThenGoesToTheNextReferrerPicked()
@@ -339,7 +339,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J62/J98: a recipient made with New... in Send Securely's list is stored with its names at the first Save,
+    ' A recipient made with New... in Send Securely's list is stored with its names at the first Save,
     ' and the letter then goes to it.
     <Fact>
     Public Sub SendSecurely_StoresANewRecipientAndSendsToIt()
@@ -362,7 +362,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(stored, String.Join("|", Directory.GetFiles(drop, "*.hl7").Select(Function(f) File.ReadAllText(f))), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J62: New... in Send Securely's list with a referrer listed shows the new row's empty fields (a new referrer is
+    ' New... in Send Securely's list with a referrer listed shows the new row's empty fields (a new referrer is
     ' Unknown/None, so the provider look-up takes it), a click on either row shows that row, and the new referrer
     ' is stored beside the listed one, which stays as it was.
     <Fact>
@@ -393,7 +393,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(shown.ToArray(), stored, ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J62: a referrer stored with no provider (as Data Maintenance stores one when none is picked) is listed in
+    ' A referrer stored with no provider (as Data Maintenance stores one when none is picked) is listed in
     ' the recipient window, which opens with no error.
     <Fact>
     Public Sub SendSecurely_ListsAReferrerStoredWithNoProvider()
@@ -426,7 +426,7 @@ Public Class LettersJobsTests
         End Using
     End Sub
 
-    ' J63: the label wizard, run to Finish with two clients ticked, merges their addresses into the label
+    ' The label wizard, run to Finish with two clients ticked, merges their addresses into the label
     ' sheet it shows in print preview.
     <Fact>
     Public Sub LabelWizard_MergesTheTickedClientsLabels()
@@ -463,7 +463,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(wizard.SelectedClients.Select(Function(a) String.Join(" ", a.FirstName, a.LastName, a.AddressLine1)).ToArray(), previewed, ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J63: Start Merge with more clients than a sheet holds puts each sheet's labels on a page of its own.
+    ' Start Merge with more clients than a sheet holds puts each sheet's labels on a page of its own.
     <Fact>
     Public Sub LabelStartMerge_PutsEachSheetOnItsOwnPage()
         Dim result As Object() = ProgramDomain.Run(AddressOf MergeThreeSheets)
@@ -493,7 +493,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(drawn)
     End Sub
 
-    ' J63: in Labels › List Selection a click on the first client and a Ctrl+click on the third pick those two,
+    ' In Labels › List Selection a click on the first client and a Ctrl+click on the third pick those two,
     ' without the second between them.
     <Fact>
     Public Sub LabelListSelection_CtrlClickAddsAClientThatIsNotNextToThePickedOne()
@@ -527,7 +527,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(picked, ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J63: Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
+    ' Labels › Save Template after the wizard's merge saves the label template under the given name and loads it
     ' as the template edited, with no error box and no wait box left, also while the main window shows its System page
     ' (where Options is opened).
     <Fact>
@@ -556,7 +556,7 @@ Public Class LettersJobsTests
         ProgramDomain.SetResult(File.Exists(Path.Combine(ProgramDomain.Folder, "My Labels.docx")), editor.Text, ProgramDomain.Messages.Concat(waitBoxes).ToArray())
     End Sub
 
-    ' J63: the saved label template is offered in Labels › Existing Label Template of a new editor, and picking it brings
+    ' The saved label template is offered in Labels › Existing Label Template of a new editor, and picking it brings
     ' back its label setup (kept as the document's variables) and its label frames.
     <Fact>
     Public Sub LabelTemplateList_OffersTheSavedTemplateAndPickingItLoadsItsSetup()
@@ -582,7 +582,7 @@ Public Class LettersJobsTests
                                 saved.NoOfRows * saved.NoOfColumns, editor.RichEditControl.Document.Shapes.Count)
     End Sub
 
-    ' J64: "Save as Template" saves the letter under the given name in the template folder and loads it as
+    ' "Save as Template" saves the letter under the given name in the template folder and loads it as
     ' the template being edited.
     <Fact>
     Public Sub SaveAsTemplate_WritesTheTemplateToTheTemplateFolder()

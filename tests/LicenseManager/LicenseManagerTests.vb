@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The licence manager's jobs (J06 activate, J07 release, J08 licence status), run through its own code.
+' The licence manager's jobs (activate, release, licence status), run through its own code.
 ' The licence server's stand-in always refuses, so every job must end refused.
 Public Class LicenseManagerTests
 
@@ -93,7 +93,7 @@ Public Class LicenseManagerTests
                           End Sub)
     End Sub
 
-    ' support (J10): remote support starts only with a current maintenance plan, and the licence server knows
+    ' support: remote support starts only with a current maintenance plan, and the licence server knows
     ' of none for the stored key, so the user is told the plan has expired.
     <Fact>
     Public Sub RemoteSupportIsRefusedWithoutAMaintenancePlan()
@@ -105,7 +105,7 @@ Public Class LicenseManagerTests
                           End Sub)
     End Sub
 
-    ' releaseimmediate (J07, silent): the licence server refuses the release, so the computer key stays.
+    ' releaseimmediate (silent): the licence server refuses the release, so the computer key stays.
     <Fact>
     Public Sub ReleaseIsRefusedAndKeepsTheComputerKey()
         Dim stored As String = Nothing
@@ -113,7 +113,7 @@ Public Class LicenseManagerTests
         Assert.Contains("COMPUTERKEY1", stored)
     End Sub
 
-    ' The activation form (J06): a key typed in and Activate clicked ends refused, so the form closes with Cancel.
+    ' The activation form: a key typed in and Activate clicked ends refused, so the form closes with Cancel.
     <Fact>
     Public Sub ActivationWithAKeyIsRefused()
         Using form As New MPLicenseManager.MPLicenseActivate()
@@ -124,7 +124,7 @@ Public Class LicenseManagerTests
         End Using
     End Sub
 
-    ' Manual activation with a computer key (J06): the licence server refuses the query for the key's records,
+    ' Manual activation with a computer key: the licence server refuses the query for the key's records,
     ' and the user is shown that refusal; the form closes with Cancel.
     <Fact>
     Public Sub ManualActivationIsRefused()

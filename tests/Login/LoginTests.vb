@@ -2,13 +2,13 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' The login (J02) and the first-run user set-up (J03) of the start, on a fresh solo database made from
+' The login and the first-run user set-up of the start, on a fresh solo database made from
 ' the shipped schema. The program's settings are given to a domain of their own.
 Public Class LoginTests
 
     Private Shared ReadOnly ProgramPath As String = GetType(vellaLix.UI.LoginForm).Assembly.Location
 
-    ' J03: on the first start the only user is "Default User"; the set-up screen gives that user the
+    ' On the first start the only user is "Default User"; the set-up screen gives that user the
     ' practitioner's name and a password, which the login then accepts, and a wrong one it refuses.
     <Fact>
     Public Sub FirstRun_TheDefaultUserGetsANameAndAPasswordThatTheLoginAccepts()
@@ -31,7 +31,7 @@ Public Class LoginTests
         AppDomain.CurrentDomain.SetData("result", New Object() {presenter.GetUserList().Users(0).UserFullName, presenter.Authenticate(1, "secret"), presenter.Authenticate(1, "wrong")})
     End Sub
 
-    ' J03: the set-up's OK with the names left empty says so and keeps it open; with the names typed in,
+    ' The set-up's OK with the names left empty says so and keeps it open; with the names typed in,
     ' OK saves them and closes it as accepted.
     <Fact>
     Public Sub FirstRun_EmptyNamesKeepTheSetUpOpen()
@@ -70,7 +70,7 @@ Public Class LoginTests
         ProgramDomain.SetResult(ProgramDomain.Messages.Single(), stillOpen, result, New vellaLix.MPPresenter.LoginPresenter(New vellaLix.UI.LoginForm).GetUserList().Users(0).UserFullName)
     End Sub
 
-    ' J02: the start's login step shows the login; a wrong password is refused, the right one lets the
+    ' The start's login step shows the login; a wrong password is refused, the right one lets the
     ' user in, and the user, their rights and details are what every screen reads on My.Application.
     <Fact>
     Public Sub LogIn_RefusesAWrongPasswordAndGivesTheUserToTheProgram()
@@ -96,7 +96,7 @@ Public Class LoginTests
         AppDomain.CurrentDomain.SetData("result", New Object() {refused, loggedIn, vellaLix.UI.My.MyApplication.UserID, vellaLix.UI.My.MyApplication.UserName, vellaLix.UI.My.MyApplication.IsAdmin, vellaLix.UI.My.MyApplication.AccessLevel, vellaLix.UI.My.MyApplication.UserDetails.UserFirstname})
     End Sub
 
-    ' J02: the login opens with the database choice folded away and its OK button within the window.
+    ' The login opens with the database choice folded away and its OK button within the window.
     <Fact>
     Public Sub LogIn_ShowsItsOKButtonWithTheDatabaseFolded()
         Assert.Equal(New Object() {True, False}, InDomain(AddressOf ShowLogIn))

@@ -93,7 +93,7 @@ Public Class FreshMachineTests
         AppDomain.CurrentDomain.SetData("network", vellaLix.UI.My.MyApplication.NetworkVersion)
     End Sub
 
-    ' J01: on a fresh machine (no registry value set) the start reaches the main window with no error box.
+    ' On a fresh machine (no registry value set) the start reaches the main window with no error box.
     <Fact>
     Public Sub FirstStart_ReachesTheMainWindowWithNoErrorBox()
         Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf OpenTheMainWindow))
@@ -104,7 +104,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(main.Visible, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J38, J58: the spelling dictionary the main window loads on a first start knows a word and flags a
+    ' The spelling dictionary the main window loads on a first start knows a word and flags a
     ' misspelt one.
     <Fact>
     Public Sub FirstStart_TheSpellingDictionaryFlagsAMisspeltWord()
@@ -116,7 +116,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(dictionary.Contains("referral"), dictionary.Contains("referal"))
     End Sub
 
-    ' J60, J05: on a first start a letter is saved as the settings' preferred type, and the backup on
+    ' On a first start a letter is saved as the settings' preferred type, and the backup on
     ' closing goes to the settings' backup folder.
     <Fact>
     Public Sub FirstStart_ALetterHasItsTypeAndTheDatabaseItsBackupFolder()
@@ -133,7 +133,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(extension, Directory.GetFiles(Path.Combine(ProgramDomain.Folder, "Backup"), "mpdb_local_*.bak").Length, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J58: on a first start the letter editor opens with no message box and lists the consultation and
+    ' On a first start the letter editor opens with no message box and lists the consultation and
     ' client-history fields of the default client layout.
     <Fact>
     Public Sub FirstStart_TheLetterEditorListsTheDefaultLayoutsFields()
@@ -146,7 +146,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(String.Join(", ", editor.lstConsultation.Items.Cast(Of Object)()), String.Join(", ", editor.lstClientHistory.Items.Cast(Of Object)()), String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J38, J49: the client screen of a psychology practice opens with no message box, its default layout
+    ' The client screen of a psychology practice opens with no message box, its default layout
     ' placing the consultation's notes and the HoNOS panel on a page of the consultation's tabs.
     <Fact>
     Public Sub FirstStart_TheClientScreenPlacesTheDefaultLayoutsFieldsAndPanels()
@@ -166,7 +166,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(layout.Items.FindByName("CText1").Text, honos.IsHidden, honos.Parent.Text, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J46, J47: on a first start the client screen's upgrade of the default layout adds the Charts page,
+    ' On a first start the client screen's upgrade of the default layout adds the Charts page,
     ' holding the measurement charts, and the Body Chart page, hidden for a practice of no particular type;
     ' once Options' Show Body Chart is ticked, the next client window shows that page with the body chart.
     <Fact>
@@ -192,7 +192,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(charts.Items(0).Name, bodyChartHidden, bodyChart.Items(0).Name, bodyChart.IsHidden, String.Join(" | ", ProgramDomain.Messages))
     End Sub
 
-    ' J93: on a first start the Data Maintenance group lists a link for each list, and each link opens
+    ' On a first start the Data Maintenance group lists a link for each list, and each link opens
     ' its list.
     <Fact>
     Public Sub FirstStart_DataMaintenanceLinksOpenTheirLists()
@@ -211,7 +211,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(main.navgrpDataMaintenance.ItemLinks.Count, String.Join(", ", empty))
     End Sub
 
-    ' J03, J105: after the first-run set-up, Options' User Administration moves to the first user with no
+    ' After the first-run set-up, Options' User Administration moves to the first user with no
     ' error and offers the permissions to grant.
     <Fact>
     Public Sub FirstStart_UserAdministrationShowsTheFirstUserAndThePermissions()
@@ -256,7 +256,7 @@ Public Class FreshMachineTests
         Next
     End Function
 
-    ' J16: on a first start the first user's calendar is among the calendars the appointment book shows them.
+    ' On a first start the first user's calendar is among the calendars the appointment book shows them.
     <Fact>
     Public Sub FirstStart_TheFirstUsersCalendarIsAvailableToThem()
         Assert.Equal(New Object() {1, True}, ProgramDomain.Run(AddressOf ReadTheAvailableCalendars))
@@ -269,7 +269,7 @@ Public Class FreshMachineTests
         ProgramDomain.SetResult(CInt(calendar("CalendarVisibilityPractitionerID")), CBool(calendar("ShowCalendar")))
     End Sub
 
-    ' J31: the merge fields of a reminder are filled from the appointment on a first start.
+    ' The merge fields of a reminder are filled from the appointment on a first start.
     <Fact>
     Public Sub FirstStart_AReminderFillsItsMergeFields()
         Assert.Equal(New Object() {"Hello Bob, see you at Main"}, ProgramDomain.Run(AddressOf FillAReminder))

@@ -5,7 +5,7 @@ Imports Xunit
 ' The main window's own jobs and its Options screen, behind the login on a fresh solo database.
 Public Class MainWindowJobsTests
 
-    ' J107: Backup in Options (after the backup folder is applied) copies the solo database into the backup folder.
+    ' Backup in Options (after the backup folder is applied) copies the solo database into the backup folder.
     <Fact>
     Public Sub OptionsBackup_CopiesTheSoloDatabase()
         Assert.Equal(New Object() {1}, ProgramDomain.Run(AddressOf BackUpInOptions))
@@ -25,7 +25,7 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length)
     End Sub
 
-    ' J107: a database backup restored in Options puts back what it holds (a client added since is gone) and
+    ' A database backup restored in Options puts back what it holds (a client added since is gone) and
     ' closes the program, its appointment book open too, with no error.
     <Fact>
     Public Sub OptionsRestore_PutsTheBackupBackAndCloses()
@@ -58,7 +58,7 @@ Public Class MainWindowJobsTests
         clients.Close()
     End Sub
 
-    ' J104: Options' Practice Information tab shows the practice's location (its colour not yet chosen).
+    ' Options' Practice Information tab shows the practice's location (its colour not yet chosen).
     <Fact>
     Public Sub OptionsPractice_ShowsTheLocation()
         Assert.Equal(New Object() {"Main", ""}, ProgramDomain.Run(AddressOf ShowPractice))
@@ -75,7 +75,7 @@ Public Class MainWindowJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
-    ' J104: practice hours typed into Options' time boxes are the ones kept.
+    ' Practice hours typed into Options' time boxes are the ones kept.
     <Fact>
     Public Sub OptionsPracticeHours_KeepTheTypedTimes()
         Assert.Equal(New Object() {New TimeSpan(8, 30, 0), New TimeSpan(17, 45, 0)}, ProgramDomain.Run(AddressOf TypePracticeHours))
@@ -95,7 +95,7 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursStart.TimeOfDay, vellaLix.UI.My.MyApplication.LANNEVEL.WorkHoursEnd.TimeOfDay)
     End Sub
 
-    ' J13: the ribbon's application menu reaches the program's screens (Options here).
+    ' The ribbon's application menu reaches the program's screens (Options here).
     <Fact>
     Public Sub ApplicationMenu_OpensOptions()
         Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf OpenOptionsFromTheMenu))
@@ -117,7 +117,7 @@ Public Class MainWindowJobsTests
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    ' J05: Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
+    ' Exit asks about a backup; Yes (without the power-off) backs the database up and closes.
     <Fact>
     Public Sub Exit_WithBackup_BacksUpAndCloses()
         Assert.Equal(New Object() {1, False}, ProgramDomain.Run(AddressOf ExitWithBackup))
@@ -135,7 +135,7 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(Directory.GetFiles(backups, "mpdb_local_*.bak").Length, main.Visible)
     End Sub
 
-    ' J11: About opens the about box.
+    ' About opens the about box.
     <Fact>
     Public Sub About_ShowsTheAboutBox()
         Assert.Equal(New Object() {True}, ProgramDomain.Run(AddressOf ShowAbout))
@@ -150,7 +150,7 @@ Public Class MainWindowJobsTests
         main.barbtnitmAbout.PerformClick()
     End Sub
 
-    ' J04: Help's "Getting Started?" button and the header's "Getting started? Click here!" link open the getting-started page.
+    ' Help's "Getting Started?" button and the header's "Getting started? Click here!" link open the getting-started page.
     <Fact>
     Public Sub GettingStarted_OpensFromHelpAndFromTheHeaderLink()
         Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf OpenGettingStarted))
@@ -165,7 +165,7 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(fromHelp.IsDisposed, ProgramDomain.OpenForm(Of vellaLix.UI.GettingStarted)() IsNot Nothing)
     End Sub
 
-    ' J12: the skin picked on the System page and the location picked in the status bar are kept in the settings.
+    ' The skin picked on the System page and the location picked in the status bar are kept in the settings.
     <Fact>
     Public Sub SkinAndLocation_AreKeptInTheSettings()
         Assert.Equal(New Object() {"<None>", 1}, ProgramDomain.Run(AddressOf PickSkinAndLocation))
@@ -178,7 +178,7 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(vellaLix.UI.My.MyApplication.LANNEVEL.Skin, vellaLix.UI.My.MyApplication.LANNEVEL.UserCurrentLocation)
     End Sub
 
-    ' J14: a pop-up note sent to the user today shows as an alert once the status check runs online; its
+    ' A pop-up note sent to the user today shows as an alert once the status check runs online; its
     ' Acknowledge button records the note as acknowledged and closes the alert.
     <Fact>
     Public Sub PopupNote_ShowsAndIsAcknowledged()
@@ -202,7 +202,7 @@ Public Class MainWindowJobsTests
         End Using
     End Sub
 
-    ' J15: on a network computer that syncs, the status bar follows the mode the database check leaves:
+    ' On a network computer that syncs, the status bar follows the mode the database check leaves:
     ' offline, sync is switched off; online again, it is back on.
     <Fact>
     Public Sub NetworkStatus_FollowsTheMode()
@@ -221,10 +221,10 @@ Public Class MainWindowJobsTests
         ProgramDomain.SetResult(offline(0), offline(1), main.statBarNetworkMode.EditValue, main.barbtnitmSync.Enabled)
     End Sub
 
-    ' J117: Client Import lists the rows whose suburb and postcode the program's list lacks and imports nothing;
+    ' Client Import lists the rows whose suburb and postcode the program's list lacks and imports nothing;
     ' once the pair is added from that list (under the state its postcode names, in Australia), the same file
     ' imports the client with its home address, and a client window open before the import shows the imported
-    ' client by name (J13: so it is listed among the recent clients).
+    ' client by name (so it is listed among the recent clients).
     <Fact>
     Public Sub ClientImport_WaitsForTheSuburbsThenImportsTheClients()
         Assert.Equal(New Object() {"Carlton|3053", 0, "Jane Doe: 1 Main St, Carlton VIC, Home", "Jane Doe"}, ProgramDomain.Run(AddressOf ImportClients))

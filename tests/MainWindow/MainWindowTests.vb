@@ -2,11 +2,11 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' The main window behind the login (J01's last step, J13), on a fresh solo database made from the
+' The main window behind the login (the first-user set-up's last step, the recent clients), on a fresh solo database made from the
 ' shipped schema.
 Public Class MainWindowTests
 
-    ' J01: after the login the main window opens on the appointments page.
+    ' After the login the main window opens on the appointments page.
     <Fact>
     Public Sub Start_TheMainWindowOpensAfterTheLogin()
         Assert.Equal(New Object() {True, "Appointments"}, ProgramDomain.Run(AddressOf OpenTheMainWindow))
@@ -17,7 +17,7 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(main.Visible, main.RibbonControl1.SelectedPage.Text)
     End Sub
 
-    ' J01, J16: once the main window shows, it opens the appointment book, as the settings ask at startup
+    ' Once the main window shows, it opens the appointment book, as the settings ask at startup
     ' (the other screens then reach the book as MainForm.ApptBook).
     <Fact>
     Public Sub Start_TheAppointmentBookIsOpenOnceTheMainWindowShows()
@@ -30,7 +30,7 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(vellaLix.UI.MainForm.ApptBook IsNot Nothing AndAlso vellaLix.UI.MainForm.ApptBook.Visible)
     End Sub
 
-    ' J13: a client just opened is on top of the recent clients; a click on it opens the client again.
+    ' A client just opened is on top of the recent clients; a click on it opens the client again.
     <Fact>
     Public Sub RecentClients_ListTheClientJustOpened()
         Assert.Equal(New Object() {"Jane Doe", True}, ProgramDomain.Run(AddressOf OpenAClient))
@@ -52,7 +52,7 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(recent.Text, ProgramDomain.OpenForm(Of vellaLix.UI.ClientForm)()?.ClientGUID = jane)
     End Sub
 
-    ' J13: a previous appointment of the client, double-clicked in the navigation pane, opens that visit in the
+    ' A previous appointment of the client, double-clicked in the navigation pane, opens that visit in the
     ' client's window.
     <Fact>
     Public Sub PreviousAppointment_OpensTheVisitInTheClientsWindow()
@@ -76,7 +76,7 @@ Public Class MainWindowTests
         ProgramDomain.SetResult(view.tbcClient.SelectedTabPage Is view.tbpAppointments, visit.Equals(view.AppointmentLookUpEdit.EditValue))
     End Sub
 
-    ' J13: a click on a group of the navigation bar shows that group's ribbon page.
+    ' A click on a group of the navigation bar shows that group's ribbon page.
     <Fact>
     Public Sub NavigationGroupClick_ShowsTheGroupsRibbonPage()
         Assert.Equal(New Object() {"Reports"}, ProgramDomain.Run(AddressOf ClickReports))

@@ -1,11 +1,11 @@
 Imports System.Windows.Forms
 Imports Xunit
 
-' Data maintenance lists edited in their grids as a user edits them (J93, J96), behind the login on a fresh
+' Data maintenance lists edited in their grids as a user edits them, behind the login on a fresh
 ' solo database: a row added through the grid's navigator, typed into, and checked when the focus moves on.
 Public Class MaintenanceGridJobsTests
 
-    ' J96: a meeting type added with an empty description is refused (the cell shows why) and nothing is
+    ' A meeting type added with an empty description is refused (the cell shows why) and nothing is
     ' saved; typed in, it is saved by Apply with the type the list gives new rows.
     <Fact>
     Public Sub MeetingTypes_ANewTypeIsCheckedAndKeepsItsType()
@@ -28,7 +28,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(emptyAccepted, errorText, savedBefore, accepted, saved(0), CInt(saved(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J96: a click on the new-item row that nothing is typed in adds no meeting type; one typed in is saved by
+    ' A click on the new-item row that nothing is typed in adds no meeting type; one typed in is saved by
     ' Apply with the type the list gives new rows.
     <Fact>
     Public Sub MeetingTypes_AnUntouchedNewItemRowIsDropped()
@@ -52,7 +52,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(rowsLeft, saved.Rows.Count, saved.Rows(0)(0), CInt(saved.Rows(0)(1)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J94: a click on the occupations' new-item row (a DataSet's list) gives a row to type into, the rows there
+    ' A click on the occupations' new-item row (a DataSet's list) gives a row to type into, the rows there
     ' before still shown; the text typed is stored by Apply, which takes the focus from the grid.
     <Fact>
     Public Sub Occupations_ARowTypedInTheNewItemRowIsStored()
@@ -76,7 +76,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(grid.RowCount, String.Join("|", saved))
     End Sub
 
-    ' J93: an account typed into the row the navigator adds is stored by Apply while its cell is still being edited.
+    ' An account typed into the row the navigator adds is stored by Apply while its cell is still being edited.
     <Fact>
     Public Sub Accounts_ANewAccountStillBeingTypedIsSavedByApply()
         Assert.Equal(New Object() {"Rent", ""}, ProgramDomain.Run(AddressOf AddAccount))
@@ -92,7 +92,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(String.Join("|", Query("SELECT [AccountName] FROM [Account]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J97: a click on a row's indicator focuses that row, so the list deletes the payment type clicked.
+    ' A click on a row's indicator focuses that row, so the list deletes the payment type clicked.
     <Fact>
     Public Sub PaymentTypes_TheRowWhoseIndicatorIsClickedIsDeleted()
         Assert.Equal(New Object() {1, False, "Confirm Delete: Delete Record?"}, ProgramDomain.Run(AddressOf DeleteClickedPaymentType))
@@ -121,7 +121,7 @@ Public Class MaintenanceGridJobsTests
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {e})
     End Sub
 
-    ' J94: a title's gender shows in its lookup column, and another picked from its list is saved by Apply.
+    ' A title's gender shows in its lookup column, and another picked from its list is saved by Apply.
     <Fact>
     Public Sub Titles_TheGenderIsShownAndPickedFromItsList()
         Assert.Equal(New Object() {"F", "M"}, ProgramDomain.Run(AddressOf PickGender))
@@ -144,7 +144,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(shown, Query("SELECT [TitleGender] FROM [Titles] WHERE [Title] = 'Mrs'").Rows(0)(0))
     End Sub
 
-    ' J98: a referrer added through the grid's navigator starts active and is saved by Apply with the name
+    ' A referrer added through the grid's navigator starts active and is saved by Apply with the name
     ' typed in its detail form, the fields left empty saved empty.
     <Fact>
     Public Sub Referrers_ANewReferrerIsSavedWithItsEmptyFields()
@@ -164,7 +164,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(accepted, saved(0), saved(1), CBool(saved(2)), IsDBNull(saved(3)), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J98: a click on the referrers' new-item row that nothing is typed in, left for Apply, stores no referrer.
+    ' A click on the referrers' new-item row that nothing is typed in, left for Apply, stores no referrer.
     <Fact>
     Public Sub Referrers_AnUntouchedNewItemRowIsNotStored()
         Assert.Equal(New Object() {0, 0}, ProgramDomain.Run(AddressOf LeaveANewReferrerRow))
@@ -180,7 +180,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(grid.RowCount, Query("SELECT [ReferrerGUID] FROM [Referrers]").Rows.Count)
     End Sub
 
-    ' J98: a new referrer's grid row is drawn again once the names typed in its detail form reach it.
+    ' A new referrer's grid row is drawn again once the names typed in its detail form reach it.
     <Fact>
     Public Sub Referrers_ANewReferrersRowShowsItsName()
         Assert.Equal(New Object() {True, "Smith"}, ProgramDomain.Run(AddressOf NameReferrer))
@@ -200,7 +200,7 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(drawn, row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.OwningColumn.DataPropertyName = "ReferrerLastName").FormattedValue)
     End Sub
 
-    ' J93: a list exported to Excel is an Open XML workbook with the list's column captions and rows.
+    ' A list exported to Excel is an Open XML workbook with the list's column captions and rows.
     <Fact>
     Public Sub TaskTemplates_TheExportIsAWorkbookOfTheList()
         Assert.Equal(New Object() {True, True}, ProgramDomain.Run(AddressOf ExportTaskTemplates))
@@ -221,7 +221,7 @@ Public Class MaintenanceGridJobsTests
         End Using
     End Sub
 
-    ' J100: a custom list's item renamed in its grid is saved by Apply.
+    ' A custom list's item renamed in its grid is saved by Apply.
     <Fact>
     Public Sub CustomListItems_ARenamedItemIsSaved()
         Assert.Equal(New Object() {"Squash", ""}, ProgramDomain.Run(AddressOf RenameItem))

@@ -6,7 +6,7 @@ Imports vellaLix.MPBF.SQLCE
 Imports vellaLix.MPPresenter
 Imports Xunit
 
-' Data maintenance (J93/J94): the deletion check the maintenance views make before a lookup row is
+' Data maintenance: the deletion check the maintenance views make before a lookup row is
 ' deleted, under the table names the views pass, on a fresh solo database made from the shipped schema.
 <Collection("XpoDefault")>
 Public Class MaintenanceViewTests
@@ -48,7 +48,7 @@ Public Class MaintenanceViewTests
         Assert.True(integrity.OKToDelete(ApplicationEnums.MaintenanceTables.Titles, free))
     End Sub
 
-    ' J102: TaskTemplateView asks with MaintenanceTables.TaskTemplate: a template a task was made from is
+    ' TaskTemplateView asks with MaintenanceTables.TaskTemplate: a template a task was made from is
     ' refused, an unused one may go.
     <Fact>
     Public Sub TaskTemplates_ATemplateATaskUsesIsRefusedDeletion()

@@ -5,7 +5,7 @@ Imports Xunit
 ' The Options screen's jobs, opened from the main window behind the login on a fresh solo database.
 Public Class OptionsJobsTests
 
-    ' J108: "Test Email" sends the test message through the server typed on the Reminders tab (none is
+    ' "Test Email" sends the test message through the server typed on the Reminders tab (none is
     ' saved yet), with the test's own subject.
     <Fact>
     Public Sub TestEmail_GoesThroughTheServerOnTheTab()
@@ -41,7 +41,7 @@ Public Class OptionsJobsTests
         ProgramDomain.SetResult(received.ToString(), ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J111: "2 - Get Access Code" for a user whose Google sync is not saved yet opens Google's sign-in window.
+    ' "2 - Get Access Code" for a user whose Google sync is not saved yet opens Google's sign-in window.
     <Fact>
     Public Sub GetAccessCode_OpensTheSignInBeforeSyncIsSaved()
         Dim result As Object() = ProgramDomain.Run(AddressOf GetAccessCode)
@@ -68,7 +68,7 @@ Public Class OptionsJobsTests
         ProgramDomain.SetResult(signIn, ProgramDomain.Messages.ToArray())
     End Sub
 
-    ' J113: the Medical-Objects drop folder picked in Secure Messaging shows in its box and is kept on Apply.
+    ' The Medical-Objects drop folder picked in Secure Messaging shows in its box and is kept on Apply.
     <Fact>
     Public Sub MedicalObjectsFolder_ShowsThePickedFolderAndKeepsIt()
         Dim personal As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
@@ -94,7 +94,7 @@ Public Class OptionsJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
-    ' J104: the bank details of Options are kept in the database: a first OK stores them, a second
+    ' The bank details of Options are kept in the database: a first OK stores them, a second
     ' changes them, and Options shows them again when it opens.
     <Fact>
     Public Sub BankDetails_AreStoredChangedAndShownAgain()
@@ -118,7 +118,7 @@ Public Class OptionsJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
-    ' J104: Practice Information's "+" (Add Location), shown within the navigator's width, moves to the new location,
+    ' Practice Information's "+" (Add Location), shown within the navigator's width, moves to the new location,
     ' so the name and abbreviation typed in are stored in a second location and Main stays as it was.
     <Fact>
     Public Sub AddLocation_StoresASecondLocationBesideMain()
@@ -148,7 +148,7 @@ Public Class OptionsJobsTests
         End Using
     End Sub
 
-    ' J104: Options' Backup tab lists a database backup under Local Datastore, also when the backup
+    ' Options' Backup tab lists a database backup under Local Datastore, also when the backup
     ' folder is set with a closing separator.
     <Fact>
     Public Sub BackupTab_ListsTheBackupsOfAFolderSetWithAClosingSeparator()

@@ -70,7 +70,7 @@ Namespace Presenters
             End Set
         End Property
 
-        ' J94: the titles list keeps a new title pending until Update saves it.
+        ' The titles list keeps a new title pending until Update saves it.
         <Fact>
         Public Sub Titles_NewTitleIsPendingUntilUpdateSavesIt()
             Dim presenter As New TitlesPresenter(Me)
@@ -87,7 +87,7 @@ Namespace Presenters
             Assert.Equal(2, New TitlesPresenter(Me).TitlesList.Count)
         End Sub
 
-        ' J106: a calendar given to a user is listed for that user with its practitioner, and its
+        ' A calendar given to a user is listed for that user with its practitioner, and its
         ' settings are saved with SaveChanges; disabled practitioners are left out of both lists.
         <Fact>
         Public Sub CalendarManagement_GivesAUserAPractitionersCalendarAndSavesItsSettings()
@@ -109,7 +109,7 @@ Namespace Presenters
             Assert.Equal(2, Query("SELECT * FROM [CalendarVisibility] WHERE [UserID] = 1").Rows.Count)
         End Sub
 
-        ' J20: a practitioner's working hours are saved with UpdateSchedule, and taking one out of the
+        ' A practitioner's working hours are saved with UpdateSchedule, and taking one out of the
         ' list deletes it at the next save.
         <Fact>
         Public Sub PractitionerSchedule_SavesAddedHoursAndDeletesRemovedOnes()
@@ -124,7 +124,7 @@ Namespace Presenters
             Assert.Equal(0, Query("SELECT * FROM [PractitionerSchedule]").Rows.Count)
         End Sub
 
-        ' J89: the expenses of the chosen days, the last day whole, show the GST their totals hold at
+        ' The expenses of the chosen days, the last day whole, show the GST their totals hold at
         ' the practice's rate; an expense entered and saved is kept.
         <Fact>
         Public Sub Expenses_ListsTheDaysExpensesWithTheirGst()
@@ -148,7 +148,7 @@ Namespace Presenters
             Assert.Equal(4, Query("SELECT * FROM [Expenses]").Rows.Count)
         End Sub
 
-        ' J88: the task list holds the tasks due on the chosen days, the last day whole, and those with
+        ' The task list holds the tasks due on the chosen days, the last day whole, and those with
         ' no due date, earliest first, but no SMS replies; a completed task is saved.
         <Fact>
         Public Sub TasksMasterReport_ListsTheTasksDueOnTheDays()

@@ -56,7 +56,7 @@ Namespace Presenters
             End Using
         End Sub
 
-        ' J79: past appointments of clients that no invoice item names are listed, newest first, with
+        ' Past appointments of clients that no invoice item names are listed, newest first, with
         ' the client's and the practitioner's names joined.
         <Fact>
         Public Sub AppointmentsNotInvoiced_ListsThePastAppointmentsNoInvoiceNames()
@@ -85,7 +85,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J15: the refresh check reads when the appointments last changed, all of them or one.
+        ' The refresh check reads when the appointments last changed, all of them or one.
         <Fact>
         Public Sub ClientState_ReadsWhenTheAppointmentsLastChanged()
             InProgramSettings(AddressOf LastAppointmentUpdate)
@@ -106,7 +106,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J36: finding a client by any part of the name, ID or phone lists each matching client once,
+        ' Finding a client by any part of the name, ID or phone lists each matching client once,
         ' with the phone number without its spaces.
         <Fact>
         Public Sub FindClient_ListsEachClientMatchingTheText()
@@ -134,7 +134,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J92: the MYOB item sales export writes a tab-separated file of the invoice items of the
+        ' The MYOB item sales export writes a tab-separated file of the invoice items of the
         ' chosen days, one block per invoice number.
         <Fact>
         Public Sub MyobItemSales_ExportsTheInvoiceItemsOfTheDays()
@@ -166,7 +166,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J37: a new client's screen offers the enabled practitioners, lists the clients whose surname
+        ' A new client's screen offers the enabled practitioners, lists the clients whose surname
         ' holds what is typed as possible duplicates, refuses a client ID already given, and saves the
         ' client in its session.
         <Fact>
@@ -197,7 +197,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J80: the appointment summary lists the appointments of the days chosen, the last day whole,
+        ' The appointment summary lists the appointments of the days chosen, the last day whole,
         ' with their client, practitioner and location, and keeps only client appointments when asked.
         <Fact>
         Public Sub AppointmentSummary_ListsTheDaysAppointments()
@@ -228,7 +228,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J02: the log-in lists the users; once a password is set for one, that password lets the user
+        ' The log-in lists the users; once a password is set for one, that password lets the user
         ' in with their name, access level and admin right, and another does not.
         <Fact>
         Public Sub Login_ListsTheUsersAndLetsInTheRightPasswordOnly()
@@ -256,7 +256,7 @@ Namespace Presenters
             AppDomain.CurrentDomain.SetData("failure", failure)
         End Sub
 
-        ' J104, J107: the Options screen numbers a new location after the stored ones and saves the
+        ' The Options screen numbers a new location after the stored ones and saves the
         ' practice's division of general practice; the database and the documents are backed up under
         ' the names the backup list reads, and each backup puts back what it holds.
         <Fact>
@@ -332,7 +332,7 @@ Namespace Presenters
             Public Property DivisionOfGeneralPractice As String Implements vellaLix.MPPresenter.IOptions.DivisionOfGeneralPractice
         End Class
 
-        ' J12, J14: the main window gets the practice's locations, and pops up today's unacknowledged
+        ' The main window gets the practice's locations, and pops up today's unacknowledged
         ' note sent to the user until it is acknowledged.
         <Fact>
         Public Sub Main_ListsLocationsAndPopsUpTodaysNoteUntilAcknowledged()
@@ -383,7 +383,7 @@ Namespace Presenters
             End Sub
         End Class
 
-        ' J105: user administration lists the users with their access levels, numbers a new user after
+        ' User administration lists the users with their access levels, numbers a new user after
         ' the stored ones, and saves changes to a user.
         <Fact>
         Public Sub Users_ListsNumbersAndSavesUsers()
@@ -429,7 +429,7 @@ Namespace Presenters
             Public Property PermissionsList As DevExpress.Xpo.XPCollection(Of vellaLix.Data.Permissions) Implements vellaLix.MPPresenter.IUsers.PermissionsList
         End Class
 
-        ' J95: a clinical list kept in a DataSet (medications) saves an added entry through the data
+        ' A clinical list kept in a DataSet (medications) saves an added entry through the data
         ' adapters and shows it when opened again.
         <Fact>
         Public Sub Medications_SavesAnAddedMedication()

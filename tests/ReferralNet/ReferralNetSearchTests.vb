@@ -1,4 +1,4 @@
-' The secure-messaging ID look-up (J98): HL7_ReferralNet.Search asks the ReferralNet service, through the
+' The secure-messaging ID look-up: HL7_ReferralNet.Search asks the ReferralNet service, through the
 ' program's WCF client and its endpoint setting (Referral_Port_Soap12 in the .config), for the people
 ' matching a term and gives them as the table SecureIDSearchForm shows. The endpoint setting points at a
 ' listener on this machine that answers as the service does; the search runs in an application domain

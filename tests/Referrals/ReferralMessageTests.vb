@@ -1,4 +1,4 @@
-' The HL7 referral job (J62, Medical-Objects): the REF^I12 message the program builds from a client, a
+' The HL7 referral job (Medical-Objects): the REF^I12 message the program builds from a client, a
 ' referrer and the sending user, written in HL7's pipe format into the drop folder.
 Imports System.IO
 Imports DevExpress.Xpo

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Windows.Forms
 Imports Xunit
 
-' Reminders and SMS behind the login (J31, J33, J34, J35), on a fresh solo database. The SMS gateway is a
+' Reminders and SMS behind the login, on a fresh solo database. The SMS gateway is a
 ' setting (SMSGatewayUrl) pointed at a small listener on this machine that records what the program asks.
 Public Class RemindersJobsTests
 
@@ -60,7 +60,7 @@ Public Class RemindersJobsTests
         Return ProgramDomain.OpenForm(Of vellaLix.UI.Reminders)()
     End Function
 
-    ' J31: "Reminders" opens the reminders screen on today's appointments.
+    ' "Reminders" opens the reminders screen on today's appointments.
     <Fact>
     Public Sub Reminders_OpensOnToday()
         Assert.Equal(New Object() {True, Date.Today}, ProgramDomain.Run(AddressOf OpenTheReminders))
@@ -71,7 +71,7 @@ Public Class RemindersJobsTests
         ProgramDomain.SetResult(screen.Visible, screen.dteRemindersNav.DateTime)
     End Sub
 
-    ' J31: "Send All SMS" sends today's SMS reminders from the default SMS template through the gateway,
+    ' "Send All SMS" sends today's SMS reminders from the default SMS template through the gateway,
     ' keeps each in the client's contacts and marks the reminder sent.
     <Fact>
     Public Sub SendAllSMS_SendsTodaysReminders()
@@ -99,7 +99,7 @@ Public Class RemindersJobsTests
         End Using
     End Sub
 
-    ' J34: the status bar's refresh button asks the gateway for the account's credit and shows it, the whole text in
+    ' The status bar's refresh button asks the gateway for the account's credit and shows it, the whole text in
     ' the room its item leaves beside the button.
     <Fact>
     Public Sub RefreshSMSBalance_ShowsTheGatewaysCredit()
@@ -124,7 +124,7 @@ Public Class RemindersJobsTests
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
 
-    ' J35: Reminders › "Edit SMS Template": a new template, OK, is saved as an SMS template.
+    ' Reminders › "Edit SMS Template": a new template, OK, is saved as an SMS template.
     <Fact>
     Public Sub EditSMSTemplate_SavesTheNewTemplate()
         Assert.Equal(New Object() {"Reminder", "See you at <time>", 3}, ProgramDomain.Run(AddressOf AddAnSMSTemplate))
@@ -157,7 +157,7 @@ Public Class RemindersJobsTests
         End Using
     End Function
 
-    ' J35: "+" with a template stored moves to the new row, so a second template is stored beside the first, which
+    ' "+" with a template stored moves to the new row, so a second template is stored beside the first, which
     ' stays as it was.
     <Fact>
     Public Sub EditSMSTemplate_StoresASecondTemplateBesideTheFirst()
@@ -172,7 +172,7 @@ Public Class RemindersJobsTests
         ProgramDomain.SetResult(New Object() {EnterAnSMSTemplate("Follow-up", "See you soon").Select(Function(r) String.Join("|", r.ItemArray)).ToArray()})
     End Sub
 
-    ' J35: the template dialog opens on a stored default template, shown ticked as the default.
+    ' The template dialog opens on a stored default template, shown ticked as the default.
     <Fact>
     Public Sub EditSMSTemplate_ShowsTheStoredDefault()
         Assert.Equal(New Object() {"Reminder", CheckState.Checked}, ProgramDomain.Run(AddressOf ShowTheDefaultTemplate))
@@ -194,7 +194,7 @@ Public Class RemindersJobsTests
         RemoveHandler Application.Idle, look
     End Sub
 
-    ' J33: "Send SMS..." to a client: the message goes to the client's mobile through the gateway and
+    ' "Send SMS..." to a client: the message goes to the client's mobile through the gateway and
     ' is kept in the client's contacts as an SMS with the gateway's message id.
     <Fact>
     Public Sub SendSMS_SendsToTheClientsMobileAndKeepsIt()

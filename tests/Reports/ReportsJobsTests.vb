@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 Imports System.Windows.Forms
 Imports Xunit
 
-' Client reports and data maintenance (J81-J85, J90-J103), each reached from the main window's
+' Client reports and data maintenance, each reached from the main window's
 ' navigation links behind the login, on a fresh solo database.
 Public Class ReportsJobsTests
 
@@ -35,7 +35,7 @@ Public Class ReportsJobsTests
         Return ProgramDomain.OpenForm(Of vellaLix.UI.BaseMaintenance)()
     End Function
 
-    ' J81: the birthdays of the dates asked for list the client born then.
+    ' The birthdays of the dates asked for list the client born then.
     <Fact>
     Public Sub Birthdays_ListTheClientsBornInTheDates()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf ListBirthdays))
@@ -51,7 +51,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(view.ClientBindingSource.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J81: birthdays asked for across the year end list only the client born then.
+    ' Birthdays asked for across the year end list only the client born then.
     <Fact>
     Public Sub Birthdays_AcrossTheYearEndListOnlyTheClientsBornInTheDates()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf ListYearEndBirthdays))
@@ -79,7 +79,7 @@ Public Class ReportsJobsTests
         Execute("INSERT INTO [Phone] ([PhoneGUID], [ClientGUID], [PhoneTypeGUID], [PhoneNo], [PrimaryPhone]) VALUES (?, ?, ?, ?, ?)", Guid.NewGuid(), client, mobile, "0412 345 678", True)
     End Sub
 
-    ' J82: the statistics of the medical conditions are charted, a bar a condition.
+    ' The statistics of the medical conditions are charted, a bar a condition.
     <Fact>
     Public Sub Statistics_ChartsTheConditions()
         Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf GetStatistics))
@@ -103,7 +103,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(bars > 0, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J83 and J85: the clients the analysis lists are exported with their phones of the types ticked (all of them,
+    ' The clients the analysis lists are exported with their phones of the types ticked (all of them,
     ' as ticking the phones ticks them).
     <Fact>
     Public Sub Analysis_ExportsItsClientsPhones()
@@ -132,7 +132,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(contacts.Rows.Count, If(contacts.Columns.Contains("MobilePhoneNo"), contacts.Rows(0)("MobilePhoneNo"), Nothing), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J84: the full client list gets its data (the rows it shows are not checked yet: a fresh client
+    ' The full client list gets its data (the rows it shows are not checked yet: a fresh client
     ' is not listed).
     <Fact>
     Public Sub FullClientList_GetData()
@@ -147,7 +147,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(view IsNot Nothing, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J85: the contact details export dialog opens and closes.
+    ' The contact details export dialog opens and closes.
     <Fact>
     Public Sub ContactDetailsExport_Opens()
         Assert.Equal(New Object() {True, ""}, ProgramDomain.Run(AddressOf ExportContactDetails))
@@ -168,7 +168,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(seen, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J85: the e-mails exported list a client with no e-mail and no flags set beside one with them, and
+    ' The e-mails exported list a client with no e-mail and no flags set beside one with them, and
     ' the grid draws both.
     <Fact>
     Public Sub ContactDetailsExport_DrawsAClientWithNoEmail()
@@ -199,7 +199,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(grid.GridView1.DataRowCount, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J85: with Addresses ticked, a client's address is listed under its shipped type, with its state.
+    ' With Addresses ticked, a client's address is listed under its shipped type, with its state.
     <Fact>
     Public Sub ContactDetailsExport_ListsTheAddressUnderItsType()
         Assert.Equal(New Object() {"1 Main St Fitzroy VIC", ""}, ProgramDomain.Run(AddressOf ExportAddresses))
@@ -228,7 +228,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(String.Join(" ", row("HomeAddressLine1"), row("HomeSuburb"), row("HomeStateRegion")), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J85: with every e-mail chosen (the default), a client's two e-mail addresses are both exported.
+    ' With every e-mail chosen (the default), a client's two e-mail addresses are both exported.
     <Fact>
     Public Sub ContactDetailsExport_ListsEveryEmailOfAClient()
         Assert.Equal(New Object() {True, True, ""}, ProgramDomain.Run(AddressOf ExportEveryEmail))
@@ -256,7 +256,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(emails.Contains("amy@example.com"), emails.Contains("amy@work.example.com"), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J90: a custom SQL report on the reports bar runs its query.
+    ' A custom SQL report on the reports bar runs its query.
     <Fact>
     Public Sub CustomReport_RunsItsQuery()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf RunCustomReport))
@@ -270,7 +270,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(DirectCast(report.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, System.Data.DataTable).Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J94: a title added in the titles list is saved by Apply.
+    ' A title added in the titles list is saved by Apply.
     <Fact>
     Public Sub Titles_AnAddedTitleIsSavedByApply()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf AddTitle))
@@ -286,7 +286,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(Query("SELECT [Title] FROM [Titles] WHERE [Title] = 'Prof'").Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J91: each dashboard opens from the user's copy of the shipped template, its data source given the
+    ' Each dashboard opens from the user's copy of the shipped template, its data source given the
     ' solo database's connection by the program's handler.
     <Fact>
     Public Sub Dashboard_OpensTheUsersCopyOfTheShippedTemplate()
@@ -303,7 +303,7 @@ Public Class ReportsJobsTests
                                 IO.File.Exists(IO.Path.Combine(ProgramDomain.Folder, "1", "Referrals.xml")), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J99: a third party's details, edited from its list, are saved with its address and phone under the
+    ' A third party's details, edited from its list, are saved with its address and phone under the
     ' shipped work types.
     <Fact>
     Public Sub ThirdPartyBillers_EditedDetailsAreSavedUnderTheWorkTypes()
@@ -334,7 +334,7 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(types.Rows(0)(0), CStr(types.Rows(0)(1)).Trim(), String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J99: a third party's payment method cleared with Delete and its cleared fax are saved as cleared.
+    ' A third party's payment method cleared with Delete and its cleared fax are saved as cleared.
     <Fact>
     Public Sub ThirdPartyBillers_ClearedPaymentMethodAndFaxAreSaved()
         Assert.Equal(New Object() {True, 1, ""}, ProgramDomain.Run(AddressOf ClearThirdPartyPaymentAndFax))
@@ -366,8 +366,8 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(Query("SELECT [PreferredPaymentTypeGUID] FROM [Client] WHERE [ClientEntryTypeID] = 3").Rows(0)(0) Is DBNull.Value, Query("SELECT [PhoneNo] FROM [Phone]").Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
-    ' J98 referrers, J100 custom lists, J101 snippets, J102 task templates,
-    ' J90's report definitions: a row added in the list is saved by Apply.
+    ' Referrers, custom lists, snippets, task templates,
+    ' report definitions: a row added in the list is saved by Apply.
     <Theory>
     <InlineData("ReferrersMainView", "ReferrerLastName", "SELECT [ReferrerGUID] FROM [Referrers] WHERE [ReferrerLastName] = 'Added'")>
     <InlineData("CustomListView", "CustomListDescription", "SELECT [CustomListGUID] FROM [CustomList] WHERE [CustomListDescription] = 'Added'")>
@@ -378,7 +378,7 @@ Public Class ReportsJobsTests
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf New ListStep With {.Component = appComponent, .Field = field, .Saved = saved}.AddRow))
     End Sub
 
-    ' J103: the bulk edit of clients opens in the maintenance host.
+    ' The bulk edit of clients opens in the maintenance host.
     <Fact>
     Public Sub ClientBulkEdit_Opens()
         Assert.Equal(New Object() {1, ""}, ProgramDomain.Run(AddressOf New ListStep With {.Component = "ClientBulkEditView"}.OpenList))

@@ -75,7 +75,7 @@ Public Class SettingsTests
         End Try
     End Sub
 
-    ' J104: a setting saved as Options saves it (the settings object through Config) is read back at the
+    ' A setting saved as Options saves it (the settings object through Config) is read back at the
     ' next start, with the registry layout the program's .config ships.
     <Fact>
     Public Sub ASavedSettingIsStillSetAfterARestart()

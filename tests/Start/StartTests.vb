@@ -2,7 +2,7 @@ Imports System.Diagnostics
 Imports System.IO
 Imports Xunit
 
-' The program's start (J01): vellaLix.exe's own start-up steps, on a fresh machine whose settings point
+' The program's start: vellaLix.exe's own start-up steps, on a fresh machine whose settings point
 ' at a temporary folder.
 Public Class StartTests
 

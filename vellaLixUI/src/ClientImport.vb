@@ -5,7 +5,7 @@ Imports vellaLix.Data
 Imports vellaLix.MPPresenter.ApplicationEnums
 
 ''' <summary>
-''' Help › Client Import (J117), the main window's tab "ClientImport": clients read from a CSV file whose first
+''' Help › Client Import, the main window's tab "ClientImport": clients read from a CSV file whose first
 ''' line names its columns (FirstName, LastName, DateOfBirth, AddressLine1, AddressLine2, Suburb, Postcode; any
 ''' other column is left out). The file's rows are shown once it is picked. Import checks every row first: the
 ''' rows with no name or a date that is not one, and the suburb and postcode pairs the program's list does not

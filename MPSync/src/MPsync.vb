@@ -1219,7 +1219,7 @@ Public Class MPSync
 
         Private _CurrentSyncTable As String
 
-        Private _currentSyncStage As DbSyncStage = CType(0, DbSyncStage)
+        Private _currentSyncStage As DbSyncStage = DbSyncStage.ReadingMetadata
 
         Private Sub Report(ByVal args As DbSyncProgressEventArgs, ByVal SyncProviderType As String)
 
@@ -1245,28 +1245,28 @@ Public Class MPSync
 
             Select Case args.Stage
 
-                Case CType(4, DbSyncStage) 'Deletes
+                Case DbSyncStage.ApplyingDeletes
                     message = String.Format("Applying deletions ({2}) : {0} : Deletions: {1} : Total Changes: {3} ",
                         CurrentSyncTable, args.TableProgress.Deletes, SyncProviderType, sChanges)
 
-                Case CType(2, DbSyncStage) 'Inserts
+                Case DbSyncStage.ApplyingInserts
                     message = String.Format("Applying insertions ({2}) : {0} : Inserts: {1} : Total Changes: {3}", CurrentSyncTable, args.TableProgress.Inserts, SyncProviderType, sChanges)
-                Case CType(3, DbSyncStage) 'Updates
+                Case DbSyncStage.ApplyingUpdates
 
                     message = String.Format("Applying updates ({2}) : {0} : Updates:{1}: Total Changes: {3}", CurrentSyncTable, args.TableProgress.Updates, SyncProviderType, sChanges)
 
-                Case CType(6, DbSyncStage)
+                Case DbSyncStage.SelectingChanges
                     message = String.Format("Looking for changes on {0} - {1}", SyncProviderType, CurrentSyncTable)
 
-                Case CType(0, DbSyncStage)
+                Case DbSyncStage.ReadingMetadata
 
-                Case CType(1, DbSyncStage)
+                Case DbSyncStage.WritingMetadata
 
-                Case CType(5, DbSyncStage)
+                Case DbSyncStage.ApplyingChanges
 
-                Case CType(7, DbSyncStage)
+                Case DbSyncStage.CleanupMetadata
 
-                Case CType(8, DbSyncStage)
+                Case DbSyncStage.ReadingSchema
 
             End Select
 
@@ -1277,8 +1277,7 @@ Public Class MPSync
         Public Shared Function SplitCamelCase(ByVal input As String) As String
             ' Inserts a space before each capital and trims the leading one, so "ClientNotes"
             ' becomes "Client Notes" and "IDNumber" becomes "I D Number".
-            Dim output As String = Text.RegularExpressions.Regex.Replace(input, "([A-Z])", " $1", Text.RegularExpressions.RegexOptions.Compiled).Trim()
-            Return output
+            Return Text.RegularExpressions.Regex.Replace(input, "([A-Z])", " $1", Text.RegularExpressions.RegexOptions.Compiled).Trim()
         End Function
 
 

@@ -6,15 +6,15 @@ Imports System.Data
 Namespace Microsoft.Synchronization.Data
 
     Public Enum DbSyncStage
-        ReadingSchema
         ReadingMetadata
+        WritingMetadata
         ApplyingInserts
         ApplyingUpdates
         ApplyingDeletes
-        WritingMetadata
+        ApplyingChanges
         SelectingChanges
-        CleaningUp
-        Finished
+        CleanupMetadata
+        ReadingSchema
     End Enum
 
     Public Class DbSyncTableProgress

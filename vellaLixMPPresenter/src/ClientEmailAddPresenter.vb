@@ -142,7 +142,7 @@ Public Class ClientEmailAddPresenter
 
         Dim strSenderName As String
         Dim strTitle As String
-        Dim ttlys() As String
+        Dim invalidChars() As String
         Dim fileName As String
         Dim i As Integer
         Dim j As Integer
@@ -153,12 +153,12 @@ Public Class ClientEmailAddPresenter
 
         ' Characters not allowed in Windows file names become "-". For example, "Re: Q1?" becomes
         ' "Re- Q1-". Spaces are kept here.
-        ttlys = {"\", "/", ":", "*", "?", """", "<", ">", "|"}
+        invalidChars = {"\", "/", ":", "*", "?", """", "<", ">", "|"}
 
         strTitle = mimeEnt.Subject
 
-        For j = 0 To ttlys.Length - 1
-            strTitle = Replace(strTitle, ttlys(j), "-")
+        For j = 0 To invalidChars.Length - 1
+            strTitle = Replace(strTitle, invalidChars(j), "-")
         Next
 
         fileName = Path.Combine(tempDirectory, strTitle & ".eml")

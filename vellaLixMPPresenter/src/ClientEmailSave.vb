@@ -45,7 +45,7 @@ Public Class ClientEmailSave
         Dim I As Integer
         Dim J As Integer
         Dim K As Integer
-        Dim ttlys() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|"}
+        Dim invalidChars() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|"}
 
         For Each objObject In objSel
             ' We will use mailitem as we are doing Email
@@ -56,8 +56,8 @@ Public Class ClientEmailSave
             If Not IsNothing(objItem.Subject) AndAlso objItem.Subject.Length > 0 Then
 
                 strTitle = objItem.Subject
-                For I = 0 To ttlys.Length - 1
-                    strTitle = Replace(strTitle, ttlys(I), "-")
+                For I = 0 To invalidChars.Length - 1
+                    strTitle = Replace(strTitle, invalidChars(I), "-")
                 Next
 
                 ' Two selected mails with the same subject share this temp name. Each is saved and
@@ -128,14 +128,14 @@ Public Class ClientEmailSave
         Dim I As Integer
         Dim J As Integer
         ' Spaces are also replaced here. For example, "Re: Q1 plan" becomes "Re--Q1-plan".
-        Dim ttlys() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|", " "}
+        Dim invalidChars() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|", " "}
 
         If Not IsNothing(emailmsg.MainEntity.Subject) AndAlso emailmsg.MainEntity.Subject.Length > 0 Then
 
             strTitle = emailmsg.MainEntity.Subject
 
-            For I = 0 To ttlys.Length - 1
-                strTitle = Replace(strTitle, ttlys(I), "-")
+            For I = 0 To invalidChars.Length - 1
+                strTitle = Replace(strTitle, invalidChars(I), "-")
             Next
 
             strEmlPath = IO.Path.Combine(strLocalSavePath, strTitle & ".eml")
@@ -191,14 +191,14 @@ Public Class ClientEmailSave
         Dim strAttachmentDetails As String
         Dim I As Integer
         Dim J As Integer
-        Dim ttlys() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|", " "}
+        Dim invalidChars() As String = {"\", "/", ":", "*", "?", """", "<", ">", "|", " "}
 
         If Not IsNothing(emailmsg.Subject) AndAlso emailmsg.Subject.Length > 0 Then
 
             strTitle = emailmsg.Subject
 
-            For I = 0 To ttlys.Length - 1
-                strTitle = Replace(strTitle, ttlys(I), "-")
+            For I = 0 To invalidChars.Length - 1
+                strTitle = Replace(strTitle, invalidChars(I), "-")
             Next
 
             strEmlPath = IO.Path.Combine(strLocalSavePath, strTitle & ".eml")

@@ -70,7 +70,7 @@ Public Class ClientPhoneCallPresenter
             .ClientGUID = _view.PhoneCall.ClientGUID
             .ContactDate = Today
             .ContactTime = DateTime.Now
-            .ContactTypeID = 1
+            .ContactTypeID = ApplicationEnums.ContactType.Phone
             ' Only Nothing gets the default text. An empty string is stored as it is.
             If _view.PhoneCall.CallNotes Is Nothing Then
                 .MessageDetail = "Phone Call"

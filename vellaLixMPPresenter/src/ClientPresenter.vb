@@ -196,9 +196,9 @@ Public Class ClientPresenter
         ' essentially this means admins and the current practitioner for this client, can see client
         ' but practitioners generally can't
 
-        If Not (_view.AllPractitionersCanViewAllClientDetails AndAlso _view.UserAccessLevel = 2) Then
+        If Not (_view.AllPractitionersCanViewAllClientDetails AndAlso _view.UserAccessLevel = ApplicationEnums.AccessLevels.FullAccess) Then
             If Not _clientDetails.Client(0).IsClientPractitionerIDNull Then
-                If Not CBool(_clientDetails.Client(0).ClientPractitionerID = _view.CurrentUserID) Then
+                If Not (_clientDetails.Client(0).ClientPractitionerID = _view.CurrentUserID) Then
                     If Not _view.CurrentUserIsAdmin Then
                         If Not IsGivenAccesstoClient(_view.CurrentUserID, ClientGUID) Then
                             AllowedToViewClientHistoryDetails = False
@@ -292,7 +292,7 @@ Line100:
         _view.Consultation = _consultation
 
         ' Pre-filling from the previous consultation happens only for users at access level 2.
-        If _view.UserAccessLevel = 2 Then LoadMostRecentAppt()
+        If _view.UserAccessLevel = ApplicationEnums.AccessLevels.FullAccess Then LoadMostRecentAppt()
 
     End Sub
 
@@ -709,9 +709,9 @@ ExitFunctionSaveClientHistory:
             ' Only appointments dated today or later that are not cancelled get the client's
             ' current SMS, email and phone reminder flags. The returned text lists their dates,
             ' each followed by CR LF; two appointments give two lines.
-            If CDate(appt.AppointmentDate) >= Today Then
-                If Not CBool(appt.AppointmentCancelled) Then
-                    theResult += CDate(appt.AppointmentDate).ToShortDateString & Chr(13) & Chr(10)
+            If appt.AppointmentDate >= Today Then
+                If Not appt.AppointmentCancelled Then
+                    theResult += appt.AppointmentDate.ToShortDateString & Chr(13) & Chr(10)
                     ' Each reminder is committed in its own unit of work. If a later one fails,
                     ' the earlier ones stay saved.
                     Dim uow As UnitOfWork = New UnitOfWork(XpoDefault.DataLayer)

@@ -106,8 +106,7 @@ Public Class ClientSearchPresenterNew
         End If
  
 
-        Dim dt As DataTable = dtb.GetDataTable(String.Format(sql, Replace(searchText, "'", "''")))
-        Return dt
+        Return dtb.GetDataTable(String.Format(sql, Replace(searchText, "'", "''")))
     End Function
 
     Public Function GetClientsByNameOrPhone(ByVal searchOption As SearchByOption, ByVal searchText As String, LANNEVEL As QuadaLia) As DataTable
@@ -129,8 +128,7 @@ Public Class ClientSearchPresenterNew
 
         End Select
         sql.Append(" GROUP BY A.ClientGUID, A.LastName, A.FirstName")
-        Dim dt As DataTable = dtb.GetDataTable(sql.ToString)
-        Return dt
+        Return dtb.GetDataTable(sql.ToString)
     End Function
     Public Function GetClientsByReferral(ByVal searchOption As SearchByOption, ByVal searchText As String, LANNEVEL As QuadaLia) As DataTable
         Dim dtb As New DataTableBuilder
@@ -138,8 +136,7 @@ Public Class ClientSearchPresenterNew
         sql.Length = 0
         sql.Append("SELECT DISTINCT A.ClientGUID, A.FriendlyClientID, A.LastName, A.FirstName, '' AS PhoneNo, C.ReferralOrderNo, C.ReferralATAPSNo, C.EAPReferralNumber FROM Client A RIGHT OUTER JOIN Referral C ON A.ClientGUID = C.ClientGUID")
         sql.Append(String.Format(" WHERE (A.[ClientEntryTypeID] = 1) AND (ReferralOrderNo LIKE '%{0}%' OR ReferralATAPSNo LIKE '%{0}%' OR EAPReferralNumber LIKE '%{0}%')", Replace(searchText, "'", "''")))
-        Dim dt As DataTable = dtb.GetDataTable(sql.ToString)
-        Return dt
+        Return dtb.GetDataTable(sql.ToString)
     End Function
 
 #End Region

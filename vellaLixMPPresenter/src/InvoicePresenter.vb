@@ -1320,11 +1320,9 @@ Imports DevExpress.Data.Filtering
         Try
             Select Case InvoiceNumberingPerLocation
                 Case Not LocationSpecific
-                    Dim generalInvoiceID As Integer = GetNextInvoiceID()
-                    Return generalInvoiceID
+                    Return GetNextInvoiceID()
                 Case LocationSpecific
-                    Dim LocationSpecificInvoiceID As Integer = GetNextInvoiceID(LocationID)
-                    Return LocationSpecificInvoiceID
+                    Return GetNextInvoiceID(LocationID)
             End Select
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "GetInvoiceID")
@@ -1345,11 +1343,9 @@ Imports DevExpress.Data.Filtering
         Try
             Select Case InvoiceNumberingPerLocation
                 Case Not LocationSpecific
-                    Dim generalPaymentID As Integer = PaymentHelper.GetNextPaymentID(_invoiceDA, -1)
-                    Return generalPaymentID
+                    Return PaymentHelper.GetNextPaymentID(_invoiceDA, -1)
                 Case LocationSpecific
-                    Dim LocationSpecificPaymentID As Integer = PaymentHelper.GetNextPaymentID(_invoiceDA, LocationID)
-                    Return LocationSpecificPaymentID
+                    Return PaymentHelper.GetNextPaymentID(_invoiceDA, LocationID)
             End Select
         Catch ex As Exception
             DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "GetPaymentID")

@@ -20,7 +20,7 @@ Public Class LoginPresenter
         User.Read()
 
 
-        If CStr(User("UserPassword").ToString()) = MPLicense.Config.Encrypt(Password, True) Then
+        If User("UserPassword").ToString() = MPLicense.Config.Encrypt(Password, True) Then
             If CBool(User("MustChangePasswordAtLogin")) = True Then
                 Dim _strPassword As String = String.Empty
                 Do While _strPassword = String.Empty

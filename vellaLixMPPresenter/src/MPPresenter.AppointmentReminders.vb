@@ -397,7 +397,7 @@ Public Class AppointmentRemindersPresenter
           If _tempColl.Count = 0 Then
             Return False
           End If
-          _messageTemplate = CType(_tempColl(0), Templates)
+          _messageTemplate = _tempColl(0)
         Else
           Dim _tempF = CriteriaOperator.Parse(String.Format("ContactTypeID = {0} AND TemplateID = {1}", _
                                                             Convert.ToInt32(MessageType), _
@@ -420,7 +420,7 @@ Public Class AppointmentRemindersPresenter
           If _tempColl.Count = 0 Then
             Return False
           End If
-          _messageTemplate = CType(_tempColl(0), Templates)
+          _messageTemplate = _tempColl(0)
         Else
           Dim _tempF = CriteriaOperator.Parse(String.Format("ContactTypeID = {0} AND TemplateID = {1}", _
                                                             Convert.ToInt32(MessageType), _
@@ -450,12 +450,11 @@ Public Class AppointmentRemindersPresenter
   Public Function CheckSMSResultCode(ByVal SMSMsgID As String) As SMSResultCode
     Dim mSMS As New uSMS(_view.SMSHelper)
     If mSMS.CheckInternet() Then
-      Dim resultCode As SMSResultCode = mSMS.GetMsgResult(SMSMsgID)
-      Return resultCode
+      Return mSMS.GetMsgResult(SMSMsgID)
     End If
     ' Without an internet connection, the code with value 0 is returned and the provider is not
     ' queried.
-    Return CType(0, SMSResultCode)
+    Return SMSResultCode.Unknown
   End Function
 
   Public Sub UpdateContacts()

@@ -88,7 +88,7 @@ Public Class MainPresenter
         Dim NotifierDate As Date = Today
 
         _notesList = New XPCollection(Of vellaLix.Data.Notes)(uow, _
-                                                                    CriteriaOperator.Parse("SendToUserID = ? AND NoteDate >= ? AND NoteDate < ? AND UserAcknowledged = 0 AND SendAsPopup = 1", UserID, NotifierDate, DateAdd(DateInterval.Day, 1, CDate(NotifierDate))), New SortProperty() {})
+                                                                    CriteriaOperator.Parse("SendToUserID = ? AND NoteDate >= ? AND NoteDate < ? AND UserAcknowledged = 0 AND SendAsPopup = 1", UserID, NotifierDate, DateAdd(DateInterval.Day, 1, NotifierDate)), New SortProperty() {})
 
         If _notesList.Count > 0 Then
             Dim note As vellaLix.Data.Notes = _notesList(0)

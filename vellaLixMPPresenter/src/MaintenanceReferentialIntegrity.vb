@@ -46,10 +46,7 @@ Public Class MaintenanceReferentialIntegrity
             Case ApplicationEnums.MaintenanceTables.ThirdPartyBiller
                 'Check that there are no items that reference this account
                 Dim GLDA As MPBF.IGeneralLedgerDataAdapter = MPBF.DataAdapterFactory.GetGeneralLedgerDataAdapter()
-                ' Despite its name, count holds a Boolean: True when the ledger has no rows
-                ' for this ID.
-                Dim count As Boolean = (GLDA.GetRecordCountByClientGUID(ID) = 0)
-                Return count
+                Return (GLDA.GetRecordCountByClientGUID(ID) = 0)
             Case ApplicationEnums.MaintenanceTables.Account
                 'Check that there are no items that reference this account
                 Dim ItemsDA As MPBF.IItemsDataAdapter = MPBF.DataAdapterFactory.GetItemsDataAdapter()

@@ -302,7 +302,7 @@ Public Class RelatedRecordsPresenter
                 dr = _dt.NewRow
                 ' A VB array is declared by its last index. For 3 columns, objItems(2) holds 3
                 ' values, one per column.
-                Dim objItems(CInt(_dt.Columns.Count - 1)) As Object
+                Dim objItems(_dt.Columns.Count - 1) As Object
                 ' GetValues fills the array in column order, matching the order the columns
                 ' were added from the schema.
                 drObject.GetValues(objItems)

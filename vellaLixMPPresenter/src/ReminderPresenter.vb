@@ -442,9 +442,7 @@ Public Class ReminderPresenter
     Public Function CheckSMSResultCode(ByVal SMSMsgID As String) As SMSResultCode
         Dim smsapi As New uSMS(Me._view.SMSHelper)
         If smsapi.CheckInternet Then
-            Dim _rtncode As SMSResultCode
-            _rtncode = smsapi.GetMsgResult(SMSMsgID)
-            Return _rtncode
+            Return smsapi.GetMsgResult(SMSMsgID)
         End If
         Return Nothing
     End Function

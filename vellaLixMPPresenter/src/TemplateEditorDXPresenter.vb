@@ -105,7 +105,7 @@ Public Class TemplateEditorDXPresenter
     Dim _clientList As XPCollection(Of Client)
     Public Sub GetClientList()
         _clientList = Client.GetClientList(Nothing, Nothing, _
-        CBool(MPLicense.Config.IncludeInactiveClientsInClientList), True)
+        MPLicense.Config.IncludeInactiveClientsInClientList, True)
         _view.ClientList = _clientList
     End Sub
 
@@ -238,8 +238,7 @@ Public Class TemplateEditorDXPresenter
 
     Public Function SplitCamelCase(ByVal InputString As String) As String
         Dim _processor As New LayoutProcessor
-        Dim processedString = _processor.SplitCamelCase(InputString)
-        Return processedString
+        Return _processor.SplitCamelCase(InputString)
     End Function
 
     Public Sub GetFieldLists()
@@ -583,16 +582,16 @@ Public Class TemplateEditorDXPresenter
         xdc = DirectCast(ConfigurationManager.GetSection("userSettings/vellaLix.UI.My.MySettings"), ClientSettingsSection)
 
         Dim settingColl As SettingElementCollection
-        settingColl = DirectCast(xdc.Settings, SettingElementCollection)
+        settingColl = xdc.Settings
 
         elem = settingColl.Get("SMTPServer")
-        _smtpServer = DirectCast(elem.Value.ValueXml.InnerText, String)
+        _smtpServer = elem.Value.ValueXml.InnerText
 
         elem = settingColl.Get("PracticeName")
-        _smtpSendFromName = DirectCast(elem.Value.ValueXml.InnerText, String)
+        _smtpSendFromName = elem.Value.ValueXml.InnerText
 
         elem = settingColl.Get("UserEmailAddress")
-        _smtpSendFromAddress = DirectCast(elem.Value.ValueXml.InnerText, String)
+        _smtpSendFromAddress = elem.Value.ValueXml.InnerText
 
         If _smtpServer <> String.Empty AndAlso _smtpSendFromName <> String.Empty AndAlso _smtpSendFromAddress <> String.Empty Then
             Return True
@@ -715,8 +714,7 @@ Public Class TemplateEditorDXPresenter
 
             For Each r As ReferralDataSet.ReferralRow In rDS.Referral
                 If r.IsCurrentReferral AndAlso Not r.IsReferrerGUIDNull Then
-                    Dim _rGUID As Guid = r.ReferrerGUID
-                    Return _rGUID
+                    Return r.ReferrerGUID
                 End If
             Next
         End If

@@ -35,9 +35,9 @@ Public Class TemplatePresenter
         ' only templates with ContactTypeID 0 survive.
         Select Case _view.MessageType
             Case "Email"
-                ContactTypeID = 2
+                ContactTypeID = ApplicationEnums.ContactType.Email
             Case "SMS"
-                ContactTypeID = 3
+                ContactTypeID = ApplicationEnums.ContactType.SMS
             Case Else
                 'templates only in Email or SMS
         End Select

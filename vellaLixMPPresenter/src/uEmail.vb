@@ -301,7 +301,7 @@ Public Class uEmail
             .ContactDate = Date.Today
             .ContactTime = Date.Now
 
-            .ContactTypeID = 2 'email contact
+            .ContactTypeID = ApplicationEnums.ContactType.Email
             .ClientGUID = ClientGUID
         End With
         ds.Contacts.AddContactsRow(row)
@@ -403,7 +403,7 @@ ExitGetEmailAddress:
             ' For Gmail, port 587 with SSL always replaces the configured port and SSL flag. The
             ' host match ignores case.
             If SMTPServer.ToLower.Equals("smtp.gmail.com") Then
-                smtp.Port = CType(587, Int32)
+                smtp.Port = 587
                 smtp.EnableSsl = True
 
             Else
@@ -463,7 +463,7 @@ ExitGetEmailAddress:
                     .ContactDate = Date.Today
                     .ContactTime = Date.Now
 
-                    .ContactTypeID = 2 'email contact
+                    .ContactTypeID = ApplicationEnums.ContactType.Email
                     .ClientGUID = ClientGUID
                 End With
                 ds.Contacts.AddContactsRow(row)

@@ -38,8 +38,7 @@ Public Class uSMS
         Dim x As String = SMS.QueryBalance
 
         Try
-            Dim p As Int32 = CInt(x)
-            Return p
+            Return CInt(x)
         Catch ex As Exception
             Return "Not Available"
         End Try

@@ -511,7 +511,7 @@ Namespace DevExpress.XtraLayout
 
         Public Property SelectedTabPage As LayoutGroup
             Get
-                Return If(_selected, TryCast(TabPages.FirstOrDefault(), LayoutGroup))
+                Return If(_selected, TabPages.FirstOrDefault())
             End Get
             Set(ByVal value As LayoutGroup)
                 _selected = value

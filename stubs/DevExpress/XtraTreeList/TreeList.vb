@@ -130,7 +130,7 @@ Namespace DevExpress.XtraTreeList
                 Dim all As New List(Of Nodes.TreeListNode)
                 For Each row In list
                     Dim node As New Nodes.TreeListNode(row)
-                    node.Text = CStr(If(caption Is Nothing, row.ToString(), If(node.GetValue(caption), "").ToString()))
+                    node.Text = If(caption Is Nothing, row.ToString(), If(node.GetValue(caption), "").ToString())
                     Dim key = node.GetValue(KeyFieldName)
                     If key IsNot Nothing AndAlso Not IsDBNull(key) Then byKey(key) = node
                     all.Add(node)

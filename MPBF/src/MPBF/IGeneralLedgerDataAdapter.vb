@@ -39,6 +39,10 @@ Namespace MPBF
         Function Fill(ByVal dataSet As GeneralLedgerDataSet) As Integer
         Function Fill(ByVal dataSet As GeneralLedgerDataSet, ByVal gLGUID As Guid) As Integer
         Function GetNextInvoiceID() As Integer
+        ''' <summary>
+        ''' Location-scoped counterpart of GetNextInvoiceID; GetNextPaymentIDByLocationID pairs with
+        ''' GetNextPaymentID the same way.
+        ''' </summary>
         Function GetNextInvoiceIDByLocationID(ByVal LocationID As Integer) As Integer
         Function GetNextPaymentID() As Integer
         Function GetNextPaymentIDByLocationID(ByVal LocationID As Integer) As Integer

@@ -10,10 +10,6 @@ Namespace MPBF
 
         ' Methods
         Function GetMultipleClientsPerInvoice() As Boolean
-        ''' <summary>
-        ''' Location-scoped counterpart of GetNextInvoiceID; GetNextPaymentIDByLocationID pairs with
-        ''' GetNextPaymentID the same way.
-        ''' </summary>
         Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean)
         ''' <summary>
         ''' Declared beside the inherited Update, which takes the same DataSet parameter.

@@ -255,7 +255,7 @@ Partial Public Class TemplateEditorDX
     ''' <param name="RequireSavePrompt">When loading a template from LOADLETTER, We need to wait as prompting a late bound message box does not work
     ''' so we test RequireSavePrompt after loadfilemain from the template ...</param>
     ''' <remarks>
-    ''' Fix for Mantis Issue 12 - "New" was based on "Label.Docx"
+    ''' Fix for "New" being based on "Label.Docx"
     ''' Modified to check for LABEL TEMPLATES (which are not denoted as such, so we test for Document Template name of "Label"
     ''' </remarks>
     Public Sub LoadFileMain(ByVal filename As String, ByVal IsTemplate As Boolean, ByVal RequireSavePrompt As Boolean, ByVal IsNewLabelTemplate As Boolean)
@@ -291,7 +291,7 @@ Partial Public Class TemplateEditorDX
 
                 End If
 
-                'Mantis Issue 63 - if I have loaded a template as a New Document I want to be prompted to save it 
+                'If I have loaded a template as a New Document I want to be prompted to save it 
                 RichEditControl.Options.DocumentSaveOptions.CurrentFileName = ""
 
             Else
@@ -361,7 +361,7 @@ Partial Public Class TemplateEditorDX
             If IsNewLabelTemplate Then TemplateName = "Blank Label"
         End If
 
-        'Mantis Issue #714: If TemplateLocation is Empty - then set it to UserFiles directory
+        'If TemplateLocation is Empty - then set it to UserFiles directory
         If Me.TemplateLocation = String.Empty Then Me.TemplateLocation = My.Application.LANNEVEL.UserFiles
 
         Me.SelectedTemplate = TemplateName
@@ -374,7 +374,7 @@ Partial Public Class TemplateEditorDX
         End If
         If Not My.Computer.FileSystem.FileExists(Me.selectedTemplatePath) Then
             'If NO TEMPLATE (ie the user has selected BLANK from the templates drop down)
-            'or Usual Machine translation bug .. (see Mantis 102) 
+            'or Usual Machine translation bug ..
             Me.selectedTemplatePath = Path.Combine(Me.TemplateLocation, String.Format("{0}.rtf", TemplateName))
         End If
 
@@ -392,7 +392,7 @@ Partial Public Class TemplateEditorDX
     ''' Takes care of "Save As" for Documents ...
     ''' </summary>
     ''' <returns></returns>
-    ''' <remarks>Only save ONCE if the user selects NO File Name (Mantis issue 05)</remarks>
+    ''' <remarks>Only save ONCE if the user selects NO File Name</remarks>
     Private Function SaveDocumentWithVerification(ByVal requireSavePrompt As Boolean, ByVal IsSaveAs As Boolean) As DialogResult
         'Save as Word Documents with Database formatting information
         RichEditControl.Options.DocumentSaveOptions.DefaultFormat = DocumentFormat.OpenXml

@@ -470,7 +470,7 @@ Partial Public Class OptionsView
         Try
           Cursor.Current = Cursors.WaitCursor
 
-          If LANNEVEL.SMSGlobalReplies <> 1 Then
+          If LANNEVEL.SMSGlobalReplies <> uSMS.SMSReplyOptions.Email2SMS Then
             retVal = smsClient.SendMessage("Test message from vellaLix", _mobileNo, SMSHeaderTextEdit.Text, uuid, True, LANNEVEL.SMSGlobalReplies)
 
             ' A reply starting with "ERR" shows no message at all.

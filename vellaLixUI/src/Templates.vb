@@ -199,13 +199,11 @@ Public Class Templates
 
         ' Return the character index for the current cursor's position in the text box  
         Dim vsPnt As Point
-        Dim lng As Long
         vsPnt = Me.TemplateTextMemoEdit.PointToClient(New Point(X, Y)) 'to screen to client coordinates
         ' lParam packs Y into the high word and X into the low word. For example, X=10 and Y=5
         ' gives 5*65536+10 = 327690. Only the low 16 bits of the result are kept as the character
         ' index.
-        lng = SendMessageLong(txt.Handle, EM_CHARFROMPOS, 0, (vsPnt.X + vsPnt.Y * &H10000)) And &HFFFF&
-        Return lng
+        Return SendMessageLong(txt.Handle, EM_CHARFROMPOS, 0, (vsPnt.X + vsPnt.Y * &H10000)) And &HFFFF&
     End Function
 
     Dim p As Point = Point.Empty

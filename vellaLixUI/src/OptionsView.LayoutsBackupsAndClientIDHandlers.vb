@@ -309,7 +309,7 @@ Partial Public Class OptionsView
                         , "Unable to initiate browser", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
-    Private Sub lnkReplyOptions_OpenLink(sender As System.Object, e As DevExpress.XtraEditors.Controls.OpenLinkEventArgs) Handles lnkReplyInformation.OpenLink
+    Private Sub lnkReplyInformation_OpenLink(sender As System.Object, e As DevExpress.XtraEditors.Controls.OpenLinkEventArgs) Handles lnkReplyInformation.OpenLink
         Try
             System.Diagnostics.Process.Start("http://www.vendor.example/SMSReplies")
         Catch ex As Exception
@@ -497,7 +497,7 @@ Partial Public Class OptionsView
     ''' Only spaces are checked here. The length is not, and the text is left as typed, so the
     ''' warning repeats on each edit while a space remains.
     ''' </summary>
-    Private Sub SMSHeaderTextEdit_Properties_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles SMSHeaderTextEdit.EditValueChanged
+    Private Sub SMSHeaderTextEdit_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles SMSHeaderTextEdit.EditValueChanged
         If SMSHeaderTextEdit.Text.Contains(" ") Then
             XtraMessageBox.Show("The SMS Header is limited to 11 characters and cannot contain any spaces", "SMS Header Text", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If

@@ -156,7 +156,7 @@ Public Class PractitionerSchedule
         End If
     End Sub
 
-    Private Sub SchedulerControl1_PreparePopupMenu(ByVal sender As System.Object, ByVal e As DevExpress.XtraScheduler.PopupMenuShowingEventArgs) Handles SchedulerControl1.PopupMenuShowing
+    Private Sub SchedulerControl1_PopupMenuShowing(ByVal sender As System.Object, ByVal e As DevExpress.XtraScheduler.PopupMenuShowingEventArgs) Handles SchedulerControl1.PopupMenuShowing
         ' All-day and recurring entries are removed from the context menu, matching the hidden
         ' all-day area.
         e.Menu.RemoveMenuItem(SchedulerMenuItemId.NewAllDayEvent)

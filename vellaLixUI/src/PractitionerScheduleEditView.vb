@@ -51,7 +51,7 @@ Public Class PractitionerScheduleEditView
         End Try
         Me.UpdateForm()
     End Sub
-    Private Sub edtLabel_EditValueChanged(sender As Object, e As EventArgs) Handles edLabel.EditValueChanged
+    Private Sub edLabel_EditValueChanged(sender As Object, e As EventArgs) Handles edLabel.EditValueChanged
         If Not IsNothing(edLabel.Label) Then
             ' The editor lists labels from the filtered storage. The same label object is looked
             ' up in the full storage to get the label the presenter needs.
@@ -125,7 +125,7 @@ Public Class PractitionerScheduleEditView
         End If
     End Sub
 
-    Private Sub btnAddRec_Click(sender As Object, e As EventArgs) Handles btnRecurrence.Click
+    Private Sub btnRecurrence_Click(sender As Object, e As EventArgs) Handles btnRecurrence.Click
         OnRecurrenceButton()
     End Sub
     Private Sub OnRecurrenceButton()

@@ -51,7 +51,7 @@ Partial Class ReferrersMainView
         DevExpress.XtraEditors.XtraMessageBox.Show(message, "vellaLix - Medical-Objects ID", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub ReferrerSecureMessagingProviderComboBox_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferrerSecureMessagingProviderLookupEdit.EditValueChanged
+    Private Sub ReferrerSecureMessagingProviderLookupEdit_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferrerSecureMessagingProviderLookupEdit.EditValueChanged
         ' An empty, Nothing or DBNull selection falls back to Self. The CInt cast below then
         ' always gets a provider value and never fails on an unset editor.
         If Me.ReferrerSecureMessagingProviderLookupEdit.EditValue Is Nothing OrElse IsDBNull(Me.ReferrerSecureMessagingProviderLookupEdit.EditValue) OrElse Me.ReferrerSecureMessagingProviderLookupEdit.EditValue.Equals(String.Empty) Then

@@ -264,7 +264,7 @@ Public Class Reminders
         ProcessMessages(Me.colAppointmentEmailReminder.FieldName, Me.colAppointmentEmailReminderSent.FieldName, MPPresenter.ReminderPresenter.ReminderType.Email)
     End Sub
 
-    Private Sub ShowMessageDetail_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowMessageDetail.CheckedChanged
+    Private Sub chkShowMessageDetail_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowMessageDetail.CheckedChanged
         ' The preview row shows the MessageDetail field, as set in PreviewFieldName.
         Me.gvSMSResults.OptionsView.ShowPreview = Me.chkShowMessageDetail.Checked
     End Sub
@@ -295,7 +295,7 @@ Public Class Reminders
         End Try
     End Sub
 
-    Private Sub CheckSMSResult_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnCheckSMSResult.ButtonClick
+    Private Sub btnCheckSMSResult_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnCheckSMSResult.ButtonClick
         Dim curCursor As Cursor = Cursor.Current
         Try
             Cursor.Current = Cursors.WaitCursor

@@ -80,7 +80,7 @@ Public Class TaskTemplateView
         End If
     End Sub
 
-    Private Sub GridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gvTaskTemplate.KeyDown
+    Private Sub gvTaskTemplate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gvTaskTemplate.KeyDown
         ' The Delete key and the navigator's Remove button both go through DeleteRecord, so every
         ' delete gets the confirmation and the integrity check.
         If e.KeyCode = Keys.Delete Then
@@ -151,7 +151,7 @@ Public Class TaskTemplateView
         End Get
     End Property
 
-    Private Sub GridView1_ValidateRow(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs) Handles gvTaskTemplate.ValidateRow
+    Private Sub gvTaskTemplate_ValidateRow(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.ValidateRowEventArgs) Handles gvTaskTemplate.ValidateRow
         Dim view As DevExpress.XtraGrid.Views.Base.ColumnView = DirectCast(sender, DevExpress.XtraGrid.Views.Base.ColumnView)
         Dim nameColumn As DevExpress.XtraGrid.Columns.GridColumn = view.Columns.Item(FieldName)
         Dim name As String = CType(view.GetRowCellValue(e.RowHandle, nameColumn), String)
@@ -162,7 +162,7 @@ Public Class TaskTemplateView
         End If
     End Sub
 
-    Private Sub GridView1_InvalidRowException(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.InvalidRowExceptionEventArgs) Handles gvTaskTemplate.InvalidRowException
+    Private Sub gvTaskTemplate_InvalidRowException(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.InvalidRowExceptionEventArgs) Handles gvTaskTemplate.InvalidRowException
         ' NoAction suppresses the grid's own error dialog, so the column error set in ValidateRow
         ' is the only feedback and the row stays in edit mode.
         e.ExceptionMode = DevExpress.XtraEditors.Controls.ExceptionMode.NoAction

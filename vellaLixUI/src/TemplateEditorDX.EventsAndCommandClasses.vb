@@ -371,21 +371,21 @@ Partial Public Class TemplateEditorDX
     ''' True shows the pages and False hides them. Pages are found by caption, so a caption that
     ''' does not match is skipped without error.
     ''' </summary>
-    Private Sub HideNonLabelPages(ByVal param1 As Boolean)
+    Private Sub HideNonLabelPages(ByVal showPages As Boolean)
         If mainRibbon.TotalPageCategory.GetPageByText("Edit") IsNot Nothing Then
-            mainRibbon.TotalPageCategory.GetPageByText("Edit").Visible = param1
+            mainRibbon.TotalPageCategory.GetPageByText("Edit").Visible = showPages
         End If
         If mainRibbon.TotalPageCategory.GetPageByText("Insert") IsNot Nothing Then
-            mainRibbon.TotalPageCategory.GetPageByText("Insert").Visible = param1
+            mainRibbon.TotalPageCategory.GetPageByText("Insert").Visible = showPages
         End If
         If mainRibbon.TotalPageCategory.GetPageByText("View") IsNot Nothing Then
-            mainRibbon.TotalPageCategory.GetPageByText("View").Visible = param1
+            mainRibbon.TotalPageCategory.GetPageByText("View").Visible = showPages
         End If
         If mainRibbon.TotalPageCategory.GetPageByText("Page Layout") IsNot Nothing Then
-            mainRibbon.TotalPageCategory.GetPageByText("Page Layout").Visible = param1
+            mainRibbon.TotalPageCategory.GetPageByText("Page Layout").Visible = showPages
         End If
         If mainRibbon.TotalPageCategory.GetPageByText("Letters") IsNot Nothing Then
-            mainRibbon.TotalPageCategory.GetPageByText("Letters").Visible = param1
+            mainRibbon.TotalPageCategory.GetPageByText("Letters").Visible = showPages
         End If
     End Sub
 
@@ -670,8 +670,8 @@ Partial Public Class TemplateEditorDX
             ' SaveToClientRecord stores files under a folder named by the client GUID. A
             ' current path containing that GUID is therefore treated as already being in this
             ' client's record.
-            Dim waiValue As Boolean = currFileName.Contains(ClientGUID.ToString)
-            If waiValue Then
+            Dim isInClientRecord As Boolean = currFileName.Contains(ClientGUID.ToString)
+            If isInClientRecord Then
                 If RichEditControl.Modified Then
                     Dim answer As DialogResult = XtraMessageBox.Show("Overwrite existing file?", "File Exists", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                     If answer = Windows.Forms.DialogResult.Yes Then
@@ -734,8 +734,8 @@ Partial Public Class TemplateEditorDX
             CallFileSaveAs("", My.MyApplication.LANNEVEL.PreferredDocType, My.MyApplication.LANNEVEL.DefaultFileSaveLocation)
             Exit Sub
         Else
-            Dim waiValue As Boolean = currFileName.Contains(ClientGUID.ToString)
-            If Not waiValue Then
+            Dim isInClientRecord As Boolean = currFileName.Contains(ClientGUID.ToString)
+            If Not isInClientRecord Then
                 If currFileName.Contains(My.Computer.FileSystem.SpecialDirectories.Temp) Then
                     ' The extension loses its dot, so ".docx" becomes "docx" and matches the
                     ' cases in CallFileSaveAs.

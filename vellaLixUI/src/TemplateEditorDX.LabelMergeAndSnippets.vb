@@ -808,13 +808,13 @@ Partial Public Class TemplateEditorDX
         If Me.IsLabelTemplate AndAlso Not frmLabelSetup Is Nothing Then
             e.Menu.Items.Clear()
 
-            Dim edittemp As DXMenuItem
+            Dim editTemplateItem As DXMenuItem
 
-            edittemp = New DXMenuItem("Edit this Template...")
-            edittemp.Enabled = True
-            e.Menu.Items.Add(edittemp)
+            editTemplateItem = New DXMenuItem("Edit this Template...")
+            editTemplateItem.Enabled = True
+            e.Menu.Items.Add(editTemplateItem)
 
-            AddHandler edittemp.Click, AddressOf EditTemplate
+            AddHandler editTemplateItem.Click, AddressOf EditTemplate
 
 
         Else

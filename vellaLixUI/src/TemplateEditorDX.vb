@@ -242,7 +242,7 @@ Partial Public Class TemplateEditorDX
         ' Only the first row of each table is merged. An empty table leaves its fields untouched,
         ' but the table itself must not be Nothing.
         If _clientData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_clientData.Rows(0), _clientItems)
+            ProcessDataTable(_clientData.Rows(0), _clientItems)
         End If
         If _clientData.Rows.Count > 0 Then
             ' CStr on a DBNull value throws, so gender is expanded only when the column holds a
@@ -253,22 +253,22 @@ Partial Public Class TemplateEditorDX
             ProcessFriendlyClientID(ClientGUID)
         End If
         If _clientEmailData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_clientEmailData.Rows(0), _clientEmailItems)
+            ProcessDataTable(_clientEmailData.Rows(0), _clientEmailItems)
         End If
         If _clientPhoneData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_clientPhoneData.Rows(0), _clientPhoneItems)
+            ProcessDataTable(_clientPhoneData.Rows(0), _clientPhoneItems)
         End If
         If _clientAddressData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_clientAddressData.Rows(0), _clientAddressItems)
+            ProcessDataTable(_clientAddressData.Rows(0), _clientAddressItems)
         End If
         If _clientHistoryData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_clientHistoryData.Rows(0), _clientHistoryItems)
+            ProcessDataTable(_clientHistoryData.Rows(0), _clientHistoryItems)
         End If
         ' Appointment data may be Nothing. Consultation fields are merged only when appointment
         ' data exists, even if consultation rows are present.
         If _appointmentData IsNot Nothing Then
             If _appointmentData.Rows.Count > 0 Then
-                ProcessDataTableNEW(_appointmentData.Rows(0), _appointmentItems)
+                ProcessDataTable(_appointmentData.Rows(0), _appointmentItems)
             End If
             If _appointmentData.Rows.Count > 0 Then
                 ' CDate on a DBNull value throws, so any appointment row must have an
@@ -276,11 +276,11 @@ Partial Public Class TemplateEditorDX
                 ProcessAppointmentDateDay(CDate(_appointmentData.Rows(0)("AppointmentDate")))
             End If
             If _consultationData.Rows.Count > 0 Then
-                ProcessDataTableNEW(_consultationData.Rows(0), _consultationItems)
+                ProcessDataTable(_consultationData.Rows(0), _consultationItems)
             End If
         End If
         If _referrerData.Rows.Count > 0 Then
-            ProcessDataTableNEW(_referrerData.Rows(0), _referrerItems)
+            ProcessDataTable(_referrerData.Rows(0), _referrerItems)
         End If
 
         ProcessCommonFields()
@@ -314,7 +314,7 @@ Partial Public Class TemplateEditorDX
     ''' Fields the row does not hold are left for the other tables and Process subs. A date (a value with
     ''' no time of day) merges in the merge's date format.
     ''' </summary>
-    Private Sub ProcessDataTableNEW(ByVal row As DataRow, ByVal items As DataTable)
+    Private Sub ProcessDataTable(ByVal row As DataRow, ByVal items As DataTable)
         If items Is Nothing Then Exit Sub
         For Each item As DataRow In items.Rows
             Dim fieldName As String = CStr(item("FieldName"))

@@ -93,7 +93,7 @@ Partial Public Class TransactionReport
     ''' <summary>
     ''' Handles btnLoad. Every click runs the full validation and reload.
     ''' </summary>
-    Private Sub SimpleButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+    Private Sub btnLoad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         LoadData()
     End Sub
 

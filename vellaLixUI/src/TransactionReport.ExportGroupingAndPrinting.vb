@@ -83,7 +83,7 @@ Partial Public Class TransactionReport
         Me.gvExtendedTransactionList.SaveLayoutToRegistry("Software\symeLin\vellaLix\layouts\TransactionReport\gvExtendedTransactionList")
     End Sub
 
-    Private Sub TransactionSummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TransactionReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.mp16
         presenter = New TransactionsPresenter(Me)
         ' The default range is the last seven days, ending today.
@@ -105,7 +105,7 @@ Partial Public Class TransactionReport
 
 #Region " ToolTip definitions "
 
-    Private Sub toolTipController1_GetActiveObjectInfo(ByVal sender As Object, ByVal e As ToolTipControllerGetActiveObjectInfoEventArgs) Handles ttc.GetActiveObjectInfo
+    Private Sub ttc_GetActiveObjectInfo(ByVal sender As Object, ByVal e As ToolTipControllerGetActiveObjectInfoEventArgs) Handles ttc.GetActiveObjectInfo
         ' Only steps in when no other tooltip has been supplied and the mouse is over this grid.
         If e.Info Is Nothing AndAlso e.SelectedControl Is grdTransactions Then
             Dim v As GridView = TryCast(grdTransactions.FocusedView, GridView)
@@ -241,7 +241,7 @@ Partial Public Class TransactionReport
 
 #Region " Grid Functionality "
 
-    Private Sub SimpleButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGroupByMonth.Click
+    Private Sub btnGroupByMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGroupByMonth.Click
         SetGroupInterval(GroupByType.Month)
     End Sub
 
@@ -313,7 +313,7 @@ Partial Public Class TransactionReport
         SetGroupInterval(GroupByType.None)
     End Sub
 
-    Private Sub btnGroupByRange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGroupByDate.Click
+    Private Sub btnGroupByDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGroupByDate.Click
         SetGroupInterval(GroupByType.DateRange)
     End Sub
 

@@ -35,7 +35,7 @@ Public Class UpdateNotifier
 
     End Sub
 
-    Private Sub SimpleButton1_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 

@@ -119,7 +119,7 @@ Public Class IncomingSMSReport
         Return True
     End Function
 
-    Private Sub TransactionSummary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub IncomingSMSReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

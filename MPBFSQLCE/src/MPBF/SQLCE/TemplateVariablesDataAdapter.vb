@@ -325,11 +325,9 @@ Namespace MPBF.SQLCE
                     m__DatabaseFieldOriginal = Me.rowTemplateVariables("DatabaseField")
 			End If
 
-			' REQUIREMENT #9 - Decision to Insert or Update
+			' Decision to Insert or Update
 			_Gxremove = (rowTemplateVariables.RowState = DataRowState.Deleted)
 
-			' IMPLEMENT #9
-			' IMPLEMENT #12
 			If _Gxremove Then
 				' A deleted row's current values cannot be read, so from here on the row returned
 				' by CloneOriginalDataRow stands in for it. The delete statement and both events
@@ -338,13 +336,13 @@ Namespace MPBF.SQLCE
 			End If
 		End Sub
 
-		' SCHEMA #15 - Primary Key Reads
+		' Primary Key Reads
 		Private Sub GetByPrimaryKey()
 			Dim cmGetbyprimarykey as ReadWriteCommand
 			cmGetbyprimarykey = connDefault.GetNewCommand("SELECT [TemplateVariableID], [TemplateVariable], [DatabaseField] FROM [TemplateVariables] WHERE [TemplateVariableID] = ? ", False)
             
 			' Create Parameters for command
-			' REQUIREMENT #8 - encapsulated command creation
+			' Encapsulated command creation
 			If cmGetbyprimarykey.IDbCommand.Parameters.Count = 0 Then
 				' Runs only while the command has no parameters, so a command handed back with its
 				' parameters in place does not get them twice.
@@ -403,7 +401,7 @@ Namespace MPBF.SQLCE
 				"INSERT INTO [TemplateVariables] ([TemplateVariableID], [TemplateVariable], [DatabaseField]) VALUES (?, ?, ?)", False)
 
 			' Create Parameters for command
-			' REQUIREMENT #8 - encapsulated command creation
+			' Encapsulated command creation
 			If cmTemplateVariablesInsert.IDbCommand.Parameters.Count = 0 Then
 				cmTemplateVariablesInsert.IDbCommand.Parameters.Add( _
 					new SqlCeParameter("TemplateVariableID", SqlDbType.Int))
@@ -412,7 +410,6 @@ Namespace MPBF.SQLCE
 				cmTemplateVariablesInsert.IDbCommand.Parameters.Add( _
 					new SqlCeParameter("DatabaseField", SqlDbType.NVarChar, 50))
 			End if
-			' IMPLEMENT #5
 			cmTemplateVariablesInsert.ErrorMask = cmTemplateVariablesInsert.ErrorMask Or ErrorMask.PrimaryKey
 			cmTemplateVariablesInsert.SetParameter(0, rowTemplateVariables("TemplateVariableID"))
 			cmTemplateVariablesInsert.SetParameter(1, rowTemplateVariables("TemplateVariable"))
@@ -441,7 +438,7 @@ Namespace MPBF.SQLCE
 			cmTemplateVariablesUpdate = connDefault.GetNewCommand("UPDATE [TemplateVariables] SET [TemplateVariable]=?, [DatabaseField]=?  WHERE [TemplateVariableID] = ?", False)
 
 			' Create Parameters for command
-			' REQUIREMENT #8 - encapsulated command creation
+			' Encapsulated command creation
 			If cmTemplateVariablesUpdate.IDbCommand.Parameters.Count = 0 Then
 				' These are matched to the ? markers by position, so their order follows the SET
 				' columns and then the WHERE key.
@@ -476,12 +473,11 @@ Namespace MPBF.SQLCE
 			cmTemplateVariablesDelete = connDefault.GetNewCommand("DELETE FROM [TemplateVariables]  WHERE [TemplateVariableID] = ?", False)
 
 			' Create Parameters for command
-			' REQUIREMENT #8 - encapsulated command creation
+			' Encapsulated command creation
 			If cmTemplateVariablesDelete.IDbCommand.Parameters.Count = 0 Then
 				cmTemplateVariablesDelete.IDbCommand.Parameters.Add( _
 					new SqlCeParameter("TemplateVariableID", SqlDbType.Int))
 			End if
-			' IMPLEMENT #5
 			cmTemplateVariablesDelete.ErrorMask = cmTemplateVariablesDelete.ErrorMask Or ErrorMask.DBConcurrency
 
 			cmTemplateVariablesDelete.SetParameter(0, rowTemplateVariables("TemplateVariableID"))
@@ -512,7 +508,7 @@ Namespace MPBF.SQLCE
 			scmdbuf = "SELECT " & m_SelectString71 & "  FROM [TemplateVariables] TM1" & m_WhereString & "  ORDER BY TM1.[TemplateVariableID] "
 			cmTemplateVariablesSelect4 = connDefault.GetNewCommand(scmdbuf, False)
 			' Create Parameters for command
-			' REQUIREMENT #8 - encapsulated command creation
+			' Encapsulated command creation
 			If cmTemplateVariablesSelect4.IDbCommand.Parameters.Count = 0 Then
 				cmTemplateVariablesSelect4.IDbCommand.Parameters.Add( _
 					new SqlCeParameter("TemplateVariableID", SqlDbType.Int))
@@ -536,7 +532,7 @@ Namespace MPBF.SQLCE
 
 
 		Private Sub ScanNextTemplatevariables() 
-			' REQUIREMENT #11 - ISNEXT AND ISPREVIOUS (Improve error processing to include errProcess)
+			' ISNEXT AND ISPREVIOUS (Improve error processing to include errProcess)
 			cmTemplateVariablesSelect4.HasMoreRows = TemplateVariablesSelect4.Read()
 			RcdFound71 = 0
 			ScanLoadTemplatevariables()
@@ -544,7 +540,7 @@ Namespace MPBF.SQLCE
 
 
 		Private Sub SkipNextTemplatevariables()
-			' REQUIREMENT #11 - ISNEXT AND ISPREVIOUS (Improve error processing to include errProcess)
+			' ISNEXT AND ISPREVIOUS (Improve error processing to include errProcess)
 			cmTemplateVariablesSelect4.HasMoreRows = TemplateVariablesSelect4.Read()
 			RcdFound71 = 0
 			If cmTemplateVariablesSelect4.HasMoreRows Then
@@ -553,7 +549,7 @@ Namespace MPBF.SQLCE
 		End Sub
 
 		Private Sub ScanLoadTemplatevariables()
-			' REQUIREMENT #1 - GXMODE
+			' GXMODE
 			Gx_mode = StatementType.Select
 			If (cmTemplateVariablesSelect4.HasMoreRows) Then
 				RcdFound71 = 1

@@ -526,7 +526,7 @@ Public Class dpDASSDataAdapter
     ''-
     '' Property to get or set Filter condition
     ''
-    ''	@version	3.0.4	Fix Bug#745891
+    ''	@version	3.0.4
     ''	@since	3.0.4
     ''
     Property Filter() As String Implements IdpDASSDataAdapter.Filter

@@ -14,9 +14,7 @@ Public Class GetLocalDataFile
 		Dim eCon As System.Configuration.SettingElement = colSettings.Get("DBServerSolo")
 
 		' Throws if DBServerSolo is missing, because Get then returned Nothing.
-		Dim locString As String = eCon.Value.ValueXml.InnerText
-
-		Return locString
+		Return eCon.Value.ValueXml.InnerText
 
 	End Function
 

@@ -96,8 +96,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
             Get
-                Dim mappings As New System.Data.Common.DataTableMappingCollection
-                Return mappings
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

@@ -73,8 +73,7 @@ Namespace MPBF.SQLCE
             Get
                 ' A new empty collection is returned on each call, so mappings added to it are not
                 ' kept.
-                Dim tableMaps As ITableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-                Return tableMaps
+                Return New System.Data.Common.DataTableMappingCollection()
             End Get
         End Property
 

@@ -124,8 +124,7 @@ Public Class dpAppointmentClientsDataAdapter
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
 			' A new empty collection is returned on every call, so mappings added to it are lost.
-			Dim coll As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection()
-			Return coll
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

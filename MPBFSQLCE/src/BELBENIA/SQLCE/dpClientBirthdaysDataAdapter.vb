@@ -165,10 +165,7 @@ Public Class dpClientBirthdaysDataAdapter
     End Sub
 
     Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String
-        Dim result As String
-
-        result = attributeNames(attribute)
-        Return result
+        Return attributeNames(attribute)
     End Function
 
     Private dsDefault As New DataStore(New SqlCeHandler(), Configuration.ConnectionString, DeklaritTransaction.TransactionSlotName)
@@ -223,8 +220,7 @@ Public Class dpClientBirthdaysDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim Mappings As New System.Data.Common.DataTableMappingCollection
-            Return Mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
     
@@ -326,7 +322,7 @@ Public Class dpClientBirthdaysDataAdapter
         sWhereString = ""
         
         If (startMonth = endMonth) Then
-            If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+            If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
                 sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & "))"
             Else
                 sWhereString = sWhereString & " ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & "))"
@@ -334,7 +330,7 @@ Public Class dpClientBirthdaysDataAdapter
         End If
         
         If (startMonth < endMonth) Then
-            If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+            If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
                 sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & ")))"
             Else
                 ' Same filter text as the list query in executePrivate; keep the two identical or
@@ -347,7 +343,7 @@ Public Class dpClientBirthdaysDataAdapter
             sWhereString = sWhereString & " ([Deceased] = 0 and ( ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & ") or DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
         End If
 
-        If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+        If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf & " WHERE " & sWhereString
         End If
         
@@ -425,7 +421,7 @@ Public Class dpClientBirthdaysDataAdapter
         If (AV8StartMo = AV10EndMon) Then
             ' This is a non-blank test on sWhereString; a leading " and " is added only when an
             ' earlier condition already put text there.
-            If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+            If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
                 sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV10EndMon, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & "))"
             Else
                 ' The same-month range is inclusive on both days; with startDay greater than
@@ -435,7 +431,7 @@ Public Class dpClientBirthdaysDataAdapter
         End If
         
         If (AV8StartMo < AV10EndMon) Then
-            If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+            If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
                 sWhereString = sWhereString & " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & ") or ( DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ") and DATEPART( dd,[DateOfBirth]) >= 1 and DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(AV10EndMon, 5, 0) & ")))"
             Else
                 ' SQL binds AND tighter than OR, so this reads as (first month from startDay
@@ -450,12 +446,12 @@ Public Class dpClientBirthdaysDataAdapter
             sWhereString = sWhereString & " ([Deceased] = 0 and ( ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV8StartMo, 5, 0) & " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(AV9StartDa, 5, 0) & ") or DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(AV8StartMo, 5, 0) & " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(AV10EndMon, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(AV10EndMon, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(AV11EndDay, 5, 0) & ")))"
         End If
 
-        If String.Compare(CType("", String).TrimEnd(New Char() {" "c}), CType(sWhereString, String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+        If String.Compare("".TrimEnd(New Char() {" "c}), sWhereString.TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf & " WHERE " & sWhereString
         End If
         ' orderString starts with its own " ORDER BY ", so it is appended directly after the WHERE
         ' text.
-        If String.Compare(CType(orderString, String).TrimEnd(New Char() {" "c}), CType("", String).TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
+        If String.Compare(orderString.TrimEnd(New Char() {" "c}), "".TrimEnd(New Char() {" "c}), False, System.Globalization.CultureInfo.CurrentCulture) <> 0 Then
             scmdbuf = scmdbuf & orderString
         End If
         
@@ -474,15 +470,15 @@ Public Class dpClientBirthdaysDataAdapter
         ' maxRows 0 adds no rows; a positive value stops after that many.
         While cmClientSelect2.HasMoreRows AndAlso RecordsRead <> maxRows
         
-            m_ClientGUID = dsDefault.Db.GetGuidNE(CType(ClientSelect2, System.Data.IDataReader), 0, m__ClientGUIDIsNull)
-            m_DateOfBirth = dsDefault.Db.GetDateTime(CType(ClientSelect2, System.Data.IDataReader), 1, m__DateOfBirthIsNull)
-            m_Deceased = dsDefault.Db.GetBoolean(CType(ClientSelect2, System.Data.IDataReader), 2, m__DeceasedIsNull)
-            m_ClientPractitionerID = dsDefault.Db.GetInt32(CType(ClientSelect2, System.Data.IDataReader), 3, m__ClientPractitionerIDIsNull)
-            m_FriendlyClientID = dsDefault.Db.GetString(CType(ClientSelect2, System.Data.IDataReader), 4, m__FriendlyClientIDIsNull)
-            m_PreferredName = dsDefault.Db.GetString(CType(ClientSelect2, System.Data.IDataReader), 5, m__PreferredNameIsNull)
-            m_AppointmentQtyOnLoad = dsDefault.Db.GetInt32(CType(ClientSelect2, System.Data.IDataReader), 6, m__AppointmentQtyOnLoadIsNull)
-            m_LastName = dsDefault.Db.GetString(CType(ClientSelect2, System.Data.IDataReader), 7, m__LastNameIsNull).TrimEnd(New Char() {" "c})
-            m_FirstName = dsDefault.Db.GetString(CType(ClientSelect2, System.Data.IDataReader), 8, m__FirstNameIsNull).TrimEnd(New Char() {" "c})
+            m_ClientGUID = dsDefault.Db.GetGuidNE(ClientSelect2, 0, m__ClientGUIDIsNull)
+            m_DateOfBirth = dsDefault.Db.GetDateTime(ClientSelect2, 1, m__DateOfBirthIsNull)
+            m_Deceased = dsDefault.Db.GetBoolean(ClientSelect2, 2, m__DeceasedIsNull)
+            m_ClientPractitionerID = dsDefault.Db.GetInt32(ClientSelect2, 3, m__ClientPractitionerIDIsNull)
+            m_FriendlyClientID = dsDefault.Db.GetString(ClientSelect2, 4, m__FriendlyClientIDIsNull)
+            m_PreferredName = dsDefault.Db.GetString(ClientSelect2, 5, m__PreferredNameIsNull)
+            m_AppointmentQtyOnLoad = dsDefault.Db.GetInt32(ClientSelect2, 6, m__AppointmentQtyOnLoadIsNull)
+            m_LastName = dsDefault.Db.GetString(ClientSelect2, 7, m__LastNameIsNull).TrimEnd(New Char() {" "c})
+            m_FirstName = dsDefault.Db.GetString(ClientSelect2, 8, m__FirstNameIsNull).TrimEnd(New Char() {" "c})
             '	We will update the AppointmentQty field automatically in this server,which besides being efficient to do, it is easier to maintain
             '	as the appointment qty will depend a great deal on time(and the number of appointments that were created with the new date as they
             '	did in the past)

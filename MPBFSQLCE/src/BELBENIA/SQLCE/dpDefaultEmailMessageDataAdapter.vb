@@ -221,8 +221,7 @@ Namespace MPBF.SQLCE
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
                 ' Returns a new empty collection on every call, so mappings added to it are lost.
-                Dim TableMap As New System.Data.Common.DataTableMappingCollection
-                Return TableMap
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

@@ -83,7 +83,7 @@ Namespace MPBF.SQLCE
 
         Public Property Order() As ArrayList Implements IdpPsych_MHS_ProgressReportDataAdapter.Order
             Get
-                Return CType(orderArray, ArrayList)
+                Return orderArray
             End Get
             Set(ByVal Value As ArrayList)
                 orderArray = CType(Value, ArrayList)
@@ -143,8 +143,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim mappings As New System.Data.Common.DataTableMappingCollection()
-                Return mappings
+                Return New System.Data.Common.DataTableMappingCollection()
             End Get
         End Property
 

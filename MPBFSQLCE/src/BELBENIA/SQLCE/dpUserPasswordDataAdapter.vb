@@ -155,9 +155,7 @@ Implements IDataAdapter, IdpUserPasswordDataAdapter
 
 	Public ReadOnly Property TableMappings() AS ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim mappings As DataTableMappingCollection = new DataTableMappingCollection()
-			
-			Return mappings
+			Return new DataTableMappingCollection()
 		End Get
 	End Property
 	

@@ -57,12 +57,9 @@ Public Class AccessLevelsDataAdapter
     End Property
     ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim tmcResult As ITableMappingCollection
-
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
-            tmcResult = New System.Data.Common.DataTableMappingCollection()
-            Return tmcResult
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
     Public Overridable Function FillSchema(dataSet As DataSet, schemaType As SchemaType) As DataTable() Implements IDataAdapter.FillSchema

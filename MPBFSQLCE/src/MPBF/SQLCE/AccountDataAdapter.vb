@@ -61,8 +61,7 @@ Public Class AccountDataAdapter
 
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim dtms As New System.Data.Common.DataTableMappingCollection
-            Return dtms
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 
@@ -167,7 +166,7 @@ Public Class AccountDataAdapter
         Dim tb As AccountDataSet = AccountSet
         If tb IsNot Nothing Then
 
-            Return Fill(DirectCast(tb, AccountDataSet))
+            Return Fill(tb)
 
         Else
 

@@ -67,8 +67,7 @@ Public Class AddressDataAdapter
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
             ' A new empty collection is built on every read, so mappings added to it are not kept.
-            Dim mappings As New System.Data.Common.DataTableMappingCollection
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

@@ -135,8 +135,7 @@ Public Class AppointmentAlterationsDataAdapter
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             ' Each read returns a new, empty collection, so mappings added to it are not kept.
-            Dim mappings As New System.Data.Common.DataTableMappingCollection
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

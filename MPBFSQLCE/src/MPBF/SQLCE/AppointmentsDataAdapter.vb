@@ -715,8 +715,7 @@ Public Class AppointmentsDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim tableMaps As New System.Data.Common.DataTableMappingCollection()
-			Return tableMaps
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

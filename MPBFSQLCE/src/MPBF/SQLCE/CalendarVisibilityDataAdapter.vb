@@ -81,8 +81,7 @@ Namespace MPBF.SQLCE
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements ICalendarVisibilityDataAdapter.TableMappings
       Get
         ' A new empty collection is returned on every call, so mappings added to it are not kept.
-        Dim tableMappingsField As New DataTableMappingCollection
-        Return tableMappingsField
+        Return New DataTableMappingCollection
       End Get
     End Property
 

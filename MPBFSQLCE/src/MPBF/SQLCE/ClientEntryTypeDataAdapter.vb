@@ -72,8 +72,7 @@ Public Class ClientEntryTypeDataAdapter
         Get
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
-            Dim coll As New System.Data.Common.DataTableMappingCollection()
-            Return coll
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

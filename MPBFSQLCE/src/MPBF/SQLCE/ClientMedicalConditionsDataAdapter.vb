@@ -926,7 +926,7 @@ Public Class ClientMedicalConditionsDataAdapter
         End Sub
 
         Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
-            MyBase.New(CType(info, System.Runtime.Serialization.SerializationInfo), context)
+            MyBase.New(info, context)
         End Sub
     End Class
     <Serializable()> _
@@ -945,7 +945,7 @@ Public Class ClientForeignKeyNotFoundException
     End Sub
 
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
-        MyBase.New(CType(info, System.Runtime.Serialization.SerializationInfo), context)
+        MyBase.New(info, context)
     End Sub
 End Class
 
@@ -965,7 +965,7 @@ Public Class MedicalConditionsForeignKeyNotFoundException
     End Sub
 
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
-        MyBase.New(CType(info, System.Runtime.Serialization.SerializationInfo), context)
+        MyBase.New(info, context)
     End Sub
 End Class
 
@@ -985,7 +985,7 @@ Public Class ForeignKeyNotFoundException
     End Sub
 
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
-        MyBase.New(CType(info, System.Runtime.Serialization.SerializationInfo), context)
+        MyBase.New(info, context)
     End Sub
 End Class
 
@@ -1005,7 +1005,7 @@ Public Class ClientMedicalConditionsDuplicateKeyException
     End Sub
 
     Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
-        MyBase.New(CType(info, System.Runtime.Serialization.SerializationInfo), context)
+        MyBase.New(info, context)
     End Sub
 End Class
 #End Region

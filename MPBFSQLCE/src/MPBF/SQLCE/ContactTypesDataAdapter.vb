@@ -73,8 +73,7 @@ Public Class ContactTypesDataAdapter
         Get
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
-            Dim coll As New System.Data.Common.DataTableMappingCollection()
-            Return coll
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -100,8 +100,7 @@ Public Partial Class CreditCardTypesDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim mapping As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
-            Return mapping
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
     

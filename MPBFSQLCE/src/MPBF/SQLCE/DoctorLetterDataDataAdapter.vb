@@ -181,8 +181,7 @@ Namespace MPBF.SQLCE
             Get
                 ' A new empty collection is returned on every get, so entries added to it are not
                 ' kept.
-                Dim myColl As New System.Data.Common.DataTableMappingCollection
-                Return myColl
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

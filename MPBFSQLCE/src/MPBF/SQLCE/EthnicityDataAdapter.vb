@@ -92,9 +92,7 @@ Namespace MPBF.SQLCE
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
                 ' A new empty collection is built on every call, so mappings added to it are lost.
-                Dim col As System.Data.Common.DataTableMappingCollection
-                col = New System.Data.Common.DataTableMappingCollection()
-                Return col
+                Return New System.Data.Common.DataTableMappingCollection()
             End Get
         End Property
 

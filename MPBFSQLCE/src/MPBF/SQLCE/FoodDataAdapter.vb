@@ -58,8 +58,7 @@ Public Class FoodDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim tmp0 As New System.Data.Common.DataTableMappingCollection()
-			Return tmp0
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 
@@ -120,7 +119,7 @@ Public Class FoodDataAdapter
 			' values and is added to the table only when a match is found.
 			rowFood = FoodSet.Food.NewFoodRow()
 
-			rowFood.FoodID = CType(foodID, String)
+			rowFood.FoodID = foodID
 
 			LoadByFoodID(0, -1)
 			' AcceptChanges applies to the whole dataset. Loaded rows become Unchanged so a later
@@ -147,7 +146,7 @@ Public Class FoodDataAdapter
 			FoodSet = dataSet
 			rowFood = FoodSet.Food.NewFoodRow()
 
-			rowFood.FoodCategoryID = CType(foodCategoryID, String)
+			rowFood.FoodCategoryID = foodCategoryID
 
 			LoadByFoodCategoryID(0, -1)
 			dataSet.AcceptChanges()
@@ -167,7 +166,7 @@ Public Class FoodDataAdapter
 			FoodSet = dataSet
 			rowFood = FoodSet.Food.NewFoodRow()
 
-			rowFood.FoodCategoryID = CType(foodCategoryID, String)
+			rowFood.FoodCategoryID = foodCategoryID
 
 			LoadByFoodCategoryID(startRow, maxRows)
 			dataSet.AcceptChanges()

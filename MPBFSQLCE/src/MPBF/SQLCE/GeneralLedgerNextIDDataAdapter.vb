@@ -81,8 +81,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim tables As New System.Data.Common.DataTableMappingCollection()
-                Return tables
+                Return New System.Data.Common.DataTableMappingCollection()
             End Get
         End Property
 

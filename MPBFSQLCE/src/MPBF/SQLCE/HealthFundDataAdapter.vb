@@ -92,8 +92,7 @@ Public Class HealthFundDataAdapter
 		Get
 			' A new, empty collection is returned on each call, so mappings added to it are not
 			' kept.
-			Dim mapColl As New System.Data.Common.DataTableMappingCollection()
-			Return mapColl
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

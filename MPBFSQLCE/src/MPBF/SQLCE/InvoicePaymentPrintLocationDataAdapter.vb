@@ -195,8 +195,7 @@ Public Class InvoicePaymentPrintLocationDataAdapter
     ''' </summary>
     ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim tableMappingsCollection As New System.Data.Common.DataTableMappingCollection()
-            Return tableMappingsCollection
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

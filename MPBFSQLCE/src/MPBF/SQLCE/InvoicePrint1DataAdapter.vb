@@ -413,8 +413,7 @@ Partial Public Class InvoicePrint1DataAdapter
 		Implements System.Data.IDataAdapter.TableMappings
 		Get
 			' A new empty collection is made on each get, so mappings added through it are lost.
-			Dim collection As New System.Data.Common.DataTableMappingCollection()
-			return collection
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 	

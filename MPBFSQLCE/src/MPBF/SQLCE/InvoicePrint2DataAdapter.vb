@@ -114,8 +114,7 @@ Public Class InvoicePrint2DataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim dsDefault As New DataTableMappingCollection
-            Return dsDefault
+            Return New DataTableMappingCollection
         End Get
     End Property
 

@@ -102,8 +102,7 @@ Public Class InvoicePrint3DataAdapter
     ''' </summary>
     ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim mappings As New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

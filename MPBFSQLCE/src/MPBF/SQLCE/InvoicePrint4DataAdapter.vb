@@ -212,8 +212,7 @@ Public Class InvoicePrint4DataAdapter
         Get
             ' A new empty collection is returned on every call, so mappings added to it are not
             ' kept.
-            Dim tm As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
-            Return tm
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

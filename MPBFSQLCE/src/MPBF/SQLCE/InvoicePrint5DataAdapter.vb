@@ -243,7 +243,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
         ' Uses the adapter's transaction if one was set. Otherwise Initialize has already taken
         ' one from the thread's named data slot.
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' Set our dataSet reference because private sub do not need it as an argument
 			Me.InvoicePrint5Set = dataSet
@@ -287,7 +287,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
     Call Initialize()
 
 		Try
-			connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' Set our dataSet reference because private sub do not need it as an argument
 			Me.InvoicePrint5Set = dataSet
@@ -327,7 +327,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
   ''' <returns>The number of records</returns>
   Private Function GetInternalRecordCount ( ByVal referralGUID As System.GUID) As Integer
 
-        connDefault = dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		' The count uses the same Filter and fixed conditions as the fill, so it matches the
 		' number of rows a filtered fill loads.

@@ -139,8 +139,7 @@ End Function
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
       Get
-        Dim tm As New System.Data.Common.DataTableMappingCollection
-        Return tm
+        Return New System.Data.Common.DataTableMappingCollection
       End Get
     End Property
 

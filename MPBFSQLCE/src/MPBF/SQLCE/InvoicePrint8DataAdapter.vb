@@ -118,8 +118,7 @@ Public Class InvoicePrint8DataAdapter
 		Get
 			' A new empty collection is returned on every read, so mappings added to it are not
 			' kept.
-			Dim tm As DataTableMappingCollection = New DataTableMappingCollection()
-			Return tm
+			Return New DataTableMappingCollection()
 		End Get
 	End Property
 

@@ -159,9 +159,7 @@ Namespace MPBF.SQLCE
 
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IDataAdapter.TableMappings
             Get
-                Dim tableMappingsDefault As New System.Data.Common.DataTableMappingCollection
-
-                Return tableMappingsDefault
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

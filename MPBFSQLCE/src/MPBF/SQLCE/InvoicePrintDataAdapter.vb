@@ -298,7 +298,7 @@ Public Class InvoicePrintDataAdapter
         Initialize()
 
         Try
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.InvoicePrintSet = dataSet
 
             Me.SetFillParameters(gLGUID)
@@ -334,7 +334,7 @@ Public Class InvoicePrintDataAdapter
 
         Initialize()
         Try
-            Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+            Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             Me.InvoicePrintSet = dataSet
 
             Me.SetFillParameters(gLGUID)
@@ -385,7 +385,7 @@ Public Class InvoicePrintDataAdapter
     ''' holds.
     ''' </summary>
     Private Function GetInternalRecordCount(ByVal gLGUID As System.Guid) As Integer
-        Me.connDefault = Me.dsDefault.GetReadWriteConnection(CType(Me.daCurrentTransaction, System.Data.IDbTransaction))
+        Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
         ' The count applies Filter and the GLGUID condition, not paging, so it matches the rows
         ' an unpaged fill returns.
@@ -574,52 +574,52 @@ Public Class InvoicePrintDataAdapter
         ' of 0 adds none. Example: startRow 20 and maxRows 10 add rows 21 to 30 of the ordered
         ' result, or fewer if the result is shorter.
         While (Me.cmInvoicesItemsSelect2.HasMoreRows AndAlso record <> maxRows)
-            Me.m_GLGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 0, Me.m__GLGUIDIsNull)
-            Me.m_ClientGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 1, Me.m__ClientGUIDIsNull)
-            Me.m_GLID = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 2, Me.m__GLIDIsNull)
+            Me.m_GLGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 0, Me.m__GLGUIDIsNull)
+            Me.m_ClientGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 1, Me.m__ClientGUIDIsNull)
+            Me.m_GLID = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 2, Me.m__GLIDIsNull)
             ' Trailing spaces are trimmed from the first name, last name, Medicare expiry and
             ' Medicare number only. Other strings are kept as stored.
-            Me.m_FirstName = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 3, Me.m__FirstNameIsNull).TrimEnd(" "c)
-            Me.m_LastName = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 4, Me.m__LastNameIsNull).TrimEnd(" "c)
-            Me.m_Gender = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 5, Me.m__GenderIsNull)
-            Me.m_GLLocationID = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 6, Me.m__GLLocationIDIsNull)
-            Me.m_GLEntryCreatedBy = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 7, Me.m__GLEntryCreatedByIsNull)
-            Me.m_GLTransactionDateTime = Me.dsDefault.Db.GetDateTimeNE(CType(Me.InvoicesItemsSelect2, IDataReader), 8, Me.m__GLTransactionDateTimeIsNull)
-            Me.m_GLTransactionNotes = Me.dsDefault.Db.GetStringNE(CType(Me.InvoicesItemsSelect2, IDataReader), 9, Me.m__GLTransactionNotesIsNull)
-            Me.m_InvoiceItemGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 10, Me.m__InvoiceItemGUIDIsNull)
-            Me.m_ItemGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 11, Me.m__ItemGUIDIsNull)
-            Me.m_ItemCode = Me.dsDefault.Db.GetStringNE(CType(Me.InvoicesItemsSelect2, IDataReader), 12, Me.m__ItemCodeIsNull)
-            Me.m_ItemDescription = Me.dsDefault.Db.GetStringNE(CType(Me.InvoicesItemsSelect2, IDataReader), 13, Me.m__ItemDescriptionIsNull)
-            Me.m_ItemLongDescription = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 14, Me.m__ItemLongDescriptionIsNull)
-            Me.m_InvoiceItemDescription = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 15, Me.m__InvoiceItemDescriptionIsNull)
-            Me.m_InvoiceItemSellPrice = Me.dsDefault.Db.GetDecimal(CType(Me.InvoicesItemsSelect2, IDataReader), 16, Me.m__InvoiceItemSellPriceIsNull)
-            Me.m_ItemDiscount = Me.dsDefault.Db.GetDecimal(CType(Me.InvoicesItemsSelect2, IDataReader), 17, Me.m__ItemDiscountIsNull)
-            Me.m_ItemGSTAmount = Me.dsDefault.Db.GetDecimal(CType(Me.InvoicesItemsSelect2, IDataReader), 18, Me.m__ItemGSTAmountIsNull)
-            Me.m_ItemQuantity = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 19, Me.m__ItemQuantityIsNull)
-            Me.m_GLPractitionerID = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 20, Me.m__GLPractitionerIDIsNull)
-            Me.m_InvoiceItemAppointmentGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 21, Me.m__InvoiceItemAppointmentGUIDIsNull)
-            Me.m_InvoiceItemCode = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 22, Me.m__InvoiceItemCodeIsNull)
-            Me.m_AccountGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 23, Me.m__AccountGUIDIsNull)
-            Me.m_MedicareExpiry = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 24, Me.m__MedicareExpiryIsNull).TrimEnd(" "c)
-            Me.m_MedicareNo = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 25, Me.m__MedicareNoIsNull).TrimEnd(" "c)
-            Me.m_GLPaidByClientEntryTypeID = Me.dsDefault.Db.GetInt32NE(CType(Me.InvoicesItemsSelect2, IDataReader), 26, Me.m__GLPaidByClientEntryTypeIDIsNull)
-            Me.m_AppointmentDate = Me.dsDefault.Db.GetDateTime(CType(Me.InvoicesItemsSelect2, IDataReader), 27, Me.m__AppointmentDateIsNull)
-            Me.m_GLAutoGeneratedPaymentGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 28, Me.m__GLAutoGeneratedPaymentGUIDIsNull)
-            Me.m_GLAutoGeneratePayment = Me.dsDefault.Db.GetBooleanNE(CType(Me.InvoicesItemsSelect2, IDataReader), 29, Me.m__GLAutoGeneratePaymentIsNull)
-            Me.m_GLAutoGeneratePaymentAmount = Me.dsDefault.Db.GetDecimal(CType(Me.InvoicesItemsSelect2, IDataReader), 30, Me.m__GLAutoGeneratePaymentAmountIsNull)
-            Me.m_InvoiceItemReferencedClientGUID = Me.dsDefault.Db.GetGuidNE(CType(Me.InvoicesItemsSelect2, IDataReader), 31, Me.m__InvoiceItemReferencedClientGUIDIsNull)
-            Me.m_GLTransactionNotes_Private = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 32, Me.m__GLTransactionNotes_PrivateIsNull)
-            Me.m_MedicareReferenceNumber = Me.dsDefault.Db.GetInt32(CType(Me.InvoicesItemsSelect2, IDataReader), 33, Me.m__MedicareReferenceNumberIsNull)
-            Me.m_FriendlyClientID = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 34, Me.m__FriendlyClientIDIsNull)
-            Me.m_PreferredName = Me.dsDefault.Db.GetString(CType(Me.InvoicesItemsSelect2, IDataReader), 35, Me.m__PreferredNameIsNull)
-            Me.m_DateOfBirth = Me.dsDefault.Db.GetDateTime(CType(Me.InvoicesItemsSelect2, IDataReader), 36, Me.m__DateOfBirthIsNull)
+            Me.m_FirstName = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 3, Me.m__FirstNameIsNull).TrimEnd(" "c)
+            Me.m_LastName = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 4, Me.m__LastNameIsNull).TrimEnd(" "c)
+            Me.m_Gender = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 5, Me.m__GenderIsNull)
+            Me.m_GLLocationID = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 6, Me.m__GLLocationIDIsNull)
+            Me.m_GLEntryCreatedBy = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 7, Me.m__GLEntryCreatedByIsNull)
+            Me.m_GLTransactionDateTime = Me.dsDefault.Db.GetDateTimeNE(Me.InvoicesItemsSelect2, 8, Me.m__GLTransactionDateTimeIsNull)
+            Me.m_GLTransactionNotes = Me.dsDefault.Db.GetStringNE(Me.InvoicesItemsSelect2, 9, Me.m__GLTransactionNotesIsNull)
+            Me.m_InvoiceItemGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 10, Me.m__InvoiceItemGUIDIsNull)
+            Me.m_ItemGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 11, Me.m__ItemGUIDIsNull)
+            Me.m_ItemCode = Me.dsDefault.Db.GetStringNE(Me.InvoicesItemsSelect2, 12, Me.m__ItemCodeIsNull)
+            Me.m_ItemDescription = Me.dsDefault.Db.GetStringNE(Me.InvoicesItemsSelect2, 13, Me.m__ItemDescriptionIsNull)
+            Me.m_ItemLongDescription = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 14, Me.m__ItemLongDescriptionIsNull)
+            Me.m_InvoiceItemDescription = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 15, Me.m__InvoiceItemDescriptionIsNull)
+            Me.m_InvoiceItemSellPrice = Me.dsDefault.Db.GetDecimal(Me.InvoicesItemsSelect2, 16, Me.m__InvoiceItemSellPriceIsNull)
+            Me.m_ItemDiscount = Me.dsDefault.Db.GetDecimal(Me.InvoicesItemsSelect2, 17, Me.m__ItemDiscountIsNull)
+            Me.m_ItemGSTAmount = Me.dsDefault.Db.GetDecimal(Me.InvoicesItemsSelect2, 18, Me.m__ItemGSTAmountIsNull)
+            Me.m_ItemQuantity = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 19, Me.m__ItemQuantityIsNull)
+            Me.m_GLPractitionerID = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 20, Me.m__GLPractitionerIDIsNull)
+            Me.m_InvoiceItemAppointmentGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 21, Me.m__InvoiceItemAppointmentGUIDIsNull)
+            Me.m_InvoiceItemCode = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 22, Me.m__InvoiceItemCodeIsNull)
+            Me.m_AccountGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 23, Me.m__AccountGUIDIsNull)
+            Me.m_MedicareExpiry = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 24, Me.m__MedicareExpiryIsNull).TrimEnd(" "c)
+            Me.m_MedicareNo = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 25, Me.m__MedicareNoIsNull).TrimEnd(" "c)
+            Me.m_GLPaidByClientEntryTypeID = Me.dsDefault.Db.GetInt32NE(Me.InvoicesItemsSelect2, 26, Me.m__GLPaidByClientEntryTypeIDIsNull)
+            Me.m_AppointmentDate = Me.dsDefault.Db.GetDateTime(Me.InvoicesItemsSelect2, 27, Me.m__AppointmentDateIsNull)
+            Me.m_GLAutoGeneratedPaymentGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 28, Me.m__GLAutoGeneratedPaymentGUIDIsNull)
+            Me.m_GLAutoGeneratePayment = Me.dsDefault.Db.GetBooleanNE(Me.InvoicesItemsSelect2, 29, Me.m__GLAutoGeneratePaymentIsNull)
+            Me.m_GLAutoGeneratePaymentAmount = Me.dsDefault.Db.GetDecimal(Me.InvoicesItemsSelect2, 30, Me.m__GLAutoGeneratePaymentAmountIsNull)
+            Me.m_InvoiceItemReferencedClientGUID = Me.dsDefault.Db.GetGuidNE(Me.InvoicesItemsSelect2, 31, Me.m__InvoiceItemReferencedClientGUIDIsNull)
+            Me.m_GLTransactionNotes_Private = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 32, Me.m__GLTransactionNotes_PrivateIsNull)
+            Me.m_MedicareReferenceNumber = Me.dsDefault.Db.GetInt32(Me.InvoicesItemsSelect2, 33, Me.m__MedicareReferenceNumberIsNull)
+            Me.m_FriendlyClientID = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 34, Me.m__FriendlyClientIDIsNull)
+            Me.m_PreferredName = Me.dsDefault.Db.GetString(Me.InvoicesItemsSelect2, 35, Me.m__PreferredNameIsNull)
+            Me.m_DateOfBirth = Me.dsDefault.Db.GetDateTime(Me.InvoicesItemsSelect2, 36, Me.m__DateOfBirthIsNull)
 
 
             ' Discount and GST are amounts per unit. Example: sell price 100.00, discount 10.00
             ' and GST 9.00 give a net price of 99.00, and with quantity 3 the item total is
             ' 297.00.
             Me.m_ItemNettPrice = Me.m_InvoiceItemSellPrice - Me.m_ItemDiscount + Me.m_ItemGSTAmount
-            If Not CBool(Me.m__ItemNettPriceIsNull) Then
+            If Not Me.m__ItemNettPriceIsNull Then
                 Me.m_ItemTotal = Me.m_ItemNettPrice * Me.m_ItemQuantity
             End If
 
@@ -629,7 +629,7 @@ Public Class InvoicePrintDataAdapter
             Me.m_InvoiceItemSellPriceTotal = Me.m_InvoiceItemSellPrice * Me.m_ItemQuantity
             Me.m_ItemDiscountTotal = Me.m_ItemDiscount * Me.m_ItemQuantity
 
-            If (Not CBool(Me.m__InvoiceItemSellPriceTotalIsNull) AndAlso Not CBool(Me.m__ItemDiscountTotalIsNull)) Then
+            If (Not Me.m__InvoiceItemSellPriceTotalIsNull AndAlso Not Me.m__ItemDiscountTotalIsNull) Then
                 Me.m_ItemSellPriceLessDiscount = Me.m_InvoiceItemSellPriceTotal - Me.m_ItemDiscountTotal
             End If
 
@@ -637,7 +637,7 @@ Public Class InvoicePrintDataAdapter
 
             ' The combined name is built only when both names are present, from names already
             ' trimmed. Example: "Ann" and "Lee" give "Ann Lee".
-            If (Not CBool(Me.m__FirstNameIsNull) AndAlso Not CBool(Me.m__LastNameIsNull)) Then
+            If (Not Me.m__FirstNameIsNull AndAlso Not Me.m__LastNameIsNull) Then
                 Me.m_ClientFirstLastName = Me.m_FirstName + " " + Me.m_LastName
             End If
 

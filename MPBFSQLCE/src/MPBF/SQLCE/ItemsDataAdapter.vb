@@ -284,9 +284,7 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim tmc As DataTableMappingCollection
-			tmc = New DataTableMappingCollection
-			Return tmc
+			Return New DataTableMappingCollection
 		End Get
 	End Property
 

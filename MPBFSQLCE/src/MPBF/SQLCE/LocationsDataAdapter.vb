@@ -94,8 +94,7 @@ Namespace MPBF.SQLCE
 			Get
                 ' Returns a new empty collection on every call. This adapter reads and writes
                 ' columns by name and keeps no mappings.
-                Dim mappings As New DataTableMappingCollection()
-                Return mappings
+                Return New DataTableMappingCollection()
 			End Get
 		End Property
 

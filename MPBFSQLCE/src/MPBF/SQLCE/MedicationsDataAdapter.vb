@@ -76,10 +76,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 			Get
-				Dim ITMCollection As System.Data.ITableMappingCollection
-				Dim tMapping As New System.Data.Common.DataTableMappingCollection
-				ITMCollection = tMapping
-				Return ITMCollection
+				Return New System.Data.Common.DataTableMappingCollection
 			End Get
 		End Property
 

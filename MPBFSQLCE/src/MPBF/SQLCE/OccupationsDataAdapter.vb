@@ -109,8 +109,7 @@ Public Class OccupationsDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim dummy As New System.Data.Common.DataTableMappingCollection
-			Return dummy
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 	''' <summary>

@@ -247,8 +247,7 @@ Namespace MPBF.SQLCE
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
       Get
-        Dim mappings As New System.Data.Common.DataTableMappingCollection
-        Return mappings
+        Return New System.Data.Common.DataTableMappingCollection
       End Get
     End Property
 

@@ -70,8 +70,7 @@ Public Class PaymentTypesDataAdapter
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             ' A new empty collection on every call, so mappings added to it are not kept.
-            Dim mappingCollection As New System.Data.Common.DataTableMappingCollection
-            Return mappingCollection
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

@@ -96,8 +96,7 @@ Public Class PostcodeDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim Mappings As New System.Data.Common.DataTableMappingCollection
-            Return Mappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

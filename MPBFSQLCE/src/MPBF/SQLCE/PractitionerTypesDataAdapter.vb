@@ -102,8 +102,7 @@ Public Class PractitionerTypesDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
         Get
-            Dim tableMapping As New System.Data.Common.DataTableMappingCollection
-            Return tableMapping
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

@@ -104,9 +104,7 @@ Public Class ReferralDataAdapter
 		Get
 			' A new empty collection is returned on each read, so mappings added to it are not
 			' kept.
-			Dim ColMappings As System.Data.Common.DataTableMappingCollection
-			ColMappings = New System.Data.Common.DataTableMappingCollection()
-			Return ColMappings
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

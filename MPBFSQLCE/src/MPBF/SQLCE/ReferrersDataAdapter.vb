@@ -140,8 +140,7 @@ Public Class ReferrersDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim dataTableMappings As New System.Data.Common.DataTableMappingCollection()
-            Return dataTableMappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

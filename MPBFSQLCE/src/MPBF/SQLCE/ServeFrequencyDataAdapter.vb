@@ -75,8 +75,7 @@ Public Class ServeFrequencyDataAdapter
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
 			' A new empty collection is returned on every call, so additions to it are not kept.
-			Dim mappings As New System.Data.Common.DataTableMappingCollection()
-			Return mappings
+			Return New System.Data.Common.DataTableMappingCollection()
 		End Get
 	End Property
 

@@ -99,8 +99,7 @@ Public Class SnippetsDataAdapter
 		Get
 			' A new, empty collection is returned on each call, so mappings added to it are not
 			' kept.
-			Dim tm As New System.Data.Common.DataTableMappingCollection
-			return tm
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 	

@@ -86,9 +86,8 @@ Namespace MPBF.SQLCE
 
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
       Get
-        Dim tableMappingCollection As New DataTableMappingCollection()
         ' A new empty collection is returned on every call, so mappings added to it are lost.
-        Return tableMappingCollection
+        Return New DataTableMappingCollection()
       End Get
     End Property
 

@@ -77,9 +77,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
             Get
-                Dim ResultMappings As ITableMappingCollection
-                ResultMappings = New System.Data.Common.DataTableMappingCollection
-                Return ResultMappings
+                Return New System.Data.Common.DataTableMappingCollection
 
             End Get
 

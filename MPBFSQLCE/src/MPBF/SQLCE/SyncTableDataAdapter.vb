@@ -71,8 +71,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public ReadOnly Property TableMappings() As ITableMappingCollection Implements ISyncTableDataAdapter.TableMappings
 			Get
-				Dim table As New DataTableMappingCollection()
-				Return table
+				Return New DataTableMappingCollection()
 			End Get
 		End Property
 

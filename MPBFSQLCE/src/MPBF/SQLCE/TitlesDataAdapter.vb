@@ -145,8 +145,7 @@ Namespace MPBF.SQLCE
 			Get
 				' A new empty collection is returned on every call, so mappings added to it are
 				' not kept.
-				Dim tablemappingcollection As New System.Data.Common.DataTableMappingCollection()
-				Return tablemappingcollection
+				Return New System.Data.Common.DataTableMappingCollection()
 			End Get
 		End Property
 
@@ -237,8 +236,7 @@ Namespace MPBF.SQLCE
 			TitlesSet = TryCast (dataSet, TitlesDataSet)
 			'Primary Fill
 			If Not TitlesSet Is Nothing Then
-				Dim rowsAffected As Integer = Fill (TitlesSet)
-				Return rowsAffected
+				Return Fill (TitlesSet)
 			Else
 				' A DataSet that is not a TitlesDataSet is filled through a new typed set and then
 				' merged into the caller's set.

@@ -183,9 +183,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
   				Implements System.Data.IDataAdapter.MissingMappingAction
     Get
       ' The setter ignores its value; the getter always returns Passthrough.
-      Dim missingMapping As System.Data.MissingMappingAction = System.Data.MissingMappingAction.Passthrough
-
-      Return missingMapping
+      Return System.Data.MissingMappingAction.Passthrough
     End Get
     
     ' required by interface
@@ -199,9 +197,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
   				Implements System.Data.IDataAdapter.MissingSchemaAction
     Get 
       ' The setter ignores its value; the getter always returns Ignore.
-      Dim missingSchema As System.Data.MissingSchemaAction = System.Data.MissingSchemaAction.Ignore
-
-      Return missingSchema
+      Return System.Data.MissingSchemaAction.Ignore
     End Get
     
     Set(ByVal Value As System.Data.MissingSchemaAction) 
@@ -214,9 +210,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
   				       Implements System.Data.IDataAdapter.TableMappings
   Get
     ' A new empty collection on each call, so mappings added to the result are not kept.
-    Dim tableMap As New DataTableMappingCollection()
-
-    Return tableMap
+    Return New DataTableMappingCollection()
   End Get
   End Property
 
@@ -287,7 +281,7 @@ Public Class dpAppointmentSummaryReportDataAdapter
     
     ' Gets the programmatic transaction if exists, or if none, creates a connection
     Try	 
-      connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
+      connDefault = dsDefault.GetReadWriteConnection( daCurrentTransaction )
 
       ' Sets the DataSet property 
       dpAppointmentSummaryReportSet = dataSet
@@ -335,7 +329,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
     
     ' Gets the programmatic transaction if exists, or if none, creates a connection
     Try
-      connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
+      connDefault = dsDefault.GetReadWriteConnection( daCurrentTransaction )
 
       ' Sets the DataSet property 
       dpAppointmentSummaryReportSet = dataSet
@@ -393,7 +387,7 @@ Overloads Public Overridable Function FillPage(dataSet As dpAppointmentSummaryRe
   Private Function GetInternalRecordCount(startDate As DateTime, endDate As DateTime) As Integer
 	  
     ' Gets the programmatic transaction if exists, or if none, creates a connection
-    connDefault = dsDefault.GetReadWriteConnection( CType(daCurrentTransaction, IDbTransaction) )
+    connDefault = dsDefault.GetReadWriteConnection( daCurrentTransaction )
     
     ' WhereString used in GetRecordCount 
     Dim whereString As String = " WHERE " + filterString + "  (( T1.[AppointmentDate] >= ? and T1.[AppointmentDate] <= ?) or T1.[TypeID] = 1)"

@@ -266,9 +266,7 @@ Public Class dpAppointmentsDataAdapter
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
             ' A new empty collection on each call, so mappings added to it are not kept.
-            Dim dataTableMappingCollection As New System.Data.Common.DataTableMappingCollection()
-
-            Return dataTableMappingCollection
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -165,8 +165,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim columnMappings As New DataTableMappingCollection()
-			return columnMappings
+			Return New DataTableMappingCollection()
 		End Get
 	End Property
 

@@ -212,9 +212,7 @@ Namespace MPBF.SQLCE
 
 
         Public Shared Function GetAttributeName(attribute As Attribute) As String
-            Dim res As String
-            res = attributeNames(CInt(attribute))
-            Return res
+            Return attributeNames(CInt(attribute))
         End Function
 
         Protected Sub Cleanup()

@@ -152,9 +152,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Property MissingMappingAction As System.Data.MissingMappingAction Implements IDataAdapter.MissingMappingAction
             get
-                Dim res As System.Data.MissingMappingAction
-                res = System.Data.MissingMappingAction.Passthrough
-                Return res
+                Return System.Data.MissingMappingAction.Passthrough
             end get
             set(ByVal Value As System.Data.MissingMappingAction)
             end set
@@ -165,9 +163,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Property MissingSchemaAction As System.Data.MissingSchemaAction Implements IDataAdapter.MissingSchemaAction
             get
-                Dim res As System.Data.MissingSchemaAction
-                res = System.Data.MissingSchemaAction.Ignore
-                Return res
+                Return System.Data.MissingSchemaAction.Ignore
             end get
             set(ByVal Value As System.Data.MissingSchemaAction)
             end set
@@ -178,9 +174,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings As ITableMappingCollection Implements IDataAdapter.TableMappings
             get
-                Dim res As ITableMappingCollection
-                res = New System.Data.Common.DataTableMappingCollection()
-                Return res
+                Return New System.Data.Common.DataTableMappingCollection()
             end get
         End Property
 
@@ -442,9 +436,7 @@ Namespace MPBF.SQLCE
         End Sub
 
         Public Shared Function GetAttributeName(attribute As Attribute) As String
-            Dim res As String
-            res = attributeNames(CInt(attribute))
-            Return res
+            Return attributeNames(CInt(attribute))
         End Function
 
         Private Sub Initialize()

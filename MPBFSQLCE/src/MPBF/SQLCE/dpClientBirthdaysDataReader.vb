@@ -68,8 +68,7 @@ Public Class dpClientBirthdaysDataReader
 
         If (startMonth = endMonth) Then
             ' sWhereString was just cleared, so the clause is written without a leading "and".
-            If CStr("").TrimEnd(" ") <> CStr( _
-                                    sWhereString).TrimEnd(" ") Then
+            If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
                 sWhereString = sWhereString + " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(startMonth, 5, 0) & _
                     " and DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & _
                  " and DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & _
@@ -87,8 +86,7 @@ Public Class dpClientBirthdaysDataReader
         ' startMonth. For 3/15 to 5/10, 20 March matches the first, 12 April the second, 5 May the
         ' third, and 12 May none.
         If (startMonth < endMonth) Then
-            If CStr("").TrimEnd(" ") <> CStr( _
-                                   sWhereString).TrimEnd(" ") Then
+            If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
                 sWhereString = sWhereString + " and ([Deceased] = 0 and ( DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) <= " & StringUtil.Str(endMonth, 5, 0) & _
                     " and ( ( DATEPART( dd,[DateOfBirth]) >= " & StringUtil.Str(startDay, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= 31 and DATEPART( mm,[DateOfBirth]) >= " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
                 ") or ( DATEPART( mm,[DateOfBirth]) > " & StringUtil.Str(startMonth, 5, 0) & " and DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & _
@@ -112,12 +110,11 @@ Public Class dpClientBirthdaysDataReader
                 " or DATEPART( mm,[DateOfBirth]) < " & StringUtil.Str(endMonth, 5, 0) & " or ( DATEPART( mm,[DateOfBirth]) = " & StringUtil.Str(endMonth, 5, 0) & " and DATEPART( dd,[DateOfBirth]) <= " & StringUtil.Str(endDay, 5, 0) & ")))"
         End If
 
-        If CStr("").TrimEnd(" ") <> CStr( _
-                sWhereString).TrimEnd(" ") Then
+        If "".TrimEnd(" ") <> sWhereString.TrimEnd(" ") Then
             ' WHERE is added only when a filter was built, and ORDER BY must follow it.
             scmdbuf = scmdbuf + " WHERE " + sWhereString
         End If
-        If CStr(orderString).TrimEnd(" ") <> CStr("").TrimEnd(" ") Then
+        If orderString.TrimEnd(" ") <> "".TrimEnd(" ") Then
             scmdbuf = scmdbuf + orderString
         End If
         cmClientSelect3 = connDefault.GetNewCommand(scmdbuf, False)

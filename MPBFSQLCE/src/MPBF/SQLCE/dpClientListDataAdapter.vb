@@ -154,8 +154,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim ltm As New System.Data.Common.DataTableMappingCollection
-                Return ltm
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

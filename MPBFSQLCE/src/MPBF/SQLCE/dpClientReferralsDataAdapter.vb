@@ -170,8 +170,7 @@ Public Class dpClientReferralsDataAdapter
     ''' </summary>
     ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim tableMappingsCollection As New System.Data.Common.DataTableMappingCollection()
-            Return tableMappingsCollection
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 
@@ -208,7 +207,7 @@ Public Class dpClientReferralsDataAdapter
 
         ' The current transaction is passed in so the read joins it when one exists.
         Try
-            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             dpClientReferralsSet = dataSet
             SetFillParameters(clientGUID)
             AV8ClientG = clientGUID
@@ -227,7 +226,7 @@ Public Class dpClientReferralsDataAdapter
         Initialize()
 
         Try
-            connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+            connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             dpClientReferralsSet = dataSet
             SetFillParameters(clientGUID)
             AV8ClientG = clientGUID
@@ -254,7 +253,7 @@ Public Class dpClientReferralsDataAdapter
     End Function
 
     Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
-        connDefault = Me.dsDefault.GetReadWriteConnection(CType(daCurrentTransaction, IDbTransaction))
+        connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Dim params As String = " WHERE " & filterString & "  T1.[ClientGUID] = ?"
         ' This count uses the same joins and Filter text as the select, so it counts every
         ' referral of the client that has a matching Client row and passes the Filter.

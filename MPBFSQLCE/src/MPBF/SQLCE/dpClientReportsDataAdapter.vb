@@ -321,8 +321,7 @@ Namespace MPBF.SQLCE
 			Get
 				' A new empty collection is returned on every call, so nothing added to it is
 				' kept.
-				Dim mappings As DataTableMappingCollection = New DataTableMappingCollection()
-				Return mappings
+				Return New DataTableMappingCollection()
 			End Get
 		End Property
 
@@ -403,7 +402,7 @@ Namespace MPBF.SQLCE
 			' Initialize must run before this line so that Transaction has already fallen back to
 			' the thread slot when the connection is requested.
 			Try
-				Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
+				Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 				Me.dpClientReportsSet = dataSet
 				Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
 				' The order strings are rebuilt on every fill, so changes made to Order after
@@ -428,7 +427,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function FillPage(ByVal dataSet As dpClientReportsDataSet, ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientReportsDataAdapter.FillPage
 			Initialize()
 			Try
-				Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
+				Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 				Me.dpClientReportsSet = dataSet
 				Me.rowClient = Me.dpClientReportsSet.Client.NewClientRow()
 				Me.orderString = dpClientReportsDataAdapter.GetOrderString(Me.Order,true)
@@ -458,7 +457,7 @@ Namespace MPBF.SQLCE
 		End Function
 		
 		Private Function GetInternalRecordCount() As Integer 
-			Me.connDefault = dsDefault.GetReadWriteConnection(DirectCast(daCurrentTransaction, System.Data.IDbTransaction))
+			Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			
 			' These are the same Filter text and fixed conditions executePrivate uses: entry type 1
 			' and not deceased. ORDER BY is left out, since ordering does not change a count.
@@ -658,25 +657,25 @@ Namespace MPBF.SQLCE
 		
 		'''<summary>Add the Referral Reason row</summary>
 		Private Sub AddRowReferralreason()
-			Me.dpClientReportsSet.ReferralReason.AddReferralReasonRow(CType(rowReferralReason, dpClientReportsDataSet.ReferralReasonRow))
+			Me.dpClientReportsSet.ReferralReason.AddReferralReasonRow(rowReferralReason)
 			Me.rowReferralReason.AcceptChanges()
 		End Sub
 		
 		'''<summary>Add the Supplements row</summary>
 		Private Sub AddRowSupplements()
-			Me.dpClientReportsSet.Supplements.AddSupplementsRow(CType(rowSupplements, dpClientReportsDataSet.SupplementsRow))
+			Me.dpClientReportsSet.Supplements.AddSupplementsRow(rowSupplements)
 			Me.rowSupplements.AcceptChanges()
 		End Sub
 		
 		'''<summary>Add the Medical Conditions row</summary>
 		Private Sub AddRowMedicalconditions()
-			Me.dpClientReportsSet.MedicalConditions.AddMedicalConditionsRow(CType(rowMedicalConditions, dpClientReportsDataSet.MedicalConditionsRow))
+			Me.dpClientReportsSet.MedicalConditions.AddMedicalConditionsRow(rowMedicalConditions)
 			Me.rowMedicalConditions.AcceptChanges()
 		End Sub
 		
 		'''<summary>Add the Medications row</summary>
 		Private Sub AddRowMedications()
-			Me.dpClientReportsSet.Medications.AddMedicationsRow(CType(rowMedications, dpClientReportsDataSet.MedicationsRow))
+			Me.dpClientReportsSet.Medications.AddMedicationsRow(rowMedications)
 			Me.rowMedications.AcceptChanges()
 		End Sub
 

@@ -366,9 +366,7 @@ Public Class dpClientSearchDataAdapter
 	''' </summary>
 	Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
 		Get
-			Dim tMapping As New System.Data.Common.DataTableMappingCollection
-			Dim returnMapping As System.Data.ITableMappingCollection = tMapping
-			Return returnMapping
+			Return New System.Data.Common.DataTableMappingCollection
 		End Get
 	End Property
 

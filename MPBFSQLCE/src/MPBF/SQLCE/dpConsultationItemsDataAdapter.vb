@@ -163,8 +163,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim toReturn As System.Data.Common.DataTableMappingCollection = New System.Data.Common.DataTableMappingCollection
-                Return toReturn
+                Return New System.Data.Common.DataTableMappingCollection
             End Get
         End Property
 

@@ -167,9 +167,7 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public ReadOnly Shadows Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 			Get
-				Dim CollectionForTableMappings As New System.Data.Common.DataTableMappingCollection
-				
-				Return CollectionForTableMappings
+				Return New System.Data.Common.DataTableMappingCollection
 			End Get
 		End Property
 		

@@ -173,9 +173,7 @@ Public Class dpGLSearchDataReader
     Private Shared attributeNames() As String = New String() {"T1.[GLGUID]", "T1.[ClientGUID]", "T2.[FirstName]", "T2.[LastName]", "T1.[GLAmount]", "T1.[GLID]", "T1.[GLTransactionDateTime]", "T1.[GLTransactionTypeID]"}
 
     Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String
-        Dim sRes As String
-        sRes = attributeNames(attribute)
-        Return sRes
+        Return attributeNames(attribute)
     End Function
 #End Region 'GetAttributeName
 

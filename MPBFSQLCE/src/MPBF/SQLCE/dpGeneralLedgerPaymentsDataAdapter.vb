@@ -216,8 +216,7 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
             ' A new empty collection is returned on each call, so mappings added to it do not
             ' reach Fill.
-            Dim _tableMappings As New System.Data.Common.DataTableMappingCollection
-            Return _tableMappings
+            Return New System.Data.Common.DataTableMappingCollection
         End Get
     End Property
 

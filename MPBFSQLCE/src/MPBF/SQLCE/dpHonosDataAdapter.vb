@@ -124,10 +124,8 @@ Public Class dpHonosDataAdapter
 
 	Public ReadOnly Property TableMappings() As ITableMappingCollection Implements IDataAdapter.TableMappings
 		Get
-			Dim mappings As DataTableMappingCollection
-            mappings = New DataTableMappingCollection()
 			'--- fict implementation
-			Return mappings
+			Return New DataTableMappingCollection()
         End Get
 	End Property
 #End Region 'Properties implementation
@@ -177,7 +175,7 @@ Public Class dpHonosDataAdapter
 
             dpHonosSet = dataSet
             Me.SetFillParameters(clientGUID)
-            AV8ClientG = CType(clientGUID, System.Guid)
+            AV8ClientG = clientGUID
             orderString = GetOrderString(Me.Order(), True)
             reverseOrderString = GetOrderString(Me.Order(), False)
 
@@ -207,7 +205,7 @@ Public Class dpHonosDataAdapter
 
 			dpHonosSet = dataSet
 			Me.SetFillParameters(clientGUID)
-			AV8ClientG = CType(clientGUID, System.Guid)
+			AV8ClientG = clientGUID
 			orderString = GetOrderString(Me.Order(), True)
 			reverseOrderString = GetOrderString(Me.Order(), False)
 

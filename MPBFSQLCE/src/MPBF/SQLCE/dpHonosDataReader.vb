@@ -171,9 +171,7 @@ Public Class dpHonosDataReader
     Private Shared attributeNames() As String = New String() {"T2.[ClientGUID]", "T2.[AppointmentDate]", "T1.[CNumeric20]"}
 
     Public Shared Function GetAttributeName(ByVal attribute As Attribute) As String
-        Dim sRes As String
-        sRes = attributeNames(attribute)
-        Return sRes
+        Return attributeNames(attribute)
     End Function
 #End Region 'GetAttributeName
 

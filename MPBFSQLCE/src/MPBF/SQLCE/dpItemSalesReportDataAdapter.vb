@@ -136,8 +136,8 @@ Namespace MPBF.SQLCE
             SetFillParameters(startDate, endDate)
 		
 
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(startDate)
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(endDate)
 
             orderString = GetOrderString(Order, True)
             reverseOrderString = GetOrderString(Order, False)
@@ -158,8 +158,8 @@ Namespace MPBF.SQLCE
             Me.dpItemSalesReportSet = dataSet
             SetFillParameters(startDate, endDate)
         
-            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(startDate, DateTime))
-            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(CType(endDate, DateTime))
+            AV8StartDa = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(startDate)
+            AV9EndDate = Deklarit.Utils.DateTimeUtil.ResetMilliseconds(endDate)
 
             orderString = GetOrderString(Order, True)
             reverseOrderString = GetOrderString(Order, False)

@@ -200,8 +200,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
             Get
-                Dim tableMap As New System.Data.Common.DataTableMappingCollection()
-                Return tableMap
+                Return New System.Data.Common.DataTableMappingCollection()
             End Get
         End Property
 

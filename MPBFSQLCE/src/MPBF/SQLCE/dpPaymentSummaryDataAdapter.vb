@@ -194,8 +194,7 @@ Public Class dpPaymentSummaryDataAdapter
     ''' </summary>
     Public ReadOnly Property TableMappings() As ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
         Get
-            Dim tmpMappingCollection As New DataTableMappingCollection
-            Return tmpMappingCollection
+            Return New DataTableMappingCollection
         End Get
     End Property
 

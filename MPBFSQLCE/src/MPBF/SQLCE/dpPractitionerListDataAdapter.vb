@@ -239,7 +239,7 @@ Public Class dpPractitionerListDataAdapter
         If Me.fillDataParameters Is Nothing Then
             Me.GetFillParameters()
         End If
-        Me.fillDataParameters(0).Value = CType(enabledUsersOnly, Boolean)
+        Me.fillDataParameters(0).Value = enabledUsersOnly
     End Sub
 
 

@@ -186,8 +186,7 @@ Public Class dpSMSResultsDataAdapter
     Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements IdpSMSResultsDataAdapter.TableMappings
         Get
             ' A new empty collection on every get, so mappings added to it are not kept.
-            Dim mappings As New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 
@@ -415,17 +414,17 @@ Public Class dpSMSResultsDataAdapter
             'Create a new row
             rowContacts = dpSMSResultsSet.Contacts.NewContactsRow()
             'Fill row with the values returned
-            rowContacts("ContactGUID") = IIf(m__ContactGUIDIsNull, System.Convert.DBNull, DirectCast(m_ContactGUID, System.Guid))
+            rowContacts("ContactGUID") = IIf(m__ContactGUIDIsNull, System.Convert.DBNull, m_ContactGUID)
             ' IIf evaluates both branches. The member always holds a value of the right type, so
             ' the unused branch does no harm.
-            rowContacts("ClientGUID") = IIf(m__ClientGUIDIsNull, System.Convert.DBNull, DirectCast(m_ClientGUID, System.Guid))
+            rowContacts("ClientGUID") = IIf(m__ClientGUIDIsNull, System.Convert.DBNull, m_ClientGUID)
             rowContacts("ContactTypeID") = IIf(m__ContactTypeIDIsNull, System.Convert.DBNull, DirectCast(m_ContactTypeID, System.Int32))
             rowContacts("ContactDate") = IIf(m__ContactDateIsNull, System.Convert.DBNull, DirectCast(m_ContactDate, System.DateTime))
             rowContacts("ContactTime") = IIf(m__ContactTimeIsNull, System.Convert.DBNull, DirectCast(m_ContactTime, System.DateTime))
-            rowContacts("MessageDetail") = IIf(m__MessageDetailIsNull, System.Convert.DBNull, DirectCast(m_MessageDetail, System.String))
+            rowContacts("MessageDetail") = IIf(m__MessageDetailIsNull, System.Convert.DBNull, m_MessageDetail)
             rowContacts("LetterID") = IIf(m__LetterIDIsNull, System.Convert.DBNull, DirectCast(m_LetterID, System.Int32))
-            rowContacts("SMSMsgID") = IIf(m__SMSMsgIDIsNull, System.Convert.DBNull, DirectCast(m_SMSMsgID, System.String))
-            rowContacts("SMSSessionID") = IIf(m__SMSSessionIDIsNull, System.Convert.DBNull, DirectCast(m_SMSSessionID, System.String))
+            rowContacts("SMSMsgID") = IIf(m__SMSMsgIDIsNull, System.Convert.DBNull, m_SMSMsgID)
+            rowContacts("SMSSessionID") = IIf(m__SMSSessionIDIsNull, System.Convert.DBNull, m_SMSSessionID)
             rowContacts("SMSResult") = IIf(m__SMSResultIsNull, System.Convert.DBNull, DirectCast(m_SMSResult, System.Int32))
             rowContacts("ReminderAppointmentDate") = IIf(m__ReminderAppointmentDateIsNull, System.Convert.DBNull, DirectCast(m_ReminderAppointmentDate, System.DateTime))
 

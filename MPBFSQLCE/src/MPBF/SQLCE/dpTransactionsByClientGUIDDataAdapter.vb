@@ -354,8 +354,7 @@ Public Class dpTransactionsByClientGUIDDataAdapter
     Public Overridable Function GetRecordCount(ByVal clientGUID As System.Guid) As Integer Implements IdpTransactionsByClientGUIDDataAdapter.GetRecordCount
         Try
             SetFillParameters(clientGUID)
-            Dim ri As Integer = GetInternalRecordCount(clientGUID)
-            Return ri
+            Return GetInternalRecordCount(clientGUID)
         Finally
             Cleanup()
         End Try
@@ -516,23 +515,23 @@ Public Class dpTransactionsByClientGUIDDataAdapter
 
             ' Each value read as null is stored as DBNull rather than its default (Guid.Empty, 0,
             ' "", MinValue), so the row can tell a missing value from a real zero.
-            rowGeneralLedger("GLGUID") = IIf(m__GLGUIDIsNull, DBNull.Value, CType(m_GLGUID, System.Guid))
-            rowGeneralLedger("ClientGUID") = IIf(m__ClientGUIDIsNull, DBNull.Value, CType(m_ClientGUID, System.Guid))
-            rowGeneralLedger("GLTransactionDateTime") = IIf(m__GLTransactionDateTimeIsNull, DBNull.Value, CType(m_GLTransactionDateTime, DateTime))
-            rowGeneralLedger("GLTransactionTypeID") = IIf(m__GLTransactionTypeIDIsNull, DBNull.Value, CType(m_GLTransactionTypeID, Integer))
-            rowGeneralLedger("GLAmount") = IIf(m__GLAmountIsNull, DBNull.Value, CType(m_GLAmount, Decimal))
-            rowGeneralLedger("GLPaymentTypeGUID") = IIf(m__GLPaymentTypeGUIDIsNull, DBNull.Value, CType(m_GLPaymentTypeGUID, Guid))
-            rowGeneralLedger("GLEntryCreatedBy") = IIf(m__GLEntryCreatedByIsNull, DBNull.Value, CType(m_GLEntryCreatedBy, Integer))
-            rowGeneralLedger("GLLocationID") = IIf(m__GLLocationIDIsNull, DBNull.Value, CType(m_GLLocationID, Integer))
-            rowGeneralLedger("GLPractitionerID") = IIf(m__GLPractitionerIDIsNull, DBNull.Value, CType(m_GLPractitionerID, Integer))
-            rowGeneralLedger("GLTransactionNotes") = IIf(m__GLTransactionNotesIsNull, DBNull.Value, CType(m_GLTransactionNotes, String))
-            rowGeneralLedger("GLPaymentBanked") = IIf(m__GLPaymentBankedIsNull, DBNull.Value, CType(m_GLPaymentBanked, Boolean))
-            rowGeneralLedger("GLPaymentBankedDate") = IIf(m__GLPaymentBankedDateIsNull, DBNull.Value, CType(m_GLPaymentBankedDate, DateTime))
-            rowGeneralLedger("GLID") = IIf(m__GLIDIsNull, DBNull.Value, CType(m_GLID, Integer))
-            rowGeneralLedger("GLPaidByClientEntryTypeID") = IIf(m__GLPaidByClientEntryTypeIDIsNull, DBNull.Value, CType(m_GLPaidByClientEntryTypeID, Integer))
-            rowGeneralLedger("InvoicePrinted") = IIf(m__InvoicePrintedIsNull, DBNull.Value, CType(m_InvoicePrinted, Boolean))
-            rowGeneralLedger("InvoiceStatus") = IIf(m__InvoiceStatusIsNull, DBNull.Value, CType(m_InvoiceStatus, Integer))
-            rowGeneralLedger("FriendlyClientID") = IIf(m__FriendlyClientIDIsNull, DBNull.Value, CType(m_FriendlyClientID, String))
+            rowGeneralLedger("GLGUID") = IIf(m__GLGUIDIsNull, DBNull.Value, m_GLGUID)
+            rowGeneralLedger("ClientGUID") = IIf(m__ClientGUIDIsNull, DBNull.Value, m_ClientGUID)
+            rowGeneralLedger("GLTransactionDateTime") = IIf(m__GLTransactionDateTimeIsNull, DBNull.Value, m_GLTransactionDateTime)
+            rowGeneralLedger("GLTransactionTypeID") = IIf(m__GLTransactionTypeIDIsNull, DBNull.Value, m_GLTransactionTypeID)
+            rowGeneralLedger("GLAmount") = IIf(m__GLAmountIsNull, DBNull.Value, m_GLAmount)
+            rowGeneralLedger("GLPaymentTypeGUID") = IIf(m__GLPaymentTypeGUIDIsNull, DBNull.Value, m_GLPaymentTypeGUID)
+            rowGeneralLedger("GLEntryCreatedBy") = IIf(m__GLEntryCreatedByIsNull, DBNull.Value, m_GLEntryCreatedBy)
+            rowGeneralLedger("GLLocationID") = IIf(m__GLLocationIDIsNull, DBNull.Value, m_GLLocationID)
+            rowGeneralLedger("GLPractitionerID") = IIf(m__GLPractitionerIDIsNull, DBNull.Value, m_GLPractitionerID)
+            rowGeneralLedger("GLTransactionNotes") = IIf(m__GLTransactionNotesIsNull, DBNull.Value, m_GLTransactionNotes)
+            rowGeneralLedger("GLPaymentBanked") = IIf(m__GLPaymentBankedIsNull, DBNull.Value, m_GLPaymentBanked)
+            rowGeneralLedger("GLPaymentBankedDate") = IIf(m__GLPaymentBankedDateIsNull, DBNull.Value, m_GLPaymentBankedDate)
+            rowGeneralLedger("GLID") = IIf(m__GLIDIsNull, DBNull.Value, m_GLID)
+            rowGeneralLedger("GLPaidByClientEntryTypeID") = IIf(m__GLPaidByClientEntryTypeIDIsNull, DBNull.Value, m_GLPaidByClientEntryTypeID)
+            rowGeneralLedger("InvoicePrinted") = IIf(m__InvoicePrintedIsNull, DBNull.Value, m_InvoicePrinted)
+            rowGeneralLedger("InvoiceStatus") = IIf(m__InvoiceStatusIsNull, DBNull.Value, m_InvoiceStatus)
+            rowGeneralLedger("FriendlyClientID") = IIf(m__FriendlyClientIDIsNull, DBNull.Value, m_FriendlyClientID)
 
             AddRowGeneralledger()
 

@@ -245,8 +245,7 @@ Public Class dpTransactionsByStartDateEndDateDataAdapter
         Get
             ' A new, empty collection is returned on each call, so mappings added to it are not
             ' kept.
-            Dim mappings As New System.Data.Common.DataTableMappingCollection()
-            Return mappings
+            Return New System.Data.Common.DataTableMappingCollection()
         End Get
     End Property
 

@@ -197,10 +197,7 @@ Public Class dpUserListDataAdapter
   Public ReadOnly Property TableMappings() As System.Data.ITableMappingCollection Implements System.Data.IDataAdapter.TableMappings
     Get
 
-      Dim tableMappingsRetVal As System.Data.Common.DataTableMappingCollection
-
-      tableMappingsRetVal = New System.Data.Common.DataTableMappingCollection()
-      Return tableMappingsRetVal
+      Return New System.Data.Common.DataTableMappingCollection()
     End Get
   End Property
 

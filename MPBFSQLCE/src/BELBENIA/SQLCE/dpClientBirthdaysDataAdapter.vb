@@ -524,7 +524,7 @@ Public Class dpClientBirthdaysDataAdapter
 
     End Sub
     
-    Protected Function GetLastAppointmentDate0(ByVal E13ClientG As System.Guid) As System.DateTime
+    Protected Function GetLastAppointmentDate0(ByVal clientGUID As System.Guid) As System.DateTime
         ' MAX over a client with no appointments gives NULL, which comes back as DateTime's
         ' default value; treat that value as "no appointment".
         X38Appoint = CType(Nothing, System.DateTime)
@@ -536,7 +536,7 @@ Public Class dpClientBirthdaysDataAdapter
         If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then
             cmAppointmentsSelect1.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmAppointmentsSelect1.SetParameterGuid(0, E13ClientG)
+        cmAppointmentsSelect1.SetParameterGuid(0, clientGUID)
         cmAppointmentsSelect1.ErrorMask = cmAppointmentsSelect1.ErrorMask Or ErrorMask.ErrorNoRecord
         AppointmentsSelect1 = cmAppointmentsSelect1.FetchData()
         If cmAppointmentsSelect1.HasMoreRows Then
@@ -553,7 +553,7 @@ Public Class dpClientBirthdaysDataAdapter
         Return X38Appoint
     End Function
     
-    Protected Function GetAppointmentsAttended0(ByVal E13ClientG As System.Guid) As Integer
+    Protected Function GetAppointmentsAttended0(ByVal clientGUID As System.Guid) As Integer
         Gx_cnt = 0
 
 
@@ -562,7 +562,7 @@ Public Class dpClientBirthdaysDataAdapter
         If cmAppointmentsSelect2.IDbCommand.Parameters.Count = 0 Then
             cmAppointmentsSelect2.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmAppointmentsSelect2.SetParameterGuid(0, E13ClientG)
+        cmAppointmentsSelect2.SetParameterGuid(0, clientGUID)
         cmAppointmentsSelect2.ErrorMask = cmAppointmentsSelect2.ErrorMask Or ErrorMask.ErrorNoRecord
         AppointmentsSelect2 = cmAppointmentsSelect2.FetchData()
         If cmAppointmentsSelect2.HasMoreRows Then

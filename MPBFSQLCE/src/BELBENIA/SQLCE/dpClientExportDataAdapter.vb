@@ -784,7 +784,7 @@ End Function
 	'------------------------------------------------------------------------------
 	'-- Returns First Appointment Date for a client
 	'------------------------------------------------------------------------------
-	Protected Function GetFirstAppointmentDate0(ByVal E13ClientG As Guid) As DateTime
+	Protected Function GetFirstAppointmentDate0(ByVal clientGUID As Guid) As DateTime
 
 		X38Appoint = Nothing
 		m_WhereString = " WHERE [ClientGUID] = ?"
@@ -798,7 +798,7 @@ End Function
 		if cmAppointmentsSelect3.IDbCommand.Parameters.Count = 0 then
 cmAppointmentsSelect3.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID", system.Data.SqlDbType.UniqueIdentifier) )
 		end if
-		cmAppointmentsSelect3.SetParameterGuid(0, E13ClientG)
+		cmAppointmentsSelect3.SetParameterGuid(0, clientGUID)
 
 		cmAppointmentsSelect3.ErrorMask = cmAppointmentsSelect3.ErrorMask Or ErrorMask.Fetch
 		AppointmentsSelect3 = cmAppointmentsSelect3.FetchData
@@ -819,7 +819,7 @@ cmAppointmentsSelect3.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 	'------------------------------------------------------------------------------
 	'-- Returns Appointment Date for a client
 	'------------------------------------------------------------------------------
-	Protected Function GetLastAppointmentDate0(ByVal E13ClientG As Guid) As DateTime
+	Protected Function GetLastAppointmentDate0(ByVal clientGUID As Guid) As DateTime
 
 		X38Appoint = Nothing
 		m_WhereString = " WHERE [ClientGUID] = ?"
@@ -831,7 +831,7 @@ cmAppointmentsSelect3.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 		if cmAppointmentsSelect4.IDbCommand.Parameters.Count = 0 then
 cmAppointmentsSelect4.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID", system.Data.SqlDbType.UniqueIdentifier) )
 		end if
-		cmAppointmentsSelect4.SetParameterGuid(0, E13ClientG)
+		cmAppointmentsSelect4.SetParameterGuid(0, clientGUID)
 
 		cmAppointmentsSelect4.ErrorMask = cmAppointmentsSelect4.ErrorMask Or ErrorMask.Fetch
 		AppointmentsSelect4 = cmAppointmentsSelect4.FetchData
@@ -852,7 +852,7 @@ cmAppointmentsSelect4.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 	'------------------------------------------------------------------------------
 	'-- Returns count of attended apointments for a client
 	'------------------------------------------------------------------------------
-	Protected Function GetAppointmentsAttended0(ByVal E13ClientG As Guid) As Integer
+	Protected Function GetAppointmentsAttended0(ByVal clientGUID As Guid) As Integer
 
 		Gx_cnt = 0
 		' Rows whose AppointmentCancelled is NULL match neither = 0 nor = 1, so they appear in
@@ -864,7 +864,7 @@ cmAppointmentsSelect4.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 		if cmAppointmentsSelect5.IDbCommand.Parameters.Count = 0 then
 cmAppointmentsSelect5.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID", system.Data.SqlDbType.UniqueIdentifier) )
 		end if
-		cmAppointmentsSelect5.SetParameterGuid(0, E13ClientG)
+		cmAppointmentsSelect5.SetParameterGuid(0, clientGUID)
 
 		cmAppointmentsSelect5.ErrorMask = cmAppointmentsSelect5.ErrorMask Or ErrorMask.Fetch
 		AppointmentsSelect5 = cmAppointmentsSelect5.FetchData
@@ -885,7 +885,7 @@ cmAppointmentsSelect5.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 	'------------------------------------------------------------------------------
 	'-- Returns count of cancelled apointments for a client
 	'------------------------------------------------------------------------------
-	Protected Function GetAppointmentsCancelled0(ByVal E13ClientG As Guid) As Integer
+	Protected Function GetAppointmentsCancelled0(ByVal clientGUID As Guid) As Integer
 
 		Gx_cnt = 0
 		m_WhereString = " WHERE ( [ClientGUID] = ?) and ( [AppointmentCancelled] = 1)"
@@ -895,7 +895,7 @@ cmAppointmentsSelect5.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID",
 		if cmAppointmentsSelect6.IDbCommand.Parameters.Count = 0 then
 cmAppointmentsSelect6.IDbCommand.Parameters.Add(new SqlCeParameter("ClientGUID", system.Data.SqlDbType.UniqueIdentifier) )
 		end if
-		cmAppointmentsSelect6.SetParameterGuid(0, E13ClientG)
+		cmAppointmentsSelect6.SetParameterGuid(0, clientGUID)
 
 		cmAppointmentsSelect6.ErrorMask = cmAppointmentsSelect6.ErrorMask Or ErrorMask.Fetch
 		AppointmentsSelect6 = cmAppointmentsSelect6.FetchData

@@ -300,7 +300,7 @@ Partial Public Class ClientDataAdapter
         ClientSet.Client.AddClientRow(rowClient)
     End Sub
 
-    Private Function GetFirstAppointmentDate0(ByVal E13ClientG As System.Guid) As DateTime
+    Private Function GetFirstAppointmentDate0(ByVal clientGUID As System.Guid) As DateTime
         ' The first and last date lookups share X38Appoint, so it holds whichever ran last.
         X38Appoint = DateTime.MinValue
 
@@ -311,7 +311,7 @@ Partial Public Class ClientDataAdapter
         If cmGetFirstAppointmentDate0.IDbCommand.Parameters.Count = 0 Then
             cmGetFirstAppointmentDate0.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmGetFirstAppointmentDate0.SetParameterGuid(0, E13ClientG)
+        cmGetFirstAppointmentDate0.SetParameterGuid(0, clientGUID)
         r = cmGetFirstAppointmentDate0.FetchData()
 
         ' MIN over no rows still returns one row holding NULL, so a client with no appointments
@@ -329,7 +329,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Private Function GetLastAppointmentDate0(ByVal E13ClientG As System.Guid) As DateTime
+    Private Function GetLastAppointmentDate0(ByVal clientGUID As System.Guid) As DateTime
         X38Appoint = DateTime.MinValue
 
         Dim r As IDataReader
@@ -337,7 +337,7 @@ Partial Public Class ClientDataAdapter
         If cmGetLastAppointmentDate0.IDbCommand.Parameters.Count = 0 Then
             cmGetLastAppointmentDate0.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmGetLastAppointmentDate0.SetParameterGuid(0, E13ClientG)
+        cmGetLastAppointmentDate0.SetParameterGuid(0, clientGUID)
         r = cmGetLastAppointmentDate0.FetchData()
 
         ' As with the first date, a client with no appointments yields NULL and so
@@ -355,7 +355,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Private Function GetAppointmentsAttended0(ByVal E13ClientG As System.Guid) As Integer
+    Private Function GetAppointmentsAttended0(ByVal clientGUID As System.Guid) As Integer
         ' The result is kept in Gx_cnt as well as returned. The attended and cancelled counts
         ' share this field, so it holds whichever ran last.
         Gx_cnt = 0
@@ -368,7 +368,7 @@ Partial Public Class ClientDataAdapter
         If cmGetAppointmentsAttended0.IDbCommand.Parameters.Count = 0 Then
             cmGetAppointmentsAttended0.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmGetAppointmentsAttended0.SetParameterGuid(0, E13ClientG)
+        cmGetAppointmentsAttended0.SetParameterGuid(0, clientGUID)
         r = cmGetAppointmentsAttended0.FetchData()
 
         If cmGetAppointmentsAttended0.HasMoreRows Then
@@ -384,7 +384,7 @@ Partial Public Class ClientDataAdapter
 
     End Function
 
-    Private Function GetAppointmentsCancelled0(ByVal E13ClientG As System.Guid) As Integer
+    Private Function GetAppointmentsCancelled0(ByVal clientGUID As System.Guid) As Integer
         Gx_cnt = 0
 
         Dim r As IDataReader
@@ -393,7 +393,7 @@ Partial Public Class ClientDataAdapter
         If cmGetAppointmentsCancelled0.IDbCommand.Parameters.Count = 0 Then
             cmGetAppointmentsCancelled0.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmGetAppointmentsCancelled0.SetParameterGuid(0, E13ClientG)
+        cmGetAppointmentsCancelled0.SetParameterGuid(0, clientGUID)
         r = cmGetAppointmentsCancelled0.FetchData()
 
         If cmGetAppointmentsCancelled0.HasMoreRows Then

@@ -563,7 +563,7 @@ Partial Public Class ClientDetailsDataAdapter
 #Region "EndxSelectxRow"
 
 #Region "Function/SQL Commands"
-    Private Function GetFirstAppointmentDate0(ByVal E13ClientG As System.Guid) As DateTime
+    Private Function GetFirstAppointmentDate0(ByVal clientGUID As System.Guid) As DateTime
 
         ' X38Appoint is a field shared by both appointment-date functions, so it is reset first.
         ' Without the reset, a query returning no row would hand back the previous call's date.
@@ -579,7 +579,7 @@ Partial Public Class ClientDetailsDataAdapter
         If cmd.IDbCommand.Parameters.Count = 0 Then
             cmd.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmd.SetParameterGuid(0, E13ClientG)
+        cmd.SetParameterGuid(0, clientGUID)
         Dim reader As System.Data.IDataReader
         reader = cmd.FetchData()
         If cmd.HasMoreRows Then
@@ -588,7 +588,7 @@ Partial Public Class ClientDetailsDataAdapter
         reader.Close()
         Return X38Appoint
     End Function
-    Private Function GetLastAppointmentDate0(ByVal E13ClientG As System.Guid) As DateTime
+    Private Function GetLastAppointmentDate0(ByVal clientGUID As System.Guid) As DateTime
 
         X38Appoint = Nothing
 
@@ -599,7 +599,7 @@ Partial Public Class ClientDetailsDataAdapter
         If cmd.IDbCommand.Parameters.Count = 0 Then
             cmd.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmd.SetParameterGuid(0, E13ClientG)
+        cmd.SetParameterGuid(0, clientGUID)
         Dim reader As System.Data.IDataReader
         reader = cmd.FetchData()
         If cmd.HasMoreRows Then
@@ -608,7 +608,7 @@ Partial Public Class ClientDetailsDataAdapter
         reader.Close()
         Return X38Appoint
     End Function
-    Private Function GetAppointmentsAttended0(ByVal E13ClientG As System.Guid) As Integer
+    Private Function GetAppointmentsAttended0(ByVal clientGUID As System.Guid) As Integer
 
         ' Gx_cnt is a field kept between calls, so it is zeroed first so a call that reads no row
         ' returns 0 rather than an earlier count.
@@ -621,7 +621,7 @@ Partial Public Class ClientDetailsDataAdapter
         If cmd.IDbCommand.Parameters.Count = 0 Then
             cmd.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmd.SetParameterGuid(0, E13ClientG)
+        cmd.SetParameterGuid(0, clientGUID)
         Dim reader As System.Data.IDataReader
         reader = cmd.FetchData()
         If cmd.HasMoreRows Then

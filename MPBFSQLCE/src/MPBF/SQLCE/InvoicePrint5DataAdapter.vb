@@ -487,7 +487,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 	''' those under other referrals, because only ClientGUID is tested. Returns Date.MinValue when
 	''' the client has no dated appointment.
 	''' </summary>
-	Protected Function GetFirstAppointmentDate0(ByVal E13ClientG As System.Guid) As Date
+	Protected Function GetFirstAppointmentDate0(ByVal clientGUID As System.Guid) As Date
 		X38Appoint = Date.MinValue
 
 	 m_WhereString = " WHERE [ClientGUID] = ?"
@@ -498,7 +498,7 @@ Public Class InvoicePrint5DataAdapter : Implements  System.Data.IDataAdapter, II
 
 					cmAppointmentsSelect3.IDbCommand.Parameters.Add(new SqlCeParameter ("ClientGUID", SqlDbType.uniqueidentifier))
 		End If
-					cmAppointmentsSelect3.SetParameterGuid(0, E13ClientG)
+					cmAppointmentsSelect3.SetParameterGuid(0, clientGUID)
 
 		cmAppointmentsSelect3.ErrorMask = CType(cmAppointmentsSelect3.ErrorMask Or ErrorMask.UniqueKeyViolated, ErrorMask)
 

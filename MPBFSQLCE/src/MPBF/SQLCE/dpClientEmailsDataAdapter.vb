@@ -450,7 +450,7 @@ EndDo_1:
         Cleanup()
     End Sub
 
-    Protected Function GetLastAppointmentDate0(ByVal E13ClientG As Guid) As DateTime
+    Protected Function GetLastAppointmentDate0(ByVal clientGUID As Guid) As DateTime
         ' Zero date is returned when the client has no appointments, whether no row comes back or
         ' MAX yields NULL.
         X38Appoint = #12:00:00 AM#
@@ -460,7 +460,7 @@ EndDo_1:
         If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then
             cmAppointmentsSelect1.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
         End If
-        cmAppointmentsSelect1.SetParameterGuid(0, E13ClientG)
+        cmAppointmentsSelect1.SetParameterGuid(0, clientGUID)
         cmAppointmentsSelect1.ErrorMask = cmAppointmentsSelect1.ErrorMask Or ErrorMask.ByPassNotFound
         AppointmentsSelect1 = cmAppointmentsSelect1.FetchData()
         If cmAppointmentsSelect1.HasMoreRows Then

@@ -65,8 +65,8 @@ Public Class InvoiceOptionsPresenter
     ''' Writes the same setting that GetMultipleClientsPerInvoice loads into
     ''' AllowMultipleClientsPerInvoice.
     ''' </summary>
-    Public Sub SetMultipleClientsPerThirdPartyInvoice(allowMultipleClientsPerInvoice1 As Boolean)
-        _invDA.SetMultipleClientsPerInvoice(allowMultipleClientsPerInvoice1)
+    Public Sub SetMultipleClientsPerThirdPartyInvoice(allowMultipleClientsPerInvoice As Boolean)
+        _invDA.SetMultipleClientsPerInvoice(allowMultipleClientsPerInvoice)
     End Sub
 
     Public Sub SetConfirmInvoicePrintedOK(confirmInvoicePrintedOK As Boolean)

@@ -10,7 +10,7 @@ Namespace MPBF
 
         ' Methods
         Function GetMultipleClientsPerInvoice() As Boolean
-        Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean)
+        Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice As Boolean)
         ''' <summary>
         ''' Declared beside the inherited Update, which takes the same DataSet parameter.
         ''' </summary>

@@ -215,7 +215,7 @@ Partial Public Class GeneralLedgerDataAdapter
     ''' highest ID is 6; an existing row is updated in place. On an empty DBOptions table MAX
     ''' returns NULL, CInt throws, and the error reaches the caller.
     ''' </summary>
-    Public Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean) Implements IGeneralLedgerDataAdapter1.SetMultipleClientsPerInvoice
+    Public Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice As Boolean) Implements IGeneralLedgerDataAdapter1.SetMultipleClientsPerInvoice
         Dim dbCmd As System.Data.IDbCommand = MPLicense.Config.getDBCommand
         Dim anInt As Integer, nextID As Integer
 
@@ -238,7 +238,7 @@ Partial Public Class GeneralLedgerDataAdapter
                     Catch
                     End Try
                     ' Add the option record
-                    .CommandText = String.Format("INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES({1}, 'MultipleClientsPerInvoice', '{0}')", allowMultipleClientsPerInvoice1.ToString, nextID)
+                    .CommandText = String.Format("INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES({1}, 'MultipleClientsPerInvoice', '{0}')", allowMultipleClientsPerInvoice.ToString, nextID)
                     ' In the INSERT text above, {0} is the option value and {1} is nextID, the
                     ' reverse of their order in the column list.
                     .ExecuteNonQuery()
@@ -252,7 +252,7 @@ Partial Public Class GeneralLedgerDataAdapter
                     End Try
                 Else
                     'The record exists => update it
-                    .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOption = 'MultipleClientsPerInvoice'", allowMultipleClientsPerInvoice1.ToString)
+                    .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOption = 'MultipleClientsPerInvoice'", allowMultipleClientsPerInvoice.ToString)
                     .ExecuteNonQuery()
                 End If
             End With

@@ -413,7 +413,7 @@ Public Class GeneralLedgerDataAdapter
 
         Return (m_MultipleClientsPerInvoice)
     End Function
-    Public Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice1 As Boolean) Implements IGeneralLedgerDataAdapter1.SetMultipleClientsPerInvoice
+    Public Sub SetMultipleClientsPerInvoice(ByVal allowMultipleClientsPerInvoice As Boolean) Implements IGeneralLedgerDataAdapter1.SetMultipleClientsPerInvoice
 
         Dim cmd2 As IDbCommand = Config.getDBCommand
         Try
@@ -433,9 +433,9 @@ Public Class GeneralLedgerDataAdapter
                         DBOptionID = CInt(.ExecuteScalar()) + 1
                         ' Placeholder {1} takes the ID and {0} takes the value, the reverse of the
                         ' argument order.
-                        .CommandText = String.Format("INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES({1}, 'MultipleClientsPerInvoice', '{0}')", allowMultipleClientsPerInvoice1.ToString, DBOptionID)
+                        .CommandText = String.Format("INSERT INTO DBOptions(DBOptionID, DBOption, DBOptionValue) VALUES({1}, 'MultipleClientsPerInvoice', '{0}')", allowMultipleClientsPerInvoice.ToString, DBOptionID)
                     Else
-                        .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOption = 'MultipleClientsPerInvoice'", allowMultipleClientsPerInvoice1.ToString)
+                        .CommandText = String.Format("UPDATE DBOptions SET DBOptionValue = '{0}' WHERE DBOption = 'MultipleClientsPerInvoice'", allowMultipleClientsPerInvoice.ToString)
                     End If
                     i = .ExecuteNonQuery()
                 End With

@@ -229,7 +229,7 @@ Partial Public Class DASS
 
     Private Sub LayoutControl1_EnabledChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LayoutControl1.EnabledChanged
         'if the last Tabpage in the tabbed control group is visible when a client is selected and the form is loading,
-        'an exception occurs - odd, so this is probably a bug in DevXpress see SR21922
+        'an exception occurs - odd, so this is probably a bug in DevXpress
         Dim g As DevExpress.XtraLayout.LayoutGroup = Me.TabbedControlGroup1.SelectedTabPage
         ' Clearing the selection first makes the next line a real change, so the group selects the
         ' page again instead of ignoring an assignment of the same page.

@@ -59,8 +59,8 @@ Partial Public Class ClientDataAdapter
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("ClientCustomCheck5", SqlDbType.Bit))
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("ClientCustomDate1", SqlDbType.DateTime))
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("ClientCustomDate2", SqlDbType.DateTime))
-            sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("MedicareReferenceNumber", SqlDbType.Int))   '  #4.9
-            sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("MedicareDetailsLastVerifiedDate", SqlDbType.DateTime))   '  #4.9
+            sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("MedicareReferenceNumber", SqlDbType.Int))
+            sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("MedicareDetailsLastVerifiedDate", SqlDbType.DateTime))
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("FriendlyClientID", SqlDbType.NVarChar, 20))  ' $11.2.13
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("PreferredName", SqlDbType.NVarChar, 50))
             sqlCommand.IDbCommand.Parameters.Add(New SqlCeParameter("RedFlag", SqlDbType.Bit))
@@ -117,8 +117,8 @@ Partial Public Class ClientDataAdapter
         sqlCommand.SetParameter(27, rowClient.Item("ClientCustomCheck5"))
         sqlCommand.SetParameterDateObject(28, rowClient.Item("ClientCustomDate1"))
         sqlCommand.SetParameterDateObject(29, rowClient.Item("ClientCustomDate2"))
-        sqlCommand.SetParameter(30, rowClient.Item("MedicareReferenceNumber"))   '  #4.9
-        sqlCommand.SetParameterDateObject(31, rowClient.Item("MedicareDetailsLastVerifiedDate"))   '  #4.9
+        sqlCommand.SetParameter(30, rowClient.Item("MedicareReferenceNumber"))
+        sqlCommand.SetParameterDateObject(31, rowClient.Item("MedicareDetailsLastVerifiedDate"))
         sqlCommand.SetParameter(32, rowClient.Item("FriendlyClientID"))  ' $11.2.13
         sqlCommand.SetParameter(33, rowClient.Item("PreferredName"))
         sqlCommand.SetParameter(34, rowClient.Item("RedFlag"))

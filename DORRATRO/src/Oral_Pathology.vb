@@ -176,7 +176,7 @@ Public Class Oral_Pathology
     End Property
 #End Region
 
-    Private Sub LayoutControl2_HideCustomization(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Oral_PathologyLayout.HideCustomization
+    Private Sub Oral_PathologyLayout_HideCustomization(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Oral_PathologyLayout.HideCustomization
 
         SaveLayout(False)
 
@@ -211,7 +211,7 @@ Public Class Oral_Pathology
 
     End Sub
 
-    Private Sub LayoutControl2_ShowCustomization(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Oral_PathologyLayout.ShowCustomization
+    Private Sub Oral_PathologyLayout_ShowCustomization(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Oral_PathologyLayout.ShowCustomization
 
         ' A timestamped copy is taken as customization opens, before any change. Closing the form
         ' then overwrites the main file.

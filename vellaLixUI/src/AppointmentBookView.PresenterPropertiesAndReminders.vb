@@ -587,7 +587,7 @@ Partial Public Class AppointmentBookView
         Return Guid.Empty
     End Function
 
-    Private Sub mnuItmRestoreDefault_Click(sender As Object, e As EventArgs) Handles mnuItmRestoreOccurence.Click
+    Private Sub mnuItmRestoreOccurence_Click(sender As Object, e As EventArgs) Handles mnuItmRestoreOccurence.Click
 
         ' Appointments without custom fields are ignored before the occurrence is touched.
         If _aptSelected.CustomFields Is Nothing Then Exit Sub
@@ -653,7 +653,7 @@ Partial Public Class AppointmentBookView
 
     End Sub
 
-    Private Sub barbtnitmSynchAppts_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSyncAppts.ItemClick
+    Private Sub barbtnitmSyncAppts_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSyncAppts.ItemClick
         ' The button stays disabled while the wait list is saved and appointments reload, so
         ' repeated clicks cannot start a second run.
         barbtnitmSyncAppts.Enabled = False

@@ -515,7 +515,7 @@ Partial Public Class AppointmentBookView
         _bgwSendEmailNotification = Nothing
     End Sub
 
-    Private Sub EmailNotification_AlertClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.Alerter.AlertClickEventArgs) Handles SendEmailAlertControl.AlertClick
+    Private Sub SendEmailAlertControl_AlertClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.Alerter.AlertClickEventArgs) Handles SendEmailAlertControl.AlertClick
         ' Only three-part results carry details. Two-part results show an empty Details section.
         Dim details As String = If(resultList.Length > 2, resultList(2), String.Empty)
         XtraMessageBox.Show(String.Format("{0}" & vbNewLine & vbNewLine & vbNewLine & "Details:" & vbNewLine & vbNewLine & "{1}", resultList(1), details), String.Format("E-mail Notifier ({0})", resultList(0).ToUpper), MessageBoxButtons.OK, MessageBoxIcon.Information)

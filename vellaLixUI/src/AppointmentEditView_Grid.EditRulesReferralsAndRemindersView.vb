@@ -256,7 +256,7 @@ Partial Public Class AppointmentEditView_Grid
     Private Sub GridLookUpEdit1View_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gvConsultationItems.MouseMove 'Hopefully get the tooltip to pop up
         DevExpress.Utils.DXMouseEventArgs.GetMouseArgs(e).Handled = True
     End Sub
-    Private Sub GridLookUpEdit1View_RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles gvConsultationItems.RowStyle
+    Private Sub gvConsultationItems_RowStyle(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles gvConsultationItems.RowStyle
         ' Negative handles are not data rows, so they have no AccountColour cell.
         If e.RowHandle >= 0 Then
             If IsDBNull(gvConsultationItems.GetRowCellValue(e.RowHandle, gvConsultationItems.Columns("AccountColour"))) = False Then

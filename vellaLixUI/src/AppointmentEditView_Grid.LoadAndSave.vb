@@ -43,7 +43,7 @@ Partial Public Class AppointmentEditView_Grid
     ''' The index comes from the full scheduler storage, not the filtered list, so it lines up with
     ''' the presenter's labels.
     ''' </summary>
-    Private Sub edtLabel_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles edLabel.EditValueChanged
+    Private Sub edLabel_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles edLabel.EditValueChanged
         If Not IsNothing(edLabel.Label) Then
             Dim LabelIndex As Integer = GetActualLabelIndex(edLabel.Label)
             presenter.SetLabel(schedular.Storage.Appointments.Labels(LabelIndex))
@@ -210,7 +210,7 @@ LoadClientDetails:
         End If
     End Sub
 
-    Private Sub btnAddRec_Click(sender As Object, e As EventArgs) Handles btnRecurrence.Click
+    Private Sub btnRecurrence_Click(sender As Object, e As EventArgs) Handles btnRecurrence.Click
         OnRecurrenceButton()
     End Sub
 

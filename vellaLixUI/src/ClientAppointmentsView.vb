@@ -364,7 +364,7 @@ Public Class ClientAppointmentsView
 
 
     ' DELETE BUTTON
-    Private Sub SimpleButton1_Click(sender As System.Object, e As System.EventArgs) Handles sbDeleteSelectedAppointments.Click
+    Private Sub sbDeleteSelectedAppointments_Click(sender As System.Object, e As System.EventArgs) Handles sbDeleteSelectedAppointments.Click
 
         'create dynamic list for active deletions
         Dim listToDelete As List(Of Appointments) = GetSelectedItems()

@@ -129,7 +129,7 @@ Public Class ClientEmailAdd
 #End Region
 
 #Region " Drag and Drop of email into text field "
-    Private Sub txtDocumentDescription_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MemoEdit1.DragDrop
+    Private Sub MemoEdit1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MemoEdit1.DragDrop
 
         ' Only the first format the drag source offers picks the branch. "RenPrivateSourceFolder"
         ' is treated as Outlook, and no drag data is passed to the presenter for it.
@@ -157,7 +157,7 @@ Public Class ClientEmailAdd
 
     End Sub
 
-    Private Sub txtDocumentDescription_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MemoEdit1.DragOver
+    Private Sub MemoEdit1_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles MemoEdit1.DragOver
 
         ' Without a Copy effect here, DragDrop is never raised for the memo.
         If (e.Data).GetFormats(False)(0) = "RenPrivateSourceFolder" Then 'Outlook 

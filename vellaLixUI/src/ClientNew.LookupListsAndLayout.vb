@@ -196,7 +196,7 @@ Partial Public Class ClientNew
 
 #End Region
 
-    Private Sub luePostalCode_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles lueSuburb.EditValueChanged
+    Private Sub lueSuburb_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles lueSuburb.EditValueChanged
 
         Dim selPostCode As Data.Postcode = CType(CType(sender, LookUpEdit).EditValue, Data.Postcode)
 

@@ -76,7 +76,7 @@ Public Class ClientSearchControl
         End Set
     End Property
 
-    Private Sub btnGotoClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuickTasksButton.Click
+    Private Sub QuickTasksButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuickTasksButton.Click
         ' A Guid compared with Nothing tests for Guid.Empty, so nothing happens until a client is
         ' chosen.
         If Not _clientGUID = Nothing Then Me.GoToClient(Me._clientGUID)

@@ -302,7 +302,7 @@ Public Class ClientSearchControlNew
 #Region "GridView"
 
 #Region "gvResults (GridView)"
-    Private Sub gvClients_CustomDrawRowIndicator(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles gvResults.CustomDrawRowIndicator
+    Private Sub gvResults_CustomDrawRowIndicator(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles gvResults.CustomDrawRowIndicator
         If e.Info.IsRowIndicator Then
             ' RowHandle starts at 0, so rows are numbered from 1. Handled stays False so the grid
             ' still paints the indicator with this text.
@@ -435,7 +435,7 @@ Public Class ClientSearchControlNew
         abgvResults.ApplyFindFilter("")
     End Sub
 
-    Private Sub ceSingleRow_CheckedChanged(sender As Object, e As System.EventArgs) Handles ceWrapResults.CheckedChanged
+    Private Sub ceWrapResults_CheckedChanged(sender As Object, e As System.EventArgs) Handles ceWrapResults.CheckedChanged
         ' The wrap choice is saved to the settings as soon as it changes.
         My.MyApplication.LANNEVEL.AllowClientSearchResultInTwoRows = ceWrapResults.Checked
         UpdateResultView()

@@ -117,7 +117,7 @@ Public Class InvoiceOptions
 
 
     End Sub
-    Private Sub btnUpdateInvoiceID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeInvoiceNo.Click
+    Private Sub btnChangeInvoiceNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeInvoiceNo.Click
         ' The next number changes only after the admin dialog returns OK.
         Dim auth As New OptionsAdminAuthorise
         Dim res As DialogResult = auth.ShowDialog(Me)
@@ -171,7 +171,7 @@ Public Class InvoiceOptions
         openFileDialog1.Dispose()
     End Sub
 
-    Private Sub txtPaymentTemplate_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnPaymentTemplate.ButtonClick
+    Private Sub btnPaymentTemplate_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnPaymentTemplate.ButtonClick
         Dim openFileDialog1 As New OpenFileDialog
 
         With openFileDialog1

@@ -51,7 +51,7 @@ Public Class InvoiceSearch
 
 #Region " Event Handlers "
 
-    Private Sub ddClients_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGLID.EditValueChanged
+    Private Sub txtGLID_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGLID.EditValueChanged
         ' A search runs on every edit. Empty or non-numeric text skips it, and the grid keeps the
         ' previous results.
         Dim gLID As Integer

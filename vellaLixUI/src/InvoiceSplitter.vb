@@ -13,7 +13,7 @@ Public Class InvoiceSplitter
     Private presenter As InvoiceSplitterPresenter
 
     ''' <summary>
-    ''' These fields are set only in txtAmount_EditValueChanged. Both stay 0 until the third-party
+    ''' These fields are set only in txtThirdPartyAmount_EditValueChanged. Both stay 0 until the third-party
     ''' amount is edited, even though the client box shows the full total.
     ''' </summary>
     Private _clientAmount As Decimal
@@ -143,7 +143,7 @@ PassedValidation:
 
     End Sub
 
-    Private Sub txtAmount_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThirdPartyAmount.EditValueChanged
+    Private Sub txtThirdPartyAmount_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtThirdPartyAmount.EditValueChanged
 
         ' Cleared or non-numeric input disables OK and leaves the last client share on screen.
         If Not IsNumeric(Me.txtClientAmount.EditValue) OrElse Not IsNumeric(Me.txtThirdPartyAmount.EditValue) Then

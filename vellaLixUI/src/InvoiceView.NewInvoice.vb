@@ -474,7 +474,7 @@ Partial Public Class InvoiceView
 #End Region
 
 #Region " Col Value Changed handlers "
-    Private Sub InvoiceItems_ValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles gvInvoiceItems.CellValueChanged
+    Private Sub gvInvoiceItems_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles gvInvoiceItems.CellValueChanged
 
         ' Edits to price, discount, GST or quantity pass False. Only a nett price edit, handled
         ' below, passes True.

@@ -171,7 +171,7 @@ Partial Public Class MainForm
 
 #Region "Sync"
 
-    Private Sub barbtnitmSyncStatus_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSyncDBNow.ItemClick
+    Private Sub barbtnitmSyncDBNow_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSyncDBNow.ItemClick
         SyncDatabaseNow()
     End Sub
 
@@ -339,7 +339,7 @@ Partial Public Class MainForm
 
 #Region "Network starters"
 
-    Private Sub RepositoryItemButtonEdit1_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnRefreshSMSBalance.ButtonClick
+    Private Sub btnRefreshSMSBalance_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnRefreshSMSBalance.ButtonClick
         CheckSMSBalance()
     End Sub
 

@@ -327,7 +327,7 @@ Partial Public Class MainForm
 
 #Region "Create Letters"
 
-    Private Sub baritmTemplateEditorDX_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles baritmTemplateEditor.ItemClick
+    Private Sub baritmTemplateEditor_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles baritmTemplateEditor.ItemClick
         Dim frm As New TemplateEditorDX
 
         frm.MdiParent = Me
@@ -735,7 +735,7 @@ Partial Public Class MainForm
         Application.DoEvents()
     End Sub
 
-    Private Sub barbtnitmSynch_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSync.ItemClick
+    Private Sub barbtnitmSync_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles barbtnitmSync.ItemClick
         SyncAll()
     End Sub
 

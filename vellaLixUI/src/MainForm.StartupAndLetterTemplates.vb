@@ -174,10 +174,10 @@ Partial Public Class MainForm
             ' skin is put in the box; otherwise the change event would write the value straight
             ' back to LANNEVEL.Skin. Keep this RemoveHandler paired with the AddHandler below, or the
             ' handler ends up attached twice and runs twice per change.
-            RemoveHandler baredtitmSkin.EditValueChanged, AddressOf BarEditItem1_EditValueChanged
+            RemoveHandler baredtitmSkin.EditValueChanged, AddressOf baredtitmSkin_EditValueChanged
             baredtitmSkin.EditValue = My.MyApplication.LANNEVEL.Skin
 
-            AddHandler baredtitmSkin.EditValueChanged, AddressOf BarEditItem1_EditValueChanged
+            AddHandler baredtitmSkin.EditValueChanged, AddressOf baredtitmSkin_EditValueChanged
             ' The change event was off when the value was set, so the saved skin has to be applied
             ' here.
             SetSkin(My.MyApplication.LANNEVEL.Skin)
@@ -297,7 +297,7 @@ Partial Public Class MainForm
     End Sub
 
 #Region " SKIN STUFF "
-    Private Sub BarEditItem1_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles baredtitmSkin.EditValueChanged
+    Private Sub baredtitmSkin_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles baredtitmSkin.EditValueChanged
         Dim sSkin = baredtitmSkin.EditValue.ToString
 
         SetSkin(sSkin)
@@ -311,7 +311,7 @@ Partial Public Class MainForm
         GetAppointmentSummaryReport()
     End Sub
 
-    Private Sub navbaritmClientReports_LinkClicked(sender As Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmClientAnalysis.LinkClicked
+    Private Sub navbaritmClientAnalysis_LinkClicked(sender As Object, e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles navbaritmClientAnalysis.LinkClicked
         GetClientAnalysis()
     End Sub
 

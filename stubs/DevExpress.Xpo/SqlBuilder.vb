@@ -122,6 +122,15 @@ Namespace DevExpress.Xpo
                 End If
                 Return "COALESCE(" & first & ", " & Operand(func.Operands(1), prefix, type) & ")"
             End If
+            If TypeOf criteria Is InOperator Then
+                Dim list As InOperator = DirectCast(criteria, InOperator), leftType As Type = Nothing
+                Dim left As String = Expression(list.LeftOperand, prefix, leftType), values As New List(Of String)
+                For Each item As CriteriaOperator In list.Operands
+                    values.Add(Operand(item, prefix, leftType))
+                Next
+                type = GetType(Boolean)
+                Return If(values.Count = 0, "(1=0)", "(" & left & " IN (" & String.Join(", ", values) & "))")
+            End If
             If TypeOf criteria Is BinaryOperator Then Return BinarySql(DirectCast(criteria, BinaryOperator), prefix, type)
             Throw New NotSupportedException(criteria.GetType().Name & " cannot be turned into SQL")
         End Function

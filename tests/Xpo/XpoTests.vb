@@ -178,6 +178,16 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub CYBOCSViewHoldsTheScoresOfTheClientsConsultations()
+            Dim client As New Guid("2c3d4e5f-0000-4000-8000-000000000001"), appointment As New Guid("2c3d4e5f-0000-4000-8000-000000000002")
+            Run("INSERT INTO Appointments (AppointmentGUID, ClientGUID) VALUES ('2c3d4e5f-0000-4000-8000-000000000002', '2c3d4e5f-0000-4000-8000-000000000001'), ('2c3d4e5f-0000-4000-8000-000000000003', '2c3d4e5f-0000-4000-8000-000000000009')")
+            Run("INSERT INTO Consultation (ConsultationGUID, AppointmentGUID, CNumeric67) VALUES ('2c3d4e5f-0000-4000-8000-000000000004', '2c3d4e5f-0000-4000-8000-000000000002', 12), ('2c3d4e5f-0000-4000-8000-000000000005', '2c3d4e5f-0000-4000-8000-000000000003', 30)")
+            Dim view As XPView = vwCYBOCS.GetByClientGUID(client)
+            Assert.Equal(1, view.Count)
+            Assert.Equal(New Object() {appointment, client, 12D}, New Object() {view(0)("AppointmentGUID"), view(0)("ClientGUID"), view(0)("CNumeric67")})
+        End Sub
+
+        <Fact>
         Public Sub ChangingAStoredUserGivesThemOneCalendar()
             Run("INSERT INTO Users (UserID, UserFirstname, UserLastName, UserEnabled) VALUES (5, 'Zoe', 'Adams', 1)")
             Using uow As New UnitOfWork(XpoDefault.DataLayer)

@@ -49,7 +49,9 @@ Namespace Data
 	Public Shared Function GetByClientGUID(ClientGUID As Guid) As XPView
 		Dim uow As New UnitOfWork(XpoDefault.DataLayer)
 		Dim returnConsultations As XPView = New XPView(uow, GetType(Consultation))
-		returnConsultations.CriteriaString = String.Format("{0} = '{1}'", Contacts.Fields.ContactGUID.PropertyName, ClientGUID)
+		' A consultation holds only its appointment's key, so the client's appointments pick its rows.
+		returnConsultations.Criteria = New DevExpress.Data.Filtering.InOperator(Consultation.Fields.AppointmentGUID.PropertyName, New XPCollection(Of Appointments)(uow, New DevExpress.Data.Filtering.BinaryOperator("Client", ClientGUID)).Select(Function(a) a.AppointmentGUID).ToArray())
+		returnConsultations.Properties.AddRange(New ViewProperty() {New ViewProperty("AppointmentGUID", DevExpress.Xpo.SortDirection.None, Consultation.Fields.AppointmentGUID, False, True), New ViewProperty("ClientGUID", DevExpress.Xpo.SortDirection.None, New DevExpress.Data.Filtering.OperandValue(ClientGUID), False, True), New ViewProperty("CNumeric67", DevExpress.Xpo.SortDirection.None, Consultation.Fields.CNumeric67, False, True)})
 		Return returnConsultations
 	End Function
 

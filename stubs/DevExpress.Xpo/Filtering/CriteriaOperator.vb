@@ -104,6 +104,25 @@ Namespace DevExpress.Data.Filtering
         End Function
     End Class
 
+    ''' <summary>A value that is one of a list, as in New InOperator("AppointmentGUID", keys).</summary>
+    Public Class InOperator
+        Inherits CriteriaOperator
+
+        Public Property LeftOperand As CriteriaOperator
+        Public ReadOnly Property Operands As New List(Of CriteriaOperator)
+
+        Public Sub New(ByVal propertyName As String, ByVal values As IEnumerable)
+            LeftOperand = New OperandProperty(propertyName)
+            For Each value As Object In values
+                Operands.Add(New OperandValue(value))
+            Next
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return LeftOperand.ToString() & " In (" & String.Join(", ", Operands) & ")"
+        End Function
+    End Class
+
     Public Enum GroupOperatorType
         [And]
         [Or]

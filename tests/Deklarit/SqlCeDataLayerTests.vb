@@ -66,6 +66,16 @@ Public Class SqlCeDataLayerTests
     End Sub
 
     <Fact>
+    Public Sub AllReferrersCarryTheirAtapsCode()
+        SoloDatabase.Execute(con, "INSERT INTO [Referrers] ([ReferrerGUID], [ReferrerATAPSCode]) VALUES (?, ?)", Guid.NewGuid(), 7)
+        Dim reader As New ReferrersDataReader()
+        Dim rows As IDataReader = reader.Open()
+        Assert.True(rows.Read())
+        Assert.Equal(7, CInt(rows("ReferrerATAPSCode")))
+        reader.Close()
+    End Sub
+
+    <Fact>
     Public Sub AddedRowsAreSavedAndFilledBack()
         Dim data As New MaritalStatusDataSet()
         Dim married As Guid = data.MaritalStatus.AddMaritalStatusRow("Married").MaritalStatusGUID
@@ -183,6 +193,16 @@ Public Class SqlCeDataLayerTests
     End Sub
 
     <Fact>
+    Public Sub ClientExportNamesThePractitionerSeen()
+        Dim ann As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", ann, "Ann", 1)
+        SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), ann, 1, #3/2/2026#)
+        Dim data As New dpClientExportDataSet()
+        DataAdapterFactory.GetdpClientExportDataAdapter().Fill(data, 1, Date.MinValue, Date.MinValue)
+        Assert.Equal("Default User", data.Appointments(0).PractitionerFullName)
+    End Sub
+
+    <Fact>
     Public Sub SmsResultsOfADayAreTheTextMessagesSentThatDay()
         Dim insert As String = "INSERT INTO [Contacts] ([ContactGUID], [ContactTypeID], [ContactDate], [MessageDetail]) VALUES (?, ?, ?, ?)"
         SoloDatabase.Execute(con, insert, Guid.NewGuid(), 3, #3/2/2026#, "Reminder for Tuesday")
@@ -295,6 +315,54 @@ Public Class SqlCeDataLayerTests
     Private Shared Sub SaveClientHistoryWithEmptyLastUser()
         CType(System.Configuration.ConfigurationManager.GetSection("userSettings/vellaLix.UI.My.MySettings"), System.Configuration.ClientSettingsSection).Settings.Get("LastUser").Value.ValueXml.InnerText = ""
         SaveClientHistory()
+    End Sub
+
+    <Fact>
+    Public Sub AddressesOfAClientAreThatClientsAlone()
+        Dim ann As Guid = Guid.NewGuid()
+        Dim darwin As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [Postcode] VALUES (?, ?, ?, ?)", darwin, "Darwin", "0800", 1)
+        Dim insert As String = "INSERT INTO [Address] ([AddressGUID], [AddressLine1], [ClientGUID], [PostcodeGUID]) VALUES (?, ?, ?, ?)"
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), "1 Smith St", ann, darwin)
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), "2 Mitchell St", Guid.NewGuid(), darwin)
+        Dim adapter As IdpClientAddressDataAdapter = DataAdapterFactory.GetdpClientAddressDataAdapter()
+
+        Dim data As New dpClientAddressDataSet()
+        adapter.Fill(data, ann)
+        Assert.Equal(1, data.Address.Count)
+        Assert.Equal("1 Smith St", data.Address(0).AddressLine1)
+        Assert.Equal(1, adapter.GetRecordCount(ann))
+        Dim reader As New dpClientAddressDataReader()
+        Dim rows As IDataReader = reader.Open(ann)
+        Assert.True(rows.Read())
+        Assert.Equal("1 Smith St", rows.GetString(5))
+        Assert.False(rows.Read())
+        reader.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InvoicesOfAClientAreThatClientsInvoicesAlone()
+        Dim ann As Guid = Guid.NewGuid()
+        Dim bob As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID]) VALUES (?)", ann)
+        SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID]) VALUES (?)", bob)
+        Dim insert As String = "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLID], [GLTransactionTypeID]) VALUES (?, ?, ?, ?)"
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), ann, 11, 2)
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), ann, 12, 1)
+        SoloDatabase.Execute(con, insert, Guid.NewGuid(), bob, 13, 2)
+        Dim adapter As IdpClientInvoicesDataAdapter = DataAdapterFactory.GetdpClientInvoicesDataAdapter()
+
+        Dim data As New dpClientInvoicesDataSet()
+        adapter.Fill(data, ann, 2)
+        Assert.Equal(1, data.GeneralLedger.Count)
+        Assert.Equal(11, data.GeneralLedger(0).GLID)
+        Assert.Equal(1, adapter.GetRecordCount(ann, 2))
+        Dim reader As New dpClientInvoicesDataReader()
+        Dim rows As IDataReader = reader.Open(ann, 2)
+        Assert.True(rows.Read())
+        Assert.Equal(11, rows.GetInt32(2))
+        Assert.False(rows.Read())
+        reader.Close()
     End Sub
 
 End Class

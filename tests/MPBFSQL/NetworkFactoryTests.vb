@@ -3,7 +3,8 @@ Imports System.Reflection
 Imports Xunit
 Imports vellaLix.MPBF
 
-' The network version's data layer (003, MPBFSQL): its factories as the program loads them by name.
+' The network version's data layer (003, MPBFSQL): its factories as the program loads them by name, and
+' its adapters over a transaction they join.
 Public Class NetworkFactoryTests
 
     ''' <summary>Every adapter the network settings name (DataAdapterFactory = MPBFSQL.dll, DataAdapterFactoryClass)
@@ -25,6 +26,35 @@ Public Class NetworkFactoryTests
         For Each getter As MethodInfo In GetType(IDataReaderFactory).GetMethods()
             Assert.Equal("MPBFSQL", getter.Invoke(factory, Nothing).GetType().Assembly.GetName().Name)
         Next
+    End Sub
+
+    ''' <summary>A plain DataSet given through IDataAdapter is filled through a typed set and merged; the
+    ''' adapter joins a transaction on a fresh solo database.</summary>
+    <Fact>
+    Public Sub ClientAppointmentsFillAPlainDataSet()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            Dim adapter As New SQL.dpClientAppointmentsDataAdapter() With {.Transaction = con.BeginTransaction()}
+            adapter.GetFillParameters()(0).Value = Guid.NewGuid()
+            Dim data As New DataSet()
+            DirectCast(adapter, IDataAdapter).Fill(data)
+            Assert.True(data.Tables.Contains("Appointments"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InvoicesOfAClientAreThatClientsInvoicesAlone()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            Dim ann As Guid = Guid.NewGuid()
+            Dim insert As String = "INSERT INTO [GeneralLedger] ([GLGUID], [ClientGUID], [GLTransactionTypeID]) VALUES (?, ?, ?)"
+            For Each client As Guid In {ann, Guid.NewGuid()}
+                SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID]) VALUES (?)", client)
+                SoloDatabase.Execute(con, insert, Guid.NewGuid(), client, 2)
+            Next
+            Dim adapter As New SQL.dpClientInvoicesDataAdapter() With {.Transaction = con.BeginTransaction()}
+            Dim data As New dpClientInvoicesDataSet()
+            adapter.Fill(data, ann, 2)
+            Assert.Equal(1, data.GeneralLedger.Count)
+        End Using
     End Sub
 
 End Class

@@ -323,7 +323,7 @@ Public Class dpClientAppointmentsDataAdapter
   ''' </summary>
   Public Overridable Function Fill(ByVal [dataSet] As DataSet) As Integer _
     Implements IDataAdapter.Fill, IdpClientAppointmentsDataAdapter.Fill
-    dpClientAppointmentsSet = CType([dataSet],  dpClientAppointmentsDataSet )
+    dpClientAppointmentsSet = TryCast([dataSet],  dpClientAppointmentsDataSet )
     If Not dpClientAppointmentsSet Is Nothing Then
       Return Fill(dpClientAppointmentsSet)
     Else
@@ -336,7 +336,7 @@ Public Class dpClientAppointmentsDataAdapter
 
   Public Overridable Function FillPage(ByVal [dataSet] As DataSet, _
     ByVal startRow As Integer, ByVal maxRows As Integer) As Integer Implements IdpClientAppointmentsDataAdapter.FillPage
-    dpClientAppointmentsSet = CType([dataSet],  dpClientAppointmentsDataSet )
+    dpClientAppointmentsSet = TryCast([dataSet],  dpClientAppointmentsDataSet )
     If Not dpClientAppointmentsSet Is Nothing Then
       Return FillPage(dpClientAppointmentsSet, startRow, maxRows)
     Else

@@ -468,12 +468,12 @@ Public Class dpClientExportDataAdapter
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-		' The distinct list here holds only client columns, so each client is counted once, as in
-		' the rows a fill returns.
+		' The distinct list here holds the client and practitioner columns, so each client is counted
+		' once per practitioner, as in the rows a fill returns.
 		scmdbuf = "SELECT COUNT(*) FROM (SELECT DISTINCT " & "T1.[ClientGUID], T3.[FirstName], T3.[LastName], T3.[DateOfBirth], " & _
 		"T3.[Gender], T3.[MailingList], T3.[ClientEntryTypeID], T3.[ThirdPartyBillableGUID], " & _
 		"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName], " & _
-		"T3.[EthnicityGUID], T3.[AppointmentQtyOnLoad]" & _
+		"T3.[EthnicityGUID], T3.[AppointmentQtyOnLoad], T2.[UserFirstname], T2.[UserLastName]" & _
 		" FROM ((([Appointments] T1 INNER JOIN [Users] T2 ON T2.[UserID] = T1.[PractitionerID])" & _
 		" INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN" & _
 		" [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])"
@@ -666,8 +666,8 @@ End Function
 
 	''' <summary>
 	''' This query joins Users on the appointment's PractitionerID and selects FriendlyClientID and
-	''' PreferredName at ordinals 10 and 11. DISTINCT over client columns collapses a client's many
-	''' appointments in the range into one row.
+	''' PreferredName at ordinals 10 and 11, that practitioner's first and last name at 13 and 14.
+	''' DISTINCT collapses a client's many appointments in the range into one row per practitioner.
 	''' </summary>
 	Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
@@ -675,7 +675,7 @@ End Function
 
 		scmdbuf = "SELECT DISTINCT " & "T1.[ClientGUID], T3.[FirstName], T3.[LastName], T3.[DateOfBirth], " & _
 							"T3.[Gender], T3.[MailingList], T3.[ClientEntryTypeID], T3.[ThirdPartyBillableGUID], " & _
-							"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName], T3.[AppointmentQtyOnLoad] " & _
+							"T3.[Deceased], T4.[Ethnicity], T3.[FriendlyClientID], T3.[PreferredName], T3.[AppointmentQtyOnLoad], T2.[UserFirstname], T2.[UserLastName] " & _
 							"FROM ((([Appointments] T1 INNER JOIN [Users] T2 ON T2.[UserID] = T1.[PractitionerID]) " & _
 							"INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID]) " & _
 							"LEFT JOIN [Ethnicity] T4 ON T4.[EthnicityGUID] = T3.[EthnicityGUID])"
@@ -743,6 +743,8 @@ End Function
 			Else
 				Me.m_ClientAge = Nothing
 			End If
+			Me.m_PractitionerFirstName = dsDefault.Db.GetString(AppointmentsSelect2, 13, Me.m__PractitionerFirstNameIsNull)
+			Me.m_PractitionerLastName = dsDefault.Db.GetString(AppointmentsSelect2, 14, Me.m__PractitionerLastNameIsNull)
 			If Not Me.m__PractitionerFirstNameIsNull AndAlso Not Me.m__PractitionerLastNameIsNull Then
 				Me.m_PractitionerFullName = m_PractitionerFirstName & " " & m_PractitionerLastName
 			End If

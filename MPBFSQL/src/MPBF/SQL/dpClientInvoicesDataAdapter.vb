@@ -247,17 +247,22 @@ Public Class dpClientInvoicesDataAdapter
 		End Try
 	End Function
 	''' <summary>
-	''' Counts every ledger row that has a matching client row and passes the Filter.
+	''' Counts the client's ledger rows of the given type that have a matching client row and pass
+	''' the Filter.
 	''' </summary>
 	Private Function GetInternalRecordCount(ByVal clientGUID As Guid, ByVal gLTransactionTypeID As Int32) As Int32
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim temporarywherestring As String = "" + filterString + "  "
+		Dim temporarywherestring As String = " WHERE " + filterStringCond + "  T1.[ClientGUID] = @ClientGUID and T1.[GLTransactionTypeID] = @GLTransactionTypeID"
 
 		'COMMAND STRING
 		scmdbuf = "SELECT COUNT(*) FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + temporarywherestring + "  "
 
 		cmGeneralLedgerSelect1 = connDefault.GetNewCommand(scmdbuf, False)
+		cmGeneralLedgerSelect1.IDbCommand.Parameters.Add(New SqlParameter("@ClientGUID", SqlDbType.UniqueIdentifier))
+		cmGeneralLedgerSelect1.IDbCommand.Parameters.Add(New SqlParameter("@GLTransactionTypeID", SqlDbType.Int))
+		cmGeneralLedgerSelect1.SetParameter(0, clientGUID)
+		cmGeneralLedgerSelect1.SetParameter(1, gLTransactionTypeID)
 		cmGeneralLedgerSelect1.ErrorMask = cmGeneralLedgerSelect1.ErrorMask Or Deklarit.Data.ErrorMask.SqlError
 
 		GeneralLedgerSelect1 = cmGeneralLedgerSelect1.FetchData()
@@ -386,14 +391,18 @@ Public Class dpClientInvoicesDataAdapter
 	''' </summary>
 	Public Sub executePrivate(ByVal startRow As Integer, ByVal maxRows As Integer)
 
-		' When Filter was never set, filterString is Nothing, and string concatenation treats it
+		' When Filter was never set, filterStringCond is Nothing, and string concatenation treats it
 		' as empty.
-		m_WhereString = "" + filterString + "  "
+		m_WhereString = " WHERE " + filterStringCond + "  T1.[ClientGUID] = @ClientGUID and T1.[GLTransactionTypeID] = @GLTransactionTypeID"
 
 		'COMMAND STRING
 		scmdbuf = "SELECT T1.[ClientGUID], T1.[GLGUID], T1.[GLID], T1.[GLTransactionDateTime], T1.[GLAmount], T1.[GLTransactionTypeID], T2.[FriendlyClientID] FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + m_WhereString + " " + orderString + "  "
 
 		cmGeneralLedgerSelect2 = connDefault.GetNewCommand(scmdbuf, False)
+		cmGeneralLedgerSelect2.IDbCommand.Parameters.Add(New SqlParameter("@ClientGUID", SqlDbType.UniqueIdentifier))
+		cmGeneralLedgerSelect2.IDbCommand.Parameters.Add(New SqlParameter("@GLTransactionTypeID", SqlDbType.Int))
+		cmGeneralLedgerSelect2.SetParameter(0, AV8ClientG)
+		cmGeneralLedgerSelect2.SetParameter(1, AV9GLTrans)
 		cmGeneralLedgerSelect2.ErrorMask = cmGeneralLedgerSelect2.ErrorMask Or Deklarit.Data.ErrorMask.SqlError
 
 		GeneralLedgerSelect2 = cmGeneralLedgerSelect2.FetchData

@@ -273,10 +273,12 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 	Private Overloads Function GetInternalRecordCount(clientGUID As Guid) As Integer
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim opcount As String = filterString
+		Dim opcount As String = " WHERE " & filterStringCond & "  T1.[ClientGUID] = ?"
 
 		scmdbuf = "SELECT COUNT(*) FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) LEFT JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & opcount & "  "
 		cmAddressSelect1 = connDefault.GetNewCommand(scmdbuf, false)
+		cmAddressSelect1.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
+		cmAddressSelect1.SetParameter(0, clientGUID)
 		' IgnoreNoRecord is added to the existing mask, so an empty result does not raise an
 		' error.
 		cmAddressSelect1.ErrorMask = cmAddressSelect1.ErrorMask Or ErrorMask.IgnoreNoRecord
@@ -349,13 +351,15 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
     Public Sub executePrivate(startRow As Integer, maxRows As Integer)
 
 
-        m_WhereString = "" & filterString & "  "
+        m_WhereString = " WHERE " & filterStringCond & "  T1.[ClientGUID] = ?"
 
-        ' The LEFT JOIN keeps addresses that have no matching client, with the client columns
+        ' The LEFT JOIN keeps addresses whose Client row is missing, with the client columns
         ' null. The INNER JOINs drop addresses whose postcode or state row is missing. The filter
         ' text goes between the joins and the ORDER BY.
         scmdbuf = "SELECT T1.[ClientGUID], T4.[FriendlyClientID], T4.[FirstName], T4.[LastName], T1.[AddressGUID], T1.[AddressLine1], T1.[AddressLine2], T1.[PostcodeGUID], T2.[Suburb], T2.[Postcode], T2.[StateID], T3.[StateRegion], T4.[PreferredName] FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) LEFT JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & m_WhereString & " " & orderString & "  "
         cmAddressSelect2 = connDefault.GetNewCommand(scmdbuf, False)
+        cmAddressSelect2.IDbCommand.Parameters.Add(New SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
+        cmAddressSelect2.SetParameter(0, AV8ClientG)
         cmAddressSelect2.ErrorMask = cmAddressSelect2.ErrorMask Or ErrorMask.IgnoreNoRecord
         AddressSelect2 = cmAddressSelect2.FetchData()
 
@@ -453,7 +457,7 @@ Public Class dpClientAddressDataAdapter : Implements IDataAdapter
 
 	''' <summary>
 	''' The raw condition is kept as given. The derived strings come from QueryHelper, and
-	''' filterString is the one appended to the select.
+	''' filterStringCond is the one put in front of the client condition in the select.
 	''' </summary>
 	Public Overloads Property Filter As String Implements IdpClientAddressDataAdapter.Filter
 		Get

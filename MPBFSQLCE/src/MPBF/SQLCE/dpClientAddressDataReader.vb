@@ -156,14 +156,16 @@ Public Class dpClientAddressDataReader
         init_reader()
 
         connDefault = dsDefault.GetReadWriteConnection()
-        m_WhereString = "" & Me.filterString & "  "
+        m_WhereString = " WHERE " & Me.filterStringCond & "  T1.[ClientGUID] = ?"
 
-        ' The LEFT JOIN keeps addresses that have no client and returns null client columns for
+        ' The LEFT JOIN keeps addresses with no Client row and returns null client columns for
         ' them. The INNER JOINs drop addresses whose postcode or state has no match. An unset
         ' filter adds nothing, because & treats Nothing as "".
         scmdbuf = "SELECT T1.[ClientGUID], T4.[FriendlyClientID], T4.[FirstName], T4.[LastName], T1.[AddressGUID], T1.[AddressLine1], T1.[AddressLine2], T1.[PostcodeGUID], T2.[Suburb], T2.[Postcode], T2.[StateID], T3.[StateRegion], T4.[PreferredName] FROM ((([Address] T1 INNER JOIN [Postcode] T2 ON T2.[PostcodeGUID] = T1.[PostcodeGUID]) INNER JOIN [StateRegion] T3 ON T3.[StateID] = T2.[StateID]) LEFT JOIN [Client] T4 ON T4.[ClientGUID] = T1.[ClientGUID])" & m_WhereString & " " & Me.orderString & "  "
 
         cmAddressSelect3 = connDefault.GetNewCommand(scmdbuf, False)
+        cmAddressSelect3.IDbCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
+        cmAddressSelect3.SetParameter(0, clientGUID)
 
         cmAddressSelect3.ErrorMask = cmAddressSelect3.ErrorMask Or ErrorMask.NotFoundNoError
 

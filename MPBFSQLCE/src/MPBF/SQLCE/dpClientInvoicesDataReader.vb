@@ -99,12 +99,16 @@ Public Class dpClientInvoicesDataReader
 		' Unlike the adapter, no transaction argument is passed here.
 		connDefault = dsDefault.GetReadWriteConnection()
 
-		m_WhereString = "" + filterString + "  "
+		m_WhereString = " WHERE " + filterStringCond + "  T1.[ClientGUID] = ? and T1.[GLTransactionTypeID] = ?"
 
 		'COMMAND STRING
 		scmdbuf = "SELECT T1.[ClientGUID], T1.[GLGUID], T1.[GLID], T1.[GLTransactionDateTime], T1.[GLAmount], T1.[GLTransactionTypeID], T2.[FriendlyClientID] FROM ([GeneralLedger] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" + m_WhereString + " " + orderString + "  "
 
 		cmGeneralLedgerSelect3 = connDefault.GetNewCommand(scmdbuf, False)
+		cmGeneralLedgerSelect3.IDbCommand.Parameters.Add(New SqlServerCe.SqlCeParameter("ClientGUID", SqlDbType.UniqueIdentifier))
+		cmGeneralLedgerSelect3.IDbCommand.Parameters.Add(New SqlServerCe.SqlCeParameter("GLTransactionTypeID", SqlDbType.Int))
+		cmGeneralLedgerSelect3.SetParameter(0, clientGUID)
+		cmGeneralLedgerSelect3.SetParameter(1, gLTransactionTypeID)
 		cmGeneralLedgerSelect3.ErrorMask = cmGeneralLedgerSelect3.ErrorMask Or Deklarit.Data.ErrorMask.SqlError
 
 		' With CloseConnection, closing the returned reader also closes the connection.

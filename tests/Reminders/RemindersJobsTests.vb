@@ -120,6 +120,31 @@ Public Class RemindersJobsTests
                                 refresh.Parent.RectangleToScreen(refresh.Bounds).Left >= shown.Parent.RectangleToScreen(shown.Bounds).Right)
     End Sub
 
+    ' With no gateway setting the balance query, which holds the account's password, goes to the gateway's
+    ' own address over https.
+    <Fact>
+    Public Sub RefreshSMSBalance_AsksTheDefaultGatewayOverHttps()
+        Assert.Equal("https", ProgramDomain.Run(AddressOf RefreshTheDefaultBalance)(0))
+    End Sub
+
+    ' Keeps the scheme of the address asked and makes no request, as if offline.
+    Private Class Asked
+        Implements IWebRequestCreate
+        Public Shared Scheme As String
+        Public Function Create(ByVal uri As Uri) As WebRequest Implements IWebRequestCreate.Create
+            Scheme = uri.Scheme
+            Return Nothing
+        End Function
+    End Class
+
+    Private Shared Sub RefreshTheDefaultBalance()
+        WebRequest.RegisterPrefix("http://www.smsglobal.com/", New Asked())
+        WebRequest.RegisterPrefix("https://www.smsglobal.com/", New Asked())
+        SetSMSAccount()
+        ProgramDomain.OpenMainWindow().CheckSMSBalance()
+        ProgramDomain.SetResult(Asked.Scheme)
+    End Sub
+
     Private Shared Function Descendants(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function

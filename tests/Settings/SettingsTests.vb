@@ -47,6 +47,17 @@ Public Class SettingsTests
         Assert.Null(readBack.ABN)
     End Sub
 
+    ' A settings file that holds another type is refused before that type is made.
+    <Fact>
+    Public Sub ASettingsFileHoldingAnotherTypeIsNotRead()
+        Dim file As String = Path.Combine(folder, "QuadaLia.bin")
+        Using stream As Stream = IO.File.Create(file)
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(stream, New Collections.Hashtable())
+        End Using
+        Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() New Serialiser().DeSerializeObject(file))
+        Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() MPSync.Serialiser.DeSerializeObject(file))
+    End Sub
+
     <Fact>
     Public Sub SavedOptionsAreReadBackFromTheRegistryWhereConfigAlsoFindsThem()
         Dim key As String = "Software\vellaLixTests\" & Path.GetFileName(folder)

@@ -7,12 +7,12 @@ Public Class SMSInfoSMSGlobal
 
     ' The gateway's and the replies service's addresses are settings (registry values SMSGatewayUrl and
     ' SMSRepliesUrl) whose defaults are the services' own addresses.
-    Shared ReadOnly strBaseHTTPString As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "http://www.smsglobal.com") & "/http-api.php?{0}"
-    Shared ReadOnly strBaseCreditString As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "http://www.smsglobal.com") & "/credit-api.php?{0}"
+    Shared ReadOnly strBaseHTTPString As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "https://www.smsglobal.com") & "/http-api.php?{0}"
+    Shared ReadOnly strBaseCreditString As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "https://www.smsglobal.com") & "/credit-api.php?{0}"
     Const strSend_ReplyToSenderID As String = "action=sendsms&maxsplit=4&user={0}&password={1}&userfield={2}&to={3}&text={4}&from={5}"
     Const strSend_ReplyToMP As String = "action=sendsms&maxsplit=4&user={0}&password={1}&userfield={2}&to={3}&text={4}&from={5}&api=1"
     Const strGetCredit As String = "user={0}&password={1}&country={2}"
-    Shared ReadOnly strQueryResult As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "http://www.smsglobal.com") & "/mobileworks/dlrstatus.php?user={0}&pass={1}&msgid={2}"
+    Shared ReadOnly strQueryResult As String = MPLicense.Config.GetRegistryValue("SMSGatewayUrl", "https://www.smsglobal.com") & "/mobileworks/dlrstatus.php?user={0}&pass={1}&msgid={2}"
 
     Shared ReadOnly strQuerySMSReplies As String = MPLicense.Config.GetRegistryValue("SMSRepliesUrl", "http://sms.replies.example") & "/default.aspx?chkreply=1&username={0}"
 #End Region

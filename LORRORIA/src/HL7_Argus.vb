@@ -170,9 +170,15 @@ Public Class HL7_Argus
             Return tmpStr
         End If
 
-        ' All names and all addresses go into one pair. For example, names "A B" and address "a@x"
-        ' give "A B" <a@x>.
-        RecipientEmails = String.Format("""{0}"" <{1}>", RecipientNames, RecipientEmails)
+        ' Each name is paired with the address at the same place in its comma-separated list. For
+        ' example, names "A B,C D" and addresses "a@x,c@x" give "A B" <a@x>,"C D" <c@x>. An address past
+        ' the last name gets an empty name.
+        Dim recipientNameList() As String = RecipientNames.Split(",")
+        Dim recipientList() As String = RecipientEmails.Split(",")
+        For i As Integer = 0 To recipientList.Length - 1
+            recipientList(i) = String.Format("""{0}"" <{1}>", If(i < recipientNameList.Length, recipientNameList(i), ""), recipientList(i))
+        Next
+        RecipientEmails = String.Join(",", recipientList)
 
         'Get Segment label
         Dim SegmentLabel As String

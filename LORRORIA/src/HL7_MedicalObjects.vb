@@ -364,6 +364,7 @@ Public Class HL7_MedicalObjects
                     ' postcode lookup or its suburb is missing, and "" is still written to PID.
                     If Not address.IsPostcodeGUIDNull Then
                         Dim pc As vellaLix.MPBF.PostcodeDataSet.PostcodeRow = GetPostcode(address.PostcodeGUID)
+                        If Not IsNothing(pc) AndAlso Not pc.IsPostcodeNull Then Me.Postcode = pc.Postcode
                         If Not IsNothing(pc) AndAlso Not pc.IsSuburbNull Then
 
                             Me.Town_City = pc.Suburb

@@ -368,10 +368,11 @@ Public Class HL7_ReferralNet
                         AddressLine2 = adrRow.AddressLine2
                     End If
 
-                    ' Town_City is set only when the row has a postcode. Otherwise it keeps any
-                    ' earlier value.
+                    ' Town_City and Postcode are set only when the row has a postcode. Otherwise they
+                    ' keep any earlier value.
                     If Not adrRow.IsPostcodeGUIDNull Then
                         pCode = GetPostcode(adrRow.PostcodeGUID)
+                        If Not IsNothing(pCode) AndAlso Not pCode.IsPostcodeNull Then Postcode = pCode.Postcode
                         If Not IsNothing(pCode) AndAlso Not pCode.IsSuburbNull Then
                             Town_City = pCode.Suburb
                         Else

@@ -80,6 +80,56 @@ Namespace Referrals
             Assert.Equal("OBX|1|FT|RTF^Rich Text|1|{\E\rtf1 Dear Dr Jones}", lines(6))
         End Sub
 
+        ' A home address with a postcode: both senders give its suburb and postcode in PID's address (ReferralNet
+        ' keeps its message in the temp folder before sending; no service answers here).
+        <Fact>
+        Public Sub HomePostcodeIsSentInThePatientAddress()
+            Dim uow As New UnitOfWork(XpoDefault.DataLayer)
+            Dim carlton As New vellaLix.Data.Postcode(uow) With {.Suburb = "Carlton", .Postcode_ = "3053"}
+            uow.CommitChanges()
+            Dim client As New ClientDetailsDataSet()
+            Dim person As ClientDetailsDataSet.ClientRow = client.Client.NewClientRow()
+            person.ClientGUID = Guid.NewGuid()
+            person.LastName = "Pc"
+            person.FirstName = person.ClientGUID.ToString("N")
+            client.Client.AddClientRow(person)
+            Dim address As ClientDetailsDataSet.AddressRow = client.Address.NewAddressRow()
+            address.AddressGUID = Guid.NewGuid()
+            address.ClientGUID = person.ClientGUID
+            address.AddressTypeGUID = uow.FindObject(Of vellaLix.Data.AddressType)(DevExpress.Data.Filtering.CriteriaOperator.Parse("AddressType_ = 'Home'")).AddressTypeGUID
+            address.AddressLine1 = "1 Main St"
+            address.AddressLine2 = ""
+            address.PostcodeGUID = carlton.PostcodeGUID
+            client.Address.AddAddressRow(address)
+            Dim referrers As New ReferrersDataSet()
+            Dim recipient As ReferrersDataSet.ReferrersRow = referrers.Referrers.NewReferrersRow()
+            recipient.ReferrerGUID = Guid.NewGuid()
+            recipient.ReferrerLastName = "Jones"
+            recipient.ReferrerFirstName = "Amy"
+            recipient.ReferrerTitleDescription = "Dr"
+            recipient.ReferrerSuburb = "Carlton"
+            recipient.MedicalObjectsUserID = "MO123"
+            referrers.Referrers.AddReferrersRow(recipient)
+            Dim sender As New vellaLix.Data.Users(uow) With {.UserLastName = "Smith", .UserFirstname = "Sam"}
+
+            Call New LORRORIA.HL7_MedicalObjects().ProcessREFI12(client, recipient, sender, "Clinic", "MO", "AU", "msg-1", "{\rtf1 Hi}", _drop)
+            Call New LORRORIA.HL7_ReferralNet().ProcessREFI12("clinic", "secret", "", client, recipient, sender, "Clinic", "ReferralNet", "AU", "msg-2", "{\rtf1 Hi}")
+
+            For Each sent As String In {Directory.GetFiles(_drop).Single(), Directory.GetFiles(Path.GetTempPath(), "Pc" & person.FirstName & "_*.hl7").Single()}
+                Assert.Contains("|1 Main St^^Carlton^^3053", File.ReadAllText(sent))
+                File.Delete(sent)
+            Next
+        End Sub
+
+        ' Each "Aboriginal & TSI" in the ATAPS panel's referral type list stores the value its referrer list is chosen by.
+        <Fact>
+        Public Sub AtapsAboriginalReferralTypeStoresTheValueItsReferrersAreChosenBy()
+            Using panel As New DORRATRO.ATAPS_Main()
+                Dim items = CType(panel.Controls.Find("AtapS_referral_type1", True).Single(), DevExpress.XtraEditors.ImageComboBoxEdit).Properties.Items.Cast(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem)()
+                Assert.All(items.Where(Function(item) item.Description = "Aboriginal & TSI"), Sub(item) Assert.Equal("Aboriginal & TSI", item.Value))
+            End Using
+        End Sub
+
     End Class
 
 End Namespace

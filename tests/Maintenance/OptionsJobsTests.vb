@@ -169,6 +169,39 @@ Public Class OptionsJobsTests
         main.barbtnitmOptions.PerformClick()
     End Sub
 
+    ' A documents backup restored to another folder (No, then a folder picked) is put in that folder, not the original.
+    <Fact>
+    Public Sub RestoreDocuments_GoToTheFolderPicked()
+        Assert.Equal(New Object() {True, False}, ProgramDomain.Run(AddressOf RestoreDocumentsElsewhere))
+    End Sub
+
+    Private Shared Sub RestoreDocumentsElsewhere()
+        Dim main As vellaLix.UI.MainForm = ProgramDomain.OpenMainWindow()
+        Dim letter As String = Path.Combine(ProgramDomain.Folder, "letter.txt"), elsewhere As String = Path.Combine(ProgramDomain.Folder, "Elsewhere")
+        File.WriteAllText(letter, "Dear Ann")
+        vellaLix.UI.My.MyApplication.LANNEVEL.DatabaseBackupLocation = Path.Combine(ProgramDomain.Folder, "Backups")
+        WhenOpen(Of Form)(Function(f) f.Controls.OfType(Of TreeView)().Any(), Sub(picker)
+                                                                                 Dim tree As TreeView = picker.Controls.OfType(Of TreeView)().First()
+                                                                                 ' My Computer and its first drive (the root folder) opened, then the folder chosen in it.
+                                                                                 tree.Nodes(0).Nodes(1).Expand()
+                                                                                 tree.Nodes(0).Nodes(1).Nodes(0).Expand()
+                                                                                 tree.GetType().GetProperty("SelectedPath").SetValue(tree, Directory.CreateDirectory(elsewhere).FullName)
+                                                                                 ProgramDomain.Answer = DialogResult.Yes
+                                                                                 picker.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                                                             End Sub)
+        WhenOpen(Of vellaLix.UI.OptionsView)(Nothing, Sub(options)
+                                                          options.tbcOptions.SelectedTabPage = options.tbpBackup
+                                                          options.btnDBBackup.PerformClick()
+                                                          File.Delete(letter)
+                                                          options.tlBackupFiles.SelectedNode = options.tlBackupFiles.Nodes(1).Nodes(0).Nodes(0)
+                                                          ProgramDomain.Answer = DialogResult.No
+                                                          options.btnRestore.PerformClick()
+                                                          options.btnCancel.PerformClick()
+                                                      End Sub)
+        main.barbtnitmOptions.PerformClick()
+        ProgramDomain.SetResult(File.Exists(Path.Combine(elsewhere, "letter.txt")), File.Exists(letter))
+    End Sub
+
     Private Shared Function Nodes(ByVal level As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return level.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
     End Function

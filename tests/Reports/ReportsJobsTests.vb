@@ -270,6 +270,27 @@ Public Class ReportsJobsTests
         ProgramDomain.SetResult(DirectCast(report.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().First().DataSource, System.Data.DataTable).Rows.Count, String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' A custom report's practitioner list lists the practitioners, not a receptionist.
+    <Fact>
+    Public Sub CustomReport_PractitionerListListsOnlyPractitioners()
+        Assert.Equal(New Object() {"Ann Smith"}, ProgramDomain.Run(AddressOf ListPractitioners))
+    End Sub
+
+    Private Shared Sub ListPractitioners()
+        Execute("INSERT INTO [Users] ([UserID], [UserFirstname], [UserLastName], [AccessLevelID]) VALUES (2, 'Rita', 'Desk', 1)")
+        Execute("INSERT INTO [ReportDefinition] ([ReportGUID], [ReportName], [ReportDescription], [ReportQueryString]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), "Staff", "All", "SELECT UserID FROM Users WHERE UserID IN ({userids})")
+        Dim look As EventHandler = Sub()
+                                       For Each dialog As vellaLix.UI.CustomReportPractitionerList In Application.OpenForms.OfType(Of vellaLix.UI.CustomReportPractitionerList)().Where(Function(f) f.Visible).ToList()
+                                           Dim list As ListBox = dialog.PractitionersCheckedListBoxControl
+                                           ProgramDomain.SetResult(list.Items.Cast(Of Object)().Select(Function(u) list.GetItemText(u)).ToArray())
+                                           dialog.btnCancel.PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, look
+        ClickLink("Staff")
+        RemoveHandler Application.Idle, look
+    End Sub
+
     ' A title added in the titles list is saved by Apply.
     <Fact>
     Public Sub Titles_AnAddedTitleIsSavedByApply()

@@ -263,9 +263,10 @@ Public Class OptionsPresenter
     ''' <summary>
     ''' Puts a backup back in its place: the database file (or the server's database), the document
     ''' folder or the settings folder, overwriting what is there. restoreType is the backup list's
-    ''' group: Databases, Documents or Settings; versionType is Local or Network.
+    ''' group: Databases, Documents or Settings; versionType is Local or Network. A restoreLocation
+    ''' given (the folder the user picked instead) takes the place of the document or settings folder.
     ''' </summary>
-    Public Function RestoreFile(ByVal backupFile As String, ByVal versionType As String, ByVal restoreType As String) As Boolean
+    Public Function RestoreFile(ByVal backupFile As String, ByVal versionType As String, ByVal restoreType As String, Optional ByVal restoreLocation As String = "") As Boolean
         Select Case restoreType
             Case "Databases"
                 If versionType = STR_Network Then
@@ -274,9 +275,9 @@ Public Class OptionsPresenter
                     File.Copy(backupFile, MPLicense.Config.getSoloDBFilePath(), True)
                 End If
             Case "Documents"
-                Unzip(backupFile, If(versionType = STR_Network, _view.DocumentStorageNetwork, _view.DocumentStorageLocal))
+                Unzip(backupFile, If(restoreLocation <> "", restoreLocation, If(versionType = STR_Network, _view.DocumentStorageNetwork, _view.DocumentStorageLocal)))
             Case "Settings"
-                Unzip(backupFile, _view.SettingsAndTemplatesLocation)
+                Unzip(backupFile, If(restoreLocation <> "", restoreLocation, _view.SettingsAndTemplatesLocation))
             Case Else
                 Return False
         End Select

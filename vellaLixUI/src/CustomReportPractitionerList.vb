@@ -14,9 +14,9 @@ Public Class CustomReportPractitionerList
 
         ps = PractitionersSelected.GetSingleton
         uowUsers = New UnitOfWork(XpoDefault.DataLayer)
-        xpcUsers = New XPCollection(Of Users)(uowUsers)
-        ' This replaces the designer's collection filtered on AccessLevelID, so all users are
-        ' listed.
+        xpcUsers = New XPCollection(Of Users)(uowUsers, DevExpress.Data.Filtering.CriteriaOperator.Parse("[AccessLevelID] = 2"))
+        ' This replaces the designer's collection with one of its own unit of work, filtered on
+        ' AccessLevelID as the designer's is, so only practitioners are listed.
         PractitionersCheckedListBoxControl.DataSource = xpcUsers
         PractitionersCheckedListBoxControl.CheckOnClick = True
     End Sub

@@ -168,7 +168,7 @@ Partial Public Class OptionsView
       userResponse = DevExpress.XtraEditors.XtraMessageBox.Show(String.Format("Warning! If you click 'Yes' to continue, your {0} will be overwritten from the Backup File you have selected and vellaLix will shutdown.", restoreType) & vbNewLine & vbNewLine & "Are you sure you wish to continue?", "Confirm Restoration", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
       If userResponse = DialogResult.Yes Then
          MainForm.ShowNewWaitDialog("Restoring data...")
-        filesRestored = presenter.RestoreFile(selectedFile, VersionType, restoreType)
+        filesRestored = presenter.RestoreFile(selectedFile, VersionType, restoreType, RestoreLocation)
       Else
         StatusBarText = "Ready..."
         Exit Sub

@@ -68,7 +68,7 @@ Partial Public Class InvoiceDetailsDataAdapter
 				If StringUtil.ObjectStringEquals(m__InvoiceItemCodeOriginal, dsDefault.Db.GetString(InvoicesItemsLock,6))
 					If StringUtil.ObjectStringEquals(m__InvoiceItemDescriptionOriginal, dsDefault.Db.GetString(InvoicesItemsLock,7))
 						If m__ItemGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(InvoicesItemsLock,8))
-							If m__InvoiceItemAppointmentGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(InvoicesItemsLock,9))
+							If m__InvoiceItemAppointmentGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(InvoicesItemsLock,9)) AndAlso m__InvoiceItemReferencedClientGUIDOriginal.Equals(dsDefault.Db.GetGuidNE(InvoicesItemsLock,10))
 							Else
 							InvoicesItemsLock.Close()
 							Throw new InvoicesItemsDataChangedException(String.Format(Cultureinfo.InvariantCulture, resourceManager.GetString("waschg"), resourceManagerTables.GetString("InvoicesItems")))

@@ -92,6 +92,30 @@ Public Class MaintenanceGridJobsTests
         ProgramDomain.SetResult(String.Join("|", Query("SELECT [AccountName] FROM [Account]").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())), String.Join("|", ProgramDomain.Messages))
     End Sub
 
+    ' An account renamed in its grid and not applied is asked about as the list closes, and Yes saves it.
+    <Fact>
+    Public Sub Accounts_ARenameNotAppliedIsAskedAboutOnClose()
+        Assert.Equal(New Object() {"Unsaved changes in list: Save changes?", "Lease"}, ProgramDomain.Run(AddressOf CloseRenamedAccount))
+    End Sub
+
+    Private Shared Sub CloseRenamedAccount()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Account] ([AccountGUID], [AccountName]) VALUES (?, 'Rent')", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("AccountView")
+        Dim list As vellaLix.UI.AccountView = host.PanelControl1.Controls.OfType(Of vellaLix.UI.AccountView)().First()
+        Dim grid As DevExpress.XtraGrid.GridControl = list.MaintenanceGridControl
+        grid.CurrentCell = grid.Rows(0).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "AccountName").Index)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = "Lease"
+        list.ValidateChildren()
+        ProgramDomain.Messages.Clear()
+        ProgramDomain.Answer = DialogResult.Yes
+        host.Close()
+        ProgramDomain.SetResult(String.Join("|", ProgramDomain.Messages), Query("SELECT [AccountName] FROM [Account]").Rows(0)(0))
+    End Sub
+
     ' A click on a row's indicator focuses that row, so the list deletes the payment type clicked.
     <Fact>
     Public Sub PaymentTypes_TheRowWhoseIndicatorIsClickedIsDeleted()
@@ -244,6 +268,36 @@ Public Class MaintenanceGridJobsTests
         list.ValidateChildren()
         host.btnApply.PerformClick()
         ProgramDomain.SetResult(Query("SELECT [ItemName] FROM [CustomListItem]").Rows(0)(0), String.Join("|", ProgramDomain.Messages))
+    End Sub
+
+    ' Related Records on a state's row lists the postcodes in that state.
+    <Fact>
+    Public Sub StatesAndRegions_RelatedRecordsListTheStatesPostcodes()
+        Assert.Equal(New Object() {"Related Records - StateRegion - NSW", 1, ""}, ProgramDomain.Run(AddressOf ShowStatesPostcodes))
+    End Sub
+
+    Private Shared Sub ShowStatesPostcodes()
+        Using con As New System.Data.SqlServerCe.SqlCeConnection(New MPLicense.Config().ConnectionString)
+            con.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [Postcode] ([PostcodeGUID], [Suburb], [Postcode], [StateID]) VALUES (?, 'Newtown', '2042', 2)", Guid.NewGuid())
+            SoloDatabase.Execute(con, "INSERT INTO [Postcode] ([PostcodeGUID], [Suburb], [Postcode], [StateID]) VALUES (?, 'Carlton', '3053', 3)", Guid.NewGuid())
+        End Using
+        Dim host As vellaLix.UI.BaseMaintenance = OpenMaintenance("StateRegionView")
+        Dim grid As DevExpress.XtraGrid.GridControl = host.PanelControl1.Controls.OfType(Of vellaLix.UI.StateRegionView)().First().MaintenanceGridControl
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).First(Function(c) Equals(c.Value, "NSW"))
+        Dim title As String = Nothing
+        Dim rows As Integer = -1
+        Dim look As EventHandler = Sub()
+                                       For Each form As vellaLix.UI.RelatedRecords In Application.OpenForms.OfType(Of vellaLix.UI.RelatedRecords)().Where(Function(f) f.Visible).ToList()
+                                           title = form.Text
+                                           rows = form.RelatedRecords.Rows.Count
+                                           form.btnClose.PerformClick()
+                                       Next
+                                   End Sub
+        AddHandler Application.Idle, look
+        host.btnRelatedRecords.PerformClick()
+        RemoveHandler Application.Idle, look
+        ProgramDomain.SetResult(title, rows, String.Join("|", ProgramDomain.Messages))
     End Sub
 
     Private Shared Function Query(ByVal sql As String) As DataTable

@@ -131,12 +131,12 @@ Public Class AccountView
     End Sub
 
     Public Function HasChanges() As Boolean Implements MPPresenter.IAccount.HasChanges, IMaintenanceControlGrid.HasChanges
-        If IsNothing(AccountBindingSource.DataSource) Then
+        If IsNothing(presenter.PSession) Then
             Return False
         Else
             ' Committing the pending edit first lets a row still being edited count as a change.
-            AccountBindingSource.EndEdit()
-            Return CType(AccountBindingSource.DataSource, DataSet).HasChanges
+            GridView1.CloseEditor()
+            Return presenter.PSession.GetObjectsToSave.Count > 0 OrElse presenter.PSession.GetObjectsToDelete.Count > 0
         End If
     End Function
 

@@ -309,6 +309,8 @@ Public Class BodyChart
             ByVal e As System.EventArgs) _
    Handles chkbtnSelect.CheckedChanged
 
+      If Not chkbtnSelect.Checked Then Exit Sub
+
       ' Clearing the template stops MouseDown from starting new annotations, which leaves the
       ' viewer in selection mode.
       pageImageViewer.VisualTool = Nothing

@@ -157,13 +157,13 @@ Public Class StateRegionView
     End Function
 
     Public Sub ShowRelatedRecords() Implements IMaintenanceControlGrid.ShowRelatedRecords
-        Dim RecordID As Guid = Guid.Empty
+        Dim RecordID As Integer = 0
         Dim RecordName As String = String.Empty
         GetRecord(RecordID, RecordName)
         _baseMaintenance.ShowRelatedRecords(ApplicationEnums.MaintenanceTables.StateRegion, RecordID, RecordName, False)
     End Sub
 
-    Private Sub GetRecord(ByRef RecordID As Guid, ByRef RecordName As String)
+    Private Sub GetRecord(ByRef RecordID As Integer, ByRef RecordName As String)
         RecordID = GridView1.GetFocusedRowCellValue(GridView1.Columns(IDField))
         RecordName = GridView1.GetFocusedRowCellDisplayText(GridView1.Columns(FieldName))
     End Sub

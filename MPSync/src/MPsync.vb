@@ -1129,8 +1129,8 @@ Public Class MPSync
 
                 Dim successfulCheck As Boolean = False
 
-                ' Retries with no limit and no delay on SqlException only. Any other exception
-                ' leaves this loop and reaches the caller.
+                ' A SqlException is logged and, like any other exception, leaves this loop and
+                ' reaches SyncMasterProcess, which logs it and ends this scope.
                 While Not successfulCheck
 
                     Try
@@ -1170,8 +1170,8 @@ Public Class MPSync
 
                         successfulCheck = True
                     Catch ex As SqlClient.SqlException
-                        _syncView.dLog(String.Format("Error checking if Scope Exists - Retry - {0}", CurrentScope.ToString), False)
-                        successfulCheck = False
+                        _syncView.dLog(String.Format("Error checking if Scope Exists - {0}", CurrentScope.ToString), False)
+                        Throw
 
                     End Try
                 End While

@@ -150,6 +150,12 @@ Public Class SqlCeDataLayerTests
     End Sub
 
     <Fact>
+    Public Sub PlainDataSetIsRefusedAsNoDataSetToSave()
+        Dim adapter As IDataAdapter = DataAdapterFactory.GetMaritalStatusDataAdapter()
+        Assert.Throws(Of ArgumentException)(Sub() adapter.Update(New DataSet()))
+    End Sub
+
+    <Fact>
     Public Sub ContactTypesAreSavedBesideTheShippedOnesAndTheirKeysKept()
         Dim adapter As IContactTypesDataAdapter = DataAdapterFactory.GetContactTypesDataAdapter()
         Dim data As New ContactTypesDataSet()

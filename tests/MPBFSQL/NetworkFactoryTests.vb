@@ -57,4 +57,12 @@ Public Class NetworkFactoryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PlainDataSetIsRefusedAsNoDataSetToSave()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            Dim adapter As IDataAdapter = New SQL.ClientEntryTypeDataAdapter() With {.Transaction = con.BeginTransaction()}
+            Assert.Throws(Of ArgumentException)(Sub() adapter.Update(New DataSet()))
+        End Using
+    End Sub
+
 End Class

@@ -320,9 +320,9 @@ Namespace MPBF.SQL
 		
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IAccountDataAdapter.Update
 			Me.InitializeMembers()
-			' Passing Nothing gets through the cast and reaches the ArgumentException below. A
-			' DataSet of another type throws InvalidCastException.
-			AccountSet = DirectCast(dataSet, AccountDataSet)
+			' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+			' ArgumentException below.
+			AccountSet = TryCast(dataSet, AccountDataSet)
 			
 			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			If Not AccountSet Is Nothing Then

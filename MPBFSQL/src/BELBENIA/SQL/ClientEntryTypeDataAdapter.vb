@@ -292,7 +292,7 @@ Public Class ClientEntryTypeDataAdapter
 
 		InitializeMembers()
 
-		ClientEntryTypeSet = dataSet
+		ClientEntryTypeSet = TryCast(dataSet, ClientEntryTypeDataSet)
 		
 		
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

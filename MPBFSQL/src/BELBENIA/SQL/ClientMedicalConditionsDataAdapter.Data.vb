@@ -296,7 +296,7 @@ Partial Public Class ClientMedicalConditionsDataAdapter
 	''' </summary>
 	Public Overridable Function Update(ByVal dataSet As DataSet) as Integer Implements System.Data.IDataAdapter.Update, IClientMedicalConditionsDataAdapter.Update
 		InitializeMembers()
-		ClientMedicalConditionsSet = CType(dataSet, ClientMedicalConditionsDataSet)
+		ClientMedicalConditionsSet = TryCast(dataSet, ClientMedicalConditionsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		If Not ClientMedicalConditionsSet Is Nothing Then

@@ -411,9 +411,9 @@ Namespace MPBF.SQL
 		
         Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IDBFieldMappingDataAdapter.Update
             InitializeMembers()
-            ' DirectCast fails for a set that is not a DBFieldMappingDataSet. Only a null set
+            ' A set that is not a DBFieldMappingDataSet gives Nothing here and, like a null set,
             ' reaches the ArgumentException below.
-            Me.DBFieldMappingSet = DirectCast(dataSet, DBFieldMappingDataSet)
+            Me.DBFieldMappingSet = TryCast(dataSet, DBFieldMappingDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not DBFieldMappingSet Is Nothing Then
                 Try

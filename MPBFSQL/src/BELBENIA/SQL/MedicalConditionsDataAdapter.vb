@@ -248,7 +248,7 @@ Namespace MPBF.SQL
 
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IMedicalConditionsDataAdapter.Update
             Me.InitializeMembers()
-            MedicalConditionsSet = dataSet
+            MedicalConditionsSet = TryCast(dataSet, MedicalConditionsDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not (MedicalConditionsSet Is Nothing) Then
                 Try

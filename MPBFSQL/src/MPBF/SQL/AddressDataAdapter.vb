@@ -538,9 +538,9 @@ Namespace MPBF.SQL
 
             Me.InitializeMembers()
 
-            ' Nothing reaches the ArgumentException below. A DataSet of another type fails this
-            ' cast with InvalidCastException.
-            AddressSet = CType(dataSet, AddressDataSet)
+            ' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+            ' ArgumentException below.
+            AddressSet = TryCast(dataSet, AddressDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not (AddressSet Is Nothing) Then

@@ -300,7 +300,7 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IAppointmentAlterationsDataAdapter.Update
         InitializeMembers()
 
-        AppointmentAlterationsSet = CType(dataSet, AppointmentAlterationsDataSet)
+        AppointmentAlterationsSet = TryCast(dataSet, AppointmentAlterationsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(Me.DaCurrentTransaction)
 
         If Not AppointmentAlterationsSet Is Nothing Then

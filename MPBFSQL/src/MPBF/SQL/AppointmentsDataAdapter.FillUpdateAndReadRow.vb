@@ -250,7 +250,7 @@ Partial Public Class AppointmentsDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IAppointmentsDataAdapter.Update
         InitializeMembers()
-        AppointmentsSet = dataSet
+        AppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         ' This check runs before any transaction starts, so a null dataset never opens one.

@@ -96,9 +96,9 @@ Partial Public Class AppointmentsDataAdapter
         InitializeMembers()
 
 
-        ' Another DataSet type throws InvalidCastException here, before a transaction exists;
-        ' Nothing passes through to the check below.
-        AppointmentsSet = DirectCast(dataSet, AppointmentsDataSet)
+        ' Another DataSet type gives Nothing here, before a transaction exists, and like Nothing
+        ' goes on to the check below.
+        AppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not AppointmentsSet Is Nothing Then

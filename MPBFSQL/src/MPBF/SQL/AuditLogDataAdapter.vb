@@ -557,7 +557,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IAuditLogDataAdapter.Update
             InitializeMembers()
 
-            Me.AuditLogSet = CType(dataSet, AuditLogDataSet)
+            Me.AuditLogSet = TryCast(dataSet, AuditLogDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -265,7 +265,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IBenefitTypeDataAdapter.Update
             Dim benefitTypeEnumerator As IEnumerator
             InitializeMembers()
-            BenefitTypeSet = CType(dataSet, BenefitTypeDataSet)
+            BenefitTypeSet = TryCast(dataSet, BenefitTypeDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not BenefitTypeSet Is Nothing Then
                 Try

@@ -416,9 +416,9 @@ Namespace MPBF.SQL
 			' rolls back all rows written so far and is rethrown, including one thrown by an
 			' Updating or Updated handler.
 			InitializeMembers()
-			' A DataSet of another type fails this cast with InvalidCastException. Nothing passes
-			' the cast and is rejected below with ArgumentException.
-			Me.CalendarVisibilitySet = CType(dataSet, CalendarVisibilityDataSet)
+			' A DataSet of another type gives Nothing here and, like Nothing, is rejected below
+			' with ArgumentException.
+			Me.CalendarVisibilitySet = TryCast(dataSet, CalendarVisibilityDataSet)
 			Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
 			If Not Me.CalendarVisibilitySet Is Nothing Then

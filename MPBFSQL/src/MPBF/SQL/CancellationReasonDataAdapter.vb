@@ -288,7 +288,7 @@ Public Class CancellationReasonDataAdapter
         Me.InitializeMembers()
         ' Unlike Fill, there is no path for a plain DataSet here: the assignment needs a
         ' CancellationReasonDataSet.
-        CancellationReasonSet = dataSet
+        CancellationReasonSet = TryCast(dataSet, CancellationReasonDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If Not CancellationReasonSet Is Nothing Then

@@ -465,9 +465,9 @@ Partial Public Class ClientDataAdapter
 
         InitializeMembers()
 
-        ' The cast throws for any DataSet that is not a ClientDataSet, before the transaction
-        ' starts, so the Else branch below is reached only for Nothing.
-        ClientSet = CType(dataSet, ClientDataSet)
+        ' TryCast gives Nothing for a DataSet that is not a ClientDataSet, so the Else branch
+        ' below is reached for it as well as for Nothing, before the transaction starts.
+        ClientSet = TryCast(dataSet, ClientDataSet)
         connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
         If (Not ClientSet Is Nothing) Then

@@ -658,10 +658,10 @@ Partial Public Class ClientDetailsDataAdapter
   	''' </summary>
   	Public Overridable Function Update(ByVal dataSet As Data.DataSet) As Integer Implements Data.IDataAdapter.Update, Global.vellaLix.MPBF.IClientDetailsDataAdapter.Update
 		Me.InitializeMembers()
-		ClientDetailsSet = CType(dataSet, ClientDetailsDataSet)
+		ClientDetailsSet = TryCast(dataSet, ClientDetailsDataSet)
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-		' CType throws InvalidCastException for a DataSet that is not a ClientDetailsDataSet, so
-		' this check only catches Nothing.
+		' TryCast gives Nothing for a DataSet that is not a ClientDetailsDataSet, so this check
+		' catches it as well as Nothing.
 		If Not Me.ClientDetailsSet Is Nothing Then
 			Try 
                     connDefault.BeginTransaction()

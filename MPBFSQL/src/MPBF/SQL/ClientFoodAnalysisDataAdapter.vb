@@ -538,7 +538,7 @@ Namespace MPBF.SQL
 			Dim row As ClientFoodAnalysisDataSet.ClientFoodAnalysisRow
 			Me.InitializeMembers()
 
-			Me.ClientFoodAnalysisSet = CType(dataSet, ClientFoodAnalysisDataSet)
+			Me.ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
 
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 

@@ -13,9 +13,9 @@ Partial Public Class ClientHistoryDataAdapter
 	#Region "IDataAdapter implementation"
 	Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IClientHistoryDataAdapter.Update
 		InitializeMembers()
-		' Any DataSet that is not a ClientHistoryDataSet fails this cast before a connection is
-		' obtained.
-		ClientHistorySet = CType(dataSet, ClientHistoryDataSet)
+		' Any DataSet that is not a ClientHistoryDataSet gives Nothing here and, like Nothing,
+		' reaches the ArgumentException below.
+		ClientHistorySet = TryCast(dataSet, ClientHistoryDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If Not (ClientHistorySet Is Nothing) Then
 			Try

@@ -481,7 +481,7 @@ Namespace MPBF.SQL
         '****************************************************
         Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IClientMedicationsDataAdapter.Update
             InitializeMembers()
-            ClientMedicationsSet = CType(dataSet, ClientMedicationsDataSet)
+            ClientMedicationsSet = TryCast(dataSet, ClientMedicationsDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not ClientMedicationsSet Is Nothing Then
@@ -520,8 +520,8 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
-                ' A Nothing data set ends here. A DataSet of another type has already failed in
-                ' the cast above.
+                ' A Nothing data set ends here, and so does a DataSet of another type, which the
+                ' TryCast above turns into Nothing.
                 Cleanup()
                 Throw New System.ArgumentException(m_resourceManager.GetString("nulldset"))
             End If

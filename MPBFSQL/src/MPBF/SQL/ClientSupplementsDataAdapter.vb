@@ -451,10 +451,9 @@ Public Class ClientSupplementsDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IClientSupplementsDataAdapter.Update
         InitializeMembers()
-        ' The argument must be a ClientSupplementsDataSet. This assignment is a narrowing
-        ' conversion that fails for other DataSet types, and the Nothing test below only covers a
-        ' null argument.
-        ClientSupplementsSet = dataSet
+        ' The argument must be a ClientSupplementsDataSet. Other DataSet types give Nothing here,
+        ' so the Nothing test below covers them as well as a null argument.
+        ClientSupplementsSet = TryCast(dataSet, ClientSupplementsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If (Not (ClientSupplementsSet) Is Nothing) Then
             Try

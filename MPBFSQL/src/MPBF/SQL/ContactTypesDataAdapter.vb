@@ -345,7 +345,7 @@ Public Class ContactTypesDataAdapter
         ' Do the update
         'Initializes common variables
         InitializeMembers()
-        ContactTypesSet = CType(dataSet, ContactTypesDataSet)
+        ContactTypesSet = TryCast(dataSet, ContactTypesDataSet)
 
         'Setup the connection to the database
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

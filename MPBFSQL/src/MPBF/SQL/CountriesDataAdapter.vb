@@ -471,9 +471,9 @@ Public Class CountriesDataAdapter
     '*******************************************************************************
     Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ICountriesDataAdapter.Update
         InitializeMembers()
-        ' CType throws InvalidCastException for a DataSet that is not a CountriesDataSet. Only
-        ' Nothing reaches the ArgumentException below.
-        CountriesSet = CType(dataSet, CountriesDataSet)
+        ' A DataSet that is not a CountriesDataSet gives Nothing here and, like Nothing, reaches
+        ' the ArgumentException below.
+        CountriesSet = TryCast(dataSet, CountriesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If (Not CountriesSet Is Nothing) Then
             Try

@@ -269,7 +269,7 @@ Namespace MPBF.SQL
 		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, ICreditCardTypesDataAdapter.Update
 			
 			Me.InitializeMembers()
-			Me.CreditCardTypesSet = CType(dataSet, CreditCardTypesDataSet)
+			Me.CreditCardTypesSet = TryCast(dataSet, CreditCardTypesDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			
 			If Not Me.CreditCardTypesSet Is Nothing Then

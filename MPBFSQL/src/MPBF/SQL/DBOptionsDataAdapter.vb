@@ -310,7 +310,7 @@ Namespace MPBF.SQL
 		Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IDBOptionsDataAdapter.Update
 			Dim row As DBOptionsDataSet.DBOptionsRow
 			InitializeMembers()
-			DBOptionsSet = dataSet
+			DBOptionsSet = TryCast(dataSet, DBOptionsDataSet)
 			If (Not DBOptionsSet Is Nothing) Then
 				Try
 					connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -386,7 +386,7 @@ Public Class EmailDataAdapter
 		Dim rowEmail As EmailDataSet.EmailRow
 
 		Me.InitializeMembers()
-		Me.EmailSet = dataSet
+		Me.EmailSet = TryCast(dataSet, EmailDataSet)
 		Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
 		If (Not (Me.EmailSet) Is Nothing) Then

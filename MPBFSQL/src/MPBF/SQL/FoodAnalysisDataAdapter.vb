@@ -254,14 +254,14 @@ Namespace MPBF.SQL
 
         ''' <summary>
         ''' Writes every changed group, with its nested rows, in one transaction. A DataSet of
-        ''' another type makes CType throw InvalidCastException.
+        ''' another type, like Nothing, raises ArgumentException.
         ''' </summary>
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IFoodAnalysisDataAdapter.Update
 
             Dim rowFoodGroups As FoodAnalysisDataSet.FoodGroupsRow
 
             InitializeMembers()
-            Me.FoodAnalysisSet = CType(dataSet, FoodAnalysisDataSet)
+            Me.FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Me.FoodAnalysisSet IsNot Nothing Then

@@ -359,9 +359,9 @@ Namespace MPBF.SQL
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IFoodCategoryDataAdapter.Update
       Me.InitializeMembers()
 
-      ' DirectCast throws InvalidCastException for a DataSet of another type. Nothing passes the
-      ' cast and reaches the ArgumentException below.
-      FoodCategorySet = DirectCast(dataSet, FoodCategoryDataSet)
+      ' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+      ' ArgumentException below.
+      FoodCategorySet = TryCast(dataSet, FoodCategoryDataSet)
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

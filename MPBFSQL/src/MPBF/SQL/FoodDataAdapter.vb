@@ -541,7 +541,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IFoodDataAdapter.Update
             InitializeMembers()
 
-            FoodSet = CType(dataSet, FoodDataSet)
+            FoodSet = TryCast(dataSet, FoodDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not (FoodSet Is Nothing) Then
                 Try

@@ -379,9 +379,9 @@ Partial Public Class GeneralLedgerDataAdapter
 
     Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Update, IGeneralLedgerDataAdapter.Update
         InitializeMembers()
-        ' The same implicit narrowing applies here. An untyped DataSet fails at this line, before
-        ' the transaction starts.
-        Me.GeneralLedgerSet = dataSet
+        ' An untyped DataSet gives Nothing here and, like Nothing, is refused below before the
+        ' transaction starts.
+        Me.GeneralLedgerSet = TryCast(dataSet, GeneralLedgerDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If (Not (Me.GeneralLedgerSet) Is Nothing) Then

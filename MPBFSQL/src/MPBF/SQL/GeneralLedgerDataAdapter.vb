@@ -426,10 +426,10 @@ Partial Public Class GeneralLedgerDataAdapter
         ' The dataSet passed may contain several Tables. In case of SingleTable
         ' Adapter it applies to members of the same class, the autogenerate SQL code
         ' does not correctly updates master-detail (1 to many) relations).
-        GeneralLedgerSet = CType(dataSet, GeneralLedgerDataSet)
+        GeneralLedgerSet = TryCast(dataSet, GeneralLedgerDataSet)
         ' The connection is fetched before the null check. A dataset that is not a
-        ' GeneralLedgerDataSet fails in CType with InvalidCastException, so only a Nothing
-        ' argument reaches the ArgumentException below.
+        ' GeneralLedgerDataSet gives Nothing in TryCast, so it reaches the ArgumentException
+        ' below as a Nothing argument does.
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If Not GeneralLedgerSet Is Nothing Then

@@ -457,7 +457,7 @@ Public Class GeneralLedgerNextIDDataAdapter
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IGeneralLedgerNextIDDataAdapter.Update
         InitializeMembers()
 
-        GeneralLedgerNextIDSet = CType(dataSet, GeneralLedgerNextIDDataSet)
+        GeneralLedgerNextIDSet = TryCast(dataSet, GeneralLedgerNextIDDataSet)
 
         If (GeneralLedgerNextIDSet IsNot Nothing) Then
             Try
@@ -498,7 +498,8 @@ Public Class GeneralLedgerNextIDDataAdapter
                 Call Cleanup()
             End Try
         Else
-            ' Only a Nothing argument reaches this branch.
+            ' Reached for Nothing and for a DataSet of another type, which the TryCast above
+            ' turns into Nothing.
             Call Cleanup()
             Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
         End If

@@ -568,7 +568,7 @@ Namespace MPBF.SQL
 
             InitializeMembers()
 
-            Me.GeneralLedgerPaymentSet = dataSet
+            Me.GeneralLedgerPaymentSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not GeneralLedgerPaymentSet Is Nothing Then

@@ -268,7 +268,7 @@ Namespace MPBF.SQL
 
         Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IHealthFundDataAdapter.Update
             InitializeMembers()
-            Me.HealthFundSet = dataSet
+            Me.HealthFundSet = TryCast(dataSet, HealthFundDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not Me.HealthFundSet Is Nothing Then
                 Try

@@ -169,7 +169,7 @@ Namespace MPBF.SQL
 #Region "Update Methods"
     Public Overridable Function Update(ByVal dataSet As Global.System.Data.DataSet) As Integer Implements Global.System.Data.IDataAdapter.Update, IInvoiceDetailsDataAdapter.Update
       InitializeMembers()
-      Me.InvoiceDetailsSet = CType(dataSet, InvoiceDetailsDataSet)
+      Me.InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

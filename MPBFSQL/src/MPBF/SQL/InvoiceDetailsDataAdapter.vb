@@ -125,7 +125,7 @@ Partial Public Class InvoiceDetailsDataAdapter
         InitializeMembers()
 
         ' Get the DataSet
-        InvoiceDetailsSet = CType(dataSet, InvoiceDetailsDataSet)
+        InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

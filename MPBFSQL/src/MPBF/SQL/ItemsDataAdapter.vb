@@ -361,7 +361,7 @@ Public Class ItemsDataAdapter
     Public Overridable Overloads Function Update(dataSet As DataSet) As Integer Implements IDataAdapter.Update, IItemsDataAdapter.Update
     	InitializeMembers()
 
-        itemsSet = CType(dataSet, ItemsDataSet)
+        itemsSet = TryCast(dataSet, ItemsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             
         If Not itemsSet Is Nothing Then

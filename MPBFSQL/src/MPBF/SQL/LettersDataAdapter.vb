@@ -397,7 +397,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ILettersDataAdapter.Update
 
             InitializeMembers()
-            LettersSet = CType(dataSet, LettersDataSet)
+            LettersSet = TryCast(dataSet, LettersDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -438,8 +438,8 @@ Namespace MPBF.SQL
                 End Try
 
             Else
-                ' This is reached only when dataSet is Nothing. A DataSet of another type already
-                ' fails in the CType cast above.
+                ' This is reached when dataSet is Nothing, and for a DataSet of another type, which
+                ' the TryCast above turns into Nothing.
                 Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If

@@ -291,7 +291,7 @@ Public Class LocationsDataAdapter
 	End Function
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ILocationsDataAdapter.Update
 		InitializeMembers()
-		LocationsSet = CType(dataSet, LocationsDataSet)
+		LocationsSet = TryCast(dataSet, LocationsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If (Not LocationsSet Is Nothing) Then
 			Try

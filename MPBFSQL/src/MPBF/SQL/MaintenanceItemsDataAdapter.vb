@@ -236,7 +236,7 @@ Namespace MPBF.SQL
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IMaintenanceItemsDataAdapter.Update
       InitializeMembers()
-      MaintenanceItemsSet = CType(dataSet, MaintenanceItemsDataSet)
+      MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       If Not MaintenanceItemsSet Is Nothing Then
         Try

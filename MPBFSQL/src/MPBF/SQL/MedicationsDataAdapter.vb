@@ -209,7 +209,7 @@ Public Class MedicationsDataAdapter
 #Region " Update"
     Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IMedicationsDataAdapter.Update
         InitializeMembers()
-        MedicationsSet = dataSet
+        MedicationsSet = TryCast(dataSet, MedicationsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not MedicationsSet Is Nothing Then
             Try

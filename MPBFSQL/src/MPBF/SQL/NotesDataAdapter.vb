@@ -822,7 +822,7 @@ Namespace MPBF.SQL
       ' this next line is to give an entry point for stored procedures routing
       InitializeMembers()
 
-      NotesSet = CType(dataSet, NotesDataSet)
+      NotesSet = TryCast(dataSet, NotesDataSet)
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

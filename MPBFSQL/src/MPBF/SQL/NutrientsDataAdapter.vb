@@ -238,7 +238,7 @@ Public Class NutrientsDataAdapter : Implements IDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, INutrientsDataAdapter.Update
         InitializeMembers()
-        NutrientsSet = dataSet
+        NutrientsSet = TryCast(dataSet, NutrientsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If Not NutrientsSet Is Nothing Then

@@ -294,7 +294,7 @@ Namespace MPBF.SQL
 
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IOccupationsDataAdapter.Update
             InitializeMembers()
-            OccupationsSet = CType(dataSet, OccupationsDataSet)
+            OccupationsSet = TryCast(dataSet, OccupationsDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

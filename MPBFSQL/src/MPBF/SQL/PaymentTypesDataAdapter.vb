@@ -287,7 +287,7 @@ Public Class PaymentTypesDataAdapter
 	Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IPaymentTypesDataAdapter.Update
 		InitializeMembers() 'Initializes members
 
-		PaymentTypesSet = dataSet
+		PaymentTypesSet = TryCast(dataSet, PaymentTypesDataSet)
 
 		' Transaction Support
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -402,7 +402,7 @@ Namespace MPBF.SQL
 
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IPhoneDataAdapter.Update
             Me.InitializeMembers()
-            Me.PhoneSet = CType(dataSet, PhoneDataSet)
+            Me.PhoneSet = TryCast(dataSet, PhoneDataSet)
             ' Obtain a reference to the connection
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
             If Not Me.PhoneSet Is Nothing Then

@@ -306,10 +306,10 @@ Public Class PostcodeDataAdapter
 
 	Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IPostcodeDataAdapter.Update
 		InitializeMembers()
-		PostcodeSet = DirectCast(dataSet, PostcodeDataSet)
+		PostcodeSet = TryCast(dataSet, PostcodeDataSet)
 		connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		' DirectCast of any other DataSet type throws InvalidCastException before this point. A
-		' null dataSet reaches the ArgumentException below.
+		' TryCast gives Nothing for any other DataSet type, and it reaches the ArgumentException
+		' below as a null dataSet does.
 		If Not PostcodeSet Is Nothing Then
 			Try
 

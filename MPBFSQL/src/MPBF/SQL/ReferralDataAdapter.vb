@@ -603,9 +603,9 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer
             InitializeMembers()
 
-            ' A DataSet of another type fails at this cast, so only Nothing reaches the
+            ' A DataSet of another type gives Nothing here and, like Nothing, reaches the
             ' ArgumentException below.
-            Me.ReferralSet = CType(dataSet, ReferralDataSet)
+            Me.ReferralSet = TryCast(dataSet, ReferralDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -218,7 +218,7 @@ Public Class ReferralReasonDataAdapter
     ' Update DataSet
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IReferralReasonDataAdapter.Update
         InitializeMembers()
-        ReferralReasonSet = dataSet
+        ReferralReasonSet = TryCast(dataSet, ReferralReasonDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not ReferralReasonSet Is Nothing Then
             Try

@@ -316,9 +316,9 @@ Public Class ReferralSourceDataAdapter
 
         Me.InitializeMembers()
 
-        ' A DataSet of another type fails the cast with InvalidCastException. Nothing passes the
-        ' cast and reaches the ArgumentException below.
-        Me.ReferralSourceSet = CType(dataSet, ReferralSourceDataSet)
+        ' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+        ' ArgumentException below.
+        Me.ReferralSourceSet = TryCast(dataSet, ReferralSourceDataSet)
     
         connDefault = dsDefault.getReadWriteConnection(daCurrentTransaction)
         If(not me.ReferralSourceSet Is Nothing) Then

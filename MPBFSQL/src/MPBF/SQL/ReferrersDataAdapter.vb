@@ -543,7 +543,7 @@ Namespace MPBF.SQL
             Me.InitializeMembers()
 
             'Assign data set to instance variable
-            ReferrersSet = CType(dataSet, ReferrersDataSet)
+            ReferrersSet = TryCast(dataSet, ReferrersDataSet)
             'Create connections etc.
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -254,7 +254,7 @@ Public Class ServeFrequencyDataAdapter
 	Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IServeFrequencyDataAdapter.Update
 
 		InitializeMembers()
-		ServeFrequencySet = CType(dataSet, ServeFrequencyDataSet)
+		ServeFrequencySet = TryCast(dataSet, ServeFrequencyDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If Not ServeFrequencySet Is Nothing Then
 			Try

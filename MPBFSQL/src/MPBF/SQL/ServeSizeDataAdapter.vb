@@ -319,7 +319,7 @@ Namespace MPBF.SQL
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IServeSizeDataAdapter.Update
             InitializeMembers()
 
-		    ServeSizeSet = CType(dataSet, ServeSizeDataSet) 
+		    ServeSizeSet = TryCast(dataSet, ServeSizeDataSet) 
 		    connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		    If Not ServeSizeSet Is Nothing Then
 			    Try
@@ -352,8 +352,8 @@ Namespace MPBF.SQL
 				    Cleanup()
 			    End Try
 		    Else
-			    ' A DataSet that is not a ServeSizeDataSet makes the CType above throw
-			    ' InvalidCastException, so only Nothing reaches this line.
+			    ' Reached for Nothing and for a DataSet that is not a ServeSizeDataSet, which the
+			    ' TryCast above turns into Nothing.
 			    Cleanup()
 			    Throw New ArgumentException(resourceManager.GetString("nulldset"))
 		    End If

@@ -238,9 +238,9 @@ Namespace MPBF.SQL
             Dim modifiedRow As StateRegionDataSet.StateRegionRow
 
             InitializeMembers()
-            ' A DataSet of any other type throws InvalidCastException here. Nothing passes through
-            ' to the ArgumentException below.
-            workingDs = dataSet
+            ' A DataSet of any other type gives Nothing here and, like Nothing, reaches the
+            ' ArgumentException below.
+            workingDs = TryCast(dataSet, StateRegionDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

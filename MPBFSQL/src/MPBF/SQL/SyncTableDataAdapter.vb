@@ -357,7 +357,7 @@ Namespace MPBF.SQL
         ' Save rows
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ISyncTableDataAdapter.Update
             Me.InitializeMembers()
-            SyncTableSet = DirectCast(dataSet, SyncTableDataSet)
+            SyncTableSet = TryCast(dataSet, SyncTableDataSet)
             connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not SyncTableSet Is Nothing Then
                 Try
@@ -395,8 +395,8 @@ Namespace MPBF.SQL
                     Cleanup()
                 End Try
             Else
-                ' Reached only when dataSet is Nothing; any other DataSet type has already failed
-                ' in DirectCast.
+                ' Reached for Nothing and for a DataSet that is not a SyncTableDataSet, which the
+                ' TryCast above turns into Nothing.
                 Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If

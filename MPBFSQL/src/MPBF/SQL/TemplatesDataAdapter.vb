@@ -373,7 +373,7 @@ Namespace MPBF.SQL
     ' IDataAdapter interface
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ITemplatesDataAdapter.Update
       Me.InitializeMembers()
-      TemplatesSet = CType(dataSet, TemplatesDataSet)
+      TemplatesSet = TryCast(dataSet, TemplatesDataSet)
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       If Not TemplatesSet Is Nothing Then
         Try

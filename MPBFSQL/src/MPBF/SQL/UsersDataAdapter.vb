@@ -773,7 +773,7 @@ Public Class UsersDataAdapter
         ' an earlier save cannot leak into this one.
         InitializeMembers()
 
-        UsersSet = DirectCast(dataSet, UsersDataSet)
+        UsersSet = TryCast(dataSet, UsersDataSet)
 
         'get database transaction
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
@@ -841,8 +841,8 @@ Public Class UsersDataAdapter
             End Try
 
         Else
-            ' Reached only when the argument is Nothing, since any other non-UsersDataSet argument
-            ' has already failed in the DirectCast.
+            ' Reached when the argument is Nothing, and for any other non-UsersDataSet argument,
+            ' which the TryCast turns into Nothing.
             Cleanup()
             Throw New ArgumentException(resourceManager.GetString("nulldset"))
 

@@ -775,9 +775,9 @@ Partial Public Class ConsultationDataAdapter
 
         Me.InitializeMembers()
 
-        ' CType throws InvalidCastException for any other DataSet type. Only Nothing reaches the
+        ' TryCast gives Nothing for Nothing and for any other DataSet type, and both reach the
         ' ArgumentException below.
-        Me.ConsultationSet = CType(dataSet,ConsultationDataSet)
+        Me.ConsultationSet = TryCast(dataSet,ConsultationDataSet)
 
         Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -481,7 +481,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IInvoicesItemsDataAdapter.Update
             Me.InitializeMembers()
-            Me.InvoicesItemsSet = dataSet
+            Me.InvoicesItemsSet = TryCast(dataSet, InvoicesItemsDataSet)
             Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             ' A dataSet of Nothing reaches the ArgumentException in the Else branch.
             If Not (Me.InvoicesItemsSet Is Nothing) Then ' dataSet is the right type

@@ -257,9 +257,9 @@ Public Class PhoneTypeDataAdapter
 	''' </summary>
 	Public Overloads Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IPhoneTypeDataAdapter.Update
 		Call InitializeMembers()
-		' A DataSet of another type fails this cast. Only Nothing reaches the ArgumentException
-		' branch.
-		PhoneTypeSet = (CType(dataSet, PhoneTypeDataSet))
+		' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+		' ArgumentException branch.
+		PhoneTypeSet = (TryCast(dataSet, PhoneTypeDataSet))
 		' Obtain read/write connection
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If PhoneTypeSet IsNot Nothing Then

@@ -194,7 +194,7 @@ Public Class StateRegionDataAdapter
   End Function
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IStateRegionDataAdapter.Update
     InitializeMembers()
-    Me.StateRegionSet = CType(dataSet, StateRegionDataSet)
+    Me.StateRegionSet = TryCast(dataSet, StateRegionDataSet)
     Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
     If Not Me.StateRegionSet Is Nothing Then
       Try

@@ -258,7 +258,7 @@ Public Class AccountDataAdapter
 
         InitializeMembers()
 
-        AccountSet = dataSet
+        AccountSet = TryCast(dataSet, AccountDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         Dim tableAccount As AccountDataSet = AccountSet

@@ -443,7 +443,7 @@ Public Class AddressDataAdapter
 
         InitializeMembers()
 
-        AddressSet = CType(dataSet, AddressDataSet)
+        AddressSet = TryCast(dataSet, AddressDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -292,9 +292,9 @@ IAddressTypeDataAdapter
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IAddressTypeDataAdapter.Update
 
             InitializeMembers()
-            ' A DataSet of another type makes CType throw InvalidCastException. Nothing reaches
-            ' the ArgumentException below.
-            AddressTypeSet = CType(dataSet, AddressTypeDataSet)
+            ' A DataSet of another type gives Nothing here and, like Nothing, reaches the
+            ' ArgumentException below.
+            AddressTypeSet = TryCast(dataSet, AddressTypeDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

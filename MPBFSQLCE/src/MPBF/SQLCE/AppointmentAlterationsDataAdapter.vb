@@ -392,11 +392,11 @@ Public Class AppointmentAlterationsDataAdapter
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, _
         IAppointmentAlterationsDataAdapter.Update
         InitializeMembers()
-        AppointmentAlterationsSet = CType(dataSet, AppointmentAlterationsDataSet)
+        AppointmentAlterationsSet = TryCast(dataSet, AppointmentAlterationsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-        ' CType raises InvalidCastException for a DataSet of another type, so this
-        ' ArgumentException only covers Nothing.
+        ' TryCast gives Nothing for a DataSet of another type, so this ArgumentException covers
+        ' it as well as Nothing.
         If Not (AppointmentAlterationsSet Is Nothing) Then
             Try
                 connDefault.BeginTransaction()

@@ -112,7 +112,7 @@ Public Class AppointmentsDataAdapter
 	Public Function Update_Override(ByVal dataSet As DataSet) As Integer Implements IAppointmentsDataAdapter1.Update_Override
 		Dim row As AppointmentsDataSet.AppointmentsRow
 		InitializeMembers()
-		AppointmentsSet = dataSet
+		AppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If Not AppointmentsSet Is Nothing Then
 			Try
@@ -1232,7 +1232,7 @@ Public Class AppointmentsDataAdapter
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer
 		Dim row As AppointmentsDataSet.AppointmentsRow
 		InitializeMembers()
-		AppointmentsSet = dataSet
+		AppointmentsSet = TryCast(dataSet, AppointmentsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If Not AppointmentsSet Is Nothing Then
 			Try

@@ -437,7 +437,7 @@ Namespace MPBF.SQLCE
             'Initialize properties
             Initializemembers()
 
-            AuditLogSet = CType(dataSet, AuditLogDataSet)
+            AuditLogSet = TryCast(dataSet, AuditLogDataSet)
             'Get read-write connection
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -430,7 +430,7 @@ Namespace MPBF.SQLCE
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICalendarVisibilityDataAdapter.Update
       InitializeMembers()
 
-      CalendarVisibilitySet = DirectCast(dataSet, CalendarVisibilityDataSet)
+      CalendarVisibilitySet = TryCast(dataSet, CalendarVisibilityDataSet)
 
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -486,8 +486,8 @@ Namespace MPBF.SQLCE
         End Try
 
       Else
-        ' Reached only when dataSet is Nothing. A dataset of another type already fails in the
-        ' DirectCast.
+        ' Reached when dataSet is Nothing or a dataset of another type, which the TryCast turns
+        ' into Nothing.
         Cleanup()
         Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
       End If

@@ -229,7 +229,7 @@ Public Class CancellationReasonDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements ICancellationReasonDataAdapter.Update, System.Data.IDataAdapter.Update
         InitializeMembers()
-        CancellationReasonSet = CType(dataSet, CancellationReasonDataSet)
+        CancellationReasonSet = TryCast(dataSet, CancellationReasonDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not CancellationReasonSet Is Nothing Then
             Try

@@ -580,9 +580,9 @@ Namespace MPBF.SQLCE
 	Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IClientDataAdapter.Update
 		InitializeMembers()
 
-		' CType throws for a DataSet that is not a ClientDataSet, so the ArgumentException branch
-		' below is reached only for Nothing.
-		ClientSet = CType(dataSet, ClientDataSet)
+		' TryCast gives Nothing for a DataSet that is not a ClientDataSet, so the ArgumentException
+		' branch below is reached for it as well as for Nothing.
+		ClientSet = TryCast(dataSet, ClientDataSet)
 
 		' Connect to the first Default data store in Deklarit
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)

@@ -714,9 +714,8 @@ Partial Public Class ClientDetailsDataAdapter
 		' Some changes here because interface IDataAdapter works only with DataSets.
 		Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IClientDetailsDataAdapter.Update
 			InitializeMembers()
-			' DirectCast throws InvalidCastException for a DataSet of any other type. Only Nothing
-			' gets past it as Nothing.
-			ClientDetailsSet = DirectCast(dataSet, ClientDetailsDataSet)
+			' TryCast gives Nothing for a DataSet of any other type, as for Nothing.
+			ClientDetailsSet = TryCast(dataSet, ClientDetailsDataSet)
 
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
@@ -762,7 +761,7 @@ Partial Public Class ClientDetailsDataAdapter
 					Cleanup()
 				End Try
 			Else
-				' Reached when dataSet is Nothing.
+				' Reached when dataSet is Nothing or not a ClientDetailsDataSet.
 				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If

@@ -213,7 +213,7 @@ Public Class ClientEntryTypeDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, IClientEntryTypeDataAdapter.Update
         InitializeMembers()
-        ClientEntryTypeSet = CType(dataSet, ClientEntryTypeDataSet)
+        ClientEntryTypeSet = TryCast(dataSet, ClientEntryTypeDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ' A null data set raises ArgumentException. The connection has already been obtained by
         ' then.

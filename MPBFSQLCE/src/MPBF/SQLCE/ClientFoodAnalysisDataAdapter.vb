@@ -472,7 +472,7 @@ Public Class ClientFoodAnalysisDataAdapter : Implements System.Data.IDataAdapter
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, _
             IClientFoodAnalysisDataAdapter.Update
         InitializeMembers()
-        ClientFoodAnalysisSet = dataSet
+        ClientFoodAnalysisSet = TryCast(dataSet, ClientFoodAnalysisDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not ClientFoodAnalysisSet Is Nothing Then
             Try

@@ -16,9 +16,9 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Int32 Implements System.Data.IDataAdapter.Update, IClientHistoryDataAdapter.Update
 			InitializeMembers()
-			' A null data set stays Nothing through this cast and is rejected below; any other
-			' data set type throws an InvalidCastException here.
-			Me.ClientHistorySet = CType(dataSet, ClientHistoryDataSet)
+			' A null data set stays Nothing through this cast and any other data set type becomes
+			' Nothing; both are rejected below.
+			Me.ClientHistorySet = TryCast(dataSet, ClientHistoryDataSet)
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			If Not (Me.ClientHistorySet Is Nothing) Then
 				Try

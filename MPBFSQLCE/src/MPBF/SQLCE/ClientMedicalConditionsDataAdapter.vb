@@ -376,7 +376,7 @@ Public Class ClientMedicalConditionsDataAdapter
     End Function
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IClientMedicalConditionsDataAdapter.Update
         InitializeMembers()
-        ClientMedicalConditionsSet = dataSet
+        ClientMedicalConditionsSet = TryCast(dataSet, ClientMedicalConditionsDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         Dim ClientMedicalConditionsRow As ClientMedicalConditionsDataSet.ClientMedicalConditionsRow
         If Not ClientMedicalConditionsSet Is Nothing Then

@@ -331,7 +331,7 @@ Public Class ClientMedicationsDataAdapter
     InitializeMembers()
     ' This assignment must follow InitializeMembers, which replaces ClientMedicationsSet with a
     ' new empty set. The same order holds in every Fill and FillPage method.
-    ClientMedicationsSet = dataset
+    ClientMedicationsSet = TryCast(dataset, ClientMedicationsDataSet)
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
     If Not ClientMedicationsSet Is Nothing Then
       Try

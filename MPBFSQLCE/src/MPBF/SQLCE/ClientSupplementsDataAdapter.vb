@@ -384,9 +384,9 @@ Namespace MPBF.SQLCE
 		'---------------------------------------------------------------------------------
 		Public Overridable Overloads Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IClientSupplementsDataAdapter.Update
 			InitializeMembers()
-			' A data set of any other type fails this cast. A null data set reaches the
+			' A data set of any other type gives Nothing here and, like a null data set, reaches the
 			' ArgumentException below.
-			ClientSupplementsSet = CType(dataSet, ClientSupplementsDataSet)
+			ClientSupplementsSet = TryCast(dataSet, ClientSupplementsDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			If Not (ClientSupplementsSet Is Nothing) Then
 				Try

@@ -214,7 +214,7 @@ Public Class ContactTypesDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, IContactTypesDataAdapter.Update
         InitializeMembers()
-        ContactTypesSet = CType(dataSet, ContactTypesDataSet)
+        ContactTypesSet = TryCast(dataSet, ContactTypesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         ' A null data set raises ArgumentException. The connection has already been obtained by
         ' then.

@@ -483,9 +483,9 @@ Namespace MPBF.SQLCE
 		''' </summary>
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IContactsDataAdapter.Update
 			InitializeMembers()
-			' A dataset of another type fails this cast. Only Nothing reaches the
+			' A dataset of another type gives Nothing here and, like Nothing, reaches the
 			' ArgumentException below.
-			Me.ContactsSet = CType(dataSet, ContactsDataSet)
+			Me.ContactsSet = TryCast(dataSet, ContactsDataSet)
 			Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 			If (Not (ContactsSet) Is Nothing) Then
 				Try

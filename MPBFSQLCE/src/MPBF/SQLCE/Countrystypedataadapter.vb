@@ -253,7 +253,7 @@ Public Class CountriesDataAdapter
 
    Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ICountriesDataAdapter.Update
       InitializeMembers()
-      CountriesSet = DirectCast(dataSet, CountriesDataSet)
+      CountriesSet = TryCast(dataSet, CountriesDataSet)
       connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
       If Not CountriesSet Is Nothing Then
          Try

@@ -289,9 +289,9 @@ Public Partial Class CreditCardTypesDataAdapter
 
         InitializeMembers()
 
-        ' The implicit conversion needs a CreditCardTypesDataSet. Nothing passes through here and
-        ' is rejected below.
-        CreditCardTypesSet = dataSet
+        ' Anything but a CreditCardTypesDataSet gives Nothing here, as Nothing does, and is
+        ' rejected below.
+        CreditCardTypesSet = TryCast(dataSet, CreditCardTypesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 

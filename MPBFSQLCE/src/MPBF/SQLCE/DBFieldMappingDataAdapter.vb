@@ -408,7 +408,7 @@ Public Class DBFieldMappingDataAdapter
    Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IDBFieldMappingDataAdapter.Update
       InitializeMembers()
 
-      DBFieldMappingSet = CType(dataSet, DBFieldMappingDataSet)
+      DBFieldMappingSet = TryCast(dataSet, DBFieldMappingDataSet)
 
       connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		' All changed rows are written in one transaction. AcceptChanges runs only after every row

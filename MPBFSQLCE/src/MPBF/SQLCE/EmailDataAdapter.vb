@@ -288,9 +288,9 @@ Public Class EmailDataAdapter
 	Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IEmailDataAdapter.Update
         InitializeMembers()
 
-        ' DirectCast leaves Nothing as Nothing, which is caught below as ArgumentException. A
-        ' DataSet of any other type fails here with InvalidCastException.
-        EmailSet = DirectCast(dataSet, EmailDataSet)
+        ' TryCast leaves Nothing as Nothing and turns a DataSet of any other type into Nothing,
+        ' which is caught below as ArgumentException.
+        EmailSet = TryCast(dataSet, EmailDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(Transaction)
 

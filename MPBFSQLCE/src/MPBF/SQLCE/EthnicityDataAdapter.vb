@@ -261,7 +261,7 @@ Namespace MPBF.SQLCE
                                                                   IEthnicityDataAdapter.Update
 
             InitializeMembers()
-            EthnicitySet = CType(dataSet, EthnicityDataSet)
+            EthnicitySet = TryCast(dataSet, EthnicityDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not EthnicitySet Is Nothing Then
                 Try
@@ -292,8 +292,8 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
-                ' Nothing gets this error. A DataSet of another type fails at the cast above
-                ' instead.
+                ' Nothing gets this error, and so does a DataSet of another type, which the cast above
+                ' turns into Nothing.
                 Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If

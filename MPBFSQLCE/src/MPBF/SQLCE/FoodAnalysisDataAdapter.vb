@@ -241,7 +241,7 @@ Implements IDataAdapter, IFoodAnalysisDataAdapter
 		''' </summary>
 		Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IFoodAnalysisDataAdapter.Update
 			InitializeMembers()
-			Me.FoodAnalysisSet = CType(dataSet, FoodAnalysisDataSet)
+			Me.FoodAnalysisSet = TryCast(dataSet, FoodAnalysisDataSet)
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 			If Not Me.FoodAnalysisSet Is Nothing Then

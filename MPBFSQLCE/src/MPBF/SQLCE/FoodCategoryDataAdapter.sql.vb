@@ -283,7 +283,7 @@ Namespace MPBF.SQLCE
 		
 		Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IFoodCategoryDataAdapter.Update
 		InitializeMembers()
-		FoodCategorySet = CType(dataSet, FoodCategoryDataSet)
+		FoodCategorySet = TryCast(dataSet, FoodCategoryDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		if Not FoodCategorySet Is Nothing Then
 			Try

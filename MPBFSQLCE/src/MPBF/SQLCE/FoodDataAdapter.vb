@@ -281,10 +281,10 @@ Public Class FoodDataAdapter
 
 	Public Overloads Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IFoodDataAdapter.Update
 		InitializeMembers()
-		FoodSet = CType(dataSet, FoodDataSet)
+		FoodSet = TryCast(dataSet, FoodDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		' A null dataSet ends here with ArgumentException. A DataSet that is not a FoodDataSet
-		' already fails at the CType above.
+		' A null dataSet ends here with ArgumentException, and so does a DataSet that is not a
+		' FoodDataSet, which the TryCast above turns into Nothing.
 		If FoodSet Is Nothing = False Then
 			Try
 				connDefault.BeginTransaction()

@@ -1372,7 +1372,7 @@ Public Class GeneralLedgerDataAdapter
     ''' <returns>Number of rows affected.</returns>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IGeneralLedgerDataAdapter.Update
         InitializeMembers()
-        GeneralLedgerSet = dataSet
+        GeneralLedgerSet = TryCast(dataSet, GeneralLedgerDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         If Not GeneralLedgerSet Is Nothing Then

@@ -398,7 +398,7 @@ Namespace MPBF.SQLCE
         ''' </summary>
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IGeneralLedgerNextIDDataAdapter.Update
             InitializeMembers()
-            GeneralLedgerNextIDSet = CType(dataSet, GeneralLedgerNextIDDataSet)
+            GeneralLedgerNextIDSet = TryCast(dataSet, GeneralLedgerNextIDDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not GeneralLedgerNextIDSet Is Nothing Then

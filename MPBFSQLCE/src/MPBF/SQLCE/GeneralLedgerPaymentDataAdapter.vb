@@ -426,7 +426,7 @@ Public Class GeneralLedgerPaymentDataAdapter
         InitializeMembers()
 		' This must follow InitializeMembers, which replaces GeneralLedgerPaymentSet with a new
 		' empty set.
-		GeneralLedgerPaymentSet = CType(dataSet, GeneralLedgerPaymentDataSet)
+		GeneralLedgerPaymentSet = TryCast(dataSet, GeneralLedgerPaymentDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 		If Not GeneralLedgerPaymentSet Is Nothing Then

@@ -249,7 +249,7 @@ Public Class HealthFundDataAdapter
 
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IHealthFundDataAdapter.Update
         InitializeMembers()
-        HealthFundSet = CType(dataSet, HealthFundDataSet)
+        HealthFundSet = TryCast(dataSet, HealthFundDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not HealthFundSet Is Nothing Then
             Try

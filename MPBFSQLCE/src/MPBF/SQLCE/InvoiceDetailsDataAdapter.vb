@@ -712,7 +712,7 @@ Namespace MPBF.SQLCE
         ) As Integer Implements System.Data.IDataAdapter.Update, IInvoiceDetailsDataAdapter.Update
             InitializeMembers()
 
-            Me.InvoiceDetailsSet = CType(dataSet, InvoiceDetailsDataSet)
+            Me.InvoiceDetailsSet = TryCast(dataSet, InvoiceDetailsDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not Me.InvoiceDetailsSet Is Nothing Then
@@ -748,8 +748,8 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
-                ' Only a Nothing dataset reaches this branch. A dataset of another type already
-                ' makes the CType above throw InvalidCastException.
+                ' A Nothing dataset reaches this branch, and so does a dataset of another type,
+                ' which the TryCast above turns into Nothing.
                 Cleanup()
                 Throw New System.ArgumentException(resourceManager.GetString("nulldset"))
             End If

@@ -509,7 +509,7 @@ Public Class ItemsDataAdapter
 	''' </summary>
 	Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, vellaLix.MPBF.IItemsDataAdapter.Update
 		InitializeMembers
-		Me.ItemsSet = dataSet
+		Me.ItemsSet = TryCast(dataSet, ItemsDataSet)
 		Me.connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 		If Not (Me.ItemsSet Is Nothing) Then
 			Try

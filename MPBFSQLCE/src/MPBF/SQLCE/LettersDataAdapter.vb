@@ -255,7 +255,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ILettersDataAdapter.Update
 			
 			InitializeMembers
-			LettersSet = Ctype(dataSet, LettersDataSet)
+			LettersSet = TryCast(dataSet, LettersDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			If Not(LettersSet Is Nothing) Then
 				Try

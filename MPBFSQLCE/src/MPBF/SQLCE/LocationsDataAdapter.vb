@@ -336,7 +336,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ILocationsDataAdapter.Update
             Me.InitializeMembers()
 
-            Me.LocationsSet = CType(dataSet,LocationsDataSet)
+            Me.LocationsSet = TryCast(dataSet,LocationsDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not Me.LocationsSet Is Nothing Then
             Try

@@ -396,7 +396,7 @@ Namespace MPBF.SQLCE
             ' transaction if none is set.
             InitializeMembers()
             'If the user used a descendant class of <objectset> then let's cast the set
-            MaintenanceItemsSet = DirectCast(dataSet, MaintenanceItemsDataSet)
+            MaintenanceItemsSet = TryCast(dataSet, MaintenanceItemsDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -385,9 +385,9 @@ Implements IDataAdapter, IMaritalStatusDataAdapter
 
 		InitializeMembers()
 
-		' With a plain DataSet, this assignment converts implicitly to MaritalStatusDataSet. Any
-		' other type fails here, before the null check below.
-		MaritalStatusSet = dataSet
+		' A plain DataSet, or any other type but MaritalStatusDataSet, gives Nothing here and
+		' reaches the ArgumentException below.
+		MaritalStatusSet = TryCast(dataSet, MaritalStatusDataSet)
 
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

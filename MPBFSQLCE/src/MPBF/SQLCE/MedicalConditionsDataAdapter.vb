@@ -312,9 +312,9 @@ Namespace MPBF.SQLCE
 
             InitializeMembers()
 
-            ' Any DataSet that is not a MedicalConditionsDataSet fails this cast, so the branch
-            ' below only handles Nothing.
-            MedicalConditionsSet = CType(dataSet, MedicalConditionsDataSet)
+            ' Any DataSet that is not a MedicalConditionsDataSet gives Nothing here, so the branch
+            ' below handles it as it handles Nothing.
+            MedicalConditionsSet = TryCast(dataSet, MedicalConditionsDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

@@ -591,7 +591,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IMedicationsDataAdapter.Update
 			InitializeMembers()
 
-			MedicationsSet = CType(dataSet, MedicationsDataSet)
+			MedicationsSet = TryCast(dataSet, MedicationsDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 			If Not MedicationsSet Is Nothing Then

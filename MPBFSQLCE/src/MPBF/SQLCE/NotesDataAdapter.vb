@@ -615,13 +615,13 @@ Namespace MPBF.SQLCE
         ''' <summary>
         ''' Every changed row is written inside one connection transaction, in table order. The
         ''' first exception rolls back every row written so far and is rethrown. Unchanged rows are
-        ''' skipped. A dataset of Nothing raises ArgumentException. A DataSet that is not a
-        ''' NotesDataSet makes CType throw InvalidCastException.
+        ''' skipped. A dataset of Nothing, or a DataSet that is not a NotesDataSet, raises
+        ''' ArgumentException.
         ''' </summary>
         Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, INotesDataAdapter.Update
             InitializeMembers()
 
-            NotesSet = CType(dataSet, NotesDataSet)
+            NotesSet = TryCast(dataSet, NotesDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not NotesSet Is Nothing Then
                 Try

@@ -265,9 +265,9 @@ Public Class OccupationsDataAdapter
 	''' </summary>
 	Public Overridable Overloads Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IOccupationsDataAdapter.Update
 		InitializeMembers()
-		' CType gives Nothing only for a null argument, which leads to the ArgumentException
-		' below. A DataSet of another type fails here with InvalidCastException.
-		OccupationsSet = CType(dataSet, OccupationsDataSet)
+		' TryCast gives Nothing for a null argument and for a DataSet of another type, which
+		' leads to the ArgumentException below.
+		OccupationsSet = TryCast(dataSet, OccupationsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If (Not (OccupationsSet) Is Nothing) Then
 

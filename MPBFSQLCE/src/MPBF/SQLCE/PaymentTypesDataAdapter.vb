@@ -219,7 +219,7 @@ Public Class PaymentTypesDataAdapter
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, IPaymentTypesDataAdapter.Update
         InitializeMembers()
-        Me.PaymentTypesSet = CType(dataSet, PaymentTypesDataSet)
+        Me.PaymentTypesSet = TryCast(dataSet, PaymentTypesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If (Not Me.PaymentTypesSet Is Nothing) = True Then
             Try

@@ -428,9 +428,9 @@ Public Class PhoneDataAdapter
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements IDataAdapter.Update, IPhoneDataAdapter.Update
         Me.InitializeMembers()
 
-        ' A null dataSet reaches the ArgumentException below. A data set of another type fails
-        ' this cast before any transaction is opened.
-        PhoneSet = CType(dataSet, PhoneDataSet)
+        ' A null dataSet reaches the ArgumentException below, and so does a data set of another
+        ' type, which this cast turns into Nothing.
+        PhoneSet = TryCast(dataSet, PhoneDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         ' The null check happens before the Try, so a null data set never begins or rolls back a

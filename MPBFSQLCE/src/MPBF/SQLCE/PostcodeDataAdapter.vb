@@ -363,7 +363,7 @@ Public Class PostcodeDataAdapter
         ' InitializeMembers replaces PostcodeSet with an empty dataset, so the caller's dataset
         ' must be assigned after it.
         Me.InitializeMembers()
-        PostcodeSet = CType(dataSet, PostcodeDataSet)
+        PostcodeSet = TryCast(dataSet, PostcodeDataSet)
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not PostcodeSet Is Nothing Then
             Try

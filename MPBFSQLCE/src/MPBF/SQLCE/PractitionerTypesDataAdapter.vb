@@ -264,7 +264,7 @@ Public Class PractitionerTypesDataAdapter
         InitializeMembers()
         ' Must come after InitializeMembers, which replaces PractitionerTypesSet with a new empty
         ' dataset.
-        PractitionerTypesSet = dataSet
+        PractitionerTypesSet = TryCast(dataSet, PractitionerTypesDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Not PractitionerTypesSet Is Nothing Then
             Try

@@ -517,7 +517,7 @@ Namespace MPBF.SQLCE
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) _
     As Integer Implements System.Data.IDataAdapter.Update, IProviderDetailsDataAdapter.Update
       InitializeMembers()
-      ProviderDetailsSet = dataSet
+      ProviderDetailsSet = TryCast(dataSet, ProviderDetailsDataSet)
       connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
       If Not ProviderDetailsSet Is Nothing Then
         Try

@@ -267,9 +267,9 @@ Public Class ReferralReasonDataAdapter
 
         InitializeMembers()
 
-        ' With Option Strict Off this assignment is a runtime cast, so a DataSet that is not a
-        ' ReferralReasonDataSet fails here, before any transaction begins.
-        Me.ReferralReasonSet = dataSet
+        ' A DataSet that is not a ReferralReasonDataSet gives Nothing here and is rejected below,
+        ' before any transaction begins.
+        Me.ReferralReasonSet = TryCast(dataSet, ReferralReasonDataSet)
         Me.connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
         If Me.ReferralReasonSet IsNot Nothing Then
             Try

@@ -244,9 +244,9 @@ Namespace MPBF.SQLCE
         Public Overridable Overloads Function Update(dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IReferralSourceDataAdapter.Update
             InitializeMembers()
 
-            ' CType throws InvalidCastException for a DataSet that is not a ReferralSourceDataSet.
-            ' The Nothing check below only catches a Nothing argument.
-            ReferralSourceSet = CType(dataSet, ReferralSourceDataSet)
+            ' TryCast gives Nothing for a DataSet that is not a ReferralSourceDataSet, so the Nothing
+            ' check below catches it as well as a Nothing argument.
+            ReferralSourceSet = TryCast(dataSet, ReferralSourceDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If Not ReferralSourceSet Is Nothing Then
                 Try

@@ -559,14 +559,14 @@ Public Class ReferrersDataAdapter
     ''' <summary>
     ''' Writes every changed row of the Referrers table in one transaction. Added rows are inserted,
     ''' deleted rows are deleted and modified rows are updated; unchanged rows are skipped. Any
-    ''' exception rolls back all writes of this call and is thrown again. With Option Strict Off, a
-    ''' DataSet that is not a ReferrersDataSet raises InvalidCastException at the assignment below.
+    ''' exception rolls back all writes of this call and is thrown again. A DataSet that is not a
+    ''' ReferrersDataSet, like Nothing, raises ArgumentException.
     ''' Always returns 0.
     ''' </summary>
     Public Overridable Function Update(ByVal dataSet As System.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, IReferrersDataAdapter.Update
         InitializeMembers()
 
-        ReferrersSet = dataSet
+        ReferrersSet = TryCast(dataSet, ReferrersDataSet)
 
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 

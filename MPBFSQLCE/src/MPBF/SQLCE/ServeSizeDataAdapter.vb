@@ -383,7 +383,7 @@ Namespace MPBF.SQLCE
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, IServeSizeDataAdapter.Update
             InitializeMembers()
 
-            ServeSizeSet = dataSet
+            ServeSizeSet = TryCast(dataSet, ServeSizeDataSet)
 
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
             If ServeSizeSet IsNot Nothing Then
@@ -424,8 +424,8 @@ Namespace MPBF.SQLCE
                     Cleanup()
                 End Try
             Else
-                ' Only reached for Nothing. A DataSet of another type fails earlier with
-                ' InvalidCastException on the assignment above.
+                ' Reached for Nothing and for a DataSet of another type, which the assignment above
+                ' turns into Nothing.
                 Cleanup()
                 Throw New ArgumentException(resourceManager.GetString("nulldset"))
             End If

@@ -229,7 +229,7 @@ Public Class SnippetsDataAdapter
 
 	Overridable Function Update(ByVal dataSet As system.Data.DataSet) As Integer Implements System.Data.IDataAdapter.Update, ISnippetsDataAdapter.Update
 		InitializeMembers
-		SnippetsSet = DirectCast(dataSet, SnippetsDataSet)
+		SnippetsSet = TryCast(dataSet, SnippetsDataSet)
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 		If (Not SnippetsSet Is Nothing)  Then
 			

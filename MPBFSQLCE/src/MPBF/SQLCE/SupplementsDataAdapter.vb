@@ -234,9 +234,9 @@ Namespace MPBF.SQLCE
     
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ISupplementsDataAdapter.Update
 			InitializeMembers()
-			' CType passes Nothing through, so a null dataset reaches the nulldset error below.
-			' Any other dataset type throws InvalidCastException here.
-			SupplementsSet = CType(dataSet, SupplementsDataSet)
+			' TryCast passes Nothing through and gives Nothing for any other dataset type, so both
+			' reach the nulldset error below.
+			SupplementsSet = TryCast(dataSet, SupplementsDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 			If Not SupplementsSet Is Nothing Then
 				Try

@@ -256,9 +256,9 @@ Namespace MPBF.SQLCE
         Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements ISyncGroupDataAdapter.Update, IDataAdapter.Update
             InitializeMembers()
 
-            ' Nothing reaches the ArgumentException below. Any other DataSet type throws
-            ' InvalidCastException here.
-            SyncGroupSet = DirectCast(dataSet, SyncGroupDataSet)
+            ' Nothing reaches the ArgumentException below, and so does any other DataSet type,
+            ' which gives Nothing here.
+            SyncGroupSet = TryCast(dataSet, SyncGroupDataSet)
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             If Not SyncGroupSet Is Nothing Then

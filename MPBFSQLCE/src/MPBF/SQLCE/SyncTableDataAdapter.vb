@@ -303,7 +303,7 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements ISyncTableDataAdapter.Update, IDataAdapter.Update
 			InitializeMembers()
-			SyncTableSet = DirectCast(dataSet, SyncTableDataSet)
+			SyncTableSet = TryCast(dataSet, SyncTableDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 			If Not (SyncTableSet Is Nothing) Then
@@ -341,8 +341,8 @@ Namespace MPBF.SQLCE
 					Cleanup()
 				End Try
 			Else
-				' A DataSet that is not a SyncTableDataSet fails in the DirectCast above with
-				' InvalidCastException; this is reached only for Nothing.
+				' Reached for Nothing and for a DataSet that is not a SyncTableDataSet, which the
+				' TryCast above turns into Nothing.
 				Cleanup()
 				Throw New ArgumentException(resourceManager.GetString("nulldset"))
 			End If

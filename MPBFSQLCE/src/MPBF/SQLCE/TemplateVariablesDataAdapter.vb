@@ -254,7 +254,7 @@ Namespace MPBF.SQLCE
 		Public Overridable Function Update(dataSet as DataSet) as Integer Implements IDataAdapter.Update , ITemplateVariablesDataAdapter.Update 
 			InitializeMembers()
 
-			TemplateVariablesSet = CType(dataSet, TemplateVariablesDataSet)
+			TemplateVariablesSet = TryCast(dataSet, TemplateVariablesDataSet)
 			connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
 			If Not Me.TemplateVariablesSet Is Nothing Then

@@ -394,7 +394,7 @@ Private Function GetInternalRecordCount() As Integer
 
   Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements IDataAdapter.Update, ITemplatesDataAdapter.Update
     InitializeMembers()
-    TemplatesSet = CType(dataSet, TemplatesDataSet)
+    TemplatesSet = TryCast(dataSet, TemplatesDataSet)
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
     If Not (TemplatesSet Is Nothing) Then
       Try

@@ -311,7 +311,7 @@ Namespace MPBF.SQLCE
 
 		Public Overridable Function Update(ByVal dataSet As DataSet) As Integer Implements System.Data.IDataAdapter.Update, ITitlesDataAdapter.Update
 			InitializeMembers ()
-			TitlesSet = dataSet
+			TitlesSet = TryCast(dataSet, TitlesDataSet)
 			connDefault = dsDefault.GetReadWriteConnection (daCurrentTransaction)
 
 			If Not TitlesSet Is Nothing Then

@@ -514,9 +514,9 @@ Public Class UsersDataAdapter
 
         InitializeMembers()
 
-        ' CType throws InvalidCastException for a DataSet that is not a UsersDataSet. Only Nothing
-        ' reaches the ArgumentException below.
-        UsersSet = CType(dataSet, UsersDataSet)
+        ' TryCast gives Nothing for a DataSet that is not a UsersDataSet, and it reaches the
+        ' ArgumentException below as Nothing does.
+        UsersSet = TryCast(dataSet, UsersDataSet)
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         ' If the DataSet is not null, begin the update process, otherwise throw an exception.

@@ -153,6 +153,15 @@ Namespace Xpo
         End Sub
 
         <Fact>
+        Public Sub ClientListGivenZeroEntryTypeAndPractitionerDoesNotFilter()
+            Using uow As New UnitOfWork(XpoDefault.DataLayer)
+                Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee", .ClientEntryTypeID = 1, .ClientPractitionerID = 2}
+                uow.CommitChanges()
+            End Using
+            Assert.Equal({"Lee"}, Client.GetClientList(0, 0).Select(Function(client) client.LastName).ToArray())
+        End Sub
+
+        <Fact>
         Public Sub PractitionerAppointmentsViewNamesTheClientsInItsWindow()
             Using uow As New UnitOfWork(XpoDefault.DataLayer)
                 Dim client As New Client(uow) With {.FirstName = "Ann", .LastName = "Lee"}

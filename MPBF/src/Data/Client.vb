@@ -323,12 +323,12 @@ Public Class Client
         ' This always-true seed lets every optional clause below start with AND, whichever clauses
         ' end up present.
         Dim crOp As String = "(1 = 1)"
-        ' With Nothing, the comparison yields Nothing, which If treats as false, and HasValue is
-        ' false, so no entry-type clause is added.
-        If Not clientEntryTypeID = 0 OrElse clientEntryTypeID.HasValue Then crOp += String.Format(" AND ([ClientEntryTypeID] = {0})", clientEntryTypeID)
-        ' The same Nothing rule as the entry type applies. Rows with a NULL practitioner are kept,
-        ' so clients assigned to nobody appear in every practitioner's list.
-        If Not clientPractitionerID = 0 OrElse clientPractitionerID.HasValue Then crOp += String.Format(" AND ([ClientPractitionerID] = {0} OR [ClientPractitionerID] IS NULL)", clientPractitionerID)
+        ' Nothing and 0 both add no entry-type clause: with 0 the comparison is false, and with
+        ' Nothing HasValue is false.
+        If Not clientEntryTypeID = 0 AndAlso clientEntryTypeID.HasValue Then crOp += String.Format(" AND ([ClientEntryTypeID] = {0})", clientEntryTypeID)
+        ' The same Nothing and 0 rule as the entry type applies. Rows with a NULL practitioner are
+        ' kept, so clients assigned to nobody appear in every practitioner's list.
+        If Not clientPractitionerID = 0 AndAlso clientPractitionerID.HasValue Then crOp += String.Format(" AND ([ClientPractitionerID] = {0} OR [ClientPractitionerID] IS NULL)", clientPractitionerID)
         ' Inactive means Deceased only here. Nothing leaves deceased clients in, the same as True.
         If includeInactiveClients = False Then crOp += String.Format(" AND ([Deceased] = {0})", 0)
         ' This clause is ANDed with any entry-type clause above. Asking for an entry type other

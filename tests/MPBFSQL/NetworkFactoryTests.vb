@@ -57,6 +57,19 @@ Public Class NetworkFactoryTests
         End Using
     End Sub
 
+    ''' <summary>The count keeps to the Filter the fill keeps to, one built with GetAttributeName: the default
+    ''' user is an administrator.</summary>
+    <Fact>
+    Public Sub UserCountKeepsToTheFilter()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            Dim isAdmin As String = SQL.dpUserPasswordDataAdapter.GetAttributeName(SQL.dpUserPasswordDataAdapter.Attribute.IsAdmin)
+            Dim adapter As New SQL.dpUserPasswordDataAdapter() With {.Transaction = con.BeginTransaction(), .Filter = isAdmin & " = 0"}
+            Dim data As New dpUserPasswordDataSet()
+            adapter.Fill(data, 1)
+            Assert.Equal(data.Users.Count, adapter.GetRecordCount(1))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PlainDataSetIsRefusedAsNoDataSetToSave()
         Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()

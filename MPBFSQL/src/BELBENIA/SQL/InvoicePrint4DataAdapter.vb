@@ -242,8 +242,8 @@ Public Class InvoicePrint4DataAdapter
     ''' <remarks>Only called by getRecordCount</remarks>
     Private Function GetInternalRecordCount(ByVal locationID As Integer, ByVal userID As Integer) As Integer
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-        Dim whereString As String = " WHERE (T1.[LocationID] = @LocationID) AND (T1.[UserID] = @UserID)"
-        scmdbuf = "SELECT COUNT(*) FROM ([ProviderDetails] T1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = T1.[HealthFundGUID])" & whereString & "  "
+        Dim whereString As String = " WHERE " & filterString & "  (TM1.[LocationID] = @LocationID) AND (TM1.[UserID] = @UserID)"
+        scmdbuf = "SELECT COUNT(*) FROM ([ProviderDetails] TM1 INNER JOIN [HealthFund] T2 ON T2.[HealthFundGUID] = TM1.[HealthFundGUID])" & whereString & "  "
         cmProviderDetailsSelect1 = connDefault.GetCommand(scmdbuf, False)
         If cmProviderDetailsSelect1.IDbCommand.Parameters.Count = 0 Then
             cmProviderDetailsSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@LocationID", System.Data.DbType.Int32))

@@ -238,8 +238,7 @@ Namespace MPBF.SQL
             Return 0
         End Function
         ''' <summary>
-        ''' The count applies the GUID and ClientEntryTypeID conditions but not Filter, so with a
-        ''' filter set it can differ from the rows a fill returns.
+        ''' The count applies Filter and the GUID and ClientEntryTypeID conditions, as a fill does.
         ''' </summary>
         Public Overridable Function GetRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer Implements IInvoicePrint7DataAdapter.GetRecordCount
             Try
@@ -252,8 +251,8 @@ Namespace MPBF.SQL
         Private Function GetInternalRecordCount(ByVal gLThirdPartyBillableGUID As System.Guid) As Integer
             Me.connDefault = Me.dsDefault.GetReadWriteConnection(daCurrentTransaction)
             Dim tempWHERE As String
-            tempWHERE = " WHERE ([ClientGUID] = @GLThirdPartyBillableGUID) AND ([ClientEntryTypeID] = 4)"
-            scmdbuf = "SELECT COUNT(*) FROM [Client]" + tempWHERE + "  "
+            tempWHERE = " WHERE " + Me.filterString + "  (TM1.[ClientGUID] = @GLThirdPartyBillableGUID) AND (TM1.[ClientEntryTypeID] = 4)"
+            scmdbuf = "SELECT COUNT(*) FROM [Client] TM1" + tempWHERE + "  "
             cmClientSelect1 = connDefault.GetCommand(scmdbuf, False)
             If cmClientSelect1.IDbCommand.Parameters.Count = 0 Then
                 cmClientSelect1.IDbCommand.Parameters.Add( _

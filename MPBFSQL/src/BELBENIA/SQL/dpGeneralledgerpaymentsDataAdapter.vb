@@ -248,8 +248,8 @@ Public Class dpGeneralLedgerPaymentsDataAdapter
 
 	Private Function GetInternalRecordCount(ByVal invoiceGUID As [Guid]) As Integer
 		connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-		Dim whereString As String = " WHERE [GLGUID] = @InvoiceGUID"
-		scmdbuf = "SELECT COUNT(*) FROM [GeneralLedgerPayment]" + whereString + "  "
+		Dim whereString As String = " WHERE " + filterString + "  TM1.[GLGUID] = @InvoiceGUID"
+		scmdbuf = "SELECT COUNT(*) FROM [GeneralLedgerPayment] TM1" + whereString + "  "
 		cmGeneralLedgerPaymentSelect1 = connDefault.GetCommand(scmdbuf, False)
 		If cmGeneralLedgerPaymentSelect1.IDbCommand.Parameters.Count = 0 Then
 			cmGeneralLedgerPaymentSelect1.IDbCommand.Parameters.Add(dsDefault.GetDbParameter("@InvoiceGUID", DbType.[Guid]))

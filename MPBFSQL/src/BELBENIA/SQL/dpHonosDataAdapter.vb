@@ -277,9 +277,9 @@ Public Overridable Function Fill(ByVal dataSet As dpHonosDataSet, ByVal clientGU
 		Private Function GetInternalRecordCount(ByVal clientGUID As System.Guid) As Integer
 			connDefault = dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
-			Dim sWhere As String = " WHERE T2.[ClientGUID] = @ClientGUID"
+			Dim sWhere As String = " WHERE " + filterString + "  T2.[ClientGUID] = @ClientGUID"
 
-			SCMDBuf = "SELECT COUNT(*) FROM ([Consultation] T1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" + sWhere + "  "
+			SCMDBuf = "SELECT COUNT(*) FROM ([Consultation] TM1 INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = TM1.[AppointmentGUID])" + sWhere + "  "
 
 			cmConsultationSelect1 = connDefault.GetCommand(SCMDBuf, False)
 			' Adds @ClientGUID only when the command has no parameters, so a command that already

@@ -348,7 +348,7 @@ Namespace MPBF.SQL
         End Function
 
         ''' <summary>
-        ''' Counts matching rows without filling the dataset. Filter and Order are not applied.
+        ''' Counts matching rows without filling the dataset. Filter is applied; Order is not.
         ''' </summary>
         Public Overridable Function GetRecordCount(ByVal appointmentGUID As System.Guid) As Integer Implements IDoctorLetterDataDataAdapter.GetRecordCount
             Try
@@ -362,10 +362,10 @@ Namespace MPBF.SQL
         Private Function GetInternalRecordCount(ByVal appointmentGUID As System.Guid) As Integer
             Dim strRecordCount As String
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-            ' The count query names the appointment table T1. Order strings use TM1, so they are
-            ' not appended here.
-            strRecordCount = " WHERE T1.[AppointmentGUID] = @AppointmentGUID"
-            scmdbuf = "SELECT COUNT(*) FROM (((((([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT JOIN [Titles] T4 ON T4.[TitleGUID] = T3.[UserTitleGUID]) INNER JOIN [Users] T5 ON T5.[UserID] = T1.[PractitionerID]) INNER JOIN [Locations] T6 ON T6.[LocationID] = T1.[LabelID]) LEFT JOIN [Postcode] T7 ON T7.[PostcodeGUID] = T6.[PostcodeGUID])" + strRecordCount + "  "
+            ' The count query names the appointment table TM1, as the fill does, so Filter fits it.
+            ' Order strings are not appended here; a count needs no ORDER BY.
+            strRecordCount = " WHERE " + filterString + "  TM1.[AppointmentGUID] = @AppointmentGUID"
+            scmdbuf = "SELECT COUNT(*) FROM (((((([Appointments] TM1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = TM1.[ClientGUID]) LEFT JOIN [Users] T3 ON T3.[UserID] = T2.[ClientLastUpdatedBy]) LEFT JOIN [Titles] T4 ON T4.[TitleGUID] = T3.[UserTitleGUID]) INNER JOIN [Users] T5 ON T5.[UserID] = TM1.[PractitionerID]) INNER JOIN [Locations] T6 ON T6.[LocationID] = TM1.[LabelID]) LEFT JOIN [Postcode] T7 ON T7.[PostcodeGUID] = T6.[PostcodeGUID])" + strRecordCount + "  "
             cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
             ' The parameter is added only when the command has none, so index 0 in SetParameter
             ' always refers to @AppointmentGUID.

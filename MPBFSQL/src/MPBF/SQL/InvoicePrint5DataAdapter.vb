@@ -251,10 +251,10 @@ Namespace MPBF.SQL
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
             Dim whereString As String
-            ' The count uses only the fixed conditions; Filter is not applied here.
-            whereString = " WHERE ([AppointmentCancelled] = 0) AND ([AppointmentReferralGUID] = @ReferralGUID)"
+            ' The count uses Filter and the fixed conditions, as the fill does.
+            whereString = " WHERE " & filterString & "  (TM1.[AppointmentCancelled] = 0) AND (TM1.[AppointmentReferralGUID] = @ReferralGUID)"
 
-            scmdbuf = "SELECT COUNT(*) FROM [Appointments]" & whereString & "  "
+            scmdbuf = "SELECT COUNT(*) FROM [Appointments] TM1" & whereString & "  "
             cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
 
             If cmAppointmentsSelect1.IDbCommand.Parameters.Count = 0 Then

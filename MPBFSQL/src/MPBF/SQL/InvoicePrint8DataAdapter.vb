@@ -259,8 +259,7 @@ Namespace MPBF.SQL
             Try
                 SetFillParameters(appointmentGUID)
 
-                ' The count ignores Filter, so with a Filter set it can exceed the rows Fill
-                ' loads.
+                ' The count applies Filter, as Fill does.
                 GetRecordCount = GetInternalRecordCount(appointmentGUID)
             Finally
                 Cleanup()
@@ -272,9 +271,9 @@ Namespace MPBF.SQL
             ' set by hand, one kept from an earlier fill, or Nothing.
             connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
-            Dim m_WhereString As String : m_WhereString = " WHERE [AppointmentGUID] = @AppointmentGUID"
+            Dim m_WhereString As String : m_WhereString = " WHERE " & filterString & "  TM1.[AppointmentGUID] = @AppointmentGUID"
 
-            scmdbuf = "SELECT COUNT(*) FROM [Appointments]" & m_WhereString & "  "
+            scmdbuf = "SELECT COUNT(*) FROM [Appointments] TM1" & m_WhereString & "  "
 
             cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
 

@@ -290,10 +290,10 @@ Public Class dpAppointmentsByPractitionerDateDataAdapter
 
     Private Function GetInternalRecordCount(ByVal practitionerID As Int32, ByVal appointmentDate As DateTime) As Integer
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
-        ' The count uses the T1 alias, so order strings built from attributeNames do not apply
-        ' here. A count needs no ORDER BY anyway.
-        Dim sWhereToApply As String = " WHERE (T1.[PractitionerID] = @PractitionerID) AND (T1.[AppointmentDate] = @AppointmentDate)"
-        scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = T1.[ClientGUID])" & sWhereToApply & "  "
+        ' The count uses the fill's TM1 and T2 aliases, so Filter fits it. Order strings are not
+        ' appended here; a count needs no ORDER BY.
+        Dim sWhereToApply As String = " WHERE " & Me.filterString & "  (TM1.[PractitionerID] = @PractitionerID) AND (TM1.[AppointmentDate] = @AppointmentDate)"
+        scmdbuf = "SELECT COUNT(*) FROM ([Appointments] TM1 INNER JOIN [Client] T2 ON T2.[ClientGUID] = TM1.[ClientGUID])" & sWhereToApply & "  "
         cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, False)
         ' Parameters are added only to a command that has none, so a command that already carries
         ' them gets no duplicates. Values are then set by position in the same order.

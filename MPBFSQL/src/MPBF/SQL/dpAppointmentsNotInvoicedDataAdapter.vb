@@ -312,9 +312,9 @@ Implements System.Data.IDataAdapter
         Me.connDefault = Me.dsDefault.GetReadWriteConnection(Me.daCurrentTransaction)
 
 
-        Dim sstmtOrStoredProc As String = " WHERE (T1.[AppointmentInvoiced] = 0) AND (T1.[AppointmentDate] < GETDATE())"
+        Dim sstmtOrStoredProc As String = " WHERE " + Me.filterString + "  (TM1.[AppointmentInvoiced] = 0) AND (TM1.[AppointmentDate] < GETDATE())"
 
-        Me.scmdbuf = "SELECT COUNT(*) FROM (([Appointments] T1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = T1.[AppointmentItemGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = T1.[ClientGUID])" + sstmtOrStoredProc + "  "
+        Me.scmdbuf = "SELECT COUNT(*) FROM (([Appointments] TM1 LEFT JOIN [Items] T2 ON T2.[ItemGUID] = TM1.[AppointmentItemGUID]) INNER JOIN [Client] T3 ON T3.[ClientGUID] = TM1.[ClientGUID])" + sstmtOrStoredProc + "  "
 
 
         Me.cmAppointmentsSelect1 = Me.connDefault.GetCommand(Me.scmdbuf, False)

@@ -292,11 +292,11 @@ Public Class dpClientAppointmentsDataAdapter
   ' GetRecordCount
   Private Function GetInternalRecordCount(  ByVal clientGUID As System.Guid) As Integer
     connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
-    Dim sWhere As String = " WHERE T1.[ClientGUID] = @ClientGUID"
+    Dim sWhere As String = " WHERE " + filterString + "  TM1.[ClientGUID] = @ClientGUID"
 
-    scmdbuf = "SELECT COUNT(*) FROM ([Appointments] T1 INNER JOIN " & _
+    scmdbuf = "SELECT COUNT(*) FROM ([Appointments] TM1 INNER JOIN " & _
             "[Client] T2 ON T2.[ClientGUID] = " & _
-            "T1.[ClientGUID])" & sWhere & "  "
+            "TM1.[ClientGUID])" & sWhere & "  "
 
     cmAppointmentsSelect1 = connDefault.GetCommand(scmdbuf, false)
 

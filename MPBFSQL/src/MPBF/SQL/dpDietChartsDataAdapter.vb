@@ -354,10 +354,10 @@ Public Class dpDietChartsDataAdapter
         Dim CBufWh1 As String
         ' ClientGUID is a column of Appointments, so the count joins Consultation to Appointments
         ' to filter by client.
-        CBufWh1 = " WHERE T2.[ClientGUID] = @ClientGUID"
+        CBufWh1 = " WHERE " & filterString & "  T2.[ClientGUID] = @ClientGUID"
         scmdbuf = "SELECT COUNT(*) FROM (" & _
-              "[Consultation] T1 " & _
-              "INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = T1.[AppointmentGUID])" & _
+              "[Consultation] TM1 " & _
+              "INNER JOIN [Appointments] T2 ON T2.[AppointmentGUID] = TM1.[AppointmentGUID])" & _
               CBufWh1 & "  "
         cmConsultationSelect1 = connDefault.GetCommand(scmdbuf, False)
 

@@ -211,8 +211,7 @@ Public Class dpInvoiceListDataAdapter
         Return 0
     End Function
     ''' <summary>
-    ''' Counts every row of type 2. The Filter text is not part of this query, so with a filter set
-    ''' the count can be larger than what Fill returns.
+    ''' Counts the rows of type 2 that pass Filter, as Fill loads them.
     ''' </summary>
     Public Overridable Function GetRecordCount() As Integer Implements IdpInvoiceListDataAdapter.GetRecordCount
         Dim retval As Integer
@@ -231,8 +230,8 @@ Public Class dpInvoiceListDataAdapter
         ' This local hides the field, so counting during paging leaves the filtered WHERE clause
         ' from executePrivate intact.
         Dim m_WhereString As String
-        m_WhereString = " WHERE [GLTransactionTypeID] = 2"
-        scmdbuf = "SELECT COUNT(*) FROM [GeneralLedger]" & m_WhereString & "  "
+        m_WhereString = " WHERE " & filterString & "  TM1.[GLTransactionTypeID] = 2"
+        scmdbuf = "SELECT COUNT(*) FROM [GeneralLedger] TM1" & m_WhereString & "  "
         cmGeneralLedgerSelect1 = connDefault.GetCommand(scmdbuf, False)
         cmGeneralLedgerSelect1.ErrorMask = cmGeneralLedgerSelect1.ErrorMask Or ErrorMask.EOF
         GeneralLedgerSelect1 = cmGeneralLedgerSelect1.FetchData

@@ -263,11 +263,11 @@ Public Class dpUserPasswordDataAdapter
         connDefault = dsDefault.GetReadWriteConnection(daCurrentTransaction)
 
         ' The user ID is bound as a parameter, not concatenated into the SQL.
-        Dim internalParameter0Text As String = "[UserID] = " & "@UserID"
+        Dim internalParameter0Text As String = "TM1.[UserID] = " & "@UserID"
 
-        Dim sWhere As String = " WHERE " & internalParameter0Text
+        Dim sWhere As String = " WHERE " & filterString & "  " & internalParameter0Text
 
-        scmdbuf = "SELECT COUNT(*) FROM [Users]" & sWhere & "  "
+        scmdbuf = "SELECT COUNT(*) FROM [Users] TM1" & sWhere & "  "
         cmUsersSelect1 = connDefault.GetCommand(scmdbuf, False)
 
         ' The parameter is added only when the command has none, so it sits at index 0 for
@@ -452,8 +452,8 @@ Public Class dpUserPasswordDataAdapter
 #End Region
 #Region "declaration of Filter"
     ''' <summary>
-    ''' The processed filter text is placed before the UserID condition in executePrivate's WHERE
-    ''' clause.
+    ''' The processed filter text is placed before the UserID condition in the WHERE clause of
+    ''' executePrivate and of the record count.
     ''' </summary>
     Public Property Filter() As String Implements IdpUserPasswordDataAdapter.Filter
         Get

@@ -201,11 +201,19 @@ Public Class SqlCeDataLayerTests
     <Fact>
     Public Sub ClientExportNamesThePractitionerSeen()
         Dim ann As Guid = Guid.NewGuid()
+        Dim bob As Guid = Guid.NewGuid()
+        SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname]) VALUES (2, ?)", "Solo")
         SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", ann, "Ann", 1)
+        SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", bob, "Bob", 1)
         SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), ann, 1, #3/2/2026#)
+        SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), bob, 2, #3/3/2026#)
+        Dim adapter As dpClientExportDataAdapter = DirectCast(DataAdapterFactory.GetdpClientExportDataAdapter(), dpClientExportDataAdapter)
+        adapter.Order.Add(New dpClientExportDataAdapter.OrderAttribute(dpClientExportDataAdapter.Attribute.FirstName))
         Dim data As New dpClientExportDataSet()
-        DataAdapterFactory.GetdpClientExportDataAdapter().Fill(data, 1, Date.MinValue, Date.MinValue)
+        adapter.Fill(data, 1, Date.MinValue, Date.MinValue)
         Assert.Equal("Default User", data.Appointments(0).PractitionerFullName)
+        ' Bob's practitioner has no last name, so Bob's row names no one rather than Ann's practitioner.
+        Assert.Equal("", data.Appointments(1).PractitionerFullName)
     End Sub
 
     <Fact>

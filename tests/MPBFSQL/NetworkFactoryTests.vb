@@ -57,6 +57,26 @@ Public Class NetworkFactoryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ClientExportNamesThePractitionerSeen()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            Dim ann As Guid = Guid.NewGuid()
+            Dim bob As Guid = Guid.NewGuid()
+            SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname]) VALUES (2, ?)", "Solo")
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", ann, "Ann", 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", bob, "Bob", 1)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), ann, 1, #3/2/2026#)
+            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), bob, 2, #3/3/2026#)
+            Dim adapter As New SQL.dpClientExportDataAdapter() With {.Transaction = con.BeginTransaction()}
+            adapter.Order.Add(New SQL.dpClientExportDataAdapter.OrderAttribute(SQL.dpClientExportDataAdapter.Attribute.FirstName))
+            Dim data As New dpClientExportDataSet()
+            adapter.Fill(data, 1, Date.MinValue, Date.MinValue)
+            Assert.Equal("Default User", data.Appointments(0).PractitionerFullName)
+            ' Bob's practitioner has no last name, so Bob's row names no one rather than Ann's practitioner.
+            Assert.Equal("", data.Appointments(1).PractitionerFullName)
+        End Using
+    End Sub
+
     ''' <summary>The count keeps to the Filter the fill keeps to, one built with GetAttributeName: the default
     ''' user is an administrator.</summary>
     <Fact>

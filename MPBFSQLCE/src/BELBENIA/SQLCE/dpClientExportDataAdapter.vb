@@ -745,6 +745,7 @@ End Function
 			End If
 			Me.m_PractitionerFirstName = dsDefault.Db.GetString(AppointmentsSelect2, 13, Me.m__PractitionerFirstNameIsNull)
 			Me.m_PractitionerLastName = dsDefault.Db.GetString(AppointmentsSelect2, 14, Me.m__PractitionerLastNameIsNull)
+			Me.m_PractitionerFullName = ""
 			If Not Me.m__PractitionerFirstNameIsNull AndAlso Not Me.m__PractitionerLastNameIsNull Then
 				Me.m_PractitionerFullName = m_PractitionerFirstName & " " & m_PractitionerLastName
 			End If

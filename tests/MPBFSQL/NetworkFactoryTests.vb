@@ -90,6 +90,19 @@ Public Class NetworkFactoryTests
         End Using
     End Sub
 
+    ''' <summary>Fill parameters asked for but given no key load every row.</summary>
+    <Fact>
+    Public Sub FillWithNoKeySetLoadsEveryMedicalCondition()
+        Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
+            SoloDatabase.Execute(con, "INSERT INTO [MedicalConditions] VALUES (?, ?)", Guid.NewGuid(), "Asthma")
+            Dim adapter As New SQL.MedicalConditionsDataAdapter() With {.Transaction = con.BeginTransaction()}
+            adapter.GetFillParameters()
+            Dim data As New MedicalConditionsDataSet()
+            adapter.Fill(data)
+            Assert.Equal(1, data.MedicalConditions.Count)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PlainDataSetIsRefusedAsNoDataSetToSave()
         Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()

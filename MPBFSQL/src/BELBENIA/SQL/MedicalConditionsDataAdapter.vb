@@ -130,9 +130,9 @@ Namespace MPBF.SQL
         End Function
 
         Public Overridable Function Fill(ByVal dataSet As MedicalConditionsDataSet) As Integer Implements IMedicalConditionsDataAdapter.Fill
-            If (Not fillDataParameters Is Nothing) Then
-                ' When GetFillParameters was called, its first parameter supplies the key. Its
-                ' Value must be set and must parse as a GUID, and a missing record raises
+            If (Not fillDataParameters Is Nothing) AndAlso Not fillDataParameters(0).Value Is Nothing Then
+                ' When GetFillParameters was called and its Value set, its first parameter supplies
+                ' the key. The Value must parse as a GUID, and a missing record raises
                 ' NotFoundException.
                 Me.Fill(dataSet, New Guid(fillDataParameters(0).Value.ToString))
             Else

@@ -123,9 +123,9 @@ Public Class TemplateVariablesDataAdapter
 
 
     Public Overridable Function Fill(ByVal dataSet As TemplateVariablesDataSet) As Integer Implements ITemplateVariablesDataAdapter.Fill
-        If (Not (fillDataParameters Is Nothing)) Then
-            ' Once GetFillParameters has been called, Fill loads only the row whose ID is in that
-            ' parameter. Its Value must be set to something that parses as an integer.
+        If (Not (fillDataParameters Is Nothing)) AndAlso Not fillDataParameters(0).Value Is Nothing Then
+            ' Once GetFillParameters has been called and its Value set, Fill loads only the row whose
+            ' ID is in that parameter. The Value must parse as an integer.
             Fill(dataSet, Integer.Parse(fillDataParameters(0).Value.ToString()))
             Return 0
         Else

@@ -198,8 +198,8 @@ Public Class SqlCeDataLayerTests
         Assert.Equal(2, all.Client.Count)
     End Sub
 
-    <Fact>
-    Public Sub ClientExportNamesThePractitionerSeen()
+    ''' <summary>Ann, seen by the default user, and Bob, seen by a practitioner with no last name.</summary>
+    Friend Shared Sub AddClientsSeenByTwoPractitioners(ByVal con As SqlCeConnection)
         Dim ann As Guid = Guid.NewGuid()
         Dim bob As Guid = Guid.NewGuid()
         SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname]) VALUES (2, ?)", "Solo")
@@ -207,6 +207,11 @@ Public Class SqlCeDataLayerTests
         SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", bob, "Bob", 1)
         SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), ann, 1, #3/2/2026#)
         SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), bob, 2, #3/3/2026#)
+    End Sub
+
+    <Fact>
+    Public Sub ClientExportNamesThePractitionerSeen()
+        AddClientsSeenByTwoPractitioners(con)
         Dim adapter As dpClientExportDataAdapter = DirectCast(DataAdapterFactory.GetdpClientExportDataAdapter(), dpClientExportDataAdapter)
         adapter.Order.Add(New dpClientExportDataAdapter.OrderAttribute(dpClientExportDataAdapter.Attribute.FirstName))
         Dim data As New dpClientExportDataSet()

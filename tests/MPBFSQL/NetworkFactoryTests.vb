@@ -60,13 +60,7 @@ Public Class NetworkFactoryTests
     <Fact>
     Public Sub ClientExportNamesThePractitionerSeen()
         Using con As System.Data.SqlServerCe.SqlCeConnection = SoloDatabase.Open()
-            Dim ann As Guid = Guid.NewGuid()
-            Dim bob As Guid = Guid.NewGuid()
-            SoloDatabase.Execute(con, "INSERT INTO [Users] ([UserID], [UserFirstname]) VALUES (2, ?)", "Solo")
-            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", ann, "Ann", 1)
-            SoloDatabase.Execute(con, "INSERT INTO [Client] ([ClientGUID], [FirstName], [ClientEntryTypeID]) VALUES (?, ?, ?)", bob, "Bob", 1)
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), ann, 1, #3/2/2026#)
-            SoloDatabase.Execute(con, "INSERT INTO [Appointments] ([AppointmentGUID], [ClientGUID], [PractitionerID], [AppointmentDate]) VALUES (?, ?, ?, ?)", Guid.NewGuid(), bob, 2, #3/3/2026#)
+            SqlCeDataLayerTests.AddClientsSeenByTwoPractitioners(con)
             Dim adapter As New SQL.dpClientExportDataAdapter() With {.Transaction = con.BeginTransaction()}
             adapter.Order.Add(New SQL.dpClientExportDataAdapter.OrderAttribute(SQL.dpClientExportDataAdapter.Attribute.FirstName))
             Dim data As New dpClientExportDataSet()
